@@ -1,0 +1,55 @@
+Partial Class frmOptions
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents UltraTabControl1 As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents UltraTabPageControl1 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl2 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
+    Friend WithEvents ElementHost1 As System.Windows.Forms.Integration.ElementHost
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lblBack As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lblDownColor As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lblUPColor As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lblGridColor As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lblTextColor As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents chk3d As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkYgrid As System.Windows.Forms.CheckBox
+    Friend WithEvents CkXGrid As System.Windows.Forms.CheckBox
+    Friend WithEvents CbIndicators As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents lblCandelOutLine As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents lblLineStudyColor As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents lblTitleBackColor As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox2 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents lblPriceLineColor As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblHorizantal As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents lblBkcolor2 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents lblTitle As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents chkPos As System.Windows.Forms.CheckBox
+    Friend WithEvents UltraFormManager1 As Infragistics.Win.UltraWinForm.UltraFormManager
+    Friend WithEvents _frmOptions_UltraFormManager_Dock_Area_Left As Infragistics.Win.UltraWinForm.UltraFormDockArea
+    Friend WithEvents _frmOptions_UltraFormManager_Dock_Area_Right As Infragistics.Win.UltraWinForm.UltraFormDockArea
+End Class

@@ -1,0 +1,154 @@
+Imports System.IO
+Public Class Checker
+    Private NeedsUpdate As Boolean
+    Private HasPrevilige As Boolean = False
+    Private CheckForPreviligesFinished As Boolean = False
+
+    Private Async Sub Checker_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.Size = New Size(0, 0)
+        Me.Location = New Point(-100, -100)
+        Me.Icon = My.Resources.TaltaLor_64
+
+        Await Task.Factory.StartNew(Sub() HasPrevilige = GlobalVars.IsAdministrator())
+
+        Me.CheckForPreviligesFinished = True
+    End Sub
+
+    Private Async Sub Checker_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+
+        Try
+            Dim ProcessCheckId As String
+            Dim contents As String
+            ProcessCheckId = My.Application.CommandLineArgs(0)
+            GlobalVars.UserType = My.Application.CommandLineArgs(2)
+            GlobalVars.cybenixPath = My.Application.CommandLineArgs(1)
+            Me.NeedsUpdate = False
+            If GlobalVars.UserType = "client" Then
+                Try
+                    Dim ran As New Random()
+                    Dim hi As Integer
+                    hi = ran.Next()
+
+                    Dim myWebClient As New System.Net.WebClient()
+                    If File.Exists("version.txt") Then File.Delete("version.txt")
+
+                    Try
+
+                        myWebClient.DownloadFile("http://feed.updates.example/desktop/version.php?random=" & hi, "version.txt")
+                    Catch ex As Exception
+
+                    End Try
+                    Try
+                        If File.Exists("CybenixVersionToDownload.norvarel") Then File.Delete("CybenixVersionToDownload.norvarel")
+                    Catch ex As Exception
+
+                    End Try
+
+                    contents = System.IO.File.ReadAllText("version.txt")
+                    Dim lines As String()
+                    Dim fileName As String
+                    lines = contents.Split(";")
+                    fileName = Trim(lines(1))
+                    contents = Trim(lines(0))
+                    If Val(ProcessCheckId.Replace(".", "")) < Val(contents.Replace(".", "")) Then
+                        If HasPrevilige Then
+                            If MsgBox("A newer version is available. If you wish to update it, click OK to download it.", MsgBoxStyle.OkCancel, "Update application") = MsgBoxResult.Ok Then
+                                NeedsUpdate = True
+                                GlobalVars.UpgradeFileURL = "http://feed.updates.example/desktop/" & Trim(fileName)
+
+                            Else
+                                Application.Exit()
+                            End If
+                        Else
+                            MessageBox.Show(Me, "A newer version is available, please login with a windows user that has installation rights to start the upgrade process.", "Update application", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        End If
+
+                        Await Task.Factory.StartNew(Sub()
+                                                        While Not CheckForPreviligesFinished
+                                                            Task.Delay(1000).Wait()
+                                                        End While
+
+                                                        Dim Temp As String = ""
+                                                        Temp &= Now.ToString("HH:mm:ss") & System.Environment.NewLine
+                                                        Temp &= contents & System.Environment.NewLine
+                                                        Temp &= Trim(fileName).Replace(vbCrLf, "") & System.Environment.NewLine
+                                                        Temp &= "http://feed.updates.example/desktop/" & Trim(fileName).Replace(vbCrLf, "") & System.Environment.NewLine
+                                                        Temp &= HasPrevilige.ToString & System.Environment.NewLine
+
+                                                    End Sub)
+                    Else
+                        Application.Exit()
+
+                    End If
+                Catch ex As Exception
+
+                End Try
+            Else
+                Try
+                    Dim myWebClient As New System.Net.WebClient()
+                    If File.Exists("BrokerVersion.txt") Then File.Delete("BrokerVersion.txt")
+
+                    Try
+                        Dim hi As Integer
+                        hi = New Random().Next()
+                        myWebClient.DownloadFile("http://feed.updates.example/desktop/BrokerVersion.php?random=" & hi, "BrokerVersion.txt")
+                    Catch ex As Exception
+
+                    End Try
+                    Try
+                        If File.Exists("CybenixVersionToDownload.norvarel") Then File.Delete("CybenixVersionToDownload.norvarel")
+                    Catch ex As Exception
+
+                    End Try
+
+                    contents = System.IO.File.ReadAllText("BrokerVersion.txt")
+                    Dim lines As String()
+                    Dim fileName As String
+                    lines = contents.Split(";")
+                    fileName = Trim(lines(1))
+                    contents = Trim(lines(0))
+                    If Val(ProcessCheckId.Replace(".", "")) < Val(contents.Replace(".", "")) Then
+                        If HasPrevilige Then
+                            If MsgBox("A newer version is available if you wish to downloaded it, press OK.", MsgBoxStyle.OkCancel, "Update application") = MsgBoxResult.Ok Then
+                                NeedsUpdate = True
+                                GlobalVars.UpgradeFileURL = "http://feed.updates.example/desktop/" & Trim(fileName)
+
+                            Else
+                                Application.Exit()
+                            End If
+                        Else
+                            MessageBox.Show(Me, "A newer version is available, please login with a windows user that has installation rights to start the upgrade process.", "Update application", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        End If
+
+                        Await Task.Factory.StartNew(Sub()
+                                                        While Not CheckForPreviligesFinished
+                                                            Task.Delay(1000).Wait()
+                                                        End While
+
+                                                        Dim Temp As String = ""
+                                                        Temp &= Now.ToString("HH:mm:ss") & System.Environment.NewLine
+                                                        Temp &= contents & System.Environment.NewLine
+                                                        Temp &= Trim(fileName).Replace(vbCrLf, "") & System.Environment.NewLine
+                                                        Temp &= "http://feed.updates.example/desktop/" & Trim(fileName).Replace(vbCrLf, "") & System.Environment.NewLine
+                                                        Temp &= HasPrevilige.ToString & System.Environment.NewLine
+                                                        System.IO.File.WriteAllText("CybenixVersionToDownload.norvarel", Temp)
+
+                                                    End Sub)
+                    Else
+                        Application.Exit()
+
+                    End If
+                Catch ex As Exception
+
+                End Try
+            End If
+            If NeedsUpdate Then
+                Dim upgradeForm As New frmUpgrade()
+                upgradeForm.Show()
+            End If
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+End Class

@@ -1,0 +1,45 @@
+Namespace CYBENIX
+Partial Class frmConsol5
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents UltraTabControl1 As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents UltraTabPageControl1 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraGrid2 As Infragistics.Win.UltraWinGrid.UltraGrid
+    Friend WithEvents UltraTabPageControl2 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents Holding As Infragistics.Win.UltraWinGrid.UltraGrid
+    Friend WithEvents UltraTabPageControl3 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents lblmsg As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraTabPageControl4 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents lblName As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents txtUName As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents cboUsers As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents cbosub As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents lblSub As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lblname1 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lblSymbol As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lblSP As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents cboInst As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents cboOddlots As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents RdQty As System.Windows.Forms.RadioButton
+    Friend WithEvents lblValid As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents cbValidity As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents chkMarketValue As System.Windows.Forms.CheckBox
+    Friend WithEvents lblmax As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents txtmax As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents lblSource As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents cboOrders As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents RDsh As System.Windows.Forms.RadioButton
+    Friend WithEvents txtValue As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents lblmin As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents txtmin As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents cmdSubmit As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents DsObjectsBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents DsObjects As DsObjects
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents DtWatchlistDsBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents DsWatchlist As DsWatchlist
+    Friend WithEvents bkFillWatchlist As System.ComponentModel.BackgroundWorker
+End Class
+End Namespace

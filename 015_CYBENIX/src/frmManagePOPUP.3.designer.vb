@@ -1,0 +1,6 @@
+Namespace CYBENIX
+Partial Class frmManagePOPUP
+	Inherits OwnTitleBar.Form1
+
+End Class
+End Namespace

@@ -1,0 +1,6 @@
+Namespace CYBENIX
+Partial Class frmNewMaster3
+    Inherits System.Windows.Forms.Form
+
+End Class
+End Namespace

@@ -1,0 +1,3 @@
+Public Class actions
+
+End Class
