@@ -2,7 +2,7 @@ Option Compare Text
 Option Strict Off
 Option Explicit On
 
-Namespace CYBENIX
+Namespace Global.CYBENIX
 Partial Public Class DsObjects
     Inherits Global.System.Data.DataSet
     

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Namespace CYBENIX
+Namespace Global.CYBENIX
 Partial Public Class DsObjects
     Inherits Global.System.Data.DataSet
     

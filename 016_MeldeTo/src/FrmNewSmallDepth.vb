@@ -4,7 +4,7 @@ Imports ZalriVio
 Imports Infragistics.Win
 
 
-Namespace CYBENIX
+Namespace Global.CYBENIX
 
 ''' <summary>
 ''' Small always-on-top depth window for one symbol. SuperMDP1 shows the book grouped by price and

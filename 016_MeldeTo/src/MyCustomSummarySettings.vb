@@ -1,7 +1,7 @@
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 
-Namespace CYBENIX
+Namespace Global.CYBENIX
 
     Public Class RemoveSortIndicatorCreationFilter
         Implements IUIElementCreationFilter

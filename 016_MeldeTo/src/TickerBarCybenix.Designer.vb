@@ -1,4 +1,4 @@
-Namespace CYBENIX
+Namespace Global.CYBENIX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class TickerBarCybenix
     Inherits System.Windows.Forms.UserControl

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports System.Windows.Forms
-Namespace CYBENIX
+Namespace Global.CYBENIX
 ''' <summary>
 ''' Drop-down rows are read by cell index: 0 is the hidden MKTid, 1 the Seleected check, 2 the flag
 ''' image and 3 MKTName.

@@ -2,7 +2,7 @@ Option Compare Text
 Imports CookComputing.XmlRpc
 Imports AxMSWinsockLib
 Imports System.Windows.Forms.DataVisualization.Charting
-Namespace CYBENIX
+Namespace Global.CYBENIX
 Partial Public Class frmMarketTrades
     Inherits System.Windows.Forms.Form
     Public LastTrades, LastOverallQty As Long

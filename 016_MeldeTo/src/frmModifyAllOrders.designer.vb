@@ -1,4 +1,4 @@
-Namespace CYBENIX
+Namespace Global.CYBENIX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmModifyAllOrders
     Inherits System.Windows.Forms.Form

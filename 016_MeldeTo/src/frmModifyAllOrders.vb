@@ -1,7 +1,7 @@
 Option Compare Text
 Imports System.ComponentModel
 
-Namespace CYBENIX
+Namespace Global.CYBENIX
 ''' <summary>
 ''' Dialog that modifies or cancels every listed order of one account. mymode comes from the
 ''' constructor: 1 modifies all orders to txtprice and 2 cancels them.
