@@ -28,7 +28,7 @@ Partial Class FrmNewSmallDepth
         Me.Office2013LightTheme1 = New Telerik.WinControls.Themes.Office2013LightTheme()
         Me.WebBrowser1 = New System.Windows.Forms.WebBrowser()
         Me.Mdp1 = New MeldeTo.MDP()
-        Me.SuperMDP1 = New CYBENIX.SuperMDP()
+        Me.SuperMDP1 = New MeldeTo.SuperMDP()
         Me.TickerRow41 = New MeldeTo.TickerRow4()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.BuyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -123,7 +123,7 @@ Partial Class FrmNewSmallDepth
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents SuperMDP1 As CYBENIX.SuperMDP
+    Friend WithEvents SuperMDP1 As MeldeTo.SuperMDP
     Friend WithEvents TickerRow41 As MeldeTo.TickerRow4
     Friend WithEvents Mdp1 As MeldeTo.MDP
     Friend WithEvents Office2013LightTheme1 As Telerik.WinControls.Themes.Office2013LightTheme

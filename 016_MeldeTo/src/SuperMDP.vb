@@ -57,11 +57,11 @@ Partial Public Class SuperMDP
     ''' <summary>
     ''' A private event can be raised and handled only inside this class.
     ''' </summary>
-    Private Event DrawCols As DrawColsEventHandler
+    Private Event DrawCols As MDP.DrawColsEventHandler
     Dim mysym As String
     Dim myid As String
 
-    Private Event Escaping As EscapingEventHandler
+    Public Event Escaping As MDP.EscapingEventHandler
 
     Dim i As Integer
     Dim j As Integer
@@ -85,12 +85,12 @@ Partial Public Class SuperMDP
     Dim mysymbol As String
     Dim myticker As String
     Dim DepthSocketTrials As Int32
-    Private Event ChangeMe As ChangeMeEventHandler
+    Public Event ChangeMe As ChangeMeEventHandler
     Dim MyTickerData As ZalriVio.Tickers
 
     Private mySelectedSymbol As String
     Private mySelectedTickerID As String
-    Private Event CnnectionIndicator As CnnectionIndicatorEventHandler
+    Public Event CnnectionIndicator As CnnectionIndicatorEventHandler
     Dim tooltip As Infragistics.Win.ToolTip
     Public MyeditorCache As EditorCache
     Dim imgup As Image
@@ -98,7 +98,6 @@ Partial Public Class SuperMDP
     Dim imgcan As Image
     Dim imgRight As Image
     Dim imgLeft As Image
-    Dim amax As Double
 
     Dim lastmsgRecived As String
 
@@ -122,7 +121,7 @@ Partial Public Class SuperMDP
     Private TimerDelegateex As System.Threading.TimerCallback
     Private TimerItemex As Threading.Timer
 
-    Private Event BidAskPrice As BidAskPriceEventHandler
+    Public Event BidAskPrice As BidAskPriceEventHandler
 
 
     Dim summary As Infragistics.Win.UltraWinGrid.SummarySettings
@@ -134,15 +133,20 @@ Partial Public Class SuperMDP
 
     Dim Price4Sell As Double
 
-    Private Event DepthToSell As DepthToSellEventHandler
+    Public Event DepthToSell As MDP.DepthToSellEventHandler
 
 
     Dim Price4Buy As Double
 
-    Private Event DepthToBuy As DepthToBuyEventHandler
+    Public Event DepthToBuy As MDP.DepthToBuyEventHandler
 
-    Private Event ShowSelectionSummary As ShowSelectionSummaryEventHandler
+    Public Event ShowSelectionSummary As MDP.ShowSelectionSummaryEventHandler
 
-    Private Event HideSelectionSummary As HideSelectionSummaryEventHandler
-    Private Event TTipGrid_MouseLeaveElement As TTipGrid_MouseLeaveElementEventHandler
+    Public Event HideSelectionSummary As MDP.HideSelectionSummaryEventHandler
+    Public Event TTipGrid_MouseLeaveElement As MDP.TTipGrid_MouseLeaveElementEventHandler
+
+    Public Delegate Sub ChangeMeEventHandler()
+    Public Delegate Sub CnnectionIndicatorEventHandler(ByVal num As Integer)
+    Public Delegate Sub getAllOrderEventHandler()
+    Public Delegate Sub BidAskPriceEventHandler(ByVal Bid As Double, ByVal Ask As Double)
 End Class

@@ -76,7 +76,7 @@ Partial Class TickerRow4
         Me.UltraGrid1 = New Infragistics.Win.UltraWinGrid.UltraGrid()
         Me.UltraCalcManager1 = New Infragistics.Win.UltraWinCalcManager.UltraCalcManager(Me.components)
         Me.DtWatchlistDsBindingSource = New System.Windows.Forms.BindingSource(Me.components)
-        Me.DsWatchlist = New MeldeTo.DsWatchlist()
+        Me.DsWatchlist = New CYBENIX.DsWatchlist()
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.UltraToolTipManager1 = New Infragistics.Win.UltraWinToolTip.UltraToolTipManager(Me.components)
         Me.InfoDS = New Infragistics.Win.UltraWinDataSource.UltraDataSource(Me.components)
@@ -428,7 +428,7 @@ Partial Class TickerRow4
 
     End Sub
 
-    Friend WithEvents DsWatchlist As MeldeTo.DsWatchlist
+    Friend WithEvents DsWatchlist As CYBENIX.DsWatchlist
     Friend WithEvents DtWatchlistDsBindingSource As System.Windows.Forms.BindingSource
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Public WithEvents UltraGrid1 As Infragistics.Win.UltraWinGrid.UltraGrid

@@ -83,7 +83,7 @@ Public Class frmConnectionManager
         ByVal e As System.EventArgs)
 
         Dim tempString As String
-        Dim int1 As Integer = Timer()
+        Dim int1 As Integer = DateAndTime.Timer()
         Dim frm As Form
 
         Try
@@ -95,7 +95,7 @@ Public Class frmConnectionManager
 
         End Try
 
-        Dim int2 As Integer = int1 - Timer()
+        Dim int2 As Integer = int1 - DateAndTime.Timer()
         Me.Text = (int2)
 
 
@@ -2276,7 +2276,7 @@ Public Class frmConnectionManager
                                 Symboll.Trades = Val(Symboll.Trades) + 1
                                 Trades = Symboll.Trades
                                 If Val(values(5)) = 0 Then
-                                    Symboll.Volume = Format((Timer), "#")
+                                    Symboll.Volume = Format((DateAndTime.Timer), "#")
                                 Else
                                     Symboll.Volume = Format(Val(values(5)), "")
                                 End If

@@ -65,7 +65,7 @@ Partial Class frmOpenChart
         Dim Appearance54 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
         Me.cbSymbols = New Infragistics.Win.UltraWinGrid.UltraCombo()
         Me.DsObjectsBindingSource = New System.Windows.Forms.BindingSource(Me.components)
-        Me.DsObjects = New MeldeTo.DsObjects()
+        Me.DsObjects = New CYBENIX.DsObjects()
         Me.UltraButton1 = New Infragistics.Win.Misc.UltraButton()
         Me.UltraButton2 = New Infragistics.Win.Misc.UltraButton()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
