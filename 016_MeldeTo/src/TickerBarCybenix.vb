@@ -89,6 +89,15 @@ Public Class TickerBarCybenix
 
 
     End Sub
+    ''' <summary>
+    ''' Shows the price bar of one market (frmTickerBar, mode 10): ticks its row and loads the bar.
+    ''' </summary>
+    Public Sub gotomarket(ByVal mktid As Integer)
+        OpenMKTs.Clear()
+        OpenMKTs.Add(mktid.ToString, "")
+        UpdateMkt(OpenMKTs, True)
+        WebBrowser1.Navigate(ServerPath & "/component/pricebar.php?marketId=" & mktid)
+    End Sub
     Public Sub ClaerCheck()
         Try
             For row As Integer = 0 To Me.UltraCombo1.Rows.Count - 1

@@ -1,0 +1,36 @@
+''' <summary>
+''' Quote window opened by CallFullQoute for modes other than 2: one tab for the depth and one for the
+''' full quote (quote row with the depth beside it); the mode chooses the tab shown first.
+''' </summary>
+Public Class FrmNewTabbedDepth
+    Inherits QuoteWindow
+
+    Friend WithEvents TabControl1 As New System.Windows.Forms.TabControl
+    Public ReadOnly FQmode As Integer
+
+    Public Sub New(ByVal FQmode As Integer)
+        Me.FQmode = FQmode
+        Dim tDepth As New TabPage("Depth")
+        Dim tQuote As New TabPage("Full quote")
+        TabControl1.TabPages.Add(tDepth)
+        TabControl1.TabPages.Add(tQuote)
+        TabControl1.Dock = DockStyle.Fill
+        Controls.Remove(SuperMDP1)
+        Controls.Remove(Mdp1)
+        tDepth.Controls.Add(SuperMDP1)
+        tDepth.Controls.Add(Mdp1)
+        Controls.Add(TabControl1)
+        TabControl1.BringToFront()
+        SaveMode = If(FQmode = 0, 0, 1)
+        TabControl1.SelectedIndex = If(FQmode = 0, 1, 0)
+    End Sub
+
+    ''' <summary>The quote row moves to the tab that is shown.</summary>
+    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
+        TickerRow41.Visible = (TabControl1.SelectedIndex = 1)
+    End Sub
+
+    Private Sub FrmNewTabbedDepth_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        TickerRow41.Visible = (TabControl1.SelectedIndex = 1)
+    End Sub
+End Class
