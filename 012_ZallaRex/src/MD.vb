@@ -116,7 +116,7 @@ Partial Public Class MD
 
                 End If
                 Try
-                    If Not raised2 Then oldTime = Timer
+                    If Not raised2 Then oldTime = DateAndTime.Timer
                 Catch ex As Exception
                 End Try
             End If

@@ -270,7 +270,7 @@ Public Class SocketTCP
                     Exit Sub
                 End If
 
-                RaiseEvent WatchlistData(strSymbol, strSymbolAlias, strDesc, pClose, High, Low, Bid, BidVol, Offer, OfferVol, cPrice, Trades, Percent, mVolume, mValue, vChange, AvgPrice, max, objsocket, l52, h52, mktCode, TickerID, min, DCH, DCL, IndicativeOpenPrice, IndicativeOpenVolume, IndicativeClosePrice, IndicativeCloseVolume)
+                RaiseEvent WatchlistData(strSymbol, strSymbolAlias, strDesc, pClose, High, Low, Bid, BidVol, Offer, OfferVol, cPrice, Trades, Percent, mVolume, mValue, vChange, TickerID, AvgPrice, objsocket, max, min, l52, h52, open, DCH, DCL, IndicativeOpenPrice, IndicativeOpenVolume, IndicativeClosePrice, IndicativeCloseVolume)
                 RaiseEvent StreamConnected(True)
             End If
 

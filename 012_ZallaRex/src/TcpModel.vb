@@ -16,7 +16,7 @@ Partial Public Class TcpModel
         _localEcho = False
     End Sub
 
-	Private Sub DeserializeSession()
+	Private Overloads Sub DeserializeSession()
         Try
             _Session = TryCast(DeserializeSession(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TcpSession.dat")), Dart.Sockets.TcpSession)
         Catch
@@ -24,7 +24,7 @@ Partial Public Class TcpModel
 
     End Sub
 
-    Private Sub SerializeSession()
+    Private Overloads Sub SerializeSession()
         SerializeSession(_Session, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TcpSession.dat"))
     End Sub
 
