@@ -133,4 +133,14 @@ Public Class Markets
             onPropertyChanged(Me, "DollarExchangeRate")
         End Set
     End Property
+    Private _MarketKey As String
+    Public Property MarketKey As String
+        Get
+            Return _MarketKey
+        End Get
+        Set(value As String)
+            _MarketKey = value
+            onPropertyChanged(Me, "MarketKey")
+        End Set
+    End Property
 End Class
