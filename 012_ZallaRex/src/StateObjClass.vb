@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Bundles the value, timer and cancel flag that one Timer callback shares.
 ''' </summary>
-Class StateObjClass
+Public Class StateObjClass
     ' Used to hold parameters for calls to Timer.
     Public SomeValue As Integer
 

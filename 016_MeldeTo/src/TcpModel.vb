@@ -143,7 +143,7 @@ Public Class TcpModel
         End Get
     End Property
 
-    Public ReadOnly Property RemoteEndPoint() As IPEndPoint
+    Public ReadOnly Property RemoteEndPoint() As System.Net.IPEndPoint
         Get
             Return _Tcp.RemoteEndPoint
         End Get

@@ -129,7 +129,7 @@ Public Class TcpModel2
         End Get
     End Property
 
-    Public ReadOnly Property RemoteEndPoint() As IPEndPoint
+    Public ReadOnly Property RemoteEndPoint() As System.Net.IPEndPoint
         Get
             Return _Tcp.RemoteEndPoint
         End Get
