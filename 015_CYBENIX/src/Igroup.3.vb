@@ -15,9 +15,6 @@ Namespace CYBENIX
 Partial Public Class Igroup
     Inherits System.Windows.Forms.UserControl
 
-    Public Declare Auto Function sndPlaySound Lib "WINMM.DLL" Alias "sndPlaySound" ( _
-       ByVal FileName As String, _
-       ByVal Options As Integer) As Integer
 
     Public Sub DoFiltier()
         ' A missing handle or a disposed grid cannot be marshalled to, so nothing is done.

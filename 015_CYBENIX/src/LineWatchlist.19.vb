@@ -17,7 +17,6 @@ Namespace CYBENIX
 #Region "Varibales Sections"
 
 
-        Private ReadOnly Property EditorCache As EditorCache
 
         ''' <summary>
         ''' A single grid row's data. Every field is text except TickerId.

@@ -314,7 +314,6 @@ Partial Module Master
         End Try
 
     End Function
-    Public MainBidAskFormatString As String
     Public Function GetTickerIDFromMyTickers(Symbol As String, MarketSymbol As String) As Integer
         Try
             Dim myMatch As ZalriVio.Tickers = MyTickers.Where(Function(t) t.TickerSymbol = Symbol And t.MarketSymbol = MarketSymbol).FirstOrDefault

@@ -258,7 +258,6 @@ Partial Module Master
     Public AvgPrecision As Integer = 1
     Public IsUsingClassicChart As Boolean = True
     Public StyleIsSet As Boolean = False
-    Public AppStylistRuntime1 As New Infragistics.Win.AppStyling.Runtime.AppStylistRuntime()
     Public UseDoubleBuffering As Boolean = False
     Public LoadHugeNumberOFRowsInManageOrders As Boolean = False
     Public NumberOfDaysToLoadHugeData As Integer = 1
@@ -299,7 +298,6 @@ Partial Module Master
     Public order_command As String = "deal"
     Public langchange As Boolean = True
     Public authinticatioOverFx As Boolean = False
-    Dim web1 As New exBrowser()
     Public HashTickerSymb As New Dictionary(Of Integer, String)
     Public HashSymbTicker As New Hashtable
     Public newServer As Boolean = True
@@ -495,12 +493,6 @@ Partial Module Master
 #Region "Handle SOLVOVIA Server Data connection"
 
     Public MydataServerPort As Integer = 15000
-    ''' <summary>
-    ''' The interval is 3000 ms, and the timer is not started here. System.Timers.Timer raises
-    ''' Elapsed on a thread-pool thread, so handlers must marshal to the UI thread before touching
-    ''' forms or bound lists.
-    ''' </summary>
-    Public ZalriVioServerAliveTimer As New System.Timers.Timer(3000)
     Public IsZalriVioServerAliveOn As Boolean = False
 
     Public MasterServer As New SolvoviaServerMasterCOnnection
@@ -559,7 +551,6 @@ Partial Module Master
 
     Public MarketStatusDs1 As DataSet = New DataSet()
     Public objTickerAllForManageOrder As DsTickerData = New DsTickerData() '13/12/2015
-    Public myweb As New exBrowser()
     Public myRequestState As RequestState = New RequestState()
 
 

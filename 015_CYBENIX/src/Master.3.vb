@@ -288,7 +288,7 @@ Partial Module Master
         AppStylistRuntime1.LoadFromStyleManager()
         StyleIsSet = True
     End Sub
-    Private WithEvents web1 As exBrowser
+    Private WithEvents web1 As New exBrowser()
     Public Sub CallCloseAppFromSecurityForm()
         RaiseEvent CloseAppFromSecurityForm()
     End Sub

@@ -18,9 +18,9 @@ Partial Module Master
 
     ''' <summary>
     ''' Elapsed runs on a thread-pool thread. The handler restarts the data server if it has
-    ''' stopped.
+    ''' stopped. The interval is 3000 ms, and the timer is not started here.
     ''' </summary>
-    Public WithEvents ZalriVioServerAliveTimer As System.Timers.Timer
+    Public WithEvents ZalriVioServerAliveTimer As New System.Timers.Timer(3000)
 
     Public Function GetOrderListSettings(OrderID As String) As String
         Dim found As Boolean = False

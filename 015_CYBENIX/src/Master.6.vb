@@ -374,7 +374,7 @@ Partial Module Master
         End Try
     End Function
 
-    Private WithEvents myweb As exBrowser
+    Public WithEvents myweb As New exBrowser()
 
     ''' <summary>
     ''' This sends no session cookie. The timeout is in milliseconds. An exception whose message is

@@ -20,8 +20,6 @@ Imports System.Drawing.Printing
 Namespace CYBENIX
 Partial Module Master
 
-    Private Declare Auto Function InternetGetConnectedState Lib "wininet.dll" (ByRef lpdwFlags As InternetConnectionState_e, ByVal dwReserved As Integer) As Boolean
-
     ''' <summary>
     ''' Removing the entry makes the next cached GetSKPage call for this url go to the server.
     ''' </summary>

@@ -28,7 +28,6 @@ Partial Module Master
     ''' </summary>
     Public ModReqQtyVal As Double
     Public ModReqPriceVal As Double
-    Public OptionGetMultiClientsOnSelectRow As Boolean
 
     Public DataPath As String
     'Tack - GetPriceForClient - Listen connections
@@ -140,7 +139,7 @@ Partial Module Master
     ''' Being WithEvents, replacing this instance moves any Handles-clause handlers to the new one,
     ''' and setting it to Nothing detaches them.
     ''' </summary>
-    Friend WithEvents AppStylistRuntime1 As Infragistics.Win.AppStyling.Runtime.AppStylistRuntime
+    Friend WithEvents AppStylistRuntime1 As New Infragistics.Win.AppStyling.Runtime.AppStylistRuntime()
 
     Public PWidth As Integer
 
@@ -192,10 +191,6 @@ Partial Module Master
     ''' </summary>
     Public Declare Function TerminateProcess Lib "kernel32" (ByVal hProcess As Integer, ByVal uExitCode As Integer) As Integer
 
-    ''' <summary>
-    ''' Asks a window to close; the window's owner can still refuse.
-    ''' </summary>
-    Public Const WM_CLOSE = &H10
 
     ''' <summary>
     ''' Queues the message and returns without waiting for the window to handle it. A non-zero
@@ -479,7 +474,6 @@ Partial Module Master
     Public Event EndMultiOrderGridUpdate As EndMultiOrderGridUpdateEventHandler
     Public Event CheckForMultiOrdersDings As CheckForMultiOrdersDingsEventHandler
 
-    Public MainBidAskFormatString As String
     'Regions
     Public ListOfCustomWLs As List(Of String)
     Public Event ClearAccTellTriggers As ClearAccTellTriggersEventHandler

@@ -7,11 +7,6 @@ Imports ZalriVio
 Namespace CYBENIX
     Partial Public Class MasterAPIConnection : Implements IDisposable
 
-        ''' <summary>
-        ''' An option of 1 is SND_ASYNC, so the call returns at once. A later sound in the same pass
-        ''' stops the one still playing.
-        ''' </summary>
-        Public Declare Auto Function sndPlaySound Lib "WINMM.DLL" (ByVal FileName As String, ByVal Options As Int32) As Int32
 
         Public Sub doCheckBalnces(ByVal userid As String, Optional ByVal force As Boolean = False)
             Dim startUNKNOWNType As Boolean

@@ -28,7 +28,6 @@ Partial Public Class frmConsol
     Private lastUser As String = ""
     Dim GbDs As New Data.DataTable
 #Region "Sockets"
-    Private sock As New ZallaRex.SocketTCP
 #End Region
 
     Dim CalledFromPos As Boolean = False
@@ -36,10 +35,6 @@ Partial Public Class frmConsol
     Dim isclosed As Boolean = False
     Dim FirstRun As Boolean = True
     Public SubUserIDvsName As New Hashtable
-    ''' <summary>
-    ''' One filter instance is shared by UltraGrid2 and Holding.
-    ''' </summary>
-    Private TheSortIndicatorRemover As NoSortIndicatorsCreationFilter = New NoSortIndicatorsCreationFilter
     Public search As Boolean = False
     Public CalledFromChartToModify As Boolean = False
     Public RepliedFailModifyToChart As Boolean = True

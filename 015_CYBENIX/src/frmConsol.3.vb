@@ -16,7 +16,7 @@ Partial Public Class frmConsol
     Private WithEvents LineShape2 As Microsoft.VisualBasic.PowerPacks.LineShape
     Private WithEvents LineShape5 As Microsoft.VisualBasic.PowerPacks.LineShape
 
-    Private WithEvents sock As ZallaRex.SocketTCP
+    Private WithEvents sock As New ZallaRex.SocketTCP
 
 #Region " OrderQtyChanged"
     Public Sub OrderQtyChanged(ByVal id As String, ByVal newQty As String)
@@ -40,7 +40,10 @@ Partial Public Class frmConsol
 
 #Region " Code for handling the Sorting"
 
-    Protected WithEvents TheSortIndicatorRemover As NoSortIndicatorsCreationFilter
+    ''' <summary>
+    ''' One filter instance is shared by UltraGrid2 and Holding.
+    ''' </summary>
+    Protected WithEvents TheSortIndicatorRemover As New NoSortIndicatorsCreationFilter
 #End Region
 
 End Class

@@ -9,7 +9,7 @@ Namespace CYBENIX
 Partial Public Class frmConsol4
     Inherits System.Windows.Forms.Form
 
-    Private WithEvents sock As ZallaRex.SocketTCP
+    Private WithEvents sock As New ZallaRex.SocketTCP
 
     Public Sub OrderQtyChanged(ByVal id As String, ByVal newQty As String)
         ' Updates that arrive after the window is closed are ignored.

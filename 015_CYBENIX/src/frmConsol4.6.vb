@@ -295,7 +295,7 @@ Partial Public Class frmConsol4
 
     Public CashDT As New DsObjects.DtAvailableForTradeDataTable, Ds As New DsWatchlist, PortfolioDT As New DsObjects.DtPortfolioDataTable,
         dssell As New DsObjects, BuySell As String = "1", lastUser As String = "", TempDTPort As DsObjects.DtNewPortfDataTable, TempCashData As portdata,
-        GbDs As DataTable = New DataTable, sock As New SocketTCP
+        GbDs As DataTable = New DataTable
     Public CalledFromPos As Boolean = False, isModifying As Boolean = False, IsClosed As Boolean = False, FirstRun As Boolean = True
 
     Private SubUserIDvsName As New System.Collections.Hashtable

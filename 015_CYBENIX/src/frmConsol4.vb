@@ -81,26 +81,11 @@ Partial Public Class frmConsol4
     ''' <remarks></remarks>
     Private LangID As String
 
-    ''' <summary>
-    ''' an object of a dataset
-    ''' </summary>
-    ''' <remarks></remarks>
-    Private Ds As DsWatchlist
 
 
-    ''' <summary>
-    ''' a private portfolio data table
-    ''' </summary>
-    ''' <remarks></remarks>
-    Private PortfolioDT As DsObjects.DtPortfolioDataTable
     Public TickerId As String
     Public lastselected As String
 
-    ''' <summary>
-    ''' an object of type dsobjects
-    ''' </summary>
-    ''' <remarks></remarks>
-    Private dssell As DsObjects
 
     ''' <summary>
     ''' a variable to hold the number of available for trades
@@ -114,11 +99,6 @@ Partial Public Class frmConsol4
     ''' <remarks></remarks>
     Dim NumberOfStocksInPortfolio As Integer
 
-    ''' <summary>
-    ''' Buy or sell neither is for holding tab market value and number
-    ''' </summary>
-    ''' <remarks></remarks>
-    Dim BuySell As String
 
     ''' <summary>
     ''' the tickerID that was used to show in the form content
@@ -126,18 +106,8 @@ Partial Public Class frmConsol4
     ''' <remarks></remarks>
     Public LookupTickerID As String
 
-    ''' <summary>
-    ''' Last Selected User
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public lastUser As String
 
 
-    ''' <summary>
-    ''' get my Data
-    ''' </summary>
-    ''' <remarks></remarks>
-    Private GbDs As DataTable
 
     ''' <summary>
     ''' workaround
@@ -159,23 +129,8 @@ Partial Public Class frmConsol4
     Public ordID As String
 
 
-    ''' <summary>
-    ''' SET TO TRUE if we are about/in the process of modificing
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public isModifying As Boolean
 
-    ''' <summary>
-    ''' a boolean to hold the value of closing or not
-    ''' </summary>
-    ''' <remarks></remarks>
-    Private IsClosed As Boolean
 
-    ''' <summary>
-    ''' First run flag
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public FirstRun As Boolean
 
     Private OrderSettings As String()
     ''' <summary>
@@ -199,7 +154,6 @@ Partial Public Class frmConsol4
     Public Event SetTriggerschkTPSL As SetTriggerschkTPSLEventHandler
     Public Event FillTriggersData As FillTriggersDataEventHandler
 
-    Private OrdersColumnsResized As Boolean
     Public SelectedParentRow_FOR_MODIFICATION As Infragistics.Win.UltraWinGrid.UltraGridRow
     Private alreadyFoc As Boolean
     Public selectedUser As String
@@ -217,13 +171,7 @@ Partial Public Class frmConsol4
     Public TriggersOfAlertsList As System.ComponentModel.BindingList(Of ZalriVio.Triggers)
     Private oldUserId As String
     Private usecache As Boolean
-    Private isopened As Boolean
-    Public UserNotFounD As Boolean
     Private myLinkedUser As LinkedUser
-    Private MySelectedUserID As String
-    Public CalledWithUserID As Boolean
-    Public TempDTPort As DsObjects.DtNewPortfDataTable
-    Public TempCashData As portdata
 
     ''' <summary>
     ''' The event has the same raising rules as DsReady. It does nothing when no handler is
@@ -231,7 +179,6 @@ Partial Public Class frmConsol4
     ''' </summary>
     Public Event IsAuthorizedAccess As IsAuthorizedAccessEventHandler
 
-    Private DataFilledAtLeastOnce As Boolean
     ''' <summary>
     ''' A System.Threading.Timer runs its callback on a thread-pool thread, not the UI thread. If a
     ''' callback takes longer than the period, the next one can start while it is still running. The
@@ -254,7 +201,6 @@ Partial Public Class frmConsol4
     Private test As Boolean
     Private MySelectedMKT As String
     Private MySelectedCurrency As String
-    Private ConfirmationText As KeyValuePair(Of String, String)
 
     ''' <summary>
     ''' The event has the same raising rules as DsReady.

@@ -80,34 +80,6 @@ Partial Public Class frmConsol5
 
     End Structure
 
-    Public Structure RowData
-        Dim symbol As String
-        Dim SymbolAlias As String
-        Dim desc As String
-        Dim pClose As String
-        Dim High As String
-        Dim Low As String
-        Dim Bid As String
-        Dim BidVol As String
-        Dim Offer As String
-        Dim OfferVol As String
-        Dim cPrice As String
-        Dim Trades As String
-        Dim Percent As String
-        Dim mVolume As String
-        Dim mValue As String
-        Dim vChange As String
-        Dim TickerId As String
-        Dim AvgPrice As String
-        Dim Shares As String
-        Dim avgCost As String
-        Dim l52 As String
-        Dim h52 As String
-        Dim open As String
-        Dim limitup As String
-        Dim limitdown As String
-
-    End Structure
 
 
 

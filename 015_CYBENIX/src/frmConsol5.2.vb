@@ -12,9 +12,9 @@ Partial Public Class frmConsol5
     Public WithEvents UltraGroupBox2 As Infragistics.Win.Misc.UltraGroupBox
     Public WithEvents UltraTabControl2 As Infragistics.Win.UltraWinTabControl.UltraTabControl
 
-    Private WithEvents sock As SocketTCP
+    Private WithEvents sock As New SocketTCP
 
-    Protected WithEvents TheSortIndicatorRemover As NoSortIndicatorsCreationFilter
+    Protected WithEvents TheSortIndicatorRemover As New NoSortIndicatorsCreationFilter
 
 
     Public Sub OrderQtyChanged(ByVal id As String, ByVal newQty As String)

@@ -45,13 +45,11 @@ Partial Class frmConsol5
     Public BuySell As String = "1"
     Public lastUser As String = ""
     Public GbDs As DataTable = New DataTable()
-    Public sock As ZallaRex.SocketTCP = New ZallaRex.SocketTCP()
     Public CalledFromPos As Boolean = False
     Public isModifying As Boolean = False
     Public isclosed As Boolean = False
     Public FirstRun As Boolean = True
     Public SubUserIDvsName As Hashtable = New Hashtable()
-    Private TheSortIndicatorRemover As NoSortIndicatorsCreationFilter = New NoSortIndicatorsCreationFilter()
     Public search As Boolean = False
     Public MyUserName As String = ""
     Public MyUserID As String = ""

@@ -555,14 +555,8 @@ Partial Public Class frmNewMaster3 : Inherits System.Windows.Forms.Form
     End Sub
 
 
-    Dim AlertsList As New List(Of Infragistics.Win.Misc.UltraDesktopAlert)
 
-    Dim ImageUpi As New Bitmap(My.Resources.ImageUpI)
-    Dim ImageDowni As New Bitmap(My.Resources.ImageDownI)
-    Dim ImageEqual As New Bitmap(My.Resources.Equal2)
-    Dim lastTime As DateTime = DateAndTime.Now
 
-    Dim tmpPositions As New DataTable
 
 
 End Class

@@ -19,7 +19,6 @@ Namespace CYBENIX
 Partial Public Class frmNewMaster3
     Inherits System.Windows.Forms.Form
 
-    Private Const WM_CLOSE As UInt32 = &H10
 
     Public Sub loadSabic()
 
@@ -68,7 +67,6 @@ Partial Public Class frmNewMaster3
 
     End Sub
 
-    Private Declare Auto Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal Msg As UInt32, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
 
     Private Sub frmNewMaster3_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop
 
