@@ -2,7 +2,7 @@
 Option Strict Off
 Option Explicit On
 
-Namespace CYBENIX
+Namespace Global.CYBENIX
 
 <Global.System.Serializable(), Global.System.ComponentModel.DesignerCategory("code"), Global.System.ComponentModel.ToolboxItem(True), Global.System.Xml.Serialization.XmlRoot("DsWatchlist")>
 Partial Public Class DsWatchlist
