@@ -1,0 +1,715 @@
+' Stand-in for the trading back end's /api/*.php pages (and the /ebrokerage_lib/api pages): each page the
+' client calls, answered from the Store in the format the client parses (XML read through DataSet.ReadXml,
+' CSV, JSON, "|*|" text). The order and trigger pages change the Store. A page not named here answers
+' 200 with an empty body.
+
+    Public Class Api
+        Private ReadOnly S As Store
+        Private ReadOnly Feed As Feed
+        Public Tokens As New Dictionary(Of String, Integer)   ' GenerateToken / newordertoken -> user id
+
+        Public Sub New(store As Store, feed As Feed)
+            S = store
+            Me.Feed = feed
+        End Sub
+
+        Private Shared Function X(v As Object) As String
+            Return System.Security.SecurityElement.Escape(If(v Is Nothing, "", Convert.ToString(v, CultureInfo.InvariantCulture)))
+        End Function
+        Private Shared Function N(d As Double) As String
+            Return Store.Inv(d)
+        End Function
+        Private Shared Function Js(v As String) As String
+            Return """" & If(v, "").Replace("\", "\\").Replace("""", "\""") & """"
+        End Function
+        ''' <summary>Writes one element per name/value pair: &lt;name&gt;value&lt;/name&gt;.</summary>
+        Private Shared Sub Row(sb As StringBuilder, tag As String, ParamArray nv() As Object)
+            sb.Append("<").Append(tag).Append(">")
+            For i = 0 To nv.Length - 2 Step 2
+                sb.Append("<").Append(nv(i)).Append(">").Append(X(nv(i + 1))).Append("</").Append(nv(i)).Append(">")
+            Next
+            sb.Append("</").Append(tag).Append(">")
+        End Sub
+        Private Shared Function Ids(csv As String) As List(Of Integer)
+            Dim l As New List(Of Integer)
+            For Each p In If(csv, "").Split(","c, " "c)
+                Dim v As Integer
+                If Integer.TryParse(p.Trim, v) Then l.Add(v)
+            Next
+            Return l
+        End Function
+        Private Function Dt(d As DateTime) As String
+            Return d.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
+        End Function
+
+        ''' <summary>Answers one page; name is the lower-case file name (e.g. "placeorderapi.php"). Called under the Store lock.</summary>
+        Public Function Handle(name As String, q As Args, u As User) As Reply
+            Select Case name
+            ' ---- reference data ----
+                Case "markettickerinformationapi.php" : Return Xml(MarketTickerInformation(q("marketIndexOnly") = "1"))
+                Case "marketinformationapi.php", "api_market_detail.php" : Return Xml(MarketInformation())
+                Case "orderexpiriesapi.php" : Return Text(String.Join(vbCrLf, S.Expiries.Select(Function(e) String.Join(",", e))))
+                Case "orderinstructionsapi.php" : Return Text(String.Join(vbCrLf, S.Instructions.Select(Function(e) String.Join(",", e))))
+                Case "securitytypesapi.php" : Return Text(String.Join(vbCrLf, S.SecurityTypes.Select(Function(t) t.Id & "," & t.QtyDecimals & "," & t.Description)))
+                Case "ordersourcesapi.php" : Return Text(String.Join(vbCrLf, S.OrderSources.Select(Function(e) String.Join(",", e))))
+                Case "authorizedgroupmembersapi.php"
+                    Return Text(String.Join(vbCrLf, S.Groups.Where(Function(g) Ids(g(2)).Contains(u.Id)).Select(Function(g) g(0) & "," & g(1))))
+                Case "allcurrenciesapi.php" : Return Text(String.Join(vbCrLf, S.Currencies.Select(Function(c) c.Id & "," & c.Symbol & "," & c.ArName & "," & c.Name & "," & c.Decimals)))
+                Case "groupsapi.php"
+                    Dim sb As New StringBuilder("<response><Groups><count>" & S.Groups.Count & "</count>")
+                    For Each g In S.Groups : Row(sb, "Group", "id", g(0), "name", g(1)) : Next
+                    Return Xml(sb.Append("</Groups></response>").ToString)
+                Case "groupmembersapi.php", "groupmemberstickerholdingsapi.php" : Return Xml(GroupMembers(q("groupId"), q("tickerId"), name.Contains("holdings")))
+                Case "systemsettingsapi.php"
+                    Return Text("{""code"":1,""data"":[" & String.Join(",", S.Settings.Select(Function(kv) "{""name"":" & Js(kv.Key) & ",""value"":" & Js(kv.Value) & "}")) & "],""errors"":[],""extra"":[]}")
+                Case "allbrokerofficesapi.php" : Return Text(String.Join(vbCrLf, S.BrokerOffices.Select(Function(e) String.Join(",", e))))
+                Case "index.php" ' /API/Dynamic/index.php?api=CheckPrivilege&PrivCode=...: 1 when a setting of that name is 1
+                    If q("api") <> "CheckPrivilege" Then Return Text("")
+                    Return Text(If(S.Setting(q("PrivCode")) = "1", "1", "0"))
+                Case "markettimeapi.php"
+                    Dim m = S.FindMarket(CInt(Val(q("marketId"))))
+                    If m Is Nothing Then Return Text("")
+                    Dim days = {"Saturday", "Sunday", "Monday", "Tuesday", "Wednesday", "Thursday", "Friday"}
+                    Return Text(String.Join("|", days.Select(Function(d, i) d & "," & m.BusinessDays.Substring(i, 1) & "," & m.OpenTime & "," & m.CloseTime)))
+                Case "markettradingstatusapi.php"
+                    Return Text(String.Join(vbCr, Ids(q("marketIds")).Select(Function(id) S.FindMarket(id)).Where(Function(m) m IsNot Nothing).Select(Function(m) m.Id & "," & m.Status)))
+
+            ' ---- tickers and prices ----
+                Case "marketactivetickerinformationapi.php"
+                    If q("marketId") = "" Then Return Text("marketId is not passed")
+                    Return Xml(ActiveTickers(Val(q("marketId"))))
+                Case "pricequoteapi.php" : Return Text(PriceQuote(q("tickerId"), q("marketId")))
+                Case "tickerinformationapi.php" : Return Xml(TickerInformation(Ids(q("tickerId"))))
+                Case "tickerinformationapi2.php" : Return Xml(TickerInformation(Ids(q("tickerIdCSV"))))
+                Case "searchtickerapi2.php" : Return Text(SearchTicker(q("st")))
+                Case "heatmapapi.php" : Return Xml(HeatMap(Ids(q("marketId"))))
+                Case "chartdataapi2.php" : Return Text(ChartData(CInt(Val(q("ticker_id"))), q("days"), q("resolution"), CInt(Val(q("limit")))))
+                Case "marketdepthapi.php"
+                    Dim t = S.FindTicker(CInt(Val(q("tickerId"))))
+                    If t Is Nothing OrElse t.IsIndex Then Return Text("-2")
+                    Return Text(DepthCsv(t, q("byOrder") = "1"))
+                Case "tickercashmapapi.php"
+                    Dim sb As New StringBuilder("<response>")
+                    For Each t In Ids(q("tickerId")).Select(Function(id) S.FindTicker(id)).Where(Function(x) x IsNot Nothing)
+                        Dim buy = Math.Round(t.Volume * (0.5 + Math.Max(-0.5, Math.Min(0.5, t.Percent / 20))))
+                        Row(sb, "ticker", "TickerID", t.Id, "BuyVolume", N(buy), "SellVolume", N(t.Volume - buy))
+                    Next
+                    Return Xml(sb.Append("</response>").ToString)
+                Case "gettickernoteapi.php" : Return Text("0|")
+                Case "marketwatchactionapi.php", "api_watchlist_action.php"
+                    Dim id = CInt(Val(If(q("tickerId") <> "", q("tickerId"), q("ticker_id"))))
+                    If S.FindTicker(id) Is Nothing Then Return Text("0")
+                    If Val(q("mode")) > 0 Then
+                        If Not u.WebWatchlist.Contains(id) Then u.WebWatchlist.Add(id)
+                    Else
+                        u.WebWatchlist.Remove(id)
+                    End If
+                    Return Text("1")
+
+            ' ---- users, balances, positions ----
+                Case "usernameapi.php"
+                    Dim t = S.FindUser(CInt(Val(q("userId"))))
+                    If t Is Nothing OrElse Not S.MayActFor(u, t.Id) Then Return Text("")
+                    If q("outputType") = "xml" Then Return Xml(UserXml(t))
+                    Return Text(t.NameEn & "," & t.NameAr)
+                Case "usernameapi2.php"
+                    Dim id = CInt(Val(q("userId")))
+                    Dim t = S.FindUser(id)
+                    If t Is Nothing OrElse Not S.MayActFor(u, id) Then Return Text("You are not authorized to transact on behalf of account " & id)
+                    Return Xml(UserXml(t))
+                Case "api_user_name.php"
+                    Dim t = S.FindUser(CInt(Val(q("user_id"))))
+                    If t Is Nothing OrElse Not S.MayActFor(u, t.Id) Then Return Text("")
+                    Return Text(t.NameEn & "," & t.NameAr)
+                Case "subusersapi.php", "api_user_subusers_list.php"
+                    Dim id = CInt(Val(If(q("userId") <> "", q("userId"), q("user_id"))))
+                    If Not S.MayActFor(u, id) Then Return Text("")
+                    Return Text(String.Join(vbCrLf, S.SubUsers.Where(Function(e) e(0) = id.ToString).Select(Function(e) e(1) & "," & e(2) & "," & e(3))))
+                Case "usernamemassapi.php"
+                    Dim lines As New List(Of String) From {"userId,name"}
+                    For Each id In Ids(q("userIdCSV"))
+                        Dim t = S.FindUser(id)
+                        If t IsNot Nothing AndAlso S.MayActFor(u, id) Then lines.Add(id & "," & t.NameEn)
+                    Next
+                    Return Text(String.Join(vbLf, lines))
+                Case "finduserapi.php"
+                    Dim st = q("search").ToLowerInvariant
+                    Return Text(String.Join(vbCr, S.AccountsOf(u).Where(Function(t) t.Id.ToString.Contains(st) OrElse t.NameEn.ToLowerInvariant.Contains(st) OrElse t.UserName.ToLowerInvariant.Contains(st)) _
+                                            .Select(Function(t) t.Id & "," & t.NameEn & "," & t.NameAr & "," & t.Mobile)))
+                Case "userbalancesportfolioapi3.php", "userbalancesapi.php"
+                    Dim id = CInt(Val(q("userId")))
+                    If Not S.MayActFor(u, id) Then Return Text("0")
+                    Return Xml(Portfolio(id, name = "userbalancesportfolioapi3.php"))
+                Case "passwordexpiryinquiryapi.php"
+                    Return Text("{""code"":1,""data"":[{""ExpirationDate"":" & Js(u.PasswordExpiry) & ",""isLimited"":""1""}],""errors"":[],""extra"":[]}")
+                Case "getrandomsecurityquestionapi.php"
+                    Dim qs = S.Questions.Where(Function(e) e(0) = u.Id.ToString).ToList
+                    If qs.Count = 0 Then Return Text("")
+                    Dim pick = qs(New Random().Next(qs.Count))
+                    Return Text(pick(1) & "," & pick(2))
+                Case "systemalertsapi.php" : Return Text(String.Join(Environment.NewLine, S.Alerts.Select(Function(a) a(2) & "|" & a(0) & "|" & a(1) & "|1")))
+
+            ' ---- orders ----
+                Case "newordertoken.php", "generatetoken.php"
+                    Dim tok = Guid.NewGuid.ToString("N")
+                    Tokens(tok) = u.Id
+                    Return Text(If(name = "newordertoken.php", "token=" & tok, tok))
+                Case "placeorderapi.php" : Return Text(PlaceOrder(q, u))
+                Case "modifyorderapi.php" : Return Text(ModifyOrder(q, u))
+                Case "changeorderstatusapi.php"
+                    Return Text(String.Join(vbCrLf, Ids(q("orderId")).Select(Function(id) ChangeStatus(id, q("mode"), u).Value)))
+                Case "forcecancelorder.php" : Return Text(ChangeStatus(CInt(Val(q("orderId"))), "cancel", u).Value)
+                Case "cancelmultiorderapi.php"
+                    Dim parts = Ids(q("orderIds")).Select(Function(id) ChangeStatus(id, "cancel", u)).Select(Function(r) """" & r.Key & """:""" & If(r.Value.Contains("Successfully"), "1", "0") & "|" & r.Value.Replace("""", "'") & """")
+                    Return Text("{""code"":1,""data"":{" & String.Join(",", parts) & "}}")
+                Case "cancelorderscsv.php"
+                    Return Text(String.Join(vbCrLf, Ids(q("orderIds")).Select(Function(id) ChangeStatus(id, "cancel", u)).Select(Function(r) If(r.Value.Contains("Successfully"), "1", "0") & "|" & r.Key & "|" & r.Value)))
+                Case "activateorderid.php"
+                    Dim r = ChangeStatus(CInt(Val(q("orderId"))), "resume", u)
+                    Return Text(If(r.Value.Contains("Successfully"), "1", "0") & "|" & r.Value)
+                Case "reactivaterejectedorders.php", "resubmitordersapi.php"
+                    Dim idsList = If(q("orderId") <> "", Ids(q("orderId")), q.Where(Function(kv) kv.Key.StartsWith("data[")).Select(Function(kv) CInt(Val(kv.Value))).ToList)
+                    Return Text("[" & String.Join(",", idsList.Select(Function(id) Resubmit(id, u))) & "]")
+                Case "orderslistapi2.php" : Return Html(OrdersList(q, u))
+                Case "orderrejectionreasonapi.php"
+                    Dim o = S.FindOrder(CInt(Val(q("orderId"))))
+                    If o Is Nothing OrElse Not S.MayActFor(u, o.UserId) Then Return Text("")
+                    Return Text(If(o.RejectReason = "", "No rejection reason", o.RejectReason))
+                Case "calculatecommissionapi.php" : Return Text(CalcCommission(q))
+                Case "getorderreservedcommission.php"
+                    Dim o = S.FindOrder(CInt(Val(q("orderId"))))
+                    If o Is Nothing OrElse Not S.MayActFor(u, o.UserId) OrElse o.Side <> 1 OrElse o.Status <> "Pending" Then Return Text("0")
+                    Return Text(N(S.Commission((o.Qty - o.FilledQty) * If(o.Price > 0, o.Price, S.FindTicker(o.TickerId).Ask))))
+
+            ' ---- triggers ----
+                Case "triggeractionapi.php" : Return Text(TriggerAction(q, u))
+                Case "deletetriggerapi.php"
+                    Dim done = 0
+                    For Each serial In Ids(q("serial"))
+                        Dim tr = S.Triggers.FirstOrDefault(Function(x) x.Serial = serial AndAlso Not x.Deleted)
+                        If tr IsNot Nothing AndAlso S.MayActFor(u, tr.UserId) Then tr.Deleted = True : tr.Seq = S.NextSeq() : done += 1
+                    Next
+                    Return Text(If(done > 0, "Trigger deleted success (" & done & ")", "Trigger not found"))
+                Case "triggerslistapi.php" : Return Text(TriggersList(CLng(Val(q("tstamp"))), q("orderId"), u))
+                Case "viewtriggerapi.php"
+                    Dim id = CInt(Val(q("userId")))
+                    If Not S.MayActFor(u, id) Then Return Text("")
+                    Return Text(String.Join(vbCrLf, S.Triggers.Where(Function(tr) tr.UserId = id AndAlso Not tr.Deleted).Select(Function(tr) ViewTriggerLine(tr))))
+
+                Case "logoutuser.php", "logoutbroker.php" : Return Text("1")
+            End Select
+            Return Text("")
+        End Function
+
+        Public Shared Function Xml(body As String) As Reply
+            Return New Reply(body, "text/xml; charset=UTF-8")
+        End Function
+        Public Shared Function Text(body As String) As Reply
+            Return New Reply(body, "text/html; charset=UTF-8")
+        End Function
+        Public Shared Function Html(body As String) As Reply
+            Return New Reply(body, "text/html; charset=utf-8")
+        End Function
+
+        ' ---------------- reference data ----------------
+
+        Private Sub MarketRows(sb As StringBuilder)
+            For Each m In S.Markets
+                Dim c = S.FindCurrency(m.CurrencyId)
+                Row(sb, "market", "marketId", m.Id, "symbol", m.Symbol, "englishName", m.Name, "arabicname", m.ArName, "flag", "/Images/flags/" & m.Symbol.ToLower & ".gif",
+                    "decimal", m.Decimals, "feedSource", "", "currencyId", m.CurrencyId, "FeedMarketSymbol", m.Symbol, "currencySymbol", c.Symbol, "dollarExchangeRate", N(c.UsdRate))
+            Next
+        End Sub
+
+        ''' <summary>Markets are the third table the client's DataSet infers (Tables(2)) and tickers the fifth (Tables(4)).</summary>
+        Private Function MarketTickerInformation(indexOnly As Boolean) As String
+            Dim sb As New StringBuilder("<response><header><code>1</code><timeStamp>" & S.Seq & "</timeStamp></header>")
+            sb.Append("<markets><count>" & S.Markets.Count & "</count>")
+            MarketRows(sb)
+            Dim list = S.Tickers.Where(Function(t) Not indexOnly OrElse t.IsIndex).ToList
+            sb.Append("</markets><tickers><count>" & list.Count & "</count>")
+            For Each t In list
+                Row(sb, "ticker", "tickerId", t.Id, "symbol", t.Symbol, "symbolAlias", t.SymbolAlias, "marketId", t.MarketId, "description", t.Description,
+                    "arabicName", t.ArName, "price", N(t.Last), "open", N(t.Open), "high", N(t.High), "low", N(t.Low), "close", N(t.PrevClose), "bid", N(t.Bid),
+                    "ask", N(t.Ask), "bidVol", N(t.BidVol), "askVol", N(t.AskVol), "volume", N(t.Volume), "trades", t.Trades, "percent", N(t.Percent),
+                    "delta", N(t.Change), "direction", t.Direction, "lastValue", N(t.Value), "fiftyHigh", N(t.High52), "fiftyLow", N(t.Low52),
+                    "maxPrice", N(t.MaxPrice), "minPrice", N(t.MinPrice), "priceDecimals", t.PriceDecimals, "isIndex", If(t.IsIndex, 1, 0), "GI", If(t.GI, 1, 0),
+                    "ContractSize", 1, "initialMargin", 0, "securityId", t.SecurityId, "idcsymbol", t.Symbol)
+            Next
+            Return sb.Append("</tickers></response>").ToString
+        End Function
+
+        ''' <summary>Markets as attributes of &lt;market&gt; under &lt;MarketDetails&gt;: Tables(1) for the login form, elements for the heat map.</summary>
+        Private Function MarketInformation() As String
+            Dim sb As New StringBuilder("<response><MarketDetails>")
+            For Each m In S.Markets
+                sb.AppendFormat("<market id=""{0}"" symbol=""{1}"" description=""{2}"" arabicDescription=""{3}"" decimalPrecision=""{4}"" currencyId=""{5}"" allowManualFill=""{6}"" EnableOrderSuspension=""1"" region=""{7}"" businessDays=""{8}"" status=""{9}"" />",
+                                m.Id, X(m.Symbol), X(m.Name), X(m.ArName), m.Decimals, m.CurrencyId, X(S.Setting("AllowManualFill")), X(m.Region), X(m.BusinessDays), X(m.Status))
+            Next
+            Return sb.Append("</MarketDetails></response>").ToString
+        End Function
+
+        Private Function GroupMembers(groupId As String, tickerId As String, holdings As Boolean) As String
+            Dim g = S.Groups.FirstOrDefault(Function(e) e(0) = groupId)
+            Dim sb As New StringBuilder("<response>")
+            If g IsNot Nothing Then
+                For Each id In Ids(g(2))
+                    Dim t = S.FindUser(id)
+                    If t Is Nothing Then Continue For
+                    If holdings Then
+                        Dim p = S.FindPosition(id, CInt(Val(tickerId)))
+                        Row(sb, "Member", "GroupID", g(0), "UserId", id, "FullName", t.NameEn, "Quantity", N(If(p Is Nothing, 0, p.Qty)))
+                    Else
+                        Dim cashAll = S.Currencies.Sum(Function(c) S.Cash(id, c.Id) * c.UsdRate)
+                        Row(sb, "Member", "GroupID", g(0), "UserId", id, "FullName", t.NameEn, "CashHolding", N(Math.Round(cashAll, 2)))
+                    End If
+                Next
+            End If
+            Return sb.Append("</response>").ToString
+        End Function
+
+        ' ---------------- tickers ----------------
+
+        Private Function ActiveTickers(marketId As Integer) As String
+            Dim sb As New StringBuilder("<tickers>")
+            Dim m = S.FindMarket(marketId)
+            If m Is Nothing Then Return "<tickers></tickers>"
+            Dim c = S.FindCurrency(m.CurrencyId)
+            For Each t In S.Tickers.Where(Function(x) x.MarketId = marketId)
+                Row(sb, "ticker", "tickerId", t.Id, "symbol", t.Symbol, "symbolAlias", t.SymbolAlias, "description", t.Description, "arabicName", t.ArName,
+                    "price", N(t.Last), "volume", N(t.Volume), "direction", t.Direction, "bid", N(t.Bid), "ask", N(t.Ask), "delta", N(t.Change),
+                    "fiftyHigh", N(t.High52), "fiftyLow", N(t.Low52), "close", N(t.PrevClose), "open", N(t.Open), "high", N(t.High), "low", N(t.Low),
+                    "bidVol", N(t.BidVol), "askVol", N(t.AskVol), "trades", t.Trades, "lastValue", N(t.Value), "percent", N(t.Percent), "marketId", t.MarketId,
+                    "minPrice", N(t.MinPrice), "maxPrice", N(t.MaxPrice), "isIndex", If(t.IsIndex, 1, 0), "GI", If(t.GI, 1, 0), "RALMETECSymbol", t.Symbol,
+                    "FeedMarketSymbol", m.Symbol, "MarketSymbol", m.Symbol, "ISIN", t.Isin, "BloombergSymbol", t.Symbol & " " & m.Symbol, "priceDecimals", t.PriceDecimals,
+                    "ContractSize", 1, "initialMargin", 0, "SectorNameEN", t.Sector, "SectorNameAR", t.Sector, "securityId", t.SecurityId, "hasFutures", 0,
+                    "SecurityCode", t.Symbol, "CurrencySymbol", c.Symbol, "note", "")
+            Next
+            Return sb.Append("</tickers>").ToString
+        End Function
+
+        ''' <summary>Line 1 the time stamp, line 2 the row count, then one CSV row per ticker, rows split by CR.</summary>
+        Private Function PriceQuote(tickerCsv As String, marketId As String) As String
+            Dim list = Ids(tickerCsv).Select(Function(id) S.FindTicker(id)).Where(Function(t) t IsNot Nothing).ToList
+            If list.Count = 0 AndAlso Val(marketId) > 0 Then list = S.Tickers.Where(Function(t) t.MarketId = Val(marketId)).ToList
+            Dim sb As New StringBuilder
+            sb.Append(S.Seq).Append(vbCr).Append(list.Count)
+            For Each t In list
+                sb.Append(vbCr).Append(String.Join(",", {t.Id.ToString, N(t.Last), N(t.Open), N(t.High), N(t.Low), N(t.PrevClose), N(t.Change), N(t.Bid), N(t.BidVol),
+                    N(t.Ask), N(t.AskVol), t.Trades.ToString, N(t.Volume), N(t.Value), N(t.AvgPrice), N(t.Percent), N(t.MinPrice), N(t.MaxPrice), N(t.Low52), N(t.High52)}))
+            Next
+            Return sb.ToString
+        End Function
+
+        Private Function TickerInformation(idList As List(Of Integer)) As String
+            Dim sb As New StringBuilder("<response>")
+            For Each t In idList.Select(Function(id) S.FindTicker(id)).Where(Function(x) x IsNot Nothing)
+                Dim m = S.MarketOf(t)
+                Row(sb, "ticker", "tickerid", t.Id, "symbolId", t.Symbol, "symbol", t.SymbolAlias, "description", t.Description, "minprice", N(t.MinPrice),
+                    "maxprice", N(t.MaxPrice), "marketid", t.MarketId, "marketSymbol", m.Symbol, "isindex", If(t.IsIndex, 1, 0), "ralmetecSymbol", t.Symbol,
+                    "isin", t.Isin, "bloombergSymbol", t.Symbol & " " & m.Symbol, "lastbid", N(t.Bid), "lastask", N(t.Ask), "lastbidvol", N(t.BidVol),
+                    "lastaskvol", N(t.AskVol), "lasttrades", t.Trades, "lastvolume", N(t.Volume), "lastvalue", N(t.Value), "lasthighprice", N(t.High),
+                    "lastlowprice", N(t.Low), "lastdelta", N(t.Change), "deltapercent", N(t.Percent), "lastprice", N(t.Last), "priceDecimals", t.PriceDecimals,
+                    "contractSize", 1, "securityId", t.SecurityId, "initialMargin", 0, "hasFutures", 0, "SectorNameEN", t.Sector, "SectorNameAR", t.Sector,
+                    "CurrencySymbol", S.FindCurrency(m.CurrencyId).Symbol, "Note", "", "SecurityCode", t.Symbol, "UnderlyingTickerId", 0, "UnderlyingSymbol", "",
+                    "TradingSuspended", 0, "ReutersSymbol", t.Symbol, "Futures", 0)
+            Next
+            Return sb.Append("</response>").ToString
+        End Function
+
+        ''' <summary>Header line, then one LF-separated CSV row of 25 fields per ticker whose alias, symbol or description holds the text.</summary>
+        Private Function SearchTicker(st As String) As String
+            Dim lines As New List(Of String) From {"tickerId,symbol,symbolAlias,marketId,priceDecimals,contractSize,price,minPrice,maxPrice,bid,ask,isin,bloomberg,description,arabicName,marketSymbol,sector,currency,securityType,ralmetecSymbol,feedMarketSymbol,initialMargin,hasFutures,isIndex,securityId"}
+            Dim key = If(st, "").Trim.ToLowerInvariant
+            If key = "" Then Return ""
+            For Each t In S.Tickers.Where(Function(x) x.SymbolAlias.ToLowerInvariant.Contains(key) OrElse x.Symbol.ToLowerInvariant.Contains(key) OrElse x.Description.ToLowerInvariant.Contains(key))
+                Dim m = S.MarketOf(t)
+                Dim sec = S.SecurityTypes.FirstOrDefault(Function(z) z.Id = t.SecurityId)
+                lines.Add(String.Join(",", {t.Id.ToString, t.Symbol, t.SymbolAlias, t.MarketId.ToString, t.PriceDecimals.ToString, "1", N(t.Last), N(t.MinPrice), N(t.MaxPrice),
+                    N(t.Bid), N(t.Ask), t.Isin, t.Symbol & " " & m.Symbol, t.Description.Replace(",", " "), t.ArName.Replace(",", " "), m.Symbol, t.Sector,
+                    S.FindCurrency(m.CurrencyId).Symbol, If(sec Is Nothing, "", sec.Description), t.Symbol, m.Symbol, "0", "0", If(t.IsIndex, "1", "0"), t.SecurityId.ToString}))
+            Next
+            If lines.Count = 1 Then Return ""
+            Return String.Join(vbLf, lines)
+        End Function
+
+        ''' <summary>Tickers of the asked markets grouped by sector; a box's size is the day's traded value.</summary>
+        Private Function HeatMap(markets As List(Of Integer)) As String
+            Dim sb As New StringBuilder("<Groups>")
+            For Each g In S.Tickers.Where(Function(t) markets.Contains(t.MarketId) AndAlso Not t.IsIndex).GroupBy(Function(t) t.Sector)
+                sb.AppendFormat("<Group Name=""{0}"">", X(g.Key))
+                For Each t In g
+                    sb.AppendFormat("<Ticker Symbol=""{0}"" TickerID=""{1}"" Price=""{2}"" Change=""{3}"" ChangePercent=""{4}"" Name=""{5}"" Size=""{6}"" />",
+                                    X(t.SymbolAlias), t.Id, N(t.Last), N(t.Change), N(t.Percent), X(t.Description), N(Math.Max(1, t.Value)))
+                Next
+                sb.Append("</Group>")
+            Next
+            Return sb.Append("</Groups>").ToString
+        End Function
+
+        ''' <summary>
+        ''' Bars "date,open,high,low,close,volume", CR-separated, oldest first, the last one closing at the ticker's
+        ''' last price. The walk before it is drawn from a generator seeded with the ticker id, so a ticker's history
+        ''' is the same on every call. Daily dates are yyyy.MM.dd, intraday ones yyyy-MM-dd HH:mm:ss.fff.
+        ''' </summary>
+        Private Function ChartData(tickerId As Integer, days As String, resolution As String, limit As Integer) As String
+            Dim t = S.FindTicker(tickerId)
+            If t Is Nothing Then Return ""
+            Dim minutes As Integer
+            Select Case If(resolution, "D1").ToUpperInvariant
+                Case "M1" : minutes = 1
+                Case "M5" : minutes = 5
+                Case "M15" : minutes = 15
+                Case "M30" : minutes = 30
+                Case "H1" : minutes = 60
+                Case "H4" : minutes = 240
+                Case Else : minutes = 1440
+            End Select
+            Dim nDays = CInt(Val(days))
+            If nDays <= 0 Then nDays = 90
+            If limit <= 0 Then limit = 2500
+            Dim count = Math.Min(limit, If(minutes = 1440, nDays, nDays * Math.Max(1, 300 \ minutes)))
+            Dim rnd As New Random(tickerId)
+            Dim closes(count - 1) As Double
+            closes(count - 1) = t.Last
+            For i = count - 2 To 0 Step -1
+                closes(i) = Math.Max(0.01, closes(i + 1) * (1 + (rnd.NextDouble - 0.5) * 0.04))
+            Next
+            Dim lines As New List(Of String)
+            Dim lastTime = If(minutes = 1440, Today, Now.AddSeconds(-Now.Second).AddMilliseconds(-Now.Millisecond))
+            For i = 0 To count - 1
+                Dim c = Math.Round(closes(i), t.PriceDecimals)
+                Dim o = Math.Round(If(i = 0, c, closes(i - 1)), t.PriceDecimals)
+                Dim h = Math.Round(Math.Max(o, c) * (1 + rnd.NextDouble * 0.01), t.PriceDecimals)
+                Dim l = Math.Round(Math.Min(o, c) * (1 - rnd.NextDouble * 0.01), t.PriceDecimals)
+                Dim at = lastTime.AddMinutes(-(count - 1 - i) * minutes)
+                Dim stamp = If(minutes = 1440, at.ToString("yyyy.MM.dd", CultureInfo.InvariantCulture), at.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture))
+                lines.Add(stamp & "," & N(o) & "," & N(h) & "," & N(l) & "," & N(c) & "," & (10000 + rnd.Next(90000)))
+            Next
+            Return String.Join(vbCr, lines)
+        End Function
+
+        ''' <summary>
+        ''' The book of a ticker: five levels a side stepped from the best bid and ask, plus the clients' pending limit
+        ''' orders at their prices. By price (MBP) each level sums its quantity and counts its orders; by order (MBO)
+        ''' each order is its own row. Returns (side, price, quantity, count) rows, buys best first then sells.
+        ''' </summary>
+        Public Function Depth(t As Ticker, byOrder As Boolean) As List(Of Tuple(Of String, Double, Double, Integer))
+            Dim tick = Math.Pow(10, -t.PriceDecimals)
+            Dim rows As New List(Of Tuple(Of String, Double, Double, Integer))
+            For Each side In {1, -1}
+                Dim entries As New List(Of Tuple(Of Double, Double))
+                Dim best = If(side = 1, t.Bid, t.Ask)
+                Dim vol = If(side = 1, t.BidVol, t.AskVol)
+                If best > 0 Then
+                    For i = 0 To 4
+                        entries.Add(Tuple.Create(Math.Round(best - side * i * tick, t.PriceDecimals), Math.Round(vol * (i + 2) / 2)))
+                    Next
+                End If
+                For Each o In S.Orders.Where(Function(x) x.TickerId = t.Id AndAlso x.Side = side AndAlso x.Status = "Pending" AndAlso x.Price > 0)
+                    entries.Add(Tuple.Create(o.Price, o.Qty - o.FilledQty))
+                Next
+                Dim sorted = entries.OrderBy(Function(e) -side * e.Item1)
+                If byOrder Then
+                    rows.AddRange(sorted.Select(Function(e) Tuple.Create(If(side = 1, "buy", "sell"), e.Item1, e.Item2, 1)))
+                Else
+                    rows.AddRange(sorted.GroupBy(Function(e) e.Item1).Select(Function(g) Tuple.Create(If(side = 1, "buy", "sell"), g.Key, g.Sum(Function(e) e.Item2), g.Count)))
+                End If
+            Next
+            Return rows
+        End Function
+
+        Private Function DepthCsv(t As Ticker, byOrder As Boolean) As String
+            Dim sb As New StringBuilder
+            sb.Append(t.Id & "," & t.SymbolAlias & "@" & S.MarketOf(t).Symbol).Append(vbCr).Append("side,price,quantity,orders").Append(vbCr)
+            For Each r In Depth(t, byOrder)
+                sb.Append(r.Item1 & "," & N(r.Item2) & "," & N(r.Item3) & "," & r.Item4).Append(vbCr)
+            Next
+            Return sb.ToString
+        End Function
+
+        ' ---------------- users ----------------
+
+        Private Function UserXml(t As User) As String
+            Dim sb As New StringBuilder("<response>")
+            Row(sb, "user", "englishName", t.NameEn, "arabicName", t.NameAr, "userId", t.Id, "mobile", t.Mobile, "phoneNumber", t.Mobile, "email", t.Email)
+            For Each e In S.SubUsers.Where(Function(z) z(0) = t.Id.ToString)
+                Row(sb, "SubUsers", "id", e(1), "nameEn", e(2), "nameAr", e(3))
+            Next
+            For Each c In S.Custodians
+                Row(sb, "custodian", "custodianId", c(0), "userId", t.Id, "code", c(1), "name", c(2), "marketId", c(3), "isDefault", 1)
+            Next
+            For Each g In S.Groups.Where(Function(z) Ids(z(2)).Contains(t.Id))
+                Row(sb, "groupMember", "groupUserID", g(0), "groupUserFullName", g(1), "nameSuffix", "", "groupId", g(0))
+            Next
+            For Each m In S.Markets
+                Row(sb, "userMarketDataItem", "fieldValue", "NIN-" & t.Id & "-" & m.Symbol, "fieldDesc", "Investor number", "marketId", m.Id)
+            Next
+            Return sb.Append("</response>").ToString
+        End Function
+
+        ''' <summary>Balance rows per currency (cash, what pending buys hold, what is free) and, for the portfolio page, position rows valued at the last price.</summary>
+        Private Function Portfolio(userId As Integer, withPositions As Boolean) As String
+            Dim sb As New StringBuilder("<Portfolio><Balances>")
+            For Each c In S.Currencies
+                If Not S.Balances.ContainsKey(userId & "|" & c.Id) Then Continue For
+                Dim cash = S.Cash(userId, c.Id), res = S.Reserved(userId, c.Id)
+                Row(sb, "Balance", "currencySymbol", c.Symbol, "precision", c.Decimals, "cashBalance", N(Math.Round(cash, 2)), "availableForTrading", N(Math.Round(cash - res, 2)),
+                    "availableForWithdrawal", N(Math.Round(cash - res, 2)), "reserved", N(res), "currencyDesc", c.Name, "suspendedCurrency", 0, "currencyId", c.Id,
+                    "portfolioValue", N(Math.Round(S.Positions.Where(Function(p) p.UserId = userId AndAlso S.MarketOf(S.FindTicker(p.TickerId)).CurrencyId = c.Id).Sum(Function(p) p.Qty * S.FindTicker(p.TickerId).Last), 2)),
+                    "allowMargin", 0, "isMinorCurrency", 0, "minorToNormalRatio", 1, "overdraft", 0, "MarginExposure", 0)
+            Next
+            sb.Append("</Balances>")
+            Dim mine = S.Positions.Where(Function(p) p.UserId = userId).ToList
+            If withPositions AndAlso mine.Count > 0 Then
+                sb.Append("<Positions>")
+                For Each p In mine
+                    Dim t = S.FindTicker(p.TickerId), m = S.MarketOf(t), c = S.FindCurrency(m.CurrencyId)
+                    Dim reservedQty = S.PendingSellQty(userId, p.TickerId)
+                    Dim cost = p.Qty * p.AvgCost, mv = p.Qty * t.Last
+                    Dim cust = S.Custodians.FirstOrDefault(Function(z) z(0) = p.CustodianId)
+                    ' Element order matters: the client reads quantity, custodian and ticker id by column position (3, 10, 15).
+                    Row(sb, "position", "symbol", t.SymbolAlias, "marketSymbol", m.Symbol, "currencySymbol", c.Symbol, "quantity", N(p.Qty), "lastPrice", N(t.Last),
+                        "lastDelta", N(t.Change), "deltaPercent", N(t.Percent), "totalMarketValue", N(Math.Round(mv, 2)), "averageCost", N(Math.Round(p.AvgCost, 4)),
+                        "securityType", S.SecurityTypes.First(Function(z) z.Id = t.SecurityId).Description, "CustodianID", p.CustodianId, "subUserId", p.SubUserId,
+                        "priceDecimal", t.PriceDecimals, "marketId", m.Id, "contractSize", 1, "tickerId", t.Id, "reserved", N(reservedQty), "available", N(p.Qty - reservedQty),
+                        "custodianName", If(cust Is Nothing, "", cust(2)), "bep", N(Math.Round(p.AvgCost, 4)), "ralmetecSymbol", t.Symbol, "feedMarketSymbol", m.Symbol,
+                        "feedSource", "", "isin", t.Isin, "symbolID", t.Symbol, "BloombergSymbol", t.Symbol & " " & m.Symbol, "DescriptionEN", t.Description,
+                        "DescriptionAR", t.ArName, "lastBid", N(t.Bid), "lastAsk", N(t.Ask), "lastVolume", N(t.Volume), "MarginPaid", 0, "totalCost", N(Math.Round(cost, 2)),
+                        "UnrealizedPL", N(Math.Round(mv - cost, 2)), "UnrealizedPLPercent", N(If(cost = 0, 0, Math.Round((mv - cost) * 100 / cost, 2))),
+                        "AvgCostRealizedPLAdjusted", N(Math.Round(p.AvgCost, 4)), "initialMargin", 0, "securityTypeId", t.SecurityId)
+                Next
+                sb.Append("</Positions>")
+            End If
+            Return sb.Append("</Portfolio>").ToString
+        End Function
+
+        ' ---------------- orders ----------------
+
+        Private Function PlaceOrder(q As Args, u As User) As String
+            Dim userId = If(q("apiUserId") = "", u.Id, CInt(Val(q("apiUserId"))))
+            Dim price = Store.Num(If(q("apiPrice") <> "", q("apiPrice"), q("apilimitamount")))
+            Dim reason As String = ""
+            Dim o = S.PlaceOrder(u, userId, CInt(Val(q("apiTickerId"))), CInt(Val(q("apiOrderType"))), Store.Num(q("apiQuantity")), price, reason)
+            If o Is Nothing Then Return "{""orderId"":0,""message"":" & Js(reason) & "}"
+            o.ExpiryId = If(q("apiExpiryId") = "", "1", q("apiExpiryId"))
+            o.ExpiryDays = If(q("apiExpiryDays") = "", "0", q("apiExpiryDays"))
+            o.InstructionId = If(q("apiInstructionId") = "", "0", q("apiInstructionId"))
+            o.MinQty = If(q("apiMinQuantity") = "", "0", q("apiMinQuantity"))
+            o.MaxFloor = If(q("apiMaxFloor") = "", "0", q("apiMaxFloor"))
+            o.StopPx = Store.Num(q("apiStopPx"))
+            o.CustodianId = If(q("apiCustodianId") = "", "0", q("apiCustodianId"))
+            o.Source = If(q("apiOrderSource") = "", "1", q("apiOrderSource"))
+            o.SubUserId = If(q("apiSubUserId") = "", "0", q("apiSubUserId"))
+            o.TextTag = q("apiTextTag58")
+            ' Take-profit and stop-loss prices come back as triggers tied to the order.
+            For Each tp In {Tuple.Create("apiTriggerTakeProfitPx", "apiTPLimit", o.Side = 1), Tuple.Create("apiTriggerStopLossPx", "apiSLLimit", o.Side <> 1)}
+                Dim px = Store.Num(q(tp.Item1))
+                If px <= 0 Then Continue For
+                Dim tr = S.NewTrigger(userId)
+                tr.TickerId = o.TickerId : tr.Condition = "LAST" : tr.Op = If(tp.Item3, "GT", "LT") : tr.OpAmount = px
+                tr.Side = -o.Side : tr.Qty = o.Qty : tr.Limit = Store.Num(q(tp.Item2)) : tr.Type = "ORDR" : tr.OrderId = o.Id
+                tr.Notes = If(tp.Item1.Contains("Profit"), "Take profit", "Stop loss") & " of order " & o.Id
+            Next
+            AfterOrderChange(o)
+            Return "{""orderId"":" & o.Id & ",""message"":" & Js("Order placed Successfully. Order ID: " & o.Id & If(o.Status = "Completed", " (filled)", "")) & "}"
+        End Function
+
+        Private Function ModifyOrder(q As Args, u As User) As String
+            Dim o = S.FindOrder(CInt(Val(q("orderId"))))
+            If o Is Nothing OrElse Not S.MayActFor(u, o.UserId) Then Return "Order not found"
+            If o.Status <> "Pending" AndAlso o.Status <> "Suspended" Then Return "Order " & o.Id & " can not be modified, it is " & o.Status
+            Dim t = S.FindTicker(o.TickerId)
+            Dim newQty = If(q("newQuantity") = "", o.Qty, Store.Num(q("newQuantity")))
+            Dim newPrice = If(q("marketValue") = "1", 0, If(q("newPrice") = "", o.Price, Store.Num(q("newPrice"))))
+            If newQty <= o.FilledQty Then Return "New quantity must be greater than the filled quantity"
+            If newPrice > 0 AndAlso (newPrice > t.MaxPrice OrElse newPrice < t.MinPrice) Then Return "Price must be between " & N(t.MinPrice) & " and " & N(t.MaxPrice)
+            o.Qty = newQty : o.Price = newPrice : o.Modified = True
+            If q("newInstruction") <> "" Then o.InstructionId = q("newInstruction")
+            If q("newExpiry") <> "" Then o.ExpiryId = q("newExpiry")
+            If q("newMinQty") <> "" Then o.MinQty = q("newMinQty")
+            If q("newMaxFloor") <> "" Then o.MaxFloor = q("newMaxFloor")
+            o.Seq = S.NextSeq()
+            AfterOrderChange(o)
+            Return "Order " & o.Id & " modified Successfully"
+        End Function
+
+        ''' <summary>mode cancel, suspend or resume. Returns the order id and the message shown to the user.</summary>
+        Private Function ChangeStatus(id As Integer, mode As String, u As User) As KeyValuePair(Of String, String)
+            Dim o = S.FindOrder(id)
+            Dim msg As String
+            If o Is Nothing OrElse Not S.MayActFor(u, o.UserId) Then
+                msg = "Order " & id & " not found"
+            Else
+                Dim target = ""
+                Select Case If(mode, "").ToLowerInvariant
+                    Case "cancel" : If o.Status = "Pending" OrElse o.Status = "Suspended" Then target = "Cancelled"
+                    Case "suspend" : If o.Status = "Pending" Then target = "Suspended"
+                    Case "resume" : If o.Status = "Suspended" Then target = "Pending"
+                End Select
+                If target = "" Then
+                    msg = "Order " & id & " can not be changed (" & mode & "), it is " & o.Status
+                Else
+                    o.Status = target
+                    o.Seq = S.NextSeq()
+                    AfterOrderChange(o)
+                    msg = "Order " & id & " " & If(target = "Pending", "resumed", target.ToLower) & " Successfully"
+                End If
+            End If
+            Return New KeyValuePair(Of String, String)(id.ToString, msg)
+        End Function
+
+        ''' <summary>Places a cancelled or rejected order again as a new order.</summary>
+        Private Function Resubmit(id As Integer, u As User) As String
+            Dim o = S.FindOrder(id)
+            Dim reason As String = "Order not found"
+            Dim n As Order = Nothing
+            If o IsNot Nothing AndAlso S.MayActFor(u, o.UserId) Then
+                If o.Status = "Cancelled" OrElse o.Status = "Rejected" Then
+                    n = S.PlaceOrder(u, o.UserId, o.TickerId, o.Side, o.Qty - o.FilledQty, o.Price, reason)
+                    If n IsNot Nothing Then n.CustodianId = o.CustodianId : n.ExpiryId = o.ExpiryId : AfterOrderChange(n)
+                Else
+                    reason = "Order is " & o.Status
+                End If
+            End If
+            Return "{""orderId"":" & Js(id.ToString) & ",""newOrderId"":" & Js(If(n Is Nothing, "0", n.Id.ToString)) & ",""message"":" & Js(If(n Is Nothing, reason, "Resubmitted Successfully")) & "}"
+        End Function
+
+        ''' <summary>After an order change: fill it when it crosses, fire triggers on the new price, and tell the feed.</summary>
+        Private Sub AfterOrderChange(o As Order)
+            Dim filled = S.TryFill(o)
+            S.NotifyOrder(o)
+            If filled Then
+                Dim t = S.FindTicker(o.TickerId)
+                S.NotifyTicker(t)
+                FireTriggers(t)
+            End If
+        End Sub
+
+        ''' <summary>Active triggers on a ticker whose condition the last price now meets are marked done; an order trigger places its order.</summary>
+        Private Sub FireTriggers(t As Ticker)
+            For Each tr In S.Triggers.Where(Function(x) x.TickerId = t.Id AndAlso x.Status = 0 AndAlso Not x.Deleted).ToList
+                Dim met As Boolean
+                Select Case tr.Op
+                    Case "GT" : met = t.Last > tr.OpAmount
+                    Case "GTE" : met = t.Last >= tr.OpAmount
+                    Case "LT" : met = t.Last < tr.OpAmount
+                    Case "LTE" : met = t.Last <= tr.OpAmount
+                End Select
+                If Not met Then Continue For
+                tr.Status = 1
+                tr.Seq = S.NextSeq()
+                If tr.Type = "ORDR" AndAlso tr.Qty > 0 Then
+                    Dim reason As String = ""
+                    Dim n = S.PlaceOrder(S.FindUser(tr.UserId), tr.UserId, tr.TickerId, tr.Side, tr.Qty, tr.Limit, reason)
+                    If n IsNot Nothing Then n.CustodianId = tr.CustodianId : AfterOrderChange(n)
+                End If
+            Next
+        End Sub
+
+        ''' <summary>One "Order|*|..." line of 60 fields; ext 0 is the order itself, ext n its n-th fill.</summary>
+        Private Function OrderLine(o As Order, ext As Integer) As String
+            Dim t = S.FindTicker(o.TickerId), m = S.MarketOf(t), owner = S.FindUser(o.UserId)
+            Dim broker = If(owner.BrokerId > 0, S.FindUser(owner.BrokerId), owner)
+            Dim cust = S.Custodians.FirstOrDefault(Function(z) z(0) = o.CustodianId)
+            Dim isFill = ext > 0
+            Dim qty = If(isFill, o.Fills(ext - 1).Key, o.Qty)
+            Dim px = If(isFill, o.Fills(ext - 1).Value, o.Price)
+            Dim f As String() = {"Order", Dt(o.Created), o.UserId.ToString, o.Id.ToString, ext.ToString, o.Side.ToString, t.Id.ToString, N(qty), N(px), m.Symbol,
+                broker.UserName, "MO" & o.Id, If(isFill, "T" & o.Id & "-" & ext, ""), If(isFill, "1", "0"), "0", If(o.Status = "Rejected", "1", "0"),
+                If(o.Status = "Cancelled" AndAlso Not isFill, "1", "0"), If(o.Modified, "1", "0"), If(o.Status = "Pending" OrElse o.Status = "Suspended", "1", "0"),
+                If(o.Status = "Cancelled" OrElse o.Status = "Rejected", "1", "0"), "A", owner.NameEn, o.SubUserId, If(o.Status = "Suspended", "1", "0"),
+                o.CustodianId, o.ExpiryId, o.InstructionId, o.ExpiryDays, o.MaxFloor, o.MinQty, N(o.Qty), N(o.StopPx), "0", t.Description, t.ArName, t.Symbol, m.Symbol, "",
+                t.Isin, t.Symbol & " " & m.Symbol, t.Symbol, t.SymbolAlias, "1", If(cust Is Nothing, "", cust(1)), "0", "0", If(o.Modified, "1", "0"), "", Dt(o.Created), "0",
+                t.SecurityId.ToString, o.Created.AddDays(2).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture), S.FindCurrency(m.CurrencyId).Symbol, "", "0", "",
+                t.PriceDecimals.ToString, broker.NameEn, "0", Dt(o.Created)}
+            Return String.Join("|*|", f)
+        End Function
+
+        ''' <summary>
+        ''' "TimeStamp|*|n" then the order lines: with timeStamp 0 every order of the caller's accounts made in the
+        ''' date range (and, with allPending, every pending one); with a later time stamp only the orders changed since.
+        ''' </summary>
+        Private Function OrdersList(q As Args, u As User) As String
+            Dim since = CLng(Val(q("timeStamp")))
+            Dim accounts = S.AccountsOf(u).Select(Function(a) a.Id).ToList
+            Dim fromDay = Date.MinValue, toDay = Date.MaxValue
+            Try
+                fromDay = New Date(CInt(q("startYear")), CInt(q("startMonth")), CInt(q("startDay")))
+                toDay = New Date(CInt(q("endYear")), CInt(q("endMonth")), CInt(q("endDay"))).AddDays(1)
+            Catch ex As Exception
+            End Try
+            Dim sb As New StringBuilder("TimeStamp|*|" & S.Seq)
+            For Each o In S.Orders.Where(Function(x) accounts.Contains(x.UserId)).OrderBy(Function(x) x.Id)
+                If since > 0 Then
+                    If o.Seq <= since Then Continue For
+                ElseIf Not ((o.Created >= fromDay AndAlso o.Created < toDay) OrElse (q("allPending") = "true" AndAlso o.Status = "Pending")) Then
+                    Continue For
+                End If
+                sb.Append(vbCrLf).Append(OrderLine(o, 0))
+                For i = 1 To o.Fills.Count
+                    sb.Append(vbCrLf).Append(OrderLine(o, i))
+                Next
+            Next
+            Return sb.ToString
+        End Function
+
+        Private Function CalcCommission(q As Args) As String
+            Dim t = S.FindTicker(CInt(Val(q("tickerId"))))
+            If t Is Nothing Then Return "{}"
+            Dim price = If(q("marketValue") = "1" OrElse Store.Num(q("price")) = 0, t.Ask, Store.Num(q("price")))
+            Dim qty = Store.Num(q("quantity"))
+            If qty = 0 AndAlso price > 0 Then qty = Math.Floor(Store.Num(q("orderValue")) / price)
+            Dim c = S.FindCurrency(S.MarketOf(t).CurrencyId)
+            Dim value = Math.Round(qty * price, c.Decimals)
+            Return "{""commission"":" & Js(N(S.Commission(value))) & ",""Quantity"":" & Js(N(qty)) & ",""price"":" & Js(N(price)) & ",""OrderValue"":" & Js(N(value)) &
+                   ",""currencySymbol"":" & Js(c.Symbol) & ",""currencyDecimals"":" & Js(c.Decimals.ToString) & "}"
+        End Function
+
+        ' ---------------- triggers ----------------
+
+        Private Function TriggerAction(q As Args, u As User) As String
+            Dim userId = If(q("userId") = "", u.Id, CInt(Val(q("userId"))))
+            If Not S.MayActFor(u, userId) Then Return "You are not authorized to transact on behalf of account " & userId
+            Dim t = S.FindTicker(CInt(Val(q("tickerId"))))
+            If t Is Nothing Then Return "Unknown ticker"
+            Dim op = q("operator").ToUpperInvariant
+            If Not {"GT", "LT", "GTE", "LTE"}.Contains(op) Then Return "Unknown operator"
+            Dim tr As Trigger
+            If q("triggerAction") = "edit" Then
+                tr = S.Triggers.FirstOrDefault(Function(x) x.Serial = CInt(Val(q("serial"))) AndAlso Not x.Deleted AndAlso x.UserId = userId)
+                If tr Is Nothing Then Return "Trigger not found"
+                tr.Seq = S.NextSeq()
+            Else
+                tr = S.NewTrigger(userId)
+            End If
+            tr.TickerId = t.Id : tr.Op = op : tr.OpAmount = Store.Num(q("opamount")) : tr.Condition = If(q("condition") = "", "LAST", q("condition"))
+            tr.Type = If(q("triggerType") = "", If(q("tradeMode") = "", "ALRT", "ORDR"), q("triggerType"))
+            tr.Side = CInt(Val(q("tradeMode"))) : tr.Qty = Store.Num(q("quantity")) : tr.Limit = Store.Num(q("limitAmount"))
+            tr.Expiry = If(q("expiration") <> "", q("expiration"), q("expire")) : tr.CustodianId = If(q("custodianId") = "", "0", q("custodianId"))
+            tr.Email = q("email") : tr.Status = 0
+            FireTriggers(t)
+            Return "Trigger " & tr.Serial & If(q("triggerAction") = "edit", " updated", " added") & " successfully"
+        End Function
+
+        Private Function TriggerLine(tr As Trigger) As String
+            Return String.Join("|*|", {"Trigger", tr.Serial.ToString, tr.UserId.ToString, tr.TickerId.ToString, tr.Condition, tr.Op, N(tr.Limit), tr.Type, tr.Side.ToString,
+                N(tr.Qty), tr.Email, tr.Expiry, "0", Dt(tr.Created), N(tr.OpAmount), tr.Status.ToString, tr.CustodianId, tr.OrderId.ToString, "0", tr.Notes})
+        End Function
+
+        Private Function TriggersList(since As Long, orderId As String, u As User) As String
+            Dim accounts = S.AccountsOf(u).Select(Function(a) a.Id).ToList
+            Dim sb As New StringBuilder("TimeStamp|*|" & S.Seq)
+            For Each tr In S.Triggers.Where(Function(x) accounts.Contains(x.UserId) AndAlso Not x.Deleted AndAlso x.Seq > since AndAlso (orderId = "" OrElse x.OrderId.ToString = orderId))
+                sb.Append(vbCrLf).Append(TriggerLine(tr))
+            Next
+            Return sb.ToString
+        End Function
+
+        Private Function ViewTriggerLine(tr As Trigger) As String
+            Dim owner = S.FindUser(tr.UserId)
+            Return String.Join(",", {tr.Serial.ToString, tr.Notes.Replace(",", " "), tr.TickerId.ToString, tr.Condition, tr.Op, N(tr.OpAmount), tr.Side.ToString,
+                tr.Expiry, N(tr.Qty), "0", N(tr.Limit), tr.Status.ToString, tr.CustodianId, tr.Type, tr.UserId.ToString, owner.NameEn, owner.NameAr})
+        End Function
+    End Class
+
