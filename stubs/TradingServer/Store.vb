@@ -80,8 +80,8 @@
     End Class
 
     Public Class Trigger
-        Public Serial As Integer, UserId As Integer, TickerId As Integer, Condition As String, Op As String, OpAmount As Double
-        Public Side As Integer, Qty As Double, Limit As Double, Type As String, OrderId As Integer, Notes As String
+        Public Serial As Integer, UserId As Integer, TickerId As Integer, Condition As String = "LAST", Op As String = "GT", OpAmount As Double
+        Public Side As Integer, Qty As Double, Limit As Double, Type As String = "ALRT", OrderId As Integer, Notes As String = ""
         Public Status As Integer, Expiry As String = "", Created As DateTime, CustodianId As String = "0", Email As String = ""
         Public Seq As Long, Deleted As Boolean
     End Class
