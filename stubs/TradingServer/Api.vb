@@ -155,6 +155,7 @@
                     Tokens(tok) = u.Id
                     Return Text(If(name = "newordertoken.php", "token=" & tok, tok))
                 Case "placeorderapi.php" : Return Text(PlaceOrder(q, u))
+                Case "placeordergroupapi.php" : Return Text(PlaceGroupOrder(q, u))
                 Case "modifyorderapi.php" : Return Text(ModifyOrder(q, u))
                 Case "changeorderstatusapi.php"
                     Return Text(String.Join(vbCrLf, Ids(q("orderId")).Select(Function(id) ChangeStatus(id, q("mode"), u).Value)))
@@ -513,6 +514,34 @@
             Next
             AfterOrderChange(o)
             Return "{""orderId"":" & o.Id & ",""message"":" & Js("Order placed Successfully. Order ID: " & o.Id & If(o.Status = "Completed", " (filled)", "")) & "}"
+        End Function
+
+        ''' <summary>One order per member of the group: a fixed quantity, or holdingPercent of what the member holds; one "1|..." or "0|..." line each.</summary>
+        Private Function PlaceGroupOrder(q As Args, u As User) As String
+            Dim g = S.Groups.FirstOrDefault(Function(e) e(0) = q("groupId"))
+            If g Is Nothing Then Return "0|Group not found"
+            Dim lines As New List(Of String)
+            Dim tickerId = CInt(Val(q("tickerId"))), side = CInt(Val(q("buySell")))
+            Dim price = If(q("marketValue") = "1", 0, Store.Num(q("price")))
+            For Each id In Ids(g(2))
+                Dim member = S.FindUser(id)
+                If member Is Nothing Then Continue For
+                Dim qty = Store.Num(q("quantity"))
+                If q("holdingPercent") <> "" Then
+                    Dim p = S.FindPosition(id, tickerId)
+                    qty = Math.Floor(If(p Is Nothing, 0, p.Qty) * Store.Num(q("holdingPercent")) / 100)
+                End If
+                Dim reason As String = ""
+                Dim o = S.PlaceOrder(u, id, tickerId, side, qty, price, reason)
+                If o Is Nothing Then
+                    lines.Add("0|" & member.NameEn & ": " & reason)
+                Else
+                    o.ExpiryId = If(q("expiryId") = "", "1", q("expiryId")) : o.InstructionId = If(q("instructionId") = "", "0", q("instructionId"))
+                    AfterOrderChange(o)
+                    lines.Add("1|" & member.NameEn & ": Order placed Successfully. Order ID: " & o.Id)
+                End If
+            Next
+            Return String.Join(vbCrLf, lines)
         End Function
 
         Private Function ModifyOrder(q As Args, u As User) As String
