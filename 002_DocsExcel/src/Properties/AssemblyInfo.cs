@@ -1,0 +1,2 @@
+// The tests reach the internal writers of this assembly.
+[assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Tests")]
