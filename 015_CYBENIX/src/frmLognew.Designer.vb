@@ -22,7 +22,6 @@ Partial Public Class frmLognew
     Public Minus_Indec As Boolean = False
     Public logStarted As Boolean = False
     Public test As New WindowsProgressRingSample.MainWindow
-    Public web As New exBrowser
     Public IsWhiteLabel As Boolean = False
     Public WhiteLabelHost As String = ""
     Public WhiteLabelPort As String = ""

@@ -282,7 +282,7 @@ Partial Public Class frmLognew
     Private Sub txtServerIP_TextChanged(sender As Object, e As EventArgs) Handles txtServerIP.TextChanged
 
     End Sub
-    Public WithEvents web As exBrowser
+    Public WithEvents web As New exBrowser
     Private Sub web_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles web.DocumentCompleted
         Try
             Dim cokies() As String = web.Document.Cookie.ToString.Split("=")
