@@ -34,10 +34,10 @@ Module DataManager
     ''' Order matters. Markets with their tickers, currencies and groups load first, and
     ''' BulidHashAtRunTime then builds the maps from them. Settings, offices, privileges and the
     ''' flag images follow. After that come serialization for the order service, the custodian
-    ''' default, the 5 s timer and the data server. Being Async Sub, LoadData cannot be awaited, and
-    ''' each stage swallows its own errors.
+    ''' default, the 5 s timer and the data server. The login awaits the returned Task, and each stage
+    ''' swallows its own errors.
     ''' </summary>
-    Public Async Sub LoadData()
+    Public Async Function LoadData() As Task
         Try
             Try
                 ' An exception from any call in this lambda faults the task and is swallowed at
@@ -231,7 +231,7 @@ Module DataManager
         Catch ex As Exception
         End Try
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Asks the server whether a broker user must be limited to their own orders and customers.
