@@ -60,9 +60,15 @@ Partial Public Class FrmConnectionManager
         Try
             Dim QS() As String = strSymbol.Split("@")
             Dim SA() As String = strSymbolAlias.Split("@")
-            ' Only values containing "@" are forwarded. The work runs on a task so this handler
-            ' returns at once.
-            If QS.Length > 1 Then Task.Factory.StartNew(Sub() WatchlistData(QS, strDesc, pClose, High, Low, Bid, BidVol, Offer, OfferVol, cPrice, Trades, Percent, mVolume, mValue, vChange, TickerID, AvgPrice, max, min, l52, h52, open, DCH, DCL, SA, IndicativeOpenPrice, IndicativeOpenVolume, IndicativeClosePrice, IndicativeCloseVolume))
+            ' Only values containing "@" are forwarded, split into symbol, alias and market. The work
+            ' runs on a task so this handler returns at once.
+            If QS.Length > 1 Then Task.Factory.StartNew(Sub()
+                                                            Try
+                                                                RaiseEvent WatchlistData(QS(0), SA(0), strDesc, pClose, High, Low, Bid, BidVol, Offer, OfferVol, cPrice, Trades, Percent, mVolume, mValue, vChange, TickerID, AvgPrice, QS(1), -1, -1, max, min, l52, h52, open, DCH, DCL, IndicativeOpenPrice, IndicativeOpenVolume, IndicativeClosePrice, IndicativeCloseVolume)
+                                                            Catch ex As Exception
+                                                                Logger("Watchlist Data", Now, ex.ToString)
+                                                            End Try
+                                                        End Sub)
 
         Catch ex As Exception
             Logger("Watchlist Data", Now, ex.ToString)

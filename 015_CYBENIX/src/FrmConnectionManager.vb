@@ -45,19 +45,19 @@ Partial Public Class FrmConnectionManager
     End Sub
 
 #Region "New Stream"
-    Public Event WatchlistData(Tickers As List(Of ZalriVio.Tickers))
+    Public Event WatchlistData As WatchlistDataEventHandler
 
 #End Region
 
 #Region "Event changing App Image"
-    Public Event connectionStatus(ConnKey As Integer, Status As Integer)
-    Public Event watchlistMsg(TickerId As String, Msg As String, Mkt As String)
+    Public Event connectionStatus As connectionStatusEventHandler
+    Public Event watchlistMsg As watchlistMsgEventHandler
 
-    Public Event ServerStatus(Status As Integer)
+    Public Event ServerStatus As ServerStatusEventHandler
 
     Public Refresh As Boolean
 
-    Public Event IDConnStatus(ConnKey As String, Status As MainModule.ConnectionStatus)
+    Public Event IDConnStatus As IDConnStatusEventHandler
     Public StreamAvailable As Boolean
 
     Public Sub SreamState(status As Boolean)
