@@ -5,7 +5,6 @@ Imports System.Net
 Imports System.Text
 Imports System.Web
 Imports System.Text.RegularExpressions
-Imports Interop.SHDocVw
 Imports MRG.Controls.UI
 Imports RestSharp
 Imports System.Data.SqlClient
