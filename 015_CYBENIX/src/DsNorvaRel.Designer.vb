@@ -300,6 +300,8 @@ Partial Public Class DsNorvaRel
             MyBase.Columns.Add(Me.columnArabicDescription)
             Me.columnMktSym = New Global.System.Data.DataColumn("MktSym", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMktSym)
+            ' The custom watchlist files keep their row order in SortOrder (WatchList2 sorts on it).
+            MyBase.Columns.Add(New Global.System.Data.DataColumn("SortOrder", GetType(Integer), Nothing, Global.System.Data.MappingType.Element))
         End Sub
         Public Function NewDtTickersRow() As DtTickersRow
             Return CType(Me.NewRow, DtTickersRow)
