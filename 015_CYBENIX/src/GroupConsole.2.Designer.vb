@@ -12,7 +12,7 @@ Partial Class GroupConsole
     Friend WithEvents chkConfirm As System.Windows.Forms.CheckBox
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents cboInst As Infragistics.Win.UltraWinEditors.UltraComboEditor
-    Friend WithEvents TickerRow21 As TickerRow2
+    Friend WithEvents TickerRow21 As TickerRow4
     Friend WithEvents cboUsers As Infragistics.Win.UltraWinEditors.UltraComboEditor
     Friend WithEvents DsCustodian As CYBENIX.DsCustodian
     Friend WithEvents DsCustodianBindingSource As System.Windows.Forms.BindingSource

@@ -168,7 +168,7 @@ Partial Class GroupConsole
         Me.GroupMemberBindingSource = New System.Windows.Forms.BindingSource(Me.components)
         Me.GroupTickerHoldingBindingSource = New System.Windows.Forms.BindingSource(Me.components)
         Me.cbSymbols = New CYBENIX.SymbolTextBox()
-        Me.TickerRow21 = New CYBENIX.TickerRow2()
+        Me.TickerRow21 = New TickerRow4()
         Me.UltraTabPageControl1.SuspendLayout()
         Me.UltraTabPageControl2.SuspendLayout()
         Me.UltraTabPageControl4.SuspendLayout()

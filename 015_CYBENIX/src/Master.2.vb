@@ -564,8 +564,10 @@ Partial Module Master
     'here to check the version 
     Public Appver As String = ""
     ''' <summary>
-    ''' cWebAppVer must itself be a constant expression for this Const to compile.
+    ''' The web application version this build pairs with. No file gives cWebAppVer a value and
+    ''' nothing reads WebAppVer, so it stays empty.
     ''' </summary>
+    Private Const cWebAppVer As String = ""
     Public Const WebAppVer As String = cWebAppVer
     ''' <summary>
     ''' The result is "Desktop|" followed by the assembly's product version, with the pipe as

@@ -49,7 +49,7 @@ Partial Class ToolUltraCombo
         Dim Appearance21 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
         Dim Appearance22 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
         Me.cbSymbols = New Infragistics.Win.UltraWinGrid.UltraCombo()
-        Me.SymbolTextBox21 = New SymbolTextBox2()
+        Me.SymbolTextBox21 = New SymbolTextBox()
         CType(Me.cbSymbols, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -185,7 +185,7 @@ Partial Class ToolUltraCombo
 
     End Sub
     Friend WithEvents cbSymbols As Infragistics.Win.UltraWinGrid.UltraCombo
-    Public WithEvents SymbolTextBox21 As SymbolTextBox2
+    Public WithEvents SymbolTextBox21 As SymbolTextBox
 
 
 End Class

@@ -97,8 +97,8 @@ Public Class ToolUltraCombo
     End Sub
     Public Event OpenDialog(ByVal ticker As Infragistics.Win.UltraWinGrid.UltraGridRow)
 
-    Private Sub SymbolTextBox21_Leave2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SymbolTextBox21.Leave3
-        RaiseEvent OpenDialog(Me.SymbolTextBox21.SelectedRow)
+    Private Sub SymbolTextBox21_Leave2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SymbolTextBox21.Leave2
+        RaiseEvent OpenDialog(Me.SymbolTextBox21.Selected_Row)
     End Sub
 
     Private Sub SymbolTextBox21_Load(sender As Object, e As EventArgs) Handles SymbolTextBox21.Load

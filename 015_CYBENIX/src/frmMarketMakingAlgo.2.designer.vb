@@ -4,7 +4,7 @@ Partial Class frmMarketMakingAlgo
 
     Friend WithEvents pnlTickerBar As Infragistics.Win.Misc.UltraPanel
     Friend WithEvents pnlControls As Infragistics.Win.Misc.UltraPanel
-    Friend WithEvents TickerRow21 As TickerRow2
+    Friend WithEvents TickerRow21 As TickerRow4
     Friend WithEvents pnlUserInfo As Infragistics.Win.Misc.UltraPanel
     Friend WithEvents FrmMarketMakingAlgoBindingSource As System.Windows.Forms.BindingSource
     Friend WithEvents UltraGrid1 As Infragistics.Win.UltraWinGrid.UltraGrid

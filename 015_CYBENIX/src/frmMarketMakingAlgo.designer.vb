@@ -135,7 +135,7 @@ Partial Class frmMarketMakingAlgo
         Me.UltraTabPageControl2 = New Infragistics.Win.UltraWinTabControl.UltraTabPageControl()
         Me.Mdp1 = New MeldeTo.MDP()
         Me.pnlTickerBar = New Infragistics.Win.Misc.UltraPanel()
-        Me.TickerRow21 = New CYBENIX.TickerRow2()
+        Me.TickerRow21 = New TickerRow4()
         Me.pnlControls = New Infragistics.Win.Misc.UltraPanel()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.UltraPanel4 = New Infragistics.Win.Misc.UltraPanel()

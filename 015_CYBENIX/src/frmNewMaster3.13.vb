@@ -540,7 +540,7 @@ Partial Public Class frmNewMaster3
     End Sub
 
     Private Sub ManageWatchlistToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ManageWatchlistToolStripMenuItem.Click
-        ShowEditWatchlist()
+        WatchList11_EditWatchList()
         Dim editForm As frmEditWatchlist
     End Sub
 

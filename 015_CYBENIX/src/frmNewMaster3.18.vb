@@ -265,10 +265,10 @@ Namespace CYBENIX
 
                 ' Without a selected row there is no TickerId to read. Only positive ids open the
                 ' info window.
-                If Not IsNothing(ToolStripUltraCombo.SymbolTextBox21.SelectedRow) Then
+                If Not IsNothing(ToolStripUltraCombo.SymbolTextBox21.Selected_Row) Then
 
 
-                    Dim tickerId As Integer = CType(ToolStripUltraCombo.SymbolTextBox21.SelectedRow.Cells("TickerId").Value, Integer)
+                    Dim tickerId As Integer = CType(ToolStripUltraCombo.SymbolTextBox21.Selected_Row.Cells("TickerId").Value, Integer)
 
                     If tickerId > 0 Then
                         symbolInfo.Tickerid = tickerId
@@ -309,10 +309,10 @@ Namespace CYBENIX
                     Exit Sub
                 End If
 
-                If Not IsNothing(ToolStripUltraCombo.SymbolTextBox21.SelectedRow) Then
+                If Not IsNothing(ToolStripUltraCombo.SymbolTextBox21.Selected_Row) Then
 
 
-                    Dim tickerId As Integer = CType(ToolStripUltraCombo.SymbolTextBox21.SelectedRow.Cells("TickerId").Value, Integer)
+                    Dim tickerId As Integer = CType(ToolStripUltraCombo.SymbolTextBox21.Selected_Row.Cells("TickerId").Value, Integer)
 
                     ' GetInfo runs before the form is made visible, so it opens already filled.
                     If tickerId > 0 Then

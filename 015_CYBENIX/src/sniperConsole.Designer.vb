@@ -96,7 +96,7 @@ Partial Class sniperConsole
         Me.DtCustodiansBindingSource = New System.Windows.Forms.BindingSource(Me.components)
         Me.CboCustodian = New Infragistics.Win.UltraWinGrid.UltraCombo()
         Me.UltraLabel1 = New Infragistics.Win.Misc.UltraLabel()
-        Me.TickerRow21 = New CYBENIX.TickerRow2()
+        Me.TickerRow21 = New TickerRow4()
         CType(Me.cbSymbols, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cboDays, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cboInst, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -568,7 +568,7 @@ Partial Class sniperConsole
     Friend WithEvents chkConfirm As System.Windows.Forms.CheckBox
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents cboInst As Infragistics.Win.UltraWinEditors.UltraComboEditor
-    Friend WithEvents TickerRow21 As TickerRow2
+    Friend WithEvents TickerRow21 As TickerRow4
     Friend WithEvents cboUsers As Infragistics.Win.UltraWinEditors.UltraComboEditor
     Friend WithEvents DsCustodian As DsCustodian
     Friend WithEvents DsCustodianBindingSource As BindingSource
