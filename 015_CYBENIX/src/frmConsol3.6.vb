@@ -433,7 +433,7 @@ Partial Public Class frmConsol3
                                          , ByVal min As String)
 
         If isclosed = True Then Exit Sub
-        Dim Rw As New RowData
+        Dim Rw As New frmNewMaster3.RowData
         Rw.avgCost = avgcost
         Rw.AvgPrice = AvgPrice
         Rw.Bid = Bid
@@ -465,13 +465,13 @@ Partial Public Class frmConsol3
         Try
             ' This runs on a pool thread. BeginInvoke hands the copied values to the UI thread
             ' without waiting, and a failure to post is ignored.
-            UltraGrid1.BeginInvoke(New Action(Of RowData)(AddressOf ActionProcessRow), Rw)
+            UltraGrid1.BeginInvoke(New Action(Of frmNewMaster3.RowData)(AddressOf ActionProcessRow), Rw)
         Catch ex As Exception
 
         End Try
 
     End Sub
-    Public Sub ActionProcessRow(ByVal Rw As RowData)
+    Public Sub ActionProcessRow(ByVal Rw As frmNewMaster3.RowData)
         If isclosed = True Then Exit Sub
 
         UpdateList(Rw.pClose _
