@@ -23,7 +23,7 @@ Partial Class PriceControl
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.TickerRow41 = New CYBENIX.TickerRow4()
+        Me.TickerRow41 = New MeldeTo.TickerRow4()
         Me.SuspendLayout()
         '
         'TickerRow41
