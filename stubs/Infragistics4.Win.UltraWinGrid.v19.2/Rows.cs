@@ -1,0 +1,291 @@
+// Stand-in for UltraGridRow, UltraGridCell, RowsCollection and CellsCollection of
+// Infragistics.Win.UltraWinGrid (Infragistics4.Win.UltraWinGrid.v19.2). A row is one item of the
+// bound list; a cell reads and writes that item's property, and a grid shows a cell's or row's
+// appearance on its DataGridView cell or row.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Data;
+using System.Windows.Forms;
+
+namespace Infragistics.Win.UltraWinGrid
+{
+    internal interface IGridHost
+    {
+        PropertyDescriptorCollection ItemProperties { get; }
+        IList List { get; }
+        DataGridView View { get; }
+        UltraGridLayout DisplayLayout { get; }
+        void LayoutChanged();
+        void AutoResizeColumns();
+    }
+
+    public class UltraGridRow
+    {
+        private readonly IGridHost host;
+        private Appearance appearance;
+
+        internal UltraGridRow(IGridHost host, object item) { this.host = host; ListObject = item; Cells = new CellsCollection(this); }
+
+        internal IGridHost Host { get { return host; } }
+        public object ListObject { get; private set; }
+        public CellsCollection Cells { get; private set; }
+        public int Index { get { return host.List == null ? -1 : host.List.IndexOf(ListObject); } }
+        public int ListIndex { get { return Index; } }
+        public UltraGridBand Band { get { var b = host.DisplayLayout.Bands; return b.Count > 0 ? b[0] : null; } }
+        public UltraGridRow ParentRow { get { return null; } }
+        public bool IsGroupByRow { get { return false; } }
+        public bool IsFilteredOut { get { return false; } }
+        public bool IsExpandable { get { return false; } }
+        public bool IsAddRow { get { return false; } }
+        public bool IsDataRow { get { return true; } }
+        public bool Hidden
+        {
+            get { var r = ViewRow; return r != null && !r.Visible; }
+            set { var r = ViewRow; if (r != null) SetVisible(r, !value); }
+        }
+        public object Tag { get; set; }
+        public string ToolTipText { get; set; }
+        public Activation Activation { get; set; }
+        public bool Expanded { get; set; }
+        public int Height { get { var r = ViewRow; return r != null ? r.Height : 0; } set { var r = ViewRow; if (r != null) r.Height = value; } }
+
+        public bool Selected
+        {
+            get { var r = ViewRow; return r != null && r.Selected; }
+            set { var r = ViewRow; if (r != null) r.Selected = value; }
+        }
+        public bool Activated { get { var v = host.View; var r = ViewRow; return v != null && r != null && v.CurrentRow == r; } }
+        public Appearance Appearance
+        {
+            get { if (appearance == null) Appearance = new Appearance(); return appearance; }
+            set
+            {
+                appearance = value;
+                appearance.Changed += (s, e) => ShowAppearance();
+                ShowAppearance();
+            }
+        }
+
+        private void ShowAppearance()
+        {
+            var r = ViewRow;
+            if (r == null || appearance == null) return;
+            r.DefaultCellStyle.BackColor = appearance.BackColor;
+            r.DefaultCellStyle.ForeColor = appearance.ForeColor;
+            if (appearance.FontData.Name != null || appearance.FontData.Bold != DefaultableBoolean.Default)
+                r.DefaultCellStyle.Font = appearance.FontData.ToFont(host.View.Font);
+        }
+
+        internal DataGridViewRow ViewRow
+        {
+            get
+            {
+                var v = host.View;
+                int i = Index;
+                if (v == null || i < 0 || i >= v.Rows.Count) return null;
+                return v.Rows[i];
+            }
+        }
+
+        private void SetVisible(DataGridViewRow r, bool visible)
+        {
+            var cm = host.View.BindingContext?[host.View.DataSource, host.View.DataMember] as CurrencyManager;
+            if (cm != null) cm.SuspendBinding();
+            try { r.Visible = visible; } finally { if (cm != null) cm.ResumeBinding(); }
+        }
+
+        public void Activate()
+        {
+            var r = ViewRow;
+            if (r == null) return;
+            foreach (DataGridViewCell c in r.Cells) if (c.Visible) { host.View.CurrentCell = c; break; }
+        }
+
+        public bool Delete() { return Delete(false); }
+        public bool Delete(bool displayPrompt)
+        {
+            var view = ListObject as DataRowView;
+            if (view != null) { view.Delete(); return true; }
+            var list = host.List;
+            if (list != null && !list.IsReadOnly && !list.IsFixedSize) { list.Remove(ListObject); return true; }
+            return false;
+        }
+
+        public void Update() { (ListObject as IEditableObject)?.EndEdit(); }
+        public void Refresh() { host.View?.InvalidateRow(Index); }
+        public void Refresh(RefreshRow action) { Refresh(); }
+        public void CancelUpdate() { (ListObject as IEditableObject)?.CancelEdit(); }
+        public RowsCollection ChildBands { get { return null; } }
+        public UltraGridRow[] GetChildRows() { return new UltraGridRow[0]; }
+        public int VisibleIndex { get { return Index; } }
+    }
+
+    public class CellsCollection : IEnumerable<UltraGridCell>
+    {
+        private readonly UltraGridRow row;
+        private readonly Dictionary<string, UltraGridCell> cells = new Dictionary<string, UltraGridCell>(StringComparer.OrdinalIgnoreCase);
+        internal CellsCollection(UltraGridRow row) { this.row = row; }
+
+        private PropertyDescriptorCollection Props { get { return row.Host.ItemProperties; } }
+        public int Count { get { return Props == null ? 0 : Props.Count; } }
+
+        public UltraGridCell this[string key]
+        {
+            get
+            {
+                UltraGridCell c;
+                if (cells.TryGetValue(key, out c)) return c;
+                var pd = Props?.Find(key, true);
+                if (pd == null) throw new ArgumentException("Key not found: " + key);
+                return cells[key] = new UltraGridCell(row, pd);
+            }
+        }
+        public UltraGridCell this[int index] { get { return this[Props[index].Name]; } }
+        public UltraGridCell this[UltraGridColumn column] { get { return this[column.Key]; } }
+        public bool Exists(string key) { return Props?.Find(key, true) != null; }
+
+        public IEnumerator<UltraGridCell> GetEnumerator()
+        {
+            var list = new List<UltraGridCell>();
+            if (Props != null) foreach (PropertyDescriptor pd in Props) list.Add(this[pd.Name]);
+            return list.GetEnumerator();
+        }
+        IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
+    }
+
+    public class UltraGridCell
+    {
+        private readonly PropertyDescriptor pd;
+        private Appearance appearance;
+
+        internal UltraGridCell(UltraGridRow row, PropertyDescriptor pd) { Row = row; this.pd = pd; }
+
+        public UltraGridRow Row { get; private set; }
+        public UltraGridColumn Column { get { return Row.Band?.Columns.Find(pd.Name); } }
+        public object Value
+        {
+            get { return pd.GetValue(Row.ListObject); }
+            set
+            {
+                object v = value;
+                if (v != null && v != DBNull.Value && !pd.PropertyType.IsInstanceOfType(v))
+                {
+                    var t = System.Nullable.GetUnderlyingType(pd.PropertyType) ?? pd.PropertyType;
+                    if (v is string && (string)v == "" && t != typeof(string)) v = DBNull.Value;
+                    else if (t != typeof(object)) v = Convert.ChangeType(v, t);
+                }
+                if (v == null && Row.ListObject is DataRowView) v = DBNull.Value;
+                pd.SetValue(Row.ListObject, v);
+                (Row.ListObject as IEditableObject)?.EndEdit();
+            }
+        }
+        public string Text { get { var v = Value; return v == null || v == DBNull.Value ? "" : Convert.ToString(v); } }
+        public object OriginalValue { get { return Value; } }
+        public Activation Activation { get; set; }
+        public object Tag { get; set; }
+        public string ToolTipText { get; set; }
+        public object Editor { get; set; }
+        public object EditorComponent { get; set; }
+        public object ValueList { get; set; }
+        public ColumnStyle Style { get; set; }
+        public int SelStart { get; set; }
+        public int SelLength { get; set; }
+        public bool Selected
+        {
+            get { var c = ViewCell; return c != null && c.Selected; }
+            set { var c = ViewCell; if (c != null) c.Selected = value; }
+        }
+        public bool IsInEditMode { get { var c = ViewCell; return c != null && c.IsInEditMode; } }
+
+        public void SetValue(object value, bool suppressErrorMessagePrompt) { Value = value; }
+        public void SetValue(object value, bool suppressErrorMessagePrompt, bool fireInitializeRow) { Value = value; }
+        public void Activate() { var c = ViewCell; if (c != null) c.DataGridView.CurrentCell = c; }
+        public void Refresh() { var c = ViewCell; c?.DataGridView.InvalidateCell(c); }
+
+        public Appearance Appearance
+        {
+            get { if (appearance == null) Appearance = new Appearance(); return appearance; }
+            set { appearance = value; appearance.Changed += (s, e) => ShowAppearance(); ShowAppearance(); }
+        }
+        public Appearance ButtonAppearance { get; set; } = new Appearance();
+        public Appearance SelectedAppearance { get; set; } = new Appearance();
+
+        private DataGridViewCell ViewCell
+        {
+            get
+            {
+                var r = Row.ViewRow;
+                var v = Row.Host.View;
+                if (r == null || !v.Columns.Contains(pd.Name)) return null;
+                return r.Cells[v.Columns[pd.Name].Index];
+            }
+        }
+
+        private void ShowAppearance()
+        {
+            var c = ViewCell;
+            if (c == null || appearance == null) return;
+            c.Style.BackColor = appearance.BackColor;
+            c.Style.ForeColor = appearance.ForeColor;
+            if (appearance.FontData.Name != null || appearance.FontData.Bold != DefaultableBoolean.Default)
+                c.Style.Font = appearance.FontData.ToFont(c.DataGridView.Font);
+        }
+    }
+
+    public class RowsCollection : IEnumerable<UltraGridRow>
+    {
+        private readonly IGridHost host;
+        private readonly Dictionary<object, UltraGridRow> rows = new Dictionary<object, UltraGridRow>();
+        internal RowsCollection(IGridHost host) { this.host = host; }
+
+        internal UltraGridRow For(object item)
+        {
+            if (item == null) return null;
+            UltraGridRow r;
+            if (!rows.TryGetValue(item, out r)) rows[item] = r = new UltraGridRow(host, item);
+            return r;
+        }
+
+        public int Count { get { return host.List == null ? 0 : host.List.Count; } }
+        public int VisibleRowCount { get { return Count; } }
+        public UltraGridRow this[int index] { get { return For(host.List[index]); } }
+        public UltraGridBand Band { get { var b = host.DisplayLayout.Bands; return b.Count > 0 ? b[0] : null; } }
+        public int IndexOf(UltraGridRow row) { return row.Index; }
+        public UltraGridRow[] All
+        {
+            get { var a = new UltraGridRow[Count]; for (int i = 0; i < a.Length; i++) a[i] = this[i]; return a; }
+        }
+        public UltraGridRow[] GetAllNonGroupByRows() { return All; }
+        public IEnumerable<UltraGridRow> GetFilteredInNonGroupByRows() { return All; }
+        public IEnumerable<UltraGridRow> GetRowEnumerator(GridRowType type, UltraGridBand band, UltraGridBand stop) { return All; }
+        public int FilteredInRowCount { get { return Count; } }
+        public void Refresh(RefreshRow action) { host.View?.Refresh(); }
+        public UltraGridRow GetRowWithListIndex(int index) { return index >= 0 && index < Count ? this[index] : null; }
+        public void ExpandAll(bool recursive) { }
+        public void CollapseAll(bool recursive) { }
+
+        public IEnumerator<UltraGridRow> GetEnumerator() { return ((IEnumerable<UltraGridRow>)All).GetEnumerator(); }
+        IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
+    }
+
+    public enum GridRowType { DataRow, GroupByRow }
+
+    public class SelectedRowsCollection : IEnumerable<UltraGridRow>
+    {
+        private readonly List<UltraGridRow> rows;
+        internal SelectedRowsCollection(List<UltraGridRow> rows) { this.rows = rows; }
+        public int Count { get { return rows.Count; } }
+        public UltraGridRow this[int i] { get { return rows[i]; } }
+        public void Clear() { foreach (var r in rows.ToArray()) r.Selected = false; rows.Clear(); }
+        public IEnumerator<UltraGridRow> GetEnumerator() { return rows.GetEnumerator(); }
+        IEnumerator IEnumerable.GetEnumerator() { return rows.GetEnumerator(); }
+    }
+
+    public class Selected
+    {
+        internal Selected(SelectedRowsCollection rows) { Rows = rows; }
+        public SelectedRowsCollection Rows { get; private set; }
+    }
+}

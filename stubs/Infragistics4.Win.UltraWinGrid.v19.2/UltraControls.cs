@@ -1,0 +1,293 @@
+// Stand-in for UltraGrid, UltraCombo and their event arguments (Infragistics.Win.UltraWinGrid,
+// Infragistics4.Win.UltraWinGrid.v19.2). UltraGrid is a DataGridView bound to its DataSource;
+// UltraCombo is a ComboBox listing the rows of its DataSource by DisplayMember.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace Infragistics.Win.UltraWinGrid
+{
+    public class RowSelectedEventArgs : EventArgs
+    {
+        public RowSelectedEventArgs(UltraGridRow row) { Row = row; }
+        public UltraGridRow Row { get; private set; }
+    }
+    public delegate void RowSelectedEventHandler(object sender, RowSelectedEventArgs e);
+
+    public class InitializeRowEventArgs : EventArgs
+    {
+        public InitializeRowEventArgs(UltraGridRow row, bool reInitialize) { Row = row; ReInitialize = reInitialize; }
+        public UltraGridRow Row { get; private set; }
+        public bool ReInitialize { get; private set; }
+    }
+    public delegate void InitializeRowEventHandler(object sender, InitializeRowEventArgs e);
+
+    public class InitializeLayoutEventArgs : EventArgs
+    {
+        public InitializeLayoutEventArgs(UltraGridLayout layout) { Layout = layout; }
+        public UltraGridLayout Layout { get; private set; }
+    }
+    public delegate void InitializeLayoutEventHandler(object sender, InitializeLayoutEventArgs e);
+
+    public class CellEventArgs : EventArgs
+    {
+        public CellEventArgs(UltraGridCell cell) { Cell = cell; }
+        public UltraGridCell Cell { get; private set; }
+    }
+    public delegate void CellEventHandler(object sender, CellEventArgs e);
+
+    public class ClickCellEventArgs : CellEventArgs { public ClickCellEventArgs(UltraGridCell cell) : base(cell) { } }
+    public delegate void ClickCellEventHandler(object sender, ClickCellEventArgs e);
+
+    public class DoubleClickRowEventArgs : EventArgs
+    {
+        public DoubleClickRowEventArgs(UltraGridRow row) { Row = row; }
+        public UltraGridRow Row { get; private set; }
+    }
+    public delegate void DoubleClickRowEventHandler(object sender, DoubleClickRowEventArgs e);
+
+    public class DoubleClickCellEventArgs : CellEventArgs { public DoubleClickCellEventArgs(UltraGridCell cell) : base(cell) { } }
+    public delegate void DoubleClickCellEventHandler(object sender, DoubleClickCellEventArgs e);
+
+    /// <summary>The grid: a DataGridView bound to DataSource/DataMember, with the layout, rows and cells objects.</summary>
+    public class UltraGrid : DataGridView, IGridHost
+    {
+        private object dataSource;
+        private string dataMember = "";
+        private readonly List<UltraGridRow> selected = new List<UltraGridRow>();
+
+        public UltraGrid()
+        {
+            DisplayLayout = new UltraGridLayout(this);
+            Rows = new RowsCollection(this);
+            Selected = new Selected(new SelectedRowsCollection(selected));
+            AllowUserToAddRows = false;
+            ReadOnly = false;
+            RowHeadersVisible = false;
+            SelectionMode = DataGridViewSelectionMode.FullRowSelect;
+            base.DataBindingComplete += (s, e) => OnBound();
+            base.SelectionChanged += (s, e) => RefreshSelection();
+            base.CellClick += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) ClickCell?.Invoke(this, new ClickCellEventArgs(CellAt(e.RowIndex, e.ColumnIndex))); };
+            base.CellDoubleClick += (s, e) =>
+            {
+                if (e.RowIndex < 0) return;
+                DoubleClickRow?.Invoke(this, new DoubleClickRowEventArgs(Rows[e.RowIndex]));
+                if (e.ColumnIndex >= 0) DoubleClickCell?.Invoke(this, new DoubleClickCellEventArgs(CellAt(e.RowIndex, e.ColumnIndex)));
+            };
+            base.CellValueChanged += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) AfterCellUpdate?.Invoke(this, new CellEventArgs(CellAt(e.RowIndex, e.ColumnIndex))); };
+            base.CurrentCellChanged += (s, e) => { if (CurrentRow != null) AfterRowActivate?.Invoke(this, EventArgs.Empty); };
+        }
+
+        public event InitializeRowEventHandler InitializeRow;
+        public event InitializeLayoutEventHandler InitializeLayout;
+        public event ClickCellEventHandler ClickCell;
+        public event DoubleClickRowEventHandler DoubleClickRow;
+        public event DoubleClickCellEventHandler DoubleClickCell;
+        public event CellEventHandler AfterCellUpdate;
+        public event EventHandler AfterRowActivate;
+        public event EventHandler AfterSelectChange;
+
+        public UltraGridLayout DisplayLayout { get; private set; }
+        public new RowsCollection Rows { get; private set; }
+        public Selected Selected { get; private set; }
+        public bool UseAppStyling { get; set; }
+        public DefaultableBoolean UseOsThemes { get; set; }
+        public bool SyncWithCurrencyManager { get; set; }
+        public UpdateMode UpdateMode { get; set; }
+        public string Text2 { get; set; }
+
+        public new object DataSource
+        {
+            get { return dataSource; }
+            set { dataSource = value; DisplayLayout.ResetBands(); base.DataSource = value; }
+        }
+        public new string DataMember
+        {
+            get { return dataMember; }
+            set { dataMember = value ?? ""; DisplayLayout.ResetBands(); base.DataMember = dataMember; }
+        }
+        public void SetDataBinding(object source, string member) { dataSource = source; dataMember = member ?? ""; DisplayLayout.ResetBands(); base.DataSource = source; base.DataMember = dataMember; }
+        public void DataBind() { OnBound(); }
+
+        private CurrencyManager Manager
+        {
+            get
+            {
+                if (dataSource == null || BindingContext == null) return null;
+                try { return BindingContext[dataSource, dataMember] as CurrencyManager; } catch { return null; }
+            }
+        }
+        PropertyDescriptorCollection IGridHost.ItemProperties { get { return Manager?.GetItemProperties(); } }
+        IList IGridHost.List { get { return Manager?.List; } }
+        DataGridView IGridHost.View { get { return this; } }
+        void IGridHost.LayoutChanged()
+        {
+            var o = DisplayLayout.Override;
+            var rowApp = o.RowAppearance;
+            if (!rowApp.BackColor.IsEmpty) DefaultCellStyle.BackColor = rowApp.BackColor;
+            if (!rowApp.ForeColor.IsEmpty) DefaultCellStyle.ForeColor = rowApp.ForeColor;
+            if (!o.RowAlternateAppearance.BackColor.IsEmpty) AlternatingRowsDefaultCellStyle.BackColor = o.RowAlternateAppearance.BackColor;
+            if (!o.SelectedRowAppearance.BackColor.IsEmpty) DefaultCellStyle.SelectionBackColor = o.SelectedRowAppearance.BackColor;
+            if (!o.SelectedRowAppearance.ForeColor.IsEmpty) DefaultCellStyle.SelectionForeColor = o.SelectedRowAppearance.ForeColor;
+            if (!DisplayLayout.Appearance.BackColor.IsEmpty) BackgroundColor = DisplayLayout.Appearance.BackColor;
+        }
+        void IGridHost.AutoResizeColumns() { AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells); }
+
+        private UltraGridCell CellAt(int row, int col) { return Rows[row].Cells[Columns[col].Name]; }
+
+        /// <summary>After binding, columns take the band's settings and every row is initialised.</summary>
+        private void OnBound()
+        {
+            if (DisplayLayout.Bands.Count == 0) return;
+            foreach (var c in DisplayLayout.Bands[0].Columns) c.Show();
+            ((IGridHost)this).LayoutChanged();
+            InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
+            if (InitializeRow != null) foreach (var r in Rows) InitializeRow(this, new InitializeRowEventArgs(r, false));
+        }
+
+        private void RefreshSelection()
+        {
+            selected.Clear();
+            foreach (DataGridViewRow r in SelectedRows) if (r.Index < Rows.Count) selected.Add(Rows[r.Index]);
+            AfterSelectChange?.Invoke(this, EventArgs.Empty);
+        }
+
+        public UltraGridRow ActiveRow
+        {
+            get { return CurrentRow == null || CurrentRow.Index >= Rows.Count ? null : Rows[CurrentRow.Index]; }
+            set { value?.Activate(); }
+        }
+        public UltraGridCell ActiveCell
+        {
+            get { return CurrentCell == null || CurrentCell.RowIndex >= Rows.Count ? null : CellAt(CurrentCell.RowIndex, CurrentCell.ColumnIndex); }
+            set { value?.Activate(); }
+        }
+
+        public bool PerformAction(UltraGridAction action)
+        {
+            if (action == UltraGridAction.EnterEditMode) return BeginEdit(true);
+            if (action == UltraGridAction.ExitEditMode) return EndEdit();
+            return false;
+        }
+        public void UpdateData() { EndEdit(); Manager?.EndCurrentEdit(); }
+        public void BeginUpdate() { SuspendLayout(); }
+        public void EndUpdate() { ResumeLayout(); Invalidate(); }
+        public void EndUpdate(bool invalidate) { EndUpdate(); }
+        public void SuspendRowSynchronization() { }
+        public void ResumeRowSynchronization() { }
+    }
+
+    /// <summary>The combo: a ComboBox listing the rows of DataSource; SelectedRow gives the chosen row's cells.</summary>
+    public class UltraCombo : ComboBox, IGridHost, ISupportInitialize
+    {
+        private object dataSource;
+        private AutoCompleteMode autoComplete;
+
+        public UltraCombo()
+        {
+            DisplayLayout = new UltraGridLayout(this);
+            Rows = new RowsCollection(this);
+        }
+
+        public event RowSelectedEventHandler RowSelected;
+        public event InitializeLayoutEventHandler InitializeLayout;
+
+        public UltraGridLayout DisplayLayout { get; private set; }
+        public RowsCollection Rows { get; private set; }
+        public bool UseAppStyling { get; set; }
+        public DefaultableBoolean UseOsThemes { get; set; }
+        public DropDownSearchMethod DropDownSearchMethod { get; set; }
+        public UltraComboStyle DropDownStyle { get { return base.DropDownStyle == ComboBoxStyle.DropDownList ? UltraComboStyle.DropDownList : UltraComboStyle.DropDown; } set { base.DropDownStyle = value == UltraComboStyle.DropDownList ? ComboBoxStyle.DropDownList : ComboBoxStyle.DropDown; } }
+        public string ValueMember2 { get; set; }
+        public Appearance Appearance { get; set; } = new Appearance();
+        public string NullText { get; set; }
+
+        public new AutoCompleteMode AutoCompleteMode
+        {
+            get { return autoComplete; }
+            set
+            {
+                autoComplete = value;
+                base.AutoCompleteSource = value == AutoCompleteMode.None || value == AutoCompleteMode.Default ? AutoCompleteSource.None : AutoCompleteSource.ListItems;
+                base.AutoCompleteMode = value == AutoCompleteMode.Append ? System.Windows.Forms.AutoCompleteMode.Append
+                    : value == AutoCompleteMode.Suggest ? System.Windows.Forms.AutoCompleteMode.Suggest
+                    : value == AutoCompleteMode.SuggestAppend ? System.Windows.Forms.AutoCompleteMode.SuggestAppend
+                    : System.Windows.Forms.AutoCompleteMode.None;
+            }
+        }
+
+        public new object DataSource
+        {
+            get { return dataSource; }
+            set
+            {
+                dataSource = value;
+                DisplayLayout.ResetBands();
+                string text = Text;
+                base.DataSource = value;
+                if (!string.IsNullOrEmpty(DisplayMember) && value != null)
+                {
+                    var props = ((IGridHost)this).ItemProperties;
+                    if (props != null && props.Find(DisplayMember, true) != null) base.DisplayMember = DisplayMember;
+                }
+                SelectedIndex = -1;
+                Text = text;
+                InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
+            }
+        }
+        public void SetDataBinding(object source, string member) { DataSource = source; }
+        public void DataBind() { RefreshItems(); }
+
+        private CurrencyManager Manager
+        {
+            get
+            {
+                if (dataSource == null) return null;
+                try { return (BindingContext ?? new BindingContext())[dataSource] as CurrencyManager; } catch { return null; }
+            }
+        }
+        PropertyDescriptorCollection IGridHost.ItemProperties { get { return Manager?.GetItemProperties(); } }
+        IList IGridHost.List { get { return Manager?.List; } }
+        DataGridView IGridHost.View { get { return null; } }
+        void IGridHost.LayoutChanged() { }
+        void IGridHost.AutoResizeColumns() { }
+
+        public UltraGridRow SelectedRow
+        {
+            get { return SelectedIndex < 0 || SelectedIndex >= Items.Count ? null : Rows.For(Items[SelectedIndex]); }
+            set { SelectedIndex = value == null ? -1 : Items.IndexOf(value.ListObject); }
+        }
+        public UltraGridRow ActiveRow { get { return SelectedRow; } set { SelectedRow = value; } }
+        public object Value { get { return SelectedValue; } set { SelectedValue = value; } }
+        public bool IsDroppedDown { get { return DroppedDown; } }
+
+        protected override void OnSelectedIndexChanged(EventArgs e)
+        {
+            base.OnSelectedIndexChanged(e);
+            RowSelected?.Invoke(this, new RowSelectedEventArgs(SelectedRow));
+        }
+
+        public bool PerformAction(UltraComboAction action)
+        {
+            switch (action)
+            {
+                case UltraComboAction.Dropdown: DroppedDown = true; return true;
+                case UltraComboAction.CloseDropdown: DroppedDown = false; return true;
+                case UltraComboAction.ToggleDropdown: DroppedDown = !DroppedDown; return true;
+                case UltraComboAction.NextRow: if (SelectedIndex < Items.Count - 1) SelectedIndex++; return true;
+                case UltraComboAction.PrevRow: if (SelectedIndex > 0) SelectedIndex--; return true;
+                case UltraComboAction.FirstRow: if (Items.Count > 0) SelectedIndex = 0; return true;
+                case UltraComboAction.LastRow: SelectedIndex = Items.Count - 1; return true;
+            }
+            return false;
+        }
+
+        public void SuspendRowSynchronization() { }
+        public void ResumeRowSynchronization() { }
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+}
