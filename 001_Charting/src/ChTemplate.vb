@@ -2,7 +2,6 @@ Imports System.Windows
 Imports System.Windows.Media
 
 
-Namespace CYBENIX
 ''' <summary>
 ''' Holds chart appearance settings; most values are public underscore fields also exposed through
 ''' properties, so code may reach the same value either way.
@@ -217,6 +216,14 @@ Public Class ChTemplate
     Public HLineColor As Color
 
     Public panelcount As Integer
+    ''' <summary>
+    ''' Colours of the first five indicators; Nothing where the template names none.
+    ''' </summary>
+    Public Indicator1Color As SolidColorBrush
+    Public Indicator2Color As SolidColorBrush
+    Public Indicator3Color As SolidColorBrush
+    Public Indicator4Color As SolidColorBrush
+    Public Indicator5Color As SolidColorBrush
 
     ''' <summary>
     ''' Created with each template, so it is never Nothing on a new instance; keys and values are
@@ -224,4 +231,3 @@ Public Class ChTemplate
     ''' </summary>
     Public arrOfHeght As New Hashtable
 End Class
-End Namespace

@@ -16,6 +16,18 @@ Partial Public Class frmCompareChart
         _1H = 5
         _H4 = 6
         _D1 = 7
+        ' The same bar sizes under the names that the chart-label code uses.
+        _MIN1 = _1M
+        _m1 = _1M
+        _MIN5 = _M5
+        _MIN15 = _15M
+        _m15 = _15M
+        _MIN30 = _30M
+        _m30 = _30M
+        _H1 = _1H
+        ' One-second and three-minute bars, which no button of this form asks for.
+        _SEC1 = 8
+        _m3 = 9
     End Enum
 
     Public Enum MasterPeriods As Integer

@@ -11,19 +11,6 @@ Imports CheckComboBoxControl
 Partial Public Class frmCompareChart
     Inherits System.Windows.Forms.Form
 
-    Dim ToolStripCheckComboList As New CheckedComboBox
-
-    Private AllSeries As New SortedList(Of DateTime, SeriesStruc)
-
-
-    Dim loadingCircle1 As New LoadingCircle
-
-    Private DatesG As New List(Of DateTime)
-
-
-    Private GlobalDates As New SortedList(Of DateTime, String)
-    Private TempGDates As New SortedList(Of DateTime, DateTime)
-
     Public Sub New()
         InitializeComponent()
     End Sub

@@ -298,9 +298,9 @@ tryAgain:
                     currntTempalte = XmlToTemplate(hs)
                     ' Channel by channel, because the label needs a GDI+ colour and the template
                     ' holds a WPF colour.
-                    lblLineStudyColor.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.LineStudyColor.Color.A, currntTempalte.LineStudyColor.Color.R, currntTempalte.LineStudyColor.Color.G, currntTempalte.LineStudyColor.Color.B)
+                    lblLineStudyColor.Appearance.BackColor = System.Drawing.Color.FromArgb(currntTempalte.LineStudyColor.Color.A, currntTempalte.LineStudyColor.Color.R, currntTempalte.LineStudyColor.Color.G, currntTempalte.LineStudyColor.Color.B)
 
-                    implementMyTemplate(currntTempalte, filename, False)
+                    implementMyTemplateold(currntTempalte, filename, False)
                     LoadColors()
 
                     sr.Close()

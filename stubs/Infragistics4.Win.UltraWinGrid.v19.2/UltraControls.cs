@@ -200,6 +200,7 @@ namespace Infragistics.Win.UltraWinGrid
         public bool UseAppStyling { get; set; }
         public DefaultableBoolean UseOsThemes { get; set; }
         public DropDownSearchMethod DropDownSearchMethod { get; set; }
+        public AutoSuggestFilterMode AutoSuggestFilterMode { get; set; }
         public UltraComboStyle DropDownStyle { get { return base.DropDownStyle == ComboBoxStyle.DropDownList ? UltraComboStyle.DropDownList : UltraComboStyle.DropDown; } set { base.DropDownStyle = value == UltraComboStyle.DropDownList ? ComboBoxStyle.DropDownList : ComboBoxStyle.DropDown; } }
         public string ValueMember2 { get; set; }
         public Appearance Appearance { get; set; } = new Appearance();

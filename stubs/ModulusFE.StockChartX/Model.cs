@@ -14,6 +14,7 @@ namespace ModulusFE
     public enum LinePattern { Solid = 0, Dash = 1, Dot = 2, DashDot = 3 }
     public enum InfoPanelPositionEnum { TopLeft = 0, TopRight = 1, eDynamic = 2, Hidden = 3 }
     public enum TickCompressionEnum { None, Time, TickCount }
+    public enum YGridStepType { ePoints, ePercent }
 
     /// <summary>One named column of values, one value per record of the chart (Nothing where unset).</summary>
     public class Series

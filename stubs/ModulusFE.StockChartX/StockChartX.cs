@@ -97,6 +97,7 @@ namespace ModulusFE
         public string VolumePostfixLetter { get; set; }
         public InfoPanelPositionEnum InfoPanelPosition { get; set; }
         public TickCompressionEnum TickCompressionType { get; set; }
+        public YGridStepType YGridStepType { get; set; }
         public List<object> SelectedObjectsCollection { get; private set; }
 
         public int PanelsCount { get { return Panels.Count; } }
