@@ -5,7 +5,6 @@ Imports System.Net
 Imports System.Text
 Imports System.Web
 Imports System.Text.RegularExpressions
-Imports Interop.SHDocVw
 Imports MRG.Controls.UI
 Imports RestSharp
 Imports System.Data.SqlClient
@@ -19,8 +18,6 @@ Imports System.Drawing.Printing
 
 Namespace CYBENIX
 Partial Module Master
-
-    Private Declare Auto Function InternetGetConnectedState Lib "wininet.dll" (ByRef lpdwFlags As InternetConnectionState_e, ByVal dwReserved As Integer) As Boolean
 
     ''' <summary>
     ''' Removing the entry makes the next cached GetSKPage call for this url go to the server.
