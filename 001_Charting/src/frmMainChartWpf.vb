@@ -126,6 +126,7 @@ Public Class frmMainChartWpf
     Private SavedIndicators As New List(Of Object())
     Private Bars As New List(Of ChartBar)
     Private Drawing As LineStudy.StudyTypeEnum?
+    Private AppliedTemplate As ChTemplate
 
     ''' <summary>One bar as the chart data page gives it.</summary>
     Public Structure ChartBar
@@ -378,6 +379,7 @@ Public Class frmMainChartWpf
     ''' <summary>Applies a chart template's colours, grid and price style.</summary>
     Public Sub implementMyTemplate(ByVal temp As ChTemplate, ByVal filename As String, ByVal loadIndicators As Boolean)
         If temp Is Nothing Then Exit Sub
+        AppliedTemplate = temp
         If temp.Background IsNot Nothing Then _stockChartX.Background = temp.Background
         If temp.FontForeground IsNot Nothing Then _stockChartX.FontForeground = temp.FontForeground
         If temp.GridStroke IsNot Nothing Then _stockChartX.GridStroke = temp.GridStroke
@@ -398,10 +400,10 @@ Public Class frmMainChartWpf
         ChangeStyle(temp.Mystyle)
     End Sub
 
-    ''' <summary>Gives every line study the colour of the line studies in the current template.</summary>
+    ''' <summary>Gives every line study the line study colour of the template applied last.</summary>
     Public Sub paintLineStudyByCode()
-        Dim brush As Windows.Media.Brush = Windows.Media.Brushes.Red
-        Dim templates As IO.FileInfo() = New IO.FileInfo() {}
+        If AppliedTemplate Is Nothing OrElse AppliedTemplate.LineStudyColor Is Nothing Then Exit Sub
+        Dim brush As Windows.Media.Brush = AppliedTemplate.LineStudyColor
         For Each ls As LineStudy In _stockChartX.LineStudiesCollection
             ls.Stroke = brush
         Next
