@@ -1,0 +1,491 @@
+// Stand-in for Infragistics.Win.UltraWinDock (Infragistics4.Win.UltraWinDock.v19.2): the dock
+// manager, its panes and the docking-area controls the designer places on a form. Each docked
+// area is a panel docked to its edge of the host form (its WindowDockingArea), showing its panes
+// as the tabs of a TabControl, one tab per open pane with the pane's Text as caption; the
+// DockableWindow that holds a pane's control is the tab's content. Unpinned (auto-hide) panes are
+// shown docked like the others; a floating area is a tool window at its FloatingLocation.
+// Closing a pane removes its tab (and hides the area when no pane is left open).
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Collections.ObjectModel;
+using System.ComponentModel;
+using System.Drawing;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using Infragistics.Win.UltraWinTabs;
+
+namespace Infragistics.Win.UltraWinDock
+{
+    public enum DockedLocation { DockedLeft, DockedRight, DockedTop, DockedBottom, Floating }
+    public enum ChildPaneStyle { Default, HorizontalSplit, VerticalSplit, TabGroup, SlidingGroup }
+    public enum Location { Top, Bottom, Left, Right }
+    public enum DragWindowStyle { Default, Hatched, Outline, LayeredWindow }
+    public enum WindowStyle { Default }
+
+    public class ControlPaneEventArgs : EventArgs
+    {
+        public ControlPaneEventArgs(DockableControlPane pane) { Pane = pane; }
+        public DockableControlPane Pane { get; private set; }
+    }
+    public delegate void ControlPaneEventHandler(object sender, ControlPaneEventArgs e);
+
+    public class CancelablePaneEventArgs : CancelEventArgs
+    {
+        public CancelablePaneEventArgs(DockablePaneBase pane) { Pane = pane; }
+        public DockablePaneBase Pane { get; private set; }
+    }
+    public delegate void CancelablePaneEventHandler(object sender, CancelablePaneEventArgs e);
+
+    public class PaneDisplayedEventArgs : EventArgs
+    {
+        public PaneDisplayedEventArgs(DockablePaneBase pane) { Pane = pane; }
+        public DockablePaneBase Pane { get; private set; }
+    }
+    public delegate void PaneDisplayedEventHandler(object sender, PaneDisplayedEventArgs e);
+
+    public class PaneHiddenEventArgs : EventArgs
+    {
+        public PaneHiddenEventArgs(DockablePaneBase pane) { Pane = pane; }
+        public DockablePaneBase Pane { get; private set; }
+    }
+    public delegate void PaneHiddenEventHandler(object sender, PaneHiddenEventArgs e);
+
+    public class PaneButtonEventArgs : EventArgs
+    {
+        public PaneButtonEventArgs(DockablePaneBase pane) { Pane = pane; }
+        public DockablePaneBase Pane { get; private set; }
+    }
+    public delegate void PaneButtonEventHandler(object sender, PaneButtonEventArgs e);
+
+    public class AfterNavigatorClosedEventArgs : EventArgs
+    {
+        public AfterNavigatorClosedEventArgs(DockablePaneBase pane) { Pane = pane; }
+        public DockablePaneBase Pane { get; private set; }
+    }
+    public delegate void AfterNavigatorClosedEventHandler(object sender, AfterNavigatorClosedEventArgs e);
+
+    /// <summary>What a pane allows and how its caption looks.</summary>
+    public class PaneSettings
+    {
+        public DefaultableBoolean AllowClose { get; set; }
+        public DefaultableBoolean AllowResize { get; set; }
+        public DefaultableBoolean AllowDragging { get; set; }
+        public DefaultableBoolean AllowFloating { get; set; }
+        public DefaultableBoolean AllowDockAsTab { get; set; }
+        public DefaultableBoolean AllowDockBottom { get; set; }
+        public DefaultableBoolean AllowDockLeft { get; set; }
+        public DefaultableBoolean AllowDockRight { get; set; }
+        public DefaultableBoolean AllowDockTop { get; set; }
+        public DefaultableBoolean AllowPin { get; set; }
+        public UIElementBorderStyle BorderStyleCaption { get; set; }
+        public Appearance CaptionAppearance { get; } = new Appearance();
+        public Appearance ActiveCaptionAppearance { get; } = new Appearance();
+    }
+
+    /// <summary>Settings the manager gives its group panes.</summary>
+    public class GroupSettings
+    {
+        public object TabAreaAppearance { get; set; }
+        public Location TabLocation { get; set; }
+        public TabStyle TabStyle { get; set; }
+    }
+
+    public class DockablePanesCollection : IEnumerable<DockablePaneBase>
+    {
+        private readonly List<DockablePaneBase> panes = new List<DockablePaneBase>();
+        private readonly DockableGroupPane owner;
+        internal DockablePanesCollection(DockableGroupPane owner) { this.owner = owner; }
+        public int Count { get { return panes.Count; } }
+        public DockablePaneBase this[int index] { get { return panes[index]; } }
+        public void AddRange(DockablePaneBase[] range) { foreach (var p in range) { p.Parent = owner; panes.Add(p); } }
+        public IEnumerator<DockablePaneBase> GetEnumerator() { return panes.GetEnumerator(); }
+        IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
+    }
+
+    /// <summary>A pane: a control pane, a group of panes, or a docked area.</summary>
+    public abstract class DockablePaneBase
+    {
+        private string text;
+        private bool closed;
+
+        protected DockablePaneBase(Guid id) { Id = id; }
+
+        public Guid Id { get; private set; }
+        public string Key { get; set; }
+        public DockableGroupPane Parent { get; internal set; }
+        public PaneSettings Settings { get; } = new PaneSettings();
+        public Size Size { get; set; }
+        public int Index { get { return Parent == null ? -1 : Parent.Panes.ToList().IndexOf(this); } }
+
+        public string Text
+        {
+            get { return text; }
+            set { text = value; Manager?.PaneChanged(this); }
+        }
+
+        public bool Closed
+        {
+            get { return closed; }
+            set
+            {
+                if (closed == value) return;
+                closed = value;
+                var m = Manager;
+                if (m == null) return;
+                m.PaneChanged(this);
+                if (closed) m.OnPaneHidden(this); else m.OnPaneDisplayed(this);
+            }
+        }
+
+        /// <summary>The docked area that holds this pane.</summary>
+        public DockAreaPane DockAreaPane
+        {
+            get
+            {
+                DockablePaneBase p = this;
+                while (p != null && !(p is DockAreaPane)) p = p.Parent;
+                return (DockAreaPane)p;
+            }
+        }
+
+        public UltraDockManager Manager { get { return DockAreaPane?.OwnerManager; } }
+
+        /// <summary>Shown on screen: open, and in an open area of a shown host.</summary>
+        public bool IsVisible
+        {
+            get
+            {
+                if (closed) return false;
+                var area = DockAreaPane;
+                return area != null && area.Host != null && area.Host.Visible;
+            }
+        }
+
+        public override string ToString() { return Text ?? Key; }
+    }
+
+    /// <summary>The pane that shows one control.</summary>
+    public class DockableControlPane : DockablePaneBase
+    {
+        public DockableControlPane(Guid id, Guid floatingParentId, int floatingIndex, Guid dockedParentId, int dockedIndex) : base(id) { }
+
+        public Control Control { get; set; }
+        public Rectangle OriginalControlBounds { get; set; }
+        public Size FlyoutSize { get; set; }
+        public bool Pinned { get; set; } = true;
+        internal DockableWindow Window;
+    }
+
+    /// <summary>A group of panes (split or tabbed).</summary>
+    public class DockableGroupPane : DockablePaneBase
+    {
+        public DockableGroupPane(Guid id, Guid floatingParentId, int floatingIndex, Guid dockedParentId, int dockedIndex) : this(id) { }
+        protected DockableGroupPane(Guid id) : base(id) { Panes = new DockablePanesCollection(this); }
+
+        public DockablePanesCollection Panes { get; private set; }
+        public ChildPaneStyle ChildPaneStyle { get; set; }
+        public int SelectedTabIndex { get; set; }
+
+        internal IEnumerable<DockableControlPane> ControlPanes()
+        {
+            foreach (var p in Panes)
+            {
+                var c = p as DockableControlPane;
+                if (c != null) yield return c;
+                var g = p as DockableGroupPane;
+                if (g != null) foreach (var cc in g.ControlPanes()) yield return cc;
+            }
+        }
+    }
+
+    /// <summary>A top-level area docked to an edge of the host, or floating.</summary>
+    public class DockAreaPane : DockableGroupPane
+    {
+        public DockAreaPane(DockedLocation location, Guid id) : base(id) { DockedLocation = location; }
+
+        public DockedLocation DockedLocation { get; set; }
+        public Point FloatingLocation { get; set; }
+        public Guid DockedBefore { get; set; }
+
+        internal UltraDockManager OwnerManager;
+        internal WindowDockingArea Host;
+        internal TabControl Tabs;
+        internal Form FloatingForm;
+    }
+
+    public class DockAreasCollection : IEnumerable<DockAreaPane>
+    {
+        private readonly List<DockAreaPane> areas = new List<DockAreaPane>();
+        private readonly UltraDockManager manager;
+        internal DockAreasCollection(UltraDockManager manager) { this.manager = manager; }
+        public int Count { get { return areas.Count; } }
+        public DockAreaPane this[int index] { get { return areas[index]; } }
+        public void AddRange(DockAreaPane[] range)
+        {
+            foreach (var a in range) { a.OwnerManager = manager; areas.Add(a); }
+            manager.Arrange();
+        }
+        public IEnumerator<DockAreaPane> GetEnumerator() { return areas.GetEnumerator(); }
+        IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
+    }
+
+    /// <summary>Every control pane of the manager, by position or by Key (any case).</summary>
+    public class DockableControlPanesCollection : IEnumerable<DockableControlPane>
+    {
+        private readonly UltraDockManager manager;
+        internal DockableControlPanesCollection(UltraDockManager manager) { this.manager = manager; }
+        private List<DockableControlPane> All { get { return manager.DockAreas.SelectMany(a => a.ControlPanes()).ToList(); } }
+        public int Count { get { return All.Count; } }
+        public DockableControlPane this[int index] { get { return All[index]; } }
+        public DockableControlPane this[string key]
+        {
+            get
+            {
+                var p = Find(key);
+                if (p == null) throw new ArgumentException("No pane has the key '" + key + "'.", "key");
+                return p;
+            }
+        }
+        public bool Contains(string key) { return Find(key) != null; }
+        private DockableControlPane Find(string key) { return All.FirstOrDefault(p => string.Equals(p.Key, key, StringComparison.OrdinalIgnoreCase)); }
+        public IEnumerator<DockableControlPane> GetEnumerator() { return All.GetEnumerator(); }
+        IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
+    }
+
+    /// <summary>The dock manager: lays its areas out on HostControl and keeps them in step with the panes.</summary>
+    public class UltraDockManager : Component, ISupportInitialize
+    {
+        private Control hostControl;
+        private bool initializing;
+
+        public UltraDockManager() { DockAreas = new DockAreasCollection(this); ControlPanes = new DockableControlPanesCollection(this); }
+        public UltraDockManager(IContainer container) : this() { container?.Add(this); }
+
+        public event ControlPaneEventHandler PaneActivate;
+        public event ControlPaneEventHandler PaneDeactivate;
+        public event PaneDisplayedEventHandler PaneDisplayed;
+        public event PaneHiddenEventHandler PaneHidden;
+        // The stand-in has no fly-outs, pane buttons, navigator or drag-to-float, so these four are never raised.
+#pragma warning disable 67
+        public event ControlPaneEventHandler AfterHideFlyout;
+        public event CancelablePaneEventHandler BeforeToggleDockState;
+        public event PaneButtonEventHandler AfterPaneButtonClick;
+        public event AfterNavigatorClosedEventHandler AfterNavigatorClosed;
+#pragma warning restore 67
+
+        public DockAreasCollection DockAreas { get; private set; }
+        public DockableControlPanesCollection ControlPanes { get; private set; }
+        public Collection<Appearance> Appearances { get; } = new Collection<Appearance>();
+        public GroupSettings DefaultGroupSettings { get; } = new GroupSettings();
+        public PaneSettings DefaultPaneSettings { get; } = new PaneSettings();
+        public bool CompressUnpinnedTabs { get; set; }
+        public DragWindowStyle DragWindowStyle { get; set; }
+        public string SettingsKey { get; set; }
+        public object SplitterBarAppearance { get; set; }
+        public int SplitterBarWidth { get; set; }
+        public object UnpinnedTabAreaAppearance { get; set; }
+        public DefaultableBoolean UseOsThemes { get; set; }
+        public WindowStyle WindowStyle { get; set; }
+
+        public Control HostControl
+        {
+            get { return hostControl; }
+            set { hostControl = value; Arrange(); }
+        }
+
+        public void BeginInit() { initializing = true; }
+        public void EndInit() { initializing = false; Arrange(); }
+
+        internal void OnPaneHidden(DockablePaneBase pane) { PaneHidden?.Invoke(this, new PaneHiddenEventArgs(pane)); }
+        internal void OnPaneDisplayed(DockablePaneBase pane) { PaneDisplayed?.Invoke(this, new PaneDisplayedEventArgs(pane)); }
+
+        /// <summary>Puts every area and its panes' windows in place on the host.</summary>
+        internal void Arrange()
+        {
+            if (initializing || hostControl == null) return;
+            foreach (var area in DockAreas)
+            {
+                var panes = area.ControlPanes().ToList();
+                if (panes.Count == 0) continue;
+                foreach (var pane in panes) TakeWindow(pane);
+                if (area.Host == null)
+                {
+                    area.Host = panes.Select(p => p.Window.Parent as WindowDockingArea).FirstOrDefault(a => a != null);
+                    if (area.Host == null)
+                    {
+                        area.Host = new WindowDockingArea { Owner = this };
+                        hostControl.Controls.Add(area.Host);
+                    }
+                    area.Tabs = new TabControl { Dock = DockStyle.Fill };
+                    var tabs = area.Tabs;
+                    tabs.Selected += (s, e) => { var p = e.TabPage?.Tag as DockableControlPane; if (p != null) PaneActivate?.Invoke(this, new ControlPaneEventArgs(p)); };
+                    tabs.Deselected += (s, e) => { var p = e.TabPage?.Tag as DockableControlPane; if (p != null) PaneDeactivate?.Invoke(this, new ControlPaneEventArgs(p)); };
+                }
+                foreach (var pane in panes)
+                {
+                    if (pane.Window.Parent != null && !(pane.Window.Parent is TabPage)) pane.Window.Parent.Controls.Remove(pane.Window);
+                }
+                area.Host.Controls.Clear();
+                area.Host.Controls.Add(area.Tabs);
+                if (area.DockedLocation == DockedLocation.Floating)
+                {
+                    if (area.FloatingForm == null)
+                    {
+                        area.FloatingForm = new Form { FormBorderStyle = FormBorderStyle.SizableToolWindow, ShowInTaskbar = false, StartPosition = FormStartPosition.Manual };
+                        area.FloatingForm.FormClosing += (s, e) => { if (e.CloseReason == CloseReason.UserClosing) { e.Cancel = true; foreach (var p in area.ControlPanes()) p.Closed = true; } };
+                    }
+                    area.Host.Dock = DockStyle.Fill;
+                    area.FloatingForm.Controls.Add(area.Host);
+                    area.FloatingForm.Location = area.FloatingLocation;
+                    if (!area.Size.IsEmpty) area.FloatingForm.ClientSize = area.Size;
+                }
+                else
+                {
+                    area.Host.Dock = area.DockedLocation == DockedLocation.DockedLeft ? DockStyle.Left
+                        : area.DockedLocation == DockedLocation.DockedRight ? DockStyle.Right
+                        : area.DockedLocation == DockedLocation.DockedTop ? DockStyle.Top : DockStyle.Bottom;
+                    if (!area.Size.IsEmpty)
+                    {
+                        if (area.Host.Dock == DockStyle.Left || area.Host.Dock == DockStyle.Right) area.Host.Width = area.Size.Width;
+                        else area.Host.Height = area.Size.Height;
+                    }
+                }
+                ShowPanes(area);
+            }
+            // Unpinned panes are shown docked, so the auto-hide strips stay empty.
+            foreach (Control c in hostControl.Controls)
+                if ((c is AutoHideControl || c is UnpinnedTabArea) && c.Controls.Count == 0) c.Visible = false;
+        }
+
+        /// <summary>Finds (or makes) the DockableWindow that holds the pane's control.</summary>
+        private void TakeWindow(DockableControlPane pane)
+        {
+            if (pane.Window != null) return;
+            var w = pane.Control?.Parent as DockableWindow;
+            if (w == null)
+            {
+                w = new DockableWindow { Owner = this };
+                if (pane.Control != null) { pane.Control.Parent?.Controls.Remove(pane.Control); w.Controls.Add(pane.Control); }
+            }
+            if (pane.Control != null && pane.Control.Dock == DockStyle.None) pane.Control.Dock = DockStyle.Fill;
+            w.Dock = DockStyle.Fill;
+            pane.Window = w;
+        }
+
+        /// <summary>One tab per open pane of the area; the area shows while any pane is open.</summary>
+        private void ShowPanes(DockAreaPane area)
+        {
+            var tabs = area.Tabs;
+            var open = area.ControlPanes().Where(p => !p.Closed).ToList();
+            var selected = tabs.SelectedTab?.Tag;
+            tabs.SuspendLayout();
+            foreach (TabPage page in tabs.TabPages.Cast<TabPage>().ToList()) { page.Controls.Clear(); tabs.TabPages.Remove(page); }
+            foreach (var pane in open)
+            {
+                var page = new TabPage(pane.Text ?? pane.Key ?? "") { Tag = pane };
+                page.Controls.Add(pane.Window);
+                tabs.TabPages.Add(page);
+            }
+            tabs.ResumeLayout();
+            int index = open.FindIndex(p => p == selected);
+            if (index < 0) index = Math.Min(Math.Max(area.SelectedTabIndex, 0), open.Count - 1);
+            if (index >= 0) tabs.SelectedIndex = index;
+            bool show = open.Count > 0;
+            if (area.FloatingForm != null)
+            {
+                if (show && !area.FloatingForm.Visible)
+                {
+                    area.FloatingForm.Location = area.FloatingLocation;
+                    area.FloatingForm.Show(hostControl.FindForm());
+                }
+                else if (!show) area.FloatingForm.Hide();
+            }
+            else area.Host.Visible = show;
+        }
+
+        internal void PaneChanged(DockablePaneBase pane)
+        {
+            var area = pane.DockAreaPane;
+            if (area == null || area.Tabs == null) return;
+            var control = pane as DockableControlPane;
+            if (control != null && !pane.Closed && control.Window?.Parent is TabPage)
+            {
+                ((TabPage)control.Window.Parent).Text = pane.Text ?? pane.Key ?? "";
+                return;
+            }
+            ShowPanes(area);
+        }
+
+        /// <summary>Writes each pane's key, state and caption, and each area's size.</summary>
+        public void SaveAsBinary(string fileName)
+        {
+            using (var w = new BinaryWriter(File.Create(fileName)))
+            {
+                w.Write("UltraDockManager");
+                w.Write(DockAreas.Count);
+                foreach (var a in DockAreas) { w.Write(a.Host != null ? a.Host.Width : a.Size.Width); w.Write(a.Host != null ? a.Host.Height : a.Size.Height); }
+                var panes = ControlPanes.ToList();
+                w.Write(panes.Count);
+                foreach (var p in panes) { w.Write(p.Key ?? ""); w.Write(p.Closed); w.Write(p.Text ?? ""); }
+            }
+        }
+
+        /// <summary>Reads back what SaveAsBinary wrote and shows the panes as they were.</summary>
+        public void LoadFromBinary(string fileName)
+        {
+            using (var r = new BinaryReader(File.OpenRead(fileName)))
+            {
+                if (r.ReadString() != "UltraDockManager") throw new InvalidDataException(fileName + " is not a saved dock layout.");
+                int areas = r.ReadInt32();
+                for (int i = 0; i < areas; i++)
+                {
+                    var size = new Size(r.ReadInt32(), r.ReadInt32());
+                    if (i >= DockAreas.Count) continue;
+                    var a = DockAreas[i];
+                    a.Size = size;
+                    if (a.Host != null && a.FloatingForm == null)
+                    {
+                        if (a.Host.Dock == DockStyle.Left || a.Host.Dock == DockStyle.Right) a.Host.Width = size.Width; else a.Host.Height = size.Height;
+                    }
+                }
+                int count = r.ReadInt32();
+                for (int i = 0; i < count; i++)
+                {
+                    string key = r.ReadString();
+                    bool closed = r.ReadBoolean();
+                    string text = r.ReadString();
+                    if (!ControlPanes.Contains(key)) continue;
+                    var p = ControlPanes[key];
+                    p.Text = text;
+                    p.Closed = closed;
+                }
+            }
+        }
+    }
+
+    /// <summary>The panel docked to an edge of the host that shows an area's panes.</summary>
+    public class WindowDockingArea : Panel
+    {
+        public UltraDockManager Owner { get; set; }
+    }
+
+    /// <summary>The panel that holds one pane's control.</summary>
+    public class DockableWindow : Panel
+    {
+        public UltraDockManager Owner { get; set; }
+    }
+
+    /// <summary>The strip along an edge of the host where unpinned panes show their tabs.</summary>
+    public class UnpinnedTabArea : Panel
+    {
+        public UltraDockManager Owner { get; set; }
+    }
+
+    /// <summary>The fly-out that shows an unpinned pane.</summary>
+    public class AutoHideControl : Panel
+    {
+        public UltraDockManager Owner { get; set; }
+    }
+}
