@@ -116,7 +116,25 @@ namespace Infragistics.Win.UltraWinDock
         public string Key { get; set; }
         public DockableGroupPane Parent { get; internal set; }
         public PaneSettings Settings { get; } = new PaneSettings();
-        public Size Size { get; set; }
+        private Size size;
+        /// <summary>For a docked area, its width (left, right) or height (top, bottom) on the host.</summary>
+        public Size Size
+        {
+            get
+            {
+                var area = this as DockAreaPane;
+                return area != null && area.Host != null && area.FloatingForm == null && area.Host.IsHandleCreated ? area.Host.Size : size;
+            }
+            set
+            {
+                size = value;
+                var area = this as DockAreaPane;
+                if (area != null && area.Host != null && area.FloatingForm == null && !value.IsEmpty)
+                {
+                    if (area.Host.Dock == DockStyle.Left || area.Host.Dock == DockStyle.Right) area.Host.Width = value.Width; else area.Host.Height = value.Height;
+                }
+            }
+        }
         public int Index { get { return Parent == null ? -1 : Parent.Panes.ToList().IndexOf(this); } }
 
         public string Text
@@ -443,12 +461,7 @@ namespace Infragistics.Win.UltraWinDock
                 {
                     var size = new Size(r.ReadInt32(), r.ReadInt32());
                     if (i >= DockAreas.Count) continue;
-                    var a = DockAreas[i];
-                    a.Size = size;
-                    if (a.Host != null && a.FloatingForm == null)
-                    {
-                        if (a.Host.Dock == DockStyle.Left || a.Host.Dock == DockStyle.Right) a.Host.Width = size.Width; else a.Host.Height = size.Height;
-                    }
+                    DockAreas[i].Size = size;
                 }
                 int count = r.ReadInt32();
                 for (int i = 0; i < count; i++)
