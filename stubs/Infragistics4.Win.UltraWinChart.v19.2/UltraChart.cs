@@ -1,8 +1,8 @@
 // Stand-in for Infragistics.Win.UltraWinChart.UltraChart and the Infragistics.UltraChart settings
-// it is given (Infragistics4.Win.UltraWinChart.v19.2): a column chart on the framework's
-// DataVisualization Chart. DataBind draws one column per row of the DataSource table, labelled by
-// its first text column, one series per number column; the colour comes from ColorModel, the axis
-// labels from Axis.X / Axis.Y.
+// it is given (Infragistics4.Win.UltraWinChart.v19.2): a column chart the control paints itself
+// (Mono's DataVisualization Chart is not implemented). DataBind takes the DataSource table: one
+// group of columns per row, labelled by its first text column, one column per number field; the
+// colour comes from ColorModel, the plot background from Axis, the labels from Axis.X.
 using System;
 using System.Collections.ObjectModel;
 using System.ComponentModel;
@@ -112,15 +112,18 @@ namespace Infragistics.UltraChart.Resources.Appearance
 
 namespace Infragistics.Win.UltraWinChart
 {
-    using System.Windows.Forms.DataVisualization.Charting;
+    using System.Collections.Generic;
+    using System.Windows.Forms;
     using Infragistics.UltraChart.Resources.Appearance;
     using TextOrientation = Infragistics.UltraChart.Shared.Styles.TextOrientation;
 
-    public class UltraChart : Chart
+    public class UltraChart : Control, ISupportInitialize
     {
         private object dataSource;
+        private readonly List<string> labels = new List<string>();
+        private readonly List<double[]> values = new List<double[]>();
 
-        public UltraChart() { ChartAreas.Add(new ChartArea("Default")); }
+        public UltraChart() { SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.ResizeRedraw | ControlStyles.UserPaint, true); }
 
         public AxisCollection Axis { get; } = new AxisCollection();
         public ColorAppearance ColorModel { get; } = new ColorAppearance();
@@ -128,33 +131,28 @@ namespace Infragistics.Win.UltraWinChart
         public EffectsAppearance Effects { get; } = new EffectsAppearance();
         public TooltipsAppearance Tooltips { get; } = new TooltipsAppearance();
 
-        public new object DataSource { get { return dataSource; } set { dataSource = value; } }
+        public object DataSource { get { return dataSource; } set { dataSource = value; } }
 
-        /// <summary>Draws the DataSource table: a column per row, a series per number column.</summary>
-        public new void DataBind()
+        public void BeginInit() { }
+        public void EndInit() { }
+
+        /// <summary>Reads the DataSource table: a group of columns per row, one column per number field.</summary>
+        public void DataBind()
         {
             var table = dataSource as DataTable ?? (dataSource as DataView)?.Table ?? (dataSource as DataSet)?.Tables.Cast<DataTable>().FirstOrDefault();
-            Series.Clear();
-            if (table == null) return;
-            var area = ChartAreas[0];
-            if (!Axis.BackColor.IsEmpty) area.BackColor = Axis.BackColor;
-            else if (Axis.PE != null) area.BackColor = Axis.PE.Fill;
-            Style(area.AxisX, Axis.X);
-            Style(area.AxisY, Axis.Y);
-            var labelColumn = table.Columns.Cast<DataColumn>().FirstOrDefault(c => !IsNumber(c.DataType));
-            var colour = Color.FromArgb(ColorModel.AlphaLevel, ColorModel.ColorBegin);
-            foreach (DataColumn column in table.Columns)
+            labels.Clear();
+            values.Clear();
+            if (table != null)
             {
-                if (!IsNumber(column.DataType)) continue;
-                var series = new Series(column.ColumnName) { ChartType = SeriesChartType.Column, ChartArea = area.Name, Color = colour, ToolTip = "#VALX: #VALY" };
+                var labelColumn = table.Columns.Cast<DataColumn>().FirstOrDefault(c => !IsNumber(c.DataType));
+                var numbers = table.Columns.Cast<DataColumn>().Where(c => IsNumber(c.DataType)).ToList();
                 foreach (DataRow row in table.Rows)
                 {
-                    string label = labelColumn == null ? Convert.ToString(table.Rows.IndexOf(row)) : Convert.ToString(row[labelColumn]);
-                    double value = row[column] == DBNull.Value ? 0 : Convert.ToDouble(row[column]);
-                    series.Points.AddXY(label, value);
+                    labels.Add(labelColumn == null ? Convert.ToString(table.Rows.IndexOf(row)) : Convert.ToString(row[labelColumn]));
+                    values.Add(numbers.Select(c => row[c] == DBNull.Value ? 0 : Convert.ToDouble(row[c])).ToArray());
                 }
-                Series.Add(series);
             }
+            Invalidate();
         }
 
         private static bool IsNumber(Type t)
@@ -162,15 +160,47 @@ namespace Infragistics.Win.UltraWinChart
             return t == typeof(double) || t == typeof(float) || t == typeof(decimal) || t == typeof(int) || t == typeof(long) || t == typeof(short) || t == typeof(byte);
         }
 
-        private static void Style(System.Windows.Forms.DataVisualization.Charting.Axis target, AxisAppearance source)
+        /// <summary>Columns up from (or down from) the zero line, each row's label under its group.</summary>
+        protected override void OnPaint(PaintEventArgs e)
         {
-            target.LabelStyle.Enabled = source.Visible && source.Labels.Visible;
-            if (source.Labels.Font != null) target.LabelStyle.Font = source.Labels.Font;
-            if (!source.Labels.FontColor.IsEmpty) target.LabelStyle.ForeColor = source.Labels.FontColor;
-            target.LabelStyle.Angle = source.Labels.Orientation == TextOrientation.VerticalLeftFacing ? -90 : 0;
-            if (target.AxisName == AxisName.X) target.Interval = 1;
-            target.MajorGrid.Enabled = source.MajorGridLines.Visible;
-            if (!source.MajorGridLines.Color.IsEmpty) target.MajorGrid.LineColor = source.MajorGridLines.Color;
+            base.OnPaint(e);
+            var g = e.Graphics;
+            var back = !Axis.BackColor.IsEmpty ? Axis.BackColor : Axis.PE != null ? Axis.PE.Fill : BackColor;
+            var labelFont = Axis.X.Labels.Font ?? Font;
+            int labelSpace = Axis.X.Visible && Axis.X.Labels.Visible ? Math.Max(Axis.X.Extent, (int)labelFont.GetHeight(g) + 4) : 0;
+            var plot = new Rectangle(4, 4, Width - 8, Height - 8 - labelSpace);
+            if (plot.Width <= 0 || plot.Height <= 0) return;
+            using (var brush = new SolidBrush(back)) g.FillRectangle(brush, plot);
+            if (values.Count == 0) return;
+            double max = Math.Max(0, values.SelectMany(v => v).DefaultIfEmpty(0).Max());
+            double min = Math.Min(0, values.SelectMany(v => v).DefaultIfEmpty(0).Min());
+            if (max == min) max = min + 1;
+            float zero = plot.Bottom - (float)((0 - min) / (max - min) * plot.Height);
+            if (Axis.Y.MajorGridLines.Visible)
+                using (var pen = new Pen(Axis.Y.MajorGridLines.Color.IsEmpty ? Color.Gainsboro : Axis.Y.MajorGridLines.Color)) g.DrawLine(pen, plot.Left, zero, plot.Right, zero);
+            float group = (float)plot.Width / values.Count;
+            var colour = Color.FromArgb(ColorModel.AlphaLevel, ColorModel.ColorBegin);
+            using (var bar = new SolidBrush(colour))
+            using (var text = new SolidBrush(Axis.X.Labels.FontColor.IsEmpty ? ForeColor : Axis.X.Labels.FontColor))
+            {
+                for (int i = 0; i < values.Count; i++)
+                {
+                    var v = values[i];
+                    float width = group * 0.7f / Math.Max(v.Length, 1);
+                    for (int k = 0; k < v.Length; k++)
+                    {
+                        float top = plot.Bottom - (float)((v[k] - min) / (max - min) * plot.Height);
+                        float x = plot.Left + i * group + group * 0.15f + k * width;
+                        g.FillRectangle(bar, x, Math.Min(top, zero), width, Math.Abs(zero - top));
+                    }
+                    if (labelSpace > 0)
+                    {
+                        var format = new StringFormat { Alignment = StringAlignment.Center, Trimming = StringTrimming.EllipsisCharacter };
+                        if (Axis.X.Labels.Orientation == TextOrientation.VerticalLeftFacing) format.FormatFlags = StringFormatFlags.DirectionVertical;
+                        g.DrawString(labels[i], labelFont, text, new RectangleF(plot.Left + i * group, plot.Bottom + 2, group, labelSpace - 2), format);
+                    }
+                }
+            }
         }
     }
 }
