@@ -120,6 +120,15 @@ namespace Infragistics.Win.UltraWinGrid
         public RowsCollection ChildBands { get { return null; } }
         public UltraGridRow[] GetChildRows() { return new UltraGridRow[0]; }
         public int VisibleIndex { get { return Index; } }
+
+        /// <summary>The element of the row: its rectangle on the grid.</summary>
+        public UIElement GetUIElement()
+        {
+            var v = host.View;
+            int i = Index;
+            var rect = v == null || i < 0 || i >= v.Rows.Count ? System.Drawing.Rectangle.Empty : v.GetRowDisplayRectangle(i, false);
+            return new RowUIElement(rect, this) { Control = v };
+        }
     }
 
     public class CellsCollection : IEnumerable<UltraGridCell>
@@ -186,7 +195,19 @@ namespace Infragistics.Win.UltraWinGrid
         public Activation Activation { get; set; }
         public object Tag { get; set; }
         public string ToolTipText { get; set; }
-        public object Editor { get; set; }
+        private object editor;
+        /// <summary>The editor of the cell; the grid shows the value with the editor's format.</summary>
+        public object Editor
+        {
+            get { return editor; }
+            set
+            {
+                editor = value;
+                var c = ViewCell;
+                var e = value as EmbeddableEditorBase;
+                if (c != null && e != null) c.Style.Format = e.Format ?? "";
+            }
+        }
         public object EditorComponent { get; set; }
         public object ValueList { get; set; }
         public ColumnStyle Style { get; set; }

@@ -49,6 +49,62 @@ namespace Infragistics.Win.UltraWinGrid
     }
     public delegate void DoubleClickRowEventHandler(object sender, DoubleClickRowEventArgs e);
 
+    public class AfterSelectChangeEventArgs : EventArgs
+    {
+        public AfterSelectChangeEventArgs(Type type) { Type = type; }
+        public Type Type { get; private set; }
+    }
+    public delegate void AfterSelectChangeEventHandler(object sender, AfterSelectChangeEventArgs e);
+
+    public class BeforeSelectChangeEventArgs : System.ComponentModel.CancelEventArgs
+    {
+        public BeforeSelectChangeEventArgs(Type type, Selected newSelections) { Type = type; NewSelections = newSelections; }
+        public Type Type { get; private set; }
+        public Selected NewSelections { get; private set; }
+    }
+    public delegate void BeforeSelectChangeEventHandler(object sender, BeforeSelectChangeEventArgs e);
+
+    public class BeforeCellUpdateEventArgs : System.ComponentModel.CancelEventArgs
+    {
+        public BeforeCellUpdateEventArgs(UltraGridCell cell, object newValue) { Cell = cell; NewValue = newValue; }
+        public UltraGridCell Cell { get; private set; }
+        public object NewValue { get; private set; }
+    }
+    public delegate void BeforeCellUpdateEventHandler(object sender, BeforeCellUpdateEventArgs e);
+
+    public class RowEventArgs : EventArgs
+    {
+        public RowEventArgs(UltraGridRow row) { Row = row; }
+        public UltraGridRow Row { get; private set; }
+    }
+    public delegate void RowEventHandler(object sender, RowEventArgs e);
+
+    /// <summary>Works out a summary of kind Custom over the rows.</summary>
+    public interface ICustomSummaryCalculator
+    {
+        void BeginCustomSummary(SummarySettings summarySettings, RowsCollection rows);
+        void AggregateCustomSummary(SummarySettings summarySettings, UltraGridRow row);
+        object EndCustomSummary(SummarySettings summarySettings, RowsCollection rows);
+    }
+
+    /// <summary>The element of a column header, holding its text and sort indicator.</summary>
+    public class HeaderUIElement : UIElement
+    {
+        public HeaderUIElement(UIElement parent, System.Drawing.Rectangle rect, ColumnHeader header) : base(parent, rect, header) { }
+    }
+    public class SortIndicatorUIElement : UIElement
+    {
+        public SortIndicatorUIElement(UIElement parent, System.Drawing.Rectangle rect) : base(parent, rect, null) { }
+    }
+    public class RowUIElement : UIElement
+    {
+        public RowUIElement(System.Drawing.Rectangle rect, UltraGridRow row) : base(null, rect, row) { }
+    }
+    public class CellUIElement : UIElement
+    {
+        public CellUIElement(UIElement parent, System.Drawing.Rectangle rect, UltraGridCell cell) : base(parent, rect, cell) { }
+    }
+
     public class DoubleClickCellEventArgs : CellEventArgs { public DoubleClickCellEventArgs(UltraGridCell cell) : base(cell) { } }
     public delegate void DoubleClickCellEventHandler(object sender, DoubleClickCellEventArgs e);
 
@@ -79,6 +135,22 @@ namespace Infragistics.Win.UltraWinGrid
             };
             base.CellValueChanged += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) AfterCellUpdate?.Invoke(this, new CellEventArgs(CellAt(e.RowIndex, e.ColumnIndex))); };
             base.CurrentCellChanged += (s, e) => { if (CurrentRow != null) AfterRowActivate?.Invoke(this, EventArgs.Empty); };
+            base.CellValidating += (s, e) =>
+            {
+                if (BeforeCellUpdate == null || e.RowIndex < 0 || e.ColumnIndex < 0 || !IsCurrentCellDirty) return;
+                var args = new BeforeCellUpdateEventArgs(CellAt(e.RowIndex, e.ColumnIndex), e.FormattedValue);
+                BeforeCellUpdate(this, args);
+                if (args.Cancel) { e.Cancel = true; CancelEdit(); }
+            };
+            base.UserAddedRow += (s, e) => { if (e.Row.Index < Rows.Count) AfterRowInsert?.Invoke(this, new RowEventArgs(Rows[e.Row.Index])); };
+            base.CellMouseEnter += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) MouseEnterElement?.Invoke(this, new UIElementEventArgs(CellElement(e.RowIndex, e.ColumnIndex))); };
+            base.CellMouseLeave += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) MouseLeaveElement?.Invoke(this, new UIElementEventArgs(CellElement(e.RowIndex, e.ColumnIndex))); };
+        }
+
+        private UIElement CellElement(int row, int col)
+        {
+            var r = Rows[row];
+            return new CellUIElement(r.GetUIElement(), GetCellDisplayRectangle(col, row, false), CellAt(row, col)) { Control = this };
         }
 
         public event InitializeRowEventHandler InitializeRow;
@@ -88,7 +160,15 @@ namespace Infragistics.Win.UltraWinGrid
         public event DoubleClickCellEventHandler DoubleClickCell;
         public event CellEventHandler AfterCellUpdate;
         public event EventHandler AfterRowActivate;
-        public event EventHandler AfterSelectChange;
+        public event AfterSelectChangeEventHandler AfterSelectChange;
+        public event BeforeSelectChangeEventHandler BeforeSelectChange;
+        public event BeforeCellUpdateEventHandler BeforeCellUpdate;
+        public event RowEventHandler AfterRowInsert;
+        public event UIElementEventHandler MouseEnterElement;
+        public event UIElementEventHandler MouseLeaveElement;
+        /// <summary>The calculation manager that works out the grid's formulas; kept as set.</summary>
+        public object CalcManager { get; set; }
+        public IUIElementCreationFilter CreationFilter { get; set; }
 
         public UltraGridLayout DisplayLayout { get; private set; }
         public new RowsCollection Rows { get; private set; }
@@ -148,11 +228,33 @@ namespace Infragistics.Win.UltraWinGrid
             if (InitializeRow != null) foreach (var r in Rows) InitializeRow(this, new InitializeRowEventArgs(r, false));
         }
 
+        private bool restoring;
+
+        /// <summary>Asks BeforeSelectChange about the new selection; when it cancels, the old one is put back.</summary>
         private void RefreshSelection()
         {
+            if (restoring) return;
+            var now = new List<UltraGridRow>();
+            foreach (DataGridViewRow r in SelectedRows) if (r.Index < Rows.Count) now.Add(Rows[r.Index]);
+            if (BeforeSelectChange != null)
+            {
+                var args = new BeforeSelectChangeEventArgs(typeof(UltraGridRow), new Selected(new SelectedRowsCollection(now)));
+                BeforeSelectChange(this, args);
+                if (args.Cancel)
+                {
+                    restoring = true;
+                    try
+                    {
+                        ClearSelection();
+                        foreach (var r in selected) { var v = r.ViewRow; if (v != null) v.Selected = true; }
+                    }
+                    finally { restoring = false; }
+                    return;
+                }
+            }
             selected.Clear();
-            foreach (DataGridViewRow r in SelectedRows) if (r.Index < Rows.Count) selected.Add(Rows[r.Index]);
-            AfterSelectChange?.Invoke(this, EventArgs.Empty);
+            selected.AddRange(now);
+            AfterSelectChange?.Invoke(this, new AfterSelectChangeEventArgs(typeof(UltraGridRow)));
         }
 
         public UltraGridRow ActiveRow
@@ -194,6 +296,22 @@ namespace Infragistics.Win.UltraWinGrid
 
         public event RowSelectedEventHandler RowSelected;
         public event InitializeLayoutEventHandler InitializeLayout;
+        public event CheckStateChangedEventHandler CheckStateChanged;
+        public EditorCheckedListSettings CheckedListSettings { get; } = new EditorCheckedListSettings();
+        public object CalcManager { get; set; }
+
+        /// <summary>With a check field set, choosing an item in the list turns its check over.</summary>
+        protected override void OnSelectionChangeCommitted(EventArgs e)
+        {
+            base.OnSelectionChangeCommitted(e);
+            var row = SelectedRow;
+            string member = CheckedListSettings.CheckStateMember;
+            if (row == null || string.IsNullOrEmpty(member) || !row.Cells.Exists(member)) return;
+            var cell = row.Cells[member];
+            bool now = cell.Value is bool && (bool)cell.Value;
+            cell.Value = !now;
+            CheckStateChanged?.Invoke(this, new EditorCheckedListSettings.CheckStateChangedEventArgs(row));
+        }
 
         public UltraGridLayout DisplayLayout { get; private set; }
         public RowsCollection Rows { get; private set; }

@@ -1,0 +1,71 @@
+// Stand-in for Infragistics.Win.Misc.UltraPanel (Infragistics4.Win.Misc.v19.2): a WinForms Panel
+// whose child controls go into its ClientArea, a panel filling it.
+using System;
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace Infragistics.Win.Misc
+{
+    public class UltraPanel : Panel
+    {
+        private Appearance appearance;
+
+        public UltraPanel()
+        {
+            ClientArea = new Panel { Dock = DockStyle.Fill };
+            Controls.Add(ClientArea);
+            Appearance = new Appearance();
+        }
+
+        public Panel ClientArea { get; private set; }
+
+        public Appearance Appearance
+        {
+            get { return appearance; }
+            set
+            {
+                if (appearance != null) appearance.Changed -= AppearanceChanged;
+                appearance = value ?? new Appearance();
+                appearance.Changed += AppearanceChanged;
+                AppearanceChanged(this, EventArgs.Empty);
+            }
+        }
+
+        private void AppearanceChanged(object sender, EventArgs e) { appearance.ApplyTo(this, SystemColors.Control, SystemColors.ControlText); }
+
+        public UIElementBorderStyle BorderStyle2 { get; set; }
+        public bool UseAppStyling { get; set; }
+    }
+
+    /// <summary>Shows a control as a pop-up window at a point on the screen, until it is clicked away.</summary>
+    public class UltraPopupControlContainer : System.ComponentModel.Component
+    {
+        private ToolStripDropDown dropDown;
+        private ToolStripControlHost host;
+
+        public UltraPopupControlContainer() { }
+        public UltraPopupControlContainer(System.ComponentModel.IContainer container) { container?.Add(this); }
+
+        public Control PopupControl { get; set; }
+        public bool IsDisplayed { get { return dropDown != null && dropDown.Visible; } }
+
+        public void Show(Control owner, Point location)
+        {
+            if (PopupControl == null) return;
+            if (dropDown == null || host == null || host.Control != PopupControl)
+            {
+                // One drop-down holds the pop-up control for the container's life; it is shown and closed again.
+                dropDown = new ToolStripDropDown { Padding = Padding.Empty, AutoClose = true };
+                host = new ToolStripControlHost(PopupControl) { Margin = Padding.Empty, Padding = Padding.Empty, AutoSize = false };
+                dropDown.Items.Add(host);
+            }
+            PopupControl.Visible = true;
+            host.Size = PopupControl.Size;
+            dropDown.Show(location);
+        }
+
+        public void Show() { Show(null, Cursor.Position); }
+
+        public void Close() { if (dropDown != null) dropDown.Close(); }
+    }
+}

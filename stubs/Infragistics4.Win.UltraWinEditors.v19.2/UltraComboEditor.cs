@@ -1,0 +1,64 @@
+// Stand-in for Infragistics.Win.UltraWinEditors.UltraComboEditor (Infragistics4.Win.UltraWinEditors.v19.2):
+// a WinForms ComboBox listing ValueListItems by their display text, each drawn in its appearance's
+// back colour; ValueChanged is raised when the chosen item changes.
+using System;
+using System.ComponentModel;
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace Infragistics.Win.UltraWinEditors
+{
+    public class UltraComboEditor : ComboBox, ISupportInitialize
+    {
+        public UltraComboEditor()
+        {
+            Items = new ValueListItemsCollection();
+            Items.Changed += (s, e) =>
+            {
+                base.Items.Clear();
+                foreach (var i in Items) base.Items.Add(i);
+            };
+            DrawMode = DrawMode.OwnerDrawFixed;
+            DropDownStyle = ComboBoxStyle.DropDownList;
+        }
+
+        public event EventHandler ValueChanged;
+
+        public new ValueListItemsCollection Items { get; private set; }
+        public new ValueListItem SelectedItem
+        {
+            get { return base.SelectedItem as ValueListItem; }
+            set { base.SelectedItem = value; }
+        }
+        public object Value
+        {
+            get { return SelectedItem?.DataValue; }
+            set { foreach (var i in Items) if (Equals(i.DataValue, value)) { SelectedItem = i; return; } SelectedIndex = -1; }
+        }
+        public bool UseAppStyling { get; set; }
+        public DefaultableBoolean UseOsThemes { get; set; }
+        public Appearance Appearance { get; set; } = new Appearance();
+
+        protected override void OnSelectedIndexChanged(EventArgs e)
+        {
+            base.OnSelectedIndexChanged(e);
+            ValueChanged?.Invoke(this, EventArgs.Empty);
+        }
+
+        protected override void OnDrawItem(DrawItemEventArgs e)
+        {
+            e.DrawBackground();
+            if (e.Index >= 0 && e.Index < Items.Count)
+            {
+                var item = Items[e.Index];
+                var back = item.Appearance.BackColor;
+                if (!back.IsEmpty) using (var b = new SolidBrush(back)) e.Graphics.FillRectangle(b, e.Bounds);
+                TextRenderer.DrawText(e.Graphics, item.DisplayText, e.Font, e.Bounds, ForeColor, TextFormatFlags.VerticalCenter);
+            }
+            e.DrawFocusRectangle();
+        }
+
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+}

@@ -1,0 +1,26 @@
+// Stand-in for Infragistics.Win.AppStyling.Runtime.InboxControlStyler (Infragistics4.Win.v19.2): the
+// component that lets plain WinForms controls take the application style. The stand-in draws no
+// style; it keeps the settings given per control.
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Windows.Forms;
+
+namespace Infragistics.Win.AppStyling.Runtime
+{
+    public class InboxControlStyleSettings
+    {
+        public InboxControlStyleSettings(DefaultableBoolean useAppStyling) { UseAppStyling = useAppStyling; }
+        public DefaultableBoolean UseAppStyling { get; set; }
+    }
+
+    public class InboxControlStyler : Component, ISupportInitialize
+    {
+        private readonly Dictionary<object, InboxControlStyleSettings> settings = new Dictionary<object, InboxControlStyleSettings>();
+        public InboxControlStyler() { }
+        public InboxControlStyler(IContainer container) { container?.Add(this); }
+        public void SetStyleSettings(object control, InboxControlStyleSettings value) { settings[control] = value; }
+        public InboxControlStyleSettings GetStyleSettings(object control) { InboxControlStyleSettings s; return settings.TryGetValue(control, out s) ? s : null; }
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+}

@@ -1,0 +1,81 @@
+// Stand-in for the UI element tree of Infragistics.Win (Infragistics4.Win.v19.2): an element is a
+// rectangle of a control (a row, a cell, a header, a text) with its child elements; a control raises
+// MouseEnterElement and MouseLeaveElement with the element under the mouse. A creation filter is
+// told when an element's children are made. Also the tool tip window of Infragistics.Win.
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+
+namespace Infragistics.Win
+{
+    public class UIElement
+    {
+        public UIElement(UIElement parent, Rectangle rect, object context)
+        {
+            Parent = parent; Rect = rect; Context = context;
+            ChildElements = new UIElementsCollection();
+            parent?.ChildElements.Add(this);
+        }
+
+        public UIElement Parent { get; private set; }
+        public Rectangle Rect { get; set; }
+        public Rectangle RectInsideBorders { get { var r = Rect; r.Inflate(-1, -1); return r; } }
+        public UIElementsCollection ChildElements { get; private set; }
+        public object Context { get; private set; }
+        public System.Windows.Forms.Control Control { get; set; }
+
+        /// <summary>The first element under this one (depth first) of the given type, or null.</summary>
+        public UIElement GetDescendant(Type type)
+        {
+            foreach (var c in ChildElements)
+            {
+                if (type.IsInstanceOfType(c)) return c;
+                var d = c.GetDescendant(type);
+                if (d != null) return d;
+            }
+            return null;
+        }
+
+        /// <summary>The object of the given type this element or one of its parents stands for.</summary>
+        public object GetContext(Type type)
+        {
+            for (var e = this; e != null; e = e.Parent)
+                if (e.Context != null && type.IsInstanceOfType(e.Context)) return e.Context;
+            return null;
+        }
+    }
+
+    public class UIElementsCollection : List<UIElement> { }
+
+    public class TextUIElement : UIElement
+    {
+        public TextUIElement(UIElement parent, string text) : base(parent, parent == null ? Rectangle.Empty : parent.Rect, null) { Text = text; }
+        public string Text { get; set; }
+    }
+
+    public class UIElementEventArgs : EventArgs
+    {
+        public UIElementEventArgs(UIElement element) { Element = element; }
+        public UIElement Element { get; private set; }
+    }
+    public delegate void UIElementEventHandler(object sender, UIElementEventArgs e);
+
+    public interface IUIElementCreationFilter
+    {
+        void AfterCreateChildElements(UIElement parent);
+        bool BeforeCreateChildElements(UIElement parent);
+    }
+
+    /// <summary>A tool tip window over a control.</summary>
+    public class ToolTip : IDisposable
+    {
+        private readonly System.Windows.Forms.ToolTip tip = new System.Windows.Forms.ToolTip();
+        private readonly System.Windows.Forms.Control control;
+        public ToolTip(System.Windows.Forms.Control control) { this.control = control; }
+        public string ToolTipText { get; set; }
+        public void Show(Point location) { if (control != null) tip.Show(ToolTipText ?? "", control, control.PointToClient(location)); }
+        public void Show() { if (control != null) tip.Show(ToolTipText ?? "", control); }
+        public void Hide() { if (control != null) tip.Hide(control); }
+        public void Dispose() { tip.Dispose(); }
+    }
+}
