@@ -188,6 +188,11 @@ Module Definitions
 
     Public WithEvents Sorting_Thread As System.Threading.Thread
     Public NumOfMarkets As Integer
+    ' The market and symbol lists (1-based) and their counts, as the trades window lists them.
+    Public arrMarkets() As ZalriVio.Markets
+    Public NumOfSymbols As Integer
+    Public arrSymbols() As ZalriVio.Tickers
+    Public LastSelectedSymbol As String
     Public DtSymbols As New DataTable
     Public Rows_Created As Boolean = False
     Public FirstTime As Boolean = True

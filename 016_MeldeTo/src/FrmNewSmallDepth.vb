@@ -103,7 +103,7 @@ Public Class FrmNewSmallDepth
                 Me.Close()
             End If
             If name = "ReLoadALL" Then
-                DataManager.BulidHashAtRunTime()
+                Master.BulidHashAtRunTime()
                 ' Refreshme only reinitialises SuperMDP1.
                 Refreshme()
             End If
@@ -136,7 +136,7 @@ Public Class FrmNewSmallDepth
 
 
             Try
-                If Left(name, 5) = "CUIDP" Then
+                If Strings.Left(name, 5) = "CUIDP" Then
                     Console.WriteLine(name)
                 End If
             Catch ex As Exception
@@ -212,8 +212,8 @@ Public Class FrmNewSmallDepth
 
             Try
                 Try
-                    If Master.TidVsMKT.Count > 0 Then
-                        Dim myvalye As String = Master.TidVsMKT(CInt(ticker))
+                    If Definitions.TidVsMKT.Count > 0 Then
+                        Dim myvalye As String = Definitions.TidVsMKT(CInt(ticker))
                         TickerMkt = myvalye
                     End If
 
@@ -223,9 +223,9 @@ Public Class FrmNewSmallDepth
                     SelectedSymbol = symbol
                     SelectedTicker = ticker
                     Definitions.SelectedMkt = TickerMkt
-                    ' The fly symbol key uses Master.SelectedMarket. TickerMkt is restored to the
+                    ' The fly symbol key uses Definitions.SelectedMarket. TickerMkt is restored to the
                     ' looked-up market afterwards.
-                    TickerMkt = Master.SelectedMarket
+                    TickerMkt = Definitions.SelectedMarket
                     '
                     Dim tt = Now
 
@@ -246,15 +246,15 @@ Public Class FrmNewSmallDepth
                     If isConnected Then
                         ' oldSymb and OldMKT hold the exact key that was added, so removing it
                         ' next time matches the earlier subscription.
-                        Master.objfrmConnectionManager.RemoveFlySymbol(oldSymb & "@" & OldMKT)
-                        Master.objfrmConnectionManager.AddFlySymbol(SelectedSymbol & "@" & TickerMkt)
-                        Master.objfrmConnectionManager.GetWatchlist2(SelectedTicker)
+                        Definitions.objfrmConnectionManager.RemoveFlySymbol(oldSymb & "@" & OldMKT)
+                        Definitions.objfrmConnectionManager.AddFlySymbol(SelectedSymbol & "@" & TickerMkt)
+                        Definitions.objfrmConnectionManager.GetWatchlist2(SelectedTicker)
                         oldSymb = SelectedSymbol
                         OldMKT = TickerMkt
                         TickerMkt = Definitions.SelectedMkt
                     Else
 
-                        Master.objfrmConnectionManager.AddFlySymbol(SelectedSymbol & "@" & TickerMkt)
+                        Definitions.objfrmConnectionManager.AddFlySymbol(SelectedSymbol & "@" & TickerMkt)
                         oldSymb = SelectedSymbol
                         OldMKT = TickerMkt
                         TickerMkt = Definitions.SelectedMkt
@@ -262,7 +262,7 @@ Public Class FrmNewSmallDepth
 
 
                 Catch ex As Exception
-                    Master.Logger("FullQoute - insilize() ", Now, ex.ToString)
+                    Definitions.Logger("FullQoute - insilize() ", Now, ex.ToString)
                 End Try
             Finally
             End Try
@@ -301,12 +301,12 @@ Public Class FrmNewSmallDepth
 
         End If
 
-        WebBrowser1.Navigate(Master.ServerPath & "/component/cashmap.php?tickerId=" & SelectedTicker)
+        WebBrowser1.Navigate(Definitions.ServerPath & "/component/cashmap.php?tickerId=" & SelectedTicker)
 
         ' Connect and insilize run on separate tasks; insilize marshals itself back to the UI
         ' thread.
         Task.Factory.StartNew(Sub()
-                                  frmclint.MyserverPort = Master.ServerPort
+                                  frmclint.MyserverPort = Master.MasterClientPort
                                   frmclint.Connect()
                                   If calledfromsetting Then
                                       Me.Size = mysize
@@ -601,7 +601,7 @@ Public Class FrmNewSmallDepth
             If config.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' Only the heat map follows the ticker picked in the dialog; the depth grids keep
                 ' SelectedTicker.
-                WebBrowser1.Navigate(Master.ServerPath & "/component/cashmap.php?tickerId=" & Master.SelectedTickerId)
+                WebBrowser1.Navigate(Definitions.ServerPath & "/component/cashmap.php?tickerId=" & Definitions.SelectedTickerId)
             End If
         Catch ex As Exception
 

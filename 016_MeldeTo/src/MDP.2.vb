@@ -140,10 +140,10 @@ Partial Public Class MDP
 
                 End Try
 
-                Dim thd As New Threading.Thread(AddressOf Connect)
+                Dim thd As New System.Threading.Thread(AddressOf Connect)
                 thd.Start()
 
-                Threading.Thread.Sleep(2000)
+                System.Threading.Thread.Sleep(2000)
             End If
 
         Catch ex As Exception
@@ -169,7 +169,7 @@ Partial Public Class MDP
         TimerDelegate = AddressOf TimerTask
 
         'Create a timer that signals the delegate to start in 5 sec.
-        TimerItem = New Threading.Timer(TimerDelegate, StateObj, 5000, 5000)
+        TimerItem = New System.Threading.Timer(TimerDelegate, StateObj, 5000, 5000)
 
     End Sub
 
@@ -250,7 +250,7 @@ Partial Public Class MDP
             Exit Sub
         End If
         Try
-            Connect(Definitions.StreamServer, Definitions.StreamPort)
+            ConnectTASK(Definitions.StreamServer, Definitions.StreamPort)
         Catch ex As Exception
 
         End Try
@@ -330,7 +330,7 @@ Partial Public Class MDP
             Dim sec As Integer = 0
 
 
-            MyTickerData = Definitions.MyTickers.Where(Function(s) s.tid = tickerIdx).FirstOrDefault
+            MyTickerData = Definitions.MyTickers.Where(Function(s) s.TickerID = tickerIdx).FirstOrDefault
             If Not IsNothing(MyTickerData) Then
 
                 MyPrecision = MyTickerData.Prescion

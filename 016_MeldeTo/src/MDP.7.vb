@@ -20,8 +20,8 @@ Partial Public Class MDP
             Exit Sub
         End If
         UltraLabel1.Appearance.BackColor = Color.Orange
-        Dim url As String = Master.ServerPath & "/api/marketdepthapi.php?tickerId=" & tickerId & "&type=csv&byOrder=" & GrpByOpt
-        Dim response As String = Master.GetSKPage(url, False, "", 0, "", "", "", 10000, False, False)
+        Dim url As String = Definitions.ServerPath & "/api/marketdepthapi.php?tickerId=" & tickerId & "&type=csv&byOrder=" & GrpByOpt
+        Dim response As String = Definitions.GetSKPage(url, False, "", 0, "", "", "", 10000)
         If response = "-2" Then
             working = False
             Exit Sub
@@ -278,7 +278,7 @@ Partial Public Class MDP
         If UltraGrid1.Rows.Count = 0 And UltraGrid2.Rows.Count = 0 And isStream = True Then
             Initlize(mysym, myid)
         End If
-        Dim workerThread As Thread = New Thread(AddressOf getMDPFromAPI)
+        Dim workerThread As System.Threading.Thread = New System.Threading.Thread(AddressOf getMDPFromAPI)
 
 
         workerThread.Start()

@@ -1712,6 +1712,9 @@ Module Master
     End Function
     Public Event StopUpdateTickers()
     Public Event ResumeUpdateTickers()
+    ' Windows that stay on top (the trades window) listen for these to go behind or come back.
+    Public Event GoBack()
+    Public Event GoFront()
     Public Event UpdateBidAskDT(ByVal BidDtx As System.ComponentModel.BindingList(Of MD), ByVal AskDtx As System.ComponentModel.BindingList(Of MO))
 
     ''' <summary>
@@ -1730,6 +1733,18 @@ Module Master
     ''' An entry whose value is Nothing fails ToString and is skipped; if the Settings folder does
     ''' not exist, nothing is written and no error surfaces.
     ''' </summary>
+    ''' <summary>Writes the table as Key/Value items to the file named in full (HashToXML writes under Settings).</summary>
+    Public Function HashToXML2(ByVal ht As Hashtable, ByVal FileName As String) As Object
+        Dim ds As New DataSet("HashToXML")
+        Dim dt As New DataTable("Item")
+        dt.Columns.Add("Key")
+        dt.Columns.Add("Value")
+        ds.Tables.Add(dt)
+        For Each key As Object In ht.Keys
+            dt.Rows.Add(key.ToString, ht(key).ToString)
+        Next
+        ds.WriteXml(FileName)
+    End Function
     Public Function HashToXML(ht As Hashtable, FileName As String)
         Try
 

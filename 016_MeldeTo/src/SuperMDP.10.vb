@@ -60,7 +60,7 @@ Partial Public Class SuperMDP
                     Dim orderid = results(1)
                     ' Asks are sorted ascending, so row 0 of the offer grid is the lowest ask.
                     Dim ToID As String = UltraGrid2.Rows(0).Cells(0).Value
-                    ModifyToFill(orderid, ToID)
+                    CallModifyOrder(ToID, orderid)
 
             End Select
         Catch ex As Exception
@@ -112,7 +112,7 @@ Partial Public Class SuperMDP
                     Dim orderid = results(1)
                     ' Bids are sorted descending, so row 0 of the bid grid is the highest bid.
                     Dim ToID As String = UltraGrid1.Rows(0).Cells(0).Value
-                    ModifyToFill(orderid, ToID)
+                    CallModifyOrder(ToID, orderid)
 
             End Select
         Catch ex As Exception

@@ -31,7 +31,7 @@ Partial Public Class SuperMDP
         ' swallowed, so the caller gets no sign that the connection failed.
         If DontTryToConnect Then Exit Sub
         Try
-            Connect(Definitions.StreamServer, CInt(Definitions.StreamPort))
+            Tcp1.Connect(New Dart.Sockets.TcpSession(New Dart.Sockets.IPEndPoint(Definitions.StreamServer, CInt(Definitions.StreamPort))))
         Catch ex As Exception
 
         End Try

@@ -19,7 +19,7 @@ Partial Public Class SuperMDP
 
 
         document = ServerPath & "/api/marketdepthapi.php?tickerId=" & tickerId & "&type=csv&byOrder=" & GrpByOpt
-        key = GetSKPage(document, False, "", 0, "", "", "", 10000, False, False)
+        key = GetSKPage(document, False, "", 0, "", "", "", 10000)
         If key = "-2" Then
             Exit Sub
         End If
@@ -178,7 +178,7 @@ Partial Public Class SuperMDP
                 Exit Sub
             End If
             ConncectedForThisTicker = True
-            Dim Wltxt = Master.objfrmConnectionManager.GetTickerWatchlistforMDP(Master.SelectedTickerId)
+            Dim Wltxt = Definitions.objfrmConnectionManager.GetTickerWatchlistforMDP(Definitions.SelectedTickerId)
 
             Dim P_Close As String
             Dim SymbolName As String
@@ -207,8 +207,8 @@ Partial Public Class SuperMDP
             ' skipped. The subscription below still runs.
             If tmpStr.Length > 15 Then
                 Try
-                    Dim precision = Master.TickerIdVsPrecision(tmpStr(0))
-                    SymbolName = Master.TIDVSSymbol(tmpStr(0)) + "@" + Master.TidVsMKT(tmpStr(0))
+                    Dim precision = Definitions.TickerIdVsPrecision(tmpStr(0))
+                    SymbolName = Definitions.TIDVSSymbol(tmpStr(0)) + "@" + Definitions.TidVsMKT(tmpStr(0))
                     OriginalSymbol = SymbolName
                     P_Close = FormatNumber(Val(tmpStr(5)), precision)
                     Offer_ = FormatNumber(Val(tmpStr(3)), precision)
@@ -226,7 +226,7 @@ Partial Public Class SuperMDP
                     WaveLine52_Min = FormatNumber(Val(tmpStr(6)), precision)
                     WaveLine52_Last = tmpStr(0)
                     WaveLine52_High = FormatNumber(Val(tmpStr(14)), precision)
-                    Dim sym As String = Master.TidVsMKT(tmpStr(0))
+                    Dim sym As String = Definitions.TidVsMKT(tmpStr(0))
                     Dim BidVolume = tmpStr(17)
                     Dim OfferVolume = tmpStr(16)
                     Dim dayLow2 As String = FormatNumber(Val(tmpStr(2)), precision)
@@ -258,12 +258,12 @@ Partial Public Class SuperMDP
                 End Try
             End If
             ' WatchlistData is raised for every subscribed ticker and filters to the selected one.
-            AddHandler Master.objfrmConnectionManager.WatchlistData, AddressOf WatchlistData
-            Dim sMkt As String = Master.TidVsMKT(Master.SelectedTickerId)
-            Console.WriteLine("NewFullQuote:: insilize(): Not Connected ..Connecting .. Adding " & Master.SelectedSymbol + "@" + sMkt)
+            AddHandler Definitions.objfrmConnectionManager.WatchlistData, AddressOf WatchlistData
+            Dim sMkt As String = Definitions.TidVsMKT(Definitions.SelectedTickerId)
+            Console.WriteLine("NewFullQuote:: insilize(): Not Connected ..Connecting .. Adding " & Definitions.SelectedSymbol + "@" + sMkt)
             ' The key has the form symbol@market, the same form used for SymbolName above.
-            Master.objfrmConnectionManager.AddFlySymbol(Master.SelectedSymbol + "@" + sMkt)
-            Master.objfrmConnectionManager.MostActiveTickers.Enabled = True
+            Definitions.objfrmConnectionManager.AddFlySymbol(Definitions.SelectedSymbol + "@" + sMkt)
+            Definitions.objfrmConnectionManager.MostActiveTickers.Enabled = True
         Catch ex As Exception
 
         End Try

@@ -52,7 +52,7 @@ Partial Public Class SuperMDP
         Try
             ' FirstOrDefault returns Nothing when no ticker has this index; with duplicate indexes
             ' the first match wins.
-            MyTickerData = Definitions.MyTickers.Where(Function(x) x.TickerIDX = tickerIdx).FirstOrDefault
+            MyTickerData = Definitions.MyTickers.Where(Function(x) x.TickerID = tickerIdx).FirstOrDefault
 
             If Not IsNothing(MyTickerData) Then
                 ' Master.MyPrecision is overwritten on every call, so it holds the precision of

@@ -118,7 +118,7 @@ Partial Public Class SuperMDP
                     mdDT.Add(r)
                 Next
                 BidDT.Clear()
-                For Each j In BidDT2
+                For Each j As MD In BidDT2
                     BidDT.Add(j)
                 Next
             End SyncLock

@@ -350,7 +350,7 @@ Public Class TickerRow4
             Console.WriteLine("changing market to :" & mkt)
         End If
         ' Con is queued on the thread pool so Initilize returns at once.
-        Task.Factory.StartNew(Sub() Con())
+        Task.Factory.StartNew(AddressOf Con)
     End Sub
 
 

@@ -78,18 +78,18 @@ Partial Public Class frmMarketTrades
         ' twice.
         If FormatDateTime(DateTimePicker1.Value, DateFormat.ShortDate) = FormatDateTime(Date.Now.Date, DateFormat.ShortDate) Then
 
-            Master.objfrmConnectionManager.addMarket(mymkt)
-            RemoveHandler Master.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
-            AddHandler Master.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
+            Definitions.objfrmConnectionManager.addMarket(mymkt)
+            RemoveHandler Definitions.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
+            AddHandler Definitions.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
         End If
     End Sub
 
 
-    Public Sub ExtraWL(ByVal strSymbol As String, ByVal strSymbolAlias As String, ByVal strDesc As String, ByVal pClose As String, ByVal High As String, ByVal Low As String, ByVal Bid As String, ByVal BidVol As String, ByVal Offer As String, ByVal OfferVol As String, ByVal cPrice As String, ByVal Trades As String, ByVal Percent As String, ByVal mVolume As String, ByVal mValue As String, ByVal vChange As Double, ByVal TickerID As Integer, ByVal AvgPrice As String, ByVal Mkt As String, ByVal shares As String, ByVal avgcost As String, ByVal max As String, ByVal min As String, ByVal l52 As String, ByVal h52 As String, ByVal open As String, ByVal DCH As String, ByVal DCL As String, ByVal IndicativeOpenPrice As String, ByVal IndicativeOpenVolume As String, ByVal IndicativeClosePrice As String, ByVal IndicativeCloseVolume As String)
+    Public Sub ExtraWL(ByVal strSymbol As String, ByVal strSymbolAlias As String, ByVal strDesc As String, ByVal pClose As String, ByVal High As String, ByVal Low As String, ByVal Bid As String, ByVal BidVol As String, ByVal Offer As String, ByVal OfferVol As String, ByVal cPrice As String, ByVal Trades As String, ByVal Percent As String, ByVal mVolume As String, ByVal mValue As String, ByVal vChange As Double, ByVal TickerID As Integer, ByVal AvgPrice As String, ByVal Mkt As String, ByVal shares As String, ByVal avgcost As String, ByVal max As String, ByVal min As String, ByVal l52 As String, ByVal h52 As String, ByVal open As String)
 
         ' Case-sensitive substring test: only updates whose market string contains the selected
         ' market code get through.
-        If InStr(Mkt, mymkt, CompareMethod.Binary) > 0 Then
+        If InStr(Mkt, mymkt, Microsoft.VisualBasic.CompareMethod.Binary) > 0 Then
 
             Dim MyRw As RowData
             MyRw.avgCost = avgcost
@@ -134,8 +134,8 @@ Partial Public Class frmMarketTrades
 
                     ' Alias and description come from the Master tables by ticker id and replace
                     ' the feed values. A description shorter than 2 characters drops the update.
-                    Rw.SymbolAlias = Master.TIDVSSymbol.Item(Rw.TickerId)
-                    Rw.desc = Master.TidVsDesc.Item(Rw.TickerId)
+                    Rw.SymbolAlias = Definitions.TIDVSSymbol.Item(Rw.TickerId)
+                    Rw.desc = Definitions.TidVsDesc.Item(Rw.TickerId)
                     If Rw.desc Is Nothing Then Exit Sub
 
                     If Rw.desc.Length < 2 Then Exit Sub
@@ -158,7 +158,7 @@ Partial Public Class frmMarketTrades
                     ' Index tickers update the chart only and never reach the grid or the price
                     ' table. The new thread just hands the point to updatechart, which marshals
                     ' back to the chart's thread.
-                    If Master.GeneralIndexTable.ContainsKey(Rw.TickerId) Then
+                    If Definitions.GeneralIndexTable.ContainsKey(Rw.TickerId) Then
 
                         Dim t As New System.Threading.Thread(AddressOf updatechart)
 
@@ -293,8 +293,8 @@ Partial Public Class frmMarketTrades
 
         ' Leaves the market and drops every Master subscription, so no further updates are
         ' marshalled to this closed form.
-        Master.objfrmConnectionManager.RemoveMkt(mymkt, False)
-        RemoveHandler Master.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
+        Definitions.objfrmConnectionManager.RemoveMkt(mymkt, False)
+        RemoveHandler Definitions.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
         RemoveHandler Master.GoBack, AddressOf SetBack
         RemoveHandler Master.GoFront, AddressOf SetFront
 
@@ -727,8 +727,8 @@ Partial Public Class frmMarketTrades
             firstTime = True
             Me.cmdSubmit.Enabled = True
 
-            Master.objfrmConnectionManager.RemoveMkt(mymkt, False)
-            RemoveHandler Master.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
+            Definitions.objfrmConnectionManager.RemoveMkt(mymkt, False)
+            RemoveHandler Definitions.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
 
         End If
     End Sub

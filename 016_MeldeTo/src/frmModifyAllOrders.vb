@@ -241,9 +241,9 @@ Public Class frmModifyAllOrders
                 Dim MarketValue As String = ""
                 ' Values are concatenated into the query as they stand, and marketValue is always
                 ' sent empty.
-                Dim url As String = Master.ServerPath & "/API/ModifyOrderAPI.php?orderId=" & myOrderID & "&newQuantity=" & mynQty & _
+                Dim url As String = Definitions.ServerPath & "/API/ModifyOrderAPI.php?orderId=" & myOrderID & "&newQuantity=" & mynQty & _
                     "&newPrice=" & mynPrice & "&marketValue=" & MarketValue
-                Dim page As String = Master.GetSKPage(url, False, "", 0, "", "", "", 10000, False, False)
+                Dim page As String = Definitions.GetSKPage(url, False, "", 0, "", "", "", 10000)
                 Dim myresult As Integer
                 If Master.Lang = 0 Then
                     ' InStr returns 0 when the marker is absent, and that counts as failure. The
@@ -289,8 +289,8 @@ Public Class frmModifyAllOrders
                 Dim mynPrice As String = txtprice.Text
                 Dim MarketValue As String = ""
                 ' Cancellation sends only the order ID and mode=cancel.
-                Dim url As String = Master.ServerPath & "/api/ChangeOrderStatusAPI.php?orderId=" & myOrderID & "&mode=cancel"
-                Dim page As String = Master.GetSKPage(url, False, "", 0, "", "", "", 10000, False, False)
+                Dim url As String = Definitions.ServerPath & "/api/ChangeOrderStatusAPI.php?orderId=" & myOrderID & "&mode=cancel"
+                Dim page As String = Definitions.GetSKPage(url, False, "", 0, "", "", "", 10000)
                 Dim myresult As Integer
                 If Master.Lang = 0 Then
                     myresult = InStr(page, "Success", CompareMethod.Text)

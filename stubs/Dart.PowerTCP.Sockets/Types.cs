@@ -63,6 +63,7 @@ namespace Dart.Sockets
     public enum DataDirection
     {
         Receive = 0,
+        Read = 0,
         Inbound = 0,
         Incoming = 0
     }

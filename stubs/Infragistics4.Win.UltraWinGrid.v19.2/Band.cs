@@ -32,6 +32,17 @@ namespace Infragistics.Win.UltraWinGrid
         public RowLayoutStyle RowLayoutStyle { get; set; }
         public bool Hidden { get; set; }
         public bool ColHeadersVisible { get; set; } = true;
+        public bool GroupHeadersVisible { get; set; } = true;
+        public RowLayoutsCollection RowLayouts { get; } = new RowLayoutsCollection();
+
+        /// <summary>Adds a new item to the bound list and gives its row.</summary>
+        public UltraGridRow AddNew()
+        {
+            var list = Host?.List as IBindingList;
+            if (list == null) return null;
+            var item = list.AddNew();
+            return ((UltraGrid)Host).Rows.For(item);
+        }
         public string ColumnChooserCaption { get; set; }
         public int Index { get { return 0; } }
         public SummarySettingsCollection Summaries { get; } = new SummarySettingsCollection();
@@ -89,8 +100,21 @@ namespace Infragistics.Win.UltraWinGrid
         }
         public void AddRange(object[] range) { foreach (var o in range) { var c = (UltraGridColumn)o; c.Band = band; columns.Add(c); } }
         public void ClearUnbound() { columns.RemoveAll(c => c.Property == null); }
-        public IEnumerator<UltraGridColumn> GetEnumerator() { return columns.GetEnumerator(); }
+        public ColumnEnumerator GetEnumerator() { return new ColumnEnumerator(columns); }
+        IEnumerator<UltraGridColumn> IEnumerable<UltraGridColumn>.GetEnumerator() { return columns.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return columns.GetEnumerator(); }
+    }
+
+    public class ColumnEnumerator : IEnumerator<UltraGridColumn>
+    {
+        private readonly List<UltraGridColumn> columns;
+        private int index = -1;
+        internal ColumnEnumerator(List<UltraGridColumn> columns) { this.columns = columns; }
+        public UltraGridColumn Current { get { return columns[index]; } }
+        object IEnumerator.Current { get { return Current; } }
+        public bool MoveNext() { return ++index < columns.Count; }
+        public void Reset() { index = -1; }
+        public void Dispose() { }
     }
 
     public class ColumnHeader
@@ -106,6 +130,7 @@ namespace Infragistics.Win.UltraWinGrid
         public bool Fixed { get; set; }
         public TextOrientationInfo TextOrientation { get; set; }
         public string ToolTipText { get; set; }
+        public object Editor { get; set; }
         public bool Enabled { get; set; } = true;
         public HeaderCheckBoxAlignment CheckBoxAlignment { get; set; }
         public HeaderCheckBoxVisibility CheckBoxVisibility { get; set; }
@@ -154,7 +179,14 @@ namespace Infragistics.Win.UltraWinGrid
         public string NullText { get; set; }
         public string Formula { get; set; }
         public bool IsBound { get { return Property != null; } }
-        public object RowLayoutColumnInfo { get; set; }
+        public RowLayoutColumnInfo RowLayoutColumnInfo { get; set; } = new RowLayoutColumnInfo();
+        public AutoCompleteMode AutoCompleteMode { get; set; }
+        public Appearance FilterCellAppearance { get; set; } = new Appearance();
+        public IComparer SortComparer { get; set; }
+        /// <summary>Appearances the column's cells take by their value.</summary>
+        public ConditionValueAppearance ValueBasedAppearance { get; set; }
+        private int minWidth;
+        public int MinWidth { get { return minWidth; } set { minWidth = value; Show(); } }
         public string ColumnName { get { return Key; } }
         public object DefaultCellValue { get; set; }
 
@@ -181,6 +213,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (v == null) return;
             v.Visible = !hidden;
             v.HeaderText = Header.Caption;
+            if (minWidth > 0) v.MinimumWidth = minWidth;
             if (width > 0) v.Width = width;
             if (Header.VisiblePosition >= 0 && Header.VisiblePosition < v.DataGridView.Columns.Count) v.DisplayIndex = Header.VisiblePosition;
             if (!string.IsNullOrEmpty(Format)) v.DefaultCellStyle.Format = Format;
@@ -200,6 +233,7 @@ namespace Infragistics.Win.UltraWinGrid
         public Appearance Appearance { get; set; } = new Appearance();
         public SummaryDisplayAreas SummaryDisplayArea { get; set; }
         public object CustomSummaryCalculator { get; set; }
+        public string Formula { get; set; }
     }
 
     public class SummarySettingsCollection : IEnumerable<SummarySettings>
@@ -211,6 +245,9 @@ namespace Infragistics.Win.UltraWinGrid
         public SummarySettings Add(string key, SummaryType type, UltraGridColumn source)
         { var s = new SummarySettings { Key = key, SummaryType = type, SourceColumn = source }; items.Add(s); return s; }
         public SummarySettings Add(SummaryType type, UltraGridColumn source) { return Add(null, type, source); }
+        /// <summary>A summary worked out by a formula over the band's columns.</summary>
+        public SummarySettings Add(string key, string formula)
+        { var s = new SummarySettings { Key = key, SummaryType = SummaryType.Formula, Formula = formula }; items.Add(s); return s; }
         public void Clear() { items.Clear(); }
         public bool Exists(string key) { return this[key] != null; }
         public IEnumerator<SummarySettings> GetEnumerator() { return items.GetEnumerator(); }

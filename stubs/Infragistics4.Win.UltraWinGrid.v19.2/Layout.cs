@@ -30,13 +30,6 @@ namespace Infragistics.Win.UltraWinGrid
         public bool Hidden { get; set; } = true;
     }
 
-    public class TextOrientationInfo
-    {
-        public TextOrientationInfo(int degrees, TextFlowDirection flowDirection) { Degrees = degrees; FlowDirection = flowDirection; }
-        public int Degrees { get; set; }
-        public TextFlowDirection FlowDirection { get; set; }
-    }
-
     /// <summary>Default settings for the rows, cells and headers of a layout or band.</summary>
     public class UltraGridOverride
     {
@@ -145,6 +138,9 @@ namespace Infragistics.Win.UltraWinGrid
         public GroupBySummaryDisplayStyle GroupBySummaryDisplayStyle { get; set; }
         public DefaultableBoolean AllowMultiCellOperations { get; set; }
         public DefaultableBoolean FilterClearButtonVisible { get; set; }
+        public UIElementBorderStyle BorderStyleSummaryFooter { get; set; }
+        public DefaultableBoolean SummaryFooterCaptionVisible { get; set; }
+        public DefaultableBoolean GroupByColumnsHidden { get; set; }
     }
 
     public class UltraGridLayout
@@ -170,6 +166,8 @@ namespace Infragistics.Win.UltraWinGrid
         public GroupByBox GroupByBox { get; private set; }
         public ScrollBarLook ScrollBarLook { get; set; }
         public BandsSerializer BandsSerializer { get; private set; }
+        /// <summary>The element of the whole grid, to find what lies under a point.</summary>
+        public UIElement UIElement { get { var g = Host as UltraGrid; return g == null ? null : new GridUIElement(g); } }
         public Appearance Appearance
         {
             get { if (appearance == null) Appearance = new Appearance(); return appearance; }

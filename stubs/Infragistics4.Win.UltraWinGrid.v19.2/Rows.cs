@@ -29,7 +29,7 @@ namespace Infragistics.Win.UltraWinGrid
         internal UltraGridRow(IGridHost host, object item) { this.host = host; ListObject = item; Cells = new CellsCollection(this); }
 
         internal IGridHost Host { get { return host; } }
-        public object ListObject { get; private set; }
+        public object ListObject { get; internal set; }
         public CellsCollection Cells { get; private set; }
         public int Index { get { return host.List == null ? -1 : host.List.IndexOf(ListObject); } }
         public int ListIndex { get { return Index; } }
@@ -56,7 +56,14 @@ namespace Infragistics.Win.UltraWinGrid
             get { var r = ViewRow; return r != null && r.Selected; }
             set { var r = ViewRow; if (r != null) r.Selected = value; }
         }
-        public bool Activated { get { var v = host.View; var r = ViewRow; return v != null && r != null && v.CurrentRow == r; } }
+        public bool Activated
+        {
+            get { var v = host.View; var r = ViewRow; return v != null && r != null && v.CurrentRow == r; }
+            set { if (value) Activate(); else if (Activated) host.View.CurrentCell = null; }
+        }
+        /// <summary>The rows this row belongs to.</summary>
+        public RowsCollection ParentCollection { get { return (host as UltraGrid)?.Rows; } }
+        public void PerformAutoSize() { var r = ViewRow; if (r != null) host.View.AutoResizeRow(r.Index); }
         public Appearance Appearance
         {
             get { if (appearance == null) Appearance = new Appearance(); return appearance; }
@@ -152,6 +159,7 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
         public UltraGridCell this[int index] { get { return this[Props[index].Name]; } }
+        internal UltraGridCell Created(string key) { UltraGridCell c; return cells.TryGetValue(key, out c) ? c : null; }
         public UltraGridCell this[UltraGridColumn column] { get { return this[column.Key]; } }
         public bool Exists(string key) { return Props?.Find(key, true) != null; }
 
@@ -197,6 +205,7 @@ namespace Infragistics.Win.UltraWinGrid
         public string ToolTipText { get; set; }
         private object editor;
         /// <summary>The editor of the cell; the grid shows the value with the editor's format.</summary>
+        public object EditorComponent { get; set; }
         public object Editor
         {
             get { return editor; }
@@ -208,7 +217,6 @@ namespace Infragistics.Win.UltraWinGrid
                 if (c != null && e != null) c.Style.Format = e.Format ?? "";
             }
         }
-        public object EditorComponent { get; set; }
         public object ValueList { get; set; }
         public ColumnStyle Style { get; set; }
         public int SelStart { get; set; }
@@ -285,6 +293,31 @@ namespace Infragistics.Win.UltraWinGrid
         public void Refresh(RefreshRow action) { host.View?.Refresh(); }
         public UltraGridRow GetRowWithListIndex(int index) { return index >= 0 && index < Count ? this[index] : null; }
         public void ExpandAll(bool recursive) { }
+
+        /// <summary>Moves a row to another place in the bound list; a data table's row is put back in at that place.</summary>
+        public void Move(UltraGridRow row, int index)
+        {
+            var list = host.List;
+            if (list == null || row == null) return;
+            rows.Remove(row.ListObject);
+            var view = row.ListObject as DataRowView;
+            if (view != null)
+            {
+                var table = view.Row.Table;
+                var values = view.Row.ItemArray;
+                table.Rows.Remove(view.Row);
+                var moved = table.NewRow();
+                moved.ItemArray = values;
+                table.Rows.InsertAt(moved, index);
+                foreach (DataRowView v in (DataView)list) if (v.Row == moved) { row.ListObject = v; break; }
+            }
+            else if (!list.IsFixedSize && !list.IsReadOnly)
+            {
+                list.Remove(row.ListObject);
+                list.Insert(index, row.ListObject);
+            }
+            rows[row.ListObject] = row;
+        }
         public void CollapseAll(bool recursive) { }
 
         public IEnumerator<UltraGridRow> GetEnumerator() { return ((IEnumerable<UltraGridRow>)All).GetEnumerator(); }

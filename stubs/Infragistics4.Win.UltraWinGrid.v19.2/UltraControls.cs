@@ -143,8 +143,35 @@ namespace Infragistics.Win.UltraWinGrid
                 if (args.Cancel) { e.Cancel = true; CancelEdit(); }
             };
             base.UserAddedRow += (s, e) => { if (e.Row.Index < Rows.Count) AfterRowInsert?.Invoke(this, new RowEventArgs(Rows[e.Row.Index])); };
+            base.CellPainting += PaintEditorComponent;
+            base.CellFormatting += FormatByValue;
+            ActiveRowScrollRegion = new RowScrollRegion(this);
             base.CellMouseEnter += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) MouseEnterElement?.Invoke(this, new UIElementEventArgs(CellElement(e.RowIndex, e.ColumnIndex))); };
             base.CellMouseLeave += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) MouseLeaveElement?.Invoke(this, new UIElementEventArgs(CellElement(e.RowIndex, e.ColumnIndex))); };
+        }
+
+        /// <summary>A cell whose editor component draws itself (a progress bar) is drawn by it.</summary>
+        private void PaintEditorComponent(object sender, DataGridViewCellPaintingEventArgs e)
+        {
+            if (e.RowIndex < 0 || e.ColumnIndex < 0 || e.RowIndex >= Rows.Count) return;
+            var cell = Rows[e.RowIndex].Cells.Created(Columns[e.ColumnIndex].Name);
+            var provider = cell?.EditorComponent as IProvidesEmbeddableEditor;
+            if (provider?.Editor == null) return;
+            e.PaintBackground(e.CellBounds, false);
+            if (provider.Editor.PaintCell(e.Graphics, e.CellBounds, e.CellStyle.Font)) e.Handled = true;
+        }
+
+        /// <summary>A column's value-based appearances colour the cells whose value meets their conditions.</summary>
+        private void FormatByValue(object sender, DataGridViewCellFormattingEventArgs e)
+        {
+            if (e.RowIndex < 0 || e.ColumnIndex < 0 || DisplayLayout.Bands.Count == 0) return;
+            var column = DisplayLayout.Bands[0].Columns.Find(Columns[e.ColumnIndex].Name);
+            if (column?.ValueBasedAppearance == null) return;
+            foreach (var a in column.ValueBasedAppearance.For(e.Value))
+            {
+                if (!a.BackColor.IsEmpty) e.CellStyle.BackColor = a.BackColor;
+                if (!a.ForeColor.IsEmpty) e.CellStyle.ForeColor = a.ForeColor;
+            }
         }
 
         private UIElement CellElement(int row, int col)
@@ -173,6 +200,8 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridLayout DisplayLayout { get; private set; }
         public new RowsCollection Rows { get; private set; }
         public Selected Selected { get; private set; }
+        public RowScrollRegion ActiveRowScrollRegion { get; private set; }
+        public DefaultableBoolean UseFlatMode { get; set; }
         public bool UseAppStyling { get; set; }
         public DefaultableBoolean UseOsThemes { get; set; }
         public bool SyncWithCurrencyManager { get; set; }
@@ -319,6 +348,11 @@ namespace Infragistics.Win.UltraWinGrid
         public DefaultableBoolean UseOsThemes { get; set; }
         public DropDownSearchMethod DropDownSearchMethod { get; set; }
         public AutoSuggestFilterMode AutoSuggestFilterMode { get; set; }
+        public EmbeddableElementDisplayStyle DisplayStyle { get; set; }
+        public TextRenderingMode TextRenderingMode { get; set; }
+        public string DataMember { get; set; }
+        /// <summary>The combo's text box: the combo itself, whose text it selects.</summary>
+        public ComboBox Textbox { get { return this; } }
         public UltraComboStyle DropDownStyle { get { return base.DropDownStyle == ComboBoxStyle.DropDownList ? UltraComboStyle.DropDownList : UltraComboStyle.DropDown; } set { base.DropDownStyle = value == UltraComboStyle.DropDownList ? ComboBoxStyle.DropDownList : ComboBoxStyle.DropDown; } }
         public string ValueMember2 { get; set; }
         public Appearance Appearance { get; set; } = new Appearance();

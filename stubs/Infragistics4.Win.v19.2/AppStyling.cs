@@ -7,6 +7,8 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.AppStyling.Runtime
 {
+    public enum ApplyAppStyling { UseControlDefault, True, False, Disabled, Off }
+
     public class InboxControlStyleSettings
     {
         public InboxControlStyleSettings(DefaultableBoolean useAppStyling) { UseAppStyling = useAppStyling; }
@@ -20,6 +22,8 @@ namespace Infragistics.Win.AppStyling.Runtime
         public InboxControlStyler(IContainer container) { container?.Add(this); }
         public void SetStyleSettings(object control, InboxControlStyleSettings value) { settings[control] = value; }
         public InboxControlStyleSettings GetStyleSettings(object control) { InboxControlStyleSettings s; return settings.TryGetValue(control, out s) ? s : null; }
+        /// <summary>Whether the controls on the form take the application style at all.</summary>
+        public ApplyAppStyling ApplyAppStyling { get; set; }
         public void BeginInit() { }
         public void EndInit() { }
     }

@@ -20,34 +20,33 @@ namespace Infragistics.Win
 
     public abstract class EmbeddableEditorBase : IDisposable
     {
-        protected EmbeddableEditorBase(DefaultEditorOwner owner) { Owner = owner; }
+        protected EmbeddableEditorBase(DefaultEditorOwner owner) { Owner = owner ?? new DefaultEditorOwner(null); }
         public DefaultEditorOwner Owner { get; private set; }
         /// <summary>The format the editor shows values with; empty for plain text.</summary>
-        public string Format { get { return Owner?.Settings.Format; } }
+        public string Format { get { return Owner.Settings.Format; } }
         public void Dispose() { }
+
+        /// <summary>Draws the editor in a cell's bounds; false leaves the cell to draw its value as text.</summary>
+        public virtual bool PaintCell(System.Drawing.Graphics g, System.Drawing.Rectangle bounds, System.Drawing.Font font) { return false; }
+    }
+
+    /// <summary>A component (a progress bar, an editor control) that lends its editor to grid cells.</summary>
+    public interface IProvidesEmbeddableEditor
+    {
+        EmbeddableEditorBase Editor { get; }
     }
 
     public class EditorWithText : EmbeddableEditorBase
     {
-        public EditorWithText(DefaultEditorOwner owner) : base(owner) { }
+        public EditorWithText() : this(null) { }
+        public EditorWithText(DefaultEditorOwner owner) : base(owner)
+        {
+            ButtonsLeft = new Infragistics.Win.UltraWinEditors.EditorButtonsCollection();
+            ButtonsRight = new Infragistics.Win.UltraWinEditors.EditorButtonsCollection();
+        }
+        public Infragistics.Win.UltraWinEditors.EditorButtonsCollection ButtonsLeft { get; private set; }
+        public Infragistics.Win.UltraWinEditors.EditorButtonsCollection ButtonsRight { get; private set; }
     }
-
-    public class EditorButton
-    {
-        public EditorButton() { }
-        public EditorButton(string key) { Key = key; }
-        public string Key { get; set; }
-        public Appearance Appearance { get; set; } = new Appearance();
-        public object Tag { get; set; }
-    }
-
-    public class EditorButtonEventArgs : EventArgs
-    {
-        public EditorButtonEventArgs(EditorButton button, object context) { Button = button; Context = context; }
-        public EditorButton Button { get; private set; }
-        public object Context { get; private set; }
-    }
-    public delegate void EditorButtonEventHandler(object sender, EditorButtonEventArgs e);
 
     public class ValueListItem
     {
@@ -125,4 +124,96 @@ namespace Infragistics.Win
         }
     }
     public delegate void CheckStateChangedEventHandler(object sender, EditorCheckedListSettings.CheckStateChangedEventArgs e);
+}
+
+namespace Infragistics.Win.UltraWinEditors
+{
+    public class EditorButton
+    {
+        public EditorButton() { }
+        public EditorButton(string key) { Key = key; }
+        public string Key { get; set; }
+        public Appearance Appearance { get; set; } = new Appearance();
+        public bool Enabled { get; set; } = true;
+        public int Width { get; set; }
+        public object Tag { get; set; }
+        public string Text { get; set; }
+    }
+
+    public class EditorButtonsCollection : IEnumerable<EditorButton>
+    {
+        private readonly List<EditorButton> buttons = new List<EditorButton>();
+        public int Count { get { return buttons.Count; } }
+        public EditorButton this[int index] { get { return buttons[index]; } }
+        public EditorButton this[string key] { get { return buttons.Find(b => string.Equals(b.Key, key, StringComparison.OrdinalIgnoreCase)); } }
+        public EditorButton Add(EditorButton button) { buttons.Add(button); return button; }
+        public void Clear() { buttons.Clear(); }
+        public IEnumerator<EditorButton> GetEnumerator() { return buttons.GetEnumerator(); }
+        IEnumerator IEnumerable.GetEnumerator() { return buttons.GetEnumerator(); }
+    }
+
+    public class EditorButtonEventArgs : EventArgs
+    {
+        public EditorButtonEventArgs(EditorButton button, object context) { Button = button; Context = context; }
+        public EditorButton Button { get; private set; }
+        public object Context { get; private set; }
+    }
+    public delegate void EditorButtonEventHandler(object sender, EditorButtonEventArgs e);
+}
+
+namespace Infragistics.Win
+{
+    public interface ICondition
+    {
+        bool Matches(object value);
+    }
+
+    /// <summary>A value compared with an operand by an operator (equals, less than ...).</summary>
+    public class OperatorCondition : ICondition
+    {
+        public OperatorCondition(ConditionOperator op, object operand, bool caseSensitive, Type type)
+        { Operator = op; Operand = operand; CaseSensitive = caseSensitive; DataType = type; }
+        public ConditionOperator Operator { get; set; }
+        public object Operand { get; set; }
+        public bool CaseSensitive { get; set; }
+        public Type DataType { get; set; }
+
+        public bool Matches(object value)
+        {
+            string a = Convert.ToString(value), b = Convert.ToString(Operand);
+            var cmp = CaseSensitive ? StringComparison.Ordinal : StringComparison.OrdinalIgnoreCase;
+            double x, y;
+            int order = double.TryParse(a, out x) && double.TryParse(b, out y) ? x.CompareTo(y) : string.Compare(a, b, cmp);
+            switch (Operator)
+            {
+                case ConditionOperator.Equals: case ConditionOperator.EqualTo: return order == 0;
+                case ConditionOperator.NotEquals: return order != 0;
+                case ConditionOperator.LessThan: return order < 0;
+                case ConditionOperator.LessThanOrEqualTo: return order <= 0;
+                case ConditionOperator.GreaterThan: return order > 0;
+                case ConditionOperator.GreaterThanOrEqualTo: return order >= 0;
+                case ConditionOperator.Contains: case ConditionOperator.Like: return a.IndexOf(b, cmp) >= 0;
+                case ConditionOperator.StartsWith: case ConditionOperator.BeginsWith: return a.StartsWith(b, cmp);
+            }
+            return false;
+        }
+    }
+
+    /// <summary>Appearances that a cell takes when its value meets their conditions.</summary>
+    public class ConditionValueAppearance
+    {
+        private readonly ICondition[] conditions;
+        private readonly Appearance[] appearances;
+        public ConditionValueAppearance(ICondition[] conditions, Appearance[] appearances) { this.conditions = conditions; this.appearances = appearances; }
+        public bool ApplyAllMatchingConditions { get; set; }
+
+        /// <summary>The appearances of the conditions the value meets: the first, or all of them.</summary>
+        public List<Appearance> For(object value)
+        {
+            var found = new List<Appearance>();
+            for (int i = 0; i < conditions.Length && i < appearances.Length; i++)
+                if (conditions[i].Matches(value)) { found.Add(appearances[i]); if (!ApplyAllMatchingConditions) break; }
+            return found;
+        }
+    }
 }

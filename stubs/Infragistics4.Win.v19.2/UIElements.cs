@@ -36,6 +36,14 @@ namespace Infragistics.Win
             return null;
         }
 
+        /// <summary>The deepest element under a point of the control, or this one.</summary>
+        public virtual UIElement ElementFromPoint(Point point)
+        {
+            if (!Rect.Contains(point)) return null;
+            foreach (var c in ChildElements) { var e = c.ElementFromPoint(point); if (e != null) return e; }
+            return this;
+        }
+
         /// <summary>The object of the given type this element or one of its parents stands for.</summary>
         public object GetContext(Type type)
         {
