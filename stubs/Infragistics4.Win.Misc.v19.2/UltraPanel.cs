@@ -33,7 +33,19 @@ namespace Infragistics.Win.Misc
 
         private void AppearanceChanged(object sender, EventArgs e) { appearance.ApplyTo(this, SystemColors.Control, SystemColors.ControlText); }
 
-        public UIElementBorderStyle BorderStyle2 { get; set; }
+        private UIElementBorderStyle borderStyle;
+        /// <summary>The panel's border: none, a sunken one for the inset styles, else a line.</summary>
+        public new UIElementBorderStyle BorderStyle
+        {
+            get { return borderStyle; }
+            set
+            {
+                borderStyle = value;
+                base.BorderStyle = value == UIElementBorderStyle.Default || value == UIElementBorderStyle.None ? System.Windows.Forms.BorderStyle.None
+                    : value == UIElementBorderStyle.Inset || value == UIElementBorderStyle.InsetSoft ? System.Windows.Forms.BorderStyle.Fixed3D
+                    : System.Windows.Forms.BorderStyle.FixedSingle;
+            }
+        }
         public bool UseAppStyling { get; set; }
     }
 

@@ -6,7 +6,7 @@ Namespace CybenixService
     ''' different contract name.
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
-     System.ServiceModel.ServiceContractAttribute(ConfigurationName:="CybenixService.IOrdersService")>  _
+     System.ServiceModel.ServiceContractAttribute(ConfigurationName:="MeldeTo.CybenixService.IOrdersService, MeldeTo")>  _
     Public Interface IOrdersService
         
         ''' <summary>
