@@ -34,7 +34,7 @@ Public Class Checker
 
                     Try
 
-                        myWebClient.DownloadFile("http://feed.updates.example/desktop/version.php?random=" & hi, "version.txt")
+                        myWebClient.DownloadFile(My.Settings.UpdateServer & "version.php?random=" & hi, "version.txt")
                     Catch ex As Exception
 
                     End Try
@@ -54,7 +54,7 @@ Public Class Checker
                         If HasPrevilige Then
                             If MsgBox("A newer version is available. If you wish to update it, click OK to download it.", MsgBoxStyle.OkCancel, "Update application") = MsgBoxResult.Ok Then
                                 NeedsUpdate = True
-                                GlobalVars.UpgradeFileURL = "http://feed.updates.example/desktop/" & Trim(fileName)
+                                GlobalVars.UpgradeFileURL = My.Settings.UpdateServer & Trim(fileName)
 
                             Else
                                 Application.Exit()
@@ -72,7 +72,7 @@ Public Class Checker
                                                         Temp &= Now.ToString("HH:mm:ss") & System.Environment.NewLine
                                                         Temp &= contents & System.Environment.NewLine
                                                         Temp &= Trim(fileName).Replace(vbCrLf, "") & System.Environment.NewLine
-                                                        Temp &= "http://feed.updates.example/desktop/" & Trim(fileName).Replace(vbCrLf, "") & System.Environment.NewLine
+                                                        Temp &= My.Settings.UpdateServer & Trim(fileName).Replace(vbCrLf, "") & System.Environment.NewLine
                                                         Temp &= HasPrevilige.ToString & System.Environment.NewLine
 
                                                     End Sub)
@@ -91,7 +91,7 @@ Public Class Checker
                     Try
                         Dim hi As Integer
                         hi = New Random().Next()
-                        myWebClient.DownloadFile("http://feed.updates.example/desktop/BrokerVersion.php?random=" & hi, "BrokerVersion.txt")
+                        myWebClient.DownloadFile(My.Settings.UpdateServer & "BrokerVersion.php?random=" & hi, "BrokerVersion.txt")
                     Catch ex As Exception
 
                     End Try
@@ -111,7 +111,7 @@ Public Class Checker
                         If HasPrevilige Then
                             If MsgBox("A newer version is available if you wish to downloaded it, press OK.", MsgBoxStyle.OkCancel, "Update application") = MsgBoxResult.Ok Then
                                 NeedsUpdate = True
-                                GlobalVars.UpgradeFileURL = "http://feed.updates.example/desktop/" & Trim(fileName)
+                                GlobalVars.UpgradeFileURL = My.Settings.UpdateServer & Trim(fileName)
 
                             Else
                                 Application.Exit()
@@ -129,7 +129,7 @@ Public Class Checker
                                                         Temp &= Now.ToString("HH:mm:ss") & System.Environment.NewLine
                                                         Temp &= contents & System.Environment.NewLine
                                                         Temp &= Trim(fileName).Replace(vbCrLf, "") & System.Environment.NewLine
-                                                        Temp &= "http://feed.updates.example/desktop/" & Trim(fileName).Replace(vbCrLf, "") & System.Environment.NewLine
+                                                        Temp &= My.Settings.UpdateServer & Trim(fileName).Replace(vbCrLf, "") & System.Environment.NewLine
                                                         Temp &= HasPrevilige.ToString & System.Environment.NewLine
                                                         System.IO.File.WriteAllText("CybenixVersionToDownload.norvarel", Temp)
 
