@@ -51,7 +51,7 @@ Public Class ZalriVioServer
     Public Sub LoadData(port As Integer)
         Try
             Console.WriteLine("start  loading  main data @ " & Now())
-
+            ReadLists()
             Console.WriteLine("End   loading  main data @ " & Now())
         Catch ex As Exception
 
@@ -99,7 +99,31 @@ Public Class ZalriVioServer
 
         End Try
     End Sub
+    ''' <summary>
+    ''' Reads the lists again and publishes them anew. The old mappings are closed first, so that a
+    ''' longer list gets a mapping of its own size.
+    ''' </summary>
     Public Sub ReLoadData()
+        Try
+            ReadLists()
+            If File1 IsNot Nothing Then File1.Dispose()
+            If File2 IsNot Nothing Then File2.Dispose()
+            If File3 IsNot Nothing Then File3.Dispose()
+            createMemoryMarketsFile()
+            createMemoryTickerFile()
+            createMemorySymbolFile()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    ''' <summary>
+    ''' The lists as CYBENIX saves them in the data path (frmMktSettings, frmNewMaster3). A file that
+    ''' is not there leaves its list as it was.
+    ''' </summary>
+    Private Sub ReadLists()
+        If File.Exists(datapath & "\mkts.cybenix") Then MyMarkets = Serializer.DeserializeMarkets(datapath & "\mkts.cybenix")
+        If File.Exists(datapath & "\Tickers.Cybenix") Then MyTickers = Serializer.DeserializeTickers(datapath & "\Tickers.Cybenix")
+        If File.Exists(datapath & "\Symbols.Cybenix") Then MySymbolsList = Serializer.DeserializeSymbols(datapath & "\Symbols.Cybenix")
     End Sub
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
