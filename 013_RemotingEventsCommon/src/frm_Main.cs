@@ -76,12 +76,14 @@ namespace RemotingEvents.Server
     internal static class Channels
     {
         // Both ends pass objects (the client's EventProxy, its delegates) by reference, so the
-        // formatters accept full type information.
+        // formatters accept full type information; the channels therefore listen on this machine only.
         internal static TcpChannel Create(string name, int port)
         {
             IDictionary props = new Hashtable();
             props["name"] = name;
             props["port"] = port;
+            props["bindTo"] = System.Net.IPAddress.Loopback.ToString();
+            props["machineName"] = "localhost";
             return new TcpChannel(props, new BinaryClientFormatterSinkProvider(),
                 new BinaryServerFormatterSinkProvider { TypeFilterLevel = TypeFilterLevel.Full });
         }

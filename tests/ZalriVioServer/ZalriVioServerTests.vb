@@ -28,6 +28,9 @@ Public Class ZalriVioServerTests
                 Threading.Thread.Sleep(100)
             End While
             client.Close()
+            For Each remotingServer In Windows.Forms.Application.OpenForms.OfType(Of RemotingEvents.Server.frm_Main)().ToList()
+                remotingServer.Close()
+            Next
             Xunit.Assert.Equal(3, server.MyTickers.Count)
         End Using
     End Sub
