@@ -59,6 +59,8 @@ namespace Infragistics.Win.Misc
         public UltraPopupControlContainer(System.ComponentModel.IContainer container) { container?.Add(this); }
 
         public Control PopupControl { get; set; }
+        /// <summary>Raised when the pop-up window closes.</summary>
+        public event EventHandler Closed;
         public bool IsDisplayed { get { return dropDown != null && dropDown.Visible; } }
 
         public void Show(Control owner, Point location)
@@ -70,6 +72,7 @@ namespace Infragistics.Win.Misc
                 dropDown = new ToolStripDropDown { Padding = Padding.Empty, AutoClose = true };
                 host = new ToolStripControlHost(PopupControl) { Margin = Padding.Empty, Padding = Padding.Empty, AutoSize = false };
                 dropDown.Items.Add(host);
+                dropDown.Closed += (s, e) => Closed?.Invoke(this, EventArgs.Empty);
             }
             PopupControl.Visible = true;
             host.Size = PopupControl.Size;

@@ -23,6 +23,29 @@ namespace Infragistics.Win.UltraWinEditors
         }
 
         public event EventHandler ValueChanged;
+        public event EventHandler SelectionChanged;
+        public event CancelEventHandler BeforeDropDown;
+        public event EventHandler AfterDropDown;
+        public event EventHandler AfterCloseUp;
+
+        /// <summary>BeforeDropDown may keep the list closed.</summary>
+        protected override void OnDropDown(EventArgs e)
+        {
+            if (BeforeDropDown != null)
+            {
+                var args = new CancelEventArgs();
+                BeforeDropDown(this, args);
+                if (args.Cancel) { BeginInvoke(new Action(() => DroppedDown = false)); return; }
+            }
+            base.OnDropDown(e);
+            AfterDropDown?.Invoke(this, EventArgs.Empty);
+        }
+
+        protected override void OnDropDownClosed(EventArgs e)
+        {
+            base.OnDropDownClosed(e);
+            AfterCloseUp?.Invoke(this, EventArgs.Empty);
+        }
 
         public new ValueListItemsCollection Items { get; private set; }
         public new ValueListItem SelectedItem
@@ -43,6 +66,7 @@ namespace Infragistics.Win.UltraWinEditors
         {
             base.OnSelectedIndexChanged(e);
             ValueChanged?.Invoke(this, EventArgs.Empty);
+            SelectionChanged?.Invoke(this, EventArgs.Empty);
         }
 
         protected override void OnDrawItem(DrawItemEventArgs e)

@@ -7,6 +7,8 @@ using System.Collections;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Windows.Forms;
+using System.Runtime.Serialization;
+using System.Text.RegularExpressions;
 using Infragistics.Shared;
 
 namespace Infragistics.Win.UltraWinGrid
@@ -40,6 +42,8 @@ namespace Infragistics.Win.UltraWinGrid
         {
             var list = Host?.List as IBindingList;
             if (list == null) return null;
+            var grid = Host as UltraGrid;
+            if (grid != null && !grid.AllowsInsert(this)) return null;
             var item = list.AddNew();
             return ((UltraGrid)Host).Rows.For(item);
         }
@@ -47,7 +51,13 @@ namespace Infragistics.Win.UltraWinGrid
         public int Index { get { return 0; } }
         public SummarySettingsCollection Summaries { get; } = new SummarySettingsCollection();
         public SortedColumnsCollection SortedColumns { get; } = new SortedColumnsCollection();
-        public ColumnFiltersCollection ColumnFilters { get; } = new ColumnFiltersCollection();
+        private ColumnFiltersCollection columnFilters;
+        /// <summary>The filters of the band; a band bound anew keeps those of the band it replaces.</summary>
+        public ColumnFiltersCollection ColumnFilters
+        {
+            get { if (columnFilters == null) columnFilters = new ColumnFiltersCollection { Band = this }; return columnFilters; }
+            internal set { columnFilters = value; if (value != null) value.Band = this; }
+        }
         internal IGridHost Host { get { return Layout?.Host; } }
 
         internal bool Matches(PropertyDescriptorCollection p) { return ReferenceEquals(p, props) || (props != null && p.Count == props.Count && SameNames(p)); }
@@ -266,31 +276,134 @@ namespace Infragistics.Win.UltraWinGrid
         IEnumerator IEnumerable.GetEnumerator() { return items.GetEnumerator(); }
     }
 
+    /// <summary>The conditions on one column that a row must meet (all, or one of them with Or).</summary>
     public class ColumnFilter
     {
-        public FilterConditionsCollection FilterConditions { get; } = new FilterConditionsCollection();
-        public FilterLogicalOperator LogicalOperator { get; set; }
+        internal ColumnFilter(ColumnFiltersCollection owner, string key)
+        {
+            Owner = owner; Key = key;
+            FilterConditions = new FilterConditionsCollection(this);
+        }
+        internal readonly ColumnFiltersCollection Owner;
+        internal readonly string Key;
+        public FilterConditionsCollection FilterConditions { get; private set; }
+        private FilterLogicalOperator logicalOperator;
+        public FilterLogicalOperator LogicalOperator { get { return logicalOperator; } set { logicalOperator = value; Changed(); } }
+        public UltraGridColumn Column { get { return Owner.Band?.Columns.Find(Key); } }
         public void ClearFilterConditions() { FilterConditions.Clear(); }
+
+        public bool MeetsCriteria(UltraGridRow row)
+        {
+            if (FilterConditions.Count == 0) return true;
+            foreach (var c in FilterConditions)
+            {
+                bool met = c.MeetsCriteria(row, Key);
+                if (LogicalOperator == FilterLogicalOperator.Or && met) return true;
+                if (LogicalOperator == FilterLogicalOperator.And && !met) return false;
+            }
+            return LogicalOperator == FilterLogicalOperator.And;
+        }
+
+        internal void Changed() { Owner.Changed(); }
     }
 
-    public class FilterCondition
+    /// <summary>A comparison of a row's cell with a value; Custom conditions override MeetsCriteria.</summary>
+    [Serializable]
+    public class FilterCondition : ISerializable
     {
         public FilterCondition(FilterComparisionOperator op, object value) { ComparisionOperator = op; CompareValue = value; }
+        public FilterCondition(UltraGridColumn column, FilterComparisionOperator op, object value) : this(op, value) { Column = column; }
+        protected FilterCondition(SerializationInfo info, StreamingContext context)
+        {
+            ComparisionOperator = (FilterComparisionOperator)info.GetInt32("Operator");
+            CompareValue = info.GetValue("CompareValue", typeof(object));
+        }
+        public virtual void GetObjectData(SerializationInfo info, StreamingContext context)
+        {
+            info.AddValue("Operator", (int)ComparisionOperator);
+            info.AddValue("CompareValue", CompareValue);
+        }
+
+        public UltraGridColumn Column { get; private set; }
         public FilterComparisionOperator ComparisionOperator { get; set; }
         public object CompareValue { get; set; }
+
+        internal bool MeetsCriteria(UltraGridRow row, string key)
+        {
+            if (Column == null && row != null && row.Cells.Exists(key)) Column = row.Band?.Columns.Find(key);
+            return MeetsCriteria(row);
+        }
+
+        /// <summary>Whether the row's cell of the column compares with CompareValue as the operator says.</summary>
+        public virtual bool MeetsCriteria(UltraGridRow row)
+        {
+            if (row == null || Column == null || !row.Cells.Exists(Column.Key)) return true;
+            object v = row.Cells[Column.Key].Value;
+            string a = v == null || v is DBNull ? "" : Convert.ToString(v);
+            string b = CompareValue == null || CompareValue is DBNull ? "" : Convert.ToString(CompareValue);
+            var ci = StringComparison.OrdinalIgnoreCase;
+            double x, y;
+            int order = double.TryParse(a, out x) && double.TryParse(b, out y) ? x.CompareTo(y) : string.Compare(a, b, ci);
+            switch (ComparisionOperator)
+            {
+                case FilterComparisionOperator.Equals: return order == 0;
+                case FilterComparisionOperator.NotEquals: return order != 0;
+                case FilterComparisionOperator.LessThan: return order < 0;
+                case FilterComparisionOperator.LessThanOrEqualTo: return order <= 0;
+                case FilterComparisionOperator.GreaterThan: return order > 0;
+                case FilterComparisionOperator.GreaterThanOrEqualTo: return order >= 0;
+                case FilterComparisionOperator.Like: return Like(a, b);
+                case FilterComparisionOperator.NotLike: return !Like(a, b);
+                case FilterComparisionOperator.Match: return Regex.IsMatch(a, b, RegexOptions.IgnoreCase);
+                case FilterComparisionOperator.DoesNotMatch: return !Regex.IsMatch(a, b, RegexOptions.IgnoreCase);
+                case FilterComparisionOperator.StartsWith: return a.StartsWith(b, ci);
+                case FilterComparisionOperator.DoesNotStartWith: return !a.StartsWith(b, ci);
+                case FilterComparisionOperator.Contains: return a.IndexOf(b, ci) >= 0;
+                case FilterComparisionOperator.DoesNotContain: return a.IndexOf(b, ci) < 0;
+                case FilterComparisionOperator.EndsWith: return a.EndsWith(b, ci);
+                case FilterComparisionOperator.DoesNotEndWith: return !a.EndsWith(b, ci);
+            }
+            return true;
+        }
+
+        /// <summary>A wildcard match: * any text, ? one character, # one digit.</summary>
+        private static bool Like(string text, string pattern)
+        {
+            string rx = "^" + Regex.Escape(pattern).Replace("\\*", ".*").Replace("\\?", ".").Replace("\\#", "[0-9]") + "$";
+            return Regex.IsMatch(text, rx, RegexOptions.IgnoreCase | RegexOptions.Singleline);
+        }
     }
 
     public class FilterConditionsCollection : List<FilterCondition>
     {
-        public FilterCondition Add(FilterComparisionOperator op, object value) { var c = new FilterCondition(op, value); base.Add(c); return c; }
+        private readonly ColumnFilter owner;
+        internal FilterConditionsCollection(ColumnFilter owner) { this.owner = owner; }
+        public FilterCondition Add(FilterComparisionOperator op, object value) { var c = new FilterCondition(op, value); Add(c); return c; }
+        public new void Add(FilterCondition condition) { base.Add(condition); owner.Changed(); }
+        public new void Clear() { base.Clear(); owner.Changed(); }
+        public new void Remove(FilterCondition condition) { base.Remove(condition); owner.Changed(); }
     }
 
-    public class ColumnFiltersCollection
+    /// <summary>The band's column filters by column key or position; a change filters the grid's rows again.</summary>
+    public class ColumnFiltersCollection : IEnumerable<ColumnFilter>
     {
         private readonly Dictionary<string, ColumnFilter> filters = new Dictionary<string, ColumnFilter>(StringComparer.OrdinalIgnoreCase);
-        public ColumnFilter this[string key] { get { ColumnFilter f; if (!filters.TryGetValue(key, out f)) filters[key] = f = new ColumnFilter(); return f; } }
+        internal UltraGridBand Band;
+        public ColumnFilter this[string key] { get { ColumnFilter f; if (!filters.TryGetValue(key, out f)) filters[key] = f = new ColumnFilter(this, key); return f; } }
         public ColumnFilter this[UltraGridColumn column] { get { return this[column.Key]; } }
-        public void ClearAllFilters() { filters.Clear(); }
+        public ColumnFilter this[int index] { get { return this[Band.Columns[index].Key]; } }
+        public void ClearAllFilters() { filters.Clear(); Changed(); }
         public int Count { get { return filters.Count; } }
+        public IEnumerator<ColumnFilter> GetEnumerator() { return filters.Values.GetEnumerator(); }
+        IEnumerator IEnumerable.GetEnumerator() { return filters.Values.GetEnumerator(); }
+
+        /// <summary>Whether the row meets every column's filter.</summary>
+        internal bool Passes(UltraGridRow row)
+        {
+            foreach (var f in filters.Values) if (!f.MeetsCriteria(row)) return false;
+            return true;
+        }
+
+        internal void Changed() { (Band?.Host as UltraGrid)?.ApplyFilters(); }
     }
 }

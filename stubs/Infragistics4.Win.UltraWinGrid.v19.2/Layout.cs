@@ -213,8 +213,10 @@ namespace Infragistics.Win.UltraWinGrid
                 if (props == null) return new BandsCollection(serialized);
                 if (bound.Count == 0 || !bound[0].Matches(props))
                 {
+                    var filters = bound.Count > 0 ? bound[0].ColumnFilters : null;
                     bound.Clear();
                     var band = new UltraGridBand("Band 0", -1) { Layout = this };
+                    if (filters != null) band.ColumnFilters = filters;
                     band.BindTo(props, serialized.Count > 0 ? serialized[0] : null);
                     bound.Add(band);
                 }
@@ -226,7 +228,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         public void PerformAutoResizeColumns(bool sizeHiddenColumns, PerformAutoSizeType type) { Host?.AutoResizeColumns(); }
         public void PerformAutoResizeColumns(bool sizeHiddenColumns, PerformAutoSizeType type, bool includeHeader) { Host?.AutoResizeColumns(); }
-        public void RefreshFilters() { }
+        public void RefreshFilters() { (Host as UltraGrid)?.ApplyFilters(); }
     }
 
     public class BandsSerializer

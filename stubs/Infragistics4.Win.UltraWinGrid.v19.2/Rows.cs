@@ -36,7 +36,16 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridBand Band { get { var b = host.DisplayLayout.Bands; return b.Count > 0 ? b[0] : null; } }
         public UltraGridRow ParentRow { get { return null; } }
         public bool IsGroupByRow { get { return false; } }
-        public bool IsFilteredOut { get { return false; } }
+        /// <summary>Whether the row fails one of its band's column filters.</summary>
+        public bool IsFilteredOut { get { var b = Band; return b != null && !b.ColumnFilters.Passes(this); } }
+        /// <summary>Shows or hides the row for the filters, leaving a row hidden by code hidden.</summary>
+        internal void ShowFiltered(bool filteredOut, HashSet<object> hiddenByFilter)
+        {
+            var r = ViewRow;
+            if (r == null) return;
+            if (filteredOut && r.Visible) { SetVisible(r, false); hiddenByFilter.Add(ListObject); }
+            else if (!filteredOut && hiddenByFilter.Remove(ListObject)) SetVisible(r, true);
+        }
         public bool IsExpandable { get { return false; } }
         public bool IsAddRow { get { return false; } }
         public bool IsDataRow { get { return true; } }

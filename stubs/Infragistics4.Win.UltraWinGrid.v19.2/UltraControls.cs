@@ -148,7 +148,163 @@ namespace Infragistics.Win.UltraWinGrid
             ActiveRowScrollRegion = new RowScrollRegion(this);
             base.CellMouseEnter += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) MouseEnterElement?.Invoke(this, new UIElementEventArgs(CellElement(e.RowIndex, e.ColumnIndex))); };
             base.CellMouseLeave += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) MouseLeaveElement?.Invoke(this, new UIElementEventArgs(CellElement(e.RowIndex, e.ColumnIndex))); };
+            base.RowsAdded += (s, e) =>
+            {
+                if (DisplayLayout.Bands.Count == 0 || DisplayLayout.Bands[0].ColumnFilters.Count == 0) return;
+                for (int i = e.RowIndex; i < e.RowIndex + e.RowCount && i < Rows.Count; i++) { var r = Rows[i]; r.ShowFiltered(r.IsFilteredOut, hiddenByFilter); }
+            };
+            base.Sorted += (s, e) => { if (DisplayLayout.Bands.Count > 0) AfterSortChange?.Invoke(this, new BandEventArgs(DisplayLayout.Bands[0])); };
+            base.ColumnDisplayIndexChanged += (s, e) => { if (headerDrag) ColumnPosChanged(PosChanged.Moved, e.Column); };
+            base.ColumnWidthChanged += (s, e) => { if (headerDrag) ColumnPosChanged(PosChanged.Sized, e.Column); };
+            base.CellBeginEdit += (s, e) =>
+            {
+                if (BeforeEnterEditMode != null) { var args = new CancelEventArgs(); BeforeEnterEditMode(this, args); if (args.Cancel) { e.Cancel = true; return; } }
+                BeginInvoke(new Action(() => AfterEnterEditMode?.Invoke(this, EventArgs.Empty)));
+            };
+            base.CellEndEdit += (s, e) => AfterExitEditMode?.Invoke(this, EventArgs.Empty);
+            base.CurrentCellDirtyStateChanged += (s, e) => { if (IsCurrentCellDirty && CurrentCell != null) CellChange?.Invoke(this, new CellEventArgs(CellAt(CurrentCell.RowIndex, CurrentCell.ColumnIndex))); };
+            base.RowEnter += (s, e) => { if (e.RowIndex >= 0 && e.RowIndex < Rows.Count) BeforeRowActivate?.Invoke(this, new RowEventArgs(Rows[e.RowIndex])); };
+            base.CellValueChanged += (s, e) => { if (e.RowIndex >= 0) changedRow = e.RowIndex; };
+            base.RowValidated += (s, e) =>
+            {
+                if (changedRow != e.RowIndex) return;
+                changedRow = -1;
+                if (e.RowIndex < Rows.Count) AfterRowUpdate?.Invoke(this, new RowEventArgs(Rows[e.RowIndex]));
+            };
+            base.DataError += (s, e) =>
+            {
+                var args = new ErrorEventArgs(ErrorType.Data, e.Exception?.Message, e.Exception);
+                Error?.Invoke(this, args);
+                e.ThrowException = false;
+                if (!args.Cancel && Error == null) MessageBox.Show(args.ErrorText, "Data Error");
+            };
         }
+
+        private int changedRow = -1;
+        private bool headerDrag;
+        private Point dragStart = Point.Empty;
+
+        /// <summary>A mouse press on a column header starts a user's column move or resize; on selected rows, a possible drag.</summary>
+        protected override void OnMouseDown(MouseEventArgs e)
+        {
+            var hit = HitTest(e.X, e.Y);
+            headerDrag = hit.Type == DataGridViewHitTestType.ColumnHeader;
+            dragStart = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && base.Rows[hit.RowIndex].Selected ? e.Location : Point.Empty;
+            base.OnMouseDown(e);
+        }
+
+        protected override void OnMouseUp(MouseEventArgs e)
+        {
+            base.OnMouseUp(e);
+            headerDrag = false;
+            dragStart = Point.Empty;
+        }
+
+        /// <summary>Moving the mouse past the drag size with a pressed button on selected rows raises SelectionDrag.</summary>
+        protected override void OnMouseMove(MouseEventArgs e)
+        {
+            base.OnMouseMove(e);
+            if (dragStart.IsEmpty || e.Button != MouseButtons.Left) return;
+            var size = SystemInformation.DragSize;
+            if (Math.Abs(e.X - dragStart.X) < size.Width && Math.Abs(e.Y - dragStart.Y) < size.Height) return;
+            dragStart = Point.Empty;
+            SelectionDrag?.Invoke(this, new CancelEventArgs());
+        }
+
+        /// <summary>A click on a column header sorts by it unless BeforeSortChange cancels.</summary>
+        protected override void OnColumnHeaderMouseClick(DataGridViewCellMouseEventArgs e)
+        {
+            if (BeforeSortChange != null && DisplayLayout.Bands.Count > 0)
+            {
+                var band = DisplayLayout.Bands[0];
+                var args = new BeforeSortChangeEventArgs(band, band.SortedColumns);
+                BeforeSortChange(this, args);
+                if (args.Cancel) return;
+            }
+            base.OnColumnHeaderMouseClick(e);
+        }
+
+        /// <summary>Raises BeforeColPosChanged and AfterColPosChanged for a column the user moved or sized.</summary>
+        private void ColumnPosChanged(PosChanged kind, DataGridViewColumn viewColumn)
+        {
+            if (DisplayLayout.Bands.Count == 0) return;
+            var column = DisplayLayout.Bands[0].Columns.Find(viewColumn.Name);
+            if (column == null) return;
+            var headers = new[] { column.Header };
+            BeforeColPosChanged?.Invoke(this, new BeforeColPosChangedEventArgs(kind, headers));
+            AfterColPosChanged?.Invoke(this, new AfterColPosChangedEventArgs(kind, headers));
+        }
+
+        /// <summary>BeforeCellActivate may keep a cell from becoming the current one.</summary>
+        protected override bool SetCurrentCellAddressCore(int columnIndex, int rowIndex, bool setAnchorCellAddress, bool validateCurrentCell, bool throughMouseClick)
+        {
+            if (BeforeCellActivate != null && columnIndex >= 0 && rowIndex >= 0 && rowIndex < Rows.Count)
+            {
+                var args = new CancelableCellEventArgs(CellAt(rowIndex, columnIndex));
+                BeforeCellActivate(this, args);
+                if (args.Cancel) return false;
+            }
+            return base.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick);
+        }
+
+        private readonly HashSet<object> hiddenByFilter = new HashSet<object>();
+
+        /// <summary>Hides the rows that fail the band's column filters and shows those that pass again.</summary>
+        internal void ApplyFilters()
+        {
+            if (DisplayLayout.Bands.Count == 0 || base.Rows.Count == 0) return;
+            foreach (var r in Rows) r.ShowFiltered(r.IsFilteredOut, hiddenByFilter);
+        }
+
+        /// <summary>Asks BeforeRowInsert whether a row may be added to the band.</summary>
+        internal bool AllowsInsert(UltraGridBand band)
+        {
+            if (BeforeRowInsert == null) return true;
+            var args = new BeforeRowInsertEventArgs(band, null);
+            BeforeRowInsert(this, args);
+            return !args.Cancel;
+        }
+
+        /// <summary>Shows the column chooser for the grid's columns, after BeforeColumnChooserDisplayed.</summary>
+        public void ShowColumnChooser() { ShowColumnChooser(null); }
+        public void ShowColumnChooser(string caption)
+        {
+            var dialog = new ColumnChooserDialog { Text = caption ?? "" };
+            dialog.ColumnChooserControl.SourceGrid = this;
+            var args = new BeforeColumnChooserDisplayedEventArgs(dialog);
+            BeforeColumnChooserDisplayed?.Invoke(this, args);
+            if (args.Cancel) { dialog.Dispose(); return; }
+            dialog.Show(FindForm());
+        }
+
+        public event BandEventHandler AfterSortChange;
+        public event BeforeSortChangeEventHandler BeforeSortChange;
+        public event AfterColPosChangedEventHandler AfterColPosChanged;
+        public event BeforeColPosChangedEventHandler BeforeColPosChanged;
+        public event BeforeColumnChooserDisplayedEventHandler BeforeColumnChooserDisplayed;
+        public event CancelEventHandler BeforeEnterEditMode;
+        public event EventHandler AfterEnterEditMode;
+        public event EventHandler AfterExitEditMode;
+        public event CancelableCellEventHandler BeforeCellActivate;
+        public event CancelableCellEventHandler BeforeCellCancelUpdate;
+        public event RowEventHandler BeforeRowActivate;
+        public event RowEventHandler AfterRowUpdate;
+        public event CellEventHandler CellChange;
+        public event ErrorEventHandler Error;
+        public event CancelEventHandler SelectionDrag;
+        public event BeforeRowInsertEventHandler BeforeRowInsert;
+        // The stand-in has no filter row, column regions, group-by rows, header check boxes, row edit
+        // template or external summaries: these events are kept for their handlers and not raised.
+        public event AfterRowFilterChangedEventHandler AfterRowFilterChanged;
+        public event BeforeCustomRowFilterDialogEventHandler BeforeCustomRowFilterDialog;
+        public event BeforeRowFilterDropDownPopulateEventHandler BeforeRowFilterDropDownPopulate;
+        public event ColScrollRegionEventHandler AfterColRegionSize;
+        public event ExternalSummaryValueEventHandler ExternalSummaryValueRequested;
+        public event InitializeGroupByRowEventHandler InitializeGroupByRow;
+        public event AfterGroupPosChangedEventHandler AfterGroupPosChanged;
+        public event AfterHeaderCheckStateChangedEventHandler AfterHeaderCheckStateChanged;
+        public event AfterUltraGridPerformActionEventHandler AfterPerformAction;
+        public event AfterRowEditTemplateClosedEventHandler AfterRowEditTemplateClosed;
 
         /// <summary>A cell whose editor component draws itself (a progress bar) is drawn by it.</summary>
         private void PaintEditorComponent(object sender, DataGridViewCellPaintingEventArgs e)
@@ -255,6 +411,8 @@ namespace Infragistics.Win.UltraWinGrid
             ((IGridHost)this).LayoutChanged();
             InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
             if (InitializeRow != null) foreach (var r in Rows) InitializeRow(this, new InitializeRowEventArgs(r, false));
+            hiddenByFilter.Clear();
+            ApplyFilters();
         }
 
         private bool restoring;
@@ -299,9 +457,9 @@ namespace Infragistics.Win.UltraWinGrid
 
         public bool PerformAction(UltraGridAction action)
         {
-            if (action == UltraGridAction.EnterEditMode) return BeginEdit(true);
-            if (action == UltraGridAction.ExitEditMode) return EndEdit();
-            return false;
+            bool done = action == UltraGridAction.EnterEditMode ? BeginEdit(true) : action == UltraGridAction.ExitEditMode && EndEdit();
+            if (done) AfterPerformAction?.Invoke(this, new AfterUltraGridPerformActionEventArgs(action));
+            return done;
         }
         public void UpdateData() { EndEdit(); Manager?.EndCurrentEdit(); }
         public void BeginUpdate() { SuspendLayout(); }
@@ -326,6 +484,33 @@ namespace Infragistics.Win.UltraWinGrid
         public event RowSelectedEventHandler RowSelected;
         public event InitializeLayoutEventHandler InitializeLayout;
         public event CheckStateChangedEventHandler CheckStateChanged;
+        public event EventHandler ValueChanged;
+        public event CancelEventHandler BeforeDropDown;
+        public event EventHandler AfterDropDown;
+        public event EventHandler AfterCloseUp;
+        /// <summary>Raised when the rows of the list change (a new data source).</summary>
+        public event ValueListChangedEventHandler ListChanged;
+        // The combo has no filter row; kept for its handlers and not raised.
+        public event BeforeRowFilterDropDownPopulateEventHandler BeforeRowFilterDropDownPopulate;
+
+        /// <summary>BeforeDropDown may keep the list closed.</summary>
+        protected override void OnDropDown(EventArgs e)
+        {
+            if (BeforeDropDown != null)
+            {
+                var args = new CancelEventArgs();
+                BeforeDropDown(this, args);
+                if (args.Cancel) { BeginInvoke(new Action(() => DroppedDown = false)); return; }
+            }
+            base.OnDropDown(e);
+            AfterDropDown?.Invoke(this, EventArgs.Empty);
+        }
+
+        protected override void OnDropDownClosed(EventArgs e)
+        {
+            base.OnDropDownClosed(e);
+            AfterCloseUp?.Invoke(this, EventArgs.Empty);
+        }
         public EditorCheckedListSettings CheckedListSettings { get; } = new EditorCheckedListSettings();
         public object CalcManager { get; set; }
 
@@ -389,6 +574,7 @@ namespace Infragistics.Win.UltraWinGrid
                 SelectedIndex = -1;
                 Text = text;
                 InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
+                ListChanged?.Invoke(this, new ValueListChangedEventArgs(ValueListChangeType.Reset));
             }
         }
         public void SetDataBinding(object source, string member) { DataSource = source; }
@@ -421,6 +607,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             base.OnSelectedIndexChanged(e);
             RowSelected?.Invoke(this, new RowSelectedEventArgs(SelectedRow));
+            ValueChanged?.Invoke(this, EventArgs.Empty);
         }
 
         public bool PerformAction(UltraComboAction action)

@@ -11,7 +11,7 @@ namespace Infragistics.Win.UltraWinTabs
 {
     public enum TabCloseButtonLocation { Default, None, HeaderArea, Tab }
     public enum TabLayoutStyle { Default, SingleRowAutoSize, SingleRowFixed, SingleRowFixedWithOverflow, SingleRowSizeToFit, MultiRowAutoSize }
-    public enum TabOrientation { Default, TopLeft, TopRight, BottomLeft, BottomRight, LeftTop, RightTop }
+    public enum TabOrientation { Default, TopLeft, TopRight, BottomLeft, BottomRight, LeftTop, LeftBottom, RightTop, RightBottom }
     public enum TabStyle { Default, Flat, VisualStudio2005, Office2007 }
     public enum TextOrientation { Default, Horizontal, Vertical }
 }

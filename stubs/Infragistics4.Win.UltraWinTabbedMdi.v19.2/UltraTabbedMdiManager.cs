@@ -1,6 +1,7 @@
 // Stand-in for Infragistics.Win.UltraWinTabbedMdi.UltraTabbedMdiManager (Infragistics4.Win.UltraWinTabbedMdi.v19.2):
 // the component that shows the children of an MDI parent as tabs. While enabled, the stand-in shows
-// each child the parent activates maximised, one at a time, as a tab page would be.
+// each child the parent activates maximised, one at a time, as a tab page would be. Also the tab
+// settings it keeps, MdiTab (a child form's tab) and MdiTabEventArgs.
 using System;
 using System.ComponentModel;
 using System.Windows.Forms;
@@ -15,6 +16,22 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         public UltraTabbedMdiManager(IContainer container) { container?.Add(this); }
 
         public bool Enabled { get; set; } = true;
+        public Appearance Appearance { get; set; } = new Appearance();
+        public string SettingsKey { get; set; }
+        public bool UseMnemonics { get; set; }
+        public ViewStyle ViewStyle { get; set; }
+        public MdiTabGroupSettings TabGroupSettings { get; } = new MdiTabGroupSettings();
+        public MdiTabSettings TabSettings { get; } = new MdiTabSettings();
+        /// <summary>Puts the tab groups back to the default orientation.</summary>
+        public void ResetOrientation() { TabGroupSettings.TabOrientation = Infragistics.Win.UltraWinTabs.TabOrientation.Default; }
+
+        private int updating;
+        /// <summary>Between BeginUpdate and EndUpdate activated children are left as they are.</summary>
+        public void BeginUpdate() { updating++; }
+        public void EndUpdate() { if (updating > 0) updating--; }
+
+        /// <summary>The tab of a child form of the MDI parent, or null.</summary>
+        public MdiTab TabFromForm(Form form) { return form != null && mdiParent != null && form.MdiParent == mdiParent ? new MdiTab(form) : null; }
 
         public Form MdiParent
         {
@@ -30,10 +47,48 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         private void ChildActivated(object sender, EventArgs e)
         {
             var child = mdiParent.ActiveMdiChild;
-            if (Enabled && child != null && child.WindowState != FormWindowState.Maximized) child.WindowState = FormWindowState.Maximized;
+            if (Enabled && updating == 0 && child != null && child.WindowState != FormWindowState.Maximized) child.WindowState = FormWindowState.Maximized;
         }
 
         public void BeginInit() { }
         public void EndInit() { }
     }
+
+    public enum ViewStyle { Default, Standard, Office2003, VisualStudio2005, Office2007, Office2010, Office2013, VisualStudio2012 }
+    public enum DefaultableTabScrollButtons { Default, None, Always, Automatic, FirstLast, NextPrevious, NextPagePreviousPage }
+
+    public class MdiTabGroupSettings
+    {
+        public UIElementButtonStyle ButtonStyle { get; set; }
+        public UIElementButtonStyle TabButtonStyle { get; set; }
+        public Infragistics.Win.UltraWinTabs.TabCloseButtonLocation CloseButtonLocation { get; set; }
+        public Infragistics.Win.UltraWinTabs.TabOrientation TabOrientation { get; set; }
+        public DefaultableTabScrollButtons ScrollButtons { get; set; }
+        public int SpaceAfterTabs { get; set; }
+    }
+
+    public class MdiTabSettings
+    {
+        public Appearance ActiveTabAppearance { get; set; } = new Appearance();
+        public Appearance TabAppearance { get; set; } = new Appearance();
+    }
+
+    /// <summary>The tab of one MDI child form.</summary>
+    public class MdiTab
+    {
+        public MdiTab(Form form) { Form = form; }
+        public Form Form { get; private set; }
+        public string Text { get { return Form.Text; } }
+        /// <summary>Whether the tab's form is the parent's active child.</summary>
+        public bool IsFormActive { get { return Form.MdiParent != null && Form.MdiParent.ActiveMdiChild == Form; } }
+        public void Close() { Form.Close(); }
+        public void Activate() { Form.Activate(); }
+    }
+
+    public class MdiTabEventArgs : EventArgs
+    {
+        public MdiTabEventArgs(MdiTab tab) { Tab = tab; }
+        public MdiTab Tab { get; private set; }
+    }
+    public delegate void MdiTabEventHandler(object sender, MdiTabEventArgs e);
 }

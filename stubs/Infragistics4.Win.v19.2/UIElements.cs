@@ -3,6 +3,7 @@
 // MouseEnterElement and MouseLeaveElement with the element under the mouse. A creation filter is
 // told when an element's children are made. Also the tool tip window of Infragistics.Win.
 using System;
+using System.Collections;
 using System.Collections.Generic;
 using System.Drawing;
 
@@ -27,7 +28,7 @@ namespace Infragistics.Win
         /// <summary>The first element under this one (depth first) of the given type, or null.</summary>
         public UIElement GetDescendant(Type type)
         {
-            foreach (var c in ChildElements)
+            foreach (UIElement c in ChildElements)
             {
                 if (type.IsInstanceOfType(c)) return c;
                 var d = c.GetDescendant(type);
@@ -40,7 +41,7 @@ namespace Infragistics.Win
         public virtual UIElement ElementFromPoint(Point point)
         {
             if (!Rect.Contains(point)) return null;
-            foreach (var c in ChildElements) { var e = c.ElementFromPoint(point); if (e != null) return e; }
+            foreach (UIElement c in ChildElements) { var e = c.ElementFromPoint(point); if (e != null) return e; }
             return this;
         }
 
@@ -53,7 +54,61 @@ namespace Infragistics.Win
         }
     }
 
-    public class UIElementsCollection : List<UIElement> { }
+    /// <summary>The child elements of an element, in drawing order.</summary>
+    public class UIElementsCollection : ArrayList
+    {
+        public new UIElement this[int index] { get { return (UIElement)base[index]; } set { base[index] = value; } }
+    }
+
+    /// <summary>An element showing an image and a text, with its image and text parts.</summary>
+    public class ImageAndTextUIElement : UIElement
+    {
+        public ImageAndTextUIElement(UIElement parent) : base(parent, parent == null ? Rectangle.Empty : parent.Rect, null) { }
+
+        public class ImageAndTextDependentImageUIElement : UIElement
+        {
+            public ImageAndTextDependentImageUIElement(UIElement parent) : base(parent, parent == null ? Rectangle.Empty : parent.Rect, null) { }
+        }
+        public class ImageAndTextDependentTextUIElement : TextUIElement
+        {
+            public ImageAndTextDependentTextUIElement(UIElement parent, string text) : base(parent, text) { }
+        }
+    }
+
+    /// <summary>A clickable element (a button drawn by a control); a click calls OnClick.</summary>
+    public abstract class ButtonUIElementBase : UIElement
+    {
+        protected ButtonUIElementBase(UIElement parent) : base(parent, parent == null ? Rectangle.Empty : parent.Rect, null) { }
+        protected virtual void OnClick() { }
+        /// <summary>What a mouse click on the element does.</summary>
+        public void PerformClick() { OnClick(); }
+    }
+
+    /// <summary>Tells how an element's children were adjusted by a creation filter.</summary>
+    public class UIElementAdjustedEventArgs : EventArgs
+    {
+        public UIElementAdjustedEventArgs(UIElement element) { Element = element; }
+        public UIElement Element { get; private set; }
+    }
+
+    /// <summary>A property of a control's sub-object changed: its id and the object.</summary>
+    public class PropertyChangedEventArgs : EventArgs
+    {
+        public PropertyChangedEventArgs(object changedObject, object propId) { ChangedObject = changedObject; PropId = propId; }
+        public object ChangedObject { get; private set; }
+        public object PropId { get; private set; }
+    }
+    public delegate void PropertyChangedEventHandler(object sender, PropertyChangedEventArgs e);
+
+    public enum ValueListChangeType { ItemAdded, ItemRemoved, ItemsCleared, Reset }
+
+    /// <summary>A value list's items changed.</summary>
+    public class ValueListChangedEventArgs : EventArgs
+    {
+        public ValueListChangedEventArgs(ValueListChangeType changeType) { ChangeType = changeType; }
+        public ValueListChangeType ChangeType { get; private set; }
+    }
+    public delegate void ValueListChangedEventHandler(object sender, ValueListChangedEventArgs e);
 
     public class TextUIElement : UIElement
     {
@@ -85,5 +140,20 @@ namespace Infragistics.Win
         public void Show() { if (control != null) tip.Show(ToolTipText ?? "", control); }
         public void Hide() { if (control != null) tip.Hide(control); }
         public void Dispose() { tip.Dispose(); }
+    }
+}
+
+namespace Infragistics.Win.UltraWinTabs
+{
+    /// <summary>The close button drawn on a tab; a click closes the tab's form.</summary>
+    public class TabCloseButtonUIElement : ButtonUIElementBase
+    {
+        public TabCloseButtonUIElement(UIElement parent) : base(parent) { }
+
+        protected override void OnClick()
+        {
+            var form = GetContext(typeof(System.Windows.Forms.Form)) as System.Windows.Forms.Form;
+            form?.Close();
+        }
     }
 }

@@ -1,0 +1,145 @@
+// Stand-in for the editor controls of Infragistics.Win.UltraWinEditors (Infragistics4.Win.UltraWinEditors.v19.2):
+// UltraTextEditor on a TextBox (Value is its text), UltraCheckEditor on a CheckBox, UltraRadioButton on a
+// RadioButton, UltraPictureBox on a PictureBox, UltraDateTimeEditor on a DateTimePicker, each showing its
+// Appearance; UltraControlContainerEditor holds the controls a grid cell would render and edit with.
+using System;
+using System.ComponentModel;
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace Infragistics.Win.UltraWinEditors
+{
+    /// <summary>Keeps a control's Appearance shown on it.</summary>
+    internal sealed class AppearanceHolder
+    {
+        private readonly Control control;
+        private readonly Color back, fore;
+        private Appearance appearance;
+        public AppearanceHolder(Control control, Color back, Color fore) { this.control = control; this.back = back; this.fore = fore; Value = new Appearance(); }
+        public Appearance Value
+        {
+            get { return appearance; }
+            set
+            {
+                if (appearance != null) appearance.Changed -= Changed;
+                appearance = value ?? new Appearance();
+                appearance.Changed += Changed;
+                Changed(this, EventArgs.Empty);
+            }
+        }
+        private void Changed(object sender, EventArgs e) { appearance.ApplyTo(control, back, fore); }
+    }
+
+    public class UltraTextEditor : TextBox, ISupportInitialize
+    {
+        private readonly AppearanceHolder appearance;
+
+        public UltraTextEditor()
+        {
+            appearance = new AppearanceHolder(this, SystemColors.Window, SystemColors.WindowText);
+            ButtonsLeft = new EditorButtonsCollection();
+            ButtonsRight = new EditorButtonsCollection();
+        }
+
+        public event EventHandler ValueChanged;
+        public event EditorButtonEventHandler EditorButtonClick;
+
+        public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
+        /// <summary>The editor's value: its text.</summary>
+        public object Value { get { return Text; } set { Text = value == null || value is DBNull ? "" : Convert.ToString(value); } }
+        public EditorButtonsCollection ButtonsLeft { get; private set; }
+        public EditorButtonsCollection ButtonsRight { get; private set; }
+        public string NullText { get; set; }
+        public bool UseAppStyling { get; set; }
+        public DefaultableBoolean UseOsThemes { get; set; }
+        public EmbeddableElementDisplayStyle DisplayStyle { get; set; }
+
+        protected override void OnTextChanged(EventArgs e)
+        {
+            base.OnTextChanged(e);
+            ValueChanged?.Invoke(this, EventArgs.Empty);
+        }
+
+        /// <summary>Raises EditorButtonClick for a button of the editor, as a click on it would.</summary>
+        public void PerformEditorButtonClick(EditorButton button) { EditorButtonClick?.Invoke(this, new EditorButtonEventArgs(button, this)); }
+
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+
+    public class UltraCheckEditor : CheckBox, ISupportInitialize
+    {
+        private readonly AppearanceHolder appearance;
+        public UltraCheckEditor() { appearance = new AppearanceHolder(this, SystemColors.Control, SystemColors.ControlText); }
+        public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
+        public bool UseAppStyling { get; set; }
+        public DefaultableBoolean UseOsThemes { get; set; }
+        public EmbeddableElementDisplayStyle DisplayStyle { get; set; }
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+
+    public class UltraRadioButton : RadioButton, ISupportInitialize
+    {
+        private readonly AppearanceHolder appearance;
+        public UltraRadioButton() { appearance = new AppearanceHolder(this, SystemColors.Control, SystemColors.ControlText); }
+        public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
+        public bool UseAppStyling { get; set; }
+        public DefaultableBoolean UseOsThemes { get; set; }
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+
+    public class UltraPictureBox : PictureBox, ISupportInitialize
+    {
+        private readonly AppearanceHolder appearance;
+        public UltraPictureBox() { appearance = new AppearanceHolder(this, SystemColors.Control, SystemColors.ControlText); SizeMode = PictureBoxSizeMode.Zoom; }
+        public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
+        /// <summary>The picture shown: an Image, or nothing.</summary>
+        public new object Image { get { return base.Image; } set { base.Image = value as Image; } }
+        public UIElementBorderStyle BorderStyle { get; set; }
+        public Color BorderShadowColor { get; set; }
+        public bool UseAppStyling { get; set; }
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+
+    public class UltraDateTimeEditor : DateTimePicker, ISupportInitialize
+    {
+        private readonly AppearanceHolder appearance;
+        public UltraDateTimeEditor() { appearance = new AppearanceHolder(this, SystemColors.Window, SystemColors.WindowText); }
+        public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
+        /// <summary>The date shown; Nothing or DBNull leaves the date unchecked.</summary>
+        public new object Value
+        {
+            get { return ShowCheckBox && !Checked ? null : (object)base.Value; }
+            set
+            {
+                if (value == null || value is DBNull) { if (ShowCheckBox) Checked = false; return; }
+                base.Value = Convert.ToDateTime(value);
+                if (ShowCheckBox) Checked = true;
+            }
+        }
+        public DateTime DateTime { get { return base.Value; } set { base.Value = value; } }
+        public string FormatString { get { return CustomFormat; } set { CustomFormat = value; Format = string.IsNullOrEmpty(value) ? DateTimePickerFormat.Short : DateTimePickerFormat.Custom; } }
+        public string MaskInput { get; set; }
+        public bool UseAppStyling { get; set; }
+        public DefaultableBoolean UseOsThemes { get; set; }
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+
+    /// <summary>Lends a control to grid cells: RenderingControl draws a cell, EditingControl edits it.</summary>
+    public class UltraControlContainerEditor : Component, ISupportInitialize
+    {
+        public UltraControlContainerEditor() { }
+        public UltraControlContainerEditor(IContainer container) { container?.Add(this); }
+        public Control ContainingControl { get; set; }
+        public Control RenderingControl { get; set; }
+        public Control EditingControl { get; set; }
+        public string RenderingControlPropertyName { get; set; }
+        public string EditingControlPropertyName { get; set; }
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+}

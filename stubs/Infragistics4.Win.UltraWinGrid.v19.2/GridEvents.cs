@@ -1,0 +1,166 @@
+// Stand-in for the event arguments of UltraGrid and UltraCombo (Infragistics.Win.UltraWinGrid,
+// Infragistics4.Win.UltraWinGrid.v19.2) beyond those in UltraControls.cs: sorting, column moves,
+// the column chooser, cell activation, row updates, errors, filters and summaries.
+using System;
+using System.ComponentModel;
+
+namespace Infragistics.Win.UltraWinGrid
+{
+    public enum PosChanged { Moved, Sized, Swapped, HiddenStateChanged }
+
+    public class BandEventArgs : EventArgs
+    {
+        public BandEventArgs(UltraGridBand band) { Band = band; }
+        public UltraGridBand Band { get; private set; }
+    }
+    public delegate void BandEventHandler(object sender, BandEventArgs e);
+
+    public class BeforeSortChangeEventArgs : CancelEventArgs
+    {
+        public BeforeSortChangeEventArgs(UltraGridBand band, SortedColumnsCollection sortedColumns) { Band = band; SortedColumns = sortedColumns; }
+        public UltraGridBand Band { get; private set; }
+        public SortedColumnsCollection SortedColumns { get; private set; }
+        public bool ProcessMode { get; set; }
+    }
+    public delegate void BeforeSortChangeEventHandler(object sender, BeforeSortChangeEventArgs e);
+
+    public class CancelableCellEventArgs : CancelEventArgs
+    {
+        public CancelableCellEventArgs(UltraGridCell cell) { Cell = cell; }
+        public UltraGridCell Cell { get; private set; }
+    }
+    public delegate void CancelableCellEventHandler(object sender, CancelableCellEventArgs e);
+
+    public class CancelableRowEventArgs : CancelEventArgs
+    {
+        public CancelableRowEventArgs(UltraGridRow row) { Row = row; }
+        public UltraGridRow Row { get; private set; }
+    }
+    public delegate void CancelableRowEventHandler(object sender, CancelableRowEventArgs e);
+
+    public class AfterColPosChangedEventArgs : EventArgs
+    {
+        public AfterColPosChangedEventArgs(PosChanged posChanged, ColumnHeader[] columnHeaders) { PosChanged = posChanged; ColumnHeaders = columnHeaders; }
+        public PosChanged PosChanged { get; private set; }
+        public ColumnHeader[] ColumnHeaders { get; private set; }
+    }
+    public delegate void AfterColPosChangedEventHandler(object sender, AfterColPosChangedEventArgs e);
+
+    public class BeforeColPosChangedEventArgs : CancelEventArgs
+    {
+        public BeforeColPosChangedEventArgs(PosChanged posChanged, ColumnHeader[] columnHeaders) { PosChanged = posChanged; ColumnHeaders = columnHeaders; }
+        public PosChanged PosChanged { get; private set; }
+        public ColumnHeader[] ColumnHeaders { get; private set; }
+    }
+    public delegate void BeforeColPosChangedEventHandler(object sender, BeforeColPosChangedEventArgs e);
+
+    public class BeforeColumnChooserDisplayedEventArgs : CancelEventArgs
+    {
+        public BeforeColumnChooserDisplayedEventArgs(ColumnChooserDialog dialog) { Dialog = dialog; }
+        public ColumnChooserDialog Dialog { get; private set; }
+    }
+    public delegate void BeforeColumnChooserDisplayedEventHandler(object sender, BeforeColumnChooserDisplayedEventArgs e);
+
+    public class BeforeCustomRowFilterDialogEventArgs : CancelEventArgs
+    {
+        public BeforeCustomRowFilterDialogEventArgs(UltraGridColumn column) { Column = column; }
+        public UltraGridColumn Column { get; private set; }
+    }
+    public delegate void BeforeCustomRowFilterDialogEventHandler(object sender, BeforeCustomRowFilterDialogEventArgs e);
+
+    public class BeforeRowFilterDropDownPopulateEventArgs : CancelEventArgs
+    {
+        public BeforeRowFilterDropDownPopulateEventArgs(UltraGridColumn column, ValueList valueList) { Column = column; ValueList = valueList; }
+        public UltraGridColumn Column { get; private set; }
+        public ValueList ValueList { get; private set; }
+        public bool Handled { get; set; }
+    }
+    public delegate void BeforeRowFilterDropDownPopulateEventHandler(object sender, BeforeRowFilterDropDownPopulateEventArgs e);
+
+    public class AfterRowFilterChangedEventArgs : EventArgs
+    {
+        public AfterRowFilterChangedEventArgs(UltraGridColumn column, ColumnFilter newColumnFilter) { Column = column; NewColumnFilter = newColumnFilter; }
+        public UltraGridColumn Column { get; private set; }
+        public ColumnFilter NewColumnFilter { get; private set; }
+    }
+    public delegate void AfterRowFilterChangedEventHandler(object sender, AfterRowFilterChangedEventArgs e);
+
+    public class BeforeRowInsertEventArgs : CancelEventArgs
+    {
+        public BeforeRowInsertEventArgs(UltraGridBand band, UltraGridRow parentRow) { Band = band; ParentRow = parentRow; }
+        public UltraGridBand Band { get; private set; }
+        public UltraGridRow ParentRow { get; private set; }
+    }
+    public delegate void BeforeRowInsertEventHandler(object sender, BeforeRowInsertEventArgs e);
+
+    public class ErrorEventArgs : EventArgs
+    {
+        public ErrorEventArgs(ErrorType errorType, string errorText, Exception exception) { ErrorType = errorType; ErrorText = errorText; Exception = exception; }
+        public ErrorType ErrorType { get; private set; }
+        public string ErrorText { get; set; }
+        public Exception Exception { get; private set; }
+        public bool Cancel { get; set; }
+    }
+    public delegate void ErrorEventHandler(object sender, ErrorEventArgs e);
+
+    public class ExternalSummaryValueEventArgs : EventArgs
+    {
+        public ExternalSummaryValueEventArgs(SummaryValue summaryValue) { SummaryValue = summaryValue; }
+        public SummaryValue SummaryValue { get; private set; }
+    }
+    public delegate void ExternalSummaryValueEventHandler(object sender, ExternalSummaryValueEventArgs e);
+
+    /// <summary>The value of one summary over a rows collection.</summary>
+    public class SummaryValue
+    {
+        public SummaryValue(SummarySettings settings, RowsCollection rows) { SummarySettings = settings; ParentRows = rows; }
+        public SummarySettings SummarySettings { get; private set; }
+        public RowsCollection ParentRows { get; private set; }
+        public object Value { get; private set; }
+        public void SetExternalSummaryValue(object value) { Value = value; }
+    }
+
+    public class InitializeGroupByRowEventArgs : EventArgs
+    {
+        public InitializeGroupByRowEventArgs(UltraGridRow row, bool reInitialize) { Row = row; ReInitialize = reInitialize; }
+        public UltraGridRow Row { get; private set; }
+        public bool ReInitialize { get; private set; }
+    }
+    public delegate void InitializeGroupByRowEventHandler(object sender, InitializeGroupByRowEventArgs e);
+
+    public class AfterGroupPosChangedEventArgs : EventArgs
+    {
+        public AfterGroupPosChangedEventArgs(PosChanged posChanged) { PosChanged = posChanged; }
+        public PosChanged PosChanged { get; private set; }
+    }
+    public delegate void AfterGroupPosChangedEventHandler(object sender, AfterGroupPosChangedEventArgs e);
+
+    public class AfterHeaderCheckStateChangedEventArgs : EventArgs
+    {
+        public AfterHeaderCheckStateChangedEventArgs(UltraGridColumn column, RowsCollection rows) { Column = column; Rows = rows; }
+        public UltraGridColumn Column { get; private set; }
+        public RowsCollection Rows { get; private set; }
+    }
+    public delegate void AfterHeaderCheckStateChangedEventHandler(object sender, AfterHeaderCheckStateChangedEventArgs e);
+
+    public class AfterUltraGridPerformActionEventArgs : EventArgs
+    {
+        public AfterUltraGridPerformActionEventArgs(UltraGridAction action) { UltraGridAction = action; }
+        public UltraGridAction UltraGridAction { get; private set; }
+    }
+    public delegate void AfterUltraGridPerformActionEventHandler(object sender, AfterUltraGridPerformActionEventArgs e);
+
+    public class AfterRowEditTemplateClosedEventArgs : EventArgs
+    {
+        public AfterRowEditTemplateClosedEventArgs(UltraGridRow row) { Row = row; }
+        public UltraGridRow Row { get; private set; }
+    }
+    public delegate void AfterRowEditTemplateClosedEventHandler(object sender, AfterRowEditTemplateClosedEventArgs e);
+
+    public class ColScrollRegionEventArgs : EventArgs
+    {
+        public ColScrollRegionEventArgs(object region) { ColScrollRegion = region; }
+        public object ColScrollRegion { get; private set; }
+    }
+    public delegate void ColScrollRegionEventHandler(object sender, ColScrollRegionEventArgs e);
+}
