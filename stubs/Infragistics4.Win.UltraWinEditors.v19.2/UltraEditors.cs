@@ -43,6 +43,12 @@ namespace Infragistics.Win.UltraWinEditors
 
         public event EventHandler ValueChanged;
         public event EditorButtonEventHandler EditorButtonClick;
+        /// <summary>The editor is in edit mode while it has the focus.</summary>
+        public event EventHandler AfterEnterEditMode;
+        public event EventHandler AfterExitEditMode;
+
+        protected override void OnEnter(EventArgs e) { base.OnEnter(e); AfterEnterEditMode?.Invoke(this, EventArgs.Empty); }
+        protected override void OnLeave(EventArgs e) { base.OnLeave(e); AfterExitEditMode?.Invoke(this, EventArgs.Empty); }
 
         public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
         /// <summary>The editor's value: its text.</summary>
@@ -108,6 +114,13 @@ namespace Infragistics.Win.UltraWinEditors
     {
         private readonly AppearanceHolder appearance;
         public UltraDateTimeEditor() { appearance = new AppearanceHolder(this, SystemColors.Window, SystemColors.WindowText); }
+
+        /// <summary>Raised with the element of the whole editor as the mouse enters and leaves it.</summary>
+        public event UIElementEventHandler MouseEnterElement;
+        public event UIElementEventHandler MouseLeaveElement;
+        private UIElement Element { get { return new UIElement(null, ClientRectangle, this) { Control = this }; } }
+        protected override void OnMouseEnter(EventArgs e) { base.OnMouseEnter(e); MouseEnterElement?.Invoke(this, new UIElementEventArgs(Element)); }
+        protected override void OnMouseLeave(EventArgs e) { base.OnMouseLeave(e); MouseLeaveElement?.Invoke(this, new UIElementEventArgs(Element)); }
         public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
         /// <summary>The date shown; Nothing or DBNull leaves the date unchecked.</summary>
         public new object Value

@@ -91,14 +91,16 @@ namespace Infragistics.Win
         public UIElement Element { get; private set; }
     }
 
-    /// <summary>A property of a control's sub-object changed: its id and the object.</summary>
-    public class PropertyChangedEventArgs : EventArgs
+    /// <summary>A property of a control's sub-object changed: its id and the object. It is also a
+    /// System.ComponentModel.PropertyChangedEventArgs, so code under Infragistics.Win that names the
+    /// property-change arguments of System.ComponentModel unqualified keeps working.</summary>
+    public class PropertyChangedEventArgs : System.ComponentModel.PropertyChangedEventArgs
     {
-        public PropertyChangedEventArgs(object changedObject, object propId) { ChangedObject = changedObject; PropId = propId; }
+        public PropertyChangedEventArgs(string propertyName) : base(propertyName) { }
+        public PropertyChangedEventArgs(object changedObject, object propId) : base(Convert.ToString(propId)) { ChangedObject = changedObject; PropId = propId; }
         public object ChangedObject { get; private set; }
         public object PropId { get; private set; }
     }
-    public delegate void PropertyChangedEventHandler(object sender, PropertyChangedEventArgs e);
 
     public enum ValueListChangeType { ItemAdded, ItemRemoved, ItemsCleared, Reset }
 
