@@ -59,6 +59,18 @@ namespace Infragistics.Win.UltraWinEditors
             set { foreach (var i in Items) if (Equals(i.DataValue, value)) { SelectedItem = i; return; } SelectedIndex = -1; }
         }
         public bool UseAppStyling { get; set; }
+        /// <summary>The width of the drop-down list; 0 leaves it as wide as the editor.</summary>
+        public int DropDownListWidth { get { return DropDownWidth; } set { if (value > 0) DropDownWidth = value; } }
+        public EmbeddableElementDisplayStyle DisplayStyle { get; set; }
+        public new UIElementBorderStyle BorderStyle { get; set; }
+        public string NullText { get; set; }
+        /// <summary>Only list items may be chosen: the text box part is not editable.</summary>
+        public bool LimitToList { get { return DropDownStyle == ComboBoxStyle.DropDownList; } set { DropDownStyle = value ? ComboBoxStyle.DropDownList : ComboBoxStyle.DropDown; } }
+        public ValueListSortStyle SortStyle { get { return Sorted ? ValueListSortStyle.Ascending : ValueListSortStyle.None; } set { Sorted = value != ValueListSortStyle.None; } }
+        /// <summary>Clears the chosen item and the text.</summary>
+        public void Clear() { SelectedIndex = -1; Text = ""; }
+        public void CloseUp() { DroppedDown = false; }
+        public void DataBind() { RefreshItems(); }
         public DefaultableBoolean UseOsThemes { get; set; }
         public Appearance Appearance { get; set; } = new Appearance();
 

@@ -53,6 +53,8 @@ namespace Infragistics.Win.UltraWinEditors
         public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
         /// <summary>The editor's value: its text.</summary>
         public object Value { get { return Text; } set { Text = value == null || value is DBNull ? "" : Convert.ToString(value); } }
+        public bool AlwaysInEditMode { get; set; }
+        public TextRenderingMode TextRenderingMode { get; set; }
         public EditorButtonsCollection ButtonsLeft { get; private set; }
         public EditorButtonsCollection ButtonsRight { get; private set; }
         public string NullText { get; set; }
@@ -77,6 +79,12 @@ namespace Infragistics.Win.UltraWinEditors
     {
         private readonly AppearanceHolder appearance;
         public UltraCheckEditor() { appearance = new AppearanceHolder(this, SystemColors.Control, SystemColors.ControlText); }
+        /// <summary>The back colour the designer gives the editor.</summary>
+        public Color BackColorInternal { get { return BackColor; } set { BackColor = value; } }
+        public EditCheckStyle Style { get; set; }
+        public UIElementButtonStyle ButtonStyle { get { return buttonStyle; } set { buttonStyle = value; Appearance2 = value == UIElementButtonStyle.Button || value == UIElementButtonStyle.Button3D; } }
+        private UIElementButtonStyle buttonStyle;
+        private bool Appearance2 { set { base.Appearance = value ? System.Windows.Forms.Appearance.Button : System.Windows.Forms.Appearance.Normal; } }
         public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
         public bool UseAppStyling { get; set; }
         public DefaultableBoolean UseOsThemes { get; set; }
@@ -105,6 +113,11 @@ namespace Infragistics.Win.UltraWinEditors
         public new object Image { get { return base.Image; } set { base.Image = value as Image; } }
         public UIElementBorderStyle BorderStyle { get; set; }
         public Color BorderShadowColor { get; set; }
+        public int BorderShadowDepth { get; set; }
+        public Color ImageTransparentColor { get; set; }
+        /// <summary>Never shows the image at its size; otherwise it is scaled to fit.</summary>
+        public ScaleImage ScaleImage { get { return scale; } set { scale = value; SizeMode = value == ScaleImage.Never ? PictureBoxSizeMode.CenterImage : PictureBoxSizeMode.Zoom; } }
+        private ScaleImage scale;
         public bool UseAppStyling { get; set; }
         public void BeginInit() { }
         public void EndInit() { }
@@ -147,6 +160,7 @@ namespace Infragistics.Win.UltraWinEditors
     {
         public UltraControlContainerEditor() { }
         public UltraControlContainerEditor(IContainer container) { container?.Add(this); }
+        public string Name { get; set; }
         public Control ContainingControl { get; set; }
         public Control RenderingControl { get; set; }
         public Control EditingControl { get; set; }

@@ -49,6 +49,17 @@ namespace Infragistics.Win.UltraWinGrid
         }
         public string ColumnChooserCaption { get; set; }
         public int Index { get { return 0; } }
+        /// <summary>Rows of the band take one level (no row layout levels in the stand-in).</summary>
+        public int LevelCount { get; set; } = 1;
+        public UltraGridCardSettings CardSettings { get; } = new UltraGridCardSettings();
+        public bool CardView { get; set; }
+        public bool Expandable { get; set; } = true;
+        public bool UseRowLayout { get; set; }
+        public string ScrollTipField { get; set; }
+        public string SummaryFooterCaption { get; set; }
+        public LabelPosition RowLayoutLabelPosition { get; set; }
+        public int ColHeaderLines { get; set; } = 1;
+        public int VisiblePosition { get; set; }
         public SummarySettingsCollection Summaries { get; } = new SummarySettingsCollection();
         public SortedColumnsCollection SortedColumns { get; } = new SortedColumnsCollection();
         private ColumnFiltersCollection columnFilters;
@@ -127,16 +138,27 @@ namespace Infragistics.Win.UltraWinGrid
         public void Dispose() { }
     }
 
-    public class ColumnHeader
+    /// <summary>A header of the grid (a column's): its caption and appearance.</summary>
+    public abstract class HeaderBase
+    {
+        public abstract string Caption { get; set; }
+        public abstract Appearance Appearance { get; set; }
+        public abstract int VisiblePosition { get; set; }
+    }
+
+    public class ColumnHeader : HeaderBase
     {
         private readonly UltraGridColumn column;
         private string caption;
         private int visiblePosition = -1;
         internal ColumnHeader(UltraGridColumn column) { this.column = column; Appearance = new Appearance(); }
 
-        public string Caption { get { return caption ?? column?.Key; } set { caption = value; column?.Show(); } }
-        public int VisiblePosition { get { return visiblePosition; } set { visiblePosition = value; column?.Show(); } }
-        public Appearance Appearance { get; set; }
+        public override string Caption { get { return caption ?? column?.Key; } set { caption = value; column?.Show(); } }
+        public override int VisiblePosition { get { return visiblePosition; } set { visiblePosition = value; column?.Show(); } }
+        public override Appearance Appearance { get; set; }
+        public void SetVisiblePosition(int position, bool adjustOthers) { VisiblePosition = position; }
+        public bool FixOnRight { get; set; }
+        public FixedHeaderIndicator FixedHeaderIndicator { get; set; }
         public bool Fixed { get; set; }
         public TextOrientationInfo TextOrientation { get; set; }
         public string ToolTipText { get; set; }
@@ -199,6 +221,40 @@ namespace Infragistics.Win.UltraWinGrid
         public int MinWidth { get { return minWidth; } set { minWidth = value; Show(); } }
         public string ColumnName { get { return Key; } }
         public object DefaultCellValue { get; set; }
+        public CellDisplayStyle CellDisplayStyle { get; set; }
+        public DefaultableBoolean FilterClearButtonVisible { get; set; }
+        public ColumnAutoSizeMode AutoSizeMode { get; set; }
+        public string ColumnChooserCaption { get; set; }
+        public DefaultableBoolean AllowRowSummaries { get; set; }
+        public DefaultableBoolean TipStyleCell { get; set; }
+        public int MaxWidth { get; set; }
+        public FilterOperatorDropDownItems FilterOperatorDropDownItems { get; set; }
+        public FilterOperatorDefaultValue FilterOperatorDefaultValue { get; set; }
+        public FilterOperandStyle FilterOperandStyle { get; set; }
+
+        /// <summary>Exchanges the visible positions of this column and another.</summary>
+        public void Swap(UltraGridColumn other)
+        {
+            int a = Header.VisiblePosition, b = other.Header.VisiblePosition;
+            var v = View; var w = other.View;
+            if (v != null && w != null) { a = v.DisplayIndex; b = w.DisplayIndex; }
+            Header.VisiblePosition = b; other.Header.VisiblePosition = a;
+        }
+
+        /// <summary>Checks or clears the column's cells of the rows, as a click on its header check box would.</summary>
+        public void SetHeaderCheckedState(RowsCollection rows, bool check)
+        {
+            if (rows != null) foreach (var r in rows) if (r.Cells.Exists(Key)) r.Cells[Key].Value = check;
+        }
+        public void SetHeaderCheckedState(RowsCollection rows, CheckState state) { SetHeaderCheckedState(rows, state == CheckState.Checked); }
+        /// <summary>Checked when every cell of the column in the rows is True, unchecked when none is, else indeterminate.</summary>
+        public CheckState GetHeaderCheckedState(RowsCollection rows)
+        {
+            if (rows == null) return CheckState.Unchecked;
+            int on = 0, n = 0;
+            foreach (var r in rows) { if (!r.Cells.Exists(Key)) continue; n++; var v = r.Cells[Key].Value; if (v is bool && (bool)v) on++; }
+            return on == 0 ? CheckState.Unchecked : on == n ? CheckState.Checked : CheckState.Indeterminate;
+        }
 
         internal void CopyFrom(UltraGridColumn d)
         {
@@ -241,6 +297,7 @@ namespace Infragistics.Win.UltraWinGrid
         public SummaryPosition SummaryPosition { get; set; }
         public UltraGridColumn SummaryPositionColumn { get; set; }
         public Appearance Appearance { get; set; } = new Appearance();
+        public Appearance GroupBySummaryValueAppearance { get; set; } = new Appearance();
         public SummaryDisplayAreas SummaryDisplayArea { get; set; }
         public object CustomSummaryCalculator { get; set; }
         public string Formula { get; set; }
@@ -259,6 +316,7 @@ namespace Infragistics.Win.UltraWinGrid
         public SummarySettings Add(string key, string formula)
         { var s = new SummarySettings { Key = key, SummaryType = SummaryType.Formula, Formula = formula }; items.Add(s); return s; }
         public void Clear() { items.Clear(); }
+        public void AddRange(SummarySettings[] range) { items.AddRange(range); }
         public bool Exists(string key) { return this[key] != null; }
         public IEnumerator<SummarySettings> GetEnumerator() { return items.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return items.GetEnumerator(); }
@@ -271,6 +329,15 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridColumn this[int i] { get { return items[i]; } }
         public void Add(UltraGridColumn column, bool descending) { column.SortIndicator = descending ? SortIndicator.Descending : SortIndicator.Ascending; items.Remove(column); items.Add(column); }
         public void Add(UltraGridColumn column, bool descending, bool groupBy) { Add(column, descending); }
+        /// <summary>Sorts the grid's rows again by the sorted columns (the first of them).</summary>
+        public void RefreshSort(bool regroup)
+        {
+            if (items.Count == 0) return;
+            var c = items[0];
+            var grid = c.Band?.Host?.View;
+            if (grid != null && grid.Columns.Contains(c.Key) && grid.DataSource != null)
+                grid.Sort(grid.Columns[c.Key], c.SortIndicator == SortIndicator.Descending ? ListSortDirection.Descending : ListSortDirection.Ascending);
+        }
         public void Clear() { items.Clear(); }
         public IEnumerator<UltraGridColumn> GetEnumerator() { return items.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return items.GetEnumerator(); }
@@ -393,6 +460,7 @@ namespace Infragistics.Win.UltraWinGrid
         public ColumnFilter this[UltraGridColumn column] { get { return this[column.Key]; } }
         public ColumnFilter this[int index] { get { return this[Band.Columns[index].Key]; } }
         public void ClearAllFilters() { filters.Clear(); Changed(); }
+        public FilterLogicalOperator LogicalOperator { get; set; }
         public int Count { get { return filters.Count; } }
         public IEnumerator<ColumnFilter> GetEnumerator() { return filters.Values.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return filters.Values.GetEnumerator(); }

@@ -65,9 +65,12 @@ namespace Infragistics.Win.UltraWinGrid
     public enum SupportDataErrorInfo { Default, None, RowsOnly, CellsOnly, RowsAndCells }
     public enum TabNavigation { NextCell, NextControl, NextControlOnLastCell }
     public enum TipStyle { Default, Show, Hide }
-    public enum UltraComboAction { Dropdown, CloseDropdown, ToggleDropdown, NextRow, PrevRow, FirstRow, LastRow }
+    public enum UltraComboAction { Dropdown, CloseDropdown, ToggleDropdown, NextRow, PrevRow, FirstRow, LastRow, AcceptEditing }
     public enum UltraComboStyle { DropDown, DropDownList }
-    public enum UltraGridAction { EnterEditMode, ExitEditMode, NextRow, PrevRow, FirstRowInGrid, LastRowInGrid, ActivateCell }
+    public enum UltraGridAction { EnterEditMode, ExitEditMode, NextRow, PrevRow, FirstRowInGrid, LastRowInGrid, ActivateCell, ScrollToFirstRow, LastRowLastCell, ExpandRow, BelowRow, AboveRow, AutoSizeColumns }
+    public enum LabelPosition { Default, None, Top, Bottom, Left, Right, LabelOnly }
+    public enum CardScrollbars { Default, None, Horizontal, Vertical, Both }
+    public enum CardStyle { Default, StandardLabels, MergedLabels, VariableHeight, Compressed }
     public enum UpdateMode { OnRowChange, OnCellChange, OnUpdate, OnRowChangeOrLostFocus, OnCellChangeOrLostFocus }
     public enum UseScrollWindow { None, OnlyIfNoScrollRegions, Always }
     public enum ViewStyle { SingleBand, MultiBand }

@@ -3,6 +3,8 @@
 // grid or combo. Bands come from the bound data; a band that the designer serialized lends its
 // column settings to the bound band of the same index.
 using System;
+using System.IO;
+using System.Xml.Linq;
 using System.Collections;
 using System.Collections.Generic;
 using System.Drawing;
@@ -141,6 +143,25 @@ namespace Infragistics.Win.UltraWinGrid
         public UIElementBorderStyle BorderStyleSummaryFooter { get; set; }
         public DefaultableBoolean SummaryFooterCaptionVisible { get; set; }
         public DefaultableBoolean GroupByColumnsHidden { get; set; }
+        public int MinRowHeight { get; set; }
+        public int CellSpacing { get; set; }
+        public Appearance GroupBySummaryValueAppearance { get; set; } = new Appearance();
+        public Infragistics.Win.Layout.GridBagLayoutAllowSpanSizing AllowRowLayoutCellSpanSizing { get; set; }
+    }
+
+    /// <summary>The value lists of a layout, by key.</summary>
+    public class ValueListsCollection : IEnumerable<ValueList>
+    {
+        private readonly List<ValueList> lists = new List<ValueList>();
+        public int Count { get { return lists.Count; } }
+        public ValueList this[int index] { get { return lists[index]; } }
+        public ValueList this[string key] { get { return lists.Find(l => string.Equals(l.Key, key, StringComparison.OrdinalIgnoreCase)); } }
+        public bool Exists(string key) { return this[key] != null; }
+        public ValueList Add(string key) { var l = new ValueList { Key = key }; lists.Add(l); return l; }
+        public void Remove(string key) { lists.RemoveAll(l => string.Equals(l.Key, key, StringComparison.OrdinalIgnoreCase)); }
+        public void Clear() { lists.Clear(); }
+        public IEnumerator<ValueList> GetEnumerator() { return lists.GetEnumerator(); }
+        IEnumerator IEnumerable.GetEnumerator() { return lists.GetEnumerator(); }
     }
 
     public class UltraGridLayout
@@ -228,7 +249,95 @@ namespace Infragistics.Win.UltraWinGrid
 
         public void PerformAutoResizeColumns(bool sizeHiddenColumns, PerformAutoSizeType type) { Host?.AutoResizeColumns(); }
         public void PerformAutoResizeColumns(bool sizeHiddenColumns, PerformAutoSizeType type, bool includeHeader) { Host?.AutoResizeColumns(); }
+        public ValueListsCollection ValueLists { get; } = new ValueListsCollection();
+
+        // Save and Load keep each column's key, caption, width, visible position and hidden state, and
+        // the band's sorted columns, as XML (the stand-in's own layout format).
+        public void Save(Stream stream) { Save(stream, PropertyCategories.All); }
+        public void Save(Stream stream, PropertyCategories categories) { Write(stream); }
+        public void Save(string fileName) { Save(fileName, PropertyCategories.All); }
+        public void Save(string fileName, PropertyCategories categories) { using (var f = File.Create(fileName)) Write(f); }
+        public void SaveAsXml(Stream stream) { Write(stream); }
+        public void SaveAsXml(Stream stream, PropertyCategories categories) { Write(stream); }
+        public void SaveAsXml(string fileName) { Save(fileName); }
+        public void SaveAsXml(string fileName, PropertyCategories categories) { Save(fileName); }
+        public void Load(Stream stream) { Load(stream, PropertyCategories.All); }
+        public void Load(Stream stream, PropertyCategories categories) { Read(stream); }
+        public void Load(string fileName) { Load(fileName, PropertyCategories.All); }
+        public void Load(string fileName, PropertyCategories categories) { using (var f = File.OpenRead(fileName)) Read(f); }
+        public void LoadFromXml(Stream stream) { Read(stream); }
+        public void LoadFromXml(Stream stream, PropertyCategories categories) { Read(stream); }
+        public void LoadFromXml(string fileName) { Load(fileName); }
+        public void LoadFromXml(string fileName, PropertyCategories categories) { Load(fileName); }
+
+        private void Write(Stream stream)
+        {
+            var doc = new XElement("Layout");
+            foreach (var band in Bands)
+            {
+                var b = new XElement("Band", new XAttribute("Key", band.Key ?? ""));
+                foreach (var c in band.Columns)
+                    b.Add(new XElement("Column", new XAttribute("Key", c.Key), new XAttribute("Caption", c.Header.Caption ?? ""),
+                        new XAttribute("Width", c.Width), new XAttribute("Position", ViewPosition(c)), new XAttribute("Hidden", c.Hidden)));
+                foreach (var c in band.SortedColumns)
+                    b.Add(new XElement("Sort", new XAttribute("Key", c.Key), new XAttribute("Descending", c.SortIndicator == SortIndicator.Descending)));
+                doc.Add(b);
+            }
+            doc.Save(stream);
+        }
+
+        private int ViewPosition(UltraGridColumn c)
+        {
+            var v = Host?.View;
+            return v != null && v.Columns.Contains(c.Key) ? v.Columns[c.Key].DisplayIndex : c.Header.VisiblePosition;
+        }
+
+        /// <summary>Puts the saved column settings on the bands; a column not bound yet is kept for binding.</summary>
+        private void Read(Stream stream)
+        {
+            var doc = XElement.Load(stream);
+            var bands = Bands;
+            int i = 0;
+            foreach (var b in doc.Elements("Band"))
+            {
+                UltraGridBand band;
+                if (i < bands.Count) band = bands[i];
+                else { band = new UltraGridBand((string)b.Attribute("Key"), -1) { Layout = this }; serialized.Add(band); }
+                i++;
+                foreach (var c in b.Elements("Column"))
+                {
+                    string key = (string)c.Attribute("Key");
+                    var col = band.Columns.Find(key) ?? band.Columns.Add(key);
+                    col.Header.Caption = (string)c.Attribute("Caption");
+                    int width = (int)c.Attribute("Width");
+                    if (width > 0) col.Width = width;
+                    col.Header.VisiblePosition = (int)c.Attribute("Position");
+                    col.Hidden = (bool)c.Attribute("Hidden");
+                }
+                band.SortedColumns.Clear();
+                foreach (var s in b.Elements("Sort"))
+                {
+                    var col = band.Columns.Find((string)s.Attribute("Key"));
+                    if (col != null) band.SortedColumns.Add(col, (bool)s.Attribute("Descending"));
+                }
+            }
+            Host?.LayoutChanged();
+        }
+
         public void RefreshFilters() { (Host as UltraGrid)?.ApplyFilters(); }
+    }
+
+    /// <summary>How a band's rows look in card view.</summary>
+    public class UltraGridCardSettings
+    {
+        public CardScrollbars CardScrollbars { get; set; }
+        public CardStyle Style { get; set; }
+        public int MaxCardAreaCols { get; set; }
+        public int MaxCardAreaRows { get; set; }
+        public int Width { get; set; }
+        public string CaptionField { get; set; }
+        public bool ShowCaption { get; set; }
+        public bool AllowSizing { get; set; }
     }
 
     public class BandsSerializer
@@ -252,5 +361,6 @@ namespace Infragistics.Win.UltraWinGrid
 
 namespace Infragistics.Win.Layout
 {
-    public enum GridBagLayoutAllowMoving { Default, None, AllowAll, AllowAllExceptSpan }
+    public enum GridBagLayoutAllowMoving { Default, None, AllowAll, AllowAllExceptSpan, AllowBetweenBands }
+    public enum GridBagLayoutAllowSpanSizing { Default, None, AllowAll }
 }

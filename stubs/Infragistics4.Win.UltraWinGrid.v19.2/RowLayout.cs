@@ -2,6 +2,7 @@
 // Infragistics.Win.UltraWinGrid (Infragistics4.Win.UltraWinGrid.v19.2). The row-layout settings are
 // kept as set (the stand-in grid lays cells out in plain columns); the scroll region reads and moves
 // the grid's first shown row; the grid element finds the cell under a point.
+using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.Drawing;
@@ -59,6 +60,21 @@ namespace Infragistics.Win.UltraWinGrid
         {
             get { return grid.FirstDisplayedScrollingRowIndex < 0 ? 0 : grid.FirstDisplayedScrollingRowIndex; }
             set { if (value >= 0 && value < grid.Rows.Count) grid.FirstDisplayedScrollingRowIndex = value; }
+        }
+
+        /// <summary>Scrolls the rows a line or a page up or down, or to the top or bottom.</summary>
+        public void Scroll(RowScrollAction action)
+        {
+            int first = ScrollPosition, page = Math.Max(1, grid.DisplayedRowCount(false));
+            switch (action)
+            {
+                case RowScrollAction.LineUp: ScrollPosition = first - 1; break;
+                case RowScrollAction.LineDown: ScrollPosition = first + 1; break;
+                case RowScrollAction.PageUp: ScrollPosition = Math.Max(0, first - page); break;
+                case RowScrollAction.PageDown: ScrollPosition = Math.Min(grid.Rows.Count - 1, first + page); break;
+                case RowScrollAction.Top: ScrollPosition = 0; break;
+                case RowScrollAction.Bottom: ScrollPosition = grid.Rows.Count - 1; break;
+            }
         }
 
         public void ScrollRowIntoView(UltraGridRow row)

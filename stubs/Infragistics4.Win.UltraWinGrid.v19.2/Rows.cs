@@ -58,6 +58,13 @@ namespace Infragistics.Win.UltraWinGrid
         public string ToolTipText { get; set; }
         public Activation Activation { get; set; }
         public bool Expanded { get; set; }
+        /// <summary>The value of the row's cell of a column (by key or column).</summary>
+        public object GetCellValue(string key) { return Cells[key].Value; }
+        public object GetCellValue(UltraGridColumn column) { return Cells[column.Key].Value; }
+        /// <summary>Whether the row's item was deleted from its list.</summary>
+        public bool IsDeleted { get { var v = ListObject as DataRowView; return Index < 0 || (v != null && v.Row.RowState == DataRowState.Deleted); } }
+        /// <summary>The appearance the row's cells take: the row's appearance.</summary>
+        public Appearance CellAppearance { get { return Appearance; } set { Appearance = value; } }
         public int Height { get { var r = ViewRow; return r != null ? r.Height : 0; } set { var r = ViewRow; if (r != null) r.Height = value; } }
 
         public bool Selected
@@ -190,6 +197,9 @@ namespace Infragistics.Win.UltraWinGrid
 
         public UltraGridRow Row { get; private set; }
         public UltraGridColumn Column { get { return Row.Band?.Columns.Find(pd.Name); } }
+        private bool hidden;
+        /// <summary>A hidden cell shows no value.</summary>
+        public bool Hidden { get { return hidden; } set { hidden = value; Refresh(); } }
         public object Value
         {
             get { return pd.GetValue(Row.ListObject); }

@@ -108,8 +108,31 @@ namespace Infragistics.Win.UltraWinGrid
     public class DoubleClickCellEventArgs : CellEventArgs { public DoubleClickCellEventArgs(UltraGridCell cell) : base(cell) { } }
     public delegate void DoubleClickCellEventHandler(object sender, DoubleClickCellEventArgs e);
 
+    /// <summary>The base of the grid controls: a DataGridView with its active row scroll region.</summary>
+    public abstract class UltraGridBase : DataGridView
+    {
+        protected UltraGridBase() { ActiveRowScrollRegion = new RowScrollRegion(this); }
+        public RowScrollRegion ActiveRowScrollRegion { get; private set; }
+    }
+
+    /// <summary>A key and the grid action it does.</summary>
+    public class GridKeyActionMapping : KeyActionMappingBase
+    {
+        public GridKeyActionMapping(Keys keyCode, UltraGridAction actionCode) : base(keyCode) { ActionCode = actionCode; }
+        public UltraGridAction ActionCode { get; private set; }
+    }
+
+    /// <summary>The keys the grid acts on; Escape leaves edit mode, throwing the edit away, while it is mapped.</summary>
+    public class GridKeyActionMappings : List<GridKeyActionMapping>
+    {
+        public GridKeyActionMappings() { Add(new GridKeyActionMapping(Keys.Escape, UltraGridAction.ExitEditMode)); }
+        public new void Remove(GridKeyActionMapping mapping) { base.Remove(mapping); }
+        public void Remove(int index) { RemoveAt(index); }
+        internal bool Maps(Keys key) { return Exists(m => m.KeyCode == key); }
+    }
+
     /// <summary>The grid: a DataGridView bound to DataSource/DataMember, with the layout, rows and cells objects.</summary>
-    public class UltraGrid : DataGridView, IGridHost
+    public class UltraGrid : UltraGridBase, IGridHost
     {
         private object dataSource;
         private string dataMember = "";
@@ -145,7 +168,6 @@ namespace Infragistics.Win.UltraWinGrid
             base.UserAddedRow += (s, e) => { if (e.Row.Index < Rows.Count) AfterRowInsert?.Invoke(this, new RowEventArgs(Rows[e.Row.Index])); };
             base.CellPainting += PaintEditorComponent;
             base.CellFormatting += FormatByValue;
-            ActiveRowScrollRegion = new RowScrollRegion(this);
             base.CellMouseEnter += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) MouseEnterElement?.Invoke(this, new UIElementEventArgs(CellElement(e.RowIndex, e.ColumnIndex))); };
             base.CellMouseLeave += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) MouseLeaveElement?.Invoke(this, new UIElementEventArgs(CellElement(e.RowIndex, e.ColumnIndex))); };
             base.RowsAdded += (s, e) =>
@@ -321,9 +343,12 @@ namespace Infragistics.Win.UltraWinGrid
         private void FormatByValue(object sender, DataGridViewCellFormattingEventArgs e)
         {
             if (e.RowIndex < 0 || e.ColumnIndex < 0 || DisplayLayout.Bands.Count == 0) return;
+            var made = e.RowIndex < Rows.Count ? Rows[e.RowIndex].Cells.Created(Columns[e.ColumnIndex].Name) : null;
+            if (made != null && made.Hidden) { e.Value = ""; e.FormattingApplied = true; return; }
             var column = DisplayLayout.Bands[0].Columns.Find(Columns[e.ColumnIndex].Name);
             if (column?.ValueBasedAppearance == null) return;
-            foreach (var a in column.ValueBasedAppearance.For(e.Value))
+            var row = e.RowIndex < Rows.Count ? Rows[e.RowIndex] : null;
+            foreach (var a in column.ValueBasedAppearance.For(e.Value, f => row != null && row.Cells.Exists(f) ? row.Cells[f].Value : null))
             {
                 if (!a.BackColor.IsEmpty) e.CellStyle.BackColor = a.BackColor;
                 if (!a.ForeColor.IsEmpty) e.CellStyle.ForeColor = a.ForeColor;
@@ -356,7 +381,22 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridLayout DisplayLayout { get; private set; }
         public new RowsCollection Rows { get; private set; }
         public Selected Selected { get; private set; }
-        public RowScrollRegion ActiveRowScrollRegion { get; private set; }
+        public GridKeyActionMappings KeyActionMappings { get; } = new GridKeyActionMappings();
+        public AlphaBlendMode AlphaBlendMode { get; set; }
+        /// <summary>Raised when a property of the grid's layout changes (kept for its handlers; not raised).</summary>
+        public event EventHandler<Infragistics.Win.PropertyChangedEventArgs> PropertyChanged;
+        /// <summary>Puts the layout back to its defaults: bands bound anew, no filters or sorting.</summary>
+        public void ResetLayouts() { DisplayLayout.ResetBands(); hiddenByFilter.Clear(); base.DataSource = null; base.DataSource = dataSource; }
+        private int summaryUpdatesSuspended;
+        public void SuspendSummaryUpdates() { summaryUpdatesSuspended++; }
+        public void ResumeSummaryUpdates(bool recalculate) { if (summaryUpdatesSuspended > 0) summaryUpdatesSuspended--; }
+
+        /// <summary>Without a mapping for Escape, Escape keeps the cell's edit instead of throwing it away.</summary>
+        protected override bool ProcessDialogKey(Keys keyData)
+        {
+            if (keyData == Keys.Escape && IsCurrentCellInEditMode && !KeyActionMappings.Maps(Keys.Escape)) return true;
+            return base.ProcessDialogKey(keyData);
+        }
         public DefaultableBoolean UseFlatMode { get; set; }
         public bool UseAppStyling { get; set; }
         public DefaultableBoolean UseOsThemes { get; set; }
@@ -455,11 +495,36 @@ namespace Infragistics.Win.UltraWinGrid
             set { value?.Activate(); }
         }
 
-        public bool PerformAction(UltraGridAction action)
+        public bool PerformAction(UltraGridAction action) { return PerformAction(action, false, false); }
+
+        /// <summary>Does a keyboard action of the grid: edit mode, moving the active row, scrolling, sizing columns.</summary>
+        public bool PerformAction(UltraGridAction action, bool shiftKeyDown, bool ctlKeyDown)
         {
-            bool done = action == UltraGridAction.EnterEditMode ? BeginEdit(true) : action == UltraGridAction.ExitEditMode && EndEdit();
+            bool done = false;
+            int row = CurrentCell == null ? -1 : CurrentCell.RowIndex, col = CurrentCell == null ? FirstVisibleColumn() : CurrentCell.ColumnIndex;
+            switch (action)
+            {
+                case UltraGridAction.EnterEditMode: done = BeginEdit(true); break;
+                case UltraGridAction.ExitEditMode: done = EndEdit(); break;
+                case UltraGridAction.NextRow: case UltraGridAction.BelowRow: done = MoveTo(row + 1, col); break;
+                case UltraGridAction.PrevRow: case UltraGridAction.AboveRow: done = MoveTo(row - 1, col); break;
+                case UltraGridAction.FirstRowInGrid: done = MoveTo(0, col); break;
+                case UltraGridAction.LastRowInGrid: done = MoveTo(base.Rows.Count - 1, col); break;
+                case UltraGridAction.LastRowLastCell: done = MoveTo(base.Rows.Count - 1, ColumnCount - 1); break;
+                case UltraGridAction.ScrollToFirstRow: if (base.Rows.Count > 0) { FirstDisplayedScrollingRowIndex = 0; done = true; } break;
+                case UltraGridAction.AutoSizeColumns: AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells); done = true; break;
+            }
             if (done) AfterPerformAction?.Invoke(this, new AfterUltraGridPerformActionEventArgs(action));
             return done;
+        }
+
+        private int FirstVisibleColumn() { var c = Columns.GetFirstColumn(DataGridViewElementStates.Visible); return c == null ? -1 : c.Index; }
+
+        private bool MoveTo(int row, int col)
+        {
+            if (row < 0 || row >= base.Rows.Count || col < 0 || !base.Rows[row].Visible) return false;
+            CurrentCell = base[col, row];
+            return CurrentCell != null && CurrentCell.RowIndex == row;
         }
         public void UpdateData() { EndEdit(); Manager?.EndCurrentEdit(); }
         public void BeginUpdate() { SuspendLayout(); }

@@ -58,12 +58,20 @@ namespace Infragistics.Win
         public string DisplayText { get { return displayText ?? Convert.ToString(DataValue); } set { displayText = value; } }
         public Appearance Appearance { get; set; } = new Appearance();
         public object Tag { get; set; }
+        public string ForceApplyResources { get; set; }
+        /// <summary>The item's check when its list shows check boxes.</summary>
+        public System.Windows.Forms.CheckState CheckState { get; set; }
         public override string ToString() { return DisplayText; }
     }
 
     public class ValueListItemsCollection : IEnumerable<ValueListItem>
     {
         private readonly List<ValueListItem> items = new List<ValueListItem>();
+        public ValueListItemsCollection() { }
+        internal ValueListItemsCollection(ValueList owner) { valueList = owner; }
+        private ValueList valueList;
+        /// <summary>The value list the items belong to.</summary>
+        public ValueList ValueList { get { if (valueList == null) valueList = new ValueList(this); return valueList; } }
         /// <summary>Raised when items are added or removed, for the control that lists them.</summary>
         public event EventHandler Changed;
         private void OnChanged() { Changed?.Invoke(this, EventArgs.Empty); }
@@ -84,7 +92,10 @@ namespace Infragistics.Win
 
     public class ValueList
     {
-        public ValueList() { ValueListItems = new ValueListItemsCollection(); }
+        public ValueList() { ValueListItems = new ValueListItemsCollection(this); }
+        internal ValueList(ValueListItemsCollection items) { ValueListItems = items; }
+        /// <summary>The format the items' data values are shown with.</summary>
+        public string FormatString { get; set; }
         public ValueList(int key) : this() { }
         public string Key { get; set; }
         public ValueListItemsCollection ValueListItems { get; private set; }
@@ -199,20 +210,75 @@ namespace Infragistics.Win
         }
     }
 
+    /// <summary>A condition that also reads other fields of the row (by name) its value belongs to.</summary>
+    public interface IFieldCondition
+    {
+        bool Matches(object value, Func<string, object> field);
+    }
+
+    /// <summary>A formula of the form [Field] op "value" (op one of = &lt;&gt; &lt; &gt; &lt;= &gt;=), tested on the row's field.</summary>
+    public class FormulaCondition : ICondition, IFieldCondition
+    {
+        private static readonly System.Text.RegularExpressions.Regex Form =
+            new System.Text.RegularExpressions.Regex("^\\s*\\[(?<f>[^\\]]+)\\]\\s*(?<op><>|<=|>=|=|<|>)\\s*\"?(?<v>.*?)\"?\\s*$");
+        public FormulaCondition(string formula) { Formula = formula; }
+        public string Formula { get; set; }
+        public bool Matches(object value) { return false; }
+        public bool Matches(object value, Func<string, object> field)
+        {
+            var m = Form.Match(Formula ?? "");
+            if (!m.Success) return false;
+            var op = m.Groups["op"].Value;
+            var c = new OperatorCondition(op == "=" ? ConditionOperator.Equals : op == "<>" ? ConditionOperator.NotEquals : op == "<" ? ConditionOperator.LessThan
+                : op == ">" ? ConditionOperator.GreaterThan : op == "<=" ? ConditionOperator.LessThanOrEqualTo : ConditionOperator.GreaterThanOrEqualTo,
+                m.Groups["v"].Value, false, typeof(string));
+            return c.Matches(field(m.Groups["f"].Value));
+        }
+    }
+
+    /// <summary>Conditions joined by And or Or.</summary>
+    public class ConditionGroup : ICondition, IFieldCondition
+    {
+        private readonly ICondition[] conditions;
+        public ConditionGroup(ICondition[] conditions, LogicalOperator combineOperator) { this.conditions = conditions ?? new ICondition[0]; CombineOperator = combineOperator; }
+        public LogicalOperator CombineOperator { get; set; }
+        public bool Matches(object value) { return Matches(value, null); }
+        public bool Matches(object value, Func<string, object> field)
+        {
+            foreach (var c in conditions)
+            {
+                if (c == null) continue;
+                bool met = field != null && c is IFieldCondition ? ((IFieldCondition)c).Matches(value, field) : c.Matches(value);
+                if (CombineOperator == LogicalOperator.Or && met) return true;
+                if (CombineOperator == LogicalOperator.And && !met) return false;
+            }
+            return CombineOperator == LogicalOperator.And;
+        }
+    }
+
     /// <summary>Appearances that a cell takes when its value meets their conditions.</summary>
     public class ConditionValueAppearance
     {
         private readonly ICondition[] conditions;
         private readonly Appearance[] appearances;
+        public ConditionValueAppearance() : this(new ICondition[0], new Appearance[0]) { }
         public ConditionValueAppearance(ICondition[] conditions, Appearance[] appearances) { this.conditions = conditions; this.appearances = appearances; }
         public bool ApplyAllMatchingConditions { get; set; }
 
         /// <summary>The appearances of the conditions the value meets: the first, or all of them.</summary>
-        public List<Appearance> For(object value)
+        public List<Appearance> For(object value) { return For(value, null); }
+
+        /// <summary>As For(value), with the row's other fields for conditions that read them.</summary>
+        public List<Appearance> For(object value, Func<string, object> field)
         {
             var found = new List<Appearance>();
             for (int i = 0; i < conditions.Length && i < appearances.Length; i++)
-                if (conditions[i].Matches(value)) { found.Add(appearances[i]); if (!ApplyAllMatchingConditions) break; }
+            {
+                var c = conditions[i];
+                if (c == null) continue;
+                bool met = field != null && c is IFieldCondition ? ((IFieldCondition)c).Matches(value, field) : c.Matches(value);
+                if (met) { found.Add(appearances[i]); if (!ApplyAllMatchingConditions) break; }
+            }
             return found;
         }
     }

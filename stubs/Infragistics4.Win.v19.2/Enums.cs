@@ -12,7 +12,7 @@ namespace Infragistics.Win
     public enum EditCheckStyle { Default, CheckBox, RadioButton }
     public enum EmbeddableElementDisplayStyle { Default, Standard, Office2007, Office2010, Office2013, VisualStudio2005 }
     public enum GradientAlignment { Default, Element, Container, Client, Form, Global }
-    public enum GradientStyle { Default, None, Vertical, Horizontal, BackwardDiagonal, ForwardDiagonal, Elliptical, Rectangular, Circular, VerticalBump, HorizontalBump, BackwardBump, ForwardBump, VerticalWithGlassTop50, GlassTop50, GlassTop37, GlassTop20, GlassTop10Percent, GlassBottom, DarkDiagonalRight, SolidAndBottomHatch, SplitBackward, VertLight, VerticalCenter, VerticalHag, HorizontalCenter }
+    public enum GradientStyle { Default, None, Vertical, Horizontal, BackwardDiagonal, ForwardDiagonal, Elliptical, Rectangular, Circular, VerticalBump, HorizontalBump, BackwardBump, ForwardBump, VerticalWithGlassTop50, GlassTop50, GlassTop37, GlassTop20, GlassTop10Percent, GlassBottom, DarkDiagonalRight, SolidAndBottomHatch, SplitBackward, VertLight, VerticalCenter, VerticalHag, HorizontalCenter, HorizontalWithMirror }
     public enum HAlign { Default, Left, Center, Right }
     public enum VAlign { Default, Top, Middle, Bottom }
     public enum HeaderStyle { Default, Standard, XPThemed, WindowsXPCommand, WindowsXPCommandButton, WindowsVista, Windows }
@@ -24,10 +24,11 @@ namespace Infragistics.Win
     public enum TextRenderingMode { Default, GDI, GDIPlus }
     public enum TextTrimming { Default, None, Character, Word, EllipsisCharacter, EllipsisWord, EllipsisPath, NoneWithLineLimit }
     public enum ToolTipDisplayStyle { Default, Standard, BalloonTip, Office2007 }
-    public enum ToolTipImage { Default, None, Info, Warning, Error }
+    public enum ToolTipImage { Default, None, Info, Warning, Error, Exclamation, Custom }
     public enum ToolTipTextStyle { Default, Raw, Formatted }
     public enum UIElementBorderStyle { Default, None, Dotted, Dashed, Solid, Inset, Raised, InsetSoft, RaisedSoft, Etched, Rounded1, Rounded1Etched, Rounded3, Rounded4, Rounded4Thick, TwoColor, WindowsVista, RoundSoft, OutsetSoft, Single }
     public enum UIElementButtonStyle { Default, Button, Button3D, Button3DSquare, ButtonSoft, Borderless, Flat, FlatBorderless, Office2003ToolbarButton, Office2010ReportingButton, RectangularSoftEdge, WindowsVista, WindowsXPButton }
     public enum ValueListItemMatchingMode { Default, MatchDataValue, MatchDisplayText, AllowPartialMatch }
+    public enum DropDownResizeHandleStyle { Default, None, VerticalResize, DiagonalResize }
     public enum ValueListSortStyle { None, Ascending, Descending }
 }

@@ -141,6 +141,7 @@ namespace Infragistics.Win
         public void Show(Point location) { if (control != null) tip.Show(ToolTipText ?? "", control, control.PointToClient(location)); }
         public void Show() { if (control != null) tip.Show(ToolTipText ?? "", control); }
         public void Hide() { if (control != null) tip.Hide(control); }
+        public bool ShowAlways { get { return tip.ShowAlways; } set { tip.ShowAlways = value; } }
         public void Dispose() { tip.Dispose(); }
     }
 }
@@ -158,4 +159,17 @@ namespace Infragistics.Win.UltraWinTabs
             form?.Close();
         }
     }
+}
+
+namespace Infragistics.Win
+{
+    /// <summary>A key a control maps to one of its actions.</summary>
+    public abstract class KeyActionMappingBase
+    {
+        protected KeyActionMappingBase(System.Windows.Forms.Keys keyCode) { KeyCode = keyCode; }
+        public System.Windows.Forms.Keys KeyCode { get; private set; }
+    }
+
+    /// <summary>Appearances kept by the layouts and value lists; the base of Appearance.</summary>
+    public abstract class AppearanceBase { }
 }
