@@ -9,8 +9,8 @@ using System.Windows.Forms;
 namespace Infragistics.Win.Misc
 {
     public enum GroupBoxViewStyle { Default, Office2000, Office2003, Office2007, XP, VisualStudio2005, Vista, Office2010, Office2013 }
-    public enum GroupBoxBorderStyle { Default, None, Rectangular3D, RectangularSolid, RectangularInset, Rounded, RoundedSolid, HeaderSolid, HeaderDouble, Rectangular, RectangularSoft }
-    public enum GroupBoxHeaderPosition { Default, TopInsideBorder, TopOnBorder, LeftInsideBorder, LeftOnBorder, RightInsideBorder, RightOnBorder, BottomInsideBorder, BottomOnBorder }
+    public enum GroupBoxBorderStyle { Default, None, Rectangular3D, RectangularSolid, RectangularInset, Rounded, RoundedSolid, HeaderSolid, HeaderDouble, Rectangular, RectangularSoft, Rounded4, RectangularShadow, RaisedSoft, Office2007 }
+    public enum GroupBoxHeaderPosition { Default, TopInsideBorder, TopOnBorder, LeftInsideBorder, LeftOnBorder, RightInsideBorder, RightOnBorder, BottomInsideBorder, BottomOnBorder, LeftOutsideBorderTop }
 
     public class UltraGroupBox : GroupBox, ISupportInitialize
     {

@@ -1,6 +1,7 @@
 // Stand-in for Infragistics.Win.Misc.UltraLabel (Infragistics4.Win.Misc.v19.2): a WinForms Label
 // that shows its Appearance (colours, font, alignment, image).
 using System;
+using System.Collections.Generic;
 using System.Drawing;
 using System.Windows.Forms;
 
@@ -36,5 +37,8 @@ namespace Infragistics.Win.Misc
         public bool UseAppStyling { get; set; }
         public DefaultableBoolean UseOsThemes { get; set; }
         public bool WrapText { get; set; }
+        public TextRenderingMode TextRenderingMode { get; set; }
+        /// <summary>The appearances the designer keeps with the label, by index.</summary>
+        public List<Appearance> Appearances { get; } = new List<Appearance>();
     }
 }

@@ -14,6 +14,8 @@ namespace Infragistics.Win.UltraWinCalcManager
 
         public Control ContainingControl { get; set; }
         public bool DeferredCalculationsEnabled { get; set; } = true;
+        public int AsynchronousCalcInterval { get; set; }
+        public int AsynchronousCalcDuration { get; set; }
         public bool IsCalcSuspended { get; private set; }
         public bool IsNotificationProcessingSuspended { get; private set; }
         public bool FormulasDirty { get; private set; }

@@ -45,6 +45,8 @@ namespace Infragistics.Win.UltraWinGrid
         public string SerializedCurrentBandKey { get; set; }
         public bool SyncLookWithSourceGrid { get; set; }
         public bool UseAppStyling { get; set; }
+        public string StyleSetName { get; set; }
+        public string StyleLibraryName { get; set; }
 
         /// <summary>Lists the columns again (all, or only the hidden ones for HiddenColumnsOnly).</summary>
         public void Fill()

@@ -63,7 +63,8 @@ namespace Infragistics.Win.UltraWinGrid
 
     public class BeforeCustomRowFilterDialogEventArgs : CancelEventArgs
     {
-        public BeforeCustomRowFilterDialogEventArgs(UltraGridColumn column) { Column = column; }
+        public BeforeCustomRowFilterDialogEventArgs(UltraGridColumn column) { Column = column; CustomRowFiltersDialog = new System.Windows.Forms.Form(); }
+        public System.Windows.Forms.Form CustomRowFiltersDialog { get; private set; }
         public UltraGridColumn Column { get; private set; }
     }
     public delegate void BeforeCustomRowFilterDialogEventHandler(object sender, BeforeCustomRowFilterDialogEventArgs e);

@@ -308,7 +308,10 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridRow[] GetAllNonGroupByRows() { return All; }
         public IEnumerable<UltraGridRow> GetFilteredInNonGroupByRows() { return All; }
         public IEnumerable<UltraGridRow> GetRowEnumerator(GridRowType type, UltraGridBand band, UltraGridBand stop) { return All; }
-        public int FilteredInRowCount { get { return Count; } }
+        public int FilteredInRowCount { get { int n = 0; foreach (var r in this) if (!r.IsFilteredOut) n++; return n; } }
+        public int FilteredInNonGroupByRowCount { get { return FilteredInRowCount; } }
+        /// <summary>Scrolls a row (card) into view.</summary>
+        public void ScrollCardIntoView(UltraGridRow row) { (host as UltraGrid)?.ActiveRowScrollRegion.ScrollRowIntoView(row); }
         public void Refresh(RefreshRow action) { host.View?.Refresh(); }
         public UltraGridRow GetRowWithListIndex(int index) { return index >= 0 && index < Count ? this[index] : null; }
         public void ExpandAll(bool recursive) { }
@@ -350,6 +353,8 @@ namespace Infragistics.Win.UltraWinGrid
         private readonly List<UltraGridRow> rows;
         internal SelectedRowsCollection(List<UltraGridRow> rows) { this.rows = rows; }
         public int Count { get { return rows.Count; } }
+        /// <summary>Selects a row and adds it to the selection.</summary>
+        public void Add(UltraGridRow row) { if (row == null || rows.Contains(row)) return; row.Selected = true; if (!rows.Contains(row)) rows.Add(row); }
         public UltraGridRow this[int i] { get { return rows[i]; } }
         public void Clear() { foreach (var r in rows.ToArray()) r.Selected = false; rows.Clear(); }
         public IEnumerator<UltraGridRow> GetEnumerator() { return rows.GetEnumerator(); }

@@ -91,6 +91,7 @@ namespace Infragistics.Win.UltraWinGrid
     public class HeaderUIElement : UIElement
     {
         public HeaderUIElement(UIElement parent, System.Drawing.Rectangle rect, ColumnHeader header) : base(parent, rect, header) { }
+        public HeaderBase Header { get { return Context as HeaderBase; } }
     }
     public class SortIndicatorUIElement : UIElement
     {
@@ -118,8 +119,8 @@ namespace Infragistics.Win.UltraWinGrid
     /// <summary>A key and the grid action it does.</summary>
     public class GridKeyActionMapping : KeyActionMappingBase
     {
-        public GridKeyActionMapping(Keys keyCode, UltraGridAction actionCode) : base(keyCode) { ActionCode = actionCode; }
-        public UltraGridAction ActionCode { get; private set; }
+        public GridKeyActionMapping(Keys keyCode, UltraGridAction actionCode) : base(keyCode, actionCode) { }
+        public new UltraGridAction ActionCode { get { return (UltraGridAction)base.ActionCode; } }
     }
 
     /// <summary>The keys the grid acts on; Escape leaves edit mode, throwing the edit away, while it is mapped.</summary>
@@ -603,6 +604,13 @@ namespace Infragistics.Win.UltraWinGrid
         public string DataMember { get; set; }
         /// <summary>The combo's text box: the combo itself, whose text it selects.</summary>
         public ComboBox Textbox { get { return this; } }
+        /// <summary>Only list rows may be chosen: the text part is not editable.</summary>
+        public bool LimitToList { get { return base.DropDownStyle == ComboBoxStyle.DropDownList; } set { base.DropDownStyle = value ? ComboBoxStyle.DropDownList : ComboBoxStyle.DropDown; } }
+        public EditAreaDisplayStyle EditAreaDisplayStyle { get; set; }
+        public Size PreferredDropDownSize { get { return new Size(DropDownWidth, DropDownHeight); } set { if (value.Width > 0) DropDownWidth = value.Width; if (value.Height > 0) DropDownHeight = value.Height; } }
+        public ValueListItemMatchingMode ItemMatchingMode { get; set; }
+        public DropDownResizeHandleStyle DropDownResizeHandleStyle { get; set; }
+        public UIElementBorderStyle BorderStyle { get; set; }
         public UltraComboStyle DropDownStyle { get { return base.DropDownStyle == ComboBoxStyle.DropDownList ? UltraComboStyle.DropDownList : UltraComboStyle.DropDown; } set { base.DropDownStyle = value == UltraComboStyle.DropDownList ? ComboBoxStyle.DropDownList : ComboBoxStyle.DropDown; } }
         public string ValueMember2 { get; set; }
         public Appearance Appearance { get; set; } = new Appearance();

@@ -6,6 +6,8 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinProgressBar
 {
+    public enum ProgressBarStyle { Default, Continuous, Segmented, SegmentedPartial }
+
     public class UltraProgressBar : ProgressBar, IProvidesEmbeddableEditor
     {
         public UltraProgressBar() { Editor = new BarEditor(this); }
@@ -14,6 +16,11 @@ namespace Infragistics.Win.UltraWinProgressBar
         public Appearance Appearance { get; set; } = new Appearance();
         public DefaultableBoolean UseOsThemes { get; set; }
         public bool UseAppStyling { get; set; }
+        public TextRenderingMode TextRenderingMode { get; set; }
+        public bool TextVisible { get; set; } = true;
+        /// <summary>Continuous or segmented bar.</summary>
+        public new ProgressBarStyle Style { get { return style; } set { style = value; base.Style = value == ProgressBarStyle.Continuous ? System.Windows.Forms.ProgressBarStyle.Continuous : System.Windows.Forms.ProgressBarStyle.Blocks; } }
+        private ProgressBarStyle style;
         public EmbeddableEditorBase Editor { get; private set; }
 
         private class BarEditor : EmbeddableEditorBase

@@ -166,10 +166,15 @@ namespace Infragistics.Win
     /// <summary>A key a control maps to one of its actions.</summary>
     public abstract class KeyActionMappingBase
     {
-        protected KeyActionMappingBase(System.Windows.Forms.Keys keyCode) { KeyCode = keyCode; }
+        protected KeyActionMappingBase(System.Windows.Forms.Keys keyCode, object actionCode) { KeyCode = keyCode; ActionCode = actionCode; }
         public System.Windows.Forms.Keys KeyCode { get; private set; }
+        public object ActionCode { get; private set; }
     }
 
     /// <summary>Appearances kept by the layouts and value lists; the base of Appearance.</summary>
-    public abstract class AppearanceBase { }
+    public abstract class AppearanceBase
+    {
+        public System.Drawing.Image ImageBackground { get; set; }
+        public ImageBackgroundStyle ImageBackgroundStyle { get; set; }
+    }
 }
