@@ -7,6 +7,8 @@ using System.Collections;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Windows.Forms;
+using System.Runtime.Serialization;
+using System.Text.RegularExpressions;
 using Infragistics.Shared;
 
 namespace Infragistics.Win.UltraWinGrid
@@ -40,14 +42,33 @@ namespace Infragistics.Win.UltraWinGrid
         {
             var list = Host?.List as IBindingList;
             if (list == null) return null;
+            var grid = Host as UltraGrid;
+            if (grid != null && !grid.AllowsInsert(this)) return null;
             var item = list.AddNew();
             return ((UltraGrid)Host).Rows.For(item);
         }
         public string ColumnChooserCaption { get; set; }
         public int Index { get { return 0; } }
+        /// <summary>Rows of the band take one level (no row layout levels in the stand-in).</summary>
+        public int LevelCount { get; set; } = 1;
+        public UltraGridCardSettings CardSettings { get; } = new UltraGridCardSettings();
+        public bool CardView { get; set; }
+        public bool Expandable { get; set; } = true;
+        public bool UseRowLayout { get; set; }
+        public string ScrollTipField { get; set; }
+        public string SummaryFooterCaption { get; set; }
+        public LabelPosition RowLayoutLabelPosition { get; set; }
+        public int ColHeaderLines { get; set; } = 1;
+        public int VisiblePosition { get; set; }
         public SummarySettingsCollection Summaries { get; } = new SummarySettingsCollection();
         public SortedColumnsCollection SortedColumns { get; } = new SortedColumnsCollection();
-        public ColumnFiltersCollection ColumnFilters { get; } = new ColumnFiltersCollection();
+        private ColumnFiltersCollection columnFilters;
+        /// <summary>The filters of the band; a band bound anew keeps those of the band it replaces.</summary>
+        public ColumnFiltersCollection ColumnFilters
+        {
+            get { if (columnFilters == null) columnFilters = new ColumnFiltersCollection { Band = this }; return columnFilters; }
+            internal set { columnFilters = value; if (value != null) value.Band = this; }
+        }
         internal IGridHost Host { get { return Layout?.Host; } }
 
         internal bool Matches(PropertyDescriptorCollection p) { return ReferenceEquals(p, props) || (props != null && p.Count == props.Count && SameNames(p)); }
@@ -117,16 +138,27 @@ namespace Infragistics.Win.UltraWinGrid
         public void Dispose() { }
     }
 
-    public class ColumnHeader
+    /// <summary>A header of the grid (a column's): its caption and appearance.</summary>
+    public abstract class HeaderBase
+    {
+        public abstract string Caption { get; set; }
+        public abstract Appearance Appearance { get; set; }
+        public abstract int VisiblePosition { get; set; }
+    }
+
+    public class ColumnHeader : HeaderBase
     {
         private readonly UltraGridColumn column;
         private string caption;
         private int visiblePosition = -1;
         internal ColumnHeader(UltraGridColumn column) { this.column = column; Appearance = new Appearance(); }
 
-        public string Caption { get { return caption ?? column?.Key; } set { caption = value; column?.Show(); } }
-        public int VisiblePosition { get { return visiblePosition; } set { visiblePosition = value; column?.Show(); } }
-        public Appearance Appearance { get; set; }
+        public override string Caption { get { return caption ?? column?.Key; } set { caption = value; column?.Show(); } }
+        public override int VisiblePosition { get { return visiblePosition; } set { visiblePosition = value; column?.Show(); } }
+        public override Appearance Appearance { get; set; }
+        public void SetVisiblePosition(int position, bool adjustOthers) { VisiblePosition = position; }
+        public bool FixOnRight { get; set; }
+        public FixedHeaderIndicator FixedHeaderIndicator { get; set; }
         public bool Fixed { get; set; }
         public TextOrientationInfo TextOrientation { get; set; }
         public string ToolTipText { get; set; }
@@ -189,6 +221,40 @@ namespace Infragistics.Win.UltraWinGrid
         public int MinWidth { get { return minWidth; } set { minWidth = value; Show(); } }
         public string ColumnName { get { return Key; } }
         public object DefaultCellValue { get; set; }
+        public CellDisplayStyle CellDisplayStyle { get; set; }
+        public DefaultableBoolean FilterClearButtonVisible { get; set; }
+        public ColumnAutoSizeMode AutoSizeMode { get; set; }
+        public string ColumnChooserCaption { get; set; }
+        public DefaultableBoolean AllowRowSummaries { get; set; }
+        public DefaultableBoolean TipStyleCell { get; set; }
+        public int MaxWidth { get; set; }
+        public FilterOperatorDropDownItems FilterOperatorDropDownItems { get; set; }
+        public FilterOperatorDefaultValue FilterOperatorDefaultValue { get; set; }
+        public FilterOperandStyle FilterOperandStyle { get; set; }
+
+        /// <summary>Exchanges the visible positions of this column and another.</summary>
+        public void Swap(UltraGridColumn other)
+        {
+            int a = Header.VisiblePosition, b = other.Header.VisiblePosition;
+            var v = View; var w = other.View;
+            if (v != null && w != null) { a = v.DisplayIndex; b = w.DisplayIndex; }
+            Header.VisiblePosition = b; other.Header.VisiblePosition = a;
+        }
+
+        /// <summary>Checks or clears the column's cells of the rows, as a click on its header check box would.</summary>
+        public void SetHeaderCheckedState(RowsCollection rows, bool check)
+        {
+            if (rows != null) foreach (var r in rows) if (r.Cells.Exists(Key)) r.Cells[Key].Value = check;
+        }
+        public void SetHeaderCheckedState(RowsCollection rows, CheckState state) { SetHeaderCheckedState(rows, state == CheckState.Checked); }
+        /// <summary>Checked when every cell of the column in the rows is True, unchecked when none is, else indeterminate.</summary>
+        public CheckState GetHeaderCheckedState(RowsCollection rows)
+        {
+            if (rows == null) return CheckState.Unchecked;
+            int on = 0, n = 0;
+            foreach (var r in rows) { if (!r.Cells.Exists(Key)) continue; n++; var v = r.Cells[Key].Value; if (v is bool && (bool)v) on++; }
+            return on == 0 ? CheckState.Unchecked : on == n ? CheckState.Checked : CheckState.Indeterminate;
+        }
 
         internal void CopyFrom(UltraGridColumn d)
         {
@@ -231,6 +297,7 @@ namespace Infragistics.Win.UltraWinGrid
         public SummaryPosition SummaryPosition { get; set; }
         public UltraGridColumn SummaryPositionColumn { get; set; }
         public Appearance Appearance { get; set; } = new Appearance();
+        public Appearance GroupBySummaryValueAppearance { get; set; } = new Appearance();
         public SummaryDisplayAreas SummaryDisplayArea { get; set; }
         public object CustomSummaryCalculator { get; set; }
         public string Formula { get; set; }
@@ -249,6 +316,7 @@ namespace Infragistics.Win.UltraWinGrid
         public SummarySettings Add(string key, string formula)
         { var s = new SummarySettings { Key = key, SummaryType = SummaryType.Formula, Formula = formula }; items.Add(s); return s; }
         public void Clear() { items.Clear(); }
+        public void AddRange(SummarySettings[] range) { items.AddRange(range); }
         public bool Exists(string key) { return this[key] != null; }
         public IEnumerator<SummarySettings> GetEnumerator() { return items.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return items.GetEnumerator(); }
@@ -261,36 +329,149 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridColumn this[int i] { get { return items[i]; } }
         public void Add(UltraGridColumn column, bool descending) { column.SortIndicator = descending ? SortIndicator.Descending : SortIndicator.Ascending; items.Remove(column); items.Add(column); }
         public void Add(UltraGridColumn column, bool descending, bool groupBy) { Add(column, descending); }
+        /// <summary>Sorts the grid's rows again by the sorted columns (the first of them).</summary>
+        public void RefreshSort(bool regroup)
+        {
+            if (items.Count == 0) return;
+            var c = items[0];
+            var grid = c.Band?.Host?.View;
+            if (grid != null && grid.Columns.Contains(c.Key) && grid.DataSource != null)
+                grid.Sort(grid.Columns[c.Key], c.SortIndicator == SortIndicator.Descending ? ListSortDirection.Descending : ListSortDirection.Ascending);
+        }
         public void Clear() { items.Clear(); }
         public IEnumerator<UltraGridColumn> GetEnumerator() { return items.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return items.GetEnumerator(); }
     }
 
+    /// <summary>The conditions on one column that a row must meet (all, or one of them with Or).</summary>
     public class ColumnFilter
     {
-        public FilterConditionsCollection FilterConditions { get; } = new FilterConditionsCollection();
-        public FilterLogicalOperator LogicalOperator { get; set; }
+        internal ColumnFilter(ColumnFiltersCollection owner, string key)
+        {
+            Owner = owner; Key = key;
+            FilterConditions = new FilterConditionsCollection(this);
+        }
+        internal readonly ColumnFiltersCollection Owner;
+        internal readonly string Key;
+        public FilterConditionsCollection FilterConditions { get; private set; }
+        private FilterLogicalOperator logicalOperator;
+        public FilterLogicalOperator LogicalOperator { get { return logicalOperator; } set { logicalOperator = value; Changed(); } }
+        public UltraGridColumn Column { get { return Owner.Band?.Columns.Find(Key); } }
         public void ClearFilterConditions() { FilterConditions.Clear(); }
+
+        public bool MeetsCriteria(UltraGridRow row)
+        {
+            if (FilterConditions.Count == 0) return true;
+            foreach (var c in FilterConditions)
+            {
+                bool met = c.MeetsCriteria(row, Key);
+                if (LogicalOperator == FilterLogicalOperator.Or && met) return true;
+                if (LogicalOperator == FilterLogicalOperator.And && !met) return false;
+            }
+            return LogicalOperator == FilterLogicalOperator.And;
+        }
+
+        internal void Changed() { Owner.Changed(); }
     }
 
-    public class FilterCondition
+    /// <summary>A comparison of a row's cell with a value; Custom conditions override MeetsCriteria.</summary>
+    [Serializable]
+    public class FilterCondition : ISerializable
     {
         public FilterCondition(FilterComparisionOperator op, object value) { ComparisionOperator = op; CompareValue = value; }
+        public FilterCondition(UltraGridColumn column, FilterComparisionOperator op, object value) : this(op, value) { Column = column; }
+        protected FilterCondition(SerializationInfo info, StreamingContext context)
+        {
+            ComparisionOperator = (FilterComparisionOperator)info.GetInt32("Operator");
+            CompareValue = info.GetValue("CompareValue", typeof(object));
+        }
+        public virtual void GetObjectData(SerializationInfo info, StreamingContext context)
+        {
+            info.AddValue("Operator", (int)ComparisionOperator);
+            info.AddValue("CompareValue", CompareValue);
+        }
+
+        public UltraGridColumn Column { get; private set; }
         public FilterComparisionOperator ComparisionOperator { get; set; }
         public object CompareValue { get; set; }
+
+        internal bool MeetsCriteria(UltraGridRow row, string key)
+        {
+            if (Column == null && row != null && row.Cells.Exists(key)) Column = row.Band?.Columns.Find(key);
+            return MeetsCriteria(row);
+        }
+
+        /// <summary>Whether the row's cell of the column compares with CompareValue as the operator says.</summary>
+        public virtual bool MeetsCriteria(UltraGridRow row)
+        {
+            if (row == null || Column == null || !row.Cells.Exists(Column.Key)) return true;
+            object v = row.Cells[Column.Key].Value;
+            string a = v == null || v is DBNull ? "" : Convert.ToString(v);
+            string b = CompareValue == null || CompareValue is DBNull ? "" : Convert.ToString(CompareValue);
+            var ci = StringComparison.OrdinalIgnoreCase;
+            double x, y;
+            int order = double.TryParse(a, out x) && double.TryParse(b, out y) ? x.CompareTo(y) : string.Compare(a, b, ci);
+            switch (ComparisionOperator)
+            {
+                case FilterComparisionOperator.Equals: return order == 0;
+                case FilterComparisionOperator.NotEquals: return order != 0;
+                case FilterComparisionOperator.LessThan: return order < 0;
+                case FilterComparisionOperator.LessThanOrEqualTo: return order <= 0;
+                case FilterComparisionOperator.GreaterThan: return order > 0;
+                case FilterComparisionOperator.GreaterThanOrEqualTo: return order >= 0;
+                case FilterComparisionOperator.Like: return Like(a, b);
+                case FilterComparisionOperator.NotLike: return !Like(a, b);
+                case FilterComparisionOperator.Match: return Regex.IsMatch(a, b, RegexOptions.IgnoreCase);
+                case FilterComparisionOperator.DoesNotMatch: return !Regex.IsMatch(a, b, RegexOptions.IgnoreCase);
+                case FilterComparisionOperator.StartsWith: return a.StartsWith(b, ci);
+                case FilterComparisionOperator.DoesNotStartWith: return !a.StartsWith(b, ci);
+                case FilterComparisionOperator.Contains: return a.IndexOf(b, ci) >= 0;
+                case FilterComparisionOperator.DoesNotContain: return a.IndexOf(b, ci) < 0;
+                case FilterComparisionOperator.EndsWith: return a.EndsWith(b, ci);
+                case FilterComparisionOperator.DoesNotEndWith: return !a.EndsWith(b, ci);
+            }
+            return true;
+        }
+
+        /// <summary>A wildcard match: * any text, ? one character, # one digit.</summary>
+        private static bool Like(string text, string pattern)
+        {
+            string rx = "^" + Regex.Escape(pattern).Replace("\\*", ".*").Replace("\\?", ".").Replace("\\#", "[0-9]") + "$";
+            return Regex.IsMatch(text, rx, RegexOptions.IgnoreCase | RegexOptions.Singleline);
+        }
     }
 
     public class FilterConditionsCollection : List<FilterCondition>
     {
-        public FilterCondition Add(FilterComparisionOperator op, object value) { var c = new FilterCondition(op, value); base.Add(c); return c; }
+        private readonly ColumnFilter owner;
+        internal FilterConditionsCollection(ColumnFilter owner) { this.owner = owner; }
+        public FilterCondition Add(FilterComparisionOperator op, object value) { var c = new FilterCondition(op, value); Add(c); return c; }
+        public new void Add(FilterCondition condition) { base.Add(condition); owner.Changed(); }
+        public new void Clear() { base.Clear(); owner.Changed(); }
+        public new void Remove(FilterCondition condition) { base.Remove(condition); owner.Changed(); }
     }
 
-    public class ColumnFiltersCollection
+    /// <summary>The band's column filters by column key or position; a change filters the grid's rows again.</summary>
+    public class ColumnFiltersCollection : IEnumerable<ColumnFilter>
     {
         private readonly Dictionary<string, ColumnFilter> filters = new Dictionary<string, ColumnFilter>(StringComparer.OrdinalIgnoreCase);
-        public ColumnFilter this[string key] { get { ColumnFilter f; if (!filters.TryGetValue(key, out f)) filters[key] = f = new ColumnFilter(); return f; } }
+        internal UltraGridBand Band;
+        public ColumnFilter this[string key] { get { ColumnFilter f; if (!filters.TryGetValue(key, out f)) filters[key] = f = new ColumnFilter(this, key); return f; } }
         public ColumnFilter this[UltraGridColumn column] { get { return this[column.Key]; } }
-        public void ClearAllFilters() { filters.Clear(); }
+        public ColumnFilter this[int index] { get { return this[Band.Columns[index].Key]; } }
+        public void ClearAllFilters() { filters.Clear(); Changed(); }
+        public FilterLogicalOperator LogicalOperator { get; set; }
         public int Count { get { return filters.Count; } }
+        public IEnumerator<ColumnFilter> GetEnumerator() { return filters.Values.GetEnumerator(); }
+        IEnumerator IEnumerable.GetEnumerator() { return filters.Values.GetEnumerator(); }
+
+        /// <summary>Whether the row meets every column's filter.</summary>
+        internal bool Passes(UltraGridRow row)
+        {
+            foreach (var f in filters.Values) if (!f.MeetsCriteria(row)) return false;
+            return true;
+        }
+
+        internal void Changed() { (Band?.Host as UltraGrid)?.ApplyFilters(); }
     }
 }

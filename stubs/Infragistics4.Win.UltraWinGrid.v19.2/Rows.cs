@@ -36,7 +36,16 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridBand Band { get { var b = host.DisplayLayout.Bands; return b.Count > 0 ? b[0] : null; } }
         public UltraGridRow ParentRow { get { return null; } }
         public bool IsGroupByRow { get { return false; } }
-        public bool IsFilteredOut { get { return false; } }
+        /// <summary>Whether the row fails one of its band's column filters.</summary>
+        public bool IsFilteredOut { get { var b = Band; return b != null && !b.ColumnFilters.Passes(this); } }
+        /// <summary>Shows or hides the row for the filters, leaving a row hidden by code hidden.</summary>
+        internal void ShowFiltered(bool filteredOut, HashSet<object> hiddenByFilter)
+        {
+            var r = ViewRow;
+            if (r == null) return;
+            if (filteredOut && r.Visible) { SetVisible(r, false); hiddenByFilter.Add(ListObject); }
+            else if (!filteredOut && hiddenByFilter.Remove(ListObject)) SetVisible(r, true);
+        }
         public bool IsExpandable { get { return false; } }
         public bool IsAddRow { get { return false; } }
         public bool IsDataRow { get { return true; } }
@@ -49,6 +58,13 @@ namespace Infragistics.Win.UltraWinGrid
         public string ToolTipText { get; set; }
         public Activation Activation { get; set; }
         public bool Expanded { get; set; }
+        /// <summary>The value of the row's cell of a column (by key or column).</summary>
+        public object GetCellValue(string key) { return Cells[key].Value; }
+        public object GetCellValue(UltraGridColumn column) { return Cells[column.Key].Value; }
+        /// <summary>Whether the row's item was deleted from its list.</summary>
+        public bool IsDeleted { get { var v = ListObject as DataRowView; return Index < 0 || (v != null && v.Row.RowState == DataRowState.Deleted); } }
+        /// <summary>The appearance the row's cells take: the row's appearance.</summary>
+        public Appearance CellAppearance { get { return Appearance; } set { Appearance = value; } }
         public int Height { get { var r = ViewRow; return r != null ? r.Height : 0; } set { var r = ViewRow; if (r != null) r.Height = value; } }
 
         public bool Selected
@@ -181,6 +197,9 @@ namespace Infragistics.Win.UltraWinGrid
 
         public UltraGridRow Row { get; private set; }
         public UltraGridColumn Column { get { return Row.Band?.Columns.Find(pd.Name); } }
+        private bool hidden;
+        /// <summary>A hidden cell shows no value.</summary>
+        public bool Hidden { get { return hidden; } set { hidden = value; Refresh(); } }
         public object Value
         {
             get { return pd.GetValue(Row.ListObject); }
@@ -289,7 +308,10 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridRow[] GetAllNonGroupByRows() { return All; }
         public IEnumerable<UltraGridRow> GetFilteredInNonGroupByRows() { return All; }
         public IEnumerable<UltraGridRow> GetRowEnumerator(GridRowType type, UltraGridBand band, UltraGridBand stop) { return All; }
-        public int FilteredInRowCount { get { return Count; } }
+        public int FilteredInRowCount { get { int n = 0; foreach (var r in this) if (!r.IsFilteredOut) n++; return n; } }
+        public int FilteredInNonGroupByRowCount { get { return FilteredInRowCount; } }
+        /// <summary>Scrolls a row (card) into view.</summary>
+        public void ScrollCardIntoView(UltraGridRow row) { (host as UltraGrid)?.ActiveRowScrollRegion.ScrollRowIntoView(row); }
         public void Refresh(RefreshRow action) { host.View?.Refresh(); }
         public UltraGridRow GetRowWithListIndex(int index) { return index >= 0 && index < Count ? this[index] : null; }
         public void ExpandAll(bool recursive) { }
@@ -331,6 +353,8 @@ namespace Infragistics.Win.UltraWinGrid
         private readonly List<UltraGridRow> rows;
         internal SelectedRowsCollection(List<UltraGridRow> rows) { this.rows = rows; }
         public int Count { get { return rows.Count; } }
+        /// <summary>Selects a row and adds it to the selection.</summary>
+        public void Add(UltraGridRow row) { if (row == null || rows.Contains(row)) return; row.Selected = true; if (!rows.Contains(row)) rows.Add(row); }
         public UltraGridRow this[int i] { get { return rows[i]; } }
         public void Clear() { foreach (var r in rows.ToArray()) r.Selected = false; rows.Clear(); }
         public IEnumerator<UltraGridRow> GetEnumerator() { return rows.GetEnumerator(); }
