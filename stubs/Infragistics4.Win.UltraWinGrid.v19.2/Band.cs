@@ -61,7 +61,8 @@ namespace Infragistics.Win.UltraWinGrid
         public int ColHeaderLines { get; set; } = 1;
         public int VisiblePosition { get; set; }
         public SummarySettingsCollection Summaries { get; } = new SummarySettingsCollection();
-        public SortedColumnsCollection SortedColumns { get; } = new SortedColumnsCollection();
+        public SortedColumnsCollection SortedColumns { get { return sortedColumns ?? (sortedColumns = new SortedColumnsCollection(this)); } }
+        private SortedColumnsCollection sortedColumns;
         private ColumnFiltersCollection columnFilters;
         /// <summary>The filters of the band; a band bound anew keeps those of the band it replaces.</summary>
         public ColumnFiltersCollection ColumnFilters
@@ -94,6 +95,7 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         public void PerformAutoResizeColumns(bool sizeHiddenColumns, PerformAutoSizeType type) { Host?.AutoResizeColumns(); }
+        public void PerformAutoResizeColumns(bool sizeHiddenColumns, PerformAutoSizeType type, bool includeHeader) { Host?.AutoResizeColumns(); }
     }
 
     public class ColumnsCollection : IEnumerable<UltraGridColumn>
@@ -110,6 +112,8 @@ namespace Infragistics.Win.UltraWinGrid
         }
         internal UltraGridColumn Find(string key) { return columns.Find(c => string.Equals(c.Key, key, StringComparison.OrdinalIgnoreCase)); }
         public bool Exists(string key) { return Find(key) != null; }
+        /// <summary>Whether this very column object is one of the band's columns.</summary>
+        public bool Contains(object column) { var c = column as UltraGridColumn; return c != null && columns.Contains(c); }
         public int IndexOf(string key) { return columns.FindIndex(c => string.Equals(c.Key, key, StringComparison.OrdinalIgnoreCase)); }
         public UltraGridColumn Add(string key) { return Add(key, key); }
         public UltraGridColumn Add(string key, string caption)
@@ -291,6 +295,15 @@ namespace Infragistics.Win.UltraWinGrid
 
     public class SummarySettings : KeyedSubObjectBase
     {
+        public SummarySettings() { }
+        /// <summary>The designer's form: the source and position columns given by key.</summary>
+        public SummarySettings(string key, SummaryType type, ICustomSummaryCalculator calculator, string sourceColumnKey, int sourceColumnIndex, bool sourceColumnIsInBand,
+            string bandKey, int bandIndex, SummaryPosition position, string positionColumnKey, int positionColumnIndex, bool positionColumnIsInBand)
+        {
+            Key = key; SummaryType = type; CustomSummaryCalculator = calculator; SummaryPosition = position;
+            if (sourceColumnKey != null) SourceColumn = new UltraGridColumn(sourceColumnKey);
+            if (positionColumnKey != null) SummaryPositionColumn = new UltraGridColumn(positionColumnKey);
+        }
         public SummaryType SummaryType { get; set; }
         public UltraGridColumn SourceColumn { get; set; }
         public string DisplayFormat { get; set; }
@@ -312,6 +325,12 @@ namespace Infragistics.Win.UltraWinGrid
         public SummarySettings Add(string key, SummaryType type, UltraGridColumn source)
         { var s = new SummarySettings { Key = key, SummaryType = type, SourceColumn = source }; items.Add(s); return s; }
         public SummarySettings Add(SummaryType type, UltraGridColumn source) { return Add(null, type, source); }
+        public SummarySettings Add(string key, SummaryType type, ICustomSummaryCalculator calculator, UltraGridColumn source, SummaryPosition position, UltraGridColumn positionColumn)
+        {
+            var s = Add(key, type, source);
+            s.CustomSummaryCalculator = calculator; s.SummaryPosition = position; s.SummaryPositionColumn = positionColumn;
+            return s;
+        }
         /// <summary>A summary worked out by a formula over the band's columns.</summary>
         public SummarySettings Add(string key, string formula)
         { var s = new SummarySettings { Key = key, SummaryType = SummaryType.Formula, Formula = formula }; items.Add(s); return s; }
@@ -325,8 +344,13 @@ namespace Infragistics.Win.UltraWinGrid
     public class SortedColumnsCollection : IEnumerable<UltraGridColumn>
     {
         private readonly List<UltraGridColumn> items = new List<UltraGridColumn>();
+        private readonly UltraGridBand band;
+        internal SortedColumnsCollection(UltraGridBand band) { this.band = band; }
         public int Count { get { return items.Count; } }
         public UltraGridColumn this[int i] { get { return items[i]; } }
+        /// <summary>Sorts by the band's column of that key.</summary>
+        public void Add(string key, bool descending) { Add(band.Columns[key], descending); }
+        public void Add(string key, bool descending, bool groupBy) { Add(band.Columns[key], descending); }
         public void Add(UltraGridColumn column, bool descending) { column.SortIndicator = descending ? SortIndicator.Descending : SortIndicator.Ascending; items.Remove(column); items.Add(column); }
         public void Add(UltraGridColumn column, bool descending, bool groupBy) { Add(column, descending); }
         /// <summary>Sorts the grid's rows again by the sorted columns (the first of them).</summary>

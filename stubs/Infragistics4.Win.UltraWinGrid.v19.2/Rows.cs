@@ -1,4 +1,4 @@
-// Stand-in for UltraGridRow, UltraGridCell, RowsCollection and CellsCollection of
+// Stand-in for UltraGridRow, UltraGridCell, RowsCollection, RowEnumerator and CellsCollection of
 // Infragistics.Win.UltraWinGrid (Infragistics4.Win.UltraWinGrid.v19.2). A row is one item of the
 // bound list; a cell reads and writes that item's property, and a grid shows a cell's or row's
 // appearance on its DataGridView cell or row.
@@ -140,7 +140,9 @@ namespace Infragistics.Win.UltraWinGrid
         public void Refresh() { host.View?.InvalidateRow(Index); }
         public void Refresh(RefreshRow action) { Refresh(); }
         public void CancelUpdate() { (ListObject as IEditableObject)?.CancelEdit(); }
-        public RowsCollection ChildBands { get { return null; } }
+        private ChildBandsCollection childBands;
+        /// <summary>The child bands of the row: one for each list its item holds (a data relation, a child rows list).</summary>
+        public ChildBandsCollection ChildBands { get { return childBands ?? (childBands = new ChildBandsCollection(this)); } }
         public UltraGridRow[] GetChildRows() { return new UltraGridRow[0]; }
         public int VisibleIndex { get { return Index; } }
 
@@ -178,6 +180,8 @@ namespace Infragistics.Win.UltraWinGrid
         internal UltraGridCell Created(string key) { UltraGridCell c; return cells.TryGetValue(key, out c) ? c : null; }
         public UltraGridCell this[UltraGridColumn column] { get { return this[column.Key]; } }
         public bool Exists(string key) { return Props?.Find(key, true) != null; }
+        /// <summary>Whether this very cell object is one of the row's cells.</summary>
+        public bool Contains(object cell) { var c = cell as UltraGridCell; return c != null && cells.ContainsValue(c); }
 
         public IEnumerator<UltraGridCell> GetEnumerator()
         {
@@ -313,6 +317,7 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>Scrolls a row (card) into view.</summary>
         public void ScrollCardIntoView(UltraGridRow row) { (host as UltraGrid)?.ActiveRowScrollRegion.ScrollRowIntoView(row); }
         public void Refresh(RefreshRow action) { host.View?.Refresh(); }
+        public void Refresh(RefreshRow action, bool recursive, bool fireInitializeRow) { Refresh(action); }
         public UltraGridRow GetRowWithListIndex(int index) { return index >= 0 && index < Count ? this[index] : null; }
         public void ExpandAll(bool recursive) { }
 
@@ -342,7 +347,8 @@ namespace Infragistics.Win.UltraWinGrid
         }
         public void CollapseAll(bool recursive) { }
 
-        public IEnumerator<UltraGridRow> GetEnumerator() { return ((IEnumerable<UltraGridRow>)All).GetEnumerator(); }
+        public RowEnumerator GetEnumerator() { return new RowEnumerator(All); }
+        IEnumerator<UltraGridRow> IEnumerable<UltraGridRow>.GetEnumerator() { return GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
     }
 
@@ -357,13 +363,27 @@ namespace Infragistics.Win.UltraWinGrid
         public void Add(UltraGridRow row) { if (row == null || rows.Contains(row)) return; row.Selected = true; if (!rows.Contains(row)) rows.Add(row); }
         public UltraGridRow this[int i] { get { return rows[i]; } }
         public void Clear() { foreach (var r in rows.ToArray()) r.Selected = false; rows.Clear(); }
-        public IEnumerator<UltraGridRow> GetEnumerator() { return rows.GetEnumerator(); }
-        IEnumerator IEnumerable.GetEnumerator() { return rows.GetEnumerator(); }
+        public RowEnumerator GetEnumerator() { return new RowEnumerator(rows.ToArray()); }
+        IEnumerator<UltraGridRow> IEnumerable<UltraGridRow>.GetEnumerator() { return GetEnumerator(); }
+        IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
     }
 
     public class Selected
     {
         internal Selected(SelectedRowsCollection rows) { Rows = rows; }
         public SelectedRowsCollection Rows { get; private set; }
+    }
+
+    /// <summary>Walks rows of a rows collection or of a selection.</summary>
+    public class RowEnumerator : IEnumerator<UltraGridRow>
+    {
+        private readonly UltraGridRow[] rows;
+        private int position = -1;
+        internal RowEnumerator(UltraGridRow[] rows) { this.rows = rows; }
+        public UltraGridRow Current { get { return rows[position]; } }
+        object IEnumerator.Current { get { return Current; } }
+        public bool MoveNext() { return ++position < rows.Length; }
+        public void Reset() { position = -1; }
+        public void Dispose() { }
     }
 }

@@ -13,6 +13,8 @@ namespace Infragistics.Win.UltraWinGrid
     public class RowSelectedEventArgs : EventArgs
     {
         public RowSelectedEventArgs(UltraGridRow row) { Row = row; }
+        public RowSelectedEventArgs(Control owner, UltraGridRow row) { Owner = owner; Row = row; }
+        public Control Owner { get; private set; }
         public UltraGridRow Row { get; private set; }
     }
     public delegate void RowSelectedEventHandler(object sender, RowSelectedEventArgs e);

@@ -6,7 +6,7 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinProgressBar
 {
-    public enum ProgressBarStyle { Default, Continuous, Segmented, SegmentedPartial }
+    public enum ProgressBarStyle { Default, Continuous, Segmented, SegmentedPartial, Marquee }
 
     public class UltraProgressBar : ProgressBar, IProvidesEmbeddableEditor
     {
@@ -18,8 +18,17 @@ namespace Infragistics.Win.UltraWinProgressBar
         public bool UseAppStyling { get; set; }
         public TextRenderingMode TextRenderingMode { get; set; }
         public bool TextVisible { get; set; } = true;
-        /// <summary>Continuous or segmented bar.</summary>
-        public new ProgressBarStyle Style { get { return style; } set { style = value; base.Style = value == ProgressBarStyle.Continuous ? System.Windows.Forms.ProgressBarStyle.Continuous : System.Windows.Forms.ProgressBarStyle.Blocks; } }
+        /// <summary>Continuous, segmented or marquee (moving, for work of unknown length) bar.</summary>
+        public new ProgressBarStyle Style
+        {
+            get { return style; }
+            set
+            {
+                style = value;
+                base.Style = value == ProgressBarStyle.Continuous ? System.Windows.Forms.ProgressBarStyle.Continuous
+                    : value == ProgressBarStyle.Marquee ? System.Windows.Forms.ProgressBarStyle.Marquee : System.Windows.Forms.ProgressBarStyle.Blocks;
+            }
+        }
         private ProgressBarStyle style;
         public EmbeddableEditorBase Editor { get; private set; }
 

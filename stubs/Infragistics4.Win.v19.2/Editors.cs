@@ -1,15 +1,18 @@
 // Stand-in for the embeddable editors, editor buttons and value lists of Infragistics.Win
-// (Infragistics4.Win.v19.2): an editor carries the display format its owner settings give it, which
+// (Infragistics4.Win.v19.2), with their owner settings: an editor carries the display format its owner settings give it, which
 // a grid cell shows its value with; a value list holds data values with their display texts.
 using System;
 using System.Collections;
 using System.Collections.Generic;
 
-namespace Infragistics.Win
+namespace Infragistics.Win.UltraWinEditors
 {
     public class DefaultEditorOwnerSettings
     {
         public string Format { get; set; }
+        /// <summary>The list a combo editor offers.</summary>
+        public ValueList ValueList { get; set; }
+        public Type DataType { get; set; }
     }
 
     public class DefaultEditorOwner
@@ -17,6 +20,11 @@ namespace Infragistics.Win
         public DefaultEditorOwner(DefaultEditorOwnerSettings settings) { Settings = settings ?? new DefaultEditorOwnerSettings(); }
         public DefaultEditorOwnerSettings Settings { get; private set; }
     }
+}
+
+namespace Infragistics.Win
+{
+    using Infragistics.Win.UltraWinEditors;
 
     public abstract class EmbeddableEditorBase : IDisposable
     {
@@ -46,6 +54,14 @@ namespace Infragistics.Win
         }
         public Infragistics.Win.UltraWinEditors.EditorButtonsCollection ButtonsLeft { get; private set; }
         public Infragistics.Win.UltraWinEditors.EditorButtonsCollection ButtonsRight { get; private set; }
+    }
+
+    /// <summary>A text editor with a drop-down of its owner settings' value list.</summary>
+    public class EditorWithCombo : EditorWithText
+    {
+        public EditorWithCombo() : this(null) { }
+        public EditorWithCombo(DefaultEditorOwner owner) : base(owner) { }
+        public ValueList ValueList { get { return Owner.Settings.ValueList; } }
     }
 
     public class ValueListItem
@@ -85,6 +101,8 @@ namespace Infragistics.Win
         public void Remove(ValueListItem item) { items.Remove(item); OnChanged(); }
         public void RemoveAt(int index) { items.RemoveAt(index); OnChanged(); }
         public void Clear() { items.Clear(); OnChanged(); }
+        /// <summary>Whether this very item object is in the list.</summary>
+        public bool Contains(object item) { var i = item as ValueListItem; return i != null && items.Contains(i); }
         public int IndexOf(ValueListItem item) { return items.IndexOf(item); }
         public IEnumerator<ValueListItem> GetEnumerator() { return items.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return items.GetEnumerator(); }

@@ -52,6 +52,12 @@ namespace Infragistics.Win
                 if (e.Context != null && type.IsInstanceOfType(e.Context)) return e.Context;
             return null;
         }
+        /// <summary>The same, looking at the parents' objects only when asked to.</summary>
+        public object GetContext(Type type, bool checkParentElementContexts)
+        {
+            if (checkParentElementContexts) return GetContext(type);
+            return Context != null && type.IsInstanceOfType(Context) ? Context : null;
+        }
     }
 
     /// <summary>The child elements of an element, in drawing order.</summary>
@@ -148,6 +154,9 @@ namespace Infragistics.Win
 
 namespace Infragistics.Win.UltraWinTabs
 {
+    /// <summary>The manager of a tab control's tabs, which its elements carry in their Tag.</summary>
+    public class TabManager { }
+
     /// <summary>The close button drawn on a tab; a click closes the tab's form.</summary>
     public class TabCloseButtonUIElement : ButtonUIElementBase
     {

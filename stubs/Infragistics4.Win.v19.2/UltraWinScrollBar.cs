@@ -1,5 +1,5 @@
 // Stand-in for Infragistics.Win.UltraWinScrollBar.ScrollBarLook (Infragistics4.Win.v19.2): the
-// appearances of a scroll bar, kept as set.
+// appearances, view and arrow styles of a scroll bar, kept as set.
 namespace Infragistics.Win.UltraWinScrollBar
 {
     public class ScrollBarLook
@@ -9,5 +9,13 @@ namespace Infragistics.Win.UltraWinScrollBar
         public Appearance AppearanceVertical { get; set; }
         public Appearance TrackAppearanceHorizontal { get; set; }
         public Appearance TrackAppearanceVertical { get; set; }
+        public ScrollBarViewStyle ViewStyle { get; set; }
+        public ScrollBarArrowStyle ScrollBarArrowStyle { get; set; }
+        public int MinimumThumbWidth { get; set; }
+        public bool MinMaxButtonsVisible { get; set; }
+        public DefaultableBoolean ShowMinMaxButtons { get; set; }
     }
+
+    public enum ScrollBarViewStyle { Default }
+    public enum ScrollBarArrowStyle { Default, BothAtLeftTop, WindowsVista }
 }
