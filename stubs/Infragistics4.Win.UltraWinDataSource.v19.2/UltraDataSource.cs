@@ -1,11 +1,12 @@
 // Stand-in for Infragistics.Win.UltraWinDataSource (Infragistics4.Win.UltraWinDataSource.v19.2): a
 // data source component holding one band of the columns the code gives it and the rows it adds. A
 // grid or combo binds to it as to any list: each column is a property of its rows, and a changed
-// cell tells the bound control.
+// cell tells the bound control. Bound with no data member or with the band's key, it gives the rows.
 using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.ComponentModel;
+using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinDataSource
 {
@@ -165,7 +166,11 @@ namespace Infragistics.Win.UltraWinDataSource
         }
     }
 
-    public class UltraDataSource : Component, IListSource, ISupportInitialize
+    /// <summary>
+    /// Grids bind to it with no data member or with the root band's key ("Band 0"): both give the rows
+    /// of the band, through one currency manager shared by the controls bound to it.
+    /// </summary>
+    public class UltraDataSource : Component, IListSource, ISupportInitialize, ICurrencyManagerProvider
     {
         public UltraDataSource() { Band = new UltraDataBand("Band 0"); Rows = new UltraDataRowsCollection(Band); }
         public UltraDataSource(IContainer container) : this() { container?.Add(this); }
@@ -177,5 +182,12 @@ namespace Infragistics.Win.UltraWinDataSource
         IList IListSource.GetList() { return Rows; }
         public void BeginInit() { }
         public void EndInit() { Rows.ResetBindings(); }
+
+        private CurrencyManager manager;
+        CurrencyManager ICurrencyManagerProvider.CurrencyManager { get { return manager ?? (manager = (CurrencyManager)new BindingContext()[Rows]); } }
+        CurrencyManager ICurrencyManagerProvider.GetRelatedCurrencyManager(string dataMember)
+        {
+            return string.Equals(dataMember, Band.Key, StringComparison.OrdinalIgnoreCase) ? ((ICurrencyManagerProvider)this).CurrencyManager : null;
+        }
     }
 }
