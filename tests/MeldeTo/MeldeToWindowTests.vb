@@ -1,0 +1,155 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+
+' MeldeTo's windows: the start argument choosing the window, the depth built from a depth message, the
+' quote row filled from the tickers list and the feed, and a saved window opened again (LoadFile@).
+' Master and Definitions are Friend modules of MeldeTo, reached here by reflection. Definitions opens
+' its WCF client of 015's data service when first touched, which needs MeldeTo's endpoint settings:
+' each test runs in an application domain that reads MeldeTo.exe.config, as the program does.
+Public Class MeldeToWindowTests
+    Private Shared ReadOnly Asm As Assembly = GetType(MeldeTo.TickerRow4).Assembly
+    Private Shared ReadOnly Master As Type = Asm.GetType("MeldeTo.Master")
+    Private Shared ReadOnly Definitions As Type = Asm.GetType("MeldeTo.Definitions")
+    Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
+
+    Private Shared ReadOnly Meldeto As AppDomain = AppDomain.CreateDomain("MeldeTo", Nothing,
+        New AppDomainSetup With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MeldeTo.exe.config")})
+
+    ''' <summary>Runs the named test body there; its failure comes back as text (xunit's exceptions do not cross domains).</summary>
+    Private Shared Sub RunInMeldeTo(body As String)
+        Meldeto.SetData("body", body)
+        Meldeto.DoCallBack(AddressOf RunBody)
+        Dim failure = CStr(Meldeto.GetData("failure"))
+        If failure <> "" Then Assert.Fail(failure)
+    End Sub
+
+    Private Shared Sub RunBody()
+        Try
+            AppDomain.CurrentDomain.SetData("failure", "")
+            GetType(MeldeToWindowTests).GetMethod(CStr(AppDomain.CurrentDomain.GetData("body")), BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+        Catch ex As TargetInvocationException
+            AppDomain.CurrentDomain.SetData("failure", ex.InnerException.ToString())
+        End Try
+    End Sub
+
+    Private Shared Function Field(owner As Type, name As String) As Object
+        Return owner.GetField(name).GetValue(Nothing)
+    End Function
+
+    Private Shared Function Member(control As Object, name As String) As Object
+        Return control.GetType().GetProperty(name, Flags).GetValue(control)
+    End Function
+
+    ' The data that 015 hands over at start (the connection manager and the tickers list of the WCF load).
+    Private Shared Sub Prepare()
+        If Field(Definitions, "objfrmConnectionManager") Is Nothing Then
+            Definitions.GetField("objfrmConnectionManager").SetValue(Nothing, New MeldeTo.frmConnectionManager())
+        End If
+        Definitions.GetField("MyTickers").SetValue(Nothing, New List(Of ZalriVio.Tickers) From {
+            New ZalriVio.Tickers With {.TickerID = 101, .Symbol = "EMAAR", .SymbolAlias = "Emaar", .Description = "Emaar Properties", .MarketSymbol = "DFM", .Prescion = 2}})
+        ' The data counts as loaded, so no call waits on 015's data service.
+        Master.GetField("isLoadingSymbolDone", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, True)
+    End Sub
+
+    Private Shared Function Opened(Of T As Windows.Forms.Form)() As T
+        Windows.Forms.Application.DoEvents()
+        Return Windows.Forms.Application.OpenForms.OfType(Of T)().LastOrDefault()
+    End Function
+
+    ' Job: "symbol@market@tickerid@mode" picks the window by its mode (here 10, the ticker bar) and
+    ' sets the symbol, market and ticker the windows read. Taken through Master.loadfrm (the same parsing
+    ' as frmstart's Master.Main, for the open service), since Main ends the process when its window closes.
+    <Fact>
+    Public Sub StartArgumentOpensTheWindowOfItsMode()
+        RunInMeldeTo("StartArgumentOpensTheWindowOfItsModeBody")
+    End Sub
+
+    Private Shared Sub StartArgumentOpensTheWindowOfItsModeBody()
+        Prepare()
+        Master.GetMethod("loadfrm").Invoke(Nothing, New Object() {"EMAAR@DFM@101@10"})
+        Dim bar = Opened(Of MeldeTo.frmTickerBar)()
+        Try
+            Assert.NotNull(bar)
+            Assert.Equal(10, bar.mymode)
+            Assert.Equal("101", CStr(Field(Definitions, "SelectedTickerId")))
+            Assert.Equal("DFM", CStr(Field(Definitions, "SelectedMkt")))
+        Finally
+            bar?.Close()
+        End Try
+    End Sub
+
+    ' Job: a depth message (as the feed sends it) fills the bid and ask grids, best price first.
+    <Fact>
+    Public Sub DepthMessageFillsBidsAndAsks()
+        RunInMeldeTo("DepthMessageFillsBidsAndAsksBody")
+    End Sub
+
+    Private Shared Sub DepthMessageFillsBidsAndAsksBody()
+        Prepare()
+        Dim depth As New MeldeTo.SuperMDP()
+        depth.Initlize("EMAAR", "101")
+        depth.DoProcessinThread("<MarketDepthMessage Type=""MBP"" Symbol=""EMAAR@DFM"" Market=""DFM"">" & vbCrLf &
+            "<Buy>" & vbCrLf & "<DepthData col1=""8.19"" col2=""150000"" col3=""3""/>" & vbCrLf & "<DepthData col1=""8.18"" col2=""225000"" col3=""1""/>" & vbCrLf & "</Buy>" & vbCrLf &
+            "<Sell>" & vbCrLf & "<DepthData col1=""8.21"" col2=""120000"" col3=""2""/>" & vbCrLf & "</Sell>" & vbCrLf & "</MarketDepthMessage>")
+
+        Dim bids = CType(Member(depth, "UltraGrid1").DataSource, IList)
+        Dim asks = CType(Member(depth, "UltraGrid2").DataSource, IList)
+        Assert.Equal(2, bids.Count)
+        Assert.Equal(8.19, Val(bids(0).Bid))
+        Assert.Equal("150,000(3)", bids(0).Shares)
+        Assert.Equal(1, asks.Count)
+        Assert.Equal(8.21, Val(asks(0).Ask))
+    End Sub
+
+    ' Job: the quote row shows the ticker from the tickers list and takes the feed's quote for it.
+    <Fact>
+    Public Sub QuoteRowFilledFromTickerAndQuote()
+        RunInMeldeTo("QuoteRowFilledFromTickerAndQuoteBody")
+    End Sub
+
+    Private Shared Sub QuoteRowFilledFromTickerAndQuoteBody()
+        Prepare()
+        Dim row As New MeldeTo.TickerRow4()
+        row.Initilize("EMAAR", "101")
+        Dim table As DataTable = Member(row, "DsWatchlist").DtWatchlistDs
+        Dim until = Now.AddSeconds(10)
+        While table.Rows.Count = 0 AndAlso Now < until
+            Threading.Thread.Sleep(50)
+        End While
+        Assert.Equal("EMAAR", table.Rows(0)(0))
+
+        row.ActionProcessRow(New MeldeTo.TickerRow4.RowData With {.TickerId = "101", .cPrice = "8.20", .Bid = "8.19", .Offer = "8.21", .Trades = "1450", .Percent = "1.235", .vChange = "0.10"})
+        Assert.Equal("8.20", table.Rows(0)("cprice"))
+        Assert.Equal("1,450", table.Rows(0)("trades"))
+    End Sub
+
+    ' Job: a depth window saved to a file (the keys of saveMyForm, written as HashToXML writes them) opens
+    ' again from "LoadFile@path" ("$" for a space) at the saved place and size, for the same symbol, and
+    ' the file is used once.
+    <Fact>
+    Public Sub SavedDepthWindowOpensAgainFromItsFile()
+        RunInMeldeTo("SavedDepthWindowOpensAgainFromItsFileBody")
+    End Sub
+
+    Private Shared Sub SavedDepthWindowOpensAgainFromItsFileBody()
+        Prepare()
+        Dim file = Path.Combine(Path.GetTempPath(), "melde to " & Guid.NewGuid().ToString("N") & ".FQT")
+        Master.GetMethod("HashToXML2").Invoke(Nothing, New Object() {New Hashtable From {
+            {"mode", -1}, {"symbol", "EMAAR"}, {"tickerid", "101"}, {"x", 40}, {"y", 50}, {"h", 400}, {"w", 600},
+            {"color", Drawing.Color.Khaki.ToArgb}, {"colorname", "Khaki"}, {"userid", "1001"}, {"subid", "1"}, {"MKT", "DFM"}, {"mbo", 0}, {"scmode", 1}}, file})
+
+        Master.GetMethod("loadfrm").Invoke(Nothing, New Object() {"LoadFile@" & file.Replace(" ", "$")})
+        Dim restored = Opened(Of MeldeTo.frmSuperMarketDepth)()
+        Try
+            Assert.NotNull(restored)
+            Assert.Equal("EMAAR", restored.SelectedSymbol)
+            Assert.Equal("1001", restored.txtuserid.Text)
+            Assert.Equal(New Drawing.Point(40, 50), restored.Location)
+            Assert.Equal(New Drawing.Size(600, 400), restored.Size)
+            Assert.False(System.IO.File.Exists(file))
+        Finally
+            restored?.Close()
+        End Try
+    End Sub
+End Class
