@@ -194,7 +194,8 @@ namespace Infragistics.Win.UltraWinGrid
             get { if (appearance == null) Appearance = new Appearance(); return appearance; }
             set { appearance = value; if (value != null) value.Changed += (s, e) => Host?.LayoutChanged(); Host?.LayoutChanged(); }
         }
-        public Appearance CaptionAppearance { get; set; }
+        private Appearance captionAppearance;
+        public Appearance CaptionAppearance { get { return captionAppearance ?? (captionAppearance = new Appearance()); } set { captionAppearance = value; } }
         public AutoFitStyle AutoFitStyle { get; set; }
         public UIElementBorderStyle BorderStyle { get; set; }
         public UIElementBorderStyle BorderStyleCaption { get; set; }

@@ -14,7 +14,7 @@ Public Class MeldeToWindowTests
     Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
 
     Private Shared ReadOnly Meldeto As AppDomain = AppDomain.CreateDomain("MeldeTo", Nothing,
-        New AppDomainSetup With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MeldeTo.exe.config")})
+        New AppDomainSetup With {.ApplicationBase = Path.GetDirectoryName(GetType(MeldeToWindowTests).Assembly.Location), .ConfigurationFile = Path.Combine(Path.GetDirectoryName(GetType(MeldeToWindowTests).Assembly.Location), "MeldeTo.exe.config")})
 
     ''' <summary>Runs the named test body there; its failure comes back as text (xunit's exceptions do not cross domains).</summary>
     Private Shared Sub RunInMeldeTo(body As String)
