@@ -1,12 +1,18 @@
 // Stand-in for Infragistics.Win.UltraWinDataSource (Infragistics4.Win.UltraWinDataSource.v19.2): a
-// data source component holding one band of the columns the code gives it and the rows it adds. A
-// grid or combo binds to it as to any list: each column is a property of its rows, and a changed
-// cell tells the bound control. Bound with no data member or with the band's key, it gives the rows.
+// data source component holding a band of the columns the code gives it, its child bands, and the
+// rows it adds, each row with its own child rows. A grid or combo binds to it as to any list: each
+// column is a property of its rows, each child band a list property, and a changed cell tells the
+// bound control. Bound with no data member or with the band's key, it gives the rows. A cell that
+// holds no value asks for it through CellDataRequested; a new rows collection is announced through
+// InitializeRowsCollection; bands, columns and rows are saved to and loaded from an XML or binary file.
 using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.ComponentModel;
+using System.Globalization;
+using System.IO;
 using System.Windows.Forms;
+using System.Xml.Linq;
 
 namespace Infragistics.Win.UltraWinDataSource
 {
@@ -17,6 +23,7 @@ namespace Infragistics.Win.UltraWinDataSource
         public Type DataType { get; set; } = typeof(string);
         public object DefaultValue { get; set; }
         public bool ReadOnly { get; set; }
+        public DefaultableBoolean AllowDBNull { get; set; }
         public int Index { get { return Band == null ? -1 : Band.Columns.IndexOf(this); } }
         public UltraDataBand Band { get; internal set; }
 
@@ -63,26 +70,55 @@ namespace Infragistics.Win.UltraWinDataSource
 
     public class UltraDataBand
     {
-        internal UltraDataBand(string key) { Key = key; Columns = new UltraDataColumnsCollection(this); }
+        private UltraDataSource source;
+        public UltraDataBand(string key) { Key = key; Columns = new UltraDataColumnsCollection(this); ChildBands = new UltraDataBandsCollection(this); }
+        internal UltraDataBand(string key, UltraDataSource source) : this(key) { this.source = source; }
         public string Key { get; set; }
         public UltraDataColumnsCollection Columns { get; private set; }
+        public UltraDataBandsCollection ChildBands { get; private set; }
+        public UltraDataBand ParentBand { get; internal set; }
+        internal UltraDataSource Source { get { return source ?? ParentBand?.Source; } }
     }
 
-    /// <summary>A row: one value per column of its band, read and set by column index or key.</summary>
+    public class UltraDataBandsCollection : IEnumerable<UltraDataBand>
+    {
+        private readonly List<UltraDataBand> bands = new List<UltraDataBand>();
+        private readonly UltraDataBand parent;
+        internal UltraDataBandsCollection(UltraDataBand parent) { this.parent = parent; }
+
+        public int Count { get { return bands.Count; } }
+        public UltraDataBand this[int index] { get { return bands[index]; } }
+        public UltraDataBand this[string key] { get { return bands.Find(b => string.Equals(b.Key, key, StringComparison.OrdinalIgnoreCase)); } }
+        public int IndexOf(UltraDataBand band) { return bands.IndexOf(band); }
+        public UltraDataBand Add(string key) { var b = new UltraDataBand(key); Add(b); return b; }
+        public void AddRange(object[] range) { foreach (UltraDataBand b in range) Add(b); }
+        private void Add(UltraDataBand band) { band.ParentBand = parent; bands.Add(band); }
+        internal void Clear() { bands.Clear(); }
+        public IEnumerator<UltraDataBand> GetEnumerator() { return bands.GetEnumerator(); }
+        IEnumerator IEnumerable.GetEnumerator() { return bands.GetEnumerator(); }
+    }
+
+    /// <summary>A row: one value per column of its band, read and set by column index or key, and its child rows.</summary>
     public class UltraDataRow : INotifyPropertyChanged
     {
+        /// <summary>The value of a cell that holds none yet.</summary>
+        internal static readonly object NoValue = new object();
         private readonly UltraDataBand band;
         private readonly List<object> values = new List<object>();
+        private readonly Dictionary<UltraDataBand, UltraDataRowsCollection> childRows = new Dictionary<UltraDataBand, UltraDataRowsCollection>();
         public event PropertyChangedEventHandler PropertyChanged;
 
         internal UltraDataRow(UltraDataBand band)
         {
             this.band = band;
-            foreach (var c in band.Columns) values.Add(c.Default);
+            foreach (var c in band.Columns) values.Add(NoValue);
         }
 
         public UltraDataBand Band { get { return band; } }
         public object Tag { get; set; }
+        /// <summary>The rows collection the row is in.</summary>
+        public UltraDataRowsCollection ParentCollection { get; internal set; }
+        public int Index { get { return ParentCollection == null ? -1 : ParentCollection.IndexOf(this); } }
 
         public object this[int index]
         {
@@ -100,31 +136,59 @@ namespace Infragistics.Win.UltraWinDataSource
             set { SetCellValue(column, value); }
         }
 
+        /// <summary>The cell's value; a cell that holds none asks the data source's CellDataRequested, keeping the answer when told to cache it.</summary>
         public object GetCellValue(UltraDataColumn column)
         {
             int i = column.Index;
-            return i < values.Count ? values[i] : column.Default;
+            var v = i < values.Count ? values[i] : NoValue;
+            if (v != NoValue) return v;
+            var e = band.Source?.OnCellDataRequested(this, column);
+            if (e == null) return column.Default;
+            if (e.CacheData) SetValue(i, e.Data);
+            return e.Data;
         }
 
-        public void SetCellValue(UltraDataColumn column, object value)
+        public void SetCellValue(UltraDataColumn column, object value) { SetValue(column.Index, value); PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(column.Key)); }
+        public void SetCellValue(int columnIndex, object value) { SetCellValue(band.Columns[columnIndex], value); }
+
+        private void SetValue(int i, object value)
         {
-            int i = column.Index;
-            while (values.Count <= i) values.Add(band.Columns[values.Count].Default);
+            while (values.Count <= i) values.Add(NoValue);
             values[i] = value;
-            PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(column.Key));
+        }
+
+        /// <summary>The rows of the row's child band (by index or key), made when first asked for.</summary>
+        public UltraDataRowsCollection GetChildRows(int childBandIndex) { return GetChildRows(band.ChildBands[childBandIndex]); }
+        public UltraDataRowsCollection GetChildRows(string childBandKey) { return GetChildRows(band.ChildBands[childBandKey]); }
+        public UltraDataRowsCollection GetChildRows(UltraDataBand childBand)
+        {
+            UltraDataRowsCollection rows;
+            if (!childRows.TryGetValue(childBand, out rows))
+            {
+                childRows[childBand] = rows = new UltraDataRowsCollection(childBand, this);
+                band.Source?.OnInitializeRowsCollection(rows);
+            }
+            return rows;
         }
     }
 
-    /// <summary>The rows of the band, as a bound list whose item properties are the band's columns.</summary>
+    /// <summary>The rows of a band, as a bound list whose item properties are the band's columns and child bands.</summary>
     public class UltraDataRowsCollection : BindingList<UltraDataRow>, ITypedList
     {
         private readonly UltraDataBand band;
-        internal UltraDataRowsCollection(UltraDataBand band)
+        internal UltraDataRowsCollection(UltraDataBand band, UltraDataRow parentRow)
         {
             this.band = band;
+            ParentRow = parentRow;
             AllowNew = false;
             band.Columns.Changed += (s, e) => ResetBindings();
         }
+
+        public UltraDataBand Band { get { return band; } }
+        /// <summary>The row whose child rows these are; none for the root band's rows.</summary>
+        public UltraDataRow ParentRow { get; private set; }
+
+        protected override void InsertItem(int index, UltraDataRow item) { item.ParentCollection = this; base.InsertItem(index, item); }
 
         public UltraDataRow Add() { var r = new UltraDataRow(band); base.Add(r); return r; }
         public new UltraDataRow Add(UltraDataRow row) { base.Add(row); return row; }
@@ -137,6 +201,8 @@ namespace Infragistics.Win.UltraWinDataSource
             base.Add(r);
             return r;
         }
+        /// <summary>Inserts a new row at the index.</summary>
+        public UltraDataRow Insert(int index) { var r = new UltraDataRow(band); base.Insert(index, r); return r; }
         public void SetCount(int count)
         {
             while (Count > count) RemoveAt(Count - 1);
@@ -147,6 +213,7 @@ namespace Infragistics.Win.UltraWinDataSource
         {
             var props = new List<PropertyDescriptor>();
             foreach (var c in band.Columns) props.Add(new ColumnDescriptor(c));
+            foreach (var b in band.ChildBands) props.Add(new ChildBandDescriptor(b));
             return new PropertyDescriptorCollection(props.ToArray());
         }
         string ITypedList.GetListName(PropertyDescriptor[] listAccessors) { return band.Key; }
@@ -160,11 +227,60 @@ namespace Infragistics.Win.UltraWinDataSource
             public override Type PropertyType { get { return column.DataType; } }
             public override bool CanResetValue(object component) { return false; }
             public override object GetValue(object component) { return ((UltraDataRow)component).GetCellValue(column); }
-            public override void SetValue(object component, object value) { ((UltraDataRow)component).SetCellValue(column, value); }
+            /// <summary>A value set by a bound control; the data source tells of it through CellDataUpdated.</summary>
+            public override void SetValue(object component, object value)
+            {
+                var row = (UltraDataRow)component;
+                row.SetCellValue(column, value);
+                column.Band?.Source?.OnCellDataUpdated(row, column, value);
+            }
+            public override void ResetValue(object component) { }
+            public override bool ShouldSerializeValue(object component) { return false; }
+        }
+
+        /// <summary>A child band, as a list property of each row: the row's child rows.</summary>
+        private class ChildBandDescriptor : PropertyDescriptor
+        {
+            private readonly UltraDataBand childBand;
+            public ChildBandDescriptor(UltraDataBand childBand) : base(childBand.Key, null) { this.childBand = childBand; }
+            public override Type ComponentType { get { return typeof(UltraDataRow); } }
+            public override bool IsReadOnly { get { return true; } }
+            public override Type PropertyType { get { return typeof(UltraDataRowsCollection); } }
+            public override bool CanResetValue(object component) { return false; }
+            public override object GetValue(object component) { return ((UltraDataRow)component).GetChildRows(childBand); }
+            public override void SetValue(object component, object value) { }
             public override void ResetValue(object component) { }
             public override bool ShouldSerializeValue(object component) { return false; }
         }
     }
+
+    public class CellDataRequestedEventArgs : EventArgs
+    {
+        internal CellDataRequestedEventArgs(UltraDataRow row, UltraDataColumn column) { Row = row; Column = column; CacheData = true; }
+        public UltraDataRow Row { get; private set; }
+        public UltraDataColumn Column { get; private set; }
+        /// <summary>The value the handler gives the cell.</summary>
+        public object Data { get; set; }
+        /// <summary>Whether the cell keeps the value (true) or asks again next time.</summary>
+        public bool CacheData { get; set; }
+    }
+    public delegate void CellDataRequestedEventHandler(object sender, CellDataRequestedEventArgs e);
+
+    public class CellDataUpdatedEventArgs : EventArgs
+    {
+        internal CellDataUpdatedEventArgs(UltraDataRow row, UltraDataColumn column, object newValue) { Row = row; Column = column; NewValue = newValue; }
+        public UltraDataRow Row { get; private set; }
+        public UltraDataColumn Column { get; private set; }
+        public object NewValue { get; private set; }
+    }
+    public delegate void CellDataUpdatedEventHandler(object sender, CellDataUpdatedEventArgs e);
+
+    public class InitializeRowsCollectionEventArgs : EventArgs
+    {
+        internal InitializeRowsCollectionEventArgs(UltraDataRowsCollection rows) { Rows = rows; }
+        public UltraDataRowsCollection Rows { get; private set; }
+    }
+    public delegate void InitializeRowsCollectionEventHandler(object sender, InitializeRowsCollectionEventArgs e);
 
     /// <summary>
     /// Grids bind to it with no data member or with the root band's key ("Band 0"): both give the rows
@@ -172,22 +288,145 @@ namespace Infragistics.Win.UltraWinDataSource
     /// </summary>
     public class UltraDataSource : Component, IListSource, ISupportInitialize, ICurrencyManagerProvider
     {
-        public UltraDataSource() { Band = new UltraDataBand("Band 0"); Rows = new UltraDataRowsCollection(Band); }
+        private bool rowsAnnounced;
+
+        public UltraDataSource() { Band = new UltraDataBand("Band 0", this); Rows = new UltraDataRowsCollection(Band, null); }
         public UltraDataSource(IContainer container) : this() { container?.Add(this); }
 
         public UltraDataBand Band { get; private set; }
         public UltraDataRowsCollection Rows { get; private set; }
+        public bool UseBindingSource { get; set; }
+        /// <summary>Whether bound controls may add or delete rows (kept as set).</summary>
+        public bool AllowAdd { get; set; } = true;
+        public bool AllowDelete { get; set; } = true;
+
+        public event CellDataRequestedEventHandler CellDataRequested;
+        public event CellDataUpdatedEventHandler CellDataUpdated;
+        public event InitializeRowsCollectionEventHandler InitializeRowsCollection;
+
+        internal CellDataRequestedEventArgs OnCellDataRequested(UltraDataRow row, UltraDataColumn column)
+        {
+            if (CellDataRequested == null) return null;
+            var e = new CellDataRequestedEventArgs(row, column);
+            CellDataRequested(this, e);
+            return e;
+        }
+        internal void OnCellDataUpdated(UltraDataRow row, UltraDataColumn column, object value) { CellDataUpdated?.Invoke(this, new CellDataUpdatedEventArgs(row, column, value)); }
+        internal void OnInitializeRowsCollection(UltraDataRowsCollection rows) { InitializeRowsCollection?.Invoke(this, new InitializeRowsCollectionEventArgs(rows)); }
+
+        /// <summary>The root rows, announced through InitializeRowsCollection when a control first takes them.</summary>
+        private UltraDataRowsCollection BoundRows
+        {
+            get
+            {
+                if (!rowsAnnounced) { rowsAnnounced = true; OnInitializeRowsCollection(Rows); }
+                return Rows;
+            }
+        }
 
         bool IListSource.ContainsListCollection { get { return false; } }
-        IList IListSource.GetList() { return Rows; }
+        IList IListSource.GetList() { return BoundRows; }
         public void BeginInit() { }
         public void EndInit() { Rows.ResetBindings(); }
 
+        /// <summary>Bound controls hear nothing of the rows' changes until notifications are resumed.</summary>
+        public void SuspendBindingNotifications() { Rows.RaiseListChangedEvents = false; }
+        public void ResumeBindingNotifications() { Rows.RaiseListChangedEvents = true; Rows.ResetBindings(); }
+
         private CurrencyManager manager;
-        CurrencyManager ICurrencyManagerProvider.CurrencyManager { get { return manager ?? (manager = (CurrencyManager)new BindingContext()[Rows]); } }
+        CurrencyManager ICurrencyManagerProvider.CurrencyManager { get { return manager ?? (manager = (CurrencyManager)new BindingContext()[BoundRows]); } }
         CurrencyManager ICurrencyManagerProvider.GetRelatedCurrencyManager(string dataMember)
         {
             return string.Equals(dataMember, Band.Key, StringComparison.OrdinalIgnoreCase) ? ((ICurrencyManagerProvider)this).CurrencyManager : null;
+        }
+
+        // The bands, columns and rows (with their child rows) as XML; a binary file holds the same XML.
+        /// <summary>Saves the bands and columns, and the rows when told to include the data.</summary>
+        public void SaveAsXml(string fileName, bool includeData) { ToXml(includeData).Save(fileName); }
+        public void LoadFromXml(string fileName) { FromXml(XDocument.Load(fileName)); }
+        public void SaveAsBinary(string fileName)
+        {
+            using (var w = new BinaryWriter(File.Create(fileName))) w.Write(ToXml(true).ToString(SaveOptions.DisableFormatting));
+        }
+        public void LoadFromBinary(string fileName)
+        {
+            using (var r = new BinaryReader(File.OpenRead(fileName))) FromXml(XDocument.Parse(r.ReadString()));
+        }
+
+        private XDocument ToXml(bool includeData)
+        {
+            var root = new XElement("UltraDataSource", BandXml(Band));
+            if (includeData) root.Add(RowsXml(Rows));
+            return new XDocument(root);
+        }
+
+        private static XElement BandXml(UltraDataBand band)
+        {
+            var e = new XElement("Band", new XAttribute("Key", band.Key));
+            foreach (var c in band.Columns)
+                e.Add(new XElement("Column", new XAttribute("Key", c.Key), new XAttribute("DataType", c.DataType.FullName),
+                    new XAttribute("ReadOnly", c.ReadOnly), new XAttribute("AllowDBNull", c.AllowDBNull)));
+            foreach (var b in band.ChildBands) e.Add(BandXml(b));
+            return e;
+        }
+
+        private static XElement RowsXml(UltraDataRowsCollection rows)
+        {
+            var e = new XElement("Rows", new XAttribute("Band", rows.Band.Key));
+            foreach (var r in rows)
+            {
+                var re = new XElement("Row");
+                foreach (var c in rows.Band.Columns)
+                {
+                    var v = r.GetCellValue(c);
+                    re.Add(v == null ? new XElement("Cell") : v == DBNull.Value ? new XElement("Cell", new XAttribute("DBNull", true))
+                        : new XElement("Cell", Convert.ToString(v, CultureInfo.InvariantCulture)));
+                }
+                foreach (var b in rows.Band.ChildBands) re.Add(RowsXml(r.GetChildRows(b)));
+                e.Add(re);
+            }
+            return e;
+        }
+
+        private void FromXml(XDocument doc)
+        {
+            Band.Columns.Clear();
+            Band.ChildBands.Clear();
+            Rows.Clear();
+            var root = doc.Root;
+            ReadBand(root.Element("Band"), Band);
+            var rows = root.Element("Rows");
+            if (rows != null) ReadRows(rows, Rows);
+            Rows.ResetBindings();
+        }
+
+        private static void ReadBand(XElement e, UltraDataBand band)
+        {
+            band.Key = (string)e.Attribute("Key");
+            foreach (var c in e.Elements("Column"))
+            {
+                var col = band.Columns.Add((string)c.Attribute("Key"), Type.GetType((string)c.Attribute("DataType")) ?? typeof(string));
+                col.ReadOnly = (bool)c.Attribute("ReadOnly");
+                col.AllowDBNull = (DefaultableBoolean)Enum.Parse(typeof(DefaultableBoolean), (string)c.Attribute("AllowDBNull"));
+            }
+            foreach (var b in e.Elements("Band")) ReadBand(b, band.ChildBands.Add((string)b.Attribute("Key")));
+        }
+
+        private static void ReadRows(XElement e, UltraDataRowsCollection rows)
+        {
+            var columns = rows.Band.Columns;
+            foreach (var re in e.Elements("Row"))
+            {
+                var row = rows.Add();
+                int i = 0;
+                foreach (var ce in re.Elements("Cell"))
+                {
+                    var c = columns[i++];
+                    row.SetCellValue(c, ce.Attribute("DBNull") != null ? DBNull.Value : ce.IsEmpty ? null
+                        : c.DataType == typeof(object) ? ce.Value : Convert.ChangeType(ce.Value, c.DataType, CultureInfo.InvariantCulture));
+                }
+                foreach (var ce in re.Elements("Rows")) ReadRows(ce, row.GetChildRows((string)ce.Attribute("Band")));
+            }
         }
     }
 }

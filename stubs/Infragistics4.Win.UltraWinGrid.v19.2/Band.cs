@@ -81,6 +81,7 @@ namespace Infragistics.Win.UltraWinGrid
             columns.Clear();
             foreach (PropertyDescriptor pd in p)
             {
+                if (typeof(IList).IsAssignableFrom(pd.PropertyType)) continue; // a list is a child band, not a column
                 var col = new UltraGridColumn(pd.Name) { Band = this, Property = pd };
                 var d = designed?.Columns.Find(pd.Name);
                 if (d != null) col.CopyFrom(d);

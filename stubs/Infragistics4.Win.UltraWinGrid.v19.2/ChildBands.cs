@@ -1,7 +1,7 @@
 // Stand-in for UltraGridChildBand and ChildBandsCollection of Infragistics.Win.UltraWinGrid
 // (Infragistics4.Win.UltraWinGrid.v19.2): the child bands of a row. Each list that the row's item
 // holds (a data relation of a DataRowView, a list property) is one child band, whose rows are that
-// list's items, with cells read and written as the parent's are.
+// list's items, with cells read and written as the parent's are, and the row as their parent row.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -12,15 +12,16 @@ namespace Infragistics.Win.UltraWinGrid
 {
     public class UltraGridChildBand
     {
-        internal UltraGridChildBand(string key, IList list) { Key = key; Rows = new RowsCollection(new ChildRowsHost(list)); }
+        internal UltraGridChildBand(string key, UltraGridRow parentRow, IList list) { Key = key; Rows = new RowsCollection(new ChildRowsHost(parentRow, list)); }
         public string Key { get; private set; }
         public RowsCollection Rows { get; private set; }
 
-        private class ChildRowsHost : IGridHost
+        internal class ChildRowsHost : IGridHost
         {
             private readonly IList list;
             private readonly UltraGridLayout layout;
-            public ChildRowsHost(IList list) { this.list = list; layout = new UltraGridLayout(this); }
+            public ChildRowsHost(UltraGridRow parentRow, IList list) { ParentRow = parentRow; this.list = list; layout = new UltraGridLayout(this); }
+            public UltraGridRow ParentRow { get; private set; }
             public PropertyDescriptorCollection ItemProperties { get { return ListBindingHelper.GetListItemProperties(list); } }
             public IList List { get { return list; } }
             public DataGridView View { get { return null; } }
@@ -42,7 +43,7 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 if (!typeof(IList).IsAssignableFrom(pd.PropertyType) && !typeof(IListSource).IsAssignableFrom(pd.PropertyType)) continue;
                 var list = ListBindingHelper.GetList(pd.GetValue(row.ListObject)) as IList;
-                if (list != null) bands.Add(new UltraGridChildBand(pd.Name, list));
+                if (list != null) bands.Add(new UltraGridChildBand(pd.Name, row, list));
             }
         }
 

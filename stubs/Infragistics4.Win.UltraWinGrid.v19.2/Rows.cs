@@ -34,7 +34,8 @@ namespace Infragistics.Win.UltraWinGrid
         public int Index { get { return host.List == null ? -1 : host.List.IndexOf(ListObject); } }
         public int ListIndex { get { return Index; } }
         public UltraGridBand Band { get { var b = host.DisplayLayout.Bands; return b.Count > 0 ? b[0] : null; } }
-        public UltraGridRow ParentRow { get { return null; } }
+        /// <summary>The row whose child band this row is in; none for a row of the grid's own rows.</summary>
+        public UltraGridRow ParentRow { get { return (host as UltraGridChildBand.ChildRowsHost)?.ParentRow; } }
         public bool IsGroupByRow { get { return false; } }
         /// <summary>Whether the row fails one of its band's column filters.</summary>
         public bool IsFilteredOut { get { var b = Band; return b != null && !b.ColumnFilters.Passes(this); } }
