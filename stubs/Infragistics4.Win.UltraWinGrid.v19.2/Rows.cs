@@ -47,7 +47,8 @@ namespace Infragistics.Win.UltraWinGrid
             if (filteredOut && r.Visible) { SetVisible(r, false); hiddenByFilter.Add(ListObject); }
             else if (!filteredOut && hiddenByFilter.Remove(ListObject)) SetVisible(r, true);
         }
-        public bool IsExpandable { get { return false; } }
+        /// <summary>Whether the row has child bands to expand.</summary>
+        public bool IsExpandable { get { return ChildBands.Count > 0; } }
         public bool IsAddRow { get { return false; } }
         public bool IsDataRow { get { return true; } }
         public bool Hidden
