@@ -164,7 +164,18 @@ namespace Infragistics.Win.UltraWinGrid
         private readonly Dictionary<string, UltraGridCell> cells = new Dictionary<string, UltraGridCell>(StringComparer.OrdinalIgnoreCase);
         internal CellsCollection(UltraGridRow row) { this.row = row; }
 
-        private PropertyDescriptorCollection Props { get { return row.Host.ItemProperties; } }
+        /// <summary>The item's properties less its lists, which are child bands, not cells.</summary>
+        private PropertyDescriptorCollection Props
+        {
+            get
+            {
+                var all = row.Host.ItemProperties;
+                if (all == null) return null;
+                var cells = new List<PropertyDescriptor>();
+                foreach (PropertyDescriptor pd in all) if (!typeof(IList).IsAssignableFrom(pd.PropertyType)) cells.Add(pd);
+                return cells.Count == all.Count ? all : new PropertyDescriptorCollection(cells.ToArray());
+            }
+        }
         public int Count { get { return Props == null ? 0 : Props.Count; } }
 
         public UltraGridCell this[string key]
