@@ -523,7 +523,7 @@ Partial Public Class LineWatchlist
 
     Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs)
         Dim fd As New FontDialog
-        If fd.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If fd.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             WlGrid.Font = fd.Font
 
         End If

@@ -115,7 +115,7 @@ Public Class UCZCashCntrl
             If IO.File.Exists(LayoutFile(True)) Then CashGrid.DisplayLayout.Load(LayoutFile(True), PropertyCategories.All)
             With CashGrid.DisplayLayout.Bands(0).Columns
                 For Each c As String In {"currencyId", "suspendedCurrency", "UserId"}
-                    If .Contains(c) Then .Item(c).Hidden = True
+                    If .Exists(c) Then .Item(c).Hidden = True
                 Next
             End With
         Catch ex As Exception

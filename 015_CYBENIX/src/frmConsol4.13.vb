@@ -78,7 +78,7 @@ Partial Public Class frmConsol4
                         End If
                     End If
                     If HasExpired Then
-                        If MessageBox.Show(Me, msg & ExpMsg, "Expired Documents!", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Cancel Then
+                        If MessageBox.Show(Me, msg & ExpMsg, "Expired Documents!", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.Cancel Then
                             cmdSubmit.Enabled = True
                             cbSymbols.Enabled = True
                             System.Windows.Forms.Application.DoEvents()
@@ -395,7 +395,7 @@ Partial Public Class frmConsol4
 
                         End If
                         If ex1 IsNot Nothing Then
-                            If MessageBox.Show(Me, "CROSS ORDER: There is an order on the opposite direction for this Symbol that may get filled instantly, Are you sure you want to continue?", "CROSS ORDER", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
+                            If MessageBox.Show(Me, "CROSS ORDER: There is an order on the opposite direction for this Symbol that may get filled instantly, Are you sure you want to continue?", "CROSS ORDER", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.No Then
                                 cmdSubmit.Enabled = True
                                 cbSymbols.Enabled = True
                                 System.Windows.Forms.Application.DoEvents()
@@ -423,7 +423,7 @@ Partial Public Class frmConsol4
                 ' The "1|" marker is removed before the confirmation text is shown.
                 If NeedsConfirmation = True Then
                     If ConfirmationText.Value IsNot Nothing Then
-                        If MessageBox.Show(Me, ConfirmationText.Value.Replace("1|", ""), "CybenixTrader", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
+                        If MessageBox.Show(Me, ConfirmationText.Value.Replace("1|", ""), "CybenixTrader", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.No Then
                             cmdSubmit.Enabled = True
                             cbSymbols.Enabled = True
                             System.Windows.Forms.Application.DoEvents()
@@ -665,7 +665,7 @@ Partial Public Class frmConsol4
 
                     End If
                     If ex1 IsNot Nothing Then
-                        If MessageBox.Show(Me, "CROSS ORDER: There is an order on the opposite direction for this Symbol that may get filled instantly, Are you sure you want to continue?", "CROSS ORDER", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
+                        If MessageBox.Show(Me, "CROSS ORDER: There is an order on the opposite direction for this Symbol that may get filled instantly, Are you sure you want to continue?", "CROSS ORDER", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.No Then
                             cmdSubmit.Enabled = True
                             cbSymbols.Enabled = True
                             System.Windows.Forms.Application.DoEvents()

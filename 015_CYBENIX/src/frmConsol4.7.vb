@@ -472,7 +472,7 @@ Partial Public Class frmConsol4
 
                 UltraDataSourcePremuim.Rows.Add()
             End If
-            Me.iGPremium.DisplayLayout.Scrollbars = Scrollbars.None
+            Me.iGPremium.DisplayLayout.Scrollbars = Infragistics.Win.UltraWinGrid.Scrollbars.None
         Catch ex As Exception
         End Try
 
