@@ -58,7 +58,7 @@ ByVal context As System.Runtime.Serialization.StreamingContext)
     Public Delegate Sub DoneSortEventHandler()
     Public Delegate Sub InSortEventHandler()
     Public Delegate Sub TemplateChangedEventHandler()
-    Private Delegate Sub SaveLayout4ConsoleEventEventHandler()
+    Public Delegate Sub SaveLayout4ConsoleEventEventHandler()
 
     Public Delegate Sub MouseElement(ByVal sender As System.Object, ByVal e As Infragistics.Win.UIElementEventArgs)
     Public Delegate Sub AfterCellUpdate(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs)

@@ -55,7 +55,7 @@ Partial Class MKTRealTimes
         Dim Appearance26 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
         Dim Appearance27 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
         Dim Appearance28 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
-        Me.MpTrades = New MeldeTo.MpTrades()
+        Me.MpTrades = New CYBENIX.MpTrades()
         Me.Igrid1 = New Infragistics.Win.UltraWinGrid.UltraGrid()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ResetAllFiltersToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -251,7 +251,7 @@ Partial Class MKTRealTimes
 
 End Sub
     Friend WithEvents BindingSource1 As System.Windows.Forms.BindingSource
-    Friend WithEvents MpTrades As MeldeTo.MpTrades
+    Friend WithEvents MpTrades As CYBENIX.MpTrades
     Friend WithEvents Igrid1 As Infragistics.Win.UltraWinGrid.UltraGrid
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents ResetAllFiltersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -63,7 +63,7 @@ Partial Public Class WatchList2
     Public Delegate Sub ChangeDockedWatchListEventHandler(ByVal MktName As String)
     Public Delegate Sub FilterEventHandler(ByVal mykey As Integer)
     Public Delegate Sub ShowWaitingEventHandler()
-    Private Delegate Sub UpdateGridCellValueEventHandler(ByVal cell As UltraGridCell, ByVal value As String)
+    Public Delegate Sub UpdateGridCellValueEventHandler(ByVal cell As UltraGridCell, ByVal value As String)
     Public Delegate Sub GeneralDelegate()
     Public Delegate Sub GeneralDelegate1(obj As Object)
     Public Delegate Sub GeneralDelegateRows(ByVal Symbol As String, ByVal SymbolAlias As String, ByVal Desc As String, ByVal pClose As String, ByVal High As String, ByVal Low As String, ByVal Bid As String, ByVal BidVol As String, ByVal Offer As String, ByVal OfferVol As String, ByVal cPrice As String, ByVal Trades As String, ByVal Percent As String, ByVal mVolume As String, ByVal mValue As String, ByVal vChange As String, ByVal TickerID As String, ByVal AvgPrice As String, ByVal shares As String, ByVal avgcost As String)
@@ -442,7 +442,7 @@ End Class
 Class StateObjClass1
     ' Used to hold parameters for calls to TimerTask. 
     Public SomeValue As Integer
-    Public TimerReference As Threading.Timer
+    Public TimerReference As System.Threading.Timer
     Public TimerCanceled As Boolean
 End Class
 

@@ -224,7 +224,7 @@ Partial Friend Module Master
         callMultiIsWorking = False
     End Sub
 
-    Private Delegate Sub CheckForMultiOrdersDingsEventHandler(ByVal HasNewCancelRequest As Boolean, ByVal HasNewParentOrder As Boolean, ByVal HasNewModifyRequest As Boolean)
+    Public Delegate Sub CheckForMultiOrdersDingsEventHandler(ByVal HasNewCancelRequest As Boolean, ByVal HasNewParentOrder As Boolean, ByVal HasNewModifyRequest As Boolean)
 
     ''' <summary>
     ''' Any browser path that was never assigned stays Nothing.

@@ -135,7 +135,7 @@ Partial Module Master
 
     Public SetClass As New WLSET
     Public SetClassMkt As New WLSETMKT
-    Public mycn2zerver As SOLVOVIASocket
+    Public mycn2zerver As SocketTCP
     'Buy Sell Option
     'Manual/basket
     Public BasketOption As String = "MANUAL"

@@ -73,7 +73,6 @@ Partial Module Master
         RaiseEvent BroadCastMsg(mycolor, symbol, tickerid)
         isme = True
     End Sub
-    Public Property frmclient As RemotingEvents.Client.Form1
     Public Sub SendEndAll()
 
         Try

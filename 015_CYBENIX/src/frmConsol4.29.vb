@@ -338,7 +338,7 @@ Partial Public Class frmConsol4
 
     Public Delegate Sub FillAndConnectWLEventHandler()
 
-    Private Delegate Sub IsAuthorizedAccessEventHandler(ByVal Authorized As Boolean)
+    Public Delegate Sub IsAuthorizedAccessEventHandler(ByVal Authorized As Boolean)
 
     Public Delegate Sub LoadDelegate(ByVal dd As Object)
 
@@ -371,15 +371,15 @@ Partial Public Class frmConsol4
     End Structure
 
 #Region "Train Triggers"
-    Private Delegate Sub FillTriggersDataEventHandler(ByVal OrderId As String)
-    Private Delegate Sub SetTriggersChkSLMKTEventHandler(ByVal Value As String)
-    Private Delegate Sub SetTriggerschkTPSLEventHandler(ByVal Value As String)
-    Private Delegate Sub SetTriggersChkTPMKTEventHandler(ByVal Value As String)
-    Private Delegate Sub SetTriggerstxtSLLimitEventHandler(ByVal Value As String)
-    Private Delegate Sub SetTriggerstxtSLValueEventHandler(ByVal Value As String)
-    Private Delegate Sub SetTriggerstxtTPLimitEventHandler(ByVal Value As String)
-    Private Delegate Sub SetTriggertxtTPValueEventHandler(ByVal Value As String)
-    Private Delegate Sub UpdateHoldingGridCellValueEventHandler(ByVal cell As UltraGridCell)
+    Public Delegate Sub FillTriggersDataEventHandler(ByVal OrderId As String)
+    Public Delegate Sub SetTriggersChkSLMKTEventHandler(ByVal Value As String)
+    Public Delegate Sub SetTriggerschkTPSLEventHandler(ByVal Value As String)
+    Public Delegate Sub SetTriggersChkTPMKTEventHandler(ByVal Value As String)
+    Public Delegate Sub SetTriggerstxtSLLimitEventHandler(ByVal Value As String)
+    Public Delegate Sub SetTriggerstxtSLValueEventHandler(ByVal Value As String)
+    Public Delegate Sub SetTriggerstxtTPLimitEventHandler(ByVal Value As String)
+    Public Delegate Sub SetTriggertxtTPValueEventHandler(ByVal Value As String)
+    Public Delegate Sub UpdateHoldingGridCellValueEventHandler(ByVal cell As UltraGridCell)
 #End Region
 
     Public Delegate Sub dsReady2EventHandler(ByVal dv As DataTable)

@@ -141,7 +141,7 @@ Partial Public Class frmMarketMakingAlgo
 
     Dim MyTemplate As WLTemplates
 
-    Public MyeditorCache2 As CYBENIX.EditorCache
+    Public MyeditorCache2 As EditorCache
 
 #End Region
 

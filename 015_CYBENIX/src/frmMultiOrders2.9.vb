@@ -106,7 +106,7 @@ Partial Public Class frmMultiOrders2
 #Region "Approve Rejection"
 
 
-    Private Delegate Sub RefreshChildsSortEventHandler()
+    Public Delegate Sub RefreshChildsSortEventHandler()
     Private Async Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
 
 

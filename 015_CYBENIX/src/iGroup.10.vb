@@ -514,7 +514,7 @@ Partial Public Class Igroup
         Master.BroadCastFrontRequiest()
     End Sub
 
-    Private Sub ManualFillToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZallaRex.Click
+    Private Sub ManualFillToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ManualFillToolStripMenuItem.Click
 
         ' Manual fill is offered only for pending, active or sent orders, matched by either their
         ' English or Arabic label.

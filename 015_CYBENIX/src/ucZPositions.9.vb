@@ -493,7 +493,7 @@ Partial Public Class UCZPositions
         UltraGrid2.DisplayLayout.PerformAutoResizeColumns(False, PerformAutoSizeType.VisibleRows)
     End Sub
   
-    Private Delegate Sub SaveLayout4ConsoleEventEventHandler()
+    Public Delegate Sub SaveLayout4ConsoleEventEventHandler()
     Public Delegate Sub SetGridCountEventHandler(ByVal GridCount As Integer)
 End Class
 End Namespace

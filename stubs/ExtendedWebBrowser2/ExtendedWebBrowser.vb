@@ -2,7 +2,8 @@
 ' 015_CYBENIX's chat, chart, order-filter and profile windows use. It raises StartNavigate before
 ' each navigation and StartNewWindow before a page opens a new window, each with the address and
 ' a Cancel flag; for a new window the handler may hand back the browser that should take it
-' (AutomationObject). The new-window address comes from the browser's NewWindow3 event.
+' (AutomationObject). The new-window address comes from the browser's NewWindow3 event. Quit is
+' raised when the page closes its window (the browser's WindowClosing event).
 Imports System.ComponentModel
 Imports System.Runtime.InteropServices
 
@@ -27,6 +28,7 @@ Namespace ExtendedWebBrowser2
 
         Public Event StartNavigate As EventHandler(Of BrowserExtendedNavigatingEventArgs)
         Public Event StartNewWindow As EventHandler(Of BrowserExtendedNavigatingEventArgs)
+        Public Event Quit As EventHandler
 
         Private cookie As AxHost.ConnectionPointCookie
         Private sink As EventSink
@@ -37,12 +39,6 @@ Namespace ExtendedWebBrowser2
                 Return ActiveXInstance
             End Get
         End Property
-
-        ''' <summary>Stops what the browser is loading and leaves the page.</summary>
-        Public Sub Quit()
-            [Stop]()
-            Navigate("about:blank")
-        End Sub
 
         Protected Overrides Sub OnNavigating(ByVal e As WebBrowserNavigatingEventArgs)
             Dim args As New BrowserExtendedNavigatingEventArgs(Nothing, e.Url, e.TargetFrameName)
@@ -56,6 +52,10 @@ Namespace ExtendedWebBrowser2
 
         Protected Sub OnStartNewWindow(ByVal e As BrowserExtendedNavigatingEventArgs)
             RaiseEvent StartNewWindow(Me, e)
+        End Sub
+
+        Protected Sub OnQuit(ByVal e As EventArgs)
+            RaiseEvent Quit(Me, e)
         End Sub
 
         Protected Overrides Sub CreateSink()
@@ -81,6 +81,8 @@ Namespace ExtendedWebBrowser2
             <DispId(273)>
             Sub NewWindow3(<MarshalAs(UnmanagedType.IDispatch)> ByRef ppDisp As Object, ByRef Cancel As Boolean, ByVal dwFlags As UInteger,
                            <MarshalAs(UnmanagedType.BStr)> ByVal bstrUrlContext As String, <MarshalAs(UnmanagedType.BStr)> ByVal bstrUrl As String)
+            <DispId(263)>
+            Sub WindowClosing(ByVal IsChildWindow As Boolean, ByRef Cancel As Boolean)
         End Interface
 
         <ClassInterface(ClassInterfaceType.None)>
@@ -101,6 +103,10 @@ Namespace ExtendedWebBrowser2
                 browser.OnStartNewWindow(args)
                 Cancel = args.Cancel
                 ppDisp = args.AutomationObject
+            End Sub
+
+            Public Sub WindowClosing(ByVal IsChildWindow As Boolean, ByRef Cancel As Boolean) Implements DWebBrowserEvents2.WindowClosing
+                browser.OnQuit(EventArgs.Empty)
             End Sub
         End Class
     End Class
