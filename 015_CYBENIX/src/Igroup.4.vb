@@ -73,7 +73,7 @@ Partial Public Class Igroup
             Console.WriteLine(ex.ToString)
         End Try
         Try
-            If Master.Lang = Languages.English Then
+            If Master.Lang = Charting.Language.en_US Then
                 If OrderIsClose.Trim = "1" Then
                     IsClose = "Close"
                 Else
@@ -91,7 +91,7 @@ Partial Public Class Igroup
 
         Try
 
-            If Master.Lang = Languages.English Then
+            If Master.Lang = Charting.Language.en_US Then
                 If isModified = "1" Then
                     modified = "Yes"
                 Else
@@ -105,7 +105,7 @@ Partial Public Class Igroup
                 End If
             End If
 
-            If Master.Lang = Languages.English Then
+            If Master.Lang = Charting.Language.en_US Then
                 If isBasket = "1" Then
                     Basket = "Yes"
                 Else
@@ -210,7 +210,7 @@ Partial Public Class Igroup
                                     ' repeated message does not ding again. Option Compare Text
                                     ' makes these string comparisons case-insensitive.
                                     If strCancelled = "1" Then
-                                        If Master.Lang = Languages.English Then
+                                        If Master.Lang = Charting.Language.en_US Then
                                             If foundChildRow.Item("Status") <> "Cancelled" And (strCustomerID = Master.mappedUserId Or strBrokerUser = Master.UserName) Then
                                                 NeedToDingCanceled = True
                                             End If
@@ -221,7 +221,7 @@ Partial Public Class Igroup
                                         End If
                                     End If
                                     If strRejected = "1" Then
-                                        If Master.Lang = Languages.English Then
+                                        If Master.Lang = Charting.Language.en_US Then
                                             If foundChildRow.Item("Status") <> "Rejected" And (strCustomerID = Master.mappedUserId Or strBrokerUser = Master.UserName) Then
                                                 NeedToDingRejected = True
                                             End If
@@ -408,7 +408,7 @@ Partial Public Class Igroup
 
                                 If child11(m).Item(3).ToString() = row.Item(17).ToString() Then
                                 Else
-                                    If Master.Lang = Languages.English Then
+                                    If Master.Lang = Charting.Language.en_US Then
 
                                         row.Item(17) = ExistStatus
                                         row.Item("pfill") = "PF"
@@ -631,7 +631,7 @@ Partial Public Class Igroup
 
             End Try
 
-            If Master.Lang = Languages.English Then
+            If Master.Lang = Charting.Language.en_US Then
                 ' Only "1" means buy; any other value, including an empty one, shows as sell.
                 If strBuySell = "1" Then
                     row(4) = "Buy"
@@ -815,7 +815,7 @@ Partial Public Class Igroup
                 ' working ones. A working order with a market order ID longer than one character
                 ' is Active; otherwise it is Pending. In this branch, Suspended is not applied to
                 ' a cancelled order.
-                If Master.Lang = Languages.English Then
+                If Master.Lang = Charting.Language.en_US Then
                     If strCompleted = "1" Then
                         childrow(3) = "Completed"
                         childrow(9) = Val(strQty)
@@ -991,7 +991,7 @@ Partial Public Class Igroup
                             End If
                             If child11(m).Item(3).ToString() = row.Item(17).ToString() Then
                             Else
-                                If Master.Lang = Languages.English Then
+                                If Master.Lang = Charting.Language.en_US Then
                                     row.Item(17) = ExistStatus
                                     row.Item("pfill") = "PF"
 

@@ -177,7 +177,7 @@ Namespace CYBENIX
                     Dim Actstatus As String
                     ' Column 14 of the parent row supplies the user name shown in the menu.
                     Username = Selected_Row_parent.Cells(14).Value.ToString()
-                    If Master.Lang = LangEnum.En Then
+                    If Master.Lang = Charting.Language.en_US Then
                         CancelOrderToolStripMenuItem.Text = "Cancel Order " + orderid
                     Else
                         CancelOrderToolStripMenuItem.Text = "إلغاء الطلب " + orderid
@@ -189,7 +189,7 @@ Namespace CYBENIX
 
                     ResToolStripMenuItem.Enabled = True
 
-                    If Master.Lang = LangEnum.En Then
+                    If Master.Lang = Charting.Language.en_US Then
                         Mnususpend.Text = "Suspend"
                     Else
                         Mnususpend.Text = "إيقاف"
@@ -209,7 +209,7 @@ Namespace CYBENIX
                         ModOrderChk = True
                     End If
                     Dim OrderToolStripMenuItemtxtname As String
-                    If Master.Lang = LangEnum.En Then
+                    If Master.Lang = Charting.Language.en_US Then
                         OrderToolStripMenuItemtxtname = "Modify Order " + orderid + " " + "(M)"
                     Else
                         OrderToolStripMenuItemtxtname = "تعديل الطلب " + orderid + " " + "(M)"
@@ -306,7 +306,7 @@ Namespace CYBENIX
                         ActivateOrderToolStripMenuItem.Visible = False
                     End If
 
-                    If Master.Lang = LangEnum.En Then
+                    If Master.Lang = Charting.Language.en_US Then
                         ' Case is ignored here too (Option Compare Text), so "ACTIVE" reaches the
                         ' "Active" case. Only English status texts are matched here; the Arabic
                         ' texts are handled in the Else branch below.
@@ -503,7 +503,7 @@ Namespace CYBENIX
                     UserNameToolStripMenuItem.Text = Username
                     Dim cns As String = CStr(Selected_Row.Cells(2).Value)
 
-                    If Master.Lang = LangEnum.En Then
+                    If Master.Lang = Charting.Language.en_US Then
                         ToolStripMenuItem10.Text = "Export Executions to Excel"
                     Else
                         ToolStripMenuItem10.Text = "تصدير الطلبات المنفذه"

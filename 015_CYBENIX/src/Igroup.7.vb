@@ -123,7 +123,7 @@ Partial Public Class Igroup
         strStatus = Trim(iGridgrouped.Selected.Rows(0).Cells("status").Value.ToString)
 
 
-        If Master.Lang = CybenixMastLang.Eng Then
+        If Master.Lang = Charting.Language.en_US Then
             If strStatus = "Pending" Or strStatus = "Active" Or strStatus = "Suspended" Or strStatus = "Partially Filled" Or strStatus = "Sent" Or strStatus = "تم إرساله" Then
 
                 If Not Master.AllowCancel Then
@@ -214,7 +214,7 @@ Partial Public Class Igroup
         If Selected_Row.IsExpandable Then
             bIicebrg = True
         End If
-        If Master.Lang = CybenixMastLang.Eng Then
+        If Master.Lang = Charting.Language.en_US Then
             ' Column 4 holds the side. Only the Buy label (case-insensitive) gives "1"; any other
             ' value, including an empty cell, gives "-1" and opens the form in sell mode.
             strTransactionSource = IIf(Selected_Row_parent.Cells(4).Value = "Buy", "1", "-1")
@@ -301,7 +301,7 @@ Partial Public Class Igroup
             Dim oId As String
             Dim urlO As String
             Dim Title As String
-            If Master.Lang = CybenixMastLang.Eng Then
+            If Master.Lang = Charting.Language.en_US Then
                 Title = " Order History "
             Else
                 Title = " تاريخ الطلب "

@@ -38,7 +38,7 @@ Partial Public Class frmConsol
         Try
             ' Any side text other than the buy label for the current language opens the form in
             ' sell mode.
-            If Master.Lang = LangType.L_EN Then
+            If Master.Lang = Charting.Language.en_US Then
                 If buysello = "Buy" Then
                     Me.setBuyMode()
                     BuySell = orderType.Buy
@@ -76,7 +76,7 @@ Partial Public Class frmConsol
                 isMKtprice = False
             End If
 
-            If Master.Lang = LangType.L_EN Then
+            If Master.Lang = Charting.Language.en_US Then
                 Me.Text = "Modify -" + OrderId
 
             Else

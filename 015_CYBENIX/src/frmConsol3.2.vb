@@ -85,7 +85,7 @@ Partial Public Class frmConsol3
 
         Try
 
-            If Lang = eLang.ENG Then
+            If Lang = Charting.Language.en_US Then
                 ' Option Compare Text makes this comparison case-insensitive. Any side text other
                 ' than the buy word for the current language loads as a sell, with BuySell = 2.
                 If buysello = "Buy" Then
@@ -134,7 +134,7 @@ Partial Public Class frmConsol3
                 isMKtprice = False
             End If
 
-            If Lang = eLang.ENG Then
+            If Lang = Charting.Language.en_US Then
                 Text = "Modify -" & OrderId
             Else
                 Text = "تعديل-" & OrderId

@@ -272,7 +272,7 @@ Partial Public Class frmConsol4
                 If cbSymbols.Selected_Row.Cells("IsIndex").Value = False Then
                     If isModifying = False Then
                         If BuySell = "1" Then
-                            If Master.Lang = Lng.Eng Then
+                            If Master.Lang = Charting.Language.en_US Then
 
                                 Text = ("Buy")
                             Else
@@ -280,7 +280,7 @@ Partial Public Class frmConsol4
                             End If
 
                         Else
-                            If Master.Lang = Lng.Eng Then
+                            If Master.Lang = Charting.Language.en_US Then
 
                                 Text = ("Sell")
                             Else

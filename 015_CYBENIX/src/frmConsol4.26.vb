@@ -94,7 +94,7 @@ Partial Public Class frmConsol4
                                         End If
                                         ThisTrigger.Symbol = Master.TIDVSSymbol.Item(CInt(aryy(2).Trim))
                                         ThisTrigger.Market = Master.TidVsMKT.Item(CInt(aryy(2).Trim))
-                                        If Master.Lang = LanguagesList.English Then
+                                        If Master.Lang = Charting.Language.en_US Then
                                             If aryy(6).Trim = "1" Then
                                                 ThisTrigger.TradeType = "Buy"
                                             Else
@@ -129,7 +129,7 @@ Partial Public Class frmConsol4
                                         ThisTrigger.Quantity = Val(aryy(8).Trim)
                                         ThisTrigger.ExpiryDate = (aryy(7))
 
-                                        If Master.Lang = LanguagesList.English Then
+                                        If Master.Lang = Charting.Language.en_US Then
                                             ' Done is set only for status 0. Other non-1 statuses
                                             ' leave it unset.
                                             If CDbl(aryy(11).Trim) = 0 Then
@@ -189,7 +189,7 @@ Partial Public Class frmConsol4
                                         End If
                                         ThisTrigger.Symbol = Master.TIDVSSymbol.Item(CInt(aryy(2).Trim))
                                         ThisTrigger.Market = Master.TidVsMKT.Item(CInt(aryy(2).Trim))
-                                        If Master.Lang = LanguagesList.English Then
+                                        If Master.Lang = Charting.Language.en_US Then
                                             If aryy(6).Trim = "1" Then
                                                 ThisTrigger.TradeType = "Buy"
                                             Else
@@ -220,7 +220,7 @@ Partial Public Class frmConsol4
 
                                         ThisTrigger.Quantity = Val(aryy(8).Trim)
                                         ThisTrigger.ExpiryDate = (aryy(7))
-                                        If Master.Lang = LanguagesList.English Then
+                                        If Master.Lang = Charting.Language.en_US Then
                                             If aryy(11).Trim = "0" Then
                                                 ThisTrigger.Done = "Active"
                                             End If

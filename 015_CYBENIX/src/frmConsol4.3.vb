@@ -29,7 +29,7 @@ Partial Public Class frmConsol4
 
             ' Side is matched against the buy label of the current UI language. Any other text,
             ' including an empty string, selects sell mode.
-            If Master.Lang = General.Language.English Then
+            If Master.Lang = Charting.Language.en_US Then
                 If buysello = "Buy" Then
                     setBuyMode()
                     BuySell = "1"
@@ -76,7 +76,7 @@ Partial Public Class frmConsol4
                 isMKtprice = False
 
             End If
-            If Master.Lang = Language.English Then
+            If Master.Lang = Charting.Language.en_US Then
                 Me.Text = "Modify -" & OrderId
             Else
                 Me.Text = "تعديل-" & OrderId

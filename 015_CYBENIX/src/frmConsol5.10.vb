@@ -24,7 +24,7 @@ Partial Public Class frmConsol5
                         Dim user1 As String = lblname1.Text
                         If Master.UserType = "broker" Then
                             lblname1.Visible = True
-                            If Master.Lang <> Master.enm_language.English Then lblname1.Appearance.TextHAlign = Infragistics.Win.HAlign.Right
+                            If Master.Lang <> Charting.Language.en_US Then lblname1.Appearance.TextHAlign = Infragistics.Win.HAlign.Right
                         End If
                         lblname1.Text = MyUserIdVsUserName(Trim(u1.UserId))
 
@@ -278,7 +278,7 @@ Partial Public Class frmConsol5
                                     If uchanged Then
 
                                         If IO.File.Exists(Master.MyDataPath & "cons.xml") Then
-                                            If Master.Lang <> Master.enm_language.Arabic Then
+                                            If Master.Lang <> Charting.Language.ar_JO Then
                                                 Holding.DisplayLayout.Load(Master.MyDataPath & "cons.xml", Infragistics.Win.UltraWinGrid.PropertyCategories.All)
                                             Else
                                                 Holding.DisplayLayout.Load(Master.MyDataPath & "consAR.xml", Infragistics.Win.UltraWinGrid.PropertyCategories.All)

@@ -28,7 +28,7 @@ Partial Public Class frmConsol5
         Dim subID As String
         Dim ExpiryAsString As String
         Try
-            If Master.Lang = Language.ENG Then
+            If Master.Lang = Charting.Language.en_US Then
                 If buysello = "Buy" Then
                     setBuyMode()
                     ' BuySell is a String, so it stores "1" for buy and "2" for sell.
@@ -72,7 +72,7 @@ Partial Public Class frmConsol5
             End If
 
 
-            If Master.Lang = Language.ENG Then
+            If Master.Lang = Charting.Language.en_US Then
                 Me.Text = "Modify -" & OrderId
             Else
                 Me.Text = "تعديل-" & OrderId

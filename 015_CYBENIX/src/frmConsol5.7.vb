@@ -41,13 +41,13 @@ Partial Public Class frmConsol5
             ' Index rows leave the window caption unchanged.
             If e.Row.Cells("IsIndex").Value = False Then
                 If BuySell = 1 Then
-                    If Lang = Tongue.English Then
+                    If Lang = Charting.Language.en_US Then
                         Text = "Buy"
                     Else
                         Text = "شراء"
                     End If
                 Else
-                    If Lang = Tongue.English Then
+                    If Lang = Charting.Language.en_US Then
                         Text = "Sell"
                     Else
                         Text = "بيع"
@@ -319,7 +319,7 @@ Partial Public Class frmConsol5
                 Catch ex As Exception
 
                 End Try
-                If Lang = Tongue.Arabic Then
+                If Lang = Charting.Language.ar_JO Then
                     ' Column 20 receives ArabicDescription in the row added above. For Arabic it
                     ' overwrites the description in column 2. If the table is empty, this throws
                     ' and the outer handler logs it.

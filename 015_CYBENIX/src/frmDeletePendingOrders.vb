@@ -110,7 +110,7 @@ Public Class frmDeletePendingOrders
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btncan.Click
         Try
-            If Master.Lang = Language.English Then
+            If Master.Lang = Charting.Language.en_US Then
                 If MsgBox("Are You Sure ? ", MsgBoxStyle.YesNo, "Cancel All Pending/ Active Orders") = MsgBoxResult.No Then
 
                     Exit Sub
@@ -128,7 +128,7 @@ Public Class frmDeletePendingOrders
             btnstop.Enabled = True
             btncan.Enabled = False
 
-            If Master.Lang = Language.English Then
+            If Master.Lang = Charting.Language.en_US Then
                 For i = 0 To UltraGrid1.Rows.Count - 1
                     If out = True Then Exit Sub
                     UltraGrid1.Rows(i).Cells(1).Value = "Cancelling"
@@ -230,7 +230,7 @@ Public Class frmDeletePendingOrders
         InitializeComponent()
         ' Lang is read once at construction, so the captions do not follow a later language
         ' change.
-        If Lang = Language.Arabic Then
+        If Lang = Charting.Language.ar_JO Then
             Change_lang()
         End If
 
@@ -287,7 +287,7 @@ Public Class frmDeletePendingOrders
 
         Await Task.Factory.StartNew(Sub()
                                         Try
-                                            If Master.Lang = Language.English Then
+                                            If Master.Lang = Charting.Language.en_US Then
                                                 If topMostMsgBox.Show("Are You Sure ? ", "Cancel All Pending/ Active Orders", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                                                     Exit Sub
                                                 End If
@@ -307,7 +307,7 @@ Public Class frmDeletePendingOrders
                                             Dim selectedOrderIds As String = ""
                                             Dim delimiter As String = ""
                                             Dim orderid As String
-                                            If Master.Lang = Language.English Then
+                                            If Master.Lang = Charting.Language.en_US Then
                                                 For i = 0 To UltraGrid1.Rows.Count - 1
                                                     ' Selected is a Boolean column, and Load sets it to
                                                     ' True for every row.
@@ -446,7 +446,7 @@ Public Class frmDeletePendingOrders
         ' The confirmation sits between the two broadcast calls. Answering No returns after
         ' BroadCastBackRequest only.
         BroadCastBackRequest()
-        If Master.Lang = Language.English Then
+        If Master.Lang = Charting.Language.en_US Then
             If MsgBox("Are You Sure ? ", MsgBoxStyle.YesNo, "Cancel All Pending/ Active Orders") = MsgBoxResult.No Then
                 Exit Sub
             End If
@@ -467,7 +467,7 @@ Public Class frmDeletePendingOrders
                                             Dim selectedOrderIds As String = ""
                                             Dim delimiter As String = ""
                                             Dim orderid As String
-                                            If Master.Lang = Language.English Then
+                                            If Master.Lang = Charting.Language.en_US Then
                                                 For i = 0 To UltraGrid1.Rows.Count - 1
                                                     ' Checked before each row is touched, so btnstop
                                                     ' halts the pass at the current row.

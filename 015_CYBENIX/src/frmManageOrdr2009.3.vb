@@ -118,7 +118,7 @@ Partial Public Class frmManageOrdr2009
             iGrid1.Rows(intFoundRowIndex).Cells(3).Value = (strOrderID)
             iGrid1.Rows(intFoundRowIndex).Cells(4).Value = (strOrderExtension)
             ' Only "1" shows Buy. Any other value shows Sell.
-            If Lang = eLang.English Then
+            If Lang = Charting.Language.en_US Then
                 If strBuySell = "1" Then
                     iGrid1.Rows(intFoundRowIndex).Cells(5).Value = ("Buy")
                 Else
@@ -154,7 +154,7 @@ Partial Public Class frmManageOrdr2009
             ' Later checks overwrite earlier ones. When several flags are "1", Rejected beats
             ' Cancelled, Expired and Completed, and a suspended order shows Suspended over all of
             ' them. Cell 28 holds 2 for these states and 1 for open ones.
-            If Lang = eLang.English Then
+            If Lang = Charting.Language.en_US Then
                 If strCompleted = "1" Then
                     iGrid1.Rows(intFoundRowIndex).Cells(13).Value = ("Completed")
                     iGrid1.Rows(intFoundRowIndex).Cells(28).Value = (2)

@@ -38,7 +38,7 @@ Partial Public Class frmManageOrdr2009
                 Dim OrderID As String = Selected_Row.Cells("orderId").Value & "-" & Selected_Row.Cells(4).Value
                 Dim UserName As String = Selected_Row.Cells(22).Value
 
-                If Lang = E_Lang.English Then
+                If Lang = Charting.Language.en_US Then
                     Me.CancelOrderToolStripMenuItem.Text = "Cancel Order " + OrderID
                 Else
                     Me.CancelOrderToolStripMenuItem.Text = "إلغاء الطلب " + OrderID
@@ -47,7 +47,7 @@ Partial Public Class frmManageOrdr2009
                 ' the "Resume" label from the previous row do not carry over.
                 Me.CancelOrderToolStripMenuItem.Enabled = False
                 Me.ResToolStripMenuItem.Enabled = False
-                If Lang = E_Lang.English Then
+                If Lang = Charting.Language.en_US Then
                     Me.Mnususpend.Text = "Suspend"
                 Else
                     Me.Mnususpend.Text = "إيقاف"
@@ -67,7 +67,7 @@ Partial Public Class frmManageOrdr2009
                     AllowCancel = False
                 End If
                 Dim MModifyMode As String, EnableModify As Boolean
-                If Lang = E_Lang.English Then
+                If Lang = Charting.Language.en_US Then
                     MModifyMode = "Modify Order " + OrderID + " (M)"
                 Else
                     MModifyMode = "تعديل الطلب " + OrderID + " (M)"
@@ -91,7 +91,7 @@ Partial Public Class frmManageOrdr2009
                     EnableReject = False
                 End If
 
-                If Lang = E_Lang.English Then
+                If Lang = Charting.Language.en_US Then
                     ' Val gives 0 for empty or non-numeric text, so only a numeric 1 in cell 24 on
                     ' a live order turns suspend on.
                     If Val(Me.iGrid1.Selected.Rows(0).Cells(24).Value) = 1 And (status = "Pending" Or status = "Active" Or status = "Suspended") Then
@@ -211,7 +211,7 @@ Partial Public Class frmManageOrdr2009
     Private Sub CancelOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CancelOrderToolStripMenuItem.Click
         Dim re As String
         Dim OrderID As String, status As String = Trim(Me.iGrid1.Selected.Rows(0).Cells(13).Value)
-        If Lang = E_Lang.English Then
+        If Lang = Charting.Language.en_US Then
             If status = "Pending" Or status = "Active" Or status = "Suspended" Then
                 ' The right is checked again at click time. Without it the method exits with no
                 ' message.
@@ -253,7 +253,7 @@ Partial Public Class frmManageOrdr2009
 
         Dim Mood As String
 
-        If Lang = E_Lang.English Then
+        If Lang = Charting.Language.en_US Then
             ' "1" means buy and anything else sells. Option Compare Text makes the side match
             ' case-insensitive.
             Mood = IIf(Me.iGrid1.Selected.Rows(0).Cells(5).Value = "Buy", "1", "-1")
@@ -312,7 +312,7 @@ Partial Public Class frmManageOrdr2009
 
 
         Newfrm.StartPosition = FormStartPosition.CenterScreen
-        If Lang = E_Lang.English Then
+        If Lang = Charting.Language.en_US Then
             Newfrm.Text = " Order History "
         Else
             Newfrm.Text = " تاريخ الطلب "
@@ -443,7 +443,7 @@ Partial Public Class frmManageOrdr2009
         If CYBENIX.Master.UserType = "broker" Then
 
         Else
-            If Lang = E_Lang.English Then
+            If Lang = Charting.Language.en_US Then
                 MsgBox("You are not allowed to view this page !")
             Else
                 MsgBox("لا تملك صلاحيات استعراض هذه الصفحة !")

@@ -140,7 +140,7 @@ Partial Public Class frmManagePOPUP
 
             iGrid1.Rows(intIndex).Cells(3).Value = strOrderID
             iGrid1.Rows(intIndex).Cells(4).Value = strOrderExtension
-            If Lang = Langs.ENG Then
+            If Lang = Charting.Language.en_US Then
                 ' Only "1" means buy. Every other value shows as a sell.
                 If strBuySell = "1" Then
                     iGrid1.Rows(intIndex).Cells(5).Value = "Buy"
@@ -181,7 +181,7 @@ Partial Public Class frmManagePOPUP
             iGrid1.Rows(intIndex).Cells(0).Hidden = True
             ' Later checks overwrite earlier ones. If several flags are "1", rejected wins over
             ' cancelled, expired and completed, and suspended overrides them all.
-            If Lang = Langs.ENG Then
+            If Lang = Charting.Language.en_US Then
                 If strCompleted = "1" Then
                     iGrid1.Rows(intIndex).Cells(13).Value = "Completed"
                     ' Cell 28 holds 2 for completed, expired, cancelled, rejected or suspended

@@ -50,7 +50,7 @@ Partial Public Class frmManagorderGrouped
             End If
             ' Captions are set after loading so a saved layout cannot override them. A missing
             ' PFill column throws here and is silently ignored.
-            If Lang = Langue.ENGLISH Then
+            If Lang = Charting.Language.en_US Then
                 IgroupMaster.iGridgrouped.DisplayLayout.Bands(0).Columns("PFill").ColumnChooserCaption = "PF Indicator"
                 IgroupMaster.iGridgrouped.DisplayLayout.Bands(0).Columns("PFill").Header.Caption = "PF"
             Else
@@ -114,7 +114,7 @@ Partial Public Class frmManagorderGrouped
         End With
 
         With IgroupMaster.iGridgrouped.DisplayLayout.Bands(0).Columns("OrderSize")
-            If Lang = Langue.ENGLISH Then
+            If Lang = Charting.Language.en_US Then
                 .Header.Caption = "Order Size"
             Else
                 .Header.Caption = "حجم الأمر "

@@ -29,7 +29,7 @@ Partial Public Class frmNewMaster3
                     AddToCustomWL.Height = 24
                     ' Only the Arabic labels get a 7-point Times New Roman font; the English
                     ' labels keep the default toolbar font.
-                    If Lang = enumLanguages.English Then
+                    If Lang = Charting.Language.en_US Then
                         AddToCustomWL.Text = "Add"
                         SYmbolInfo.Text = "Symbol Lookup:"
 
@@ -158,7 +158,7 @@ Partial Public Class frmNewMaster3
                 ' Tag "1", tabbed and tile items disabled, and minimise/show-all left enabled by
                 ' the first block.
                 Me.UltraTabbedMdiManager1.Enabled = True
-                If Lang = enumLanguages.English Then
+                If Lang = Charting.Language.en_US Then
                     SwitchToWindowViewToolStripMenuItem.Text = "Switch To Tabbed View"
                 Else
                     SwitchToWindowViewToolStripMenuItem.Text = "تغيير إلى نمط عرض الصفحات"
@@ -173,7 +173,7 @@ Partial Public Class frmNewMaster3
 
 
                 Me.UltraTabbedMdiManager1.Enabled = True
-                If Lang = enumLanguages.English Then
+                If Lang = Charting.Language.en_US Then
                     SwitchToWindowViewToolStripMenuItem.Text = "Switch To Window View"
                 Else
                     SwitchToWindowViewToolStripMenuItem.Text = "تغيير إلى نمط عرض الصفحات"

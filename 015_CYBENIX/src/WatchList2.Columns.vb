@@ -1,0 +1,15 @@
+Namespace CYBENIX
+Partial Public Class WatchList2
+    ''' <summary>
+    ''' Indices of the watchlist table's columns (WLDT, laid out in WatchList2.15.vb) that the
+    ''' appearance restore routines read by position.
+    ''' </summary>
+    Public Enum Columns
+        SYMBOL_ALIAS = 1
+        high = 5
+        change_prc = 13
+        vol = 14
+        change = 16
+    End Enum
+End Class
+End Namespace

@@ -1,0 +1,63 @@
+Option Compare Text
+Namespace CYBENIX
+Partial Public Class frmNewMaster3
+    ''' <summary>
+    ''' Brings the View items' check marks in line with the dock panes (and the index ticker),
+    ''' after a pane is opened, closed or deactivated.
+    ''' </summary>
+    Private Sub checkWindows()
+        With UltraDockManager1
+            MiniWatchlistToolStripMenuItem.Checked = Not .ControlPanes("watchlist").Closed
+            NavigatorToolStripMenuItem.Checked = Not .ControlPanes("nav").Closed
+            CashToolStrip.Checked = Not .ControlPanes("Balances").Closed
+            PosToolStrip.Checked = Not .ControlPanes("Panel2").Closed
+            OrderToolStrip.Checked = Not .ControlPanes("orders1").Closed
+            ExcuationsToolStrip.Checked = Not .ControlPanes("Excuations").Closed
+            MyOrderstOOLsTRIP.Checked = Not .ControlPanes("myorders").Closed
+            NetPositionsToolstrip.Checked = Not .ControlPanes("NetPos").Closed
+            MessagesToosStrip.Checked = Not .ControlPanes("MSG").Closed
+            ConditionalOrdersToolStrip.Checked = Not .ControlPanes("Triggers").Closed
+            AlertsToolStrip.Checked = Not .ControlPanes("alert").Closed
+        End With
+        ToolStripMenuItem48.Checked = IndexHolder1.Visible
+    End Sub
+
+    ''' <summary>
+    ''' Opens the chart of one symbol in its own frmHostChart window, the way loadSettings opens a
+    ''' saved chart (without the saved size, colour and layout).
+    ''' </summary>
+    Public Sub CallChart(ByVal TickerID As String, ByVal SymbolName As String)
+        Try
+            Dim Pip As Integer = Master.SymbolVsPersicesion.Item(SymbolName)
+            Dim dowacNO As String
+            If Master.UserType = "broker" Then
+                dowacNO = TLAccountNo.Text
+            Else
+                dowacNO = Master.tmpUserID
+            End If
+            Dim IsRALMETEC As Boolean = Master.objfrmConnectionManager.IsSymbolRALMETEC(TickerID)
+            Dim frm = New Charting.frmMainChartWpf(Master.Lang, Master.TidVsMKT(TickerID), SymbolName, TickerID, Master.DiffTime, Master.SetFolder, Master.ServerPath, NORVARELExtream.PHPSK, SortOrder.Ascending, Pip, Master.UserType, Master.IndGrid, ServerTime, dowacNO, Master.showorderinchart, Master.isLogedToCybenix, IsRALMETEC)
+            Dim Chartholder As New frmHostChart
+            Chartholder.StartPosition = FormStartPosition.CenterScreen
+            frm.MdiParent = Chartholder
+            addDefHandlersTochart(frm)
+            RemoveHandler frm.ReplaceMeOrJustAdd, AddressOf KillChildFormByHandler
+            AddHandler frm.ReplaceMeOrJustAdd, AddressOf Chartholder.KillChildFormByHandler
+            frm.IDEActive = True
+            frm.showordersG = Master.showorderinchart
+            Chartholder.Show()
+            Application.DoEvents()
+            frm.Show()
+            If Master.Lang = 0 Then
+                frm.Text = SymbolName & "@" & Master.TidVsMKT(TickerID) & " (chart)"
+            Else
+                frm.Text = SymbolName & "@" & Master.TidVsMKT(TickerID) & " - رسم بياني -"
+            End If
+            Chartholder.Text = frm.Text
+            Chartholder.frmHostChart_MdiChildActivate(Nothing, Nothing)
+        Catch ex As Exception
+            Master.Logger("CallChart", Now, ex.ToString)
+        End Try
+    End Sub
+End Class
+End Namespace
