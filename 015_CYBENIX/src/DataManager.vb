@@ -450,7 +450,7 @@ Module DataManager
         End Try
 
         Try
-            For Each st In MyTickers
+            For Each st As Tickers In MyTickers
 
                 Try
                     If st.IsIndex = True Then

@@ -38,6 +38,21 @@ Partial Module Master
         Public mytimestamp As Integer
         Public TaskCompletionSource1 As TaskCompletionSource(Of String)
     End Class
+
+    ''' <summary>One start of the data server by Start_DataServerAsync: its task completes once Start_DataServer returns.</summary>
+    Friend NotInheritable Class Start_DataServerFunction
+        Public TaskCompletionSource1 As TaskCompletionSource(Of String)
+
+        Public Function Start_DataServer() As Object
+            Try
+                Master.Start_DataServer()
+                TaskCompletionSource1.SetResult("OK")
+            Catch ex As Exception
+                TaskCompletionSource1.SetException(ex)
+            End Try
+            Return Nothing
+        End Function
+    End Class
 End Module
 End Namespace
 

@@ -59,5 +59,16 @@ Partial Public Class frmNewMaster3
             Master.Logger("CallChart", Now, ex.ToString)
         End Try
     End Sub
+
+    ''' <summary>Adds a row to the message grid's table (Number, Time, Category, Message), on the UI thread.</summary>
+    Public Sub AddMessage(ByVal Tme As String, ByVal Cat As String, ByVal Body As String)
+        If IGMesg.InvokeRequired Then
+            IGMesg.BeginInvoke(New Action(Of String, String, String)(AddressOf AddMessage), Tme, Cat, Body)
+        Else
+            SyncLock IGMesg
+                DtMsgs.Rows.Add(DtMsgs.Rows.Count + 1, Tme, Cat, Body)
+            End SyncLock
+        End If
+    End Sub
 End Class
 End Namespace

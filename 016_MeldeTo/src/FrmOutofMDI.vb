@@ -8,8 +8,8 @@ Namespace Global.CYBENIX
 
         Public myurl As String = ""
         Public isDialogMode As Boolean = False
-        Friend WithEvents webBrowser1 As System.Windows.Forms.WebBrowser
-        Friend WithEvents UltraStatusBar1 As Infragistics.Win.UltraWinStatusBar.UltraStatusBar
+        Public WithEvents webBrowser1 As System.Windows.Forms.WebBrowser
+        Public WithEvents UltraStatusBar1 As Infragistics.Win.UltraWinStatusBar.UltraStatusBar
 
         Public Sub New()
             webBrowser1 = New System.Windows.Forms.WebBrowser()
