@@ -23,6 +23,29 @@ namespace Infragistics.Win.UltraWinEditors
         }
 
         public event EventHandler ValueChanged;
+        public event EventHandler SelectionChanged;
+        public event CancelEventHandler BeforeDropDown;
+        public event EventHandler AfterDropDown;
+        public event EventHandler AfterCloseUp;
+
+        /// <summary>BeforeDropDown may keep the list closed.</summary>
+        protected override void OnDropDown(EventArgs e)
+        {
+            if (BeforeDropDown != null)
+            {
+                var args = new CancelEventArgs();
+                BeforeDropDown(this, args);
+                if (args.Cancel) { BeginInvoke(new Action(() => DroppedDown = false)); return; }
+            }
+            base.OnDropDown(e);
+            AfterDropDown?.Invoke(this, EventArgs.Empty);
+        }
+
+        protected override void OnDropDownClosed(EventArgs e)
+        {
+            base.OnDropDownClosed(e);
+            AfterCloseUp?.Invoke(this, EventArgs.Empty);
+        }
 
         public new ValueListItemsCollection Items { get; private set; }
         public new ValueListItem SelectedItem
@@ -36,6 +59,18 @@ namespace Infragistics.Win.UltraWinEditors
             set { foreach (var i in Items) if (Equals(i.DataValue, value)) { SelectedItem = i; return; } SelectedIndex = -1; }
         }
         public bool UseAppStyling { get; set; }
+        /// <summary>The width of the drop-down list; 0 leaves it as wide as the editor.</summary>
+        public int DropDownListWidth { get { return DropDownWidth; } set { if (value > 0) DropDownWidth = value; } }
+        public EmbeddableElementDisplayStyle DisplayStyle { get; set; }
+        public new UIElementBorderStyle BorderStyle { get; set; }
+        public string NullText { get; set; }
+        /// <summary>Only list items may be chosen: the text box part is not editable.</summary>
+        public bool LimitToList { get { return DropDownStyle == ComboBoxStyle.DropDownList; } set { DropDownStyle = value ? ComboBoxStyle.DropDownList : ComboBoxStyle.DropDown; } }
+        public ValueListSortStyle SortStyle { get { return Sorted ? ValueListSortStyle.Ascending : ValueListSortStyle.None; } set { Sorted = value != ValueListSortStyle.None; } }
+        /// <summary>Clears the chosen item and the text.</summary>
+        public void Clear() { SelectedIndex = -1; Text = ""; }
+        public void CloseUp() { DroppedDown = false; }
+        public void DataBind() { RefreshItems(); }
         public DefaultableBoolean UseOsThemes { get; set; }
         public Appearance Appearance { get; set; } = new Appearance();
 
@@ -43,6 +78,7 @@ namespace Infragistics.Win.UltraWinEditors
         {
             base.OnSelectedIndexChanged(e);
             ValueChanged?.Invoke(this, EventArgs.Empty);
+            SelectionChanged?.Invoke(this, EventArgs.Empty);
         }
 
         protected override void OnDrawItem(DrawItemEventArgs e)
