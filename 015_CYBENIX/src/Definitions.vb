@@ -86,7 +86,7 @@ Module Definitions
         On Error Resume Next
         ' Each entry is "seconds since midnight,row,column", for example Timer 3600.5 with row 4
         ' and column 2 gives "3600.5,4,2".
-        Q3.Enqueue(Format(Timer, "") & "," & Format(r_id, "") & "," & Format(c_id, ""))
+        Q3.Enqueue(Format(DateAndTime.Timer, "") & "," & Format(r_id, "") & "," & Format(c_id, ""))
     End Sub
 
     Public err_out As Integer

@@ -547,7 +547,6 @@ Partial Module Master
 #End Region
 
     Public OrderRefreshRate As Integer = 60 ' this one should be loaded from the server side XML file to fix the xml load    by the server 
-    Public Process As Boolean = False
 
     Public MarketStatusDs1 As DataSet = New DataSet()
     Public objTickerAllForManageOrder As DsTickerData = New DsTickerData() '13/12/2015

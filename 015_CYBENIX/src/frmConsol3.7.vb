@@ -392,12 +392,12 @@ Partial Public Class frmConsol3
     Private Sub cbValidity_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbValidity.ValueChanged
         If isclosed Then Exit Sub
         ' CompareMethod.Text makes the match case-insensitive.
-        If InStr(cbValidity.Text, "Good Till Date", CompareMethod.Text) > 0 Then
+        If InStr(cbValidity.Text, "Good Till Date", Microsoft.VisualBasic.CompareMethod.Text) > 0 Then
             cboDays.Visible = True
         Else
             cboDays.Visible = False
         End If
-        If InStr(cbValidity.Text, "Good Till Time", CompareMethod.Text) > 0 Then
+        If InStr(cbValidity.Text, "Good Till Time", Microsoft.VisualBasic.CompareMethod.Text) > 0 Then
             Me.lblTime.Visible = True
         Else
             Me.lblTime.Visible = False
@@ -500,7 +500,7 @@ Partial Public Class frmConsol3
         If keyascii = 8 Then Exit Sub
         ' A first '.' leaves early and skips the digit filter; a second one is rejected.
         If keyascii = 46 Then
-            If InStr(txtValue.Text, ".", CompareMethod.Text) > 0 Then
+            If InStr(txtValue.Text, ".", Microsoft.VisualBasic.CompareMethod.Text) > 0 Then
                 e.Handled = True
             Else
                 Exit Sub

@@ -447,7 +447,7 @@ Partial Public Class frmConsol4
 
         ' Allows one decimal point only. If the field already holds a point and its value is zero,
         ' such as ".", the text becomes "0." with the caret at the end.
-        If InStr(1, txtSLValue.Text, ".", CompareMethod.Text) > 0 And Chr(ll) = "." Then
+        If InStr(1, txtSLValue.Text, ".", Microsoft.VisualBasic.CompareMethod.Text) > 0 And Chr(ll) = "." Then
             If Val(txtSLValue.Text) <> 0 Then
                 e.Handled = True
             Else
@@ -473,7 +473,7 @@ Partial Public Class frmConsol4
         If Chr(ll) <> "." And (UCase(Chr(ll)) > "9" Or UCase(Chr(ll)) < "0") Then e.Handled = True
 
         ' Same single-point rule as the SL field.
-        If InStr(1, txtTPValue.Text, ".", CompareMethod.Text) > 0 And Chr(ll) = "." Then
+        If InStr(1, txtTPValue.Text, ".", Microsoft.VisualBasic.CompareMethod.Text) > 0 And Chr(ll) = "." Then
             If Val(txtTPValue.Text) <> 0 Then
                 e.Handled = True
             Else

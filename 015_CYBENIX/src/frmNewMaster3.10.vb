@@ -347,7 +347,7 @@ Err_Renamed:
                 Port = CInt(Mid(tmpstr, Port + 1))
 
                 ' Timer counts seconds since midnight. Entries older than 0.75 s are dropped.
-                If (Timer - DTime) > 0.75 Then
+                If (DateAndTime.Timer - DTime) > 0.75 Then
                     Me.Q.Dequeue()
                 Else
                     Exit For
@@ -362,7 +362,7 @@ Err_Renamed:
         On Error Resume Next
         ' Val only accepts "." as the decimal separator, so a comma from the local culture is
         ' replaced. For example, Timer 3600,5 with row 12 and column 3 gives "3600.5,12,3".
-        tmpstr = CStr(Timer).Replace(",", ".") + "," + Format(r_id) + "," + Format(c_id)
+        tmpstr = CStr(DateAndTime.Timer).Replace(",", ".") + "," + Format(r_id) + "," + Format(c_id)
         Me.Q.Enqueue(tmpstr)
     End Sub
 

@@ -194,17 +194,17 @@ Partial Public Class frmWLOptions
 
         Try
             'working on setfolder
-            If Not System.IO.Directory.Exists(Master.SetFolder() + "/WLTemplates") Then
-                System.IO.Directory.CreateDirectory(Master.SetFolder() + "/WLTemplates")
+            If Not System.IO.Directory.Exists(Master.SetFolder + "/WLTemplates") Then
+                System.IO.Directory.CreateDirectory(Master.SetFolder + "/WLTemplates")
             End If
-            If Not System.IO.Directory.Exists(Master.SetFolder() & "/WLTemplatesFixed") Then
-                System.IO.Directory.CreateDirectory(Master.SetFolder() & "/WLTemplatesFixed")
+            If Not System.IO.Directory.Exists(Master.SetFolder & "/WLTemplatesFixed") Then
+                System.IO.Directory.CreateDirectory(Master.SetFolder & "/WLTemplatesFixed")
             End If
 
             Try
-                Dim DirSystem As New DirectoryInfo(Master.SetFolder() + "WLTemplates")
+                Dim DirSystem As New DirectoryInfo(Master.SetFolder + "WLTemplates")
                 Dim DirFiles As FileInfo() = DirSystem.GetFiles("*.WLX")
-                Dim FixedDirSystem As New DirectoryInfo(Master.SetFolder() + "WLTemplatesFixed")
+                Dim FixedDirSystem As New DirectoryInfo(Master.SetFolder + "WLTemplatesFixed")
                 Dim FixedDirFiles As FileInfo() = FixedDirSystem.GetFiles("*.WLX")
                 Dim DirFile As FileInfo
 
@@ -305,10 +305,10 @@ Partial Public Class frmWLOptions
 
     Public Sub SaveCybenixTraderTemplate()
         Try
-            If Not System.IO.Directory.Exists(Master.SetFolder() & "/WLTemplatesFixed") Then
-                System.IO.Directory.CreateDirectory(Master.SetFolder() & "/WLTemplatesFixed")
+            If Not System.IO.Directory.Exists(Master.SetFolder & "/WLTemplatesFixed") Then
+                System.IO.Directory.CreateDirectory(Master.SetFolder & "/WLTemplatesFixed")
             End If
-            Dim FixedDirSystem As New DirectoryInfo(Master.SetFolder() + "WLTemplatesFixed")
+            Dim FixedDirSystem As New DirectoryInfo(Master.SetFolder + "WLTemplatesFixed")
             Dim FixedDirFiles As FileInfo() = FixedDirSystem.GetFiles("*.WLX")
             Dim DirFile As FileInfo
 
@@ -361,7 +361,7 @@ Partial Public Class frmWLOptions
                     ds.Tables.Add(DT)
 
                     'get the keys from the hashtable to a dataset
-                    For Each Str In HshWLTemplate.Keys
+                    For Each Str As Object In HshWLTemplate.Keys
                         ' Each value is stored through ToString. A Nothing value throws here, and
                         ' only this template is skipped.
                         DT.Rows.Add(Str.ToString(), HshWLTemplate(Str).ToString())
@@ -448,7 +448,7 @@ Partial Public Class frmWLOptions
             ds.Tables.Add(DT)
 
             'get the keys from the hashtable to a dataset
-            For Each Str In ht.Keys
+            For Each Str As Object In ht.Keys
                 ' ToString uses the thread culture set above, so numbers are written with a period
                 ' separator; for example, 1.5 is written as "1.5", not "1,5".
                 DT.Rows.Add(Str.ToString(), ht(Str).ToString())

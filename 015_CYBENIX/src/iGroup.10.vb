@@ -334,7 +334,7 @@ Partial Public Class Igroup
             strindex = InStr(1, str, ",", CompareMethod.Text)
             R_index = Microsoft.VisualBasic.Left(str, strindex - 1)
             c_index = Mid(str, strindex + 1)
-            If Timer - ctime > 0.75 Then
+            If DateAndTime.Timer - ctime > 0.75 Then
                 Q.Dequeue()
             End If
             iGridgrouped.Rows(R_index).Cells(c_index).Appearance.Reset()
