@@ -11,5 +11,9 @@ Partial Public Class WatchList2
         vol = 14
         change = 16
     End Enum
+
+    ''' <summary>As LineWatchlist.RedrawDirection, which the restore routines call after their pass: it draws nothing.</summary>
+    Private Sub RedrawDirection()
+    End Sub
 End Class
 End Namespace
