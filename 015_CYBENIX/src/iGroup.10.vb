@@ -334,7 +334,7 @@ Partial Public Class Igroup
             strindex = InStr(1, str, ",", CompareMethod.Text)
             R_index = Microsoft.VisualBasic.Left(str, strindex - 1)
             c_index = Mid(str, strindex + 1)
-            If Timer - ctime > 0.75 Then
+            If DateAndTime.Timer - ctime > 0.75 Then
                 Q.Dequeue()
             End If
             iGridgrouped.Rows(R_index).Cells(c_index).Appearance.Reset()
@@ -514,7 +514,7 @@ Partial Public Class Igroup
         Master.BroadCastFrontRequiest()
     End Sub
 
-    Private Sub ManualFillToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZallaRex.Click
+    Private Sub ManualFillToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ManualFillToolStripMenuItem.Click
 
         ' Manual fill is offered only for pending, active or sent orders, matched by either their
         ' English or Arabic label.
