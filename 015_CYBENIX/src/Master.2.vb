@@ -276,10 +276,9 @@ Partial Module Master
     Public AllowCnbc As Boolean = False
     ''' <summary>
     ''' This matches text that begins with a digit and continues with digits or m/M only, e.g. "15",
-    ''' "3m" or "1M". Empty text and "m5" do not match. Dim at module level makes it private to
-    ''' Master.
+    ''' "3m" or "1M". Empty text and "m5" do not match. The consoles match the client box with it.
     ''' </summary>
-    Dim regex As New System.Text.RegularExpressions.Regex("^\d[0-9mM]*$")
+    Public regex As New System.Text.RegularExpressions.Regex("^\d[0-9mM]*$")
     Public Ticker_Bar As Boolean = True
     Public mappedsubId As String = "0"
     Public WarnOrderOverUSD As Double = 0

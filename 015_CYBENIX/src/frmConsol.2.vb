@@ -31,7 +31,7 @@ Partial Public Class frmConsol
 #End Region
 
     Dim CalledFromPos As Boolean = False
-    Dim isModifying As Boolean = False
+    Public isModifying As Boolean = False
     Dim isclosed As Boolean = False
     Dim FirstRun As Boolean = True
     Public SubUserIDvsName As New Hashtable

@@ -19,6 +19,16 @@ Partial Public Class frmManagePOPUP
         HidePanel()
     End Sub
 
+    ' The filter group over the orders grid is hidden while the window shows one order under a console,
+    ' and comes back while the mouse is over it.
+    Public Sub HidePanel()
+        UltraExpandableGroupBox1.Visible = False
+    End Sub
+
+    Public Sub ShowPanle()
+        UltraExpandableGroupBox1.Visible = True
+    End Sub
+
 
 #Region "Reflict Template"
 

@@ -20,8 +20,8 @@ Public Class QuoteWindow
     ''' <summary>Saved window mode: -1 depth window, 0 full quote, 1 depth, 2 time and sales.</summary>
     Protected SaveMode As Integer = -1
 
-    Friend WithEvents Panel5 As New System.Windows.Forms.Panel
-    Friend WithEvents cbSymbols As New System.Windows.Forms.ComboBox
+    Public WithEvents Panel5 As New System.Windows.Forms.Panel
+    Public WithEvents cbSymbols As New System.Windows.Forms.ComboBox
     Public txtuserid As New System.Windows.Forms.TextBox
     Friend WithEvents TickerRow41 As New TickerRow4
     Friend WithEvents SuperMDP1 As New SuperMDP

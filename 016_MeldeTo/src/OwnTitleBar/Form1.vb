@@ -1,12 +1,14 @@
 Namespace Global.OwnTitleBar
     ''' <summary>
-    ''' Base form of the tool windows (frmHostChart, frmTickerBar): a plain form whose lblSwitch label the
-    ''' derived designers place on the title area.
+    ''' Base form of the tool windows (frmHostChart, frmTickerBar, frmManagePOPUP): a plain form whose lblSwitch
+    ''' label and RestDepth and pictureBox2 pictures the derived designers place on the title area.
     ''' </summary>
     Public Class Form1
         Inherits System.Windows.Forms.Form
 
-        Friend WithEvents lblSwitch As System.Windows.Forms.Label
+        Public WithEvents lblSwitch As System.Windows.Forms.Label
+        Public WithEvents RestDepth As New System.Windows.Forms.PictureBox With {.Name = "RestDepth", .Size = New System.Drawing.Size(16, 16)}
+        Public WithEvents pictureBox2 As New System.Windows.Forms.PictureBox With {.Name = "pictureBox2", .Size = New System.Drawing.Size(16, 16)}
 
         Public Sub New()
             lblSwitch = New System.Windows.Forms.Label()
@@ -14,6 +16,8 @@ Namespace Global.OwnTitleBar
             lblSwitch.AutoSize = True
             lblSwitch.Location = New System.Drawing.Point(0, 0)
             Controls.Add(lblSwitch)
+            Controls.Add(RestDepth)
+            Controls.Add(pictureBox2)
         End Sub
     End Class
 End Namespace
