@@ -25,6 +25,11 @@ Partial Public Class frmConsol
     Private dssell As New DsObjects
 
     Private BuySell As String = "1"
+    ' The side codes that BuySell takes: "1" buy, "-1" sell.
+    Private Enum orderType
+        Buy = 1
+        sell = -1
+    End Enum
     Private lastUser As String = ""
     Dim GbDs As New Data.DataTable
 #Region "Sockets"

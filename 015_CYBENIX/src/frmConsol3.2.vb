@@ -319,7 +319,7 @@ Partial Public Class frmConsol3
 
                         ' Expiry is the passed orderDate plus DaysToExpiry days. If that
                         ' assignment throws, the picker keeps its previous value.
-                        cboDays.Value = Format(orderDate.AddDays(DaysToExpiry), "dd-MM-yyyy")
+                        cboDays.Value = Strings.Format(orderDate.AddDays(DaysToExpiry), "dd-MM-yyyy")
 
                     Catch ex As Exception
                     End Try
@@ -522,10 +522,10 @@ Partial Public Class frmConsol3
                     ' If the SubmitDate-based value throws, the date is recomputed from cell 1.
                     ' When no settings were read, expdays stays "0.0", so the expiry is that same
                     ' day.
-                    cboDays.Value = Format(SendDay.AddDays(expdays), "dd-MM-yyyy")
+                    cboDays.Value = Strings.Format(SendDay.AddDays(expdays), "dd-MM-yyyy")
 
                 Catch ex As Exception
-                    cboDays.Value = Format(submitDay.AddDays(expdays), "dd-MM-yyyy")
+                    cboDays.Value = Strings.Format(submitDay.AddDays(expdays), "dd-MM-yyyy")
                 End Try
             Else
 

@@ -108,14 +108,14 @@ Partial Public Class frmConsol5
                 End If
                 ' Validity text is matched as a substring of column 2, and the first matching row
                 ' supplies the code from column 1. An empty result is sent as "0".
-                For Each dr As Data.DataRow In ObjDsAll.DtExp.Rows
+                For Each dr As DataRow In ObjDsAll.DtExp.Rows
                     If InStr(dr(2), Me.cbValidity.Text, CompareMethod.Text) > 0 Then
                         Expiry = dr(1)
                         Exit For
                     End If
                 Next
                 If Expiry = "" Then Expiry = "0"
-                For Each drInst As Data.DataRow In ObjDsAll.DtMarketInstruction
+                For Each drInst As DataRow In ObjDsAll.DtMarketInstruction
                     If InStr(drInst(2), Me.cboInst.Text, CompareMethod.Text) > 0 Then
                         Instruction = drInst(1)
                         Exit For
@@ -126,7 +126,7 @@ Partial Public Class frmConsol5
                 TickerId = DsWatchlist.DtWatchlistDs.Rows(0).Item(16)
                 If TickerId = "" Then TickerId = "0"
                 'ordersources:
-                For Each drSource As Data.DataRow In ObjDsAll.Dtordersource
+                For Each drSource As DataRow In ObjDsAll.Dtordersource
                     If InStr(drSource(1), Me.cboOrders.Text, CompareMethod.Text) > 0 Then
                         OrderSource = drSource(0)
                         Exit For
@@ -207,7 +207,7 @@ Partial Public Class frmConsol5
 
 
             Dim newExpiry As String
-            For Each dr As Data.DataRow In ObjDsAll.DtExp.Rows
+            For Each dr As DataRow In ObjDsAll.DtExp.Rows
                 If InStr(dr(2), Me.cbValidity.Text, CompareMethod.Text) > 0 Then
                     newExpiry = dr(1)
                     Exit For
@@ -215,7 +215,7 @@ Partial Public Class frmConsol5
             Next
             If newExpiry = "" Then newExpiry = "0"
             Dim newInstruction As String
-            For Each drInst As Data.DataRow In ObjDsAll.DtMarketInstruction
+            For Each drInst As DataRow In ObjDsAll.DtMarketInstruction
                 If InStr(drInst(2), Me.cboInst.Text, CompareMethod.Text) > 0 Then
                     newInstruction = drInst(1)
                     Exit For

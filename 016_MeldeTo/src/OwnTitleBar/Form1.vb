@@ -19,5 +19,15 @@ Namespace Global.OwnTitleBar
             Controls.Add(RestDepth)
             Controls.Add(pictureBox2)
         End Sub
+
+        ''' <summary>Keeps the window over the others (frmConsoleHolder on load).</summary>
+        Public Sub loadasTopMost()
+            TopMost = True
+        End Sub
+
+        ''' <summary>Takes away the maximize button.</summary>
+        Public Sub Diablemax()
+            MaximizeBox = False
+        End Sub
     End Class
 End Namespace
