@@ -47,6 +47,11 @@ Partial Public Class frmConsol
         Public dt As DsObjects.DtNewPortfDataTable
     End Structure
 
+    ' ok_Click shows the reply itself; a failure that it throws is logged here.
+    Private Sub abu(ByVal t As Task)
+        If t.IsFaulted Then Master.Logger("Consol: cmd Sumbit  Function   ", Now, t.Exception.ToString)
+    End Sub
+
     Public Async Function DoRestinThread() As Task
 
 
@@ -55,9 +60,9 @@ Partial Public Class frmConsol
         ' unchanged.
         allDone = False
         Try
-            ' The task is created unstarted so that abu can be chained before abt runs; it is
+            ' The task is created unstarted so that abu can be chained before ok_Click runs; it is
             ' started below.
-            Dim t As New Task(AddressOf abt)
+            Dim t As New Task(AddressOf ok_Click)
             Dim t2 As Task = t.ContinueWith(AddressOf abu)
             TaskScheduler.FromCurrentSynchronizationContext()
 
@@ -65,7 +70,7 @@ Partial Public Class frmConsol
 
         Catch ex As Exception
             ' Only failures raised while creating or starting the task reach this handler;
-            ' exceptions thrown inside abt are held by the task instead.
+            ' exceptions thrown inside ok_Click are held by the task instead; abu logs them.
             Master.Logger("Consol: cmd Sumbit  Function   ", Now, ex.ToString)
 
             ' Clears the order entry and refocuses quantity so the user can enter a new order.

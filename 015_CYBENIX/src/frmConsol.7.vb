@@ -428,6 +428,7 @@ Partial Public Class frmConsol
 
     End Sub
 
+    Dim abn, abo As Boolean
     Public Sub UpdateList(ByVal cprice As String, ByVal bidvol As String, ByVal bid As String, ByVal offer As String, ByVal offervol As String, ByVal desc As String)
         If isclosed = True Then Exit Sub
 

@@ -216,5 +216,35 @@ Partial Public Class frmConsol3
         End If
     End Sub
 
+    ''' <summary>
+    ''' Sends the order that cmdSubmit_Click prepared to PlaceOrderAPI.php and keeps the reply in Response
+    ''' for OrderPlacedContinuation. A limit odd lot sends apilimitamount, a limit round lot apiPrice, a
+    ''' market order no price.
+    ''' </summary>
+    Private Sub doExecuteorderREST()
+        Dim price As String = ""
+        Dim oddLot As String = ""
+        If Trim(cboOddlots.Text) = "Odd Lot" And cboOddlots.Visible = True Then oddLot = "&apiodd_lot=1"
+        If Not chkMarketValue.Checked Then
+            If oddLot <> "" Then
+                price = "&apilimitamount=" & txtPrice.Text.Replace(",", "")
+            Else
+                price = "&apiPrice=" & txtPrice.Text.Replace(",", "")
+            End If
+        End If
+        Response = Master.GetSKPage(Master.ServerPath & "/API/PlaceOrderAPI.php?apiOrderType=" & BuySell & "&apiUserId=" & CustomerNumber & "&apiTickerId=" & TickerId & "&apiExpiryDays=" & ExpireDay & "&apiQuantity=" & txtqty.Text & "&apiExpiryId=" & Expiry & "&apiInstructionId=" & Instruction & "&apiMinQuantity=" & txtmin.Text & "&apiMaxFloor=" & txtmax.Text & "&apiOrderSource=" & OrderSource & price & oddLot & subUserAccout & newMargin & "&apiCustodianId=" & custodian & IIf(txtStopPrice.Visible, "&apiStopPx=" & txtStopPrice.Text.Replace(",", ""), "") & "&token=" & token & BasketOrder & "&apiBasketRelease=" & MyBasketOption & "&apiExpiryTime=" & ExpTime, False, "", 0, "", "", "", 10000, False, False)
+    End Sub
+
+    ''' <summary>
+    ''' Places the order off the UI thread; OrderPlacedContinuation shows the reply on the form's thread
+    ''' and sets allDone, which cmdSubmit_Click waits for.
+    ''' </summary>
+    Private Sub DoRestinThread()
+        allDone = False
+        Dim t As New Task(AddressOf doExecuteorderREST)
+        t.ContinueWith(AddressOf OrderPlacedContinuation, TaskScheduler.FromCurrentSynchronizationContext())
+        t.Start()
+    End Sub
+
 End Class
 End Namespace

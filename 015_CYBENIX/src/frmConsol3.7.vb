@@ -191,6 +191,7 @@ Partial Public Class frmConsol3
             Logger("Consol: Update Data Set  Function   ", Now, ex.Message)
         End Try
     End Sub
+    Dim xg, xh As Boolean
     Public Sub UpdateList(ByVal cprice As String, ByVal bidvol As String, ByVal bid As String, ByVal offer As String, ByVal offervol As String, ByVal desc As String)
         If isclosed Then Exit Sub
         Try

@@ -190,7 +190,7 @@ Partial Public Class frmConsol4
     ''' System.Threading.Timer runs this callback on a thread-pool thread, not the UI thread, so
     ''' anything it touches must tolerate that.
     ''' </summary>
-    Private Sub DoItEveryX_Tick()
+    Private Sub DoItEveryX_Tick(ByVal state As Object)
         If Me.IsDisposed Then Exit Sub
         If IsClosed Then Exit Sub
         Try

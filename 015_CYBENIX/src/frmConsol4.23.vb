@@ -239,7 +239,7 @@ Partial Public Class frmConsol4
     End Sub
 
 
-    Private Sub DoEveryBalanceCheck()
+    Private Sub DoEveryBalanceCheck(ByVal state As Object)
         If IsDisposed Then Return
         If IsClosed Then Return
         doCheckBalances(Trim(selectedUser), False)

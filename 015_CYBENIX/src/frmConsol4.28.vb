@@ -26,10 +26,10 @@ Partial Public Class frmConsol4
         Try
 
 
-            ' The task is created unstarted so DoRestcallBack is attached as its continuation
-            ' before RestTimer begins running.
-            Dim oThreadConsol4Rest2 As New Task(AddressOf RestTimer)
-            Dim oTask2 As Task = oThreadConsol4Rest2.ContinueWith(AddressOf DoRestcallBack)
+            ' The task is created unstarted so OrderPosted is attached as its continuation
+            ' before ConfirmPlaceOrder begins running.
+            Dim oThreadConsol4Rest2 As New Task(AddressOf ConfirmPlaceOrder)
+            Dim oTask2 As Task = oThreadConsol4Rest2.ContinueWith(AddressOf OrderPosted)
             TaskScheduler.FromCurrentSynchronizationContext()
 
             oThreadConsol4Rest2.Start()

@@ -426,7 +426,7 @@ Partial Public Class frmConsol4
                                     ' The timer fires once after StartingAt milliseconds, because
                                     ' its period is Infinite. StartingAt is then set to 0, so
                                     ' later account changes start it at once.
-                                    DoItEveryXTimer = New System.Threading.Timer(AddressOf wg, Nothing, StartingAt, Threading.Timeout.Infinite)
+                                    DoItEveryXTimer = New System.Threading.Timer(AddressOf DoItEveryX_Tick, Nothing, StartingAt, Threading.Timeout.Infinite)
                                     StartingAt = 0
 
                                 End Sub

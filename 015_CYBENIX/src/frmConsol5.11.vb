@@ -377,9 +377,9 @@ Partial Public Class frmConsol5
 
 
         Try
-            ' The due time is 3000 ms and the period is Infinite, so vt runs once. The timer is
+            ' The due time is 3000 ms and the period is Infinite, so RefreshOrderStatus runs once. The timer is
             ' kept in a field so it stays referenced until it fires.
-            OneMinuteTimer = New System.Threading.Timer(AddressOf vt, Nothing, 3000, System.Threading.Timeout.Infinite)
+            OneMinuteTimer = New System.Threading.Timer(AddressOf RefreshOrderStatus, Nothing, 3000, System.Threading.Timeout.Infinite)
         Catch
         End Try
         Try

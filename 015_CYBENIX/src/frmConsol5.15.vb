@@ -372,7 +372,7 @@ Partial Public Class frmConsol5
         Submitting = False             '' Reset trade switch
         allDone = True
     End Sub
-    Private Sub RefreshOrderStatus()
+    Private Sub RefreshOrderStatus(ByVal state As Object)
 
         Try
             getOrderStatus(SelectedOrderID)

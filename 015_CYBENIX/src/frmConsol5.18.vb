@@ -20,7 +20,7 @@ Partial Public Class frmConsol5
 
     ''' <summary>
     ''' The returned task completes once the order work has been started, not when the REST call
-    ''' finishes. Completion is reported through allDone and doExecuteorderRESTDone.
+    ''' finishes. Completion is reported through allDone and OnOrderSubmitted.
     ''' </summary>
     Async Function DoRestinThread() As Task
         ' A closed form returns here without touching allDone or any control.
@@ -33,9 +33,9 @@ Partial Public Class frmConsol5
         allDone = False
         Try
             Dim t As Task = New Task(AddressOf doExecuteorderREST)
-            ' The continuation is attached before Start, so doExecuteorderRESTDone runs after
+            ' The continuation is attached before Start, so OnOrderSubmitted runs after
             ' doExecuteorderREST ends, whether it completes or faults.
-            Dim t1 As Task = t.ContinueWith(AddressOf doExecuteorderRESTDone)
+            Dim t1 As Task = t.ContinueWith(AddressOf OnOrderSubmitted)
             Dim taskcheck As TaskScheduler = TaskScheduler.FromCurrentSynchronizationContext()
 
             t.Start()
@@ -82,6 +82,33 @@ Partial Public Class frmConsol5
 
 
 
+
+    ''' <summary>
+    ''' Sends the order that cmdSubmit_Click prepared to PlaceOrderAPI.php and keeps the reply in Response
+    ''' for OnOrderSubmitted. A limit odd lot sends apilimitamount, a limit round lot apiPrice, a
+    ''' market order no price.
+    ''' </summary>
+    Private Sub doExecuteorderREST()
+        Dim price As String = ""
+        Dim oddLot As String = ""
+        If Trim(cboOddlots.Text) = "Odd Lot" And cboOddlots.Visible = True Then oddLot = "&apiodd_lot=1"
+        If Not chkMarketValue.Checked Then
+            If oddLot <> "" Then
+                price = "&apilimitamount=" & txtPrice.Text.Replace(",", "")
+            Else
+                price = "&apiPrice=" & txtPrice.Text.Replace(",", "")
+            End If
+        End If
+        Response = Master.GetSKPage(Master.ServerPath & "/API/PlaceOrderAPI.php?apiOrderType=" & BuySell & "&apiUserId=" & CustomerNumber & "&apiTickerId=" & TickerId & "&apiExpiryDays=" & ExpireDay & "&apiQuantity=" & txtqty.Text & "&apiExpiryId=" & Expiry & "&apiInstructionId=" & Instruction & "&apiMinQuantity=" & txtmin.Text & "&apiMaxFloor=" & txtmax.Text & "&apiOrderSource=" & OrderSource & price & oddLot & subUserAccout & newMargin & "&apiCustodianId=" & custodian & IIf(txtStopPrice.Visible, "&apiStopPx=" & txtStopPrice.Text.Replace(",", ""), "") & "&token=" & token & BasketOrder & "&apiBasketRelease=" & MyBasketOption & "&apiExpiryTime=" & ExpTime, False, "", 0, "", "", "", 10000, False, False)
+    End Sub
+
+    ' The account's balances are checked once StartingAt has passed, then every 1200 ms until the form closes.
+    Private Sub DoEveryBalanceCheck(ByVal state As Object)
+        If IsDisposed Then Return
+        If isclosed Then Return
+        doCheckBalances(Trim(selectedUser), False)
+        If isclosed = False Then DoItEveryXTimer.Change(1200, -1)
+    End Sub
 
 End Class
 End Namespace

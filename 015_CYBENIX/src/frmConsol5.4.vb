@@ -390,7 +390,7 @@ Partial Public Class frmConsol5
                               End Sub)
         ' A period of -1 makes the timer fire once. StartingAt is reset to 0, so only the first
         ' account change waits for the initial delay.
-        DoItEveryXTimer = New System.Threading.Timer(AddressOf vi, Nothing, StartingAt, -1)
+        DoItEveryXTimer = New System.Threading.Timer(AddressOf DoEveryBalanceCheck, Nothing, StartingAt, -1)
         StartingAt = 0
         ' Forms tagged "Called" keep their current custodian list.
         If Me.Tag.ToString = "Called" Then Exit Sub
@@ -512,7 +512,7 @@ Partial Public Class frmConsol5
     Private Sub MarketDepthToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarketDepthToolStripMenuItem.Click
         If isclosed Then Exit Sub
         Try
-            Dim frmFullQutes As New frmFullQutes(HMap.Popup.frmFullQutes.WindowMode.Depth)
+            Dim frmFullQutes As New frmFullQutes(CYBENIX.frmFullQutes.WindowMode.Depth)
             frmFullQutes.cbSymbols.Text = Me.cbSymbols.UltraTextEditor1.Text
             frmFullQutes.SelectedTicker = TickerId
             frmFullQutes.Show()
