@@ -90,7 +90,7 @@ Partial Public Class frmConsol
                                 Try
                                     If uchanged = True Then
                                         If System.IO.File.Exists(MyDataPath & "cons.xml") Then
-                                            If Not (Master.Lang = enumLanguage.arabic) Then
+                                            If Not (Master.Lang = Charting.Language.ar_JO) Then
                                                 Holding.DisplayLayout.Load(Master.MyDataPath & "cons.xml", CType(-1, Infragistics.Win.UltraWinGrid.PropertyCategories))
                                             Else
                                                 Holding.DisplayLayout.Load(Master.MyDataPath & "consAR.xml", CType(-1, Infragistics.Win.UltraWinGrid.PropertyCategories))

@@ -52,7 +52,7 @@ Partial Public Class frmConsol
         ' The first installed layout whose name contains "English" is chosen, and "US" is tried
         ' only if none does. When nothing matches, the input language is left as it is.
         For i = 0 To Names.Length - 1
-            For Each lang In InputLanguage.InstalledInputLanguages
+            For Each lang As InputLanguage In InputLanguage.InstalledInputLanguages
                 If Not lang.LayoutName.IndexOf(Names(i)) < 0 Then
                     InputLanguage.CurrentInputLanguage = lang
                     success = True

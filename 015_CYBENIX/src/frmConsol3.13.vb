@@ -246,5 +246,14 @@ Partial Public Class frmConsol3
         t.Start()
     End Sub
 
+
+    ''' <summary>The first console of a client loads the client (Master.userIDChanged) off the UI thread.</summary>
+    Private Class du
+        Public bic As String
+        Public Sub bie()
+            Master.userIDChanged(bic)
+        End Sub
+    End Class
+
 End Class
 End Namespace

@@ -305,7 +305,7 @@ Partial Public Class frmConsol3
                     ' fields below are set there.
                     Await Task.Factory.StartNew(
                     Sub()
-                        watchlistString = Master.GetTickerWatchlist(tickerID)
+                        watchlistString = GetToConfirmation(tickerID)
                     End Sub)
                     ' A Nothing result leaves the cache empty, so the next Leave looks the ticker
                     ' up again.
@@ -335,6 +335,15 @@ Partial Public Class frmConsol3
         End Try
 
     End Sub
+
+
+    ''' <summary>
+    ''' The ticker's order note from GetTickerNoteAPI.php (asked as sniperConsole asks it); a "1|" in it asks
+    ''' for a Yes/No before the order is sent.
+    ''' </summary>
+    Private Function GetToConfirmation(ByVal tickerId As String) As String
+        Return Master.GetSKPage(Master.ServerPath.ToString() & "/API/GetTickerNoteAPI.php?tickerId=" & tickerId & "&type=" & BuySell, False, "", 0, "", "", "", 10000, False, False)
+    End Function
 
 End Class
 End Namespace

@@ -18,6 +18,8 @@ Partial Public Class frmConsol3
     ''' change has finished. Clearing FirstRun here lets later calls to userchanged reset the order
     ''' fields.
     ''' </summary>
+    Public Delegate Sub runtxt(ByVal txt As Infragistics.Win.UltraWinEditors.UltraTextEditor)
+
     Public Sub onMEnter(ByVal txt As Infragistics.Win.UltraWinEditors.UltraTextEditor)
         If isclosed Then Exit Sub
         txt.SelectionStart = 0

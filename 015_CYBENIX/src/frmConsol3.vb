@@ -46,6 +46,8 @@ Partial Public Class frmConsol3
     Dim BuySell As String 'stores if called object was from a buying or selling record.
 
     Public LookupTickerID As String 'receiver from other forms
+    ' Set once a symbol row has been picked; a later pick also moves SelectedTID.
+    Dim FromWatchLst As Boolean = False
     Public lastUser As String 'used when remember last user is called
     Dim GbDs As DataTable
 

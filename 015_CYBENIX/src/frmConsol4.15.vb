@@ -301,7 +301,7 @@ Partial Public Class frmConsol4
                                 If Master.UserType = "broker" Then
                                     lblname1.Visible = True
                                     ' Names are right-aligned for languages other than English.
-                                    If Master.Lang <> enumLanguage.English Then
+                                    If Master.Lang <> Charting.Language.en_US Then
                                         lblname1.Appearance.TextHAlign = Infragistics.Win.HAlign.Right
                                     End If
                                 End If

@@ -348,7 +348,7 @@ Partial Public Class frmConsol4
         colch.ShowDialog()
         ' Arabic and other languages keep separate layout files. Both are saved after the chooser
         ' closes.
-        If Lang <> enumLanguage.arabic Then
+        If Lang <> Charting.Language.ar_JO Then
             Holding.DisplayLayout.Save((MyDataPath + "consw.xml"), PropertyCategories.All)
         Else
             Holding.DisplayLayout.Save((MyDataPath + "consAR.xml"), PropertyCategories.All)

@@ -348,5 +348,14 @@ Partial Public Class frmConsol4
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' The ticker's order note from GetTickerNoteAPI.php (asked as sniperConsole asks it); a "1|" in it asks
+    ''' for a Yes/No before the order is sent.
+    ''' </summary>
+    Private Function GetToConfirmation(ByVal tickerId As String) As String
+        Return Master.GetSKPage(Master.ServerPath.ToString() & "/API/GetTickerNoteAPI.php?tickerId=" & tickerId & "&type=" & BuySell, False, "", 0, "", "", "", 10000, False, False)
+    End Function
+
 End Class
 End Namespace

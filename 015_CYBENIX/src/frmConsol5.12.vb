@@ -415,7 +415,7 @@ Partial Public Class frmConsol5
             ' An empty grid never overwrites the saved layout. English and Arabic layouts are kept
             ' in separate files.
             If Holding.Rows.Count > 0 Then
-                If Lang <> enumLanguage.arabic Then
+                If Lang <> Charting.Language.ar_JO Then
                     Holding.DisplayLayout.Save(MyDataPath & "cons.xml")
                 Else
                     Holding.DisplayLayout.Save(MyDataPath & "consAR.xml")

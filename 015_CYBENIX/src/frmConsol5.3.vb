@@ -263,7 +263,7 @@ Partial Public Class frmConsol5
             Master.isNotModifyEnabled = False
             If CalledFromChartToModify Then
                 If Not RepliedFailModifyToChart Then
-                    Master.RemoveShadowOrderFromChart(SelectedTID, OrderIDx, PriceX, Qtyx, TradeTypex, selectedUser, Master.Gicons.ModifyFail)
+                    Master.RemoveShadowOrderFromChart(SelectedTID, OrderIDx, PriceX, Qtyx, TradeTypex, selectedUser, 3)
                 End If
             End If
         Finally
