@@ -308,6 +308,12 @@ Partial Module Master
         Dim myarr(2) As String
         Diagnostics.Process.Start(vProcessInf)
     End Sub
+    ' The windows that Start_MDP opens (its mode): 1 market depth, 2 time and sales, 3 full quote.
+    Public Enum MDPID
+        MarketDepth = 1
+        TimeAndSales = 2
+        FullQuote = 3
+    End Enum
     Public Sub Start_MDP(ByVal tickerid As Integer, symbol As String, market As String, mode As Integer)
         Dim vProcessInf As New ProcessStartInfo
         vProcessInf.FileName = SetFolder & "\MeldeTo.exe"

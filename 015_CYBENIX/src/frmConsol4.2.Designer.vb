@@ -112,7 +112,7 @@ Partial Class frmConsol4
         Me.pnlPrice.SuspendLayout()
         CType(Me.UltraGrid3, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DtWatchlistDsBindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.DtWatchlistDs, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DsWatchlist.DtWatchlistDs, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'UltraNins
@@ -922,7 +922,7 @@ Partial Class frmConsol4
         Me.pnlPrice.ResumeLayout(False)
         CType(Me.UltraGrid3, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DtWatchlistDsBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.DtWatchlistDs, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DsWatchlist.DtWatchlistDs, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
     End Sub

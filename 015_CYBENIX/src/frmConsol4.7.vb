@@ -479,6 +479,9 @@ Partial Public Class frmConsol4
 
     End Sub
 
+    ' The underlying's bid and ask are kept in these labels' Tags.
+    Private lblbidUnderLine As New Label
+    Private lblaskUnderLine As New Label
     Private Sub UpdateUnderlyingBidAskPrice(ByVal Bid As Double, ByVal Ask As Double)
         ' Only the labels' Tag values change here, and nothing is displayed. Exceptions are
         ' swallowed.

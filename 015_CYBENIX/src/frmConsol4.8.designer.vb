@@ -42,7 +42,7 @@ Partial Class frmConsol4
     Friend WithEvents LinkQuickAction As LinkLabel
     Friend WithEvents ChkLblSymbolFilter As CheckBox
     Friend WithEvents Panel6 As Panel
-    Friend WithEvents WebBrowser1 As WebBrowser
+    Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
     Friend WithEvents MenuHistoricalOrders As ContextMenuStrip
     Friend WithEvents ExpandToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents PositionResetLayoutToolStripItem As ToolStripMenuItem

@@ -476,5 +476,56 @@ Partial Public Class frmManageOrdr2009
         End Try
 
     End Sub
+    ' Arabic grid captions, as frmManagePOPUP (a copy of this window) sets them.
+    Private Sub ChangeLang()
+        iGrid1.DisplayLayout.Bands(0).Columns(1).Header.Caption = "التاريخ"
+        iGrid1.DisplayLayout.Bands(0).Columns(1).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(2).Header.Caption = "اسم المستخدم"
+        iGrid1.DisplayLayout.Bands(0).Columns(2).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(4).Header.Caption = "الرقم الفرعي"
+        iGrid1.DisplayLayout.Bands(0).Columns(4).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(3).Header.Caption = "رقم الطلب"
+        iGrid1.DisplayLayout.Bands(0).Columns(3).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(5).Header.Caption = "النوع"
+        iGrid1.DisplayLayout.Bands(0).Columns(5).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(6).Header.Caption = "الرمز"
+        iGrid1.DisplayLayout.Bands(0).Columns(6).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(7).Header.Caption = "الكمية"
+        iGrid1.DisplayLayout.Bands(0).Columns(7).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(8).Header.Caption = "السعر"
+        iGrid1.DisplayLayout.Bands(0).Columns(8).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(9).Header.Caption = "السوق"
+        iGrid1.DisplayLayout.Bands(0).Columns(9).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(11).Header.Caption = "المُنفّذ"
+        iGrid1.DisplayLayout.Bands(0).Columns(11).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(28).Header.Caption = "أمين الحفظ"
+        iGrid1.DisplayLayout.Bands(0).Columns(28).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(12).Header.Caption = "الكميه الباقيه"
+        iGrid1.DisplayLayout.Bands(0).Columns(12).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(13).Header.Caption = "المصدر"
+        iGrid1.DisplayLayout.Bands(0).Columns(13).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(14).Header.Caption = "رقم الطلب في السوق"
+        iGrid1.DisplayLayout.Bands(0).Columns(14).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(15).Header.Caption = "رقم التنفيذ"
+        iGrid1.DisplayLayout.Bands(0).Columns(15).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+        iGrid1.DisplayLayout.Bands(0).Columns(16).Header.Caption = "الحالة"
+        iGrid1.DisplayLayout.Bands(0).Columns(16).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+
+    End Sub
 End Class
 End Namespace

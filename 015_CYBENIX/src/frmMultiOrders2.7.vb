@@ -567,7 +567,7 @@ Partial Public Class frmMultiOrders2
         Dim tid As Integer = Selected_Row.Cells("TickerID").Value.ToString
         Dim sym As String = Selected_Row.Cells("Symbol").Value.ToString
 
-        Master.Start_MDP(tid, sym, Master.TidVsMKT(tid).ToString, MDPType.MDP)
+        Master.Start_MDP(tid, sym, Master.TidVsMKT(tid).ToString, MDPID.MarketDepth)
     End Sub
 
     Private Sub MarketDepthCompressedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MarketDepthCompressedToolStripMenuItem.Click
@@ -576,7 +576,7 @@ Partial Public Class frmMultiOrders2
         Dim tid As Integer = Selected_Row.Cells("TickerID").Value.ToString
         Dim sym As String = Selected_Row.Cells("Symbol").Value.ToString
 
-        Master.Start_MDP(tid, sym, Master.TidVsMKT(tid).ToString, MDPType.MDP)
+        Master.Start_MDP(tid, sym, Master.TidVsMKT(tid).ToString, MDPID.MarketDepth)
 
     End Sub
 
@@ -585,7 +585,7 @@ Partial Public Class frmMultiOrders2
         Dim tid As Integer = Selected_Row.Cells("TickerID").Value.ToString
         Dim sym As String = Selected_Row.Cells("Symbol").Value.ToString
 
-        Master.Start_MDP(tid, sym, Master.TidVsMKT(tid).ToString, MDPType.FULL)
+        Master.Start_MDP(tid, sym, Master.TidVsMKT(tid).ToString, MDPID.FullQuote)
 
     End Sub
 
