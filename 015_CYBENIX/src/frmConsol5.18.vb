@@ -111,14 +111,6 @@ Partial Public Class frmConsol5
     End Sub
 
 
-    ''' <summary>The symbol search: amn is the typed text, amo keeps the symbols that begin with it.</summary>
-    Private Class br
-        Public amn As String = ""
-        Public Function amo(ByVal dr As DataRow) As Boolean
-            Return CStr(If(dr("symbol"), "")).StartsWith(amn, StringComparison.OrdinalIgnoreCase)
-        End Function
-    End Class
-
     ''' <summary>Reloads the quotes of a ticker list (",1234") through the connection manager off the UI thread.</summary>
     Private Class TickersThreads
         Public objfrmConnectionManager As FrmConnectionManager

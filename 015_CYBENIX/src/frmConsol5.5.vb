@@ -410,15 +410,15 @@ Partial Public Class frmConsol5
             Me.Invoke(loader, New Object() {sq.ToList})
 
         Else
-            Dim symbolFilter As New br
+            Dim symbolFilter As New SymbolMatcher
             Dim txt As String = cbSymbols.UltraTextEditor1.Text
             Try
                 Dim tmp() As String = txt.Split()
-                txt = symbolFilter.amn
+                txt = symbolFilter.SearchText
             Catch ex As Exception
             End Try
             ' Take(100) caps the matches at 100 symbols.
-            Dim sq As Object = (From dr In Master.DtSymbols Where symbolFilter.amo(dr) Select New With {.Id = dr.Field(Of String)("Tid"), .Symbol = dr.Field(Of String)("symbol"), .Market = dr.Field(Of String)("Market")}).Take(100)
+            Dim sq As Object = (From dr In Master.DtSymbols Where symbolFilter.IsMatch(dr) Select New With {.Id = dr.Field(Of String)("Tid"), .Symbol = dr.Field(Of String)("symbol"), .Market = dr.Field(Of String)("Market")}).Take(100)
             Dim extender As New Extenders
 
             Dim db As New Tools.ToDb
