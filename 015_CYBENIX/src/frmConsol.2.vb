@@ -25,13 +25,18 @@ Partial Public Class frmConsol
     Private dssell As New DsObjects
 
     Private BuySell As String = "1"
+    ' The side codes that BuySell takes: "1" buy, "-1" sell.
+    Private Enum orderType
+        Buy = 1
+        sell = -1
+    End Enum
     Private lastUser As String = ""
     Dim GbDs As New Data.DataTable
 #Region "Sockets"
 #End Region
 
     Dim CalledFromPos As Boolean = False
-    Dim isModifying As Boolean = False
+    Public isModifying As Boolean = False
     Dim isclosed As Boolean = False
     Dim FirstRun As Boolean = True
     Public SubUserIDvsName As New Hashtable
