@@ -279,7 +279,7 @@ Partial Module Master
     ''' "3m" or "1M". Empty text and "m5" do not match. Dim at module level makes it private to
     ''' Master.
     ''' </summary>
-    Dim regex As New System.Text.RegularExpressions.Regex("^\d[0-9mM]*$")
+    Public regex As New System.Text.RegularExpressions.Regex("^\d[0-9mM]*$")
     Public Ticker_Bar As Boolean = True
     Public mappedsubId As String = "0"
     Public WarnOrderOverUSD As Double = 0

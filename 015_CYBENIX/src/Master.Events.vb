@@ -13,6 +13,10 @@ Partial Module Master
         RaiseEvent ReflictTemplateToMO()
     End Sub
 
+    Public Sub CallTriggersOrdrsData(ByVal TList As System.ComponentModel.BindingList(Of ZalriVio.Triggers))
+        RaiseEvent TriggersOrdrsData(TList)
+    End Sub
+
     ''' <summary>
     ''' Declares a message: it goes to the main window's message grid (time, category, text, with the
     ''' next number) and is raised as MsgDeclare with the colour's name.

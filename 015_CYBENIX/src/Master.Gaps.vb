@@ -1,0 +1,78 @@
+Option Compare Text
+Namespace CYBENIX
+''' <summary>The state of an order of the order list (Orders.OrderState).</summary>
+Public Enum OrderStates
+    Pending = 0
+    Filled = 1
+    Cancelled = 2
+End Enum
+
+''' <summary>What FrmConnectionManager reports through its ServerStatus event.</summary>
+Public Enum ServerStatusEnum
+    NoConection = 0
+    Connected = 1
+    Streaming = 2
+End Enum
+
+Partial Module Master
+    ''' <summary>True for an order type of the pre-open session ("PRE..."), which the market holds until the open.</summary>
+    Public Function IsPreOrderType(ByVal OrderType As String) As Boolean
+        If OrderType Is Nothing Then Return False
+        Return OrderType.Trim.StartsWith("PRE")
+    End Function
+
+    ''' <summary>
+    ''' Fills the look-up tables of the manage-orders filters: markets from MyMarkets, groups from
+    ''' AllGroups and brokers from BrokerNameVsID. Each table is refilled from scratch.
+    ''' </summary>
+    Public Sub initilize_Ds_For_Manage_Order()
+        Try
+            With objTickerAllForManageOrder
+                .DtMKT.Clear()
+                For Each m In MyMarkets.ToList
+                    .DtMKT.Rows.Add(CStr(m.MarketID), m.MarketSymbol, m.MarketSymbol)
+                Next
+                .Groups.Clear()
+                For Each g In AllGroups.ToList
+                    .Groups.Rows.Add(g.Id, g.Name)
+                Next
+                .DtBrokers.Clear()
+                For Each b In BrokerNameVsID.ToList
+                    .DtBrokers.Rows.Add(CStr(b.Value), b.Key)
+                Next
+            End With
+        Catch ex As Exception
+            Logger("Master.initilize_Ds_For_Manage_Order", Now, ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>Opens the live chat of one symbol (frmchat on the server's chat page).</summary>
+    Public Sub openChat(ByVal TickerID As String)
+        Try
+            If objChat Is Nothing OrElse objChat.IsDisposed Then objChat = New frmchat
+            objChat.Show()
+            objChat.Chat(TickerID)
+            objChat.BringToFront()
+        Catch ex As Exception
+            Logger("Master.openChat", Now, ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>The price-quote line of one ticker as the server gives it (pricequoteapi.php), or Nothing.</summary>
+    Public Function GetTickerWatchlist(ByVal TickerID As String) As String
+        Try
+            Return GetSKPageUzip(ServerPath.ToString() & "/api/pricequoteapi.php?tstamp=0&tickerId=2," & TickerID & "&marketIndexOnly=0", False, "", 0, "", "", "")
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
+
+    ''' <summary>A ticker's information from the server, added to the cached tickers; Nothing when the server has none.</summary>
+    Public Function GetTickerInfo(ByVal TickerID As String) As ZalriVio.Tickers
+        Dim t As ZalriVio.Tickers = DataManager.GetTickerInfoFromServer(TickerID)
+        If t Is Nothing OrElse t.TickerID = 0 Then Return Nothing
+        DataManager.UpdateTicker(t)
+        Return t
+    End Function
+End Module
+End Namespace
