@@ -256,7 +256,7 @@ Partial Module Master
         End Get
     End Property
 
-    Private ReadOnly Property StyleLibraryWatcher As StyleLibraryWatcher
+    Public ReadOnly Property StyleLibraryWatcher As StyleLibraryWatcher
         Get
             If m_styleLibraryWatcher Is Nothing Then
                 m_styleLibraryWatcher = New StyleLibraryWatcher(frm)

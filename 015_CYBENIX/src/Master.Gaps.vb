@@ -74,5 +74,28 @@ Partial Module Master
         DataManager.UpdateTicker(t)
         Return t
     End Function
+    ''' <summary>Rebuilds the consoles' symbol table (DtSymbols) from MyTickers, leaving out the "^" index symbols.</summary>
+    Public Sub FillConsoleSymbols()
+        Try
+            SyncLock DtSymbols
+                SyncLock MyTickers
+                    If DtSymbols.Columns.Count < 6 Then
+                        DtSymbols.Columns.Clear()
+                        For Each c In {"Tid", "Symbol", "Market", "ISIN", "Description", "Bloomberg"}
+                            DtSymbols.Columns.Add(c)
+                        Next
+                    End If
+                    DtSymbols.Rows.Clear()
+                    For Each itm As ZalriVio.Tickers In MyTickers
+                        If itm.SymbolAlias IsNot Nothing AndAlso Not itm.SymbolAlias.StartsWith("^") Then
+                            DtSymbols.Rows.Add(itm.TickerID, itm.SymbolAlias, itm.MarketSymbol, itm.ISIN, itm.Description, itm.Bloomberg)
+                        End If
+                    Next
+                End SyncLock
+            End SyncLock
+        Catch ex As Exception
+            Logger("Master.FillConsoleSymbols", Now, ex.ToString)
+        End Try
+    End Sub
 End Module
 End Namespace

@@ -33,9 +33,9 @@ Partial Public Class WatchList2
                                  open As String, ByVal max As String, min As String, DCH As String, DCL As String, IndicativeOpenPrice As String, IndicativeOpenVolume As String, IndicativeClosePrice As String, IndicativeCloseVolume As String)
         On Error Resume Next
         If IsNothing(TickerID) Then Exit Sub
-        Task.Factory.StartNew(Sub() WatchlistDataProcess(strSymbol, strSymbolAlias, strDesc,
+        Task.Factory.StartNew(Sub() ProcessComingRows(strSymbol, strSymbolAlias, strDesc,
                                      pClose, High, Low, Bid, BidVol, Offer, OfferVol, cPrice, Trades, Percent, mVolume, mValue,
-                                     vChange, TickerID, AvgPrice, mkt, shares, avgcoas, l52, h52, open, max, min, DCH, DCL, IndicativeOpenPrice, IndicativeOpenVolume, IndicativeClosePrice, IndicativeCloseVolume))
+                                     vChange, TickerID, AvgPrice, shares, avgcoas, l52, h52, open, max, min, DCH, DCL, IndicativeOpenPrice, IndicativeOpenVolume, IndicativeClosePrice, IndicativeCloseVolume))
     End Sub
 
 

@@ -287,7 +287,7 @@ Partial Public Class frmNewMaster3 : Inherits System.Windows.Forms.Form
     End Sub
     Private Sub coStyleLibraryFiles_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim file As System.IO.FileInfo
-        Me.StyleLibraryWatcher.UpdateStatus(file)
+        Master.StyleLibraryWatcher.UpdateStatus(file)
 
         SetControlsEnabledStatus()
 

@@ -70,5 +70,62 @@ Partial Public Class frmNewMaster3
             End SyncLock
         End If
     End Sub
+    ''' <summary>
+    ''' Runs when an MDI child is activated (and is rerun by hand after a chart's period or a
+    ''' watchlist's columns change): the Templates menu marks the active watchlist's template.
+    ''' </summary>
+    Public Sub frmNewMaster_MdiChildActivate(ByVal sender As Object, ByVal e As EventArgs) Handles Me.MdiChildActivate
+        Try
+            If TypeOf ActiveMdiChild Is FrmNewWatchlist Then
+                Dim wl As FrmNewWatchlist = CType(ActiveMdiChild, FrmNewWatchlist)
+                changeTemplateNameHandler(If(wl.WatchList1.AppliedTemplate = "0", Master.WLUserTemplate, wl.WatchList1.AppliedTemplate))
+            End If
+        Catch ex As Exception
+            Master.Logger("frmNewMaster_MdiChildActivate", Now, ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>Redraws the tab of a watchlist window whose icon changed (the connection state).</summary>
+    Public Sub RefreshTabFormIcon(ByVal f As Form)
+        If UltraTabbedMdiManager1.TabFromForm(f) IsNot Nothing Then Me.Invalidate(True)
+    End Sub
+
+    ''' <summary>Opens a symbol's message board (frmCompanyProfile), as the watchlist's company-profile item does.</summary>
+    Public Sub SymbolDiscussion(ByVal TickerID As String, ByVal Symbol As String)
+        Dim f As New frmCompanyProfile
+        f.Sym = Symbol
+        f.Tid = TickerID
+        f.Show()
+        Try
+            f.MKT = Master.TidVsMKT(CInt(TickerID))
+            f.Text &= " " & f.Sym & "@" & f.MKT
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Moves and sizes an outside window (the browser process Master starts) by its handle.</summary>
+    Public Sub ResizeAndMoveChromeWindow(ByVal hWnd As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal repaint As Boolean)
+        MoveWindow(hWnd, x, y, width, height, repaint)
+    End Sub
+
+    ''' <summary>A chart asks to buy its symbol: the same console as the watchlist's Buy.</summary>
+    Public Sub ChartWantToBuy(ByVal TickerID As String, ByVal SymbolName As String)
+        WatchList1_BuyEvent(SymbolName, TickerID)
+    End Sub
+
+    ''' <summary>A chart asks to sell its symbol: the same console as the watchlist's Sell.</summary>
+    Public Sub ChartWantToSell(ByVal TickerID As String, ByVal SymbolName As String)
+        WatchList1_SellEvent(SymbolName, TickerID)
+    End Sub
+
+    ''' <summary>Takes every filter off the active watchlist's grid.</summary>
+    Public Sub ClearSymbolsFilter()
+        Try
+            If TypeOf ActiveMdiChild Is FrmNewWatchlist Then
+                CType(ActiveMdiChild, FrmNewWatchlist).WatchList1.WlGrid.DisplayLayout.Bands(0).ColumnFilters.ClearAllFilters()
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
 End Class
 End Namespace

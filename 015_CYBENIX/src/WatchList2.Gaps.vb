@@ -1,0 +1,96 @@
+Option Compare Text
+Imports System.IO
+Imports Infragistics.Win.UltraWinGrid
+Namespace CYBENIX
+Partial Public Class WatchList2
+    ''' <summary>
+    ''' Lays the grid out once: loads the saved layout of this market (WLSettings2\MKTName WL2.SET,
+    ''' as SaveWlSettings writes it, WLAR2 for Arabic) or the default one, then sets the headers,
+    ''' the CMAP progress bar and row selection, as LineWatchlist.CustomizeAll does.
+    ''' </summary>
+    Public Sub CustomizeAll()
+        If Customized Then
+            Exit Sub
+        End If
+        HeadersDone = False
+        Try
+            If Not IsIndicesWL Then
+                Dim suffix As String = If(Master.Lang = 1, "WLAR2.SET", "WL2.SET")
+                If File.Exists(Master.SetFolder + "WLSettings2\" & Me.MKTName & suffix) Then
+                    WlGrid.DisplayLayout.Load(Master.SetFolder + "WLSettings2\" & Me.MKTName & suffix)
+                    If indicateToHideSec = True Then
+                        indicateToHideSec = False
+                    End If
+                ElseIf MarketName = "FXCOM" Then
+                    WlGrid.DisplayLayout.Load(Master.SetFolder + "WLSettings2\FXDEF" & suffix)
+                Else
+                    WlGrid.DisplayLayout.Load(Master.SetFolder + "WLSettings2\DEF" & suffix)
+                End If
+                WlGrid.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
+            End If
+        Catch ex As Exception
+
+        End Try
+
+        WlGrid.AllowDrop = True
+        WlGrid.DisplayLayout.Override.ResetHotTrackRowAppearance()
+        WlGrid.DisplayLayout.Override.ResetHotTrackRowCellAppearance()
+        WlGrid.DisplayLayout.Override.ResetHotTrackHeaderAppearance()
+
+        Try
+            implementOurSort()
+            ClearHeaders(True)
+        Catch ex As Exception
+
+        End Try
+        Try
+            DirectCast(WlGrid.DisplayLayout.Bands(0).Columns(2).Header, Infragistics.Win.UltraWinGrid.HeaderBase).Caption = ""
+            DirectCast(WlGrid.DisplayLayout.Bands(0).Columns(2).Header, Infragistics.Win.UltraWinGrid.HeaderBase).Appearance.Image = My.Resources.dir4
+            DirectCast(WlGrid.DisplayLayout.Bands(0).Columns(2).Header, Infragistics.Win.UltraWinGrid.HeaderBase).Appearance.ImageHAlign = Infragistics.Win.HAlign.Center
+            DirectCast(WlGrid.DisplayLayout.Bands(0).Columns(2).Header, Infragistics.Win.UltraWinGrid.HeaderBase).Appearance.ImageVAlign = Infragistics.Win.VAlign.Middle
+
+            Try
+                Dim progress As New Infragistics.Win.UltraWinProgressBar.UltraProgressBar
+                progress.Text = "[Value] %"
+                progress.UseOsThemes = Infragistics.Win.DefaultableBoolean.[False]
+                progress.UseAppStyling = False
+                progress.FillAppearance.BackColor = Color.Green
+                progress.Appearance.BackColor = Color.Red
+                progress.Appearance.ForeColor = Color.White
+                WlGrid.DisplayLayout.Bands(0).Columns("CMAP").CellAppearance.ThemedElementAlpha = Infragistics.Win.Alpha.Opaque
+                WlGrid.DisplayLayout.Bands(0).Columns("CMAP").CellAppearance.BackColor = Color.Red
+                WlGrid.DisplayLayout.Bands(0).Columns("CMAP").CellAppearance.BorderColor = Color.White
+                WlGrid.DisplayLayout.Bands(0).Columns("CMAP").EditorComponent = progress
+            Catch ex As Exception
+
+            End Try
+
+            WlGrid.DisplayLayout.Override.HeaderAppearance.TextHAlign = Infragistics.Win.HAlign.Center
+            WlGrid.DisplayLayout.Override.HeaderAppearance.TextVAlign = Infragistics.Win.VAlign.Middle
+            For Each col As UltraGridColumn In WlGrid.DisplayLayout.Bands(0).Columns
+                DirectCast(col.Header, Infragistics.Win.UltraWinGrid.HeaderBase).Appearance.TextVAlign = Infragistics.Win.VAlign.Middle
+                DirectCast(col.Header, Infragistics.Win.UltraWinGrid.HeaderBase).Appearance.TextHAlign = Infragistics.Win.HAlign.Center
+            Next
+
+            Customized = True
+            HeadersDone = True
+            WlGrid.DisplayLayout.UseFixedHeaders = False
+            WlGrid.DisplayLayout.Override.CellClickAction = CellClickAction.RowSelect
+        Catch EX As Exception
+
+        End Try
+    End Sub
+
+    ''' <summary>Switches the thread to the given culture and applies this control's localized resources, where there are any.</summary>
+    Public Sub ApplyLocale(ByVal locale_name As String)
+        Dim new_culture As New Globalization.CultureInfo(locale_name)
+        Threading.Thread.CurrentThread.CurrentUICulture = new_culture
+        Threading.Thread.CurrentThread.CurrentCulture = new_culture
+        Try
+            Dim resources As New System.ComponentModel.ComponentResourceManager(Me.GetType())
+            resources.ApplyResources(Me, "$this", new_culture)
+        Catch ex As Exception
+        End Try
+    End Sub
+End Class
+End Namespace
