@@ -263,13 +263,13 @@ Namespace CYBENIX
                                     ' shows them in the display language.
                                     If IsAllowManualFill = "1" And (StatusForMultiOrders = "Pending" Or StatusForMultiOrders = "Active" Or StatusForMultiOrders = "قيد التنفيذ" Or StatusForMultiOrders = "فعّال" Or StatusForMultiOrders = "Sent" Or StatusForMultiOrders = "تم إرساله") Then
 
-                                        ZallaRex.Visible = True
+                                        ManualFillToolStripMenuItem.Visible = True
                                         ActivateOrderToolStripMenuItem.Visible = True
                                         ConfirmModificationToolStripMenuItem.Visible = True
                                     Else
                                         If Master.TestTracingSoundAndManualFill Then Master.log.Info("Igouped.MouseClick.Right.AllowManualFill(" + IsAllowManualFill + ").Not Active Order ==> MKT Symbol = " + MKTText + "======" + ControlChars.NewLine)
 
-                                        ZallaRex.Visible = False
+                                        ManualFillToolStripMenuItem.Visible = False
                                         ActivateOrderToolStripMenuItem.Visible = False
                                         ConfirmModificationToolStripMenuItem.Visible = False
                                     End If
@@ -277,7 +277,7 @@ Namespace CYBENIX
                             End If
                         Else
                             If Master.TestTracingSoundAndManualFill Then Master.log.Info("Igouped.MouseClick.Right.AllowManualFill(T) ==> MKT Symbol is Empty! ")
-                            ZallaRex.Visible = False
+                            ManualFillToolStripMenuItem.Visible = False
                             ActivateOrderToolStripMenuItem.Visible = False
                             ConfirmModificationToolStripMenuItem.Visible = False
                         End If
@@ -301,7 +301,7 @@ Namespace CYBENIX
                         End If
                     Else
                         'Hide / Show Right Click Menu depend on Rights and settings
-                        ZallaRex.Visible = False
+                        ManualFillToolStripMenuItem.Visible = False
                         ConfirmModificationToolStripMenuItem.Visible = False
                         ActivateOrderToolStripMenuItem.Visible = False
                     End If
