@@ -6,7 +6,7 @@ Namespace CYBENIX
 Partial Public Class Igroup
     Inherits System.Windows.Forms.UserControl
 
-    Private Sub ChangeLang()
+    Friend Sub ChangeLang()
 
         ' The shortcut letters in parentheses stay Latin, and the padding spaces push them toward
         ' one edge of the menu.

@@ -448,7 +448,7 @@ Partial Public Class frmManagorderGrouped
 
         If Lang = 1 Then
             ApplyLocale("ar-JO")
-            ChangeLang()
+            IgroupMaster.ChangeLang()
 
         End If
     End Sub

@@ -39,7 +39,7 @@ Partial Public Class frmMultiOrders2
                 IgroupMultiOrderPage.iGridgrouped.ResumeRowSynchronization()
 
                 Try
-                    ResetExceptionState(IgroupMultiOrderPage.iGridgrouped)
+                    IgroupMultiOrderPage.ResetExceptionState(IgroupMultiOrderPage.iGridgrouped)
                     IgroupMultiOrderPage.iGridgrouped.Invalidate()
                 Catch ex As Exception
 

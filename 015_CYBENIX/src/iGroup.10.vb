@@ -225,7 +225,7 @@ Partial Public Class Igroup
 
 
     <Security.Permissions.ReflectionPermission(Security.Permissions.SecurityAction.Demand, MemberAccess:=True)>
-    Private Sub ResetExceptionState(control As Control)
+    Friend Sub ResetExceptionState(control As Control)
 
         ' Create the arguments for the control's non-public
         ' SetState method, clearing the state that marks an
