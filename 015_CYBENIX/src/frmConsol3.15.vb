@@ -280,22 +280,22 @@ Partial Public Class frmConsol3
                         End Try
 
                         If side = "Buy" Then
-                            ' Right() compares only the trailing instTradingSymbol.Length
+                            ' Right() compares only the trailing symbol.Length
                             ' characters of each stored symbol, so a stored symbol that carries a
                             ' prefix still matches. A match also needs the same custodian and
                             ' sub-account text. FirstOrDefault is used because only the existence
                             ' of one opposite order matters.
                             objExistOrder1 = (From item In Master.objMasterAPIConnection.OrderList
-                             Where (Right(CStr(item.marketSymbol), instTradingSymbol.Length) = symbol And
+                             Where (Strings.Right(CStr(item.Symbol), symbol.Length) = symbol And
                                     item.side.ToLower = "sell" And
                                     CStr(item.custodian) = Custodianoppos And
-                                    CStr(item.subAccount) = sub_userAccount)).FirstOrDefault
+                                    CStr(item.SubAccountID) = sub_userAccount)).FirstOrDefault
                         ElseIf side = "Sell" Then
                             objExistOrder1 = (From item In Master.objMasterAPIConnection.OrderList
-                             Where (Right(CStr(item.marketSymbol), instTradingSymbol.Length) = symbol And
+                             Where (Strings.Right(CStr(item.Symbol), symbol.Length) = symbol And
                                     item.side.ToLower = "buy" And
                                     CStr(item.custodian) = Custodianoppos And
-                                    CStr(item.subAccount) = sub_userAccount)).FirstOrDefault
+                                    CStr(item.SubAccountID) = sub_userAccount)).FirstOrDefault
                         End If
                         If Not objExistOrder1 Is Nothing Then
 
@@ -528,16 +528,16 @@ Partial Public Class frmConsol3
 
                     If side = "Buy" Then
                         objExistOrder = (From item In Master.objMasterAPIConnection.OrderList
-                         Where (Right(CStr(item.marketSymbol), instTradingSymbol.Length) = symbol And
+                         Where (Strings.Right(CStr(item.Symbol), symbol.Length) = symbol And
                                 item.side.ToLower = "sell" And
                                 CStr(item.custodian) = Custodianoppos And
-                                CStr(item.subAccount) = sub_userAccount)).FirstOrDefault
+                                CStr(item.SubAccountID) = sub_userAccount)).FirstOrDefault
                     ElseIf side = "Sell" Then
                         objExistOrder = (From item In Master.objMasterAPIConnection.OrderList
-                         Where (Right(CStr(item.marketSymbol), instTradingSymbol.Length) = symbol And
+                         Where (Strings.Right(CStr(item.Symbol), symbol.Length) = symbol And
                                 item.side.ToLower = "buy" And
                                 CStr(item.custodian) = Custodianoppos And
-                                CStr(item.subAccount) = sub_userAccount)).FirstOrDefault
+                                CStr(item.SubAccountID) = sub_userAccount)).FirstOrDefault
                     End If
                     If Not objExistOrder Is Nothing Then
 

@@ -250,7 +250,7 @@ Partial Public Class frmConsol4
                                             ' OpAmount×Quantity divided by the sum of Quantity.
                                             ' For example, 100 at 10 and 300 at 12 give 4600/400 =
                                             ' 11.5.
-                                            selector = Function(item As Triggers) (item.OrderBuy = "Buy price" And item.tickerId = dr.Item(19))
+                                            selector = Function(item As Triggers) (item.Condition = "Buy price" And item.tickerId = dr.Item(19))
                                             Dim objtrg = From item In LastTriggersList Where selector(item) Select item
                                             For Each des As Triggers In objtrg
                                                 TBUYSUM += des.Quantity
@@ -274,7 +274,7 @@ Partial Public Class frmConsol4
                                             ' these triggers.
                                             TBUYSUMNUM = 0
                                             TBUYSUM = 0
-                                            selector = Function(item As Triggers) (item.OrderBuy.StartsWith("Buy Fill") And item.tickerId = dr.Item(19))
+                                            selector = Function(item As Triggers) (item.Condition.StartsWith("Buy Fill") And item.tickerId = dr.Item(19))
                                             Dim objtrg2 = From item In LastTriggersList Where selector(item) Select item
                                             For Each dsp As Triggers In objtrg2
                                                 TBUYSUM += dsp.Quantity
@@ -291,7 +291,7 @@ Partial Public Class frmConsol4
                                         Else
                                             ' When column 3 is not positive, sell triggers fill
                                             ' the same variables the buy path uses.
-                                            selector = Function(item As Triggers) (item.OrderBuy.StartsWith("Sell Fill") And item.tickerId = dr.Item(19))
+                                            selector = Function(item As Triggers) (item.Condition.StartsWith("Sell Fill") And item.tickerId = dr.Item(19))
                                             Dim objtrg = From item In LastTriggersList Where selector(item) Select item
                                             For Each dsp As Triggers In objtrg
                                                 TBUYSUM += dsp.Quantity
@@ -306,7 +306,7 @@ Partial Public Class frmConsol4
                                             TBUYSUMNUM = 0
                                             TBUYSUM = 0
 
-                                            selector = Function(item As Triggers) (item.OrderBuy.StartsWith("Sell price") And item.tickerId = dr.Item(19))
+                                            selector = Function(item As Triggers) (item.Condition.StartsWith("Sell price") And item.tickerId = dr.Item(19))
                                             Dim objtrgs = From item In LastTriggersList Where selector(item) Select item
                                             For Each dsp As Triggers In objtrgs
                                                 TBUYSUM += dsp.Quantity
@@ -327,7 +327,7 @@ Partial Public Class frmConsol4
                                         ' Mirrors the English branch, setting the same four
                                         ' variables in the same order.
                                         If Lst_Price > 0 Then
-                                            selector = Function(item As Triggers) (item.OrderBuy = "سعر شراء" And item.tickerId = dr.Item(19))
+                                            selector = Function(item As Triggers) (item.Condition = "سعر شراء" And item.tickerId = dr.Item(19))
                                             Dim objtrg = From item In LastTriggersList Where selector(item) Select item
                                             For Each des As Triggers In objtrg
                                                 TBUYSUM += des.Quantity
@@ -341,7 +341,7 @@ Partial Public Class frmConsol4
                                             TBUYSUMNUM = 0
                                             TBUYSUM = 0
 
-                                            selector = Function(item As Triggers) (item.OrderBuy.StartsWith("تنفيذ بيع") And item.tickerId = dr.Item(19))
+                                            selector = Function(item As Triggers) (item.Condition.StartsWith("تنفيذ بيع") And item.tickerId = dr.Item(19))
                                             Dim objtrg2 = From item In LastTriggersList Where selector(item) Select item
                                             For Each dsp As Triggers In objtrg2
                                                 TBUYSUM += dsp.Quantity
@@ -355,7 +355,7 @@ Partial Public Class frmConsol4
                                             TBUYSUMNUM = 0
                                             TBUYSUM = 0
                                         Else
-                                            selector = Function(item As Triggers) (item.OrderBuy.StartsWith("تنفيذ شراء") And item.tickerId = dr.Item(19))
+                                            selector = Function(item As Triggers) (item.Condition.StartsWith("تنفيذ شراء") And item.tickerId = dr.Item(19))
                                             Dim objtrg = From item In LastTriggersList Where selector(item) Select item
                                             For Each dsp As Triggers In objtrg
                                                 TBUYSUM += dsp.Quantity
@@ -369,7 +369,7 @@ Partial Public Class frmConsol4
                                             TBUYSUMNUM = 0
                                             TBUYSUM = 0
 
-                                            selector = Function(item As Triggers) (item.OrderBuy.StartsWith("سعر بيع") And item.tickerId = dr.Item(19))
+                                            selector = Function(item As Triggers) (item.Condition.StartsWith("سعر بيع") And item.tickerId = dr.Item(19))
                                             Dim objtrgs = From item In LastTriggersList Where selector(item) Select item
                                             For Each dsp As Triggers In objtrgs
                                                 TBUYSUM += dsp.Quantity

@@ -69,7 +69,7 @@ Partial Public Class frmConsol4
     '/////////////////////////////////////////////////////////////////////////////////////////////////////////
     '/////////////////////////////////////////////////////////////////////////////////////////////////////////
     Private Async Sub FixLayout()
-        Await Task.Factory.StartNew(AddressOf WaitForLayout)
+        Await Task.Factory.StartNew(AddressOf GridLayout)
     End Sub
 
 
@@ -262,8 +262,8 @@ Partial Public Class frmConsol4
 
                 End If
 
-                ' RefreshLayouts is started without being awaited.
-                Task.Factory.StartNew(AddressOf RefreshLayouts)
+                ' GridLayout is started without being awaited.
+                Task.Factory.StartNew(AddressOf GridLayout)
 
                 ' From now on, pressing Enter on the form submits the order.
                 Me.AcceptButton = cmdSubmit
