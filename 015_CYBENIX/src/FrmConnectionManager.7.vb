@@ -345,7 +345,7 @@ Namespace CYBENIX
 
                 ' And binds tighter than Or. Without an exchange id the row matches on symbol and
                 ' market; with one, it matches on symbol and exchange id.
-                For Each T In Master.MyTickers.Where(Function(Tck) Tck.Symbol = sym And ExchId = "" And Tck.MarketSymbol = mkt Or Tck.Symbol = sym And ExchId <> "" And Tck.ExchangId = ExchId)
+                For Each T In Master.MyTickers.Where(Function(Tck) Tck.Symbol = sym And ExchId = "" And Tck.MarketSymbol = mkt Or Tck.Symbol = sym And ExchId <> "" And Tck.MarketID = ExchId)
                     Try
                         sym = T.Symbol
                         TickerID = T.TickerID

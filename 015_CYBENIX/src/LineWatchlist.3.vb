@@ -252,7 +252,7 @@ Partial Public Class LineWatchlist
                     Dim ft As String = WlGrid.Rows(i).Cells("SymbolAlias").Value & ("@") & objTbl.Rows(i).Item(1)
                     Dim tid As String = TidVsMKT(objTbl.Rows(i).Item(0))
 
-                    Dim it As Object = From item In MyTickers Where item.Value1 = WlGrid.Rows(i).Cells("SymbolAlias").Value & "@" & tid
+                    Dim it As Object = From item In MyTickers Where item.SymbolAlias & "@" & item.MarketSymbol = WlGrid.Rows(i).Cells("SymbolAlias").Value & "@" & tid
                                    Select item
 
                     For Each jjj As ZalriVio.Tickers In it

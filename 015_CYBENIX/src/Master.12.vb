@@ -316,7 +316,7 @@ Partial Module Master
     End Function
     Public Function GetTickerIDFromMyTickers(Symbol As String, MarketSymbol As String) As Integer
         Try
-            Dim myMatch As ZalriVio.Tickers = MyTickers.Where(Function(t) t.TickerSymbol = Symbol And t.MarketSymbol = MarketSymbol).FirstOrDefault
+            Dim myMatch As ZalriVio.Tickers = MyTickers.Where(Function(t) t.Symbol = Symbol And t.MarketSymbol = MarketSymbol).FirstOrDefault
 
             If IsNothing(myMatch) = False Then
                 Return myMatch.TickerID

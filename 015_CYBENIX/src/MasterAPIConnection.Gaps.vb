@@ -102,5 +102,39 @@ Partial Public Class MasterAPIConnection
             If Not CustomerIdsToForceTimestampZero.Contains(CustomerID) Then CustomerIdsToForceTimestampZero.Add(CustomerID)
         End SyncLock
     End Sub
+    ''' <summary>
+    ''' Takes one client's balance/portfolio reply (doBL): its "Balance" table (or the third table of a
+    ''' three-table reply) becomes dtCash1, its "position" rows dtPort1, the client fullname; then
+    ''' NameReady, Cashready and PortfolioReady are raised (ForcRaiseConsolData), as the consoles do
+    ''' with the same reply. A reply that is not XML, or "-1", changes nothing.
+    ''' </summary>
+    Private Sub UseThis(ByVal ar As userData, Optional ByVal forec As Boolean = True)
+        If ar.Portfoilio Is Nothing OrElse ar.Portfoilio = "-1" Then Exit Sub
+        Dim ds As New DataSet
+        Try
+            ds.ReadXml(New IO.StringReader(ar.Portfoilio.Replace("</OTC / CFD>", "").Replace("<OTC / CFD>", "").Replace(",", "").Replace(vbLf, "")))
+        Catch ex As Xml.XmlException
+            Exit Sub
+        End Try
+        Dim col = Function(r As DataRow, c As String) If(r.Table.Columns.Contains(c), r(c).ToString, "")
+        Dim dc As New DsObjects.DtCashNewDataTable
+        Dim bal As DataTable = If(ds.Tables.Count = 3, ds.Tables(2), ds.Tables("Balance"))
+        If bal IsNot Nothing Then
+            For Each r As DataRow In bal.Rows
+                dc.AddDtCashNewRow(ar.UserId, col(r, "currencySymbol"), col(r, "cashBalance"), col(r, "availableForTrading"), col(r, "availableForWithdrawal"), col(r, "reserved"), col(r, "currencyDesc"), col(r, "suspendedCurrency"), col(r, "currencyId"), If(col(r, "overdraft") = "", "0", col(r, "overdraft")), If(col(r, "MarginExposure") = "", "0", col(r, "MarginExposure")))
+            Next
+        End If
+        Dim dp As New DsObjects.DtNewPortfDataTable
+        If ds.Tables.Count <> 3 AndAlso ds.Tables.Contains("position") Then
+            For Each r As DataRow In ds.Tables("position").Rows
+                If r.ItemArray.Length < 11 Then Continue For
+                dp.AddDtNewPortfRow(ar.UserId, r(0), r(1), r(2), r(3), r(4), r(5), r(6), r(7), r(8), r(10), col(r, "subUserId"), If(col(r, "contractSize") = "", "1", col(r, "contractSize")), col(r, "reserved"), col(r, "available"), col(r, "custodianName"), col(r, "tickerId"), "", "", "", "", col(r, "BEP"), col(r, "LastBid"), col(r, "LastAsk"), col(r, "LastVolume"), col(r, "MarginPaid"), col(r, "UnrealizedPL"), col(r, "UnrealizedPLPercent"), col(r, "totalCost"), col(r, "DescriptionEN"), col(r, "PendingQuantity"), col(r, "actualCost"), col(r, "PendingQuantityBuy"), col(r, "PendingQuantitySell"), col(r, "AverageCostComm"))
+            Next
+        End If
+        fullname = ar
+        dtCash1 = dc
+        dtPort1 = dp
+        ForcRaiseConsolData()
+    End Sub
 End Class
 End Namespace

@@ -308,7 +308,7 @@ Partial Public Class WatchList2
         ' The query runs lazily when the For Each below enumerates it, over Master.MyTickers as it
         ' stands at that moment.
         Dim q = From tickers In Master.MyTickers
-      Where tickers.ExchangeID = exj
+      Where tickers.MarketID = exj
       Select tickers
 
         Dim y As ZalriVio.Watchlist
