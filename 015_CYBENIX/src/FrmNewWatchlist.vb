@@ -962,7 +962,7 @@ Public Class FrmNewWatchlist
     End Sub
 
     Private Sub WatchList1_SuperMarketDepthEvent(SymbolName As String, TickerID As String) Handles WatchList1.SuperMarketDepthEvent
-        Start_MDPSuper(TickerID, SymbolName, mkt, -1)
+        Start_MDP(TickerID, SymbolName, mkt, -1)
     End Sub
 
     Private Sub WatchList1_PopupMe() Handles WatchList1.PopupMe

@@ -76,5 +76,15 @@ Partial Public Class Igroup
             RefreshFilters()
         End If
     End Sub
+    ''' <summary>
+    ''' False when the grid row no longer shows its order's client (the order list gives the order
+    ''' another customer than the row's client column), so the caller drops a stale selection.
+    ''' </summary>
+    Private Function CheckSelectedClientWithOrder(ByVal row As Infragistics.Win.UltraWinGrid.UltraGridRow) As Boolean
+        If row Is Nothing Then Return False
+        Dim id As Integer = CInt(Val(row.Cells("OrderId").Value))
+        Dim o As ZalriVio.Orders = Master.objMasterAPIConnection.OrderList.Where(Function(r) r.OrderID = id).FirstOrDefault
+        Return o Is Nothing OrElse Trim(o.InvNum) = Trim(CStr(row.Cells(2).Value))
+    End Function
 End Class
 End Namespace

@@ -136,5 +136,81 @@ Partial Public Class MasterAPIConnection
         dtPort1 = dp
         ForcRaiseConsolData()
     End Sub
+    ''' <summary>
+    ''' Keeps one settings row per order in Master.OrdrListSettings, its ten values in the order given
+    ''' (Master.GetOrderListSettings reads them back by position: 2 expiry, 7 full quantity).
+    ''' </summary>
+    Public Sub UpdateOrderListSettings(ByVal OrderID As String, ByVal c1 As String, ByVal c2 As String, ByVal c3 As String, ByVal c4 As String, ByVal c5 As String, ByVal c6 As String, ByVal c7 As String, ByVal c8 As String, ByVal c9 As String)
+        Dim t As DSOrdersSettings.OrdrListSettingsDataTable = Master.OrdrListSettings.OrdrListSettings
+        SyncLock t
+            Dim vals() As Object = {OrderID, c1, c2, c3, c4, c5, c6, c7, c8, c9}
+            For Each r As DataRow In t.Rows
+                If CStr(r(0)) = OrderID Then r.ItemArray = vals : Exit Sub
+            Next
+            t.Rows.Add(vals)
+        End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' Hands one order line to the main window's order grids (Igroup1, Igroup2, IgroupComp), which
+    ''' each keep their own grouped rows.
+    ''' </summary>
+    Public Sub UpdateOrderStatusGrouped2(ByVal strDate As String, ByVal strCustomerID As String, ByVal strOrderID As String, ByVal strOrderExtension As String, ByVal strBuySell As String, ByVal strTickerID As String, ByVal strQty As String, ByVal strPrice As String, ByVal strMarketSymbol As String, ByVal strBrokerUser As String, ByVal strMarketOrderID As String, ByVal strMarketTicketID As String, ByVal strCompleted As String, ByVal strExpired As String, ByVal strRejected As String, ByVal strCancelled As String, ByVal strEditHistory As String, ByVal strCancellable As String, ByVal strResubmitable As String, ByVal strAutoManual As String, ByVal strFullName As String, ByVal subUserId As String, ByVal suspended As String, ByVal orginalQty As String, ByVal IDMASeesion As String, ByVal Custodian As String, ByVal currentTimeStamp As String, ByVal ExpiryID As String, ByVal alldata As String, ByVal OrderIsClose As String, ByVal DaysToExpire As String, ByVal StopPrice As String, ByVal isBasket As String, ByVal isModified As String, ByVal BatchNo As String, Optional ByVal IsRefreshing As String = "No")
+        If Master.frm Is Nothing Then Exit Sub
+        For Each g As Igroup In {Master.frm.Igroup1, Master.frm.Igroup2, Master.frm.IgroupComp}
+            If g Is Nothing Then Continue For
+            g.UpdateOrderStatusGrouped2(strDate, strCustomerID, strOrderID, strOrderExtension, strBuySell, strTickerID, strQty, strPrice, strMarketSymbol, strBrokerUser, strMarketOrderID, strMarketTicketID, strCompleted, strExpired, strRejected, strCancelled, strEditHistory, strCancellable, strResubmitable, strAutoManual, strFullName, subUserId, suspended, orginalQty, IDMASeesion, Custodian, currentTimeStamp, ExpiryID, alldata, OrderIsClose, DaysToExpire, StopPrice, isBasket, isModified, BatchNo)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Keeps OrderList (one ZalriVio.Orders per order id) up to date from one order line: a new id is
+    ''' added at the top; a line with a nonzero extension that is completed adds its quantity to the
+    ''' order's Filled. The status follows the line's flags as the order grids set it (Completed,
+    ''' Expired, Cancelled, Rejected, else Active with a market order id or Pending; Suspended over
+    ''' a live order). Filled and remaining are then raised through UpdateFillednRemining.
+    ''' </summary>
+    Public Sub UpdateOrderStatusNORVAREL(ByVal strDate As String, ByVal strCustomerID As String, ByVal strOrderID As String, ByVal strOrderExtension As String, ByVal strBuySell As String, ByVal strTickerID As String, ByVal strQty As String, ByVal strPrice As String, ByVal strMarketSymbol As String, ByVal strBrokerUser As String, ByVal strMarketOrderID As String, ByVal strMarketTicketID As String, ByVal strCompleted As String, ByVal strExpired As String, ByVal strRejected As String, ByVal strCancelled As String, ByVal strEditHistory As String, ByVal strCancellable As String, ByVal strResubmitable As String, ByVal strAutoManual As String, ByVal strFullName As String, ByVal subUserId As String, ByVal suspended As String, ByVal IDMASeesion As String, ByVal orginalQty As String, ByVal Custodian As String, ByVal alldata As String, ByVal ContractSize As String, ByVal BatchNo As String, ByVal currentTimeStamp As String, ByVal IsRefreshing As String)
+        Dim id As Integer = CInt(Val(strOrderID))
+        Dim ext As Integer = CInt(Val(strOrderExtension))
+        Dim en As Boolean = Master.Lang = Charting.Language.en_US
+        Dim o As Orders
+        SyncLock OrderList
+            o = OrderList.Where(Function(r) r.OrderID = id).FirstOrDefault
+            Dim isNew As Boolean = o Is Nothing
+            If isNew Then o = New Orders With {.OrderID = id}
+            If isNew Or ext = 0 Then
+                o.oDate = strDate
+                o.InvNum = Trim(strCustomerID)
+                o.Side = strBuySell
+                o.Buysell = strBuySell
+                o.TickerID = strTickerID
+                o.Symbol = TickerSymbol(strTickerID)
+                o.MKT = strMarketSymbol
+                o.Quantity = strQty
+                o.Price = strPrice
+                o.BrokerUserID = strBrokerUser
+                o.Broker = strBrokerUser
+                o.ExchOrdID = strMarketOrderID
+                o.OrderType = strAutoManual
+                o.SubUserID = Trim(subUserId)
+                o.SubAccountID = CInt(Val(subUserId))
+                o.IDMASession = IDMASeesion
+                o.custodian = Custodian
+                o.BatchNo = BatchNo
+                o.ContractSize = Val(ContractSize)
+                If Val(orginalQty) > 0 Then o.OrginQty = orginalQty
+                o.Cancellable = strCancellable
+                o.Status = If(strCompleted = "1", If(en, "Completed", "منجز"), If(strExpired = "1", If(en, "Expired", "انتهت مدته"), If(strCancelled = "1", If(en, "Cancelled", "ملغى"), If(strRejected = "1", If(en, "Rejected", "مرفوض"), If(strMarketOrderID.Length > 1, If(en, "Active", "فعّال"), If(en, "Pending", "قيد التنفيذ"))))))
+                If suspended = "1" And strCancelled <> "1" Then o.Status = If(en, "Suspended", "موقوف")
+                o.OrderState = If(strCompleted = "1", OrderStates.Filled, If(strCancelled = "1" Or strRejected = "1" Or strExpired = "1", OrderStates.Cancelled, OrderStates.Pending))
+            End If
+            o.OrderExt = Math.Max(o.OrderExt, ext)
+            If ext <> 0 And strCompleted = "1" Then o.Filled += CLng(Val(strQty))
+            o.Remaining = Math.Max(0, CLng(Val(If(o.OrginQty, o.Quantity))) - o.Filled)
+            If isNew Then OrderList.Insert(0, o)
+        End SyncLock
+        RaiseEvent UpdateFillednRemining(CStr(id), CStr(o.Filled), CStr(o.Remaining))
+    End Sub
 End Class
 End Namespace

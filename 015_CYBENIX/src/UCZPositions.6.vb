@@ -447,7 +447,7 @@ Partial Public Class UCZPositions
     Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
         Try
             Dim ID As String = CStr(GetTickerID(UltraGrid2.Selected.Rows(0).Cells(1).Value.ToString.Trim, "1", UltraGrid2.Selected.Rows(0).Cells(2).Value.ToString.Trim))
-            Start_MDPSuper(ID, UltraGrid2.Selected.Rows(0).Cells(1).Value.ToString.Trim, UltraGrid2.Selected.Rows(0).Cells(2).Value.ToString.Trim, 1)
+            Start_MDP(ID, UltraGrid2.Selected.Rows(0).Cells(1).Value.ToString.Trim, UltraGrid2.Selected.Rows(0).Cells(2).Value.ToString.Trim, 1)
         Catch ex As Exception
 
             Logger("Market Depth  From  portfolio cntrl", Now, ex.ToString)
