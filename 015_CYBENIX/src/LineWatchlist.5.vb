@@ -235,9 +235,9 @@ Reload:
             Me.WatchlistDocked = False
             ' This timer fires once after StartAfter milliseconds, because a period of -1 disables
             ' repeating. Both timer callbacks run on thread-pool threads.
-            Me.OneMinuteTimer = New System.Threading.Timer(AddressOf adf, Nothing, Me.StartAfter, -1)
+            Me.OneMinuteTimer = New System.Threading.Timer(AddressOf OneMinuteTimerCallback, Nothing, Me.StartAfter, -1)
             ' This timer fires every 2000 ms, the first time after 2000 ms.
-            Me.RestCellsTimer = New System.Threading.Timer(AddressOf adh, Nothing, 2000, 2000)
+            Me.RestCellsTimer = New System.Threading.Timer(AddressOf RestCellsTimerCallback, Nothing, 2000, 2000)
         Catch ex As Exception
         End Try
     End Sub

@@ -524,10 +524,8 @@ Partial Module Master
                                 Optional UserName As String = "", _
                                 Optional PassWord As String = "", _
                                 Optional Domain As String = "", Optional timestamp As Integer = 120000) As String
-        Dim balanceCall As rd = New rd()
-        balanceCall.fqt = URL
-        balanceCall.fqu = timestamp
-        Dim myTask = Task(Of String).Factory.StartNew(AddressOf balanceCall.fqv)
+        Dim balanceCall As New SKPageRequest With {.JustGet = URL, .DefultTimeOut = timestamp}
+        Dim myTask = Task(Of String).Factory.StartNew(AddressOf balanceCall.GetSKPage)
         Return myTask.Result
     End Function
     ''' <summary>
@@ -661,10 +659,8 @@ Partial Module Master
                                 Optional UserName As String = "", _
                                 Optional PassWord As String = "", _
                                 Optional Domain As String = "", Optional timestamp As Integer = 10000) As Task(Of String)
-        Dim textCall As re = New re()
-        textCall.fqw = URL
-        textCall.fqx = timestamp
-        Dim myobj = Task(Of String).Factory.StartNew(AddressOf textCall.fqy)
+        Dim textCall As New SKPageRequest With {.JustGet = URL, .DefultTimeOut = timestamp}
+        Dim myobj = Task(Of String).Factory.StartNew(AddressOf textCall.GetSKPage)
         Return myobj
     End Function
     Public Sub SetWindowStartPositionToCenterScreen(ByRef TheWindow As Form)

@@ -68,11 +68,7 @@ Partial Module Master
     End Sub
 
     Function GetSKPageASYNC2(ByVal URL As String, Optional ByVal UseProxy As Boolean = False, Optional ByVal ProxyAddress As String = "", Optional ByVal ProxyPort As Integer = 0, Optional ByVal UserName As String = "", Optional ByVal PassWord As String = "", Optional ByVal Domain As String = "", Optional ByVal timestamp As Integer = 25000, Optional ByVal UseCach As Boolean = False, Optional ByVal cacheforUsers As Boolean = False) As Task(Of String)
-        Dim rp As New rp
-        rp.Url = URL : rp.TimeOut = timestamp : rp.UseCache = UseCach : rp.CacheForUsers = cacheforUsers
-        rp.Result = New TaskCompletionSource(Of String)()
-        Task.Factory.StartNew(AddressOf rp.Run)
-        Return rp.Result.Task
+        Return Task.Factory.StartNew(Function() GetSKPage(URL, UseProxy, ProxyAddress, ProxyPort, UserName, PassWord, Domain, timestamp, UseCach, cacheforUsers))
     End Function
 
 

@@ -92,5 +92,31 @@ Partial Public Class WatchList2
         Catch ex As Exception
         End Try
     End Sub
+    ''' <summary>The CMAP cell look the watchlists give their progress bars: "[Value] %", green fill over red, white text.</summary>
+    Private Sub CMAPProgressBarSettings(ByVal bar As Infragistics.Win.UltraWinProgressBar.UltraProgressBar)
+        bar.Text = "[Value] %"
+        bar.UseOsThemes = Infragistics.Win.DefaultableBoolean.False
+        bar.UseAppStyling = False
+        bar.FillAppearance.BackColor = Color.Green
+        bar.Appearance.BackColor = Color.Red
+        bar.Appearance.ForeColor = Color.White
+    End Sub
+
+    ''' <summary>Gives the CMAP column a progress bar editor with CMAPProgressBarSettings.</summary>
+    Private Sub CreateCashMapProgressBar()
+        Dim bar As New Infragistics.Win.UltraWinProgressBar.UltraProgressBar
+        CMAPProgressBarSettings(bar)
+        WlGrid.DisplayLayout.Bands(0).Columns("CMAP").EditorComponent = bar
+    End Sub
+
+    ''' <summary>The one-shot cash-map timer (StartCashMapTimer): fetches the cash map of this list's tickers.</summary>
+    Private Sub OneMinuteTimerCallback(ByVal state As Object)
+        GetTickersCashMap(listOfTickers)
+    End Sub
+
+    ''' <summary>Every 2 s: puts the rows' template colours back (Reset_Cells) on the grid's thread.</summary>
+    Private Sub RestCellsTimerCallback(ByVal state As Object)
+        If WlGrid.IsHandleCreated Then WlGrid.BeginInvoke(Sub() Reset_Cells())
+    End Sub
 End Class
 End Namespace

@@ -380,7 +380,7 @@ Partial Public Class UCZPositions
         End Try
 
         Try
-
+            If RunAfterLoading IsNot Nothing Then RunAfterLoading.DynamicInvoke()
         Catch ex As Exception
 
         End Try
