@@ -150,7 +150,7 @@ Reload:
             ' writes the built-in template before the menu is rebuilt.
             If Master.WLFixedTemplateFiles.Count < 4 Then
 
-                Dim objfrmWLOptions As New frmWLOptions(True)
+                Dim objfrmWLOptions As New frmWLOptions()
                 ' The form is shown with zero size, no border and far off-screen, then hidden, and
                 ' SaveCybenixTraderTemplate runs on this instance.
                 objfrmWLOptions.Size = New Size(0, 0)

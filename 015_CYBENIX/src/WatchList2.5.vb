@@ -156,7 +156,7 @@ Partial Public Class WatchList2
 
         ' The jump back to 100 repeats until WLFixedTemplateFiles holds at least 4 entries.
         If WLFixedTemplateFiles.Count < 4 Then
-            Dim Frm As New frmWLOptions(True)
+            Dim Frm As New frmWLOptions()
             ' The form has zero size, no border and sits far off screen, so the brief Show below
             ' does not appear to the user.
             Frm.Size = New Size(0, 0)

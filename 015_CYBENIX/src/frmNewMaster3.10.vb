@@ -293,7 +293,7 @@ Partial Public Class frmNewMaster3
         ' With fewer than four fixed templates, a hidden options form saves the standard template
         ' and the menu is rebuilt from label 100.
         If Master.WLFixedTemplateFiles.Count < 4 Then
-            ar = New frmWLOptions(True)
+            ar = New frmWLOptions()
             ' A zero size, no border and an off-screen position keep the form from being seen
             ' while it is shown.
             ar.Size = New System.Drawing.Size(0, 0)

@@ -407,7 +407,7 @@ Partial Public Class frmWLOptions
         Try
 
             Dim tmpColor As Drawing.Color = sender.Appearance.BackColor
-            Dim dlgColor As New ClrDlg
+            Dim dlgColor As New Charting.ClrDlg
             dlgColor.SenderLable = sender
             sender.Appearance.BackColor = dlgColor.ShowDialog(sender.Appearance.BackColor)
             ' The picked colour is copied channel by channel, so the template gets the same A, R,
