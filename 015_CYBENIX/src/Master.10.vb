@@ -50,7 +50,7 @@ Partial Module Master
             ctClone.NumberFormat.CurrencySymbol = "$"
             ctClone.NumberFormat.NumberDecimalDigits = 4
             'pass copy of CultureInfo to current thread
-            Threading.Thread.CurrentThread.CurrentCulture = ctClone
+            System.Threading.Thread.CurrentThread.CurrentCulture = ctClone
             Dim localWLTemplate As New WLTemplates
             With localWLTemplate
                 .PTemplateName = myTemplate.Item("TemplateName")

@@ -161,7 +161,7 @@ Partial Public Class frmLognew
                 End If
             End If
             If Not failed Then
-                If Not Left(res, 1) = "0" Then
+                If Not Strings.Left(res, 1) = "0" Then
                     Master.tmpUserID = Val(res)
                 Else
                     Master.tmpUserID = 0

@@ -655,7 +655,7 @@ Partial Class frmHostChart
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Public WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents TChPeriodN1Day As System.Windows.Forms.ToolStripButton
     Friend WithEvents NewToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents OpenToolStripButton As System.Windows.Forms.ToolStripButton
