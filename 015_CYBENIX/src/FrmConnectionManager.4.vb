@@ -148,10 +148,10 @@ Partial Public Class FrmConnectionManager
             ' Sockets in arr2 are named after the upper-cased, trimmed market, and Height2 serves
             ' as their watcher count. A refresh therefore also counts as one more watcher.
             For Each item In arr2.Controls
-                If Trim(item.name).ToString = mktID Then
+                If Strings.Trim(item.name).ToString = mktID Then
                     item.Height2 = item.Height2 + 1
                     For Each item2 In arr2.Controls
-                        If Trim(item2.name).ToString = mktID Then
+                        If Strings.Trim(item2.name).ToString = mktID Then
                             Dim sock1 As SocketTCP = item2
                             Try
                                 AuthnticatedRefresh2(sock1, True)
@@ -236,10 +236,10 @@ Partial Public Class FrmConnectionManager
                     ' the new symbol list, rebuilds its table and refreshes. Exit Sub then stops a
                     ' second socket from being opened.
                     For Each item In arr2.Controls
-                        If Trim(item.name).ToString = mktID Then
+                        If Strings.Trim(item.name).ToString = mktID Then
                             item.Height2 = item.Height2 + 1
                             For Each item2 In arr2.Controls
-                                If Trim(item2.name).ToString = mktID Then
+                                If Strings.Trim(item2.name).ToString = mktID Then
                                     Dim sock1 As SocketTCP = item2
                                     Try
                                         sock1.SymbolStr = Symbols
@@ -330,10 +330,10 @@ Partial Public Class FrmConnectionManager
                     ' This path uses arr and the non-"2" handlers. A market can therefore hold one
                     ' socket here and another in arr2, each with its own Height2 count.
                     For Each item In arr.Controls
-                        If Trim(item.name).ToString = mktID Then
+                        If Strings.Trim(item.name).ToString = mktID Then
                             item.Height2 = item.Height2 + 1
                             For Each item2 In arr.Controls
-                                If Trim(item2.name).ToString = mktID Then
+                                If Strings.Trim(item2.name).ToString = mktID Then
                                     Dim sock1 As SocketTCP = item2
                                     Try
                                         AuthnticatedRefresh(sock1, True)

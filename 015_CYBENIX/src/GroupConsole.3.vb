@@ -520,7 +520,7 @@ Partial Public Class GroupConsole
             Dim conn = Master.objfrmConnectionManager
             ' The command is sent on its own thread so the UI thread does not wait on the
             ' connection manager.
-            Dim y As New Threading.Thread(Sub(param) conn.SendL2Command(param))
+            Dim y As New Threading.Thread(Sub(param) conn.GetTickerWatchlist(param))
             y.Start(fi)
         End If
     End Sub

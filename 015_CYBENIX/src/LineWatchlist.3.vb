@@ -226,7 +226,7 @@ Partial Public Class LineWatchlist
             If isLoadingFromFiles = False Then
 
                 Try
-                    Dim mythread As Thread = New Thread(AddressOf objfrmConnectionManager.addToHoliding)
+                    Dim mythread As Thread = New Thread(AddressOf objfrmConnectionManager.GetTickerWatchlist)
                     mythread.Start(tempT)
                 Catch ex As Exception
                 End Try

@@ -118,5 +118,9 @@ Partial Public Class WatchList2
     Private Sub RestCellsTimerCallback(ByVal state As Object)
         If WlGrid.IsHandleCreated Then WlGrid.BeginInvoke(Sub() Reset_Cells())
     End Sub
+    ''' <summary>As LineWatchlist.addHandlers after addMarkets: fetches the current quotes of this list's tickers once (listOfTickers, ",id,id").</summary>
+    Private Sub MakeLinks()
+        objfrmConnectionManager.GetTickerWatchlist(listOfTickers)
+    End Sub
 End Class
 End Namespace

@@ -161,7 +161,7 @@ Partial Public Class frmConsol
                 ' The manager is copied to a local so the listening thread uses the instance
                 ' current at this point.
                 Dim tmpConnectionManager = Master.objfrmConnectionManager
-                Dim ThreadHistory2 As New Threading.Thread(Sub(strSymbols) tmpConnectionManager.StartListening(strSymbols))
+                Dim ThreadHistory2 As New Threading.Thread(Sub(strSymbols) tmpConnectionManager.GetTickerWatchlist(strSymbols))
                 ThreadHistory2.Start(strin)
             Catch ex As Exception
                 Master.Logger("Consol: thrd fill  Function   ", Now, ex.StackTrace)
