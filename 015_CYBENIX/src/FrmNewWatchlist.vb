@@ -10,6 +10,7 @@ Public Class FrmNewWatchlist
 
     Public symb As String
     Public MyMktSymbol, MyMKTID As String
+    Public myDefaultMarketID As String
     Public OpenTime, CloseTime As DateTime
     Public DaysTillOpen As Integer
     ''' <summary>

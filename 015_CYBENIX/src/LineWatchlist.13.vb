@@ -27,7 +27,7 @@ Partial Public Class LineWatchlist
 
             Dim MDIFormDocked = CType(My.Application.OpenForms(frmNewMaster3.Name), frmNewMaster3)
             Dim childrens = MDIFormDocked.MdiChildren
-            For Each frm In childrens
+            For Each frm As Form In childrens
                 If frm.Tag = "WL" Then
                     Dim objfrmNewWatchlist = CType(frm, FrmNewWatchlist)
                     ' Option Compare Text makes this market name match case-insensitive.

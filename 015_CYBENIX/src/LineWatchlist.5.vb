@@ -153,9 +153,9 @@ Reload:
                 Dim objfrmWLOptions As New frmWLOptions()
                 ' The form is shown with zero size, no border and far off-screen, then hidden, and
                 ' SaveCybenixTraderTemplate runs on this instance.
-                objfrmWLOptions.Size = New Size(0, 0)
+                objfrmWLOptions.Size = New System.Drawing.Size(0, 0)
                 objfrmWLOptions.FormBorderStyle = FormBorderStyle.None
-                objfrmWLOptions.Location = New Point(7500, 7500)
+                objfrmWLOptions.Location = New System.Drawing.Point(7500, 7500)
                 SaveWLLayoutOnFile()
                 objfrmWLOptions.Show()
                 objfrmWLOptions.Visible = False

@@ -275,9 +275,9 @@ Partial Public Class LineWatchlist
                         ' Short whole values get two decimals: "5" becomes "5.00" and "-5" becomes
                         ' "-5.00". Longer text such as "12" is left as is.
                         If AllTickers(J)(18).Length = 1 Then
-                            AllTickers(J)(18) = Format(Val(AllTickers(J)(18)), "##0.00")
+                            AllTickers(J)(18) = Strings.Format(Val(AllTickers(J)(18)), "##0.00")
                         ElseIf InStr(AllTickers(J)(18), "-") > 0 And AllTickers(J)(18).Length = 2 Then
-                            AllTickers(J)(18) = Format(Val(AllTickers(J)(18)), "##0.00")
+                            AllTickers(J)(18) = Strings.Format(Val(AllTickers(J)(18)), "##0.00")
                         End If
                         WLDT.Rows(WLDT.Rows.Count - 1)(13) = AllTickers(J)(18) '-----------------percentage change
                         WLDT.Rows(WLDT.Rows.Count - 1)(14) = AllTickers(J)(5) '----------------- total shares traded

@@ -166,7 +166,7 @@ Tur14:
             ' Each entry has the form "seconds,row,column", such as "34567.5,3,7". Timer counts
             ' seconds since midnight. Its decimal comma is turned into a dot so the entry always
             ' splits into exactly three fields.
-            strValue = Timer.ToString().Replace(",", ".") & "," & r_id & "," & c_id
+            strValue = DateAndTime.Timer.ToString().Replace(",", ".") & "," & r_id & "," & c_id
             Q.Enqueue(strValue)
         Catch ex As Exception
         End Try
