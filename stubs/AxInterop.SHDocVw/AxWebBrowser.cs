@@ -1,0 +1,48 @@
+// Stand-in for the ActiveX Internet Explorer browser control's .NET wrapper (assembly AxInterop.SHDocVw,
+// namespace AxSHDocVw), which needs COM and is not to be had. 015's frmSKbrow docks an AxWebBrowser in
+// its form, sets its OcxState from the form's resources and handles BeforeNavigate2 and Enter. This one
+// is the WinForms WebBrowser: BeforeNavigate2 is raised before each navigation, with the address and
+// target frame, and a handler that sets cancel stops it. There is no COM control state to restore, so
+// OcxState is kept as given (null when the resources hold none).
+using System.ComponentModel;
+using System.Windows.Forms;
+
+namespace AxSHDocVw
+{
+    public class DWebBrowserEvents2_BeforeNavigate2Event
+    {
+        public object uRL;
+        public object targetFrameName;
+        public bool cancel;
+        public DWebBrowserEvents2_BeforeNavigate2Event(object uRL, object targetFrameName, bool cancel)
+        {
+            this.uRL = uRL;
+            this.targetFrameName = targetFrameName;
+            this.cancel = cancel;
+        }
+    }
+
+    public delegate void DWebBrowserEvents2_BeforeNavigate2EventHandler(object sender, DWebBrowserEvents2_BeforeNavigate2Event e);
+
+    public class AxWebBrowser : WebBrowser, ISupportInitialize
+    {
+        public event DWebBrowserEvents2_BeforeNavigate2EventHandler BeforeNavigate2;
+
+        public AxHost.State OcxState { get; set; }
+
+        public void BeginInit() { }
+        public void EndInit() { }
+
+        protected override void OnNavigating(WebBrowserNavigatingEventArgs e)
+        {
+            var args = new DWebBrowserEvents2_BeforeNavigate2Event(e.Url == null ? "" : e.Url.ToString(), e.TargetFrameName, false);
+            BeforeNavigate2?.Invoke(this, args);
+            if (args.cancel)
+            {
+                e.Cancel = true;
+                return;
+            }
+            base.OnNavigating(e);
+        }
+    }
+}
