@@ -384,7 +384,7 @@ namespace CYBENIX
 				// Both ExBrowser1 handlers move together to whichever browser is assigned. A null
 				// assignment only detaches them.
 				CancelEventHandler newWindowHandler = new CancelEventHandler(this.ExBrowser1_NewWindow);
-				exBrowser.WebBrowserNewWindowExtendedEventHandler newWindowExtendedHandler = new exBrowser.WebBrowserNewWindowExtendedEventHandler(this.WebBrowser1_NewWindowExtended);
+				EventHandler<exBrowser.WebBrowserNewWindowExtendedEventArgs> newWindowExtendedHandler = new EventHandler<exBrowser.WebBrowserNewWindowExtendedEventArgs>(this.WebBrowser1_NewWindowExtended);
 				exBrowser exBrowser = this._ExBrowser1;
 				if (exBrowser != null)
 				{
@@ -867,6 +867,16 @@ namespace CYBENIX
 
 		private void WebBrowser11_MarginChanged(object sender, EventArgs e)
 		{
+		}
+
+		private void WebBrowser1_Navigating(object sender, WebBrowserNavigatingEventArgs e)
+		{
+			// Each navigation shows the loading label and bar until Timer1_Tick hides them, and is
+			// kept as the address to return to after a login page.
+			this.Timer1.Enabled = true;
+			this.Label1.Visible = true;
+			this.ProgressBar1.Visible = true;
+			this.LastIntendedURL = e.Url.ToString();
 		}
 
 		private void WebBrowser1_Navigated(object sender, WebBrowserNavigatedEventArgs e)
