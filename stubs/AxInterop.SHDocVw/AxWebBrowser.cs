@@ -2,8 +2,11 @@
 // namespace AxSHDocVw), which needs COM and is not to be had. 015's frmSKbrow docks an AxWebBrowser in
 // its form, sets its OcxState from the form's resources and handles BeforeNavigate2 and Enter. This one
 // is the WinForms WebBrowser: BeforeNavigate2 is raised before each navigation, with the address and
-// target frame, and a handler that sets cancel stops it. There is no COM control state to restore, so
-// OcxState is kept as given (null when the resources hold none).
+// target frame, and a handler that sets cancel stops it. Enter is raised when the control takes the
+// focus, and Enabled is the control's own, as in the ActiveX wrapper (the WinForms browser refuses
+// both). There is no COM control state to restore, so OcxState is kept as given (null when the
+// resources hold none).
+using System;
 using System.ComponentModel;
 using System.Windows.Forms;
 
@@ -27,6 +30,17 @@ namespace AxSHDocVw
     public class AxWebBrowser : WebBrowser, ISupportInitialize
     {
         public event DWebBrowserEvents2_BeforeNavigate2EventHandler BeforeNavigate2;
+
+        public new bool Enabled { get { return ((Control)this).Enabled; } set { ((Control)this).Enabled = value; } }
+
+        private EventHandler enter;
+        public new event EventHandler Enter { add { enter += value; } remove { enter -= value; } }
+
+        protected override void OnEnter(EventArgs e)
+        {
+            base.OnEnter(e);
+            enter?.Invoke(this, e);
+        }
 
         public AxHost.State OcxState { get; set; }
 
