@@ -27,6 +27,12 @@ Partial Public Class DsNorvaRel
             Return Me.tableDtMKT
         End Get
     End Property
+    ''' <summary>The users table (cleared when a client's data reloads).</summary>
+    Public ReadOnly Property DtUsers() As Global.System.Data.DataTable
+        Get
+            Return MyBase.Tables("DtUsers")
+        End Get
+    End Property
     Public Overrides Function Clone() As Global.System.Data.DataSet
         Dim cln As DsNorvaRel = CType(MyBase.Clone, DsNorvaRel)
         cln.InitVars
@@ -46,6 +52,9 @@ Partial Public Class DsNorvaRel
         MyBase.Tables.Add(Me.tableDtTickers)
         Me.tableDtMKT = New DtMKTDataTable
         MyBase.Tables.Add(Me.tableDtMKT)
+        MyBase.Tables.Add(New Global.System.Data.DataTable("DtUsers"))
+        MyBase.Tables("DtUsers").Columns.Add("UserId", GetType(String))
+        MyBase.Tables("DtUsers").Columns.Add("UserName", GetType(String))
     End Sub
 
     <Global.System.Serializable()>

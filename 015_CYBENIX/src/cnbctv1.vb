@@ -8,7 +8,7 @@ Public Class cnbctv1
 
     Public Const LiveTvUrl As String = "http://feedservice.example/livetv.php"
 
-    Friend WithEvents WebBrowser1 As New WebBrowser
+    Friend WithEvents WebBrowser1 As New System.Windows.Forms.WebBrowser
     Private loaded As Boolean = False
 
     Public Sub New()

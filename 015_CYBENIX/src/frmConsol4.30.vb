@@ -14,5 +14,18 @@ Partial Public Class frmConsol4
         Catch ex As Exception
         End Try
     End Sub
+    ''' <summary>
+    ''' After a symbol is filled (off the UI thread): the console's colours and tab follow its
+    ''' buy or sell state again.
+    ''' </summary>
+    Private Sub SetDataBasedOnState()
+        If InvokeRequired Then
+            BeginInvoke(New Action(AddressOf SetDataBasedOnState))
+        ElseIf BuySell = "1" Then
+            setBuyMode()
+        ElseIf BuySell = "-1" Then
+            setSellMode()
+        End If
+    End Sub
 End Class
 End Namespace

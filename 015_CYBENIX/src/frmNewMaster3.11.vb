@@ -273,7 +273,7 @@ Partial Public Class frmNewMaster3
     Public Shared Sub minimizeMemory()
         Try
 
-            Mem.MyMemory.minimizeMemory()
+            SetProcessWorkingSetSize(System.Diagnostics.Process.GetCurrentProcess().Handle, -1, -1)
         Catch ex As Exception
         End Try
     End Sub

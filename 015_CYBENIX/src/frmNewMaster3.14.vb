@@ -206,7 +206,7 @@ Partial Public Class frmNewMaster3
     End Sub
 
     Private Sub WatchList1_EditWatchList()
-        ShowEditWatchlist()
+        showEditEvent()
     End Sub
 
     ''' <summary>

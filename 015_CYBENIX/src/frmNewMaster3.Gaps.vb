@@ -127,5 +127,63 @@ Partial Public Class frmNewMaster3
         Catch ex As Exception
         End Try
     End Sub
+
+    ''' <summary>File > Change password (the broker's item, also reached from the password-expiry alert): the change-password page.</summary>
+    Private Sub ChangePwdToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChangePwdToolStripMenuItem.Click
+        ChangePasswordToolStripMenuItem_Click(sender, e)
+    End Sub
+
+    ''' <summary>Hooks a chart window's events to this window, as frmHostChart does for the charts it opens.</summary>
+    Private Sub addDefHandlersTochart(ByVal frm As Charting.frmMainChartWpf)
+        AddHandler frm.ReplaceMeOrJustAdd, AddressOf KillChildFormByHandler
+        AddHandler frm.showloader, AddressOf showanmi
+        AddHandler frm.HideLoader, AddressOf hideAnmi
+        AddHandler frm.frmNewMaster_MdiChildActivate, AddressOf frmNewMaster_MdiChildActivate
+        AddHandler frm.DrawChartIcons, AddressOf DrawChartIcons
+    End Sub
+
+    ''' <summary>With trading disabled: the Trade menu and the docked watchlist's trade items are hidden.</summary>
+    Private Sub DisableExtraSettings()
+        TradeToolStripMenuItem.Visible = False
+        WatchList1.DisableExtraSettings()
+    End Sub
+
+    ''' <summary>Shows the new-version notice on the toolbar's bell; a click on it starts the download.</summary>
+    Private Sub ShowUpdateNotification(ByVal Msg As String, ByVal Url As String)
+        If InvokeRequired Then
+            BeginInvoke(New Action(Of String, String)(AddressOf ShowUpdateNotification), Msg, Url)
+        Else
+            TLNewUpgrade.Text = Msg
+            TLNewUpgrade.Tag = Url
+            TLNewUpgrade.Visible = True
+        End If
+    End Sub
+
+    Private Sub TLNewUpgrade_Click(sender As Object, e As EventArgs) Handles TLNewUpgrade.Click
+        If TLNewUpgrade.Tag IsNot Nothing Then StartDownload(TLNewUpgrade.Tag.ToString)
+    End Sub
+
+    ''' <summary>Fits the main window to the working area of the monitor it is on (after a default layout is loaded).</summary>
+    Private Sub FixSizeForMonitor2()
+        WindowState = FormWindowState.Normal
+        Bounds = Screen.FromControl(Me).WorkingArea
+    End Sub
+
+    ''' <summary>The toolbar's Add button: the symbol chosen in the lookup box joins the user's web watchlist.</summary>
+    Private Sub TLAddToCustomWL_Click(sender As Object, e As EventArgs)
+        MyWebSymbols += "," & ToolStripUltraCombo.Symbol
+        GetSKPage(ServerPath & "/api/MarketWatchActionAPI.php?mode=1&showstatus=2&tickerId=" & ToolStripUltraCombo.TickerId, False, "", 0, "", "", "", 10000, False, False)
+    End Sub
+
+    ''' <summary>Shows the chosen client's name and balance on the toolbar (an empty record clears them).</summary>
+    Private Sub catchname(ByVal username As MasterAPIConnection.userData)
+        TlAccountName.Text = username.Username
+        TlAccValue.Text = username.Balnce
+    End Sub
+
+    ''' <summary>Back in tabbed view: the tab group keeps its room after the tabs (as the new-chart tab button sets it).</summary>
+    Private Sub FixTab()
+        UltraTabbedMdiManager1.TabGroupSettings.SpaceAfterTabs = 90
+    End Sub
 End Class
 End Namespace

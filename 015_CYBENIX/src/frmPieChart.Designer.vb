@@ -93,6 +93,6 @@ Partial Class frmPieChart
     Friend WithEvents BtnGetChart As Button
     Friend WithEvents txtUserid As TextBox
     Friend WithEvents PositionsPieChart1 As PositionsPieChart
-    Friend WithEvents WebBrowser1 As WebBrowser
+    Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
 End Class
 End Namespace

@@ -348,7 +348,7 @@ Partial Public Class Igroup
         Try
             ' The comma-to-dot swap stops a culture that writes decimals with a comma from adding
             ' an extra field. Val then reads "3600.5" as 3600.5 under any culture.
-            strparam1 = Timer.ToString.Replace(",", ".") & "," & r_id & "," & c_id & "," & b_id
+            strparam1 = DateAndTime.Timer.ToString.Replace(",", ".") & "," & r_id & "," & c_id & "," & b_id
             Q.Enqueue(strparam1)
         Catch ex As Exception
 

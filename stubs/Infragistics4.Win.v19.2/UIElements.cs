@@ -144,10 +144,11 @@ namespace Infragistics.Win
         private readonly System.Windows.Forms.Control control;
         public ToolTip(System.Windows.Forms.Control control) { this.control = control; }
         public string ToolTipText { get; set; }
-        public void Show(Point location) { if (control != null) tip.Show(ToolTipText ?? "", control, control.PointToClient(location)); }
-        public void Show() { if (control != null) tip.Show(ToolTipText ?? "", control); }
+        public void Show(Point location) { if (control != null) { tip.ShowAlways = ShowAlways == DefaultableBoolean.True; tip.Show(ToolTipText ?? "", control, control.PointToClient(location)); } }
+        public void Show() { if (control != null) { tip.ShowAlways = ShowAlways == DefaultableBoolean.True; tip.Show(ToolTipText ?? "", control); } }
         public void Hide() { if (control != null) tip.Hide(control); }
-        public bool ShowAlways { get { return tip.ShowAlways; } set { tip.ShowAlways = value; } }
+        /// <summary>For every tool tip: True shows it even when its form is not active.</summary>
+        public static DefaultableBoolean ShowAlways { get; set; }
         public void Dispose() { tip.Dispose(); }
     }
 }
