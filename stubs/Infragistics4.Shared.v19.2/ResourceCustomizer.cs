@@ -13,12 +13,6 @@ namespace Infragistics.Shared
             if (value == null) customized.Remove(name); else customized[name] = value;
         }
 
-        public string GetCustomizedString(string name)
-        {
-            string value;
-            return customized.TryGetValue(name, out value) ? value : null;
-        }
 
-        public void ResetAllCustomizedStrings() { customized.Clear(); }
     }
 }

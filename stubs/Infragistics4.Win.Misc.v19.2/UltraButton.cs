@@ -31,9 +31,7 @@ namespace Infragistics.Win.Misc
         }
 
         public UIElementButtonStyle ButtonStyle { get; set; }
-        public bool ShowFocusRect { get; set; }
         public Size ImageSize { get; set; }
-        public bool ShowOutline { get; set; }
         public bool UseAppStyling { get; set; }
         public DefaultableBoolean UseOsThemes { get; set; }
     }

@@ -71,7 +71,6 @@ namespace Infragistics.Win.Misc
         public Image Image { get; set; }
         public Stream Sound { get; set; }
         public ScreenPosition ScreenPosition { get; set; }
-        public bool PinButtonVisible { get; set; }
         public object Data { get; set; }
         public VisibleAlertButtonsCollection VisibleAlertButtons { get; } = new VisibleAlertButtonsCollection();
     }
@@ -147,7 +146,6 @@ namespace Infragistics.Win.Misc
         public AnimationSpeed AnimationSpeed { get; set; }
         public float Opacity { get; set; } = 1f;
         public bool UseAppStyling { get; set; }
-        public int WindowCount { get { return open.Count; } }
 
         public DesktopAlertWindowInfo Show(string caption, string text) { return Show(new UltraDesktopAlertShowWindowInfo(caption, text)); }
         public DesktopAlertWindowInfo Show(string caption, string text, string footerText) { return Show(new UltraDesktopAlertShowWindowInfo(caption, text) { FooterText = footerText }); }
@@ -247,7 +245,6 @@ namespace Infragistics.Win.Misc
 
         /// <summary>Closes every open alert window.</summary>
         public void CloseAll() { foreach (var w in open.ToArray()) CloseWindow(w, DesktopAlertCloseReason.CloseAll); }
-        public bool IsOpen(string key) { return open.Exists(w => w.Key == key); }
 
         public void BeginInit() { }
         public void EndInit() { }

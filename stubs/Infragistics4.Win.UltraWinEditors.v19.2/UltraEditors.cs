@@ -68,8 +68,6 @@ namespace Infragistics.Win.UltraWinEditors
             ValueChanged?.Invoke(this, EventArgs.Empty);
         }
 
-        /// <summary>Raises EditorButtonClick for a button of the editor, as a click on it would.</summary>
-        public void PerformEditorButtonClick(EditorButton button) { EditorButtonClick?.Invoke(this, new EditorButtonEventArgs(button, this)); }
 
         public void BeginInit() { }
         public void EndInit() { }
@@ -164,8 +162,6 @@ namespace Infragistics.Win.UltraWinEditors
         public Control ContainingControl { get; set; }
         public Control RenderingControl { get; set; }
         public Control EditingControl { get; set; }
-        public string RenderingControlPropertyName { get; set; }
-        public string EditingControlPropertyName { get; set; }
         public void BeginInit() { }
         public void EndInit() { }
     }

@@ -125,7 +125,6 @@ namespace Infragistics.Win.UltraWinGrid
             return c;
         }
         public void AddRange(object[] range) { foreach (var o in range) { var c = (UltraGridColumn)o; c.Band = band; columns.Add(c); } }
-        public void ClearUnbound() { columns.RemoveAll(c => c.Property == null); }
         public ColumnEnumerator GetEnumerator() { return new ColumnEnumerator(columns); }
         IEnumerator<UltraGridColumn> IEnumerable<UltraGridColumn>.GetEnumerator() { return columns.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return columns.GetEnumerator(); }
@@ -212,7 +211,6 @@ namespace Infragistics.Win.UltraWinGrid
         public SortIndicator SortIndicator { get; set; }
         public ButtonDisplayStyle ButtonDisplayStyle { get; set; }
         public Nullable Nullable { get; set; }
-        public int MaxLength { get; set; }
         public string NullText { get; set; }
         public string Formula { get; set; }
         public bool IsBound { get { return Property != null; } }

@@ -43,7 +43,6 @@ namespace Infragistics.Win.UltraWinGrid
         private ColumnChooserStyle style;
         public MultipleBandSupport MultipleBandSupport { get; set; }
         public string SerializedCurrentBandKey { get; set; }
-        public bool SyncLookWithSourceGrid { get; set; }
         public bool UseAppStyling { get; set; }
         public string StyleSetName { get; set; }
         public string StyleLibraryName { get; set; }

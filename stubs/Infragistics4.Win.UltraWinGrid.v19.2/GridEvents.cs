@@ -20,7 +20,6 @@ namespace Infragistics.Win.UltraWinGrid
         public BeforeSortChangeEventArgs(UltraGridBand band, SortedColumnsCollection sortedColumns) { Band = band; SortedColumns = sortedColumns; }
         public UltraGridBand Band { get; private set; }
         public SortedColumnsCollection SortedColumns { get; private set; }
-        public bool ProcessMode { get; set; }
     }
     public delegate void BeforeSortChangeEventHandler(object sender, BeforeSortChangeEventArgs e);
 
@@ -36,7 +35,6 @@ namespace Infragistics.Win.UltraWinGrid
         public CancelableRowEventArgs(UltraGridRow row) { Row = row; }
         public UltraGridRow Row { get; private set; }
     }
-    public delegate void CancelableRowEventHandler(object sender, CancelableRowEventArgs e);
 
     public class AfterColPosChangedEventArgs : EventArgs
     {
@@ -118,7 +116,6 @@ namespace Infragistics.Win.UltraWinGrid
         public SummarySettings SummarySettings { get; private set; }
         public RowsCollection ParentRows { get; private set; }
         public object Value { get; private set; }
-        public void SetExternalSummaryValue(object value) { Value = value; }
     }
 
     public class InitializeGroupByRowEventArgs : EventArgs

@@ -138,7 +138,6 @@ namespace Infragistics.Win.UltraWinGrid
         public HeaderCheckBoxSynchronization HeaderCheckBoxSynchronization { get; set; }
         public HeaderPlacement HeaderPlacement { get; set; }
         public GroupBySummaryDisplayStyle GroupBySummaryDisplayStyle { get; set; }
-        public DefaultableBoolean AllowMultiCellOperations { get; set; }
         public DefaultableBoolean FilterClearButtonVisible { get; set; }
         public UIElementBorderStyle BorderStyleSummaryFooter { get; set; }
         public DefaultableBoolean SummaryFooterCaptionVisible { get; set; }
@@ -333,10 +332,7 @@ namespace Infragistics.Win.UltraWinGrid
     {
         public CardScrollbars CardScrollbars { get; set; }
         public CardStyle Style { get; set; }
-        public int MaxCardAreaCols { get; set; }
-        public int MaxCardAreaRows { get; set; }
         public int Width { get; set; }
-        public string CaptionField { get; set; }
         public bool ShowCaption { get; set; }
         public bool AllowSizing { get; set; }
     }

@@ -32,11 +32,9 @@ namespace Infragistics.Win.UltraWinGrid
         public object ListObject { get; internal set; }
         public CellsCollection Cells { get; private set; }
         public int Index { get { return host.List == null ? -1 : host.List.IndexOf(ListObject); } }
-        public int ListIndex { get { return Index; } }
         public UltraGridBand Band { get { var b = host.DisplayLayout.Bands; return b.Count > 0 ? b[0] : null; } }
         /// <summary>The row whose child band this row is in; none for a row of the grid's own rows.</summary>
         public UltraGridRow ParentRow { get { return (host as UltraGridChildBand.ChildRowsHost)?.ParentRow; } }
-        public bool IsGroupByRow { get { return false; } }
         /// <summary>Whether the row fails one of its band's column filters.</summary>
         public bool IsFilteredOut { get { var b = Band; return b != null && !b.ColumnFilters.Passes(this); } }
         /// <summary>Shows or hides the row for the filters, leaving a row hidden by code hidden.</summary>
@@ -49,8 +47,6 @@ namespace Infragistics.Win.UltraWinGrid
         }
         /// <summary>Whether the row has child bands to expand.</summary>
         public bool IsExpandable { get { return ChildBands.Count > 0; } }
-        public bool IsAddRow { get { return false; } }
-        public bool IsDataRow { get { return true; } }
         public bool Hidden
         {
             get { var r = ViewRow; return r != null && !r.Visible; }
@@ -141,7 +137,6 @@ namespace Infragistics.Win.UltraWinGrid
         public void Update() { (ListObject as IEditableObject)?.EndEdit(); }
         public void Refresh() { host.View?.InvalidateRow(Index); }
         public void Refresh(RefreshRow action) { Refresh(); }
-        public void CancelUpdate() { (ListObject as IEditableObject)?.CancelEdit(); }
         private ChildBandsCollection childBands;
         /// <summary>The child bands of the row: one for each list its item holds (a data relation, a child rows list).</summary>
         public ChildBandsCollection ChildBands { get { return childBands ?? (childBands = new ChildBandsCollection(this)); } }
@@ -256,7 +251,6 @@ namespace Infragistics.Win.UltraWinGrid
         public object ValueList { get; set; }
         public ColumnStyle Style { get; set; }
         public int SelStart { get; set; }
-        public int SelLength { get; set; }
         public bool Selected
         {
             get { var c = ViewCell; return c != null && c.Selected; }
@@ -275,7 +269,6 @@ namespace Infragistics.Win.UltraWinGrid
             set { appearance = value; appearance.Changed += (s, e) => ShowAppearance(); ShowAppearance(); }
         }
         public Appearance ButtonAppearance { get; set; } = new Appearance();
-        public Appearance SelectedAppearance { get; set; } = new Appearance();
 
         private DataGridViewCell ViewCell
         {
@@ -314,7 +307,6 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         public int Count { get { return host.List == null ? 0 : host.List.Count; } }
-        public int VisibleRowCount { get { return Count; } }
         public UltraGridRow this[int index] { get { return For(host.List[index]); } }
         public UltraGridBand Band { get { var b = host.DisplayLayout.Bands; return b.Count > 0 ? b[0] : null; } }
         public int IndexOf(UltraGridRow row) { return row.Index; }
@@ -324,14 +316,12 @@ namespace Infragistics.Win.UltraWinGrid
         }
         public UltraGridRow[] GetAllNonGroupByRows() { return All; }
         public IEnumerable<UltraGridRow> GetFilteredInNonGroupByRows() { return All; }
-        public IEnumerable<UltraGridRow> GetRowEnumerator(GridRowType type, UltraGridBand band, UltraGridBand stop) { return All; }
         public int FilteredInRowCount { get { int n = 0; foreach (var r in this) if (!r.IsFilteredOut) n++; return n; } }
         public int FilteredInNonGroupByRowCount { get { return FilteredInRowCount; } }
         /// <summary>Scrolls a row (card) into view.</summary>
         public void ScrollCardIntoView(UltraGridRow row) { (host as UltraGrid)?.ActiveRowScrollRegion.ScrollRowIntoView(row); }
         public void Refresh(RefreshRow action) { host.View?.Refresh(); }
         public void Refresh(RefreshRow action, bool recursive, bool fireInitializeRow) { Refresh(action); }
-        public UltraGridRow GetRowWithListIndex(int index) { return index >= 0 && index < Count ? this[index] : null; }
         public void ExpandAll(bool recursive) { }
 
         /// <summary>Moves a row to another place in the bound list; a data table's row is put back in at that place.</summary>
@@ -358,14 +348,12 @@ namespace Infragistics.Win.UltraWinGrid
             }
             rows[row.ListObject] = row;
         }
-        public void CollapseAll(bool recursive) { }
 
         public RowEnumerator GetEnumerator() { return new RowEnumerator(All); }
         IEnumerator<UltraGridRow> IEnumerable<UltraGridRow>.GetEnumerator() { return GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
     }
 
-    public enum GridRowType { DataRow, GroupByRow }
 
     public class SelectedRowsCollection : IEnumerable<UltraGridRow>
     {

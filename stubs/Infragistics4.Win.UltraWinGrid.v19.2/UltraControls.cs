@@ -614,7 +614,6 @@ namespace Infragistics.Win.UltraWinGrid
         public DropDownResizeHandleStyle DropDownResizeHandleStyle { get; set; }
         public UIElementBorderStyle BorderStyle { get; set; }
         public UltraComboStyle DropDownStyle { get { return base.DropDownStyle == ComboBoxStyle.DropDownList ? UltraComboStyle.DropDownList : UltraComboStyle.DropDown; } set { base.DropDownStyle = value == UltraComboStyle.DropDownList ? ComboBoxStyle.DropDownList : ComboBoxStyle.DropDown; } }
-        public string ValueMember2 { get; set; }
         public Appearance Appearance { get; set; } = new Appearance();
         public string NullText { get; set; }
 
@@ -676,7 +675,6 @@ namespace Infragistics.Win.UltraWinGrid
         }
         public UltraGridRow ActiveRow { get { return SelectedRow; } set { SelectedRow = value; } }
         public object Value { get { return SelectedValue; } set { SelectedValue = value; } }
-        public bool IsDroppedDown { get { return DroppedDown; } }
 
         protected override void OnSelectedIndexChanged(EventArgs e)
         {

@@ -110,7 +110,6 @@ namespace Infragistics.Win.UltraWinTabControl
 
         public UltraTabsCollection Tabs { get; private set; }
         public UltraTabSharedControlsPage SharedControlsPage { get; set; }
-        public UltraTabSharedControlsPage SharedControls { get { return SharedControlsPage; } }
         public new Appearance Appearance { get; set; }
         public UltraTabControlStyle Style { get; set; }
         public ViewStyle ViewStyle { get; set; }

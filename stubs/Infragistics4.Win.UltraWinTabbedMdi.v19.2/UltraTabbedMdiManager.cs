@@ -70,7 +70,6 @@ namespace Infragistics.Win.UltraWinTabbedMdi
     public class MdiTabSettings
     {
         public Appearance ActiveTabAppearance { get; set; } = new Appearance();
-        public Appearance TabAppearance { get; set; } = new Appearance();
     }
 
     /// <summary>The tab of one MDI child form.</summary>
@@ -90,5 +89,4 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         public MdiTabEventArgs(MdiTab tab) { Tab = tab; }
         public MdiTab Tab { get; private set; }
     }
-    public delegate void MdiTabEventHandler(object sender, MdiTabEventArgs e);
 }

@@ -21,7 +21,6 @@ namespace Infragistics.Win.AppStyling.Runtime
         public InboxControlStyler() { }
         public InboxControlStyler(IContainer container) { container?.Add(this); }
         public void SetStyleSettings(object control, InboxControlStyleSettings value) { settings[control] = value; }
-        public InboxControlStyleSettings GetStyleSettings(object control) { InboxControlStyleSettings s; return settings.TryGetValue(control, out s) ? s : null; }
         /// <summary>Whether the controls on the form take the application style at all.</summary>
         public ApplyAppStyling ApplyAppStyling { get; set; }
         public void BeginInit() { }

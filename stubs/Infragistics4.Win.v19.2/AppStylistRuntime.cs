@@ -10,7 +10,6 @@ namespace Infragistics.Win.AppStyling.Runtime
         public AppStylistRuntime() { }
         public AppStylistRuntime(IContainer container) { container?.Add(this); }
         public bool Enabled { get; set; } = true;
-        public string SourceFile { get; set; }
         public void LoadFromStyleManager() { }
         public void BeginInit() { }
         public void EndInit() { }

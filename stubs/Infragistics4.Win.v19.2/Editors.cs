@@ -120,12 +120,6 @@ namespace Infragistics.Win
         public ValueListSortStyle SortStyle { get; set; }
         public ValueListDisplayStyle DisplayStyle { get; set; }
 
-        /// <summary>The item whose data value equals the value, or null.</summary>
-        public ValueListItem FindByDataValue(object value)
-        {
-            foreach (var i in ValueListItems) if (Equals(i.DataValue, value) || Convert.ToString(i.DataValue) == Convert.ToString(value)) return i;
-            return null;
-        }
         public ValueListItem FindStringExact(string text)
         {
             foreach (var i in ValueListItems) if (string.Equals(i.DisplayText, text, StringComparison.OrdinalIgnoreCase)) return i;
@@ -143,7 +137,6 @@ namespace Infragistics.Win
     {
         public string CheckStateMember { get; set; }
         public ItemCheckArea ItemCheckArea { get; set; }
-        public string ListSeparator { get; set; }
 
         public class CheckStateChangedEventArgs : EventArgs
         {

@@ -144,7 +144,6 @@ namespace SuperSocket.SocketBase
         public event SessionHandler<TAppSession, CloseReason> SessionClosed;
 
         public ServerConfig Config => _config;
-        public bool IsRunning => _running;
 
         public bool Setup(ServerConfig config)
         {
@@ -185,7 +184,6 @@ namespace SuperSocket.SocketBase
 
         public IEnumerable<TAppSession> GetAllSessions() => _sessions.Values.ToList();
 
-        public int SessionCount => _sessions.Count;
 
         private void AcceptLoop()
         {
