@@ -31,7 +31,6 @@ namespace CheckComboBoxControl
         public string ValueSeparator { get; set; }
 
         public CheckedListBox.CheckedItemCollection CheckedItems { get { Fill(); return list.CheckedItems; } }
-        public CheckedListBox.CheckedIndexCollection CheckedIndices { get { Fill(); return list.CheckedIndices; } }
 
         public CheckState GetItemCheckState(int index) { return index < states.Count ? states[index] : CheckState.Unchecked; }
         public bool GetItemChecked(int index) { return GetItemCheckState(index) != CheckState.Unchecked; }

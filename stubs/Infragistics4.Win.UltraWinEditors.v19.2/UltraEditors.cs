@@ -42,7 +42,6 @@ namespace Infragistics.Win.UltraWinEditors
         }
 
         public event EventHandler ValueChanged;
-        public event EditorButtonEventHandler EditorButtonClick;
         /// <summary>The editor is in edit mode while it has the focus.</summary>
         public event EventHandler AfterEnterEditMode;
         public event EventHandler AfterExitEditMode;
@@ -153,15 +152,13 @@ namespace Infragistics.Win.UltraWinEditors
         public void EndInit() { }
     }
 
-    /// <summary>Lends a control to grid cells: RenderingControl draws a cell, EditingControl edits it.</summary>
+    /// <summary>A component that lends a control to grid cells.</summary>
     public class UltraControlContainerEditor : Component, ISupportInitialize
     {
         public UltraControlContainerEditor() { }
         public UltraControlContainerEditor(IContainer container) { container?.Add(this); }
         public string Name { get; set; }
         public Control ContainingControl { get; set; }
-        public Control RenderingControl { get; set; }
-        public Control EditingControl { get; set; }
         public void BeginInit() { }
         public void EndInit() { }
     }

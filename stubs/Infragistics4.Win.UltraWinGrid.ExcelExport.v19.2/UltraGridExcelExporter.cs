@@ -12,11 +12,10 @@ namespace Infragistics.Win.UltraWinGrid.ExcelExport
 {
     public class ExportStartedEventArgs : EventArgs
     {
-        public ExportStartedEventArgs(UltraGridLayout layout, Workbook workbook, Worksheet worksheet)
-        { Layout = layout; Workbook = workbook; CurrentWorksheet = worksheet; }
+        public ExportStartedEventArgs(UltraGridLayout layout, Workbook workbook)
+        { Layout = layout; Workbook = workbook; }
         public UltraGridLayout Layout { get; private set; }
         public Workbook Workbook { get; private set; }
-        public Worksheet CurrentWorksheet { get; private set; }
     }
     public delegate void ExportStartedEventHandler(object sender, ExportStartedEventArgs e);
 
@@ -41,7 +40,7 @@ namespace Infragistics.Win.UltraWinGrid.ExcelExport
         /// <summary>Writes the grid into worksheet from the given row and column on.</summary>
         public Workbook Export(UltraGrid grid, Worksheet worksheet, int startRow, int startColumn)
         {
-            ExportStarted?.Invoke(this, new ExportStartedEventArgs(grid.DisplayLayout, worksheet.Workbook, worksheet));
+            ExportStarted?.Invoke(this, new ExportStartedEventArgs(grid.DisplayLayout, worksheet.Workbook));
             var band = grid.DisplayLayout.Bands.Count > 0 ? grid.DisplayLayout.Bands[0] : null;
             if (band == null) return worksheet.Workbook;
             var columns = band.Columns.Where(c => !c.Hidden).OrderBy(c => c.Header.VisiblePosition).ThenBy(c => c.Index).ToList();

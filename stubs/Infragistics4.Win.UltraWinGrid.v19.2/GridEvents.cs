@@ -30,12 +30,6 @@ namespace Infragistics.Win.UltraWinGrid
     }
     public delegate void CancelableCellEventHandler(object sender, CancelableCellEventArgs e);
 
-    public class CancelableRowEventArgs : CancelEventArgs
-    {
-        public CancelableRowEventArgs(UltraGridRow row) { Row = row; }
-        public UltraGridRow Row { get; private set; }
-    }
-
     public class AfterColPosChangedEventArgs : EventArgs
     {
         public AfterColPosChangedEventArgs(PosChanged posChanged, ColumnHeader[] columnHeaders) { PosChanged = posChanged; ColumnHeaders = columnHeaders; }
@@ -78,9 +72,8 @@ namespace Infragistics.Win.UltraWinGrid
 
     public class AfterRowFilterChangedEventArgs : EventArgs
     {
-        public AfterRowFilterChangedEventArgs(UltraGridColumn column, ColumnFilter newColumnFilter) { Column = column; NewColumnFilter = newColumnFilter; }
+        public AfterRowFilterChangedEventArgs(UltraGridColumn column) { Column = column; }
         public UltraGridColumn Column { get; private set; }
-        public ColumnFilter NewColumnFilter { get; private set; }
     }
     public delegate void AfterRowFilterChangedEventHandler(object sender, AfterRowFilterChangedEventArgs e);
 
@@ -112,17 +105,15 @@ namespace Infragistics.Win.UltraWinGrid
     /// <summary>The value of one summary over a rows collection.</summary>
     public class SummaryValue
     {
-        public SummaryValue(SummarySettings settings, RowsCollection rows) { SummarySettings = settings; ParentRows = rows; }
+        public SummaryValue(SummarySettings settings) { SummarySettings = settings; }
         public SummarySettings SummarySettings { get; private set; }
-        public RowsCollection ParentRows { get; private set; }
         public object Value { get; private set; }
     }
 
     public class InitializeGroupByRowEventArgs : EventArgs
     {
-        public InitializeGroupByRowEventArgs(UltraGridRow row, bool reInitialize) { Row = row; ReInitialize = reInitialize; }
+        public InitializeGroupByRowEventArgs(UltraGridRow row) { Row = row; }
         public UltraGridRow Row { get; private set; }
-        public bool ReInitialize { get; private set; }
     }
     public delegate void InitializeGroupByRowEventHandler(object sender, InitializeGroupByRowEventArgs e);
 
@@ -157,8 +148,6 @@ namespace Infragistics.Win.UltraWinGrid
 
     public class ColScrollRegionEventArgs : EventArgs
     {
-        public ColScrollRegionEventArgs(object region) { ColScrollRegion = region; }
-        public object ColScrollRegion { get; private set; }
     }
     public delegate void ColScrollRegionEventHandler(object sender, ColScrollRegionEventArgs e);
 }

@@ -256,7 +256,6 @@ namespace Infragistics.Win.UltraWinGrid
             get { var c = ViewCell; return c != null && c.Selected; }
             set { var c = ViewCell; if (c != null) c.Selected = value; }
         }
-        public bool IsInEditMode { get { var c = ViewCell; return c != null && c.IsInEditMode; } }
 
         public void SetValue(object value, bool suppressErrorMessagePrompt) { Value = value; }
         public void SetValue(object value, bool suppressErrorMessagePrompt, bool fireInitializeRow) { Value = value; }

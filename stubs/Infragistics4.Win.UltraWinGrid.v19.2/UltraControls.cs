@@ -21,9 +21,8 @@ namespace Infragistics.Win.UltraWinGrid
 
     public class InitializeRowEventArgs : EventArgs
     {
-        public InitializeRowEventArgs(UltraGridRow row, bool reInitialize) { Row = row; ReInitialize = reInitialize; }
+        public InitializeRowEventArgs(UltraGridRow row) { Row = row; }
         public UltraGridRow Row { get; private set; }
-        public bool ReInitialize { get; private set; }
     }
     public delegate void InitializeRowEventHandler(object sender, InitializeRowEventArgs e);
 
@@ -453,7 +452,7 @@ namespace Infragistics.Win.UltraWinGrid
             foreach (var c in DisplayLayout.Bands[0].Columns) c.Show();
             ((IGridHost)this).LayoutChanged();
             InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
-            if (InitializeRow != null) foreach (var r in Rows) InitializeRow(this, new InitializeRowEventArgs(r, false));
+            if (InitializeRow != null) foreach (var r in Rows) InitializeRow(this, new InitializeRowEventArgs(r));
             hiddenByFilter.Clear();
             ApplyFilters();
         }

@@ -86,21 +86,18 @@ namespace Infragistics.Win.UltraWinTabControl
 
     public class SelectedTabChangedEventArgs : EventArgs
     {
-        public SelectedTabChangedEventArgs(UltraTab tab, UltraTab previous) { Tab = tab; PreviousSelectedTab = previous; }
+        public SelectedTabChangedEventArgs(UltraTab tab) { Tab = tab; }
         public UltraTab Tab { get; private set; }
-        public UltraTab PreviousSelectedTab { get; private set; }
     }
 
     public class ActiveTabChangedEventArgs : EventArgs
     {
-        public ActiveTabChangedEventArgs(UltraTab tab, UltraTab previous) { Tab = tab; PreviousActiveTab = previous; }
+        public ActiveTabChangedEventArgs(UltraTab tab) { Tab = tab; }
         public UltraTab Tab { get; private set; }
-        public UltraTab PreviousActiveTab { get; private set; }
     }
 
     public class UltraTabControl : TabControl, ISupportInitialize
     {
-        private UltraTab lastSelected;
         private bool syncing;
 
         public UltraTabControl() { Tabs = new UltraTabsCollection(this); Appearance = new Appearance(); }
@@ -153,10 +150,8 @@ namespace Infragistics.Win.UltraWinTabControl
         {
             base.OnSelectedIndexChanged(e);
             var now = SelectedTab;
-            var before = lastSelected;
-            lastSelected = now;
-            SelectedTabChanged?.Invoke(this, new SelectedTabChangedEventArgs(now, before));
-            ActiveTabChanged?.Invoke(this, new ActiveTabChangedEventArgs(now, before));
+            SelectedTabChanged?.Invoke(this, new SelectedTabChangedEventArgs(now));
+            ActiveTabChanged?.Invoke(this, new ActiveTabChangedEventArgs(now));
         }
 
         public void BeginInit() { }

@@ -180,7 +180,6 @@ namespace Infragistics.Win.UltraWinEditors
         public EditorButton Button { get; private set; }
         public object Context { get; private set; }
     }
-    public delegate void EditorButtonEventHandler(object sender, EditorButtonEventArgs e);
 }
 
 namespace Infragistics.Win
