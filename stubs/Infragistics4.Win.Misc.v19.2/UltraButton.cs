@@ -8,27 +8,14 @@ namespace Infragistics.Win.Misc
 {
     public class UltraButton : Button
     {
-        private Appearance appearance;
+        private readonly AppearanceHolder appearance;
 
-        public UltraButton() { Appearance = new Appearance(); }
-
-        public Appearance Appearance
+        public UltraButton()
         {
-            get { return appearance; }
-            set
-            {
-                if (appearance != null) appearance.Changed -= AppearanceChanged;
-                appearance = value ?? new Appearance();
-                appearance.Changed += AppearanceChanged;
-                AppearanceChanged(this, EventArgs.Empty);
-            }
+            appearance = new AppearanceHolder(this, SystemColors.Control, SystemColors.ControlText, a => { if (a.Image is Image) Image = (Image)a.Image; });
         }
 
-        private void AppearanceChanged(object sender, EventArgs e)
-        {
-            appearance.ApplyTo(this, SystemColors.Control, SystemColors.ControlText);
-            if (appearance.Image is Image) Image = (Image)appearance.Image;
-        }
+        public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
 
         public UIElementButtonStyle ButtonStyle { get; set; }
         public Size ImageSize { get; set; }

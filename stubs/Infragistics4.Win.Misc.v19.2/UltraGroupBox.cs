@@ -14,23 +14,11 @@ namespace Infragistics.Win.Misc
 
     public class UltraGroupBox : GroupBox, ISupportInitialize
     {
-        private Appearance appearance;
+        private readonly AppearanceHolder appearance;
 
-        public UltraGroupBox() { Appearance = new Appearance(); }
+        public UltraGroupBox() { appearance = new AppearanceHolder(this, SystemColors.Control, SystemColors.ControlText); }
 
-        public Appearance Appearance
-        {
-            get { return appearance; }
-            set
-            {
-                if (appearance != null) appearance.Changed -= AppearanceChanged;
-                appearance = value ?? new Appearance();
-                appearance.Changed += AppearanceChanged;
-                AppearanceChanged(this, EventArgs.Empty);
-            }
-        }
-
-        private void AppearanceChanged(object sender, EventArgs e) { appearance.ApplyTo(this, SystemColors.Control, SystemColors.ControlText); }
+        public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
 
         public Appearance ContentAreaAppearance { get; set; } = new Appearance();
         public Appearance HeaderAppearance { get; set; } = new Appearance();

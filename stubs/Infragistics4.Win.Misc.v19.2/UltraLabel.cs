@@ -9,28 +9,18 @@ namespace Infragistics.Win.Misc
 {
     public class UltraLabel : Label
     {
-        private Appearance appearance;
+        private readonly AppearanceHolder appearance;
 
-        public UltraLabel() { Appearance = new Appearance(); }
-
-        public Appearance Appearance
+        public UltraLabel()
         {
-            get { return appearance; }
-            set
+            appearance = new AppearanceHolder(this, SystemColors.Control, SystemColors.ControlText, a =>
             {
-                if (appearance != null) appearance.Changed -= AppearanceChanged;
-                appearance = value ?? new Appearance();
-                appearance.Changed += AppearanceChanged;
-                AppearanceChanged(this, EventArgs.Empty);
-            }
+                TextAlign = a.ToContentAlignment(ContentAlignment.TopLeft);
+                Image = a.Image as Image;
+            });
         }
 
-        private void AppearanceChanged(object sender, EventArgs e)
-        {
-            appearance.ApplyTo(this, SystemColors.Control, SystemColors.ControlText);
-            TextAlign = appearance.ToContentAlignment(ContentAlignment.TopLeft);
-            Image = appearance.Image as Image;
-        }
+        public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
 
         public UIElementBorderStyle BorderStyleInner { get; set; }
         public UIElementBorderStyle BorderStyleOuter { get; set; }

@@ -8,30 +8,18 @@ namespace Infragistics.Win.Misc
 {
     public class UltraPanel : Panel
     {
-        private Appearance appearance;
+        private readonly AppearanceHolder appearance;
 
         public UltraPanel()
         {
             ClientArea = new Panel { Dock = DockStyle.Fill };
             Controls.Add(ClientArea);
-            Appearance = new Appearance();
+            appearance = new AppearanceHolder(this, SystemColors.Control, SystemColors.ControlText);
         }
 
         public Panel ClientArea { get; private set; }
 
-        public Appearance Appearance
-        {
-            get { return appearance; }
-            set
-            {
-                if (appearance != null) appearance.Changed -= AppearanceChanged;
-                appearance = value ?? new Appearance();
-                appearance.Changed += AppearanceChanged;
-                AppearanceChanged(this, EventArgs.Empty);
-            }
-        }
-
-        private void AppearanceChanged(object sender, EventArgs e) { appearance.ApplyTo(this, SystemColors.Control, SystemColors.ControlText); }
+        public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
 
         private UIElementBorderStyle borderStyle;
         /// <summary>The panel's border: none, a sunken one for the inset styles, else a line.</summary>

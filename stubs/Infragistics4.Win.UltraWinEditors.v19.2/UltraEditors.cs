@@ -9,27 +9,6 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinEditors
 {
-    /// <summary>Keeps a control's Appearance shown on it.</summary>
-    internal sealed class AppearanceHolder
-    {
-        private readonly Control control;
-        private readonly Color back, fore;
-        private Appearance appearance;
-        public AppearanceHolder(Control control, Color back, Color fore) { this.control = control; this.back = back; this.fore = fore; Value = new Appearance(); }
-        public Appearance Value
-        {
-            get { return appearance; }
-            set
-            {
-                if (appearance != null) appearance.Changed -= Changed;
-                appearance = value ?? new Appearance();
-                appearance.Changed += Changed;
-                Changed(this, EventArgs.Empty);
-            }
-        }
-        private void Changed(object sender, EventArgs e) { appearance.ApplyTo(control, back, fore); }
-    }
-
     public class UltraTextEditor : TextBox, ISupportInitialize
     {
         private readonly AppearanceHolder appearance;
