@@ -68,8 +68,17 @@ Public Class frmMainChartWpf
     Public Event frmNewMaster_MdiChildActivate(ByVal sender As Object, ByVal e As EventArgs)
     Public Event DrawChartIcons(ByVal IsError As Boolean, ByVal Isline As Boolean, ByVal IsVertical As Boolean, ByVal IsHorizantal As Boolean, ByVal IsFBC1 As Boolean, ByVal isFBC2 As Boolean)
 
-    Public WithEvents _stockChartX As ModulusFE.StockChartX
-    Private ReadOnly host As New ElementHost With {.Dock = DockStyle.Fill}
+    ''' <summary>The WPF chart, held untyped and made on first use, so the form loads without WPF until a chart is built.</summary>
+    Private stockChart As Object
+    Public Property _stockChartX As ModulusFE.StockChartX
+        Get
+            If stockChart Is Nothing Then BuildChart()
+            Return stockChart
+        End Get
+        Set(value As ModulusFE.StockChartX)
+            stockChart = value
+        End Set
+    End Property
     Private WithEvents SymbolPicker As New ToolUltraCombo
     Private ReadOnly TopStrip As New ToolStrip
     Private WithEvents ChartMenu As New ContextMenuStrip
@@ -139,9 +148,6 @@ Public Class frmMainChartWpf
     End Structure
 
     Public Sub New()
-        _stockChartX = New ModulusFE.StockChartX
-        host.Child = _stockChartX
-        Controls.Add(host)
         SymbolPicker.Height = 22
         TopStrip.Items.Add(New ToolStripControlHost(SymbolPicker) With {.AutoSize = False, .Width = 160})
         Controls.Add(TopStrip)
@@ -150,6 +156,15 @@ Public Class frmMainChartWpf
         Tag = "Chart"
         Size = New Size(800, 500)
         AddHandler ChartMaster.RemoveTheseIndicators, AddressOf RemoveIndicatorsByName
+    End Sub
+
+    Private Sub BuildChart()
+        Dim chart As New ModulusFE.StockChartX
+        stockChart = chart
+        AddHandler chart.MouseLeftButtonUp, AddressOf _stockChartX_MouseLeftButtonUp
+        Dim host As New ElementHost With {.Dock = DockStyle.Fill, .Child = chart}
+        Controls.Add(host)
+        host.BringToFront()
     End Sub
 
     Public Sub New(ByVal lang As Integer, ByVal mkt As String, ByVal symbol As String, ByVal tid As String, ByVal DiffTime As Double, ByVal SetFolder As String,
@@ -438,7 +453,7 @@ Public Class frmMainChartWpf
         If [Enum].TryParse(CStr(sender.Tag), kind) Then Drawing = kind Else Drawing = Nothing
     End Sub
 
-    Private Sub _stockChartX_MouseLeftButtonUp(sender As Object, e As Windows.Input.MouseButtonEventArgs) Handles _stockChartX.MouseLeftButtonUp
+    Private Sub _stockChartX_MouseLeftButtonUp(sender As Object, e As Windows.Input.MouseButtonEventArgs)
         If Not Drawing.HasValue OrElse _stockChartX.RecordCount = 0 OrElse Bars.Count = 0 Then Exit Sub
         Dim x As Double = e.GetPosition(_stockChartX).X / Math.Max(1, _stockChartX.ActualWidth) * _stockChartX.RecordCount
         Dim y As Double = Bars(Math.Min(Bars.Count - 1, Math.Max(0, CInt(Math.Floor(x))))).Close

@@ -21,7 +21,7 @@ Partial Public Class frmLognew
     Public lblStatus As New Label
     Public Minus_Indec As Boolean = False
     Public logStarted As Boolean = False
-    Public test As New WindowsProgressRingSample.MainWindow
+    Public test As Object
     Public IsWhiteLabel As Boolean = False
     Public WhiteLabelHost As String = ""
     Public WhiteLabelPort As String = ""

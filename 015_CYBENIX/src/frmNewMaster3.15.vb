@@ -41,7 +41,7 @@ Partial Public Class frmNewMaster3
     ''' </summary>
     Dim actLoadCH As New Action(Of Hashtable)(AddressOf loadChFromSetting)
     Dim splited As Boolean = False
-    Dim test As New WindowsProgressRingSample.MainWindow()
+    Dim test As Object
 
     Dim olduser2 As String = "0"
     Dim ToolSip As New ToolStripSeparator
