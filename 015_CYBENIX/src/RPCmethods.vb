@@ -48,8 +48,12 @@ Module RPCmethods
             Dim url1 As String = Master.ServerPath
             Dim SessionCookieName As String = "PHPSESSID"
             ' Puts the session into the WinINet cookie store, so WebBrowser pages opened on this
-            ' server, such as the change-password page below, share the login.
-            CYBENIX.InternetSetCookie(url1, SessionCookieName, NORVARELExtream.PHPSK)
+            ' server, such as the change-password page below, share the login. Without WinINet
+            ' (not Windows) the call fails and the sign-in goes on.
+            Try
+                CYBENIX.InternetSetCookie(url1, SessionCookieName, NORVARELExtream.PHPSK)
+            Catch ex As Exception
+            End Try
             ' A failure while showing the expired-password page is swallowed so the sign-in result
             ' is still returned.
             Try

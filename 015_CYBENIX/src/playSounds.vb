@@ -12,6 +12,7 @@ Public Module playSounds
 
     Public Function PlaySound2(ByVal fileName As String, ByVal hmod As Long, ByVal flags As Long) As Boolean
         Try
+            If Not IO.File.Exists(fileName) Then Return False
             Using player As New System.Media.SoundPlayer(fileName)
                 If (flags And 1L) = 1L Then
                     player.Play()
