@@ -241,6 +241,7 @@ namespace Infragistics.Win.UltraWinGrid
                     if (filters != null) band.ColumnFilters = filters;
                     band.BindTo(props, serialized.Count > 0 ? serialized[0] : null);
                     bound.Add(band);
+                    for (int i = 1; i < serialized.Count; i++) bound.Add(serialized[i]); // the designer's child bands
                 }
                 return new BandsCollection(bound);
             }

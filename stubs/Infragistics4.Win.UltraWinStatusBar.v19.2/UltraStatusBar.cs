@@ -112,7 +112,7 @@ namespace Infragistics.Win.UltraWinStatusBar
     }
     public delegate void PanelClickEventHandler(object sender, PanelClickEventArgs e);
 
-    public class UltraStatusBar : StatusStrip
+    public class UltraStatusBar : StatusStrip, System.ComponentModel.ISupportInitialize
     {
         private readonly Dictionary<Control, string> statusBarTexts = new Dictionary<Control, string>();
         public UltraStatusBar() { Panels = new StatusPanelsCollection(this); }
@@ -123,5 +123,8 @@ namespace Infragistics.Win.UltraWinStatusBar
 
         /// <summary>The text the bar keeps for a control (its status bar text).</summary>
         public void SetStatusBarText(Control control, string text) { statusBarTexts[control] = text; }
+
+        public void BeginInit() { SuspendLayout(); }
+        public void EndInit() { ResumeLayout(); }
     }
 }
