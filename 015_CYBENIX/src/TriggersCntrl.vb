@@ -552,7 +552,10 @@ Public Class TriggersCntrl
         ' SetProcessWorkingSetSize asks Windows to trim the process working set.
         If incremantal Mod 2 = 0 Then
             Reset_All_Tick()
-            SetProcessWorkingSetSize(Process.GetCurrentProcess().Handle, -1, -1)
+            Try
+                SetProcessWorkingSetSize(Process.GetCurrentProcess().Handle, -1, -1)
+            Catch ex As Exception ' kernel32 is Windows only
+            End Try
         End If
         ' Wraps the counter so it stays small. After the wrap it counts on from 1, so passes keep
         ' alternating.

@@ -333,7 +333,10 @@ Partial Public Class UCZPositions
                 Reset_All_Tick()
                 ' Passing -1 for both sizes asks Windows to trim this process's working set. Pages
                 ' are brought back in as they are touched.
-                SetProcessWorkingSetSize(Process.GetCurrentProcess.Handle, -1, -1)
+                Try
+                    SetProcessWorkingSetSize(Process.GetCurrentProcess.Handle, -1, -1)
+                Catch ex As Exception ' kernel32 is Windows only
+                End Try
             End If
 
             If incremantal > 100000 Then

@@ -206,7 +206,10 @@ Partial Public Class frmNewMaster3
         ' Every fifth tick asks Windows to trim the working set. Passing -1 for both sizes removes
         ' as many pages as possible.
         If incremantal Mod 5 = 0 Then
-            SetProcessWorkingSetSize(System.Diagnostics.Process.GetCurrentProcess().Handle, -1, -1)
+            Try
+                SetProcessWorkingSetSize(System.Diagnostics.Process.GetCurrentProcess().Handle, -1, -1)
+            Catch ex As Exception ' kernel32 is Windows only
+            End Try
         End If
         ' 100000 is itself a multiple of 5, so wrapping to 0 keeps the every-fifth-tick rhythm
         ' unbroken.
@@ -319,7 +322,10 @@ Partial Public Class frmNewMaster3
 
         ' These run outside the Try, so they still happen when a caption update fails.
         Reset_All_Tick()
-        SetProcessWorkingSetSize(System.Diagnostics.Process.GetCurrentProcess().Handle, -1, -1)
+        Try
+            SetProcessWorkingSetSize(System.Diagnostics.Process.GetCurrentProcess().Handle, -1, -1)
+        Catch ex As Exception ' kernel32 is Windows only
+        End Try
     End Sub
 
     Public Sub RunTimer()
