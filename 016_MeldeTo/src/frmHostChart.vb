@@ -15,7 +15,7 @@ Public Class frmHostChart
     Public done As Boolean = False
 
 
-    Dim test As New WindowsProgressRingSample.MainWindow
+    Dim test As Object
     Public mycurrentsymbol As String
     Public mycurrentticker As String
     Public isme As Boolean = False
