@@ -77,7 +77,8 @@
             ' ---- tickers and prices ----
                 Case "marketactivetickerinformationapi.php"
                     If q("marketId") = "" Then Return Text("marketId is not passed")
-                    Return Xml(ActiveTickers(Val(q("marketId"))))
+                    If Val(q("marketId")) = 0 Then Return Xml(ActiveTickers(S.Tickers.Where(Function(t) u.WebWatchlist.Contains(t.Id)))) ' market 0: the user's web watchlist
+                    Return Xml(ActiveTickers(S.Tickers.Where(Function(t) t.MarketId = Val(q("marketId")))))
                 Case "pricequoteapi.php" : Return Text(PriceQuote(q("tickerId"), q("marketId")))
                 Case "tickerinformationapi.php" : Return Xml(TickerInformation(Ids(q("tickerId"))))
                 Case "tickerinformationapi2.php" : Return Xml(TickerInformation(Ids(q("tickerIdCSV"))))
@@ -271,12 +272,12 @@
 
         ' ---------------- tickers ----------------
 
-        Private Function ActiveTickers(marketId As Integer) As String
+        Private Function ActiveTickers(tickers As IEnumerable(Of Ticker)) As String
             Dim sb As New StringBuilder("<tickers>")
-            Dim m = S.FindMarket(marketId)
-            If m Is Nothing Then Return "<tickers></tickers>"
-            Dim c = S.FindCurrency(m.CurrencyId)
-            For Each t In S.Tickers.Where(Function(x) x.MarketId = marketId)
+            For Each t In tickers
+                Dim m = S.FindMarket(t.MarketId)
+                If m Is Nothing Then Continue For
+                Dim c = S.FindCurrency(m.CurrencyId)
                 Row(sb, "ticker", "tickerId", t.Id, "symbol", t.Symbol, "symbolAlias", t.SymbolAlias, "description", t.Description, "arabicName", t.ArName,
                     "price", N(t.Last), "volume", N(t.Volume), "direction", t.Direction, "bid", N(t.Bid), "ask", N(t.Ask), "delta", N(t.Change),
                     "fiftyHigh", N(t.High52), "fiftyLow", N(t.Low52), "close", N(t.PrevClose), "open", N(t.Open), "high", N(t.High), "low", N(t.Low),

@@ -153,6 +153,7 @@
                     Case "user"
                         Users.Add(New User With {.Id = CInt(f(1)), .UserName = f(2), .Password = f(3), .Type = f(4), .NameEn = f(5), .NameAr = f(6),
                                   .Status = f(7), .Email = f(8), .Mobile = f(9), .PasswordExpiry = f(10), .BrokerId = CInt(f(11))})
+                    Case "webwatch" : FindUser(CInt(f(1))).WebWatchlist.Add(CInt(f(2)))
                     Case "question" : Questions.Add(f.Skip(1).ToArray)
                     Case "subuser" : SubUsers.Add(f.Skip(1).ToArray)
                     Case "custodian" : Custodians.Add(f.Skip(1).ToArray)
