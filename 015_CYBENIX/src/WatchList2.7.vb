@@ -81,13 +81,13 @@ Partial Public Class WatchList2
                     End If
                     Dim RW2 As UltraGridRow = Nothing
                     If IsGroup = False Then
-                        ' Column index 3 holds the ticker id. The first matching row is used; if
+                        ' The row is found by its TickerID cell. The first matching row is used; if
                         ' no row matches, the update is dropped.
-                        RW2 = WlGrid.Rows.FirstOrDefault(Function(x) x.Cells(3).Value = Rw.TickerId) 'Check is row present in grid
+                        RW2 = WlGrid.Rows.FirstOrDefault(Function(x) x.Cells("TickerID").Value = Rw.TickerId) 'Check is row present in grid
                     Else
                         ' When the grid is grouped, Rows holds group-by rows, so the data rows
                         ' have to come from GetAllNonGroupByRows.
-                        RW2 = WlGrid.Rows.GetAllNonGroupByRows.FirstOrDefault(Function(x) x.Cells(3).Value = Rw.TickerId)
+                        RW2 = WlGrid.Rows.GetAllNonGroupByRows.FirstOrDefault(Function(x) x.Cells("TickerID").Value = Rw.TickerId)
                     End If
 
 
