@@ -5,4 +5,4 @@ cd "$(dirname "$0")"
 export MONO_IOMAP=all
 dotnet build Cybenix.sln -c Release -nologo -v q
 runner="$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472)/xunit.console.exe"
-xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -parallel none -noappdomain
+timeout 1200 xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -parallel none -noappdomain
