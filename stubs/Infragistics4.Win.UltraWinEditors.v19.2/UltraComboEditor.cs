@@ -22,6 +22,22 @@ namespace Infragistics.Win.UltraWinEditors
             DropDownStyle = ComboBoxStyle.DropDownList;
         }
 
+        /// <summary>The editor's auto-complete choice, handed to the ComboBox's own (Default is None).</summary>
+        public new Infragistics.Win.AutoCompleteMode AutoCompleteMode
+        {
+            get { return autoComplete; }
+            set
+            {
+                autoComplete = value;
+                base.AutoCompleteSource = value <= Infragistics.Win.AutoCompleteMode.None ? AutoCompleteSource.None : AutoCompleteSource.ListItems;
+                base.AutoCompleteMode = value == Infragistics.Win.AutoCompleteMode.Append ? System.Windows.Forms.AutoCompleteMode.Append
+                    : value == Infragistics.Win.AutoCompleteMode.Suggest ? System.Windows.Forms.AutoCompleteMode.Suggest
+                    : value == Infragistics.Win.AutoCompleteMode.SuggestAppend ? System.Windows.Forms.AutoCompleteMode.SuggestAppend
+                    : System.Windows.Forms.AutoCompleteMode.None;
+            }
+        }
+        private Infragistics.Win.AutoCompleteMode autoComplete;
+
         public event EventHandler ValueChanged;
         public event EventHandler SelectionChanged;
         public event CancelEventHandler BeforeDropDown;

@@ -1,0 +1,53 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+
+''' <summary>Starts the stand-in server on free ports and signs in through frmLognew, as the user does (shared by the CYBENIX tests).</summary>
+Public Class ClientSession
+    Public Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
+    Public Shared ReadOnly App As Assembly = Assembly.Load("CYBENIX")
+    Public Shared ReadOnly Master As Type = App.GetType("CYBENIX.Master")
+
+    Private Shared Function FreePort() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Dim port As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        Return port
+    End Function
+
+    Public Shared Function StartServer(ByRef httpPort As Integer) As Process
+        Dim root As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(ClientSession).Assembly.Location), "..", "..", ".."))
+        httpPort = FreePort()
+        Dim server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(root, "stubs", "TradingServer", "bin", "Release", "TradingServer.exe") & """ " & httpPort & " " & FreePort()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        server.StandardOutput.ReadLine() ' the server says it listens
+        Return server
+    End Function
+
+    ''' <summary>Types user, password, server and port into the login form and runs cmdok_Click up to its first await.</summary>
+    Public Shared Function SignIn(httpPort As Integer) As Windows.Forms.Form
+        Dim login As Windows.Forms.Form = Activator.CreateInstance(App.GetType("CYBENIX.frmLognew"))
+        Dim ctl = Function(name As String) CType(login.GetType().GetProperty(name, Flags).GetValue(login), Windows.Forms.Control)
+        ctl("txtUserName").Text = "demo"
+        ctl("txtPassword").Text = "demo123"
+        ctl("cboClientServer").Text = "127.0.0.1"
+        ctl("txtPort").Text = httpPort.ToString
+        login.GetType().GetMethod("cmdok_Click", Flags).Invoke(login, New Object() {Nothing, Nothing})
+        ' The sign-in is done when cmdok_Click first awaits; the rest (reference data, then the
+        ' main window) is left off as when the login form is closed meanwhile.
+        login.GetType().GetField("cancellogin", Flags).SetValue(login, True)
+        Return login
+    End Function
+
+    ''' <summary>Lets the form's awaits come back to this thread (cmdok_Click made it a WinForms one) until the login ends.</summary>
+    Public Shared Function WaitLoginEnd(login As Windows.Forms.Form) As Boolean
+        Dim until As DateTime = Now.AddSeconds(30)
+        While CBool(login.GetType().GetField("logStarted", Flags).GetValue(login)) AndAlso Now < until
+            Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return CBool(login.GetType().GetField("logStarted", Flags).GetValue(login))
+    End Function
+End Class
