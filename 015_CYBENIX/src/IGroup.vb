@@ -118,21 +118,21 @@ Partial Public Class Igroup
     Dim MyName As String
     Dim MyParentName As String
     Dim gh As Action(Of Object, Boolean, String)
-    Public IdVsDate As Collections.Hashtable
+    Public IdVsDate As New Collections.Hashtable
     Public handlercreated As Boolean
     ''' <summary>
     ''' A Hashtable allows one writer with many readers at a time; writes from more than one thread
     ''' need outside locking.
     ''' </summary>
-    Dim htSendedOrders As System.Collections.Hashtable
-    Dim htOrginalQty As Collections.Hashtable
-    Dim FillesP As Collections.Hashtable
+    Dim htSendedOrders As New System.Collections.Hashtable
+    Dim htOrginalQty As New Collections.Hashtable
+    Dim FillesP As New Collections.Hashtable
 
     Dim NeedToDingComplted As Boolean
     Dim NeedToDingCanceled As Boolean
     Dim NeedToDingRejected As Boolean
     Dim NeedToDingActive As Boolean
-    Dim hsActive As Hashtable
+    Dim hsActive As New Hashtable
 
     Public Event UpdateFillednRemining As UpdateFillednReminingEventHandler
     Public Event HideRow As HideRowEventHandler
