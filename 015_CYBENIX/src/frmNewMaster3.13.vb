@@ -249,7 +249,7 @@ Partial Public Class frmNewMaster3
     Private Sub WatchList11_RemoveFromWatchlist(ByVal SymbolName As System.Collections.ArrayList)
 
     End Sub
-    Public Sub WatchList1_SellEvent(ByVal SymbolName As String, ByVal TickerID As String)
+    Public Sub WatchList1_SellEvent(ByVal SymbolName As String, ByVal TickerID As String) Handles WatchList1.SellEvent
         If IsTradingDisabled Then Exit Sub
         If TLConsoleTypeOptions.Checked Then
             Dim TID As Object = SymbolName

@@ -105,7 +105,7 @@ Partial Public Class frmNewMaster3
     ''' exception goes back to the raiser. symb ends up holding TIDVSSymbol's result for that
     ''' ticker.
     ''' </summary>
-    Public Sub WatchList1_BuyEvent(SymbolName As String, TickerID As String)
+    Public Sub WatchList1_BuyEvent(SymbolName As String, TickerID As String) Handles WatchList1.BuyEvent
         If TLConsoleTypeOptions.Checked = True Then
             ' These trading-disabled and stream-edition checks guard only the frmConsol3 path. The
             ' frmConsol4 and frmConsol5 paths below open without them.
