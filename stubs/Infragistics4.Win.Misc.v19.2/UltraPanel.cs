@@ -6,7 +6,7 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.Misc
 {
-    public class UltraPanel : Panel
+    public class UltraPanel : Panel, System.ComponentModel.ISupportInitialize
     {
         private readonly AppearanceHolder appearance;
 
@@ -35,6 +35,8 @@ namespace Infragistics.Win.Misc
             }
         }
         public bool UseAppStyling { get; set; }
+        public void BeginInit() { }
+        public void EndInit() { }
     }
 
     /// <summary>Shows a control as a pop-up window at a point on the screen, until it is clicked away.</summary>
