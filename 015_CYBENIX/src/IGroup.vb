@@ -191,7 +191,7 @@ Partial Public Class Igroup
     ''' List(Of String) is not thread-safe; adding and checking from different threads needs the
     ''' same lock.
     ''' </summary>
-    Private CancelRequestSentList As List(Of String)
+    Private CancelRequestSentList As New List(Of String)
 
     Public Event FilterOnBroker As FilterOnBrokerEventHandler
 
