@@ -195,7 +195,7 @@ Partial Public Class frmConsol4
     Public PriceX As String
     Public Qtyx As String
     Public TradeTypex As String
-    Private MyConsoleInfoTag As ConsoleInfoTag
+    Private MyConsoleInfoTag As New ConsoleInfoTag
     Private symb As String
     Public calledForSpicialTID As Boolean
     Private test As Boolean
