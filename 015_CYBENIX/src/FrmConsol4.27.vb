@@ -243,7 +243,7 @@ Partial Public Class frmConsol4
                 End If
                 Try
                     Dim itm = (From item In Master.MyTickers
-                               Where item.Symbol.Trim.ToUpper = strSym.Trim.ToUpper
+                               Where item.TickerID = Val(strTID)
                                Select item)
                     For Each ticker As ZalriVio.Tickers In itm
 
