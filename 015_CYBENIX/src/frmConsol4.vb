@@ -287,12 +287,12 @@ Partial Public Class frmConsol4
     ''' The pair supplies a concurrent scheduler and an exclusive scheduler. Tasks on the exclusive
     ''' scheduler never overlap each other or any task on the concurrent one.
     ''' </summary>
-    Private pairForCalling As System.Threading.Tasks.ConcurrentExclusiveSchedulerPair
+    Private pairForCalling As New System.Threading.Tasks.ConcurrentExclusiveSchedulerPair
     ''' <summary>
     ''' Whether tasks from this factory run one at a time depends on which scheduler it was created
     ''' with.
     ''' </summary>
-    Private TokenTasksForCalling As System.Threading.Tasks.TaskFactory
+    Private TokenTasksForCalling As New System.Threading.Tasks.TaskFactory(pairForCalling.ExclusiveScheduler)
     Friend WithEvents IgroupConsol2 As Igroup
     Private SortIndex As Integer
     Public fromTab As Boolean
