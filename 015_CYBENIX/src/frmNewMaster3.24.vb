@@ -10,6 +10,10 @@ Partial Public Class frmNewMaster3
         ' Alerts raised anywhere through Master.ShowDesktopAlert show on this window.
         RemoveHandler Master.DesktopAlert, AddressOf ShowingDesktopAlert
         AddHandler Master.DesktopAlert, AddressOf ShowingDesktopAlert
+        ' This thread keeps the window's synchronization context. Under Mono a control made on a pool
+        ' thread (as the pollers do) would otherwise leave that context on the pool thread, and a page
+        ' that GetSKPage waits for on this thread would then time out behind that wait.
+        WindowsFormsSynchronizationContext.AutoInstall = False
     End Sub
 
     Private Sub frmNewMaster3_Shown(sender As Object, e As EventArgs) Handles Me.Shown
