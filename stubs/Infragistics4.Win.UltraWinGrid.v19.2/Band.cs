@@ -191,6 +191,9 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridColumn(string key, int index) : this(key) { }
 
         internal PropertyDescriptor Property;
+        private PropertyDescriptor unboundValues;
+        /// <summary>For an unbound column (no Property): its cells' values, one per row item.</summary>
+        internal PropertyDescriptor UnboundValues { get { return unboundValues ?? (unboundValues = new UnboundProperty(Key)); } }
         public UltraGridBand Band { get; internal set; }
         public ColumnHeader Header { get; private set; }
         public int Index { get { return Band == null ? -1 : Band.Columns.IndexOf(Key); } }
@@ -496,5 +499,25 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         internal void Changed() { (Band?.Host as UltraGrid)?.ApplyFilters(); }
+    }
+
+    /// <summary>The values of an unbound column, kept per row item.</summary>
+    internal sealed class UnboundProperty : PropertyDescriptor
+    {
+        private readonly System.Runtime.CompilerServices.ConditionalWeakTable<object, System.Runtime.CompilerServices.StrongBox<object>> values =
+            new System.Runtime.CompilerServices.ConditionalWeakTable<object, System.Runtime.CompilerServices.StrongBox<object>>();
+        public UnboundProperty(string name) : base(name, null) { }
+        public override Type ComponentType { get { return typeof(object); } }
+        public override bool IsReadOnly { get { return false; } }
+        public override Type PropertyType { get { return typeof(object); } }
+        public override bool CanResetValue(object component) { return false; }
+        public override object GetValue(object component)
+        {
+            System.Runtime.CompilerServices.StrongBox<object> box;
+            return component != null && values.TryGetValue(component, out box) ? box.Value : null;
+        }
+        public override void ResetValue(object component) { }
+        public override void SetValue(object component, object value) { if (component != null) values.GetOrCreateValue(component).Value = value; }
+        public override bool ShouldSerializeValue(object component) { return false; }
     }
 }

@@ -179,12 +179,22 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 UltraGridCell c;
                 if (cells.TryGetValue(key, out c)) return c;
-                var pd = Props?.Find(key, true);
+                var pd = Props?.Find(key, true) ?? Unbound(key)?.UnboundValues;
                 if (pd == null) throw new ArgumentException("Key not found: " + key);
                 return cells[key] = new UltraGridCell(row, pd);
             }
         }
-        public UltraGridCell this[int index] { get { return this[Props[index].Name]; } }
+        /// <summary>The bound columns come first, then the band's unbound ones (the designer's columns no property fills).</summary>
+        public UltraGridCell this[int index]
+        {
+            get
+            {
+                var p = Props;
+                var columns = row.Band?.Columns;
+                return p != null && index >= p.Count && columns != null && index < columns.Count ? this[columns[index].Key] : this[p[index].Name];
+            }
+        }
+        private UltraGridColumn Unbound(string key) { var c = row.Band?.Columns.Find(key); return c != null && c.Property == null ? c : null; }
         internal UltraGridCell Created(string key) { UltraGridCell c; return cells.TryGetValue(key, out c) ? c : null; }
         public UltraGridCell this[UltraGridColumn column] { get { return this[column.Key]; } }
         public bool Exists(string key) { return Props?.Find(key, true) != null; }
