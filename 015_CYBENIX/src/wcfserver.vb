@@ -39,7 +39,7 @@ Module wcfserver
                 smb.HttpGetEnabled = True
                 smb.ToString()
                 selfHost.Description.Behaviors.Add(smb)
-                selfHost.Description.Behaviors.RemoveAt(4)
+                selfHost.Description.Behaviors.Remove(smb)
             End If
 
             selfHost.Open()
