@@ -152,4 +152,47 @@ Public Class MeldeToWindowTests
             restored?.Close()
         End Try
     End Sub
+
+    ' Job: MeldeTo takes its markets from CYBENIX's data service (net.tcp, port 9658), which CYBENIX
+    ' opens at its login form and which serves the compressed markets list that CYBENIX keeps.
+    <Fact>
+    Public Sub MarketsComeFromCybenixDataService()
+        Dim cybenix = Reflection.Assembly.Load("CYBENIX")
+        Dim data = cybenix.GetType("CYBENIX.DataManager")
+        cybenix.GetType("CYBENIX.Master").GetField("MarketsArr").SetValue(Nothing, data.GetMethod("Compress").Invoke(Nothing, New Object() {
+            ZalriVio.Serializer.SerializeMarketsToByte("", New List(Of ZalriVio.Markets) From {New ZalriVio.Markets With {.MarketID = 7, .MarketSymbol = "DFM"}})}))
+        cybenix.GetType("CYBENIX.wcfserver").GetMethod("startWCFServer", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+        RunInMeldeTo("MarketsComeFromCybenixDataServiceBody")
+    End Sub
+
+    Private Shared Sub MarketsComeFromCybenixDataServiceBody()
+        Definitions.GetMethod("ReadMemoryMappedMKT").Invoke(Nothing, Nothing)
+        Dim markets = CType(Field(Definitions, "MyMarkets"), List(Of ZalriVio.Markets))
+        Assert.Equal("DFM", markets.Single().MarketSymbol)
+        Assert.Equal(7, markets.Single().MarketID)
+    End Sub
+
+    ' Job: the ticker bar (mode 10, started by 015 as "market@market@marketid@10") lists the markets of
+    ' 015's data service and ticks the one it was started for.
+    <Fact>
+    Public Sub TickerBarListsTheMarketsAndTicksItsOwn()
+        RunInMeldeTo("TickerBarListsTheMarketsAndTicksItsOwnBody")
+    End Sub
+
+    Private Shared Sub TickerBarListsTheMarketsAndTicksItsOwnBody()
+        Prepare()
+        Definitions.GetField("MyMarkets").SetValue(Nothing, New List(Of ZalriVio.Markets) From {
+            New ZalriVio.Markets With {.MarketID = 1, .MarketSymbol = "DFM"}, New ZalriVio.Markets With {.MarketID = 2, .MarketSymbol = "ADX"}})
+        Master.GetMethod("loadfrm").Invoke(Nothing, New Object() {"ADX@ADX@2@10"})
+        Dim bar = Opened(Of MeldeTo.frmTickerBar)()
+        Try
+            Dim rows = Member(Member(bar, "TickerBarCybenix1"), "UltraDataSource1").Rows
+            Assert.Equal(2, rows.Count)
+            Assert.Equal(False, rows(0)(1))
+            Assert.Equal(2, rows(1)(0))
+            Assert.Equal(True, rows(1)(1))
+        Finally
+            bar?.Close()
+        End Try
+    End Sub
 End Class
