@@ -1856,6 +1856,10 @@ Module Master
                     Console.WriteLine("Issue  in  market  :" & ex.ToString())
                 End Try
             Next
+            ' The trades window lists arrMarkets(1 To NumOfMarkets).
+            NumOfMarkets = MyMarkets.Count
+            ReDim arrMarkets(NumOfMarkets)
+            MyMarkets.CopyTo(arrMarkets, 1)
         Catch ex As Exception
             Console.WriteLine("Issue  in all   market  :" & ex.ToString())
         End Try

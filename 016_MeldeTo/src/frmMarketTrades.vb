@@ -135,7 +135,7 @@ Partial Public Class frmMarketTrades
                     ' Alias and description come from the Master tables by ticker id and replace
                     ' the feed values. A description shorter than 2 characters drops the update.
                     Rw.SymbolAlias = Definitions.TIDVSSymbol.Item(Rw.TickerId)
-                    Rw.desc = Definitions.TidVsDesc.Item(Rw.TickerId)
+                    Rw.desc = Definitions.TidVsDesc.Item(CInt(Rw.TickerId))
                     If Rw.desc Is Nothing Then Exit Sub
 
                     If Rw.desc.Length < 2 Then Exit Sub
