@@ -274,11 +274,11 @@ Partial Public Class DSFullQ
             Return New InteraDataTable()
         End Function
         Friend Sub InitVars()
-            Me.columnTime = MyBase.Columns("Time")
+            Me.columnTime = MyBase.Columns("tes")
             Me.columnPrice = MyBase.Columns("Price")
         End Sub
         Private Sub InitClass()
-            Me.columnTime = New Global.System.Data.DataColumn("Time", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnTime = New Global.System.Data.DataColumn("tes", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnTime)
             Me.columnPrice = New Global.System.Data.DataColumn("Price", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnPrice)

@@ -71,10 +71,18 @@ namespace System.Windows.Forms.DataVisualization.Charting
                     var props = TypeDescriptor.GetProperties(row);
                     var ys = yMembers.Select(m => props[m]?.GetValue(row)).ToArray();
                     if (s.IsIndexed) s.Points.AddXY(index, ys);
-                    else s.Points.AddXY(props[s.XValueMember]?.GetValue(row), ys);
+                    else s.Points.AddXY(XValue(props[s.XValueMember]?.GetValue(row), s.XValueType), ys);
                 }
             }
             Invalidate();
+        }
+
+        /// <summary>A date or time held as text is read as a date when the series says its X values are dates or times.</summary>
+        private static object XValue(object value, ChartValueType type)
+        {
+            bool dates = type == ChartValueType.Time || type == ChartValueType.Date || type == ChartValueType.DateTime;
+            if (dates && value is string text && DateTime.TryParse(text, CultureInfo.CurrentCulture, DateTimeStyles.None, out DateTime d)) return d;
+            return value;
         }
 
         private static IEnumerable<object> Rows(object source)
