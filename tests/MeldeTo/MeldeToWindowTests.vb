@@ -152,4 +152,33 @@ Public Class MeldeToWindowTests
             restored?.Close()
         End Try
     End Sub
+    ' Job: the market trades window (mode 5) lists the loaded markets and, for its market, turns a feed
+    ' update whose cumulative volume rose into a trade row (price, symbol, description, the volume's rise);
+    ' the first update of a symbol is its baseline.
+    <Fact>
+    Public Sub MarketTradesShowsTradeFromVolumeRise()
+        RunInMeldeTo("MarketTradesShowsTradeFromVolumeRiseBody")
+    End Sub
+
+    Private Shared Sub MarketTradesShowsTradeFromVolumeRiseBody()
+        Prepare()
+        Definitions.GetField("MyMarkets").SetValue(Nothing, New List(Of ZalriVio.Markets) From {
+            New ZalriVio.Markets With {.MarketID = 1, .MarketSymbol = "DFM", .MarketName = "Dubai Financial Market"}})
+        Master.GetMethod("BulidHashAtRunTime").Invoke(Nothing, Nothing)
+        Dim trades As New CYBENIX.frmMarketTrades With {.mymkt = "DFM", .OutCalled = True}
+        Try
+            trades.Show()
+            Windows.Forms.Application.DoEvents()
+            Assert.Equal("Dubai Financial Market", CType(Member(trades, "txtSymbol"), Windows.Forms.ComboBox).Text)
+
+            Dim update = Function(volume As String, price As String) New CYBENIX.frmMarketTrades.RowData With {.symbol = "EMAAR", .TickerId = "101", .cPrice = price, .mVolume = volume}
+            trades.ActionProcessRow(update("12,500,000", "8.20"))
+            trades.ActionProcessRow(update("12,500,500", "8.21"))
+            Dim rows As DataTable = trades.GetType().GetField("ds", Flags).GetValue(trades).MkP
+            Assert.Equal(1, rows.Rows.Count)
+            Assert.Equal({"8.21", "EMAAR", "Emaar Properties", "500"}, {rows.Rows(0)("Price"), rows.Rows(0)("Symbol"), rows.Rows(0)("Desc"), rows.Rows(0)("Qty")})
+        Finally
+            trades.Close()
+        End Try
+    End Sub
 End Class
