@@ -6,6 +6,8 @@ using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.ComponentModel;
+using System.Data;
+using System.Linq;
 using System.Windows.Forms;
 using System.Runtime.Serialization;
 using System.Text.RegularExpressions;
@@ -44,8 +46,22 @@ namespace Infragistics.Win.UltraWinGrid
             if (list == null) return null;
             var grid = Host as UltraGrid;
             if (grid != null && !grid.AllowsInsert(this)) return null;
-            var item = list.AddNew();
+            var item = list is DataView view ? AddTo(view) : list.AddNew();
             return ((UltraGrid)Host).Rows.For(item);
+        }
+
+        /// <summary>
+        /// A new row of a DataView goes into its table at once: Mono's DataView reports a row made by AddNew
+        /// twice (when made and when its edit ends), and the DataGridView shows a blank row for the second.
+        /// </summary>
+        private static object AddTo(DataView view)
+        {
+            var row = view.Table.NewRow();
+            view.Table.Rows.Add(row);
+            var item = view.Cast<DataRowView>().FirstOrDefault(v => v.Row == row);
+            if (item != null) return item;
+            view.Table.Rows.Remove(row); // hidden by the view's filter: made as before
+            return view.AddNew();
         }
         public string ColumnChooserCaption { get; set; }
         public int Index { get { return 0; } }

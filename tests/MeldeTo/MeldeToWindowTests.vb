@@ -177,6 +177,7 @@ Public Class MeldeToWindowTests
             Dim rows As DataTable = trades.GetType().GetField("ds", Flags).GetValue(trades).MkP
             Assert.Equal(1, rows.Rows.Count)
             Assert.Equal({"8.21", "EMAAR", "Emaar Properties", "500"}, {rows.Rows(0)("Price"), rows.Rows(0)("Symbol"), rows.Rows(0)("Desc"), rows.Rows(0)("Qty")})
+            Assert.Equal(1, CType(Member(trades, "Igrid1"), Windows.Forms.DataGridView).Rows.Count)
         Finally
             trades.Close()
         End Try
