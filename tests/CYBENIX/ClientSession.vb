@@ -4,8 +4,16 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
 
-''' <summary>Starts the stand-in server on free ports and signs in through frmLognew, as the user does (shared by the CYBENIX tests).</summary>
+''' <summary>Starts the stand-in server on free ports and signs in through frmLognew, as the user does (shared by the CYBENIX tests).
+''' The tests run in an application domain that reads CYBENIX.exe.config, as the program does: the depth and quote
+''' controls that CYBENIX takes from MeldeTo open their data service client by its endpoint settings.</summary>
 Public Class ClientSession
+    Private Shared ReadOnly Cybenix As AppDomain = TestDomain.Create("CYBENIX", "CYBENIX.exe.config")
+
+    Public Shared Sub RunInCybenix(owner As Type, body As String)
+        TestDomain.Run(Cybenix, owner, body)
+    End Sub
+
     Public Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
     Public Shared ReadOnly App As Assembly = Assembly.Load("CYBENIX")
     Public Shared ReadOnly Master As Type = App.GetType("CYBENIX.Master")
@@ -28,6 +36,9 @@ Public Class ClientSession
 
     ''' <summary>Types user, password, server and port into the login form and runs cmdok_Click up to its first await.</summary>
     Public Shared Function SignIn(httpPort As Integer) As Windows.Forms.Form
+        ' As the main window's Load does under Mono: no form installs its synchronization context on a pool
+        ' thread, where a web request's continuation would wait for a message loop that never runs.
+        Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False
         Dim login As Windows.Forms.Form = Activator.CreateInstance(App.GetType("CYBENIX.frmLognew"))
         Dim ctl = Function(name As String) CType(login.GetType().GetProperty(name, Flags).GetValue(login), Windows.Forms.Control)
         ctl("txtUserName").Text = "demo"

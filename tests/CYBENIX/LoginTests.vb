@@ -5,6 +5,10 @@ Public Class LoginTests
     ' through the XML-RPC authenticate call) and keeps the user id that the server gave.
     <Fact>
     Public Sub LoginFormSignsInAndKeepsTheServersUserId()
+        ClientSession.RunInCybenix(GetType(LoginTests), "LoginFormSignsInAndKeepsTheServersUserIdBody")
+    End Sub
+
+    Private Shared Sub LoginFormSignsInAndKeepsTheServersUserIdBody()
         Dim httpPort As Integer
         Dim server = ClientSession.StartServer(httpPort)
         Try

@@ -13,24 +13,10 @@ Public Class MeldeToWindowTests
     Private Shared ReadOnly Definitions As Type = Asm.GetType("MeldeTo.Definitions")
     Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
 
-    Private Shared ReadOnly Meldeto As AppDomain = AppDomain.CreateDomain("MeldeTo", Nothing,
-        New AppDomainSetup With {.ApplicationBase = Path.GetDirectoryName(GetType(MeldeToWindowTests).Assembly.Location), .ConfigurationFile = Path.Combine(Path.GetDirectoryName(GetType(MeldeToWindowTests).Assembly.Location), "MeldeTo.exe.config")})
+    Private Shared ReadOnly Meldeto As AppDomain = TestDomain.Create("MeldeTo", "MeldeTo.exe.config")
 
-    ''' <summary>Runs the named test body there; its failure comes back as text (xunit's exceptions do not cross domains).</summary>
     Private Shared Sub RunInMeldeTo(body As String)
-        Meldeto.SetData("body", body)
-        Meldeto.DoCallBack(AddressOf RunBody)
-        Dim failure = CStr(Meldeto.GetData("failure"))
-        If failure <> "" Then Assert.Fail(failure)
-    End Sub
-
-    Private Shared Sub RunBody()
-        Try
-            AppDomain.CurrentDomain.SetData("failure", "")
-            GetType(MeldeToWindowTests).GetMethod(CStr(AppDomain.CurrentDomain.GetData("body")), BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
-        Catch ex As TargetInvocationException
-            AppDomain.CurrentDomain.SetData("failure", ex.InnerException.ToString())
-        End Try
+        TestDomain.Run(Meldeto, GetType(MeldeToWindowTests), body)
     End Sub
 
     Private Shared Function Field(owner As Type, name As String) As Object

@@ -1,0 +1,68 @@
+Imports Xunit
+
+Public Class OrderTests
+    Private Shared Function Member(o As Object, name As String) As Object
+        Dim f = o.GetType().GetField(name, ClientSession.Flags)
+        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
+    End Function
+
+    ''' <summary>Reads the orders page (MasterAPIConnection.CallURLOrderApi2) and parses it into OrderList (OrderResults); gives the order's state (Pending, Filled or Cancelled, whatever the interface language).</summary>
+    Private Shared Function ListedStatus(conn As Object, orderId As Integer) As String
+        Dim url As String = conn.CallURLOrderApi2()
+        conn.OrderResults(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {url, False, "", 0, "", "", "", 10000, False, False}))
+        For Each o In CType(conn.OrderList, IEnumerable)
+            If o.OrderID = orderId Then Return [Enum].GetName(ClientSession.App.GetType("CYBENIX.OrderStates"), CInt(o.OrderState))
+        Next
+        Return Nothing
+    End Function
+
+    ' Job: a signed-in client places an order from the order console (doExecuteorderREST), sees it
+    ' in its orders list, cancels it and sees it cancelled there.
+    <Fact>
+    Public Sub PlacedOrderIsListedThenCancelled()
+        ClientSession.RunInCybenix(GetType(OrderTests), "PlacedOrderIsListedThenCancelledBody")
+    End Sub
+
+    Private Shared Sub PlacedOrderIsListedThenCancelledBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim app = ClientSession.App
+
+            Dim console As Object = Activator.CreateInstance(app.GetType("CYBENIX.frmConsol3"))
+            For Each kv In {"BuySell=1", "CustomerNumber=1001", "TickerId=101", "Expiry=1", "ExpireDay=0", "Instruction=0", "OrderSource=1", "custodian=0"}
+                console.GetType().GetField(kv.Split("="c)(0), ClientSession.Flags).SetValue(console, kv.Split("="c)(1))
+            Next
+            Member(console, "txtqty").Text = "100"
+            Member(console, "txtPrice").Text = "8.00"
+            console.GetType().GetMethod("doExecuteorderREST", ClientSession.Flags).Invoke(console, Nothing)
+            Dim placed As Object = ClientSession.Master.GetMethod("GetPlaceOrderResponse").Invoke(Nothing, New Object() {Member(console, "Response")})
+            Dim orderId As Integer = CInt(placed.OrderId)
+            Assert.True(orderId > 0, CStr(Member(console, "Response")))
+
+            Dim conn As Object = Activator.CreateInstance(app.GetType("CYBENIX.MasterAPIConnection"))
+            ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
+            Assert.Equal("Pending", ListedStatus(conn, orderId))
+
+            ' The market-making window cancels its parent order; its confirmation and the server's
+            ' answer are answered as the user would (Yes, then OK).
+            Dim algo As Object = Activator.CreateInstance(app.GetType("CYBENIX.frmMarketMakingAlgo"))
+            algo.GetType().GetField("ParentAlgoID", ClientSession.Flags).SetValue(algo, orderId.ToString)
+            Dim answer As New Windows.Forms.Timer With {.Interval = 100}
+            AddHandler answer.Tick, Sub()
+                                        For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray
+                                            If f.Modal Then f.DialogResult = Windows.Forms.DialogResult.Yes
+                                        Next
+                                    End Sub
+            answer.Start()
+            algo.GetType().GetMethod("BtnCancelOrders_Click", ClientSession.Flags).Invoke(algo, New Object() {Nothing, EventArgs.Empty})
+            answer.Stop()
+            algo.Dispose() ' here, not on the finalizer thread, where its drawing resources can no longer be freed
+
+            Assert.Equal("Cancelled", ListedStatus(conn, orderId))
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+End Class
