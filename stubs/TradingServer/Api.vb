@@ -204,7 +204,7 @@
         End Function
 
         Public Shared Function Xml(body As String) As Reply
-            Return New Reply(body, "text/xml; charset=UTF-8")
+            Return New Reply(body, "text/xml;charset=UTF-8") ' as the client's GetSKPage expects it for UTF-8 (else it reads code page 1256)
         End Function
         Public Shared Function Text(body As String) As Reply
             Return New Reply(body, "text/html; charset=UTF-8")
