@@ -6,8 +6,6 @@ using System.ComponentModel;
 
 namespace Infragistics.Win.UltraWinGrid
 {
-    public enum PosChanged { Moved, Sized, Swapped, HiddenStateChanged }
-
     public class BandEventArgs : EventArgs
     {
         public BandEventArgs(UltraGridBand band) { Band = band; }
@@ -30,20 +28,10 @@ namespace Infragistics.Win.UltraWinGrid
     }
     public delegate void CancelableCellEventHandler(object sender, CancelableCellEventArgs e);
 
-    public class AfterColPosChangedEventArgs : EventArgs
-    {
-        public AfterColPosChangedEventArgs(PosChanged posChanged, ColumnHeader[] columnHeaders) { PosChanged = posChanged; ColumnHeaders = columnHeaders; }
-        public PosChanged PosChanged { get; private set; }
-        public ColumnHeader[] ColumnHeaders { get; private set; }
-    }
+    public class AfterColPosChangedEventArgs : EventArgs { }
     public delegate void AfterColPosChangedEventHandler(object sender, AfterColPosChangedEventArgs e);
 
-    public class BeforeColPosChangedEventArgs : CancelEventArgs
-    {
-        public BeforeColPosChangedEventArgs(PosChanged posChanged, ColumnHeader[] columnHeaders) { PosChanged = posChanged; ColumnHeaders = columnHeaders; }
-        public PosChanged PosChanged { get; private set; }
-        public ColumnHeader[] ColumnHeaders { get; private set; }
-    }
+    public class BeforeColPosChangedEventArgs : CancelEventArgs { }
     public delegate void BeforeColPosChangedEventHandler(object sender, BeforeColPosChangedEventArgs e);
 
     public class BeforeColumnChooserDisplayedEventArgs : CancelEventArgs
@@ -117,11 +105,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
     public delegate void InitializeGroupByRowEventHandler(object sender, InitializeGroupByRowEventArgs e);
 
-    public class AfterGroupPosChangedEventArgs : EventArgs
-    {
-        public AfterGroupPosChangedEventArgs(PosChanged posChanged) { PosChanged = posChanged; }
-        public PosChanged PosChanged { get; private set; }
-    }
+    public class AfterGroupPosChangedEventArgs : EventArgs { }
     public delegate void AfterGroupPosChangedEventHandler(object sender, AfterGroupPosChangedEventArgs e);
 
     public class AfterHeaderCheckStateChangedEventArgs : EventArgs

@@ -178,11 +178,10 @@ namespace Infragistics.Win.UltraWinGrid
                 for (int i = e.RowIndex; i < e.RowIndex + e.RowCount && i < Rows.Count; i++) { var r = Rows[i]; r.ShowFiltered(r.IsFilteredOut, hiddenByFilter); }
             };
             base.Sorted += (s, e) => { if (DisplayLayout.Bands.Count > 0) AfterSortChange?.Invoke(this, new BandEventArgs(DisplayLayout.Bands[0])); };
-            base.ColumnDisplayIndexChanged += (s, e) => { if (headerDrag) ColumnPosChanged(PosChanged.Moved, e.Column); };
-            base.ColumnWidthChanged += (s, e) => { if (headerDrag) ColumnPosChanged(PosChanged.Sized, e.Column); };
+            base.ColumnDisplayIndexChanged += (s, e) => { if (headerDrag) ColumnPosChanged(e.Column); };
+            base.ColumnWidthChanged += (s, e) => { if (headerDrag) ColumnPosChanged(e.Column); };
             base.CellBeginEdit += (s, e) =>
             {
-                if (BeforeEnterEditMode != null) { var args = new CancelEventArgs(); BeforeEnterEditMode(this, args); if (args.Cancel) { e.Cancel = true; return; } }
                 BeginInvoke(new Action(() => AfterEnterEditMode?.Invoke(this, EventArgs.Empty)));
             };
             base.CellEndEdit += (s, e) => AfterExitEditMode?.Invoke(this, EventArgs.Empty);
@@ -249,14 +248,13 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         /// <summary>Raises BeforeColPosChanged and AfterColPosChanged for a column the user moved or sized.</summary>
-        private void ColumnPosChanged(PosChanged kind, DataGridViewColumn viewColumn)
+        private void ColumnPosChanged(DataGridViewColumn viewColumn)
         {
             if (DisplayLayout.Bands.Count == 0) return;
             var column = DisplayLayout.Bands[0].Columns.Find(viewColumn.Name);
             if (column == null) return;
-            var headers = new[] { column.Header };
-            BeforeColPosChanged?.Invoke(this, new BeforeColPosChangedEventArgs(kind, headers));
-            AfterColPosChanged?.Invoke(this, new AfterColPosChangedEventArgs(kind, headers));
+            BeforeColPosChanged?.Invoke(this, new BeforeColPosChangedEventArgs());
+            AfterColPosChanged?.Invoke(this, new AfterColPosChangedEventArgs());
         }
 
         /// <summary>BeforeCellActivate may keep a cell from becoming the current one.</summary>
@@ -306,7 +304,6 @@ namespace Infragistics.Win.UltraWinGrid
         public event AfterColPosChangedEventHandler AfterColPosChanged;
         public event BeforeColPosChangedEventHandler BeforeColPosChanged;
         public event BeforeColumnChooserDisplayedEventHandler BeforeColumnChooserDisplayed;
-        public event CancelEventHandler BeforeEnterEditMode;
         public event EventHandler AfterEnterEditMode;
         public event EventHandler AfterExitEditMode;
         public event CancelableCellEventHandler BeforeCellActivate;
@@ -416,7 +413,6 @@ namespace Infragistics.Win.UltraWinGrid
             get { return dataMember; }
             set { dataMember = value ?? ""; DisplayLayout.ResetBands(); base.DataMember = dataMember; }
         }
-        public void SetDataBinding(object source, string member) { dataSource = source; dataMember = member ?? ""; DisplayLayout.ResetBands(); base.DataSource = source; base.DataMember = dataMember; }
         public void DataBind() { OnBound(); }
 
         private CurrencyManager Manager
@@ -647,10 +643,9 @@ namespace Infragistics.Win.UltraWinGrid
                 SelectedIndex = -1;
                 Text = text;
                 InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
-                ListChanged?.Invoke(this, new ValueListChangedEventArgs(ValueListChangeType.Reset));
+                ListChanged?.Invoke(this, new ValueListChangedEventArgs());
             }
         }
-        public void SetDataBinding(object source, string member) { DataSource = source; }
         public void DataBind() { RefreshItems(); }
 
         private CurrencyManager Manager

@@ -97,25 +97,16 @@ namespace Infragistics.Win
         public UIElement Element { get; private set; }
     }
 
-    /// <summary>A property of a control's sub-object changed: its id and the object. It is also a
+    /// <summary>A property of a control's sub-object changed. It is also a
     /// System.ComponentModel.PropertyChangedEventArgs, so code under Infragistics.Win that names the
     /// property-change arguments of System.ComponentModel unqualified keeps working.</summary>
     public class PropertyChangedEventArgs : System.ComponentModel.PropertyChangedEventArgs
     {
         public PropertyChangedEventArgs(string propertyName) : base(propertyName) { }
-        public PropertyChangedEventArgs(object changedObject, object propId) : base(Convert.ToString(propId)) { ChangedObject = changedObject; PropId = propId; }
-        public object ChangedObject { get; private set; }
-        public object PropId { get; private set; }
     }
-
-    public enum ValueListChangeType { ItemAdded, ItemRemoved, ItemsCleared, Reset }
 
     /// <summary>A value list's items changed.</summary>
-    public class ValueListChangedEventArgs : EventArgs
-    {
-        public ValueListChangedEventArgs(ValueListChangeType changeType) { ChangeType = changeType; }
-        public ValueListChangeType ChangeType { get; private set; }
-    }
+    public class ValueListChangedEventArgs : EventArgs { }
     public delegate void ValueListChangedEventHandler(object sender, ValueListChangedEventArgs e);
 
     public class TextUIElement : UIElement
