@@ -24,46 +24,22 @@ namespace Infragistics.Win.UltraWinDock
     public enum DragWindowStyle { Default, Hatched, Outline, LayeredWindow }
     public enum WindowStyle { Default }
 
-    public class ControlPaneEventArgs : EventArgs
-    {
-        public ControlPaneEventArgs(DockableControlPane pane) { Pane = pane; }
-        public DockableControlPane Pane { get; private set; }
-    }
+    public class ControlPaneEventArgs : EventArgs { }
     public delegate void ControlPaneEventHandler(object sender, ControlPaneEventArgs e);
 
-    public class CancelablePaneEventArgs : CancelEventArgs
-    {
-        public CancelablePaneEventArgs(DockablePaneBase pane) { Pane = pane; }
-        public DockablePaneBase Pane { get; private set; }
-    }
+    public class CancelablePaneEventArgs : CancelEventArgs { }
     public delegate void CancelablePaneEventHandler(object sender, CancelablePaneEventArgs e);
 
-    public class PaneDisplayedEventArgs : EventArgs
-    {
-        public PaneDisplayedEventArgs(DockablePaneBase pane) { Pane = pane; }
-        public DockablePaneBase Pane { get; private set; }
-    }
+    public class PaneDisplayedEventArgs : EventArgs { }
     public delegate void PaneDisplayedEventHandler(object sender, PaneDisplayedEventArgs e);
 
-    public class PaneHiddenEventArgs : EventArgs
-    {
-        public PaneHiddenEventArgs(DockablePaneBase pane) { Pane = pane; }
-        public DockablePaneBase Pane { get; private set; }
-    }
+    public class PaneHiddenEventArgs : EventArgs { }
     public delegate void PaneHiddenEventHandler(object sender, PaneHiddenEventArgs e);
 
-    public class PaneButtonEventArgs : EventArgs
-    {
-        public PaneButtonEventArgs(DockablePaneBase pane) { Pane = pane; }
-        public DockablePaneBase Pane { get; private set; }
-    }
+    public class PaneButtonEventArgs : EventArgs { }
     public delegate void PaneButtonEventHandler(object sender, PaneButtonEventArgs e);
 
-    public class AfterNavigatorClosedEventArgs : EventArgs
-    {
-        public AfterNavigatorClosedEventArgs(DockablePaneBase pane) { Pane = pane; }
-        public DockablePaneBase Pane { get; private set; }
-    }
+    public class AfterNavigatorClosedEventArgs : EventArgs { }
     public delegate void AfterNavigatorClosedEventHandler(object sender, AfterNavigatorClosedEventArgs e);
 
     /// <summary>What a pane allows and how its caption looks.</summary>
@@ -153,7 +129,7 @@ namespace Infragistics.Win.UltraWinDock
                 var m = Manager;
                 if (m == null) return;
                 m.PaneChanged(this);
-                if (closed) m.OnPaneHidden(this); else m.OnPaneDisplayed(this);
+                if (closed) m.OnPaneHidden(); else m.OnPaneDisplayed();
             }
         }
 
@@ -316,8 +292,8 @@ namespace Infragistics.Win.UltraWinDock
         public void BeginInit() { initializing = true; }
         public void EndInit() { initializing = false; Arrange(); }
 
-        internal void OnPaneHidden(DockablePaneBase pane) { PaneHidden?.Invoke(this, new PaneHiddenEventArgs(pane)); }
-        internal void OnPaneDisplayed(DockablePaneBase pane) { PaneDisplayed?.Invoke(this, new PaneDisplayedEventArgs(pane)); }
+        internal void OnPaneHidden() { PaneHidden?.Invoke(this, new PaneHiddenEventArgs()); }
+        internal void OnPaneDisplayed() { PaneDisplayed?.Invoke(this, new PaneDisplayedEventArgs()); }
 
         /// <summary>Puts every area and its panes' windows in place on the host.</summary>
         internal void Arrange()
@@ -338,8 +314,8 @@ namespace Infragistics.Win.UltraWinDock
                     }
                     area.Tabs = new TabControl { Dock = DockStyle.Fill };
                     var tabs = area.Tabs;
-                    tabs.Selected += (s, e) => { var p = e.TabPage?.Tag as DockableControlPane; if (p != null) PaneActivate?.Invoke(this, new ControlPaneEventArgs(p)); };
-                    tabs.Deselected += (s, e) => { var p = e.TabPage?.Tag as DockableControlPane; if (p != null) PaneDeactivate?.Invoke(this, new ControlPaneEventArgs(p)); };
+                    tabs.Selected += (s, e) => { var p = e.TabPage?.Tag as DockableControlPane; if (p != null) PaneActivate?.Invoke(this, new ControlPaneEventArgs()); };
+                    tabs.Deselected += (s, e) => { var p = e.TabPage?.Tag as DockableControlPane; if (p != null) PaneDeactivate?.Invoke(this, new ControlPaneEventArgs()); };
                 }
                 foreach (var pane in panes)
                 {
