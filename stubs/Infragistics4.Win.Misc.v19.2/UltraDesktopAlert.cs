@@ -87,29 +87,26 @@ namespace Infragistics.Win.Misc
 
     public class AlertButtonClickedEventArgs : EventArgs
     {
-        public AlertButtonClickedEventArgs(UltraDesktopAlertButton button, DesktopAlertWindowInfo windowInfo) { Button = button; WindowInfo = windowInfo; CloseWindow = true; }
+        public AlertButtonClickedEventArgs(UltraDesktopAlertButton button) { Button = button; CloseWindow = true; }
         public UltraDesktopAlertButton Button { get; private set; }
-        public DesktopAlertWindowInfo WindowInfo { get; private set; }
         public bool CloseWindow { get; set; }
     }
     public delegate void AlertButtonClickedHandler(object sender, AlertButtonClickedEventArgs e);
 
     public class DesktopAlertLinkClickedEventArgs : EventArgs
     {
-        public DesktopAlertLinkClickedEventArgs(DesktopAlertLinkType linkType, LinkClickedEventArgs linkClickedArgs, DesktopAlertWindowInfo windowInfo)
-        { LinkType = linkType; LinkClickedArgs = linkClickedArgs; WindowInfo = windowInfo; CloseWindow = true; }
+        public DesktopAlertLinkClickedEventArgs(DesktopAlertLinkType linkType, LinkClickedEventArgs linkClickedArgs)
+        { LinkType = linkType; LinkClickedArgs = linkClickedArgs; CloseWindow = true; }
         public DesktopAlertLinkType LinkType { get; private set; }
         public LinkClickedEventArgs LinkClickedArgs { get; private set; }
-        public DesktopAlertWindowInfo WindowInfo { get; private set; }
         public bool CloseWindow { get; set; }
     }
     public delegate void DesktopAlertLinkClickedHandler(object sender, DesktopAlertLinkClickedEventArgs e);
 
     public class DesktopAlertClosingEventArgs : CancelEventArgs
     {
-        public DesktopAlertClosingEventArgs(DesktopAlertCloseReason closeReason, DesktopAlertWindowInfo windowInfo) { CloseReason = closeReason; WindowInfo = windowInfo; }
+        public DesktopAlertClosingEventArgs(DesktopAlertCloseReason closeReason) { CloseReason = closeReason; }
         public DesktopAlertCloseReason CloseReason { get; private set; }
-        public DesktopAlertWindowInfo WindowInfo { get; private set; }
     }
     public delegate void DesktopAlertClosingHandler(object sender, DesktopAlertClosingEventArgs e);
 
@@ -191,7 +188,7 @@ namespace Infragistics.Win.Misc
                 var alertButton = b;
                 button.Click += (s, e) =>
                 {
-                    var args = new AlertButtonClickedEventArgs(alertButton, winInfo);
+                    var args = new AlertButtonClickedEventArgs(alertButton);
                     AlertButtonClicked?.Invoke(this, args);
                     if (args.CloseWindow) CloseWindow(winInfo, DesktopAlertCloseReason.Programmatic);
                 };
@@ -228,7 +225,7 @@ namespace Infragistics.Win.Misc
             link.LinkClicked += (s, e) =>
             {
                 var linkArgs = new LinkClickedEventArgs(text, text);
-                var args = new DesktopAlertLinkClickedEventArgs(type, linkArgs, winInfo);
+                var args = new DesktopAlertLinkClickedEventArgs(type, linkArgs);
                 DesktopAlertLinkClicked?.Invoke(this, args);
                 if (linkArgs.OpenLink && Uri.IsWellFormedUriString(text, UriKind.Absolute)) System.Diagnostics.Process.Start(text);
                 if (args.CloseWindow) CloseWindow(winInfo, DesktopAlertCloseReason.Programmatic);
@@ -238,7 +235,7 @@ namespace Infragistics.Win.Misc
 
         private void CloseWindow(DesktopAlertWindowInfo winInfo, DesktopAlertCloseReason reason)
         {
-            var args = new DesktopAlertClosingEventArgs(reason, winInfo);
+            var args = new DesktopAlertClosingEventArgs(reason);
             DesktopAlertClosing?.Invoke(this, args);
             if (!args.Cancel) winInfo.Window.Close();
         }

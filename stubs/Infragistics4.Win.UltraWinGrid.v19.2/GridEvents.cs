@@ -83,20 +83,8 @@ namespace Infragistics.Win.UltraWinGrid
     }
     public delegate void ErrorEventHandler(object sender, ErrorEventArgs e);
 
-    public class ExternalSummaryValueEventArgs : EventArgs
-    {
-        public ExternalSummaryValueEventArgs(SummaryValue summaryValue) { SummaryValue = summaryValue; }
-        public SummaryValue SummaryValue { get; private set; }
-    }
+    public class ExternalSummaryValueEventArgs : EventArgs { }
     public delegate void ExternalSummaryValueEventHandler(object sender, ExternalSummaryValueEventArgs e);
-
-    /// <summary>The value of one summary over a rows collection.</summary>
-    public class SummaryValue
-    {
-        public SummaryValue(SummarySettings settings) { SummarySettings = settings; }
-        public SummarySettings SummarySettings { get; private set; }
-        public object Value { get; private set; }
-    }
 
     public class InitializeGroupByRowEventArgs : EventArgs
     {
