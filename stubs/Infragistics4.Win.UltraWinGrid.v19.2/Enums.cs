@@ -70,6 +70,7 @@ namespace Infragistics.Win.UltraWinGrid
     public enum UltraGridAction { EnterEditMode, ExitEditMode, NextRow, PrevRow, FirstRowInGrid, LastRowInGrid, ActivateCell, ScrollToFirstRow, LastRowLastCell, ExpandRow, BelowRow, AboveRow, AutoSizeColumns }
     public enum LabelPosition { Default, None, Top, Bottom, Left, Right, LabelOnly }
     public enum CardScrollbars { Default, None, Horizontal, Vertical, Both }
+    public enum CardStyle { Default, StandardLabels, MergedLabels, VariableHeight, Compressed }
     public enum UpdateMode { OnRowChange, OnCellChange, OnUpdate, OnRowChangeOrLostFocus, OnCellChangeOrLostFocus }
     public enum UseScrollWindow { None, OnlyIfNoScrollRegions, Always }
     public enum ViewStyle { SingleBand, MultiBand }

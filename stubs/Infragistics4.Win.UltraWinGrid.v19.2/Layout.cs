@@ -332,6 +332,8 @@ namespace Infragistics.Win.UltraWinGrid
     public class UltraGridCardSettings
     {
         public CardScrollbars CardScrollbars { get; set; }
+        public CardStyle Style { get; set; }
+        public int Width { get; set; }
         public bool ShowCaption { get; set; }
         public bool AllowSizing { get; set; }
     }

@@ -118,6 +118,7 @@ namespace Infragistics.Win
         public string Key { get; set; }
         public ValueListItemsCollection ValueListItems { get; private set; }
         public ValueListSortStyle SortStyle { get; set; }
+        public ValueListDisplayStyle DisplayStyle { get; set; }
 
         public ValueListItem FindStringExact(string text)
         {
@@ -125,6 +126,8 @@ namespace Infragistics.Win
             return null;
         }
     }
+
+    public enum ValueListDisplayStyle { Default, DisplayText, Picture, DisplayTextAndPicture, DataValue, DataValueAndPicture }
 }
 
 namespace Infragistics.Win

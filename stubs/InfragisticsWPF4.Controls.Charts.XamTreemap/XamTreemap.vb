@@ -1,7 +1,7 @@
 ' Stand-in for the Infragistics WPF treemap (XamTreemap, NodeBinder, TreemapNode,
 ' TreemapNodeClickEventArgs, ValueMapper): the members that 010_HMap's heatmapctl.xaml,
 ' HeatMap.xaml.vb and MyMapper.vb use. The map shows one node per item of ItemsSource, with the
-' text and child items that the NodeBinder for the item's type names, nested inside its
+' text, value and child items that the NodeBinder for the item's type names, nested inside its
 ' parent node (a plain nested layout, not sized by value) and styled by its ValueMappers; a right
 ' click on a node raises NodeMouseRightButtonDown.
 
@@ -37,6 +37,7 @@ Public Class XamTreemap
         Dim binder = NodeBinders.FirstOrDefault(Function(b) b.TargetTypeName = item.GetType().Name)
         If binder Is Nothing Then Return
         node.Header = ReadPath(item, binder.TextPath)
+        node.Value = Convert.ToDouble(If(ReadPath(item, binder.ValuePath), 0))
         node.ItemsSource = TryCast(ReadPath(item, binder.ItemsSourcePath), IEnumerable)
         For Each mapper In ValueMappers
             mapper.MapValue(node)
@@ -73,6 +74,8 @@ Public Class TreemapNode
     Friend Sub New(owner As XamTreemap)
         Me.owner = owner
     End Sub
+
+    Public Property Value As Double
 
     Public Property Fill As Brush
         Get
