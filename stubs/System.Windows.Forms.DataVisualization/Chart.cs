@@ -1,6 +1,6 @@
 // Stand-in for System.Windows.Forms.DataVisualization.Charting.Chart (.NET Framework assembly
 // System.Windows.Forms.DataVisualization), whose Mono build throws NotImplementedException: a control
-// that draws its chart areas itself (lines, splines, areas, columns, points, pies), with axis labels in
+// that draws its chart areas itself (lines, splines, spline areas, columns, pies), with axis labels in
 // the axis's format, grid lines, cursor lines, titles and one legend line. DataBind (also done before
 // the first paint after DataSource is set) reads each series' XValueMember and YValueMembers from the
 // rows of the DataSource; SaveImage draws the chart into a bitmap.
@@ -80,7 +80,7 @@ namespace System.Windows.Forms.DataVisualization.Charting
         /// <summary>A date or time held as text is read as a date when the series says its X values are dates or times.</summary>
         private static object XValue(object value, ChartValueType type)
         {
-            bool dates = type == ChartValueType.Time || type == ChartValueType.Date || type == ChartValueType.DateTime;
+            bool dates = type == ChartValueType.Time;
             if (dates && value is string text && DateTime.TryParse(text, CultureInfo.CurrentCulture, DateTimeStyles.None, out DateTime d)) return d;
             return value;
         }
@@ -150,8 +150,6 @@ namespace System.Windows.Forms.DataVisualization.Charting
             switch (d)
             {
                 case ChartDashStyle.Dash: return DashStyle.Dash;
-                case ChartDashStyle.DashDot: return DashStyle.DashDot;
-                case ChartDashStyle.DashDotDot: return DashStyle.DashDotDot;
                 case ChartDashStyle.Dot: return DashStyle.Dot;
                 default: return DashStyle.Solid;
             }
@@ -165,7 +163,7 @@ namespace System.Windows.Forms.DataVisualization.Charting
                 using (var b = new SolidBrush(back)) g.FillRectangle(b, r);
                 return;
             }
-            var mode = style == GradientStyle.LeftRight || style == GradientStyle.VerticalCenter ? LinearGradientMode.Horizontal : LinearGradientMode.Vertical;
+            var mode = style == GradientStyle.VerticalCenter ? LinearGradientMode.Horizontal : LinearGradientMode.Vertical;
             using (var b = new LinearGradientBrush(r, back, second, mode)) g.FillRectangle(b, r);
         }
 
@@ -180,7 +178,7 @@ namespace System.Windows.Forms.DataVisualization.Charting
                 var font = t.Font ?? Font;
                 float h = font.GetHeight(g) + 4;
                 var r = t.Docking == Docking.Bottom ? new RectangleF(rest.Left, rest.Bottom - h, rest.Width, h) : new RectangleF(rest.Left, rest.Top, rest.Width, h);
-                using (var b = new SolidBrush(t.ForeColor))
+                using (var b = new SolidBrush(Color.Black))
                 using (var sf = new StringFormat { Alignment = StringAlignment.Center, LineAlignment = StringAlignment.Center })
                     g.DrawString(t.Text, font, b, r, sf);
                 if (t.Docking == Docking.Bottom) rest.Height -= h; else { rest.Y += h; rest.Height -= h; }
@@ -201,9 +199,9 @@ namespace System.Windows.Forms.DataVisualization.Charting
             var items = new List<KeyValuePair<string, Color>>();
             foreach (var s in Series.Where(s => s.Enabled && (s.Legend == "" || s.Legend == legend.Name)))
             {
-                if (s.ChartType == SeriesChartType.Pie || s.ChartType == SeriesChartType.Doughnut)
+                if (s.ChartType == SeriesChartType.Pie)
                     for (int i = 0; i < s.Points.Count; i++)
-                        items.Add(new KeyValuePair<string, Color>(s.Points[i].LegendText != "" ? s.Points[i].LegendText : s.Points[i].AxisLabel, s.Points[i].Color.IsEmpty ? PaletteColor(i) : s.Points[i].Color));
+                        items.Add(new KeyValuePair<string, Color>(s.Points[i].LegendText != "" ? s.Points[i].LegendText : s.Points[i].AxisLabel, PaletteColor(i)));
                 else
                     items.Add(new KeyValuePair<string, Color>(s.LegendText != "" ? s.LegendText : s.Name, SeriesColor(s)));
             }
@@ -227,10 +225,10 @@ namespace System.Windows.Forms.DataVisualization.Charting
 
         private static string Format(double v, string format, ChartValueType type)
         {
-            if (type == ChartValueType.Time || type == ChartValueType.DateTime || type == ChartValueType.Date)
+            if (type == ChartValueType.Time)
             {
                 var d = DateTime.FromOADate(v);
-                return string.IsNullOrEmpty(format) ? (type == ChartValueType.Time ? d.ToString("HH:mm:ss") : type == ChartValueType.Date ? d.ToShortDateString() : d.ToString("g")) : d.ToString(format);
+                return string.IsNullOrEmpty(format) ? d.ToString("HH:mm:ss") : d.ToString(format);
             }
             return string.IsNullOrEmpty(format) ? Math.Round(v, 4).ToString(CultureInfo.CurrentCulture) : v.ToString(format, CultureInfo.CurrentCulture);
         }
@@ -238,7 +236,7 @@ namespace System.Windows.Forms.DataVisualization.Charting
         private void DrawArea(Graphics g, ChartArea area, RectangleF r, bool first)
         {
             var series = Series.Where(s => s.Enabled && (s.ChartArea == area.Name || (s.ChartArea == "" && first))).ToList();
-            var pie = series.FirstOrDefault(s => s.ChartType == SeriesChartType.Pie || s.ChartType == SeriesChartType.Doughnut);
+            var pie = series.FirstOrDefault(s => s.ChartType == SeriesChartType.Pie);
             if (pie != null) { DrawPie(g, pie, r); return; }
 
             float labelHeight = Font.GetHeight(g);
@@ -258,7 +256,7 @@ namespace System.Windows.Forms.DataVisualization.Charting
             if (xMin > xMax) { xMin = 0; xMax = 1; }
             if (yMin > yMax) { yMin = 0; yMax = 1; }
             if (area.AxisY.IsStartedFromZero && area.AxisY.ScaleBreakStyle.StartFromZero != StartFromZero.No) { yMin = Math.Min(0, yMin); yMax = Math.Max(0, yMax); }
-            bool columns = series.Any(s => s.ChartType == SeriesChartType.Column || s.ChartType == SeriesChartType.Bar);
+            bool columns = series.Any(s => s.ChartType == SeriesChartType.Column);
             if (columns || xMin == xMax) { xMin -= 0.5; xMax += 0.5; }
             if (yMin == yMax) { yMin -= 1; yMax += 1; }
             double pad = (yMax - yMin) * 0.05;
@@ -280,7 +278,7 @@ namespace System.Windows.Forms.DataVisualization.Charting
                     if (area.AxisY.MajorGrid.Enabled) g.DrawLine(grid, plot.Left, y, plot.Right, y);
                     if (area.AxisY.LabelStyle.Enabled)
                     {
-                        string label = Format(v, area.AxisY.LabelStyle.Format, ChartValueType.Double);
+                        string label = Format(v, area.AxisY.LabelStyle.Format, ChartValueType.Auto);
                         var size = g.MeasureString(label, Font);
                         g.DrawString(label, Font, text, plot.Left - size.Width - 2, y - size.Height / 2);
                     }
@@ -303,7 +301,7 @@ namespace System.Windows.Forms.DataVisualization.Charting
             using (var axis = new Pen(area.AxisX.LineColor)) g.DrawLine(axis, plot.Left, plot.Bottom, plot.Right, plot.Bottom);
             using (var axis = new Pen(area.AxisY.LineColor)) g.DrawLine(axis, plot.Left, plot.Top, plot.Left, plot.Bottom);
 
-            int columnSeries = series.Count(s => s.ChartType == SeriesChartType.Column || s.ChartType == SeriesChartType.Bar), columnIndex = 0;
+            int columnSeries = series.Count(s => s.ChartType == SeriesChartType.Column), columnIndex = 0;
             foreach (var s in series)
             {
                 var color = SeriesColor(s);
@@ -315,21 +313,13 @@ namespace System.Windows.Forms.DataVisualization.Charting
                     switch (s.ChartType)
                     {
                         case SeriesChartType.Column:
-                        case SeriesChartType.Bar:
                             float slot = plot.Width / (float)Math.Max(1, xMax - xMin) * 0.8f, w = slot / columnSeries;
                             float zero = py(Math.Max(yMin, Math.Min(yMax, 0)));
                             foreach (var p in pts)
                                 g.FillRectangle(brush, p.X - slot / 2 + columnIndex * w, Math.Min(p.Y, zero), w, Math.Abs(zero - p.Y));
                             columnIndex++;
                             break;
-                        case SeriesChartType.Point:
-                        case SeriesChartType.FastPoint:
-                        case SeriesChartType.Bubble:
-                            foreach (var p in pts) g.FillEllipse(brush, p.X - s.MarkerSize / 2f, p.Y - s.MarkerSize / 2f, s.MarkerSize, s.MarkerSize);
-                            break;
-                        case SeriesChartType.Area:
                         case SeriesChartType.SplineArea:
-                        case SeriesChartType.StackedArea:
                             if (pts.Length > 1)
                             {
                                 var poly = new List<PointF>(pts) { new PointF(pts[pts.Length - 1].X, plot.Bottom), new PointF(pts[0].X, plot.Bottom) };
@@ -345,7 +335,7 @@ namespace System.Windows.Forms.DataVisualization.Charting
             }
 
             foreach (var c in new[] { area.CursorX, area.CursorY }.Where(c => c.IsUserEnabled && !double.IsNaN(c.Position)))
-                using (var pen = new Pen(c.LineColor, c.LineWidth) { DashStyle = Dash(c.LineDashStyle) })
+                using (var pen = new Pen(Color.Red, c.LineWidth) { DashStyle = Dash(c.LineDashStyle) })
                 {
                     if (c == area.CursorX) g.DrawLine(pen, px(c.Position), plot.Top, px(c.Position), plot.Bottom);
                     else g.DrawLine(pen, plot.Left, py(c.Position), plot.Right, py(c.Position));
@@ -355,7 +345,7 @@ namespace System.Windows.Forms.DataVisualization.Charting
                     g.DrawRectangle(pen, plot.X, plot.Y, plot.Width, plot.Height);
         }
 
-        /// <summary>Slices in point order, each labelled with the series' Label (#PERCENT, #VALY, #VALX, #LEGENDTEXT).</summary>
+        /// <summary>Slices in point order, each labelled with the series' Label (#PERCENT).</summary>
         private void DrawPie(Graphics g, Series s, RectangleF r)
         {
             double total = s.Points.Sum(p => Math.Max(0, p.YValues[0]));
@@ -368,8 +358,8 @@ namespace System.Windows.Forms.DataVisualization.Charting
                 {
                     var p = s.Points[i];
                     float sweep = (float)(Math.Max(0, p.YValues[0]) / total * 360);
-                    using (var b = new SolidBrush(p.Color.IsEmpty ? PaletteColor(i) : p.Color)) g.FillPie(b, pie.X, pie.Y, pie.Width, pie.Height, start, sweep);
-                    string label = PointLabel(p.Label != "" ? p.Label : s.Label, p, total);
+                    using (var b = new SolidBrush(PaletteColor(i))) g.FillPie(b, pie.X, pie.Y, pie.Width, pie.Height, start, sweep);
+                    string label = PointLabel(s.Label, p, total);
                     if (label != "")
                     {
                         double mid = (start + sweep / 2) * Math.PI / 180;
@@ -400,9 +390,6 @@ namespace System.Windows.Forms.DataVisualization.Charting
                 return text;
             }
             label = Keyword(label, "#PERCENT", f => (p.YValues[0] / total).ToString(f == "" ? "P2" : f, CultureInfo.CurrentCulture));
-            label = Keyword(label, "#VALY", f => p.YValues[0].ToString(f, CultureInfo.CurrentCulture));
-            label = Keyword(label, "#VALX", f => p.AxisLabel != "" ? p.AxisLabel : p.XValue.ToString(f, CultureInfo.CurrentCulture));
-            label = Keyword(label, "#LEGENDTEXT", f => p.LegendText);
             return label;
         }
     }

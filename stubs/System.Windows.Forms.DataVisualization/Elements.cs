@@ -35,8 +35,6 @@ namespace System.Windows.Forms.DataVisualization.Charting
             return -1;
         }
 
-        public T FindByName(string name) { int i = IndexOf(name); return i < 0 ? null : this[i]; }
-
         protected override void InsertItem(int index, T item)
         {
             // An element added without a name gets the next free one of its kind (Series1, ChartArea1...).
@@ -57,7 +55,6 @@ namespace System.Windows.Forms.DataVisualization.Charting
     public class ChartAreaCollection : ChartNamedElementCollection<ChartArea>
     {
         internal ChartAreaCollection(Chart owner) : base(owner) { }
-        public ChartArea Add(string name) { var a = new ChartArea(name); Add(a); return a; }
     }
 
     public class SeriesCollection : ChartNamedElementCollection<Series>
@@ -187,7 +184,6 @@ namespace System.Windows.Forms.DataVisualization.Charting
         public bool AutoScroll { get; set; } = true;
         public ChartDashStyle LineDashStyle { get; set; } = ChartDashStyle.Solid;
         public int LineWidth { get; set; } = 1;
-        public Color LineColor { get; set; } = Color.Red;
         /// <summary>Step the position is rounded to (1 by default); 0 leaves it unrounded.</summary>
         public double Interval { get; set; } = 1;
         public double Position { get; set; } = double.NaN;
@@ -213,7 +209,7 @@ namespace System.Windows.Forms.DataVisualization.Charting
         public Color Color { get; set; } = Color.Empty;
         public int BorderWidth { get; set; } = 1;
         public string LegendText { get; set; } = "";
-        /// <summary>Text drawn on each point; keywords #VALY, #VALX, #PERCENT (with an optional {format}), #LEGENDTEXT.</summary>
+        /// <summary>Text drawn on each pie slice; the keyword #PERCENT (with an optional {format}) stands for its share.</summary>
         public string Label { get; set; } = "";
         public bool Enabled { get; set; } = true;
         public string XValueMember { get; set; } = "";
@@ -234,8 +230,6 @@ namespace System.Windows.Forms.DataVisualization.Charting
         public double[] YValues { get; set; } = new double[] { 0 };
         public string AxisLabel { get; set; } = "";
         public string LegendText { get; set; } = "";
-        public string Label { get; set; } = "";
-        public Color Color { get; set; } = Color.Empty;
     }
 
     public class DataPointCollection : Collection<DataPoint>
@@ -255,12 +249,6 @@ namespace System.Windows.Forms.DataVisualization.Charting
             return Count - 1;
         }
 
-        public int AddY(params object[] yValue)
-        {
-            Add(new DataPoint { YValues = Array.ConvertAll(yValue, ToDouble) });
-            Series.IsIndexed = true;
-            return Count - 1;
-        }
 
         internal static double ToDouble(object v)
         {
@@ -291,7 +279,6 @@ namespace System.Windows.Forms.DataVisualization.Charting
         public Title(string text) { Text = text; }
         public string Text { get; set; } = "";
         public Font Font { get; set; }
-        public Color ForeColor { get; set; } = Color.Black;
         public Docking Docking { get; set; } = Docking.Top;
         public ContentAlignment Alignment { get; set; } = ContentAlignment.MiddleCenter;
         public bool Visible { get; set; } = true;
