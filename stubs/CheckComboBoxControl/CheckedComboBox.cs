@@ -32,9 +32,6 @@ namespace CheckComboBoxControl
 
         public CheckedListBox.CheckedItemCollection CheckedItems { get { Fill(); return list.CheckedItems; } }
 
-        public CheckState GetItemCheckState(int index) { return index < states.Count ? states[index] : CheckState.Unchecked; }
-        public bool GetItemChecked(int index) { return GetItemCheckState(index) != CheckState.Unchecked; }
-        public void SetItemChecked(int index, bool value) { SetItemCheckState(index, value ? CheckState.Checked : CheckState.Unchecked); }
         public void SetItemCheckState(int index, CheckState state)
         {
             if (index < 0 || index >= Items.Count) throw new ArgumentOutOfRangeException(nameof(index));
