@@ -43,16 +43,10 @@ namespace CookComputing.XmlRpc
         WebHeaderCollection ResponseHeaders { get; }
     }
 
-    /// <summary>A fault reply of the server: its faultCode and faultString.</summary>
+    /// <summary>A fault reply of the server, with its faultString as the message.</summary>
     public class XmlRpcFaultException : Exception
     {
-        public XmlRpcFaultException(int faultCode, string faultString) : base(faultString)
-        {
-            FaultCode = faultCode;
-            FaultString = faultString;
-        }
-        public int FaultCode { get; }
-        public string FaultString { get; }
+        public XmlRpcFaultException(string faultString) : base(faultString) { }
     }
 
     public static class XmlRpcProxyGen
@@ -213,19 +207,14 @@ namespace CookComputing.XmlRpc
             XDocument doc = XDocument.Load(s);
             XElement root = doc.Root;
             if (root == null || root.Name.LocalName != "methodResponse")
-                throw new XmlRpcFaultException(0, "response is not an XML-RPC methodResponse");
+                throw new XmlRpcFaultException("response is not an XML-RPC methodResponse");
             XElement fault = root.Element("fault");
             if (fault != null)
             {
                 var f = ReadValue(fault.Element("value")) as Dictionary<string, object>;
-                int code = 0;
                 string text = "";
-                if (f != null)
-                {
-                    if (f.TryGetValue("faultCode", out object c)) code = Convert.ToInt32(c, CultureInfo.InvariantCulture);
-                    if (f.TryGetValue("faultString", out object t)) text = Convert.ToString(t, CultureInfo.InvariantCulture);
-                }
-                throw new XmlRpcFaultException(code, text);
+                if (f != null && f.TryGetValue("faultString", out object t)) text = Convert.ToString(t, CultureInfo.InvariantCulture);
+                throw new XmlRpcFaultException(text);
             }
             XElement value = root.Element("params")?.Element("param")?.Element("value");
             return value == null ? null : ReadValue(value);
