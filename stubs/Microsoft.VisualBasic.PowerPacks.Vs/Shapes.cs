@@ -65,9 +65,6 @@ namespace Microsoft.VisualBasic.PowerPacks
         public int X2 { get => _x2; set { _x2 = value; Changed(); } }
         public int Y2 { get => _y2; set { _y2 = value; Changed(); } }
 
-        public Point StartPoint { get => new Point(_x1, _y1); set { _x1 = value.X; _y1 = value.Y; Changed(); } }
-        public Point EndPoint { get => new Point(_x2, _y2); set { _x2 = value.X; _y2 = value.Y; Changed(); } }
-
         internal override Rectangle Bounds
         {
             get
@@ -86,14 +83,7 @@ namespace Microsoft.VisualBasic.PowerPacks
 
     public class OvalShape : Shape
     {
-        private Rectangle _box = new Rectangle(0, 0, 75, 23);
-
-        public Point Location { get => _box.Location; set { _box.Location = value; Changed(); } }
-        public Size Size { get => _box.Size; set { _box.Size = value; Changed(); } }
-        public int Left { get => _box.X; set { _box.X = value; Changed(); } }
-        public int Top { get => _box.Y; set { _box.Y = value; Changed(); } }
-        public int Width { get => _box.Width; set { _box.Width = value; Changed(); } }
-        public int Height { get => _box.Height; set { _box.Height = value; Changed(); } }
+        private readonly Rectangle _box = new Rectangle(0, 0, 75, 23);
 
         internal override Rectangle Bounds => new Rectangle(_box.X, _box.Y, _box.Width + 1, _box.Height + 1);
 
