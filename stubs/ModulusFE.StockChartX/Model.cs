@@ -34,7 +34,6 @@ namespace ModulusFE
         public Color? DownColor { get; set; }
         public bool UseEnhancedColoring { get; set; }
         public bool Visible { get; set; }
-        public int RecordCount { get { return Values.Count; } }
 
         /// <summary>The value of record <paramref name="index"/>, or Nothing.</summary>
         public double? this[int index] { get { return index >= 0 && index < Values.Count ? Values[index] : null; } }

@@ -103,7 +103,6 @@ namespace ModulusFE
         public int PanelsCount { get { return Panels.Count; } }
         public int RecordCount { get { return dates.Count; } }
         public int VisibleRecordCount { get; set; }
-        public List<DateTime> Dates { get { return new List<DateTime>(dates); } }
         public List<Indicator> IndicatorsCollection { get { return AllSeries.OfType<Indicator>().ToList(); } }
         public List<LineStudy> LineStudiesCollection { get { return new List<LineStudy>(studies); } }
 
@@ -376,7 +375,7 @@ namespace ModulusFE
 
 namespace ModulusFE.Controls
 {
-    /// <summary>A colour picking window: OnOK is raised when the user accepts SelectedColor.</summary>
+    /// <summary>A colour picking window: OnOK is raised when the user picks a colour.</summary>
     public class ColorDialog : Window
     {
         public ColorDialog()
@@ -388,13 +387,12 @@ namespace ModulusFE.Controls
             {
                 var c = (Color)p.GetValue(null);
                 var b = new Button { Width = 20, Height = 20, Background = new SolidColorBrush(c), ToolTip = p.Name };
-                b.Click += (s, e) => { SelectedColor = c; OnOK?.Invoke(this, EventArgs.Empty); DialogResult = true; };
+                b.Click += (s, e) => { OnOK?.Invoke(this, EventArgs.Empty); DialogResult = true; };
                 panel.Children.Add(b);
             }
             Content = panel;
         }
 
         public event EventHandler OnOK;
-        public Color SelectedColor { get; set; }
     }
 }
