@@ -20,8 +20,6 @@ namespace SuperSocket.SocketBase.Config
 {
     public class ServerConfig
     {
-        /// <summary>"Any" (all interfaces), "IPv6Any", or an address to listen on.</summary>
-        public string Ip { get; set; } = "Any";
         public int Port { get; set; }
         public int MaxRequestLength { get; set; } = 1024;
         public int SendBufferSize { get; set; } = 2048;
@@ -37,25 +35,23 @@ namespace SuperSocket.SocketBase.Protocol
         string Key { get; }
     }
 
-    /// <summary>One received line: the first word is the key, the rest the body, split on spaces into parameters.</summary>
+    /// <summary>One received line: the first word is the key, the rest the body.</summary>
     public class StringRequestInfo : IRequestInfo
     {
-        public StringRequestInfo(string key, string body, string[] parameters)
+        public StringRequestInfo(string key, string body)
         {
             Key = key;
             Body = body;
-            Parameters = parameters;
         }
         public string Key { get; }
         public string Body { get; }
-        public string[] Parameters { get; }
 
         internal static StringRequestInfo Parse(string line)
         {
             int space = line.IndexOf(' ');
             string key = space < 0 ? line : line.Substring(0, space);
             string body = space < 0 ? "" : line.Substring(space + 1);
-            return new StringRequestInfo(key, body, body.Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries));
+            return new StringRequestInfo(key, body);
         }
     }
 }
@@ -64,15 +60,10 @@ namespace SuperSocket.SocketBase
 {
     public enum CloseReason
     {
-        Unknown = 0,
         ServerShutdown = 1,
         ClientClosing = 2,
-        ServerClosing = 3,
-        ApplicationError = 4,
         SocketError = 5,
-        TimeOut = 6,
-        ProtocolError = 7,
-        InternalError = 8
+        ProtocolError = 7
     }
 
     public delegate void SessionHandler<TAppSession>(TAppSession session);
@@ -89,15 +80,12 @@ namespace SuperSocket.SocketBase
         private int _closed;
 
         public string SessionID { get; private set; }
-        public IPEndPoint RemoteEndPoint { get; private set; }
-        public bool Connected => _closed == 0;
 
         internal void Initialize(TcpClient client)
         {
             _client = client;
             _stream = client.GetStream();
             SessionID = Guid.NewGuid().ToString();
-            RemoteEndPoint = client.Client.RemoteEndPoint as IPEndPoint;
         }
 
         internal Stream Stream => _stream;
@@ -113,8 +101,6 @@ namespace SuperSocket.SocketBase
             lock (_sendLock)
                 _stream.Write(data, 0, data.Length);
         }
-
-        public virtual void Close() => CloseCore();
 
         /// <returns>True the first time only.</returns>
         internal bool CloseCore()
@@ -143,8 +129,6 @@ namespace SuperSocket.SocketBase
         public event SessionHandler<TAppSession> NewSessionConnected;
         public event SessionHandler<TAppSession, CloseReason> SessionClosed;
 
-        public ServerConfig Config => _config;
-
         public bool Setup(ServerConfig config)
         {
             if (config == null || config.Port <= 0 || config.Port > 65535) return false;
@@ -155,10 +139,9 @@ namespace SuperSocket.SocketBase
         public bool Start()
         {
             if (_config == null || _running) return false;
-            IPAddress ip = _config.Ip == "Any" ? IPAddress.Any : _config.Ip == "IPv6Any" ? IPAddress.IPv6Any : IPAddress.Parse(_config.Ip);
             try
             {
-                _listener = new TcpListener(ip, _config.Port);
+                _listener = new TcpListener(IPAddress.Any, _config.Port);
                 _listener.Start();
             }
             catch (SocketException)
