@@ -9,17 +9,13 @@ Namespace System.DirectoryServices.AccountManagement
     Public Enum ContextType
         Machine = 0
         Domain = 1
-        ApplicationDirectory = 2
     End Enum
 
     Public Class PrincipalContext
         Implements IDisposable
 
-        Public ReadOnly Property ContextType As ContextType
-
         Public Sub New(contextType As ContextType)
             If contextType <> ContextType.Machine Then Throw New NotSupportedException("Only the machine's own account store can be reached here.")
-            Me.ContextType = contextType
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
