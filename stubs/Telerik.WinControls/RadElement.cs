@@ -11,8 +11,6 @@ namespace Telerik.WinControls
 {
     public enum RadAutoSizeMode
     {
-        Auto,
-        FitToAvailableSize,
         WrapAroundChildren
     }
 
