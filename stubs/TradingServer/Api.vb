@@ -503,7 +503,6 @@
             o.CustodianId = If(q("apiCustodianId") = "", "0", q("apiCustodianId"))
             o.Source = If(q("apiOrderSource") = "", "1", q("apiOrderSource"))
             o.SubUserId = If(q("apiSubUserId") = "", "0", q("apiSubUserId"))
-            o.TextTag = q("apiTextTag58")
             ' Take-profit and stop-loss prices come back as triggers tied to the order.
             For Each tp In {Tuple.Create("apiTriggerTakeProfitPx", "apiTPLimit", o.Side = 1), Tuple.Create("apiTriggerStopLossPx", "apiSLLimit", o.Side <> 1)}
                 Dim px = Store.Num(q(tp.Item1))

@@ -257,15 +257,12 @@ Imports System.Xml
             Return r
         End Function
 
-        ''' <summary>The system settings and the feed's address, as an XML table of name/value rows.</summary>
+        ''' <summary>The feed's address, as an XML table of name/value rows.</summary>
         Private Function GeneralSettings() As String
             Dim sb As New StringBuilder("<GeneralSettings>")
             Dim add = Sub(n As String, v As String) sb.Append("<Setting><name>").Append(System.Security.SecurityElement.Escape(n)).Append("</name><value>").Append(System.Security.SecurityElement.Escape(v)).Append("</value></Setting>")
             add("StreamServer", "127.0.0.1") : add("StreamPort", FeedPort.ToString)
             add("StreamOrderServer", "127.0.0.1") : add("StreamOrderPort", FeedPort.ToString)
-            SyncLock S.Lock
-                For Each kv In S.Settings : add(kv.Key, kv.Value) : Next
-            End SyncLock
             Return sb.Append("</GeneralSettings>").ToString
         End Function
     End Class

@@ -68,7 +68,7 @@
         Public Id As Integer, UserId As Integer, TickerId As Integer, Side As Integer, Qty As Double, Price As Double
         Public Status As String = "Pending", Created As DateTime, ExpiryId As String = "1", ExpiryDays As String = "0"
         Public InstructionId As String = "0", MinQty As String = "0", MaxFloor As String = "0", StopPx As Double
-        Public CustodianId As String = "0", SubUserId As String = "0", Source As String = "1", TextTag As String = ""
+        Public CustodianId As String = "0", SubUserId As String = "0", Source As String = "1"
         Public Modified As Boolean, Seq As Long, RejectReason As String = ""
         Public Fills As New List(Of KeyValuePair(Of Double, Double))   ' quantity, price
 
