@@ -5,6 +5,5 @@ namespace Telerik.WinControls.Themes
 {
     public class Office2013LightTheme : System.ComponentModel.Component
     {
-        public string ThemeName => "Office2013Light";
     }
 }
