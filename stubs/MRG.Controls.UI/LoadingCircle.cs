@@ -9,7 +9,7 @@ namespace MRG.Controls.UI
 {
     public class LoadingCircle : Control
     {
-        public enum StylePresets { MacOSX, Firefox, IE7, Custom }
+        public enum StylePresets { MacOSX, Custom }
 
         private readonly Timer timer = new Timer();
         private int step;
@@ -47,8 +47,6 @@ namespace MRG.Controls.UI
                 switch (value)
                 {
                     case StylePresets.MacOSX: InnerCircleRadius = 5; OuterCircleRadius = 11; NumberSpoke = 12; SpokeThickness = 2; break;
-                    case StylePresets.Firefox: InnerCircleRadius = 6; OuterCircleRadius = 7; NumberSpoke = 9; SpokeThickness = 4; break;
-                    case StylePresets.IE7: InnerCircleRadius = 8; OuterCircleRadius = 9; NumberSpoke = 24; SpokeThickness = 4; break;
                 }
                 Invalidate();
             }
