@@ -12,14 +12,12 @@ Namespace ExtendedWebBrowser2
         Inherits CancelEventArgs
 
         Public ReadOnly Property Url As Uri
-        Public ReadOnly Property Frame As String
         ''' <summary>For a new window: the automation object of the browser that opens it.</summary>
         Public Property AutomationObject As Object
 
-        Public Sub New(ByVal automation As Object, ByVal url As Uri, ByVal frame As String)
+        Public Sub New(ByVal automation As Object, ByVal url As Uri)
             Me.AutomationObject = automation
             Me.Url = url
-            Me.Frame = frame
         End Sub
     End Class
 
@@ -41,7 +39,7 @@ Namespace ExtendedWebBrowser2
         End Property
 
         Protected Overrides Sub OnNavigating(ByVal e As WebBrowserNavigatingEventArgs)
-            Dim args As New BrowserExtendedNavigatingEventArgs(Nothing, e.Url, e.TargetFrameName)
+            Dim args As New BrowserExtendedNavigatingEventArgs(Nothing, e.Url)
             RaiseEvent StartNavigate(Me, args)
             If args.Cancel Then
                 e.Cancel = True
@@ -99,7 +97,7 @@ Namespace ExtendedWebBrowser2
             Public Sub NewWindow3(ByRef ppDisp As Object, ByRef Cancel As Boolean, ByVal dwFlags As UInteger, ByVal bstrUrlContext As String, ByVal bstrUrl As String) Implements DWebBrowserEvents2.NewWindow3
                 Dim target As Uri = Nothing
                 Uri.TryCreate(bstrUrl, UriKind.RelativeOrAbsolute, target)
-                Dim args As New BrowserExtendedNavigatingEventArgs(ppDisp, target, Nothing)
+                Dim args As New BrowserExtendedNavigatingEventArgs(ppDisp, target)
                 browser.OnStartNewWindow(args)
                 Cancel = args.Cancel
                 ppDisp = args.AutomationObject
