@@ -1,8 +1,8 @@
 // Stand-in for the ActiveX Internet Explorer browser control's .NET wrapper (assembly AxInterop.SHDocVw,
 // namespace AxSHDocVw), which needs COM and is not to be had. 015's frmSKbrow docks an AxWebBrowser in
-// its form, sets its OcxState from the form's resources and handles BeforeNavigate2 and Enter. This one
-// is the WinForms WebBrowser: BeforeNavigate2 is raised before each navigation, with the address and
-// target frame, and a handler that sets cancel stops it. Enter is raised when the control takes the
+// its form, sets its OcxState from the form's resources and handles BeforeNavigate2 and Enter (both
+// handlers are empty). This one is the WinForms WebBrowser: BeforeNavigate2 is raised before each
+// navigation (its arguments carry nothing the handler reads). Enter is raised when the control takes the
 // focus, and Enabled is the control's own, as in the ActiveX wrapper (the WinForms browser refuses
 // both). There is no COM control state to restore, so OcxState is kept as given (null when the
 // resources hold none).
@@ -14,15 +14,6 @@ namespace AxSHDocVw
 {
     public class DWebBrowserEvents2_BeforeNavigate2Event
     {
-        public object uRL;
-        public object targetFrameName;
-        public bool cancel;
-        public DWebBrowserEvents2_BeforeNavigate2Event(object uRL, object targetFrameName, bool cancel)
-        {
-            this.uRL = uRL;
-            this.targetFrameName = targetFrameName;
-            this.cancel = cancel;
-        }
     }
 
     public delegate void DWebBrowserEvents2_BeforeNavigate2EventHandler(object sender, DWebBrowserEvents2_BeforeNavigate2Event e);
@@ -49,13 +40,7 @@ namespace AxSHDocVw
 
         protected override void OnNavigating(WebBrowserNavigatingEventArgs e)
         {
-            var args = new DWebBrowserEvents2_BeforeNavigate2Event(e.Url == null ? "" : e.Url.ToString(), e.TargetFrameName, false);
-            BeforeNavigate2?.Invoke(this, args);
-            if (args.cancel)
-            {
-                e.Cancel = true;
-                return;
-            }
+            BeforeNavigate2?.Invoke(this, new DWebBrowserEvents2_BeforeNavigate2Event());
             base.OnNavigating(e);
         }
     }
