@@ -13,21 +13,13 @@ using System.Windows.Forms;
 
 namespace AxMSWinsockLib
 {
+    /// <summary>The arguments of DataArrival and Error: their handlers read none of the control's fields.</summary>
     public class DMSWinsockControlEvents_DataArrivalEvent
     {
-        public int bytesTotal;
-        public DMSWinsockControlEvents_DataArrivalEvent(int bytesTotal) { this.bytesTotal = bytesTotal; }
     }
 
     public class DMSWinsockControlEvents_ErrorEvent
     {
-        public short number;
-        public string description;
-        public DMSWinsockControlEvents_ErrorEvent(short number, string description)
-        {
-            this.number = number;
-            this.description = description;
-        }
     }
 
     public delegate void DMSWinsockControlEvents_DataArrivalEventHandler(object sender, DMSWinsockControlEvents_DataArrivalEvent e);
@@ -130,7 +122,7 @@ namespace AxMSWinsockLib
                 {
                     int total;
                     lock (_lock) total = (int)_received.Length;
-                    if (total > 0) DataArrival?.Invoke(this, new DMSWinsockControlEvents_DataArrivalEvent(total));
+                    if (total > 0) DataArrival?.Invoke(this, new DMSWinsockControlEvents_DataArrivalEvent());
                 });
                 Read(client, buffer);
             }, null);
@@ -143,8 +135,7 @@ namespace AxMSWinsockLib
                 if (client != _client) return;
                 _state = sckError;
             }
-            short number = (short)(ex is SocketException se ? se.ErrorCode : 0);
-            Raise(() => Error?.Invoke(this, new DMSWinsockControlEvents_ErrorEvent(number, ex.Message)));
+            Raise(() => Error?.Invoke(this, new DMSWinsockControlEvents_ErrorEvent()));
         }
 
         /// <summary>Hands over all that has arrived so far, as a byte array, and empties the buffer.</summary>
