@@ -149,7 +149,7 @@ namespace Dart.Sockets
         /// <summary>Raises Error for an exception caught on a worker thread.</summary>
         public void Marshal(Exception ex)
         {
-            Raise(() => { EventHandler<ErrorEventArgs> h = Error; if (h != null) h(this, new ErrorEventArgs(ex)); });
+            Raise(() => { EventHandler<ErrorEventArgs> h = Error; if (h != null) h(this, new ErrorEventArgs()); });
         }
 
         private void SetState(ConnectionState value)

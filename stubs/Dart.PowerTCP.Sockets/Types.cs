@@ -93,10 +93,9 @@ namespace Dart.Sockets
         public Data Data { get; private set; }
     }
 
+    /// <summary>The arguments of Error; no handler reads the exception, so they carry none.</summary>
     public class ErrorEventArgs : EventArgs
     {
-        public ErrorEventArgs(Exception exception) { Exception = exception; }
-        public Exception Exception { get; private set; }
     }
 
     public class UserStateEventArgs : EventArgs
