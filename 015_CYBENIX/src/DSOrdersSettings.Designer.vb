@@ -131,15 +131,6 @@ Partial Public Class DSOrdersSettings
                 Return CType(Me.Rows(index), OrdrListSettingsRow)
             End Get
         End Property
-        Public Overloads Sub AddOrdrListSettingsRow(ByVal row As OrdrListSettingsRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddOrdrListSettingsRow(ByVal [OrderID] As String, ByVal [OrderType] As String, ByVal [ExpiryId] As String, ByVal [ExpiryDate] As String, ByVal [InstructionID] As String, ByVal [OrderSource] As String, ByVal [Custodian] As String, ByVal [SubUserID] As String, ByVal [DisclosedQty] As String, ByVal [Notes] As String) As OrdrListSettingsRow
-            Dim rowOrdrListSettingsRow As OrdrListSettingsRow = CType(Me.NewRow, OrdrListSettingsRow)
-            rowOrdrListSettingsRow.ItemArray = New Object() {[OrderID], [OrderType], [ExpiryId], [ExpiryDate], [InstructionID], [OrderSource], [Custodian], [SubUserID], [DisclosedQty], [Notes]}
-            Me.Rows.Add(rowOrdrListSettingsRow)
-            Return rowOrdrListSettingsRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As OrdrListSettingsDataTable = CType(MyBase.Clone, OrdrListSettingsDataTable)
             cln.InitVars
@@ -182,18 +173,12 @@ Partial Public Class DSOrdersSettings
             Me.columnNotes = New Global.System.Data.DataColumn("Notes", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNotes)
         End Sub
-        Public Function NewOrdrListSettingsRow() As OrdrListSettingsRow
-            Return CType(Me.NewRow, OrdrListSettingsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New OrdrListSettingsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(OrdrListSettingsRow)
         End Function
-        Public Sub RemoveOrdrListSettingsRow(ByVal row As OrdrListSettingsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class OrdrListSettingsRow

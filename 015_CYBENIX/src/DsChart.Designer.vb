@@ -92,18 +92,12 @@ Partial Public Class DsChart
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewchartDataRow() As chartDataRow
-            Return CType(Me.NewRow, chartDataRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New chartDataRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(chartDataRow)
         End Function
-        Public Sub RemovechartDataRow(ByVal row As chartDataRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class chartDataRow

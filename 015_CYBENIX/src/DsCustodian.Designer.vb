@@ -146,18 +146,12 @@ Partial Public Class DsCustodian
             Me.columnUserId = New Global.System.Data.DataColumn("UserId", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnUserId)
         End Sub
-        Public Function NewDtCustodianRow() As DtCustodianRow
-            Return CType(Me.NewRow, DtCustodianRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtCustodianRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtCustodianRow)
         End Function
-        Public Sub RemoveDtCustodianRow(ByVal row As DtCustodianRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtCustodianRow

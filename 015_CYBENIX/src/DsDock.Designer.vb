@@ -82,15 +82,6 @@ Partial Public Class DsDock
                 Return CType(Me.Rows(index), Grid3Row)
             End Get
         End Property
-        Public Overloads Sub AddGrid3Row(ByVal row As Grid3Row)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddGrid3Row() As Grid3Row
-            Dim rowGrid3Row As Grid3Row = CType(Me.NewRow, Grid3Row)
-            rowGrid3Row.ItemArray = New Object() {}
-            Me.Rows.Add(rowGrid3Row)
-            Return rowGrid3Row
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As Grid3DataTable = CType(MyBase.Clone, Grid3DataTable)
             cln.InitVars
@@ -103,18 +94,12 @@ Partial Public Class DsDock
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewGrid3Row() As Grid3Row
-            Return CType(Me.NewRow, Grid3Row)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New Grid3Row(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(Grid3Row)
         End Function
-        Public Sub RemoveGrid3Row(ByVal row As Grid3Row)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class Grid3Row
@@ -160,15 +145,6 @@ Partial Public Class DsDock
                 Return CType(Me.Rows(index), Grid4Row)
             End Get
         End Property
-        Public Overloads Sub AddGrid4Row(ByVal row As Grid4Row)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddGrid4Row() As Grid4Row
-            Dim rowGrid4Row As Grid4Row = CType(Me.NewRow, Grid4Row)
-            rowGrid4Row.ItemArray = New Object() {}
-            Me.Rows.Add(rowGrid4Row)
-            Return rowGrid4Row
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As Grid4DataTable = CType(MyBase.Clone, Grid4DataTable)
             cln.InitVars
@@ -181,18 +157,12 @@ Partial Public Class DsDock
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewGrid4Row() As Grid4Row
-            Return CType(Me.NewRow, Grid4Row)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New Grid4Row(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(Grid4Row)
         End Function
-        Public Sub RemoveGrid4Row(ByVal row As Grid4Row)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class Grid4Row

@@ -161,18 +161,12 @@ Partial Public Class DsNINs
             Me.columnmarketId = New Global.System.Data.DataColumn("marketId", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnmarketId)
         End Sub
-        Public Function NewDsNinsRow() As DsNinsRow
-            Return CType(Me.NewRow, DsNinsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DsNinsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DsNinsRow)
         End Function
-        Public Sub RemoveDsNinsRow(ByVal row As DsNinsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DsNinsRow
@@ -332,18 +326,12 @@ Partial Public Class DsNINs
             Me.columnAllowMargin = New Global.System.Data.DataColumn("AllowMargin", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAllowMargin)
         End Sub
-        Public Function NewDsGroupsRow() As DsGroupsRow
-            Return CType(Me.NewRow, DsGroupsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DsGroupsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DsGroupsRow)
         End Function
-        Public Sub RemoveDsGroupsRow(ByVal row As DsGroupsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DsGroupsRow
@@ -497,18 +485,12 @@ Partial Public Class DsNINs
             Me.columnPhoneDesc = New Global.System.Data.DataColumn("PhoneDesc", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnPhoneDesc)
         End Sub
-        Public Function NewDsPhoneRow() As DsPhoneRow
-            Return CType(Me.NewRow, DsPhoneRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DsPhoneRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DsPhoneRow)
         End Function
-        Public Sub RemoveDsPhoneRow(ByVal row As DsPhoneRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DsPhoneRow
@@ -647,18 +629,12 @@ Partial Public Class DsNINs
             Me.columnMarketID = New Global.System.Data.DataColumn("MarketID", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarketID)
         End Sub
-        Public Function NewDsCnumberRow() As DsCnumberRow
-            Return CType(Me.NewRow, DsCnumberRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DsCnumberRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DsCnumberRow)
         End Function
-        Public Sub RemoveDsCnumberRow(ByVal row As DsCnumberRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DsCnumberRow

@@ -110,18 +110,12 @@ Partial Public Class DsNews
             Me.columnNews = New Global.System.Data.DataColumn("News", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNews)
         End Sub
-        Public Function NewDtNewsRow() As DtNewsRow
-            Return CType(Me.NewRow, DtNewsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtNewsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtNewsRow)
         End Function
-        Public Sub RemoveDtNewsRow(ByVal row As DtNewsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtNewsRow

@@ -223,15 +223,6 @@ Partial Public Class DsNorvaRel
                 Return CType(Me.Rows(index), DtTickersRow)
             End Get
         End Property
-        Public Overloads Sub AddDtTickersRow(ByVal row As DtTickersRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtTickersRow(ByVal [TickerID] As String, ByVal [MarketID] As String, ByVal [SymbolAlias] As String, ByVal [Description] As String, ByVal [LimitUp] As String, ByVal [LimitDown] As String, ByVal [pClose] As String, ByVal [High] As String, ByVal [Low] As String, ByVal [Bid] As String, ByVal [BidVol] As String, ByVal [Offer] As String, ByVal [OfferVol] As String, ByVal [cPrice] As String, ByVal [Trades] As String, ByVal [Percent] As String, ByVal [mVolume] As String, ByVal [mValue] As String, ByVal [vChange] As String, ByVal [Symbol] As String, ByVal [ArabicDescription] As String, ByVal [MktSym] As String) As DtTickersRow
-            Dim rowDtTickersRow As DtTickersRow = CType(Me.NewRow, DtTickersRow)
-            rowDtTickersRow.ItemArray = New Object() {[TickerID], [MarketID], [SymbolAlias], [Description], [LimitUp], [LimitDown], [pClose], [High], [Low], [Bid], [BidVol], [Offer], [OfferVol], [cPrice], [Trades], [Percent], [mVolume], [mValue], [vChange], [Symbol], [ArabicDescription], [MktSym]}
-            Me.Rows.Add(rowDtTickersRow)
-            Return rowDtTickersRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtTickersDataTable = CType(MyBase.Clone, DtTickersDataTable)
             cln.InitVars
@@ -312,18 +303,12 @@ Partial Public Class DsNorvaRel
             ' The custom watchlist files keep their row order in SortOrder (WatchList2 sorts on it).
             MyBase.Columns.Add(New Global.System.Data.DataColumn("SortOrder", GetType(Integer), Nothing, Global.System.Data.MappingType.Element))
         End Sub
-        Public Function NewDtTickersRow() As DtTickersRow
-            Return CType(Me.NewRow, DtTickersRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtTickersRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtTickersRow)
         End Function
-        Public Sub RemoveDtTickersRow(ByVal row As DtTickersRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtTickersRow
@@ -645,15 +630,6 @@ Partial Public Class DsNorvaRel
                 Return CType(Me.Rows(index), DtMKTRow)
             End Get
         End Property
-        Public Overloads Sub AddDtMKTRow(ByVal row As DtMKTRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtMKTRow(ByVal [MarketID] As String, ByVal [MKTSym] As String) As DtMKTRow
-            Dim rowDtMKTRow As DtMKTRow = CType(Me.NewRow, DtMKTRow)
-            rowDtMKTRow.ItemArray = New Object() {[MarketID], [MKTSym]}
-            Me.Rows.Add(rowDtMKTRow)
-            Return rowDtMKTRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtMKTDataTable = CType(MyBase.Clone, DtMKTDataTable)
             cln.InitVars
@@ -672,18 +648,12 @@ Partial Public Class DsNorvaRel
             Me.columnMKTSym = New Global.System.Data.DataColumn("MKTSym", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMKTSym)
         End Sub
-        Public Function NewDtMKTRow() As DtMKTRow
-            Return CType(Me.NewRow, DtMKTRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtMKTRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtMKTRow)
         End Function
-        Public Sub RemoveDtMKTRow(ByVal row As DtMKTRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtMKTRow

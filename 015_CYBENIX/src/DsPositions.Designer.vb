@@ -400,18 +400,12 @@ Partial Public Class DsPositions
             Me.columnID.AutoIncrement = True
             Me.columnID.AutoIncrementSeed = 1
         End Sub
-        Public Function NewDtPositionsRow() As DtPositionsRow
-            Return CType(Me.NewRow, DtPositionsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtPositionsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtPositionsRow)
         End Function
-        Public Sub RemoveDtPositionsRow(ByVal row As DtPositionsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtPositionsRow

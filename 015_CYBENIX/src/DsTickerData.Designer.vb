@@ -105,15 +105,6 @@ Partial Public Class DsTickerData
                 Return CType(Me.Rows(index), DtBrokersRow)
             End Get
         End Property
-        Public Overloads Sub AddDtBrokersRow(ByVal row As DtBrokersRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtBrokersRow(ByVal [BrokerID] As String, ByVal [BName] As String) As DtBrokersRow
-            Dim rowDtBrokersRow As DtBrokersRow = CType(Me.NewRow, DtBrokersRow)
-            rowDtBrokersRow.ItemArray = New Object() {[BrokerID], [BName]}
-            Me.Rows.Add(rowDtBrokersRow)
-            Return rowDtBrokersRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtBrokersDataTable = CType(MyBase.Clone, DtBrokersDataTable)
             cln.InitVars
@@ -132,18 +123,12 @@ Partial Public Class DsTickerData
             Me.columnBName = New Global.System.Data.DataColumn("BName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnBName)
         End Sub
-        Public Function NewDtBrokersRow() As DtBrokersRow
-            Return CType(Me.NewRow, DtBrokersRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtBrokersRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtBrokersRow)
         End Function
-        Public Sub RemoveDtBrokersRow(ByVal row As DtBrokersRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtBrokersRow
@@ -225,15 +210,6 @@ Partial Public Class DsTickerData
                 Return CType(Me.Rows(index), GroupsRow)
             End Get
         End Property
-        Public Overloads Sub AddGroupsRow(ByVal row As GroupsRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddGroupsRow(ByVal [GroupID] As String, ByVal [GName] As String) As GroupsRow
-            Dim rowGroupsRow As GroupsRow = CType(Me.NewRow, GroupsRow)
-            rowGroupsRow.ItemArray = New Object() {[GroupID], [GName]}
-            Me.Rows.Add(rowGroupsRow)
-            Return rowGroupsRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As GroupsDataTable = CType(MyBase.Clone, GroupsDataTable)
             cln.InitVars
@@ -252,18 +228,12 @@ Partial Public Class DsTickerData
             Me.columnGName = New Global.System.Data.DataColumn("GName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnGName)
         End Sub
-        Public Function NewGroupsRow() As GroupsRow
-            Return CType(Me.NewRow, GroupsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New GroupsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(GroupsRow)
         End Function
-        Public Sub RemoveGroupsRow(ByVal row As GroupsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class GroupsRow
@@ -351,15 +321,6 @@ Partial Public Class DsTickerData
                 Return CType(Me.Rows(index), DtMKTRow)
             End Get
         End Property
-        Public Overloads Sub AddDtMKTRow(ByVal row As DtMKTRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtMKTRow(ByVal [MarketID] As String, ByVal [MKTSym] As String, ByVal [MarketSymbol] As String) As DtMKTRow
-            Dim rowDtMKTRow As DtMKTRow = CType(Me.NewRow, DtMKTRow)
-            rowDtMKTRow.ItemArray = New Object() {[MarketID], [MKTSym], [MarketSymbol]}
-            Me.Rows.Add(rowDtMKTRow)
-            Return rowDtMKTRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtMKTDataTable = CType(MyBase.Clone, DtMKTDataTable)
             cln.InitVars
@@ -381,18 +342,12 @@ Partial Public Class DsTickerData
             Me.columnMarketSymbol = New Global.System.Data.DataColumn("MarketSymbol", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarketSymbol)
         End Sub
-        Public Function NewDtMKTRow() As DtMKTRow
-            Return CType(Me.NewRow, DtMKTRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtMKTRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtMKTRow)
         End Function
-        Public Sub RemoveDtMKTRow(ByVal row As DtMKTRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtMKTRow

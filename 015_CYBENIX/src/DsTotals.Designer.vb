@@ -175,18 +175,12 @@ Partial Public Class DsTotals
             Me.columnAvgComm = New Global.System.Data.DataColumn("AvgComm", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAvgComm)
         End Sub
-        Public Function NewDtTotalsRow() As DtTotalsRow
-            Return CType(Me.NewRow, DtTotalsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtTotalsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtTotalsRow)
         End Function
-        Public Sub RemoveDtTotalsRow(ByVal row As DtTotalsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtTotalsRow
@@ -421,18 +415,12 @@ Partial Public Class DsTotals
             Me.columnAvgComm = New Global.System.Data.DataColumn("AvgComm", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAvgComm)
         End Sub
-        Public Function NewDtDailyTotalsRow() As DtDailyTotalsRow
-            Return CType(Me.NewRow, DtDailyTotalsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtDailyTotalsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtDailyTotalsRow)
         End Function
-        Public Sub RemoveDtDailyTotalsRow(ByVal row As DtDailyTotalsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtDailyTotalsRow

@@ -256,15 +256,6 @@ Partial Public Class DsUsersSub
                 Return CType(Me.Rows(index), DtUsersRow)
             End Get
         End Property
-        Public Overloads Sub AddDtUsersRow(ByVal row As DtUsersRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtUsersRow(ByVal [UserId] As String, ByVal [UserName] As String) As DtUsersRow
-            Dim rowDtUsersRow As DtUsersRow = CType(Me.NewRow, DtUsersRow)
-            rowDtUsersRow.ItemArray = New Object() {[UserId], [UserName]}
-            Me.Rows.Add(rowDtUsersRow)
-            Return rowDtUsersRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtUsersDataTable = CType(MyBase.Clone, DtUsersDataTable)
             cln.InitVars
@@ -283,18 +274,12 @@ Partial Public Class DsUsersSub
             Me.columnUserName = New Global.System.Data.DataColumn("UserName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnUserName)
         End Sub
-        Public Function NewDtUsersRow() As DtUsersRow
-            Return CType(Me.NewRow, DtUsersRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtUsersRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtUsersRow)
         End Function
-        Public Sub RemoveDtUsersRow(ByVal row As DtUsersRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtUsersRow

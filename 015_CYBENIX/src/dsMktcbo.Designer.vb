@@ -110,18 +110,12 @@ Partial Public Class dsMktcbo
             Me.columnMarket = New Global.System.Data.DataColumn("Market", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarket)
         End Sub
-        Public Function NewMKTRow() As MKTRow
-            Return CType(Me.NewRow, MKTRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New MKTRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(MKTRow)
         End Function
-        Public Sub RemoveMKTRow(ByVal row As MKTRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class MKTRow
