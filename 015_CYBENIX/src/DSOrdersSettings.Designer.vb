@@ -284,18 +284,6 @@ Partial Public Class DSOrdersSettings
                 Me(Me.tableOrdrListSettings.SubUserIDColumn) = value
             End Set
         End Property
-        Public Property [DisclosedQty]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableOrdrListSettings.DisclosedQtyColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'DisclosedQty' in table 'OrdrListSettings' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableOrdrListSettings.DisclosedQtyColumn) = value
-            End Set
-        End Property
         Public Property [Notes]() As String
             Get
                 Try

@@ -125,18 +125,6 @@ Partial Public Class DsNews
             MyBase.New(rb)
             Me.tableDtNews = CType(Me.Table, DtNewsDataTable)
         End Sub
-        Public Property [NewsDate]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtNews.NewsDateColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'NewsDate' in table 'DtNews' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtNews.NewsDateColumn) = value
-            End Set
-        End Property
         Public Property [News]() As String
             Get
                 Try
