@@ -50,17 +50,10 @@ Partial Public Class WatchList2
             DirectCast(WlGrid.DisplayLayout.Bands(0).Columns(2).Header, Infragistics.Win.UltraWinGrid.HeaderBase).Appearance.ImageVAlign = Infragistics.Win.VAlign.Middle
 
             Try
-                Dim progress As New Infragistics.Win.UltraWinProgressBar.UltraProgressBar
-                progress.Text = "[Value] %"
-                progress.UseOsThemes = Infragistics.Win.DefaultableBoolean.[False]
-                progress.UseAppStyling = False
-                progress.FillAppearance.BackColor = Color.Green
-                progress.Appearance.BackColor = Color.Red
-                progress.Appearance.ForeColor = Color.White
                 WlGrid.DisplayLayout.Bands(0).Columns("CMAP").CellAppearance.ThemedElementAlpha = Infragistics.Win.Alpha.Opaque
                 WlGrid.DisplayLayout.Bands(0).Columns("CMAP").CellAppearance.BackColor = Color.Red
                 WlGrid.DisplayLayout.Bands(0).Columns("CMAP").CellAppearance.BorderColor = Color.White
-                WlGrid.DisplayLayout.Bands(0).Columns("CMAP").EditorComponent = progress
+                CreateCashMapProgressBar()
             Catch ex As Exception
 
             End Try
