@@ -71,15 +71,6 @@ Partial Public Class DsChart
                 Return CType(Me.Rows(index), chartDataRow)
             End Get
         End Property
-        Public Overloads Sub AddchartDataRow(ByVal row As chartDataRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddchartDataRow() As chartDataRow
-            Dim rowchartDataRow As chartDataRow = CType(Me.NewRow, chartDataRow)
-            rowchartDataRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowchartDataRow)
-            Return rowchartDataRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As chartDataDataTable = CType(MyBase.Clone, chartDataDataTable)
             cln.InitVars

@@ -107,9 +107,6 @@ Partial Public Class DsCustodian
                 Return CType(Me.Rows(index), DtCustodianRow)
             End Get
         End Property
-        Public Overloads Sub AddDtCustodianRow(ByVal row As DtCustodianRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtCustodianRow(ByVal [default] As String, ByVal [custodianId] As String, ByVal [marketId] As String, ByVal [englishName] As String, ByVal [arabicName] As String, ByVal [UserId] As String) As DtCustodianRow
             Dim rowDtCustodianRow As DtCustodianRow = CType(Me.NewRow, DtCustodianRow)
             rowDtCustodianRow.ItemArray = New Object() {[default], [custodianId], [marketId], [englishName], [arabicName], [UserId]}

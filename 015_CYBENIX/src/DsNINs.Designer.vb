@@ -128,9 +128,6 @@ Partial Public Class DsNINs
                 Return CType(Me.Rows(index), DsNinsRow)
             End Get
         End Property
-        Public Overloads Sub AddDsNinsRow(ByVal row As DsNinsRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDsNinsRow(ByVal [UserID] As String, ByVal [fieldValue] As String, ByVal [fieldDesc] As String, ByVal [marketId] As String) As DsNinsRow
             Dim rowDsNinsRow As DsNinsRow = CType(Me.NewRow, DsNinsRow)
             rowDsNinsRow.ItemArray = New Object() {[UserID], [fieldValue], [fieldDesc], [marketId]}
@@ -290,9 +287,6 @@ Partial Public Class DsNINs
                 Return CType(Me.Rows(index), DsGroupsRow)
             End Get
         End Property
-        Public Overloads Sub AddDsGroupsRow(ByVal row As DsGroupsRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDsGroupsRow(ByVal [GroupUserID] As String, ByVal [groupUserFullName] As String, ByVal [nameSuffix] As String, ByVal [duplicateOfUserId] As String, ByVal [AllowMargin] As String) As DsGroupsRow
             Dim rowDsGroupsRow As DsGroupsRow = CType(Me.NewRow, DsGroupsRow)
             rowDsGroupsRow.ItemArray = New Object() {[GroupUserID], [groupUserFullName], [nameSuffix], [duplicateOfUserId], [AllowMargin]}
@@ -455,9 +449,6 @@ Partial Public Class DsNINs
                 Return CType(Me.Rows(index), DsPhoneRow)
             End Get
         End Property
-        Public Overloads Sub AddDsPhoneRow(ByVal row As DsPhoneRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDsPhoneRow(ByVal [UserID] As String, ByVal [PhoneNumber] As String, ByVal [PhoneDesc] As String) As DsPhoneRow
             Dim rowDsPhoneRow As DsPhoneRow = CType(Me.NewRow, DsPhoneRow)
             rowDsPhoneRow.ItemArray = New Object() {[UserID], [PhoneNumber], [PhoneDesc]}
@@ -596,9 +587,6 @@ Partial Public Class DsNINs
                 Return CType(Me.Rows(index), DsCnumberRow)
             End Get
         End Property
-        Public Overloads Sub AddDsCnumberRow(ByVal row As DsCnumberRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDsCnumberRow(ByVal [UserID] As String, ByVal [CNumber] As String, ByVal [Desc] As String, ByVal [MarketID] As String) As DsCnumberRow
             Dim rowDsCnumberRow As DsCnumberRow = CType(Me.NewRow, DsCnumberRow)
             rowDsCnumberRow.ItemArray = New Object() {[UserID], [CNumber], [Desc], [MarketID]}

@@ -83,9 +83,6 @@ Partial Public Class DsNews
                 Return CType(Me.Rows(index), DtNewsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtNewsRow(ByVal row As DtNewsRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtNewsRow(ByVal [NewsDate] As String, ByVal [News] As String) As DtNewsRow
             Dim rowDtNewsRow As DtNewsRow = CType(Me.NewRow, DtNewsRow)
             rowDtNewsRow.ItemArray = New Object() {[NewsDate], [News]}

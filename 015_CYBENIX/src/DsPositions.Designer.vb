@@ -275,9 +275,6 @@ Partial Public Class DsPositions
                 Return CType(Me.Rows(index), DtPositionsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtPositionsRow(ByVal row As DtPositionsRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtPositionsRow(ByVal [Symbol] As String, ByVal [MKT] As String, ByVal [Shares] As String, ByVal [Price] As String, ByVal [Value] As String, ByVal [avg_cost] As String, ByVal [total_cost] As String, ByVal [Profit] As String, ByVal [sub_user_id] As String, ByVal [Custodian] As String, ByVal [ContractSize] As String, ByVal [reserved] As String, ByVal [available] As String, ByVal [custodianName] As String, ByVal [TP] As String, ByVal [TPQty] As String, ByVal [SL] As String, ByVal [SLQty] As String, ByVal [TakeProfit] As String, ByVal [StopLoss] As String, ByVal [BEP] As String, ByVal [LastBid] As String, ByVal [LastAsk] As String, ByVal [LastVolume] As String, ByVal [MarginPaid] As String, ByVal [Per] As String, ByVal [Dir] As String, ByVal [Desc] As String, ByVal [PLPer] As String, ByVal [PendingQuantity] As String, ByVal [ActualCost] As String, ByVal [OnBuyOnSell] As String, ByVal [AverageCostComm] As String) As DtPositionsRow
             Dim rowDtPositionsRow As DtPositionsRow = CType(Me.NewRow, DtPositionsRow)
             rowDtPositionsRow.ItemArray = New Object() {Nothing, [Symbol], [MKT], [Shares], [Price], [Value], [avg_cost], [total_cost], [Profit], [sub_user_id], [Custodian], [ContractSize], [reserved], [available], [custodianName], [TP], [TPQty], [SL], [SLQty], [TakeProfit], [StopLoss], [BEP], [LastBid], [LastAsk], [LastVolume], [MarginPaid], [Per], [Dir], [Desc], [PLPer], [PendingQuantity], [ActualCost], [OnBuyOnSell], [AverageCostComm]}

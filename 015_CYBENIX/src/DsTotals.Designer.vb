@@ -130,9 +130,6 @@ Partial Public Class DsTotals
                 Return CType(Me.Rows(index), DtTotalsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtTotalsRow(ByVal row As DtTotalsRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtTotalsRow(ByVal [MKT] As String, ByVal [Currncy] As String, ByVal [TotalBuy] As String, ByVal [TotalSell] As String, ByVal [Net] As String, ByVal [Commission] As String, ByVal [TotalValue] As String, ByVal [AvgComm] As String) As DtTotalsRow
             Dim rowDtTotalsRow As DtTotalsRow = CType(Me.NewRow, DtTotalsRow)
             rowDtTotalsRow.ItemArray = New Object() {[MKT], [Currncy], [TotalBuy], [TotalSell], [Net], [Commission], [TotalValue], [AvgComm]}
@@ -370,9 +367,6 @@ Partial Public Class DsTotals
                 Return CType(Me.Rows(index), DtDailyTotalsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtDailyTotalsRow(ByVal row As DtDailyTotalsRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtDailyTotalsRow(ByVal [MKT] As String, ByVal [Currncy] As String, ByVal [TotalBuy] As String, ByVal [TotalSell] As String, ByVal [Net] As String, ByVal [Commission] As String, ByVal [TotalValue] As String, ByVal [AvgComm] As String) As DtDailyTotalsRow
             Dim rowDtDailyTotalsRow As DtDailyTotalsRow = CType(Me.NewRow, DtDailyTotalsRow)
             rowDtDailyTotalsRow.ItemArray = New Object() {[MKT], [Currncy], [TotalBuy], [TotalSell], [Net], [Commission], [TotalValue], [AvgComm]}

@@ -106,9 +106,6 @@ Partial Public Class DsUsersSub
                 Return CType(Me.Rows(index), DtSubUserRow)
             End Get
         End Property
-        Public Overloads Sub AddDtSubUserRow(ByVal row As DtSubUserRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtSubUserRow(ByVal [UserId] As String, ByVal [SubID] As String, ByVal [nameEn] As String, ByVal [nameAr] As String) As DtSubUserRow
             Dim rowDtSubUserRow As DtSubUserRow = CType(Me.NewRow, DtSubUserRow)
             rowDtSubUserRow.ItemArray = New Object() {[UserId], [SubID], [nameEn], [nameAr]}

@@ -83,9 +83,6 @@ Partial Public Class dsMktcbo
                 Return CType(Me.Rows(index), MKTRow)
             End Get
         End Property
-        Public Overloads Sub AddMKTRow(ByVal row As MKTRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddMKTRow(ByVal [MarketID] As String, ByVal [Market] As String) As MKTRow
             Dim rowMKTRow As MKTRow = CType(Me.NewRow, MKTRow)
             rowMKTRow.ItemArray = New Object() {[MarketID], [Market]}
