@@ -47,15 +47,6 @@ Partial Public Class DsChart
             Me.InitClass
             Me.EndInit
         End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
-        End Sub
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
             Me.InitVars
@@ -71,15 +62,6 @@ Partial Public Class DsChart
                 Return CType(Me.Rows(index), chartDataRow)
             End Get
         End Property
-        Public Overloads Sub AddchartDataRow(ByVal row As chartDataRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddchartDataRow() As chartDataRow
-            Dim rowchartDataRow As chartDataRow = CType(Me.NewRow, chartDataRow)
-            rowchartDataRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowchartDataRow)
-            Return rowchartDataRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As chartDataDataTable = CType(MyBase.Clone, chartDataDataTable)
             cln.InitVars
@@ -92,18 +74,12 @@ Partial Public Class DsChart
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewchartDataRow() As chartDataRow
-            Return CType(Me.NewRow, chartDataRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New chartDataRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(chartDataRow)
         End Function
-        Public Sub RemovechartDataRow(ByVal row As chartDataRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class chartDataRow

@@ -53,15 +53,6 @@ Partial Public Class DsCustodian
             Me.InitClass
             Me.EndInit
         End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
-        End Sub
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
             Me.InitVars
@@ -107,9 +98,6 @@ Partial Public Class DsCustodian
                 Return CType(Me.Rows(index), DtCustodianRow)
             End Get
         End Property
-        Public Overloads Sub AddDtCustodianRow(ByVal row As DtCustodianRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtCustodianRow(ByVal [default] As String, ByVal [custodianId] As String, ByVal [marketId] As String, ByVal [englishName] As String, ByVal [arabicName] As String, ByVal [UserId] As String) As DtCustodianRow
             Dim rowDtCustodianRow As DtCustodianRow = CType(Me.NewRow, DtCustodianRow)
             rowDtCustodianRow.ItemArray = New Object() {[default], [custodianId], [marketId], [englishName], [arabicName], [UserId]}
@@ -146,18 +134,12 @@ Partial Public Class DsCustodian
             Me.columnUserId = New Global.System.Data.DataColumn("UserId", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnUserId)
         End Sub
-        Public Function NewDtCustodianRow() As DtCustodianRow
-            Return CType(Me.NewRow, DtCustodianRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtCustodianRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtCustodianRow)
         End Function
-        Public Sub RemoveDtCustodianRow(ByVal row As DtCustodianRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtCustodianRow

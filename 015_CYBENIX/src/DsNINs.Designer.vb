@@ -84,15 +84,6 @@ Partial Public Class DsNINs
             Me.InitClass
             Me.EndInit
         End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
-        End Sub
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
             Me.InitVars
@@ -128,9 +119,6 @@ Partial Public Class DsNINs
                 Return CType(Me.Rows(index), DsNinsRow)
             End Get
         End Property
-        Public Overloads Sub AddDsNinsRow(ByVal row As DsNinsRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDsNinsRow(ByVal [UserID] As String, ByVal [fieldValue] As String, ByVal [fieldDesc] As String, ByVal [marketId] As String) As DsNinsRow
             Dim rowDsNinsRow As DsNinsRow = CType(Me.NewRow, DsNinsRow)
             rowDsNinsRow.ItemArray = New Object() {[UserID], [fieldValue], [fieldDesc], [marketId]}
@@ -161,18 +149,12 @@ Partial Public Class DsNINs
             Me.columnmarketId = New Global.System.Data.DataColumn("marketId", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnmarketId)
         End Sub
-        Public Function NewDsNinsRow() As DsNinsRow
-            Return CType(Me.NewRow, DsNinsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DsNinsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DsNinsRow)
         End Function
-        Public Sub RemoveDsNinsRow(ByVal row As DsNinsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DsNinsRow
@@ -247,15 +229,6 @@ Partial Public Class DsNINs
             Me.InitClass
             Me.EndInit
         End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
-        End Sub
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
             Me.InitVars
@@ -296,9 +269,6 @@ Partial Public Class DsNINs
                 Return CType(Me.Rows(index), DsGroupsRow)
             End Get
         End Property
-        Public Overloads Sub AddDsGroupsRow(ByVal row As DsGroupsRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDsGroupsRow(ByVal [GroupUserID] As String, ByVal [groupUserFullName] As String, ByVal [nameSuffix] As String, ByVal [duplicateOfUserId] As String, ByVal [AllowMargin] As String) As DsGroupsRow
             Dim rowDsGroupsRow As DsGroupsRow = CType(Me.NewRow, DsGroupsRow)
             rowDsGroupsRow.ItemArray = New Object() {[GroupUserID], [groupUserFullName], [nameSuffix], [duplicateOfUserId], [AllowMargin]}
@@ -332,18 +302,12 @@ Partial Public Class DsNINs
             Me.columnAllowMargin = New Global.System.Data.DataColumn("AllowMargin", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAllowMargin)
         End Sub
-        Public Function NewDsGroupsRow() As DsGroupsRow
-            Return CType(Me.NewRow, DsGroupsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DsGroupsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DsGroupsRow)
         End Function
-        Public Sub RemoveDsGroupsRow(ByVal row As DsGroupsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DsGroupsRow
@@ -428,15 +392,6 @@ Partial Public Class DsNINs
             Me.InitClass
             Me.EndInit
         End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
-        End Sub
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
             Me.InitVars
@@ -467,9 +422,6 @@ Partial Public Class DsNINs
                 Return CType(Me.Rows(index), DsPhoneRow)
             End Get
         End Property
-        Public Overloads Sub AddDsPhoneRow(ByVal row As DsPhoneRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDsPhoneRow(ByVal [UserID] As String, ByVal [PhoneNumber] As String, ByVal [PhoneDesc] As String) As DsPhoneRow
             Dim rowDsPhoneRow As DsPhoneRow = CType(Me.NewRow, DsPhoneRow)
             rowDsPhoneRow.ItemArray = New Object() {[UserID], [PhoneNumber], [PhoneDesc]}
@@ -497,18 +449,12 @@ Partial Public Class DsNINs
             Me.columnPhoneDesc = New Global.System.Data.DataColumn("PhoneDesc", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnPhoneDesc)
         End Sub
-        Public Function NewDsPhoneRow() As DsPhoneRow
-            Return CType(Me.NewRow, DsPhoneRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DsPhoneRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DsPhoneRow)
         End Function
-        Public Sub RemoveDsPhoneRow(ByVal row As DsPhoneRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DsPhoneRow
@@ -570,15 +516,6 @@ Partial Public Class DsNINs
             Me.InitClass
             Me.EndInit
         End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
-        End Sub
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
             Me.InitVars
@@ -614,9 +551,6 @@ Partial Public Class DsNINs
                 Return CType(Me.Rows(index), DsCnumberRow)
             End Get
         End Property
-        Public Overloads Sub AddDsCnumberRow(ByVal row As DsCnumberRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDsCnumberRow(ByVal [UserID] As String, ByVal [CNumber] As String, ByVal [Desc] As String, ByVal [MarketID] As String) As DsCnumberRow
             Dim rowDsCnumberRow As DsCnumberRow = CType(Me.NewRow, DsCnumberRow)
             rowDsCnumberRow.ItemArray = New Object() {[UserID], [CNumber], [Desc], [MarketID]}
@@ -647,18 +581,12 @@ Partial Public Class DsNINs
             Me.columnMarketID = New Global.System.Data.DataColumn("MarketID", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarketID)
         End Sub
-        Public Function NewDsCnumberRow() As DsCnumberRow
-            Return CType(Me.NewRow, DsCnumberRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DsCnumberRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DsCnumberRow)
         End Function
-        Public Sub RemoveDsCnumberRow(ByVal row As DsCnumberRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DsCnumberRow

@@ -49,15 +49,6 @@ Partial Public Class DsNews
             Me.InitClass
             Me.EndInit
         End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
-        End Sub
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
             Me.InitVars
@@ -83,9 +74,6 @@ Partial Public Class DsNews
                 Return CType(Me.Rows(index), DtNewsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtNewsRow(ByVal row As DtNewsRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtNewsRow(ByVal [NewsDate] As String, ByVal [News] As String) As DtNewsRow
             Dim rowDtNewsRow As DtNewsRow = CType(Me.NewRow, DtNewsRow)
             rowDtNewsRow.ItemArray = New Object() {[NewsDate], [News]}
@@ -110,18 +98,12 @@ Partial Public Class DsNews
             Me.columnNews = New Global.System.Data.DataColumn("News", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNews)
         End Sub
-        Public Function NewDtNewsRow() As DtNewsRow
-            Return CType(Me.NewRow, DtNewsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtNewsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtNewsRow)
         End Function
-        Public Sub RemoveDtNewsRow(ByVal row As DtNewsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtNewsRow
@@ -131,18 +113,6 @@ Partial Public Class DsNews
             MyBase.New(rb)
             Me.tableDtNews = CType(Me.Table, DtNewsDataTable)
         End Sub
-        Public Property [NewsDate]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtNews.NewsDateColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'NewsDate' in table 'DtNews' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtNews.NewsDateColumn) = value
-            End Set
-        End Property
         Public Property [News]() As String
             Get
                 Try

@@ -66,15 +66,6 @@ Partial Public Class DsTotals
             Me.InitClass
             Me.EndInit
         End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
-        End Sub
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
             Me.InitVars
@@ -130,9 +121,6 @@ Partial Public Class DsTotals
                 Return CType(Me.Rows(index), DtTotalsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtTotalsRow(ByVal row As DtTotalsRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtTotalsRow(ByVal [MKT] As String, ByVal [Currncy] As String, ByVal [TotalBuy] As String, ByVal [TotalSell] As String, ByVal [Net] As String, ByVal [Commission] As String, ByVal [TotalValue] As String, ByVal [AvgComm] As String) As DtTotalsRow
             Dim rowDtTotalsRow As DtTotalsRow = CType(Me.NewRow, DtTotalsRow)
             rowDtTotalsRow.ItemArray = New Object() {[MKT], [Currncy], [TotalBuy], [TotalSell], [Net], [Commission], [TotalValue], [AvgComm]}
@@ -175,18 +163,12 @@ Partial Public Class DsTotals
             Me.columnAvgComm = New Global.System.Data.DataColumn("AvgComm", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAvgComm)
         End Sub
-        Public Function NewDtTotalsRow() As DtTotalsRow
-            Return CType(Me.NewRow, DtTotalsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtTotalsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtTotalsRow)
         End Function
-        Public Sub RemoveDtTotalsRow(ByVal row As DtTotalsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtTotalsRow
@@ -312,15 +294,6 @@ Partial Public Class DsTotals
             Me.InitClass
             Me.EndInit
         End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
-        End Sub
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
             Me.InitVars
@@ -376,9 +349,6 @@ Partial Public Class DsTotals
                 Return CType(Me.Rows(index), DtDailyTotalsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtDailyTotalsRow(ByVal row As DtDailyTotalsRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtDailyTotalsRow(ByVal [MKT] As String, ByVal [Currncy] As String, ByVal [TotalBuy] As String, ByVal [TotalSell] As String, ByVal [Net] As String, ByVal [Commission] As String, ByVal [TotalValue] As String, ByVal [AvgComm] As String) As DtDailyTotalsRow
             Dim rowDtDailyTotalsRow As DtDailyTotalsRow = CType(Me.NewRow, DtDailyTotalsRow)
             rowDtDailyTotalsRow.ItemArray = New Object() {[MKT], [Currncy], [TotalBuy], [TotalSell], [Net], [Commission], [TotalValue], [AvgComm]}
@@ -421,18 +391,12 @@ Partial Public Class DsTotals
             Me.columnAvgComm = New Global.System.Data.DataColumn("AvgComm", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAvgComm)
         End Sub
-        Public Function NewDtDailyTotalsRow() As DtDailyTotalsRow
-            Return CType(Me.NewRow, DtDailyTotalsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtDailyTotalsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtDailyTotalsRow)
         End Function
-        Public Sub RemoveDtDailyTotalsRow(ByVal row As DtDailyTotalsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtDailyTotalsRow

@@ -49,15 +49,6 @@ Partial Public Class dsMktcbo
             Me.InitClass
             Me.EndInit
         End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
-        End Sub
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
             Me.InitVars
@@ -83,9 +74,6 @@ Partial Public Class dsMktcbo
                 Return CType(Me.Rows(index), MKTRow)
             End Get
         End Property
-        Public Overloads Sub AddMKTRow(ByVal row As MKTRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddMKTRow(ByVal [MarketID] As String, ByVal [Market] As String) As MKTRow
             Dim rowMKTRow As MKTRow = CType(Me.NewRow, MKTRow)
             rowMKTRow.ItemArray = New Object() {[MarketID], [Market]}
@@ -110,18 +98,12 @@ Partial Public Class dsMktcbo
             Me.columnMarket = New Global.System.Data.DataColumn("Market", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarket)
         End Sub
-        Public Function NewMKTRow() As MKTRow
-            Return CType(Me.NewRow, MKTRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New MKTRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(MKTRow)
         End Function
-        Public Sub RemoveMKTRow(ByVal row As MKTRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class MKTRow
