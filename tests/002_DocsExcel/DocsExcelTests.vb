@@ -1,5 +1,6 @@
 Imports System.Data
 Imports System.IO
+Imports System.Text
 Imports NPOI.XSSF.UserModel
 Imports Xunit
 
@@ -38,5 +39,28 @@ Public Class DocsExcelTests
         Assert.Equal("BuySell", mydt.Rows(0).Item(1).ToString())
         Assert.Equal("1001", mydt.Rows(1).Item(0).ToString())
         Assert.Equal(250, Val(mydt.Rows(1).Item(2).ToString()))
+    End Sub
+
+    <Fact>
+    Public Sub CsvWriterQuotesDelimiterAndKeepsColumns()
+        Dim fileName = WriteXlsx({New Object() {"a,b", Nothing, "say ""hi"", ok", "plain"}, New Object() {}, New Object() {"x"}})
+        Dim wb = Docs.Excel.ExcelWorkbook.ReadXLSX(fileName)
+        Dim ms As New MemoryStream()
+        Docs.Excel.CSVWriter.Write(ms, wb)
+
+        Assert.Equal("""a,b"",,""say """"hi"""", ok"",plain" & vbLf & vbLf & "x" & vbLf, Encoding.UTF8.GetString(ms.ToArray()))
+        Assert.Equal(100.0F, wb.progressing)
+    End Sub
+
+    <Fact>
+    Public Sub PageBreakWriterWritesSortedRecord()
+        Dim breaks As New Docs.Excel.HorizontalPageBreakCollection()
+        breaks.pageBreaks.Add(New Docs.Excel.HorizontalPageBreak With {.Row = 40, .FirstColumn = 0, .LastColumn = 255})
+        breaks.pageBreaks.Add(New Docs.Excel.HorizontalPageBreak With {.Row = 20, .FirstColumn = 0, .LastColumn = 255})
+        Dim ms As New MemoryStream()
+        Docs.Excel.PageBreakWriter.Write(New Docs.Excel.WorkbookWriter(ms), breaks)
+
+        Dim words = Enumerable.Range(0, CInt(ms.Length \ 2)).Select(Function(i) BitConverter.ToInt16(ms.ToArray(), i * 2)).ToArray()
+        Assert.Equal(New Short() {&H1B, 14, 2, 20, 0, 255, 40, 0, 255}, words)
     End Sub
 End Class
