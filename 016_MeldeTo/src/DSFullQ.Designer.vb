@@ -16,12 +16,6 @@ Partial Public Class DSFullQ
         Me.EndInit
     End Sub
     <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property BarCol() As BarColDataTable
-        Get
-            Return Me.tableBarCol
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
     Public ReadOnly Property Intera() As InteraDataTable
         Get
             Return Me.tableIntera
@@ -90,11 +84,6 @@ Partial Public Class DSFullQ
                 Return Me.columnOrders
             End Get
         End Property
-        Public ReadOnly Property FlagColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnFlag
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -139,18 +128,12 @@ Partial Public Class DSFullQ
             Me.columnFlag = New Global.System.Data.DataColumn("Flag", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnFlag)
         End Sub
-        Public Function NewBarColRow() As BarColRow
-            Return CType(Me.NewRow, BarColRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New BarColRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(BarColRow)
         End Function
-        Public Sub RemoveBarColRow(ByVal row As BarColRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class BarColRow
@@ -194,18 +177,6 @@ Partial Public Class DSFullQ
             End Get
             Set(ByVal value As String)
                 Me(Me.tableBarCol.OrdersColumn) = value
-            End Set
-        End Property
-        Public Property [Flag]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableBarCol.FlagColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Flag' in table 'BarCol' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableBarCol.FlagColumn) = value
             End Set
         End Property
     End Class
@@ -283,18 +254,12 @@ Partial Public Class DSFullQ
             Me.columnPrice = New Global.System.Data.DataColumn("Price", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnPrice)
         End Sub
-        Public Function NewInteraRow() As InteraRow
-            Return CType(Me.NewRow, InteraRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New InteraRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(InteraRow)
         End Function
-        Public Sub RemoveInteraRow(ByVal row As InteraRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class InteraRow

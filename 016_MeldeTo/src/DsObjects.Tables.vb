@@ -303,11 +303,6 @@ Partial Public Class DsObjects
                 Return Me.columnDescription
             End Get
         End Property
-        Public ReadOnly Property Description_ARColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnDescription_AR
-            End Get
-        End Property
         Public ReadOnly Property MarketIDColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnMarketID
@@ -323,19 +318,9 @@ Partial Public Class DsObjects
                 Return Me.columnLimitDown
             End Get
         End Property
-        Public ReadOnly Property BidPriceColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnBidPrice
-            End Get
-        End Property
         Public ReadOnly Property BidVolumeColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnBidVolume
-            End Get
-        End Property
-        Public ReadOnly Property AskPriceColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnAskPrice
             End Get
         End Property
         Public ReadOnly Property AskVolumeColumn() As Global.System.Data.DataColumn
@@ -374,15 +359,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtSymbolsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtSymbolsRow(ByVal row As DtSymbolsRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtSymbolsRow(ByVal [TickerID] As String, ByVal [Symbol] As String, ByVal [SymbolAlias] As String, ByVal [Description] As String, ByVal [Description_AR] As String, ByVal [MarketID] As String, ByVal [LimitUp] As String, ByVal [LimitDown] As String, ByVal [BidPrice] As String, ByVal [BidVolume] As String, ByVal [AskPrice] As String, ByVal [AskVolume] As String, ByVal [Price] As String, ByVal [LastUpdatedTime] As String, ByVal [Sec_Type_id] As String, ByVal [MarketName] As String) As DtSymbolsRow
-            Dim rowDtSymbolsRow As DtSymbolsRow = CType(Me.NewRow, DtSymbolsRow)
-            rowDtSymbolsRow.ItemArray = New Object() {[TickerID], [Symbol], [SymbolAlias], [Description], [Description_AR], [MarketID], [LimitUp], [LimitDown], [BidPrice], [BidVolume], [AskPrice], [AskVolume], [Price], [LastUpdatedTime], [Sec_Type_id], [MarketName]}
-            Me.Rows.Add(rowDtSymbolsRow)
-            Return rowDtSymbolsRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtSymbolsDataTable = CType(MyBase.Clone, DtSymbolsDataTable)
             cln.InitVars
@@ -443,18 +419,12 @@ Partial Public Class DsObjects
             Me.columnMarketName = New Global.System.Data.DataColumn("MarketName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarketName)
         End Sub
-        Public Function NewDtSymbolsRow() As DtSymbolsRow
-            Return CType(Me.NewRow, DtSymbolsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtSymbolsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtSymbolsRow)
         End Function
-        Public Sub RemoveDtSymbolsRow(ByVal row As DtSymbolsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtSymbolsRow
@@ -512,18 +482,6 @@ Partial Public Class DsObjects
                 Me(Me.tableDtSymbols.DescriptionColumn) = value
             End Set
         End Property
-        Public Property [Description_AR]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSymbols.Description_ARColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Description_AR' in table 'DtSymbols' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSymbols.Description_ARColumn) = value
-            End Set
-        End Property
         Public Property [MarketID]() As String
             Get
                 Try
@@ -560,18 +518,6 @@ Partial Public Class DsObjects
                 Me(Me.tableDtSymbols.LimitDownColumn) = value
             End Set
         End Property
-        Public Property [BidPrice]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSymbols.BidPriceColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'BidPrice' in table 'DtSymbols' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSymbols.BidPriceColumn) = value
-            End Set
-        End Property
         Public Property [BidVolume]() As String
             Get
                 Try
@@ -582,18 +528,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtSymbols.BidVolumeColumn) = value
-            End Set
-        End Property
-        Public Property [AskPrice]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSymbols.AskPriceColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'AskPrice' in table 'DtSymbols' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSymbols.AskPriceColumn) = value
             End Set
         End Property
         Public Property [AskVolume]() As String
@@ -692,15 +626,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtGroupsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtGroupsRow(ByVal row As DtGroupsRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtGroupsRow() As DtGroupsRow
-            Dim rowDtGroupsRow As DtGroupsRow = CType(Me.NewRow, DtGroupsRow)
-            rowDtGroupsRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtGroupsRow)
-            Return rowDtGroupsRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtGroupsDataTable = CType(MyBase.Clone, DtGroupsDataTable)
             cln.InitVars
@@ -713,18 +638,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtGroupsRow() As DtGroupsRow
-            Return CType(Me.NewRow, DtGroupsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtGroupsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtGroupsRow)
         End Function
-        Public Sub RemoveDtGroupsRow(ByVal row As DtGroupsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtGroupsRow
@@ -782,15 +701,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtBrokerUsersRow)
             End Get
         End Property
-        Public Overloads Sub AddDtBrokerUsersRow(ByVal row As DtBrokerUsersRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtBrokerUsersRow(ByVal [BrokerID] As String, ByVal [BrokerUserName] As String) As DtBrokerUsersRow
-            Dim rowDtBrokerUsersRow As DtBrokerUsersRow = CType(Me.NewRow, DtBrokerUsersRow)
-            rowDtBrokerUsersRow.ItemArray = New Object() {[BrokerID], [BrokerUserName]}
-            Me.Rows.Add(rowDtBrokerUsersRow)
-            Return rowDtBrokerUsersRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtBrokerUsersDataTable = CType(MyBase.Clone, DtBrokerUsersDataTable)
             cln.InitVars
@@ -809,18 +719,12 @@ Partial Public Class DsObjects
             Me.columnBrokerUserName = New Global.System.Data.DataColumn("BrokerUserName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnBrokerUserName)
         End Sub
-        Public Function NewDtBrokerUsersRow() As DtBrokerUsersRow
-            Return CType(Me.NewRow, DtBrokerUsersRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtBrokerUsersRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtBrokerUsersRow)
         End Function
-        Public Sub RemoveDtBrokerUsersRow(ByVal row As DtBrokerUsersRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtBrokerUsersRow
@@ -902,15 +806,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtCustodiansRow)
             End Get
         End Property
-        Public Overloads Sub AddDtCustodiansRow(ByVal row As DtCustodiansRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtCustodiansRow(ByVal [Custodian] As String, ByVal [MarketID] As String) As DtCustodiansRow
-            Dim rowDtCustodiansRow As DtCustodiansRow = CType(Me.NewRow, DtCustodiansRow)
-            rowDtCustodiansRow.ItemArray = New Object() {[Custodian], [MarketID]}
-            Me.Rows.Add(rowDtCustodiansRow)
-            Return rowDtCustodiansRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtCustodiansDataTable = CType(MyBase.Clone, DtCustodiansDataTable)
             cln.InitVars
@@ -929,18 +824,12 @@ Partial Public Class DsObjects
             Me.columnMarketID = New Global.System.Data.DataColumn("MarketID", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarketID)
         End Sub
-        Public Function NewDtCustodiansRow() As DtCustodiansRow
-            Return CType(Me.NewRow, DtCustodiansRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtCustodiansRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtCustodiansRow)
         End Function
-        Public Sub RemoveDtCustodiansRow(ByVal row As DtCustodiansRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtCustodiansRow
@@ -1028,15 +917,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtExpRow)
             End Get
         End Property
-        Public Overloads Sub AddDtExpRow(ByVal row As DtExpRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtExpRow(ByVal [MarketID] As String, ByVal [ExpiryId] As String, ByVal [ExpiryDesc] As String) As DtExpRow
-            Dim rowDtExpRow As DtExpRow = CType(Me.NewRow, DtExpRow)
-            rowDtExpRow.ItemArray = New Object() {[MarketID], [ExpiryId], [ExpiryDesc]}
-            Me.Rows.Add(rowDtExpRow)
-            Return rowDtExpRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtExpDataTable = CType(MyBase.Clone, DtExpDataTable)
             cln.InitVars
@@ -1058,18 +938,12 @@ Partial Public Class DsObjects
             Me.columnExpiryDesc = New Global.System.Data.DataColumn("ExpiryDesc", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnExpiryDesc)
         End Sub
-        Public Function NewDtExpRow() As DtExpRow
-            Return CType(Me.NewRow, DtExpRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtExpRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtExpRow)
         End Function
-        Public Sub RemoveDtExpRow(ByVal row As DtExpRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtExpRow
@@ -1148,44 +1022,9 @@ Partial Public Class DsObjects
             MyBase.New(info, context)
             Me.InitVars
         End Sub
-        Public ReadOnly Property Market_IdColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnMarket_Id
-            End Get
-        End Property
         Public ReadOnly Property Sec_Type_idColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnSec_Type_id
-            End Get
-        End Property
-        Public ReadOnly Property OrderTypesColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnOrderTypes
-            End Get
-        End Property
-        Public ReadOnly Property ValiditiesColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnValidities
-            End Get
-        End Property
-        Public ReadOnly Property InstructionsColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnInstructions
-            End Get
-        End Property
-        Public ReadOnly Property AllowMaxColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnAllowMax
-            End Get
-        End Property
-        Public ReadOnly Property AllowMinColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnAllowMin
-            End Get
-        End Property
-        Public ReadOnly Property AllowOddLotsColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnAllowOddLots
             End Get
         End Property
         <Global.System.ComponentModel.Browsable(False)>
@@ -1199,15 +1038,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtMarktOrderOptionRow)
             End Get
         End Property
-        Public Overloads Sub AddDtMarktOrderOptionRow(ByVal row As DtMarktOrderOptionRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtMarktOrderOptionRow(ByVal [Market_Id] As String, ByVal [Sec_Type_id] As String, ByVal [OrderTypes] As String, ByVal [Validities] As String, ByVal [Instructions] As String, ByVal [AllowMax] As String, ByVal [AllowMin] As String, ByVal [AllowOddLots] As String) As DtMarktOrderOptionRow
-            Dim rowDtMarktOrderOptionRow As DtMarktOrderOptionRow = CType(Me.NewRow, DtMarktOrderOptionRow)
-            rowDtMarktOrderOptionRow.ItemArray = New Object() {[Market_Id], [Sec_Type_id], [OrderTypes], [Validities], [Instructions], [AllowMax], [AllowMin], [AllowOddLots]}
-            Me.Rows.Add(rowDtMarktOrderOptionRow)
-            Return rowDtMarktOrderOptionRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtMarktOrderOptionDataTable = CType(MyBase.Clone, DtMarktOrderOptionDataTable)
             cln.InitVars
@@ -1244,18 +1074,12 @@ Partial Public Class DsObjects
             Me.columnAllowOddLots = New Global.System.Data.DataColumn("AllowOddLots", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAllowOddLots)
         End Sub
-        Public Function NewDtMarktOrderOptionRow() As DtMarktOrderOptionRow
-            Return CType(Me.NewRow, DtMarktOrderOptionRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtMarktOrderOptionRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtMarktOrderOptionRow)
         End Function
-        Public Sub RemoveDtMarktOrderOptionRow(ByVal row As DtMarktOrderOptionRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtMarktOrderOptionRow
@@ -1265,18 +1089,6 @@ Partial Public Class DsObjects
             MyBase.New(rb)
             Me.tableDtMarktOrderOption = CType(Me.Table, DtMarktOrderOptionDataTable)
         End Sub
-        Public Property [Market_Id]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.Market_IdColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Market_Id' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.Market_IdColumn) = value
-            End Set
-        End Property
         Public Property [Sec_Type_id]() As String
             Get
                 Try
@@ -1287,78 +1099,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtMarktOrderOption.Sec_Type_idColumn) = value
-            End Set
-        End Property
-        Public Property [OrderTypes]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.OrderTypesColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'OrderTypes' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.OrderTypesColumn) = value
-            End Set
-        End Property
-        Public Property [Validities]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.ValiditiesColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Validities' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.ValiditiesColumn) = value
-            End Set
-        End Property
-        Public Property [Instructions]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.InstructionsColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Instructions' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.InstructionsColumn) = value
-            End Set
-        End Property
-        Public Property [AllowMax]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.AllowMaxColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'AllowMax' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.AllowMaxColumn) = value
-            End Set
-        End Property
-        Public Property [AllowMin]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.AllowMinColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'AllowMin' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.AllowMinColumn) = value
-            End Set
-        End Property
-        Public Property [AllowOddLots]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.AllowOddLotsColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'AllowOddLots' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.AllowOddLotsColumn) = value
             End Set
         End Property
     End Class
@@ -1388,16 +1128,6 @@ Partial Public Class DsObjects
             MyBase.New(info, context)
             Me.InitVars
         End Sub
-        Public ReadOnly Property OrderSourceIDColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnOrderSourceID
-            End Get
-        End Property
-        Public ReadOnly Property OrderSourceDescColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnOrderSourceDesc
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -1409,15 +1139,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtordersourceRow)
             End Get
         End Property
-        Public Overloads Sub AddDtordersourceRow(ByVal row As DtordersourceRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtordersourceRow(ByVal [OrderSourceID] As String, ByVal [OrderSourceDesc] As String) As DtordersourceRow
-            Dim rowDtordersourceRow As DtordersourceRow = CType(Me.NewRow, DtordersourceRow)
-            rowDtordersourceRow.ItemArray = New Object() {[OrderSourceID], [OrderSourceDesc]}
-            Me.Rows.Add(rowDtordersourceRow)
-            Return rowDtordersourceRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtordersourceDataTable = CType(MyBase.Clone, DtordersourceDataTable)
             cln.InitVars
@@ -1436,18 +1157,12 @@ Partial Public Class DsObjects
             Me.columnOrderSourceDesc = New Global.System.Data.DataColumn("OrderSourceDesc", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnOrderSourceDesc)
         End Sub
-        Public Function NewDtordersourceRow() As DtordersourceRow
-            Return CType(Me.NewRow, DtordersourceRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtordersourceRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtordersourceRow)
         End Function
-        Public Sub RemoveDtordersourceRow(ByVal row As DtordersourceRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtordersourceRow
@@ -1457,30 +1172,6 @@ Partial Public Class DsObjects
             MyBase.New(rb)
             Me.tableDtordersource = CType(Me.Table, DtordersourceDataTable)
         End Sub
-        Public Property [OrderSourceID]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtordersource.OrderSourceIDColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'OrderSourceID' in table 'Dtordersource' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtordersource.OrderSourceIDColumn) = value
-            End Set
-        End Property
-        Public Property [OrderSourceDesc]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtordersource.OrderSourceDescColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'OrderSourceDesc' in table 'Dtordersource' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtordersource.OrderSourceDescColumn) = value
-            End Set
-        End Property
     End Class
 
     <Global.System.Serializable()>
@@ -1517,11 +1208,6 @@ Partial Public Class DsObjects
         Public ReadOnly Property Sec_Type_DescColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnSec_Type_Desc
-            End Get
-        End Property
-        Public ReadOnly Property Sec_Type_Desc_ARColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnSec_Type_Desc_AR
             End Get
         End Property
         <Global.System.ComponentModel.Browsable(False)>
@@ -1565,18 +1251,12 @@ Partial Public Class DsObjects
             Me.columnSec_Type_Desc_AR = New Global.System.Data.DataColumn("Sec_Type_Desc_AR", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnSec_Type_Desc_AR)
         End Sub
-        Public Function NewDtSecurity_TypesRow() As DtSecurity_TypesRow
-            Return CType(Me.NewRow, DtSecurity_TypesRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtSecurity_TypesRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtSecurity_TypesRow)
         End Function
-        Public Sub RemoveDtSecurity_TypesRow(ByVal row As DtSecurity_TypesRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtSecurity_TypesRow
@@ -1608,18 +1288,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtSecurity_Types.Sec_Type_DescColumn) = value
-            End Set
-        End Property
-        Public Property [Sec_Type_Desc_AR]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSecurity_Types.Sec_Type_Desc_ARColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Sec_Type_Desc_AR' in table 'DtSecurity_Types' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSecurity_Types.Sec_Type_Desc_ARColumn) = value
             End Set
         End Property
     End Class
@@ -1658,15 +1326,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtChartDataRow)
             End Get
         End Property
-        Public Overloads Sub AddDtChartDataRow(ByVal row As DtChartDataRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtChartDataRow() As DtChartDataRow
-            Dim rowDtChartDataRow As DtChartDataRow = CType(Me.NewRow, DtChartDataRow)
-            rowDtChartDataRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtChartDataRow)
-            Return rowDtChartDataRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtChartDataDataTable = CType(MyBase.Clone, DtChartDataDataTable)
             cln.InitVars
@@ -1679,18 +1338,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtChartDataRow() As DtChartDataRow
-            Return CType(Me.NewRow, DtChartDataRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtChartDataRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtChartDataRow)
         End Function
-        Public Sub RemoveDtChartDataRow(ByVal row As DtChartDataRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtChartDataRow
@@ -1736,15 +1389,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), MarketPreTradesRow)
             End Get
         End Property
-        Public Overloads Sub AddMarketPreTradesRow(ByVal row As MarketPreTradesRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddMarketPreTradesRow() As MarketPreTradesRow
-            Dim rowMarketPreTradesRow As MarketPreTradesRow = CType(Me.NewRow, MarketPreTradesRow)
-            rowMarketPreTradesRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowMarketPreTradesRow)
-            Return rowMarketPreTradesRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As MarketPreTradesDataTable = CType(MyBase.Clone, MarketPreTradesDataTable)
             cln.InitVars
@@ -1757,18 +1401,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewMarketPreTradesRow() As MarketPreTradesRow
-            Return CType(Me.NewRow, MarketPreTradesRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New MarketPreTradesRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(MarketPreTradesRow)
         End Function
-        Public Sub RemoveMarketPreTradesRow(ByVal row As MarketPreTradesRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class MarketPreTradesRow
@@ -1814,15 +1452,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), MarketTradesRow)
             End Get
         End Property
-        Public Overloads Sub AddMarketTradesRow(ByVal row As MarketTradesRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddMarketTradesRow() As MarketTradesRow
-            Dim rowMarketTradesRow As MarketTradesRow = CType(Me.NewRow, MarketTradesRow)
-            rowMarketTradesRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowMarketTradesRow)
-            Return rowMarketTradesRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As MarketTradesDataTable = CType(MyBase.Clone, MarketTradesDataTable)
             cln.InitVars
@@ -1835,18 +1464,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewMarketTradesRow() As MarketTradesRow
-            Return CType(Me.NewRow, MarketTradesRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New MarketTradesRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(MarketTradesRow)
         End Function
-        Public Sub RemoveMarketTradesRow(ByVal row As MarketTradesRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class MarketTradesRow
@@ -1892,15 +1515,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), PreTradesRow)
             End Get
         End Property
-        Public Overloads Sub AddPreTradesRow(ByVal row As PreTradesRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddPreTradesRow() As PreTradesRow
-            Dim rowPreTradesRow As PreTradesRow = CType(Me.NewRow, PreTradesRow)
-            rowPreTradesRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowPreTradesRow)
-            Return rowPreTradesRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As PreTradesDataTable = CType(MyBase.Clone, PreTradesDataTable)
             cln.InitVars
@@ -1913,18 +1527,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewPreTradesRow() As PreTradesRow
-            Return CType(Me.NewRow, PreTradesRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New PreTradesRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(PreTradesRow)
         End Function
-        Public Sub RemovePreTradesRow(ByVal row As PreTradesRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class PreTradesRow
@@ -1972,11 +1580,6 @@ Partial Public Class DsObjects
                 Return Me.columnInstructionID
             End Get
         End Property
-        Public ReadOnly Property InstructionDescColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnInstructionDesc
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -1988,15 +1591,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtMarketInstructionRow)
             End Get
         End Property
-        Public Overloads Sub AddDtMarketInstructionRow(ByVal row As DtMarketInstructionRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtMarketInstructionRow(ByVal [MarketID] As String, ByVal [InstructionID] As String, ByVal [InstructionDesc] As String) As DtMarketInstructionRow
-            Dim rowDtMarketInstructionRow As DtMarketInstructionRow = CType(Me.NewRow, DtMarketInstructionRow)
-            rowDtMarketInstructionRow.ItemArray = New Object() {[MarketID], [InstructionID], [InstructionDesc]}
-            Me.Rows.Add(rowDtMarketInstructionRow)
-            Return rowDtMarketInstructionRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtMarketInstructionDataTable = CType(MyBase.Clone, DtMarketInstructionDataTable)
             cln.InitVars
@@ -2018,18 +1612,12 @@ Partial Public Class DsObjects
             Me.columnInstructionDesc = New Global.System.Data.DataColumn("InstructionDesc", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnInstructionDesc)
         End Sub
-        Public Function NewDtMarketInstructionRow() As DtMarketInstructionRow
-            Return CType(Me.NewRow, DtMarketInstructionRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtMarketInstructionRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtMarketInstructionRow)
         End Function
-        Public Sub RemoveDtMarketInstructionRow(ByVal row As DtMarketInstructionRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtMarketInstructionRow
@@ -2061,18 +1649,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtMarketInstruction.InstructionIDColumn) = value
-            End Set
-        End Property
-        Public Property [InstructionDesc]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarketInstruction.InstructionDescColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'InstructionDesc' in table 'DtMarketInstruction' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarketInstruction.InstructionDescColumn) = value
             End Set
         End Property
     End Class
@@ -2119,11 +1695,6 @@ Partial Public Class DsObjects
                 Return Me.columnOrderDate
             End Get
         End Property
-        Public ReadOnly Property CustomerIDColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnCustomerID
-            End Get
-        End Property
         Public ReadOnly Property OrderidColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnOrderid
@@ -2154,21 +1725,6 @@ Partial Public Class DsObjects
                 Return Me.columnMarketSymbol
             End Get
         End Property
-        Public ReadOnly Property BrokerUserColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnBrokerUser
-            End Get
-        End Property
-        Public ReadOnly Property MarketOrderIDColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnMarketOrderID
-            End Get
-        End Property
-        Public ReadOnly Property MarketTicketIDColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnMarketTicketID
-            End Get
-        End Property
         Public ReadOnly Property StatusColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnStatus
@@ -2195,15 +1751,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtManageOrdersRow)
             End Get
         End Property
-        Public Overloads Sub AddDtManageOrdersRow(ByVal row As DtManageOrdersRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtManageOrdersRow(ByVal [OrderDate] As String, ByVal [CustomerID] As String, ByVal [Orderid] As String, ByVal [BuySell] As String, ByVal [Symbol] As String, ByVal [Qty] As String, ByVal [Price] As String, ByVal [MarketSymbol] As String, ByVal [BrokerUser] As String, ByVal [MarketOrderID] As String, ByVal [MarketTicketID] As String, ByVal [Status] As String, ByVal [AutoManual] As String, ByVal [Cancellable] As String) As DtManageOrdersRow
-            Dim rowDtManageOrdersRow As DtManageOrdersRow = CType(Me.NewRow, DtManageOrdersRow)
-            rowDtManageOrdersRow.ItemArray = New Object() {[OrderDate], [CustomerID], [Orderid], [BuySell], [Symbol], [Qty], [Price], [MarketSymbol], [BrokerUser], [MarketOrderID], [MarketTicketID], [Status], [AutoManual], [Cancellable]}
-            Me.Rows.Add(rowDtManageOrdersRow)
-            Return rowDtManageOrdersRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtManageOrdersDataTable = CType(MyBase.Clone, DtManageOrdersDataTable)
             cln.InitVars
@@ -2258,18 +1805,12 @@ Partial Public Class DsObjects
             Me.columnCancellable = New Global.System.Data.DataColumn("Cancellable", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnCancellable)
         End Sub
-        Public Function NewDtManageOrdersRow() As DtManageOrdersRow
-            Return CType(Me.NewRow, DtManageOrdersRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtManageOrdersRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtManageOrdersRow)
         End Function
-        Public Sub RemoveDtManageOrdersRow(ByVal row As DtManageOrdersRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtManageOrdersRow
@@ -2289,18 +1830,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtManageOrders.OrderDateColumn) = value
-            End Set
-        End Property
-        Public Property [CustomerID]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtManageOrders.CustomerIDColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CustomerID' in table 'DtManageOrders' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtManageOrders.CustomerIDColumn) = value
             End Set
         End Property
         Public Property [Orderid]() As String
@@ -2373,42 +1902,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtManageOrders.MarketSymbolColumn) = value
-            End Set
-        End Property
-        Public Property [BrokerUser]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtManageOrders.BrokerUserColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'BrokerUser' in table 'DtManageOrders' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtManageOrders.BrokerUserColumn) = value
-            End Set
-        End Property
-        Public Property [MarketOrderID]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtManageOrders.MarketOrderIDColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'MarketOrderID' in table 'DtManageOrders' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtManageOrders.MarketOrderIDColumn) = value
-            End Set
-        End Property
-        Public Property [MarketTicketID]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtManageOrders.MarketTicketIDColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'MarketTicketID' in table 'DtManageOrders' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtManageOrders.MarketTicketIDColumn) = value
             End Set
         End Property
         Public Property [Status]() As String
@@ -2486,16 +1979,6 @@ Partial Public Class DsObjects
                 Return Me.columnUserName
             End Get
         End Property
-        Public ReadOnly Property NoOfConnectionsColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnNoOfConnections
-            End Get
-        End Property
-        Public ReadOnly Property TimeToLiveBPColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnTimeToLiveBP
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -2507,15 +1990,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), dtUserNameRow)
             End Get
         End Property
-        Public Overloads Sub AdddtUserNameRow(ByVal row As dtUserNameRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AdddtUserNameRow(ByVal [UserId] As String, ByVal [UserName] As String, ByVal [NoOfConnections] As String, ByVal [TimeToLiveBP] As String) As dtUserNameRow
-            Dim rowdtUserNameRow As dtUserNameRow = CType(Me.NewRow, dtUserNameRow)
-            rowdtUserNameRow.ItemArray = New Object() {[UserId], [UserName], [NoOfConnections], [TimeToLiveBP]}
-            Me.Rows.Add(rowdtUserNameRow)
-            Return rowdtUserNameRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As dtUserNameDataTable = CType(MyBase.Clone, dtUserNameDataTable)
             cln.InitVars
@@ -2540,18 +2014,12 @@ Partial Public Class DsObjects
             Me.columnTimeToLiveBP = New Global.System.Data.DataColumn("TimeToLiveBP", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnTimeToLiveBP)
         End Sub
-        Public Function NewdtUserNameRow() As dtUserNameRow
-            Return CType(Me.NewRow, dtUserNameRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New dtUserNameRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(dtUserNameRow)
         End Function
-        Public Sub RemovedtUserNameRow(ByVal row As dtUserNameRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class dtUserNameRow
@@ -2583,30 +2051,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tabledtUserName.UserNameColumn) = value
-            End Set
-        End Property
-        Public Property [NoOfConnections]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tabledtUserName.NoOfConnectionsColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'NoOfConnections' in table 'dtUserName' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tabledtUserName.NoOfConnectionsColumn) = value
-            End Set
-        End Property
-        Public Property [TimeToLiveBP]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tabledtUserName.TimeToLiveBPColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'TimeToLiveBP' in table 'dtUserName' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tabledtUserName.TimeToLiveBPColumn) = value
             End Set
         End Property
     End Class
@@ -2659,11 +2103,6 @@ Partial Public Class DsObjects
                 Return Me.columnQty
             End Get
         End Property
-        Public ReadOnly Property RowNoColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnRowNo
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -2711,18 +2150,12 @@ Partial Public Class DsObjects
             Me.columnRowNo = New Global.System.Data.DataColumn("RowNo", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnRowNo)
         End Sub
-        Public Function NewDtPortfolioRow() As DtPortfolioRow
-            Return CType(Me.NewRow, DtPortfolioRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtPortfolioRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtPortfolioRow)
         End Function
-        Public Sub RemoveDtPortfolioRow(ByVal row As DtPortfolioRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtPortfolioRow
@@ -2778,18 +2211,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtPortfolio.QtyColumn) = value
-            End Set
-        End Property
-        Public Property [RowNo]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtPortfolio.RowNoColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'RowNo' in table 'DtPortfolio' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtPortfolio.RowNoColumn) = value
             End Set
         End Property
     End Class
@@ -2894,18 +2315,12 @@ Partial Public Class DsObjects
             Me.columnAmount = New Global.System.Data.DataColumn("Amount", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAmount)
         End Sub
-        Public Function NewDtAvailableForTradeRow() As DtAvailableForTradeRow
-            Return CType(Me.NewRow, DtAvailableForTradeRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtAvailableForTradeRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtAvailableForTradeRow)
         End Function
-        Public Sub RemoveDtAvailableForTradeRow(ByVal row As DtAvailableForTradeRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtAvailableForTradeRow
@@ -3068,18 +2483,12 @@ Partial Public Class DsObjects
             Me.columnnameAr = New Global.System.Data.DataColumn("nameAr", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnnameAr)
         End Sub
-        Public Function NewDtSubUserRow() As DtSubUserRow
-            Return CType(Me.NewRow, DtSubUserRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtSubUserRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtSubUserRow)
         End Function
-        Public Sub RemoveDtSubUserRow(ByVal row As DtSubUserRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtSubUserRow
@@ -3111,30 +2520,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtSubUser.SubIDColumn) = value
-            End Set
-        End Property
-        Public Property [nameEn]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSubUser.nameEnColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'nameEn' in table 'DtSubUser' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSubUser.nameEnColumn) = value
-            End Set
-        End Property
-        Public Property [nameAr]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSubUser.nameArColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'nameAr' in table 'DtSubUser' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSubUser.nameArColumn) = value
             End Set
         End Property
     End Class
@@ -3266,11 +2651,6 @@ Partial Public Class DsObjects
                 Return Me.columnvchange
             End Get
         End Property
-        Public ReadOnly Property ticker_idColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnticker_id
-            End Get
-        End Property
         Public ReadOnly Property avgPriceColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnavgPrice
@@ -3284,11 +2664,6 @@ Partial Public Class DsObjects
         Public ReadOnly Property LimitDownColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnLimitDown
-            End Get
-        End Property
-        Public ReadOnly Property arbcdsColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnarbcds
             End Get
         End Property
         Public ReadOnly Property High52Column() As Global.System.Data.DataColumn
@@ -3410,18 +2785,12 @@ Partial Public Class DsObjects
             Me.columnOpen = New Global.System.Data.DataColumn("Open", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnOpen)
         End Sub
-        Public Function NewDtWatchlistDsRow() As DtWatchlistDsRow
-            Return CType(Me.NewRow, DtWatchlistDsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtWatchlistDsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtWatchlistDsRow)
         End Function
-        Public Sub RemoveDtWatchlistDsRow(ByVal row As DtWatchlistDsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtWatchlistDsRow
@@ -3623,18 +2992,6 @@ Partial Public Class DsObjects
                 Me(Me.tableDtWatchlistDs.vchangeColumn) = value
             End Set
         End Property
-        Public Property [ticker_id]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.ticker_idColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ticker_id' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.ticker_idColumn) = value
-            End Set
-        End Property
         Public Property [avgPrice]() As String
             Get
                 Try
@@ -3669,18 +3026,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtWatchlistDs.LimitDownColumn) = value
-            End Set
-        End Property
-        Public Property [arbcds]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.arbcdsColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'arbcds' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.arbcdsColumn) = value
             End Set
         End Property
         Public Property [High52]() As String
@@ -3767,15 +3112,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtMarketsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtMarketsRow(ByVal row As DtMarketsRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtMarketsRow(ByVal [MarketID] As String, ByVal [MarketSymbol] As String) As DtMarketsRow
-            Dim rowDtMarketsRow As DtMarketsRow = CType(Me.NewRow, DtMarketsRow)
-            rowDtMarketsRow.ItemArray = New Object() {[MarketID], [MarketSymbol]}
-            Me.Rows.Add(rowDtMarketsRow)
-            Return rowDtMarketsRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtMarketsDataTable = CType(MyBase.Clone, DtMarketsDataTable)
             cln.InitVars
@@ -3794,18 +3130,12 @@ Partial Public Class DsObjects
             Me.columnMarketSymbol = New Global.System.Data.DataColumn("MarketSymbol", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarketSymbol)
         End Sub
-        Public Function NewDtMarketsRow() As DtMarketsRow
-            Return CType(Me.NewRow, DtMarketsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtMarketsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtMarketsRow)
         End Function
-        Public Sub RemoveDtMarketsRow(ByVal row As DtMarketsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtMarketsRow
@@ -3887,15 +3217,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtUserGroupRow)
             End Get
         End Property
-        Public Overloads Sub AddDtUserGroupRow(ByVal row As DtUserGroupRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtUserGroupRow(ByVal [UserId] As String, ByVal [Username] As String) As DtUserGroupRow
-            Dim rowDtUserGroupRow As DtUserGroupRow = CType(Me.NewRow, DtUserGroupRow)
-            rowDtUserGroupRow.ItemArray = New Object() {[UserId], [Username]}
-            Me.Rows.Add(rowDtUserGroupRow)
-            Return rowDtUserGroupRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtUserGroupDataTable = CType(MyBase.Clone, DtUserGroupDataTable)
             cln.InitVars
@@ -3914,18 +3235,12 @@ Partial Public Class DsObjects
             Me.columnUsername = New Global.System.Data.DataColumn("Username", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnUsername)
         End Sub
-        Public Function NewDtUserGroupRow() As DtUserGroupRow
-            Return CType(Me.NewRow, DtUserGroupRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtUserGroupRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtUserGroupRow)
         End Function
-        Public Sub RemoveDtUserGroupRow(ByVal row As DtUserGroupRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtUserGroupRow
@@ -3992,16 +3307,6 @@ Partial Public Class DsObjects
                 Return Me.columnCurrencyID
             End Get
         End Property
-        Public ReadOnly Property CurrencyDescColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnCurrencyDesc
-            End Get
-        End Property
-        Public ReadOnly Property CurrencyDescARColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnCurrencyDescAR
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -4013,15 +3318,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), dtCurnCRow)
             End Get
         End Property
-        Public Overloads Sub AdddtCurnCRow(ByVal row As dtCurnCRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AdddtCurnCRow(ByVal [CurrencyID] As String, ByVal [CurrencyDesc] As String, ByVal [CurrencyDescAR] As String) As dtCurnCRow
-            Dim rowdtCurnCRow As dtCurnCRow = CType(Me.NewRow, dtCurnCRow)
-            rowdtCurnCRow.ItemArray = New Object() {[CurrencyID], [CurrencyDesc], [CurrencyDescAR]}
-            Me.Rows.Add(rowdtCurnCRow)
-            Return rowdtCurnCRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As dtCurnCDataTable = CType(MyBase.Clone, dtCurnCDataTable)
             cln.InitVars
@@ -4043,18 +3339,12 @@ Partial Public Class DsObjects
             Me.columnCurrencyDescAR = New Global.System.Data.DataColumn("CurrencyDescAR", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnCurrencyDescAR)
         End Sub
-        Public Function NewdtCurnCRow() As dtCurnCRow
-            Return CType(Me.NewRow, dtCurnCRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New dtCurnCRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(dtCurnCRow)
         End Function
-        Public Sub RemovedtCurnCRow(ByVal row As dtCurnCRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class dtCurnCRow
@@ -4074,30 +3364,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tabledtCurnC.CurrencyIDColumn) = value
-            End Set
-        End Property
-        Public Property [CurrencyDesc]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tabledtCurnC.CurrencyDescColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CurrencyDesc' in table 'dtCurnC' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tabledtCurnC.CurrencyDescColumn) = value
-            End Set
-        End Property
-        Public Property [CurrencyDescAR]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tabledtCurnC.CurrencyDescARColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CurrencyDescAR' in table 'dtCurnC' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tabledtCurnC.CurrencyDescARColumn) = value
             End Set
         End Property
     End Class
@@ -4136,15 +3402,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtItemsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtItemsRow(ByVal row As DtItemsRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtItemsRow() As DtItemsRow
-            Dim rowDtItemsRow As DtItemsRow = CType(Me.NewRow, DtItemsRow)
-            rowDtItemsRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtItemsRow)
-            Return rowDtItemsRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtItemsDataTable = CType(MyBase.Clone, DtItemsDataTable)
             cln.InitVars
@@ -4157,18 +3414,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtItemsRow() As DtItemsRow
-            Return CType(Me.NewRow, DtItemsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtItemsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtItemsRow)
         End Function
-        Public Sub RemoveDtItemsRow(ByVal row As DtItemsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtItemsRow
@@ -4214,15 +3465,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtCashInteRow)
             End Get
         End Property
-        Public Overloads Sub AddDtCashInteRow(ByVal row As DtCashInteRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtCashInteRow() As DtCashInteRow
-            Dim rowDtCashInteRow As DtCashInteRow = CType(Me.NewRow, DtCashInteRow)
-            rowDtCashInteRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtCashInteRow)
-            Return rowDtCashInteRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtCashInteDataTable = CType(MyBase.Clone, DtCashInteDataTable)
             cln.InitVars
@@ -4235,18 +3477,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtCashInteRow() As DtCashInteRow
-            Return CType(Me.NewRow, DtCashInteRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtCashInteRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtCashInteRow)
         End Function
-        Public Sub RemoveDtCashInteRow(ByVal row As DtCashInteRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtCashInteRow
@@ -4292,15 +3528,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtAccSummRow)
             End Get
         End Property
-        Public Overloads Sub AddDtAccSummRow(ByVal row As DtAccSummRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtAccSummRow() As DtAccSummRow
-            Dim rowDtAccSummRow As DtAccSummRow = CType(Me.NewRow, DtAccSummRow)
-            rowDtAccSummRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtAccSummRow)
-            Return rowDtAccSummRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtAccSummDataTable = CType(MyBase.Clone, DtAccSummDataTable)
             cln.InitVars
@@ -4313,18 +3540,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtAccSummRow() As DtAccSummRow
-            Return CType(Me.NewRow, DtAccSummRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtAccSummRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtAccSummRow)
         End Function
-        Public Sub RemoveDtAccSummRow(ByVal row As DtAccSummRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtAccSummRow
@@ -4370,15 +3591,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtPorfNewRow)
             End Get
         End Property
-        Public Overloads Sub AddDtPorfNewRow(ByVal row As DtPorfNewRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtPorfNewRow() As DtPorfNewRow
-            Dim rowDtPorfNewRow As DtPorfNewRow = CType(Me.NewRow, DtPorfNewRow)
-            rowDtPorfNewRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtPorfNewRow)
-            Return rowDtPorfNewRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtPorfNewDataTable = CType(MyBase.Clone, DtPorfNewDataTable)
             cln.InitVars
@@ -4391,18 +3603,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtPorfNewRow() As DtPorfNewRow
-            Return CType(Me.NewRow, DtPorfNewRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtPorfNewRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtPorfNewRow)
         End Function
-        Public Sub RemoveDtPorfNewRow(ByVal row As DtPorfNewRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtPorfNewRow
@@ -4468,39 +3674,14 @@ Partial Public Class DsObjects
                 Return Me.columnavailableForTrading
             End Get
         End Property
-        Public ReadOnly Property availableForWithdrawalColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnavailableForWithdrawal
-            End Get
-        End Property
         Public ReadOnly Property reservedColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnreserved
             End Get
         End Property
-        Public ReadOnly Property currencyDescColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columncurrencyDesc
-            End Get
-        End Property
-        Public ReadOnly Property suspendedCurrencyColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnsuspendedCurrency
-            End Get
-        End Property
         Public ReadOnly Property currencyIdColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columncurrencyId
-            End Get
-        End Property
-        Public ReadOnly Property overdraftColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnoverdraft
-            End Get
-        End Property
-        Public ReadOnly Property MarginExposureColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnMarginExposure
             End Get
         End Property
         <Global.System.ComponentModel.Browsable(False)>
@@ -4568,18 +3749,12 @@ Partial Public Class DsObjects
             Me.columnMarginExposure = New Global.System.Data.DataColumn("MarginExposure", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarginExposure)
         End Sub
-        Public Function NewDtCashNewRow() As DtCashNewRow
-            Return CType(Me.NewRow, DtCashNewRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtCashNewRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtCashNewRow)
         End Function
-        Public Sub RemoveDtCashNewRow(ByVal row As DtCashNewRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtCashNewRow
@@ -4637,18 +3812,6 @@ Partial Public Class DsObjects
                 Me(Me.tableDtCashNew.availableForTradingColumn) = value
             End Set
         End Property
-        Public Property [availableForWithdrawal]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtCashNew.availableForWithdrawalColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'availableForWithdrawal' in table 'DtCashNew' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtCashNew.availableForWithdrawalColumn) = value
-            End Set
-        End Property
         Public Property [reserved]() As String
             Get
                 Try
@@ -4661,30 +3824,6 @@ Partial Public Class DsObjects
                 Me(Me.tableDtCashNew.reservedColumn) = value
             End Set
         End Property
-        Public Property [currencyDesc]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtCashNew.currencyDescColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'currencyDesc' in table 'DtCashNew' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtCashNew.currencyDescColumn) = value
-            End Set
-        End Property
-        Public Property [suspendedCurrency]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtCashNew.suspendedCurrencyColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'suspendedCurrency' in table 'DtCashNew' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtCashNew.suspendedCurrencyColumn) = value
-            End Set
-        End Property
         Public Property [currencyId]() As String
             Get
                 Try
@@ -4695,30 +3834,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtCashNew.currencyIdColumn) = value
-            End Set
-        End Property
-        Public Property [overdraft]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtCashNew.overdraftColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'overdraft' in table 'DtCashNew' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtCashNew.overdraftColumn) = value
-            End Set
-        End Property
-        Public Property [MarginExposure]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtCashNew.MarginExposureColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'MarginExposure' in table 'DtCashNew' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtCashNew.MarginExposureColumn) = value
             End Set
         End Property
     End Class
@@ -5443,9 +4558,6 @@ Partial Public Class DsObjects
     End Class
 
     Partial Public Class DtWatchSymDataTable
-        Public Sub RemoveDtWatchSymRow(ByVal row As DtWatchSymRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtWatchSymRow
@@ -5525,15 +4637,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtWatchPortRow)
             End Get
         End Property
-        Public Overloads Sub AddDtWatchPortRow(ByVal row As DtWatchPortRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtWatchPortRow() As DtWatchPortRow
-            Dim rowDtWatchPortRow As DtWatchPortRow = CType(Me.NewRow, DtWatchPortRow)
-            rowDtWatchPortRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtWatchPortRow)
-            Return rowDtWatchPortRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtWatchPortDataTable = CType(MyBase.Clone, DtWatchPortDataTable)
             cln.InitVars
@@ -5546,18 +4649,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtWatchPortRow() As DtWatchPortRow
-            Return CType(Me.NewRow, DtWatchPortRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtWatchPortRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtWatchPortRow)
         End Function
-        Public Sub RemoveDtWatchPortRow(ByVal row As DtWatchPortRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtWatchPortRow
@@ -5603,15 +4700,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DsSymbolsXRow)
             End Get
         End Property
-        Public Overloads Sub AddDsSymbolsXRow(ByVal row As DsSymbolsXRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDsSymbolsXRow() As DsSymbolsXRow
-            Dim rowDsSymbolsXRow As DsSymbolsXRow = CType(Me.NewRow, DsSymbolsXRow)
-            rowDsSymbolsXRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDsSymbolsXRow)
-            Return rowDsSymbolsXRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DsSymbolsXDataTable = CType(MyBase.Clone, DsSymbolsXDataTable)
             cln.InitVars
@@ -5624,18 +4712,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDsSymbolsXRow() As DsSymbolsXRow
-            Return CType(Me.NewRow, DsSymbolsXRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DsSymbolsXRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DsSymbolsXRow)
         End Function
-        Public Sub RemoveDsSymbolsXRow(ByVal row As DsSymbolsXRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DsSymbolsXRow
@@ -5681,15 +4763,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), TmpPreTradesRow)
             End Get
         End Property
-        Public Overloads Sub AddTmpPreTradesRow(ByVal row As TmpPreTradesRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddTmpPreTradesRow() As TmpPreTradesRow
-            Dim rowTmpPreTradesRow As TmpPreTradesRow = CType(Me.NewRow, TmpPreTradesRow)
-            rowTmpPreTradesRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowTmpPreTradesRow)
-            Return rowTmpPreTradesRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As TmpPreTradesDataTable = CType(MyBase.Clone, TmpPreTradesDataTable)
             cln.InitVars
@@ -5702,18 +4775,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewTmpPreTradesRow() As TmpPreTradesRow
-            Return CType(Me.NewRow, TmpPreTradesRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New TmpPreTradesRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(TmpPreTradesRow)
         End Function
-        Public Sub RemoveTmpPreTradesRow(ByVal row As TmpPreTradesRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class TmpPreTradesRow

@@ -164,11 +164,6 @@ Partial Public Class DsWatchlist
                 Return Me.columnvchange
             End Get
         End Property
-        Public ReadOnly Property ticker_idColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnticker_id
-            End Get
-        End Property
         Public ReadOnly Property avgPriceColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnavgPrice
@@ -182,11 +177,6 @@ Partial Public Class DsWatchlist
         Public ReadOnly Property LimitDownColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnLimitDown
-            End Get
-        End Property
-        Public ReadOnly Property arbcdsColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnarbcds
             End Get
         End Property
         Public ReadOnly Property High52Column() As Global.System.Data.DataColumn
@@ -308,18 +298,12 @@ Partial Public Class DsWatchlist
             Me.columnOpen = New Global.System.Data.DataColumn("Open", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnOpen)
         End Sub
-        Public Function NewDtWatchlistDsRow() As DtWatchlistDsRow
-            Return CType(Me.NewRow, DtWatchlistDsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtWatchlistDsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtWatchlistDsRow)
         End Function
-        Public Sub RemoveDtWatchlistDsRow(ByVal row As DtWatchlistDsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtWatchlistDsRow
@@ -521,18 +505,6 @@ Partial Public Class DsWatchlist
                 Me(Me.tableDtWatchlistDs.vchangeColumn) = value
             End Set
         End Property
-        Public Property [ticker_id]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.ticker_idColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ticker_id' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.ticker_idColumn) = value
-            End Set
-        End Property
         Public Property [avgPrice]() As String
             Get
                 Try
@@ -567,18 +539,6 @@ Partial Public Class DsWatchlist
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtWatchlistDs.LimitDownColumn) = value
-            End Set
-        End Property
-        Public Property [arbcds]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.arbcdsColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'arbcds' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.arbcdsColumn) = value
             End Set
         End Property
         Public Property [High52]() As String
