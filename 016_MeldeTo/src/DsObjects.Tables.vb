@@ -53,12 +53,6 @@ Partial Public Class DsObjects
         End Get
     End Property
     <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtGroups() As DtGroupsDataTable
-        Get
-            Return Me.tableDtGroups
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
     Public ReadOnly Property DtBrokerUsers() As DtBrokerUsersDataTable
         Get
             Return Me.tableDtBrokerUsers
@@ -95,30 +89,6 @@ Partial Public Class DsObjects
         End Get
     End Property
     <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtChartData() As DtChartDataDataTable
-        Get
-            Return Me.tableDtChartData
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property MarketPreTrades() As MarketPreTradesDataTable
-        Get
-            Return Me.tableMarketPreTrades
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property MarketTrades() As MarketTradesDataTable
-        Get
-            Return Me.tableMarketTrades
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property PreTrades() As PreTradesDataTable
-        Get
-            Return Me.tablePreTrades
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
     Public ReadOnly Property DtMarketInstruction() As DtMarketInstructionDataTable
         Get
             Return Me.tableDtMarketInstruction
@@ -134,18 +104,6 @@ Partial Public Class DsObjects
     Public ReadOnly Property dtUserName() As dtUserNameDataTable
         Get
             Return Me.tabledtUserName
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtPortfolio() As DtPortfolioDataTable
-        Get
-            Return Me.tableDtPortfolio
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtAvailableForTrade() As DtAvailableForTradeDataTable
-        Get
-            Return Me.tableDtAvailableForTrade
         End Get
     End Property
     <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
@@ -179,63 +137,15 @@ Partial Public Class DsObjects
         End Get
     End Property
     <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtItems() As DtItemsDataTable
-        Get
-            Return Me.tableDtItems
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtCashInte() As DtCashInteDataTable
-        Get
-            Return Me.tableDtCashInte
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtAccSumm() As DtAccSummDataTable
-        Get
-            Return Me.tableDtAccSumm
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtPorfNew() As DtPorfNewDataTable
-        Get
-            Return Me.tableDtPorfNew
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
     Public ReadOnly Property DtCashNew() As DtCashNewDataTable
         Get
             Return Me.tableDtCashNew
         End Get
     End Property
     <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtNewPortf() As DtNewPortfDataTable
-        Get
-            Return Me.tableDtNewPortf
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtWatchSym() As DtWatchSymDataTable
-        Get
-            Return Me.tableDtWatchSym
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtWatchPort() As DtWatchPortDataTable
-        Get
-            Return Me.tableDtWatchPort
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
     Public ReadOnly Property DsSymbolsX() As DsSymbolsXDataTable
         Get
             Return Me.tableDsSymbolsX
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property TmpPreTrades() As TmpPreTradesDataTable
-        Get
-            Return Me.tableTmpPreTrades
         End Get
     End Property
     Public Overrides Function Clone() As Global.System.Data.DataSet
