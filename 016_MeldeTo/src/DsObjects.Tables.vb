@@ -137,12 +137,6 @@ Partial Public Class DsObjects
         End Get
     End Property
     <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtCashNew() As DtCashNewDataTable
-        Get
-            Return Me.tableDtCashNew
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
     Public ReadOnly Property DsSymbolsX() As DsSymbolsXDataTable
         Get
             Return Me.tableDsSymbolsX
@@ -2418,18 +2412,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtSubUser.UserIdColumn) = value
-            End Set
-        End Property
-        Public Property [SubID]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSubUser.SubIDColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SubID' in table 'DtSubUser' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSubUser.SubIDColumn) = value
             End Set
         End Property
     End Class
