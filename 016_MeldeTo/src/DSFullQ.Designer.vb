@@ -86,9 +86,6 @@ Partial Public Class DSFullQ
                 Return CType(Me.Rows(index), BarColRow)
             End Get
         End Property
-        Public Overloads Sub AddBarColRow(ByVal row As BarColRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddBarColRow(ByVal [Price] As String, ByVal [Volume] As String, ByVal [Orders] As String, ByVal [Flag] As String) As BarColRow
             Dim rowBarColRow As BarColRow = CType(Me.NewRow, BarColRow)
             rowBarColRow.ItemArray = New Object() {[Price], [Volume], [Orders], [Flag]}
@@ -209,9 +206,6 @@ Partial Public Class DSFullQ
                 Return CType(Me.Rows(index), InteraRow)
             End Get
         End Property
-        Public Overloads Sub AddInteraRow(ByVal row As InteraRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddInteraRow(ByVal [Time] As String, ByVal [Price] As String) As InteraRow
             Dim rowInteraRow As InteraRow = CType(Me.NewRow, InteraRow)
             rowInteraRow.ItemArray = New Object() {[Time], [Price]}

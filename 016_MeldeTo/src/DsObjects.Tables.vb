@@ -1125,9 +1125,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtSecurity_TypesRow)
             End Get
         End Property
-        Public Overloads Sub AddDtSecurity_TypesRow(ByVal row As DtSecurity_TypesRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtSecurity_TypesRow(ByVal [Sec_Type_id] As String, ByVal [Sec_Type_Desc] As String, ByVal [Sec_Type_Desc_AR] As String) As DtSecurity_TypesRow
             Dim rowDtSecurity_TypesRow As DtSecurity_TypesRow = CType(Me.NewRow, DtSecurity_TypesRow)
             rowDtSecurity_TypesRow.ItemArray = New Object() {[Sec_Type_id], [Sec_Type_Desc], [Sec_Type_Desc_AR]}
@@ -2018,9 +2015,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtPortfolioRow)
             End Get
         End Property
-        Public Overloads Sub AddDtPortfolioRow(ByVal row As DtPortfolioRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtPortfolioRow(ByVal [TickerID] As String, ByVal [UserName] As String, ByVal [Symbol] As String, ByVal [Qty] As String, ByVal [RowNo] As String) As DtPortfolioRow
             Dim rowDtPortfolioRow As DtPortfolioRow = CType(Me.NewRow, DtPortfolioRow)
             rowDtPortfolioRow.ItemArray = New Object() {[TickerID], [UserName], [Symbol], [Qty], [RowNo]}
@@ -2183,9 +2177,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtAvailableForTradeRow)
             End Get
         End Property
-        Public Overloads Sub AddDtAvailableForTradeRow(ByVal row As DtAvailableForTradeRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtAvailableForTradeRow(ByVal [CurrencySymbol] As String, ByVal [UserId] As String, ByVal [Type] As String, ByVal [CurrencyDecimals] As String, ByVal [Amount] As String) As DtAvailableForTradeRow
             Dim rowDtAvailableForTradeRow As DtAvailableForTradeRow = CType(Me.NewRow, DtAvailableForTradeRow)
             rowDtAvailableForTradeRow.ItemArray = New Object() {[CurrencySymbol], [UserId], [Type], [CurrencyDecimals], [Amount]}
@@ -2354,9 +2345,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtSubUserRow)
             End Get
         End Property
-        Public Overloads Sub AddDtSubUserRow(ByVal row As DtSubUserRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtSubUserRow(ByVal [UserId] As String, ByVal [SubID] As String, ByVal [nameEn] As String, ByVal [nameAr] As String) As DtSubUserRow
             Dim rowDtSubUserRow As DtSubUserRow = CType(Me.NewRow, DtSubUserRow)
             rowDtSubUserRow.ItemArray = New Object() {[UserId], [SubID], [nameEn], [nameAr]}
@@ -3045,9 +3033,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtCashNewRow)
             End Get
         End Property
-        Public Overloads Sub AddDtCashNewRow(ByVal row As DtCashNewRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtCashNewRow(ByVal [UserId] As String, ByVal [currencySymbol] As String, ByVal [cashBalance] As String, ByVal [availableForTrading] As String, ByVal [availableForWithdrawal] As String, ByVal [reserved] As String, ByVal [currencyDesc] As String, ByVal [suspendedCurrency] As String, ByVal [currencyId] As String, ByVal [overdraft] As String, ByVal [MarginExposure] As String) As DtCashNewRow
             Dim rowDtCashNewRow As DtCashNewRow = CType(Me.NewRow, DtCashNewRow)
             rowDtCashNewRow.ItemArray = New Object() {[UserId], [currencySymbol], [cashBalance], [availableForTrading], [availableForWithdrawal], [reserved], [currencyDesc], [suspendedCurrency], [currencyId], [overdraft], [MarginExposure]}
@@ -3400,9 +3385,6 @@ Partial Public Class DsObjects
         Public Event DtNewPortfRowChanged As DtNewPortfRowChangeEventHandler
         Public Event DtNewPortfRowDeleting As DtNewPortfRowChangeEventHandler
         Public Event DtNewPortfRowDeleted As DtNewPortfRowChangeEventHandler
-        Public Overloads Sub AddDtNewPortfRow(ByVal row As DtNewPortfRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtNewPortfRow(ByVal [UserId] As String, ByVal [Symbol] As String, ByVal [Market] As String, ByVal [Curr] As String, ByVal [Qty] As String, ByVal [LastPrice] As String, ByVal [Change] As String, ByVal [Pers] As String, ByVal [TotalMarketValue] As String, ByVal [AvgCost] As String, ByVal [CustodianID] As String, ByVal [subuserid] As String, ByVal [contractsize] As String, ByVal [reserved] As String, ByVal [available] As String, ByVal [custodianName] As String, ByVal [TickerID] As String, ByVal [TP] As String, ByVal [TPQty] As String, ByVal [SL] As String, ByVal [SLQTY] As String, ByVal [BEP] As String, ByVal [LastBid] As String, ByVal [LastAsk] As String, ByVal [LastVolume] As String, ByVal [MarginPaid] As String, ByVal [PL] As String, ByVal [PLPer] As String, ByVal [TotalCost] As String, ByVal [Desc] As String, ByVal [PendingQuantity] As String, ByVal [ActualCost] As String, ByVal [PendingQuantityBuy] As String, ByVal [PendingQuantitySell] As String, ByVal [AverageCostComm] As String) As DtNewPortfRow
             Dim rowDtNewPortfRow As DtNewPortfRow = CType(Me.NewRow, DtNewPortfRow)
             rowDtNewPortfRow.ItemArray = New Object() {[UserId], [Symbol], [Market], [Curr], [Qty], [LastPrice], [Change], [Pers], [TotalMarketValue], [AvgCost], [CustodianID], [subuserid], [contractsize], [reserved], [available], [custodianName], [TickerID], [TP], [TPQty], [SL], [SLQTY], [BEP], [LastBid], [LastAsk], [LastVolume], [MarginPaid], [PL], [PLPer], [TotalCost], [Desc], [PendingQuantity], [ActualCost], [PendingQuantityBuy], [PendingQuantitySell], [AverageCostComm]}

@@ -205,9 +205,6 @@ Partial Public Class DsWatchlist
                 Return CType(Me.Rows(index), DtWatchlistDsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtWatchlistDsRow(ByVal row As DtWatchlistDsRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtWatchlistDsRow(ByVal [Symbol] As String, ByVal [SymbolAlias] As String, ByVal [Description] As String, ByVal [pClose] As String, ByVal [high] As String, ByVal [low] As String, ByVal [bid] As String, ByVal [bidvol] As String, ByVal [offer] As String, ByVal [offervol] As String, ByVal [cprice] As String, ByVal [trades] As String, ByVal [percent] As String, ByVal [mvolume] As String, ByVal [mvalue] As String, ByVal [vchange] As String, ByVal [ticker_id] As String, ByVal [avgPrice] As String, ByVal [LimitUp] As String, ByVal [LimitDown] As String, ByVal [arbcds] As String, ByVal [High52] As String, ByVal [Low52] As String, ByVal [Open] As String) As DtWatchlistDsRow
             Dim rowDtWatchlistDsRow As DtWatchlistDsRow = CType(Me.NewRow, DtWatchlistDsRow)
             rowDtWatchlistDsRow.ItemArray = New Object() {[Symbol], [SymbolAlias], [Description], [pClose], [high], [low], [bid], [bidvol], [offer], [offervol], [cprice], [trades], [percent], [mvolume], [mvalue], [vchange], [ticker_id], [avgPrice], [LimitUp], [LimitDown], [arbcds], [High52], [Low52], [Open]}
