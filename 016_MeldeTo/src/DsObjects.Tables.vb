@@ -3889,9 +3889,6 @@ Partial Public Class DsObjects
         End Property
     End Class
 
-    Partial Public Class DtWatchSymDataTable
-    End Class
-
     Partial Public Class DtWatchSymRow
         Inherits Global.System.Data.DataRow
         Private tableDtWatchSym As DtWatchSymDataTable
