@@ -16,12 +16,6 @@ Partial Public Class DSFullQ
         Me.EndInit
     End Sub
     <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property BarCol() As BarColDataTable
-        Get
-            Return Me.tableBarCol
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
     Public ReadOnly Property Intera() As InteraDataTable
         Get
             Return Me.tableIntera
@@ -62,15 +56,6 @@ Partial Public Class DSFullQ
             Me.InitClass
             Me.EndInit
         End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
-        End Sub
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
             Me.InitVars
@@ -90,11 +75,6 @@ Partial Public Class DSFullQ
                 Return Me.columnOrders
             End Get
         End Property
-        Public ReadOnly Property FlagColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnFlag
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -106,9 +86,6 @@ Partial Public Class DSFullQ
                 Return CType(Me.Rows(index), BarColRow)
             End Get
         End Property
-        Public Overloads Sub AddBarColRow(ByVal row As BarColRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddBarColRow(ByVal [Price] As String, ByVal [Volume] As String, ByVal [Orders] As String, ByVal [Flag] As String) As BarColRow
             Dim rowBarColRow As BarColRow = CType(Me.NewRow, BarColRow)
             rowBarColRow.ItemArray = New Object() {[Price], [Volume], [Orders], [Flag]}
@@ -139,18 +116,12 @@ Partial Public Class DSFullQ
             Me.columnFlag = New Global.System.Data.DataColumn("Flag", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnFlag)
         End Sub
-        Public Function NewBarColRow() As BarColRow
-            Return CType(Me.NewRow, BarColRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New BarColRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(BarColRow)
         End Function
-        Public Sub RemoveBarColRow(ByVal row As BarColRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class BarColRow
@@ -196,18 +167,6 @@ Partial Public Class DSFullQ
                 Me(Me.tableBarCol.OrdersColumn) = value
             End Set
         End Property
-        Public Property [Flag]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableBarCol.FlagColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Flag' in table 'BarCol' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableBarCol.FlagColumn) = value
-            End Set
-        End Property
     End Class
 
     <Global.System.Serializable()>
@@ -221,15 +180,6 @@ Partial Public Class DSFullQ
             Me.BeginInit
             Me.InitClass
             Me.EndInit
-        End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
         End Sub
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
@@ -256,9 +206,6 @@ Partial Public Class DSFullQ
                 Return CType(Me.Rows(index), InteraRow)
             End Get
         End Property
-        Public Overloads Sub AddInteraRow(ByVal row As InteraRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddInteraRow(ByVal [Time] As String, ByVal [Price] As String) As InteraRow
             Dim rowInteraRow As InteraRow = CType(Me.NewRow, InteraRow)
             rowInteraRow.ItemArray = New Object() {[Time], [Price]}
@@ -283,18 +230,12 @@ Partial Public Class DSFullQ
             Me.columnPrice = New Global.System.Data.DataColumn("Price", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnPrice)
         End Sub
-        Public Function NewInteraRow() As InteraRow
-            Return CType(Me.NewRow, InteraRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New InteraRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(InteraRow)
         End Function
-        Public Sub RemoveInteraRow(ByVal row As InteraRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class InteraRow

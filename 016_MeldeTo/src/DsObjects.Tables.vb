@@ -53,12 +53,6 @@ Partial Public Class DsObjects
         End Get
     End Property
     <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtGroups() As DtGroupsDataTable
-        Get
-            Return Me.tableDtGroups
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
     Public ReadOnly Property DtBrokerUsers() As DtBrokerUsersDataTable
         Get
             Return Me.tableDtBrokerUsers
@@ -95,30 +89,6 @@ Partial Public Class DsObjects
         End Get
     End Property
     <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtChartData() As DtChartDataDataTable
-        Get
-            Return Me.tableDtChartData
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property MarketPreTrades() As MarketPreTradesDataTable
-        Get
-            Return Me.tableMarketPreTrades
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property MarketTrades() As MarketTradesDataTable
-        Get
-            Return Me.tableMarketTrades
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property PreTrades() As PreTradesDataTable
-        Get
-            Return Me.tablePreTrades
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
     Public ReadOnly Property DtMarketInstruction() As DtMarketInstructionDataTable
         Get
             Return Me.tableDtMarketInstruction
@@ -134,18 +104,6 @@ Partial Public Class DsObjects
     Public ReadOnly Property dtUserName() As dtUserNameDataTable
         Get
             Return Me.tabledtUserName
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtPortfolio() As DtPortfolioDataTable
-        Get
-            Return Me.tableDtPortfolio
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtAvailableForTrade() As DtAvailableForTradeDataTable
-        Get
-            Return Me.tableDtAvailableForTrade
         End Get
     End Property
     <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
@@ -179,63 +137,9 @@ Partial Public Class DsObjects
         End Get
     End Property
     <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtItems() As DtItemsDataTable
-        Get
-            Return Me.tableDtItems
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtCashInte() As DtCashInteDataTable
-        Get
-            Return Me.tableDtCashInte
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtAccSumm() As DtAccSummDataTable
-        Get
-            Return Me.tableDtAccSumm
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtPorfNew() As DtPorfNewDataTable
-        Get
-            Return Me.tableDtPorfNew
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtCashNew() As DtCashNewDataTable
-        Get
-            Return Me.tableDtCashNew
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtNewPortf() As DtNewPortfDataTable
-        Get
-            Return Me.tableDtNewPortf
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtWatchSym() As DtWatchSymDataTable
-        Get
-            Return Me.tableDtWatchSym
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property DtWatchPort() As DtWatchPortDataTable
-        Get
-            Return Me.tableDtWatchPort
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
     Public ReadOnly Property DsSymbolsX() As DsSymbolsXDataTable
         Get
             Return Me.tableDsSymbolsX
-        End Get
-    End Property
-    <Global.System.ComponentModel.Browsable(False), Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property TmpPreTrades() As TmpPreTradesDataTable
-        Get
-            Return Me.tableTmpPreTrades
         End Get
     End Property
     Public Overrides Function Clone() As Global.System.Data.DataSet
@@ -303,11 +207,6 @@ Partial Public Class DsObjects
                 Return Me.columnDescription
             End Get
         End Property
-        Public ReadOnly Property Description_ARColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnDescription_AR
-            End Get
-        End Property
         Public ReadOnly Property MarketIDColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnMarketID
@@ -323,19 +222,9 @@ Partial Public Class DsObjects
                 Return Me.columnLimitDown
             End Get
         End Property
-        Public ReadOnly Property BidPriceColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnBidPrice
-            End Get
-        End Property
         Public ReadOnly Property BidVolumeColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnBidVolume
-            End Get
-        End Property
-        Public ReadOnly Property AskPriceColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnAskPrice
             End Get
         End Property
         Public ReadOnly Property AskVolumeColumn() As Global.System.Data.DataColumn
@@ -374,15 +263,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtSymbolsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtSymbolsRow(ByVal row As DtSymbolsRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtSymbolsRow(ByVal [TickerID] As String, ByVal [Symbol] As String, ByVal [SymbolAlias] As String, ByVal [Description] As String, ByVal [Description_AR] As String, ByVal [MarketID] As String, ByVal [LimitUp] As String, ByVal [LimitDown] As String, ByVal [BidPrice] As String, ByVal [BidVolume] As String, ByVal [AskPrice] As String, ByVal [AskVolume] As String, ByVal [Price] As String, ByVal [LastUpdatedTime] As String, ByVal [Sec_Type_id] As String, ByVal [MarketName] As String) As DtSymbolsRow
-            Dim rowDtSymbolsRow As DtSymbolsRow = CType(Me.NewRow, DtSymbolsRow)
-            rowDtSymbolsRow.ItemArray = New Object() {[TickerID], [Symbol], [SymbolAlias], [Description], [Description_AR], [MarketID], [LimitUp], [LimitDown], [BidPrice], [BidVolume], [AskPrice], [AskVolume], [Price], [LastUpdatedTime], [Sec_Type_id], [MarketName]}
-            Me.Rows.Add(rowDtSymbolsRow)
-            Return rowDtSymbolsRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtSymbolsDataTable = CType(MyBase.Clone, DtSymbolsDataTable)
             cln.InitVars
@@ -443,18 +323,12 @@ Partial Public Class DsObjects
             Me.columnMarketName = New Global.System.Data.DataColumn("MarketName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarketName)
         End Sub
-        Public Function NewDtSymbolsRow() As DtSymbolsRow
-            Return CType(Me.NewRow, DtSymbolsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtSymbolsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtSymbolsRow)
         End Function
-        Public Sub RemoveDtSymbolsRow(ByVal row As DtSymbolsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtSymbolsRow
@@ -512,18 +386,6 @@ Partial Public Class DsObjects
                 Me(Me.tableDtSymbols.DescriptionColumn) = value
             End Set
         End Property
-        Public Property [Description_AR]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSymbols.Description_ARColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Description_AR' in table 'DtSymbols' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSymbols.Description_ARColumn) = value
-            End Set
-        End Property
         Public Property [MarketID]() As String
             Get
                 Try
@@ -560,18 +422,6 @@ Partial Public Class DsObjects
                 Me(Me.tableDtSymbols.LimitDownColumn) = value
             End Set
         End Property
-        Public Property [BidPrice]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSymbols.BidPriceColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'BidPrice' in table 'DtSymbols' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSymbols.BidPriceColumn) = value
-            End Set
-        End Property
         Public Property [BidVolume]() As String
             Get
                 Try
@@ -582,18 +432,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtSymbols.BidVolumeColumn) = value
-            End Set
-        End Property
-        Public Property [AskPrice]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSymbols.AskPriceColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'AskPrice' in table 'DtSymbols' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSymbols.AskPriceColumn) = value
             End Set
         End Property
         Public Property [AskVolume]() As String
@@ -692,15 +530,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtGroupsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtGroupsRow(ByVal row As DtGroupsRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtGroupsRow() As DtGroupsRow
-            Dim rowDtGroupsRow As DtGroupsRow = CType(Me.NewRow, DtGroupsRow)
-            rowDtGroupsRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtGroupsRow)
-            Return rowDtGroupsRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtGroupsDataTable = CType(MyBase.Clone, DtGroupsDataTable)
             cln.InitVars
@@ -713,18 +542,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtGroupsRow() As DtGroupsRow
-            Return CType(Me.NewRow, DtGroupsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtGroupsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtGroupsRow)
         End Function
-        Public Sub RemoveDtGroupsRow(ByVal row As DtGroupsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtGroupsRow
@@ -782,15 +605,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtBrokerUsersRow)
             End Get
         End Property
-        Public Overloads Sub AddDtBrokerUsersRow(ByVal row As DtBrokerUsersRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtBrokerUsersRow(ByVal [BrokerID] As String, ByVal [BrokerUserName] As String) As DtBrokerUsersRow
-            Dim rowDtBrokerUsersRow As DtBrokerUsersRow = CType(Me.NewRow, DtBrokerUsersRow)
-            rowDtBrokerUsersRow.ItemArray = New Object() {[BrokerID], [BrokerUserName]}
-            Me.Rows.Add(rowDtBrokerUsersRow)
-            Return rowDtBrokerUsersRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtBrokerUsersDataTable = CType(MyBase.Clone, DtBrokerUsersDataTable)
             cln.InitVars
@@ -809,18 +623,12 @@ Partial Public Class DsObjects
             Me.columnBrokerUserName = New Global.System.Data.DataColumn("BrokerUserName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnBrokerUserName)
         End Sub
-        Public Function NewDtBrokerUsersRow() As DtBrokerUsersRow
-            Return CType(Me.NewRow, DtBrokerUsersRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtBrokerUsersRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtBrokerUsersRow)
         End Function
-        Public Sub RemoveDtBrokerUsersRow(ByVal row As DtBrokerUsersRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtBrokerUsersRow
@@ -902,15 +710,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtCustodiansRow)
             End Get
         End Property
-        Public Overloads Sub AddDtCustodiansRow(ByVal row As DtCustodiansRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtCustodiansRow(ByVal [Custodian] As String, ByVal [MarketID] As String) As DtCustodiansRow
-            Dim rowDtCustodiansRow As DtCustodiansRow = CType(Me.NewRow, DtCustodiansRow)
-            rowDtCustodiansRow.ItemArray = New Object() {[Custodian], [MarketID]}
-            Me.Rows.Add(rowDtCustodiansRow)
-            Return rowDtCustodiansRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtCustodiansDataTable = CType(MyBase.Clone, DtCustodiansDataTable)
             cln.InitVars
@@ -929,18 +728,12 @@ Partial Public Class DsObjects
             Me.columnMarketID = New Global.System.Data.DataColumn("MarketID", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarketID)
         End Sub
-        Public Function NewDtCustodiansRow() As DtCustodiansRow
-            Return CType(Me.NewRow, DtCustodiansRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtCustodiansRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtCustodiansRow)
         End Function
-        Public Sub RemoveDtCustodiansRow(ByVal row As DtCustodiansRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtCustodiansRow
@@ -1028,15 +821,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtExpRow)
             End Get
         End Property
-        Public Overloads Sub AddDtExpRow(ByVal row As DtExpRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtExpRow(ByVal [MarketID] As String, ByVal [ExpiryId] As String, ByVal [ExpiryDesc] As String) As DtExpRow
-            Dim rowDtExpRow As DtExpRow = CType(Me.NewRow, DtExpRow)
-            rowDtExpRow.ItemArray = New Object() {[MarketID], [ExpiryId], [ExpiryDesc]}
-            Me.Rows.Add(rowDtExpRow)
-            Return rowDtExpRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtExpDataTable = CType(MyBase.Clone, DtExpDataTable)
             cln.InitVars
@@ -1058,18 +842,12 @@ Partial Public Class DsObjects
             Me.columnExpiryDesc = New Global.System.Data.DataColumn("ExpiryDesc", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnExpiryDesc)
         End Sub
-        Public Function NewDtExpRow() As DtExpRow
-            Return CType(Me.NewRow, DtExpRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtExpRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtExpRow)
         End Function
-        Public Sub RemoveDtExpRow(ByVal row As DtExpRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtExpRow
@@ -1148,44 +926,9 @@ Partial Public Class DsObjects
             MyBase.New(info, context)
             Me.InitVars
         End Sub
-        Public ReadOnly Property Market_IdColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnMarket_Id
-            End Get
-        End Property
         Public ReadOnly Property Sec_Type_idColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnSec_Type_id
-            End Get
-        End Property
-        Public ReadOnly Property OrderTypesColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnOrderTypes
-            End Get
-        End Property
-        Public ReadOnly Property ValiditiesColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnValidities
-            End Get
-        End Property
-        Public ReadOnly Property InstructionsColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnInstructions
-            End Get
-        End Property
-        Public ReadOnly Property AllowMaxColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnAllowMax
-            End Get
-        End Property
-        Public ReadOnly Property AllowMinColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnAllowMin
-            End Get
-        End Property
-        Public ReadOnly Property AllowOddLotsColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnAllowOddLots
             End Get
         End Property
         <Global.System.ComponentModel.Browsable(False)>
@@ -1199,15 +942,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtMarktOrderOptionRow)
             End Get
         End Property
-        Public Overloads Sub AddDtMarktOrderOptionRow(ByVal row As DtMarktOrderOptionRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtMarktOrderOptionRow(ByVal [Market_Id] As String, ByVal [Sec_Type_id] As String, ByVal [OrderTypes] As String, ByVal [Validities] As String, ByVal [Instructions] As String, ByVal [AllowMax] As String, ByVal [AllowMin] As String, ByVal [AllowOddLots] As String) As DtMarktOrderOptionRow
-            Dim rowDtMarktOrderOptionRow As DtMarktOrderOptionRow = CType(Me.NewRow, DtMarktOrderOptionRow)
-            rowDtMarktOrderOptionRow.ItemArray = New Object() {[Market_Id], [Sec_Type_id], [OrderTypes], [Validities], [Instructions], [AllowMax], [AllowMin], [AllowOddLots]}
-            Me.Rows.Add(rowDtMarktOrderOptionRow)
-            Return rowDtMarktOrderOptionRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtMarktOrderOptionDataTable = CType(MyBase.Clone, DtMarktOrderOptionDataTable)
             cln.InitVars
@@ -1244,18 +978,12 @@ Partial Public Class DsObjects
             Me.columnAllowOddLots = New Global.System.Data.DataColumn("AllowOddLots", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAllowOddLots)
         End Sub
-        Public Function NewDtMarktOrderOptionRow() As DtMarktOrderOptionRow
-            Return CType(Me.NewRow, DtMarktOrderOptionRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtMarktOrderOptionRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtMarktOrderOptionRow)
         End Function
-        Public Sub RemoveDtMarktOrderOptionRow(ByVal row As DtMarktOrderOptionRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtMarktOrderOptionRow
@@ -1265,18 +993,6 @@ Partial Public Class DsObjects
             MyBase.New(rb)
             Me.tableDtMarktOrderOption = CType(Me.Table, DtMarktOrderOptionDataTable)
         End Sub
-        Public Property [Market_Id]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.Market_IdColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Market_Id' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.Market_IdColumn) = value
-            End Set
-        End Property
         Public Property [Sec_Type_id]() As String
             Get
                 Try
@@ -1287,78 +1003,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtMarktOrderOption.Sec_Type_idColumn) = value
-            End Set
-        End Property
-        Public Property [OrderTypes]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.OrderTypesColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'OrderTypes' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.OrderTypesColumn) = value
-            End Set
-        End Property
-        Public Property [Validities]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.ValiditiesColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Validities' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.ValiditiesColumn) = value
-            End Set
-        End Property
-        Public Property [Instructions]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.InstructionsColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Instructions' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.InstructionsColumn) = value
-            End Set
-        End Property
-        Public Property [AllowMax]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.AllowMaxColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'AllowMax' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.AllowMaxColumn) = value
-            End Set
-        End Property
-        Public Property [AllowMin]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.AllowMinColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'AllowMin' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.AllowMinColumn) = value
-            End Set
-        End Property
-        Public Property [AllowOddLots]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarktOrderOption.AllowOddLotsColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'AllowOddLots' in table 'DtMarktOrderOption' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarktOrderOption.AllowOddLotsColumn) = value
             End Set
         End Property
     End Class
@@ -1388,16 +1032,6 @@ Partial Public Class DsObjects
             MyBase.New(info, context)
             Me.InitVars
         End Sub
-        Public ReadOnly Property OrderSourceIDColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnOrderSourceID
-            End Get
-        End Property
-        Public ReadOnly Property OrderSourceDescColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnOrderSourceDesc
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -1409,15 +1043,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtordersourceRow)
             End Get
         End Property
-        Public Overloads Sub AddDtordersourceRow(ByVal row As DtordersourceRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtordersourceRow(ByVal [OrderSourceID] As String, ByVal [OrderSourceDesc] As String) As DtordersourceRow
-            Dim rowDtordersourceRow As DtordersourceRow = CType(Me.NewRow, DtordersourceRow)
-            rowDtordersourceRow.ItemArray = New Object() {[OrderSourceID], [OrderSourceDesc]}
-            Me.Rows.Add(rowDtordersourceRow)
-            Return rowDtordersourceRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtordersourceDataTable = CType(MyBase.Clone, DtordersourceDataTable)
             cln.InitVars
@@ -1436,18 +1061,12 @@ Partial Public Class DsObjects
             Me.columnOrderSourceDesc = New Global.System.Data.DataColumn("OrderSourceDesc", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnOrderSourceDesc)
         End Sub
-        Public Function NewDtordersourceRow() As DtordersourceRow
-            Return CType(Me.NewRow, DtordersourceRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtordersourceRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtordersourceRow)
         End Function
-        Public Sub RemoveDtordersourceRow(ByVal row As DtordersourceRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtordersourceRow
@@ -1457,30 +1076,6 @@ Partial Public Class DsObjects
             MyBase.New(rb)
             Me.tableDtordersource = CType(Me.Table, DtordersourceDataTable)
         End Sub
-        Public Property [OrderSourceID]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtordersource.OrderSourceIDColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'OrderSourceID' in table 'Dtordersource' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtordersource.OrderSourceIDColumn) = value
-            End Set
-        End Property
-        Public Property [OrderSourceDesc]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtordersource.OrderSourceDescColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'OrderSourceDesc' in table 'Dtordersource' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtordersource.OrderSourceDescColumn) = value
-            End Set
-        End Property
     End Class
 
     <Global.System.Serializable()>
@@ -1519,11 +1114,6 @@ Partial Public Class DsObjects
                 Return Me.columnSec_Type_Desc
             End Get
         End Property
-        Public ReadOnly Property Sec_Type_Desc_ARColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnSec_Type_Desc_AR
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -1535,9 +1125,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtSecurity_TypesRow)
             End Get
         End Property
-        Public Overloads Sub AddDtSecurity_TypesRow(ByVal row As DtSecurity_TypesRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtSecurity_TypesRow(ByVal [Sec_Type_id] As String, ByVal [Sec_Type_Desc] As String, ByVal [Sec_Type_Desc_AR] As String) As DtSecurity_TypesRow
             Dim rowDtSecurity_TypesRow As DtSecurity_TypesRow = CType(Me.NewRow, DtSecurity_TypesRow)
             rowDtSecurity_TypesRow.ItemArray = New Object() {[Sec_Type_id], [Sec_Type_Desc], [Sec_Type_Desc_AR]}
@@ -1565,18 +1152,12 @@ Partial Public Class DsObjects
             Me.columnSec_Type_Desc_AR = New Global.System.Data.DataColumn("Sec_Type_Desc_AR", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnSec_Type_Desc_AR)
         End Sub
-        Public Function NewDtSecurity_TypesRow() As DtSecurity_TypesRow
-            Return CType(Me.NewRow, DtSecurity_TypesRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtSecurity_TypesRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtSecurity_TypesRow)
         End Function
-        Public Sub RemoveDtSecurity_TypesRow(ByVal row As DtSecurity_TypesRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtSecurity_TypesRow
@@ -1608,18 +1189,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtSecurity_Types.Sec_Type_DescColumn) = value
-            End Set
-        End Property
-        Public Property [Sec_Type_Desc_AR]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSecurity_Types.Sec_Type_Desc_ARColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Sec_Type_Desc_AR' in table 'DtSecurity_Types' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSecurity_Types.Sec_Type_Desc_ARColumn) = value
             End Set
         End Property
     End Class
@@ -1658,15 +1227,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtChartDataRow)
             End Get
         End Property
-        Public Overloads Sub AddDtChartDataRow(ByVal row As DtChartDataRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtChartDataRow() As DtChartDataRow
-            Dim rowDtChartDataRow As DtChartDataRow = CType(Me.NewRow, DtChartDataRow)
-            rowDtChartDataRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtChartDataRow)
-            Return rowDtChartDataRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtChartDataDataTable = CType(MyBase.Clone, DtChartDataDataTable)
             cln.InitVars
@@ -1679,18 +1239,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtChartDataRow() As DtChartDataRow
-            Return CType(Me.NewRow, DtChartDataRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtChartDataRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtChartDataRow)
         End Function
-        Public Sub RemoveDtChartDataRow(ByVal row As DtChartDataRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtChartDataRow
@@ -1736,15 +1290,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), MarketPreTradesRow)
             End Get
         End Property
-        Public Overloads Sub AddMarketPreTradesRow(ByVal row As MarketPreTradesRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddMarketPreTradesRow() As MarketPreTradesRow
-            Dim rowMarketPreTradesRow As MarketPreTradesRow = CType(Me.NewRow, MarketPreTradesRow)
-            rowMarketPreTradesRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowMarketPreTradesRow)
-            Return rowMarketPreTradesRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As MarketPreTradesDataTable = CType(MyBase.Clone, MarketPreTradesDataTable)
             cln.InitVars
@@ -1757,18 +1302,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewMarketPreTradesRow() As MarketPreTradesRow
-            Return CType(Me.NewRow, MarketPreTradesRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New MarketPreTradesRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(MarketPreTradesRow)
         End Function
-        Public Sub RemoveMarketPreTradesRow(ByVal row As MarketPreTradesRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class MarketPreTradesRow
@@ -1814,15 +1353,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), MarketTradesRow)
             End Get
         End Property
-        Public Overloads Sub AddMarketTradesRow(ByVal row As MarketTradesRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddMarketTradesRow() As MarketTradesRow
-            Dim rowMarketTradesRow As MarketTradesRow = CType(Me.NewRow, MarketTradesRow)
-            rowMarketTradesRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowMarketTradesRow)
-            Return rowMarketTradesRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As MarketTradesDataTable = CType(MyBase.Clone, MarketTradesDataTable)
             cln.InitVars
@@ -1835,18 +1365,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewMarketTradesRow() As MarketTradesRow
-            Return CType(Me.NewRow, MarketTradesRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New MarketTradesRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(MarketTradesRow)
         End Function
-        Public Sub RemoveMarketTradesRow(ByVal row As MarketTradesRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class MarketTradesRow
@@ -1892,15 +1416,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), PreTradesRow)
             End Get
         End Property
-        Public Overloads Sub AddPreTradesRow(ByVal row As PreTradesRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddPreTradesRow() As PreTradesRow
-            Dim rowPreTradesRow As PreTradesRow = CType(Me.NewRow, PreTradesRow)
-            rowPreTradesRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowPreTradesRow)
-            Return rowPreTradesRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As PreTradesDataTable = CType(MyBase.Clone, PreTradesDataTable)
             cln.InitVars
@@ -1913,18 +1428,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewPreTradesRow() As PreTradesRow
-            Return CType(Me.NewRow, PreTradesRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New PreTradesRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(PreTradesRow)
         End Function
-        Public Sub RemovePreTradesRow(ByVal row As PreTradesRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class PreTradesRow
@@ -1972,11 +1481,6 @@ Partial Public Class DsObjects
                 Return Me.columnInstructionID
             End Get
         End Property
-        Public ReadOnly Property InstructionDescColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnInstructionDesc
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -1988,15 +1492,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtMarketInstructionRow)
             End Get
         End Property
-        Public Overloads Sub AddDtMarketInstructionRow(ByVal row As DtMarketInstructionRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtMarketInstructionRow(ByVal [MarketID] As String, ByVal [InstructionID] As String, ByVal [InstructionDesc] As String) As DtMarketInstructionRow
-            Dim rowDtMarketInstructionRow As DtMarketInstructionRow = CType(Me.NewRow, DtMarketInstructionRow)
-            rowDtMarketInstructionRow.ItemArray = New Object() {[MarketID], [InstructionID], [InstructionDesc]}
-            Me.Rows.Add(rowDtMarketInstructionRow)
-            Return rowDtMarketInstructionRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtMarketInstructionDataTable = CType(MyBase.Clone, DtMarketInstructionDataTable)
             cln.InitVars
@@ -2018,18 +1513,12 @@ Partial Public Class DsObjects
             Me.columnInstructionDesc = New Global.System.Data.DataColumn("InstructionDesc", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnInstructionDesc)
         End Sub
-        Public Function NewDtMarketInstructionRow() As DtMarketInstructionRow
-            Return CType(Me.NewRow, DtMarketInstructionRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtMarketInstructionRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtMarketInstructionRow)
         End Function
-        Public Sub RemoveDtMarketInstructionRow(ByVal row As DtMarketInstructionRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtMarketInstructionRow
@@ -2061,18 +1550,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtMarketInstruction.InstructionIDColumn) = value
-            End Set
-        End Property
-        Public Property [InstructionDesc]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtMarketInstruction.InstructionDescColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'InstructionDesc' in table 'DtMarketInstruction' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtMarketInstruction.InstructionDescColumn) = value
             End Set
         End Property
     End Class
@@ -2119,11 +1596,6 @@ Partial Public Class DsObjects
                 Return Me.columnOrderDate
             End Get
         End Property
-        Public ReadOnly Property CustomerIDColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnCustomerID
-            End Get
-        End Property
         Public ReadOnly Property OrderidColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnOrderid
@@ -2154,21 +1626,6 @@ Partial Public Class DsObjects
                 Return Me.columnMarketSymbol
             End Get
         End Property
-        Public ReadOnly Property BrokerUserColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnBrokerUser
-            End Get
-        End Property
-        Public ReadOnly Property MarketOrderIDColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnMarketOrderID
-            End Get
-        End Property
-        Public ReadOnly Property MarketTicketIDColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnMarketTicketID
-            End Get
-        End Property
         Public ReadOnly Property StatusColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnStatus
@@ -2195,15 +1652,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtManageOrdersRow)
             End Get
         End Property
-        Public Overloads Sub AddDtManageOrdersRow(ByVal row As DtManageOrdersRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtManageOrdersRow(ByVal [OrderDate] As String, ByVal [CustomerID] As String, ByVal [Orderid] As String, ByVal [BuySell] As String, ByVal [Symbol] As String, ByVal [Qty] As String, ByVal [Price] As String, ByVal [MarketSymbol] As String, ByVal [BrokerUser] As String, ByVal [MarketOrderID] As String, ByVal [MarketTicketID] As String, ByVal [Status] As String, ByVal [AutoManual] As String, ByVal [Cancellable] As String) As DtManageOrdersRow
-            Dim rowDtManageOrdersRow As DtManageOrdersRow = CType(Me.NewRow, DtManageOrdersRow)
-            rowDtManageOrdersRow.ItemArray = New Object() {[OrderDate], [CustomerID], [Orderid], [BuySell], [Symbol], [Qty], [Price], [MarketSymbol], [BrokerUser], [MarketOrderID], [MarketTicketID], [Status], [AutoManual], [Cancellable]}
-            Me.Rows.Add(rowDtManageOrdersRow)
-            Return rowDtManageOrdersRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtManageOrdersDataTable = CType(MyBase.Clone, DtManageOrdersDataTable)
             cln.InitVars
@@ -2258,18 +1706,12 @@ Partial Public Class DsObjects
             Me.columnCancellable = New Global.System.Data.DataColumn("Cancellable", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnCancellable)
         End Sub
-        Public Function NewDtManageOrdersRow() As DtManageOrdersRow
-            Return CType(Me.NewRow, DtManageOrdersRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtManageOrdersRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtManageOrdersRow)
         End Function
-        Public Sub RemoveDtManageOrdersRow(ByVal row As DtManageOrdersRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtManageOrdersRow
@@ -2289,18 +1731,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtManageOrders.OrderDateColumn) = value
-            End Set
-        End Property
-        Public Property [CustomerID]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtManageOrders.CustomerIDColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CustomerID' in table 'DtManageOrders' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtManageOrders.CustomerIDColumn) = value
             End Set
         End Property
         Public Property [Orderid]() As String
@@ -2373,42 +1803,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtManageOrders.MarketSymbolColumn) = value
-            End Set
-        End Property
-        Public Property [BrokerUser]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtManageOrders.BrokerUserColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'BrokerUser' in table 'DtManageOrders' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtManageOrders.BrokerUserColumn) = value
-            End Set
-        End Property
-        Public Property [MarketOrderID]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtManageOrders.MarketOrderIDColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'MarketOrderID' in table 'DtManageOrders' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtManageOrders.MarketOrderIDColumn) = value
-            End Set
-        End Property
-        Public Property [MarketTicketID]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtManageOrders.MarketTicketIDColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'MarketTicketID' in table 'DtManageOrders' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtManageOrders.MarketTicketIDColumn) = value
             End Set
         End Property
         Public Property [Status]() As String
@@ -2486,16 +1880,6 @@ Partial Public Class DsObjects
                 Return Me.columnUserName
             End Get
         End Property
-        Public ReadOnly Property NoOfConnectionsColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnNoOfConnections
-            End Get
-        End Property
-        Public ReadOnly Property TimeToLiveBPColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnTimeToLiveBP
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -2507,15 +1891,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), dtUserNameRow)
             End Get
         End Property
-        Public Overloads Sub AdddtUserNameRow(ByVal row As dtUserNameRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AdddtUserNameRow(ByVal [UserId] As String, ByVal [UserName] As String, ByVal [NoOfConnections] As String, ByVal [TimeToLiveBP] As String) As dtUserNameRow
-            Dim rowdtUserNameRow As dtUserNameRow = CType(Me.NewRow, dtUserNameRow)
-            rowdtUserNameRow.ItemArray = New Object() {[UserId], [UserName], [NoOfConnections], [TimeToLiveBP]}
-            Me.Rows.Add(rowdtUserNameRow)
-            Return rowdtUserNameRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As dtUserNameDataTable = CType(MyBase.Clone, dtUserNameDataTable)
             cln.InitVars
@@ -2540,18 +1915,12 @@ Partial Public Class DsObjects
             Me.columnTimeToLiveBP = New Global.System.Data.DataColumn("TimeToLiveBP", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnTimeToLiveBP)
         End Sub
-        Public Function NewdtUserNameRow() As dtUserNameRow
-            Return CType(Me.NewRow, dtUserNameRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New dtUserNameRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(dtUserNameRow)
         End Function
-        Public Sub RemovedtUserNameRow(ByVal row As dtUserNameRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class dtUserNameRow
@@ -2583,30 +1952,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tabledtUserName.UserNameColumn) = value
-            End Set
-        End Property
-        Public Property [NoOfConnections]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tabledtUserName.NoOfConnectionsColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'NoOfConnections' in table 'dtUserName' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tabledtUserName.NoOfConnectionsColumn) = value
-            End Set
-        End Property
-        Public Property [TimeToLiveBP]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tabledtUserName.TimeToLiveBPColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'TimeToLiveBP' in table 'dtUserName' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tabledtUserName.TimeToLiveBPColumn) = value
             End Set
         End Property
     End Class
@@ -2659,11 +2004,6 @@ Partial Public Class DsObjects
                 Return Me.columnQty
             End Get
         End Property
-        Public ReadOnly Property RowNoColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnRowNo
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -2675,9 +2015,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtPortfolioRow)
             End Get
         End Property
-        Public Overloads Sub AddDtPortfolioRow(ByVal row As DtPortfolioRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtPortfolioRow(ByVal [TickerID] As String, ByVal [UserName] As String, ByVal [Symbol] As String, ByVal [Qty] As String, ByVal [RowNo] As String) As DtPortfolioRow
             Dim rowDtPortfolioRow As DtPortfolioRow = CType(Me.NewRow, DtPortfolioRow)
             rowDtPortfolioRow.ItemArray = New Object() {[TickerID], [UserName], [Symbol], [Qty], [RowNo]}
@@ -2711,18 +2048,12 @@ Partial Public Class DsObjects
             Me.columnRowNo = New Global.System.Data.DataColumn("RowNo", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnRowNo)
         End Sub
-        Public Function NewDtPortfolioRow() As DtPortfolioRow
-            Return CType(Me.NewRow, DtPortfolioRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtPortfolioRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtPortfolioRow)
         End Function
-        Public Sub RemoveDtPortfolioRow(ByVal row As DtPortfolioRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtPortfolioRow
@@ -2778,18 +2109,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtPortfolio.QtyColumn) = value
-            End Set
-        End Property
-        Public Property [RowNo]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtPortfolio.RowNoColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'RowNo' in table 'DtPortfolio' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtPortfolio.RowNoColumn) = value
             End Set
         End Property
     End Class
@@ -2858,9 +2177,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtAvailableForTradeRow)
             End Get
         End Property
-        Public Overloads Sub AddDtAvailableForTradeRow(ByVal row As DtAvailableForTradeRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtAvailableForTradeRow(ByVal [CurrencySymbol] As String, ByVal [UserId] As String, ByVal [Type] As String, ByVal [CurrencyDecimals] As String, ByVal [Amount] As String) As DtAvailableForTradeRow
             Dim rowDtAvailableForTradeRow As DtAvailableForTradeRow = CType(Me.NewRow, DtAvailableForTradeRow)
             rowDtAvailableForTradeRow.ItemArray = New Object() {[CurrencySymbol], [UserId], [Type], [CurrencyDecimals], [Amount]}
@@ -2894,18 +2210,12 @@ Partial Public Class DsObjects
             Me.columnAmount = New Global.System.Data.DataColumn("Amount", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAmount)
         End Sub
-        Public Function NewDtAvailableForTradeRow() As DtAvailableForTradeRow
-            Return CType(Me.NewRow, DtAvailableForTradeRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtAvailableForTradeRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtAvailableForTradeRow)
         End Function
-        Public Sub RemoveDtAvailableForTradeRow(ByVal row As DtAvailableForTradeRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtAvailableForTradeRow
@@ -3035,9 +2345,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtSubUserRow)
             End Get
         End Property
-        Public Overloads Sub AddDtSubUserRow(ByVal row As DtSubUserRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtSubUserRow(ByVal [UserId] As String, ByVal [SubID] As String, ByVal [nameEn] As String, ByVal [nameAr] As String) As DtSubUserRow
             Dim rowDtSubUserRow As DtSubUserRow = CType(Me.NewRow, DtSubUserRow)
             rowDtSubUserRow.ItemArray = New Object() {[UserId], [SubID], [nameEn], [nameAr]}
@@ -3068,18 +2375,12 @@ Partial Public Class DsObjects
             Me.columnnameAr = New Global.System.Data.DataColumn("nameAr", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnnameAr)
         End Sub
-        Public Function NewDtSubUserRow() As DtSubUserRow
-            Return CType(Me.NewRow, DtSubUserRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtSubUserRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtSubUserRow)
         End Function
-        Public Sub RemoveDtSubUserRow(ByVal row As DtSubUserRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtSubUserRow
@@ -3099,624 +2400,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtSubUser.UserIdColumn) = value
-            End Set
-        End Property
-        Public Property [SubID]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSubUser.SubIDColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SubID' in table 'DtSubUser' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSubUser.SubIDColumn) = value
-            End Set
-        End Property
-        Public Property [nameEn]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSubUser.nameEnColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'nameEn' in table 'DtSubUser' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSubUser.nameEnColumn) = value
-            End Set
-        End Property
-        Public Property [nameAr]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtSubUser.nameArColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'nameAr' in table 'DtSubUser' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtSubUser.nameArColumn) = value
-            End Set
-        End Property
-    End Class
-
-    <Global.System.Serializable()>
-    Partial Public Class DtWatchlistDsDataTable
-        Inherits Global.System.Data.TypedTableBase(Of DtWatchlistDsRow)
-        Private columnSymbol As Global.System.Data.DataColumn
-        Private columnSymbolAlias As Global.System.Data.DataColumn
-        Private columnDescription As Global.System.Data.DataColumn
-        Private columnpClose As Global.System.Data.DataColumn
-        Private columnhigh As Global.System.Data.DataColumn
-        Private columnlow As Global.System.Data.DataColumn
-        Private columnbid As Global.System.Data.DataColumn
-        Private columnbidvol As Global.System.Data.DataColumn
-        Private columnoffer As Global.System.Data.DataColumn
-        Private columnoffervol As Global.System.Data.DataColumn
-        Private columncprice As Global.System.Data.DataColumn
-        Private columntrades As Global.System.Data.DataColumn
-        Private columnpercent As Global.System.Data.DataColumn
-        Private columnmvolume As Global.System.Data.DataColumn
-        Private columnmvalue As Global.System.Data.DataColumn
-        Private columnvchange As Global.System.Data.DataColumn
-        Private columnticker_id As Global.System.Data.DataColumn
-        Private columnavgPrice As Global.System.Data.DataColumn
-        Private columnLimitUp As Global.System.Data.DataColumn
-        Private columnLimitDown As Global.System.Data.DataColumn
-        Private columnarbcds As Global.System.Data.DataColumn
-        Private columnHigh52 As Global.System.Data.DataColumn
-        Private columnLow52 As Global.System.Data.DataColumn
-        Private columnOpen As Global.System.Data.DataColumn
-        Public Sub New()
-            MyBase.New
-            Me.TableName = "DtWatchlistDs"
-            Me.BeginInit
-            Me.InitClass
-            Me.EndInit
-        End Sub
-        Friend Sub New(ByVal table As Global.System.Data.DataTable)
-            MyBase.New
-            Me.TableName = table.TableName
-            Me.CaseSensitive = table.CaseSensitive
-            Me.Locale = table.Locale
-            Me.Namespace = table.Namespace
-            Me.Prefix = table.Prefix
-            Me.MinimumCapacity = table.MinimumCapacity
-        End Sub
-        Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
-            MyBase.New(info, context)
-            Me.InitVars
-        End Sub
-        Public ReadOnly Property SymbolColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnSymbol
-            End Get
-        End Property
-        Public ReadOnly Property SymbolAliasColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnSymbolAlias
-            End Get
-        End Property
-        Public ReadOnly Property DescriptionColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnDescription
-            End Get
-        End Property
-        Public ReadOnly Property pCloseColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnpClose
-            End Get
-        End Property
-        Public ReadOnly Property highColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnhigh
-            End Get
-        End Property
-        Public ReadOnly Property lowColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnlow
-            End Get
-        End Property
-        Public ReadOnly Property bidColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnbid
-            End Get
-        End Property
-        Public ReadOnly Property bidvolColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnbidvol
-            End Get
-        End Property
-        Public ReadOnly Property offerColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnoffer
-            End Get
-        End Property
-        Public ReadOnly Property offervolColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnoffervol
-            End Get
-        End Property
-        Public ReadOnly Property cpriceColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columncprice
-            End Get
-        End Property
-        Public ReadOnly Property tradesColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columntrades
-            End Get
-        End Property
-        Public ReadOnly Property percentColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnpercent
-            End Get
-        End Property
-        Public ReadOnly Property mvolumeColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnmvolume
-            End Get
-        End Property
-        Public ReadOnly Property mvalueColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnmvalue
-            End Get
-        End Property
-        Public ReadOnly Property vchangeColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnvchange
-            End Get
-        End Property
-        Public ReadOnly Property ticker_idColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnticker_id
-            End Get
-        End Property
-        Public ReadOnly Property avgPriceColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnavgPrice
-            End Get
-        End Property
-        Public ReadOnly Property LimitUpColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnLimitUp
-            End Get
-        End Property
-        Public ReadOnly Property LimitDownColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnLimitDown
-            End Get
-        End Property
-        Public ReadOnly Property arbcdsColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnarbcds
-            End Get
-        End Property
-        Public ReadOnly Property High52Column() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnHigh52
-            End Get
-        End Property
-        Public ReadOnly Property Low52Column() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnLow52
-            End Get
-        End Property
-        Public ReadOnly Property OpenColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnOpen
-            End Get
-        End Property
-        <Global.System.ComponentModel.Browsable(False)>
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return Me.Rows.Count
-            End Get
-        End Property
-        Public Default ReadOnly Property Item(ByVal index As Integer) As DtWatchlistDsRow
-            Get
-                Return CType(Me.Rows(index), DtWatchlistDsRow)
-            End Get
-        End Property
-        Public Overloads Sub AddDtWatchlistDsRow(ByVal row As DtWatchlistDsRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtWatchlistDsRow(ByVal [Symbol] As String, ByVal [SymbolAlias] As String, ByVal [Description] As String, ByVal [pClose] As String, ByVal [high] As String, ByVal [low] As String, ByVal [bid] As String, ByVal [bidvol] As String, ByVal [offer] As String, ByVal [offervol] As String, ByVal [cprice] As String, ByVal [trades] As String, ByVal [percent] As String, ByVal [mvolume] As String, ByVal [mvalue] As String, ByVal [vchange] As String, ByVal [ticker_id] As String, ByVal [avgPrice] As String, ByVal [LimitUp] As String, ByVal [LimitDown] As String, ByVal [arbcds] As String, ByVal [High52] As String, ByVal [Low52] As String, ByVal [Open] As String) As DtWatchlistDsRow
-            Dim rowDtWatchlistDsRow As DtWatchlistDsRow = CType(Me.NewRow, DtWatchlistDsRow)
-            rowDtWatchlistDsRow.ItemArray = New Object() {[Symbol], [SymbolAlias], [Description], [pClose], [high], [low], [bid], [bidvol], [offer], [offervol], [cprice], [trades], [percent], [mvolume], [mvalue], [vchange], [ticker_id], [avgPrice], [LimitUp], [LimitDown], [arbcds], [High52], [Low52], [Open]}
-            Me.Rows.Add(rowDtWatchlistDsRow)
-            Return rowDtWatchlistDsRow
-        End Function
-        Public Overrides Function Clone() As Global.System.Data.DataTable
-            Dim cln As DtWatchlistDsDataTable = CType(MyBase.Clone, DtWatchlistDsDataTable)
-            cln.InitVars
-            Return cln
-        End Function
-        Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
-            Return New DtWatchlistDsDataTable()
-        End Function
-        Friend Sub InitVars()
-            Me.columnSymbol = MyBase.Columns("Symbol")
-            Me.columnSymbolAlias = MyBase.Columns("SymbolAlias")
-            Me.columnDescription = MyBase.Columns("Description")
-            Me.columnpClose = MyBase.Columns("pClose")
-            Me.columnhigh = MyBase.Columns("high")
-            Me.columnlow = MyBase.Columns("low")
-            Me.columnbid = MyBase.Columns("bid")
-            Me.columnbidvol = MyBase.Columns("bidvol")
-            Me.columnoffer = MyBase.Columns("offer")
-            Me.columnoffervol = MyBase.Columns("offervol")
-            Me.columncprice = MyBase.Columns("cprice")
-            Me.columntrades = MyBase.Columns("trades")
-            Me.columnpercent = MyBase.Columns("percent")
-            Me.columnmvolume = MyBase.Columns("mvolume")
-            Me.columnmvalue = MyBase.Columns("mvalue")
-            Me.columnvchange = MyBase.Columns("vchange")
-            Me.columnticker_id = MyBase.Columns("ticker_id")
-            Me.columnavgPrice = MyBase.Columns("avgPrice")
-            Me.columnLimitUp = MyBase.Columns("LimitUp")
-            Me.columnLimitDown = MyBase.Columns("LimitDown")
-            Me.columnarbcds = MyBase.Columns("arbcds")
-            Me.columnHigh52 = MyBase.Columns("High52")
-            Me.columnLow52 = MyBase.Columns("Low52")
-            Me.columnOpen = MyBase.Columns("Open")
-        End Sub
-        Private Sub InitClass()
-            Me.columnSymbol = New Global.System.Data.DataColumn("Symbol", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnSymbol)
-            Me.columnSymbolAlias = New Global.System.Data.DataColumn("SymbolAlias", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnSymbolAlias)
-            Me.columnDescription = New Global.System.Data.DataColumn("Description", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnDescription)
-            Me.columnpClose = New Global.System.Data.DataColumn("pClose", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnpClose)
-            Me.columnhigh = New Global.System.Data.DataColumn("high", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnhigh)
-            Me.columnlow = New Global.System.Data.DataColumn("low", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnlow)
-            Me.columnbid = New Global.System.Data.DataColumn("bid", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnbid)
-            Me.columnbidvol = New Global.System.Data.DataColumn("bidvol", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnbidvol)
-            Me.columnoffer = New Global.System.Data.DataColumn("offer", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnoffer)
-            Me.columnoffervol = New Global.System.Data.DataColumn("offervol", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnoffervol)
-            Me.columncprice = New Global.System.Data.DataColumn("cprice", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columncprice)
-            Me.columntrades = New Global.System.Data.DataColumn("trades", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columntrades)
-            Me.columnpercent = New Global.System.Data.DataColumn("percent", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnpercent)
-            Me.columnmvolume = New Global.System.Data.DataColumn("mvolume", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnmvolume)
-            Me.columnmvalue = New Global.System.Data.DataColumn("mvalue", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnmvalue)
-            Me.columnvchange = New Global.System.Data.DataColumn("vchange", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnvchange)
-            Me.columnticker_id = New Global.System.Data.DataColumn("ticker_id", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnticker_id)
-            Me.columnavgPrice = New Global.System.Data.DataColumn("avgPrice", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnavgPrice)
-            Me.columnLimitUp = New Global.System.Data.DataColumn("LimitUp", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnLimitUp)
-            Me.columnLimitDown = New Global.System.Data.DataColumn("LimitDown", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnLimitDown)
-            Me.columnarbcds = New Global.System.Data.DataColumn("arbcds", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnarbcds)
-            Me.columnHigh52 = New Global.System.Data.DataColumn("High52", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnHigh52)
-            Me.columnLow52 = New Global.System.Data.DataColumn("Low52", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnLow52)
-            Me.columnOpen = New Global.System.Data.DataColumn("Open", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnOpen)
-        End Sub
-        Public Function NewDtWatchlistDsRow() As DtWatchlistDsRow
-            Return CType(Me.NewRow, DtWatchlistDsRow)
-        End Function
-        Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
-            Return New DtWatchlistDsRow(builder)
-        End Function
-        Protected Overrides Function GetRowType() As Global.System.Type
-            Return GetType(DtWatchlistDsRow)
-        End Function
-        Public Sub RemoveDtWatchlistDsRow(ByVal row As DtWatchlistDsRow)
-            Me.Rows.Remove(row)
-        End Sub
-    End Class
-
-    Partial Public Class DtWatchlistDsRow
-        Inherits Global.System.Data.DataRow
-        Private tableDtWatchlistDs As DtWatchlistDsDataTable
-        Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
-            MyBase.New(rb)
-            Me.tableDtWatchlistDs = CType(Me.Table, DtWatchlistDsDataTable)
-        End Sub
-        Public Property [Symbol]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.SymbolColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Symbol' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.SymbolColumn) = value
-            End Set
-        End Property
-        Public Property [SymbolAlias]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.SymbolAliasColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'SymbolAlias' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.SymbolAliasColumn) = value
-            End Set
-        End Property
-        Public Property [Description]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.DescriptionColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Description' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.DescriptionColumn) = value
-            End Set
-        End Property
-        Public Property [pClose]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.pCloseColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'pClose' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.pCloseColumn) = value
-            End Set
-        End Property
-        Public Property [high]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.highColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'high' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.highColumn) = value
-            End Set
-        End Property
-        Public Property [low]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.lowColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'low' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.lowColumn) = value
-            End Set
-        End Property
-        Public Property [bid]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.bidColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'bid' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.bidColumn) = value
-            End Set
-        End Property
-        Public Property [bidvol]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.bidvolColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'bidvol' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.bidvolColumn) = value
-            End Set
-        End Property
-        Public Property [offer]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.offerColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'offer' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.offerColumn) = value
-            End Set
-        End Property
-        Public Property [offervol]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.offervolColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'offervol' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.offervolColumn) = value
-            End Set
-        End Property
-        Public Property [cprice]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.cpriceColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'cprice' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.cpriceColumn) = value
-            End Set
-        End Property
-        Public Property [trades]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.tradesColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'trades' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.tradesColumn) = value
-            End Set
-        End Property
-        Public Property [percent]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.percentColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'percent' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.percentColumn) = value
-            End Set
-        End Property
-        Public Property [mvolume]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.mvolumeColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'mvolume' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.mvolumeColumn) = value
-            End Set
-        End Property
-        Public Property [mvalue]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.mvalueColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'mvalue' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.mvalueColumn) = value
-            End Set
-        End Property
-        Public Property [vchange]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.vchangeColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'vchange' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.vchangeColumn) = value
-            End Set
-        End Property
-        Public Property [ticker_id]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.ticker_idColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'ticker_id' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.ticker_idColumn) = value
-            End Set
-        End Property
-        Public Property [avgPrice]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.avgPriceColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'avgPrice' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.avgPriceColumn) = value
-            End Set
-        End Property
-        Public Property [LimitUp]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.LimitUpColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'LimitUp' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.LimitUpColumn) = value
-            End Set
-        End Property
-        Public Property [LimitDown]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.LimitDownColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'LimitDown' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.LimitDownColumn) = value
-            End Set
-        End Property
-        Public Property [arbcds]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.arbcdsColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'arbcds' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.arbcdsColumn) = value
-            End Set
-        End Property
-        Public Property [High52]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.High52Column), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'High52' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.High52Column) = value
-            End Set
-        End Property
-        Public Property [Low52]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.Low52Column), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Low52' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.Low52Column) = value
-            End Set
-        End Property
-        Public Property [Open]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtWatchlistDs.OpenColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'Open' in table 'DtWatchlistDs' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtWatchlistDs.OpenColumn) = value
             End Set
         End Property
     End Class
@@ -3767,15 +2450,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtMarketsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtMarketsRow(ByVal row As DtMarketsRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtMarketsRow(ByVal [MarketID] As String, ByVal [MarketSymbol] As String) As DtMarketsRow
-            Dim rowDtMarketsRow As DtMarketsRow = CType(Me.NewRow, DtMarketsRow)
-            rowDtMarketsRow.ItemArray = New Object() {[MarketID], [MarketSymbol]}
-            Me.Rows.Add(rowDtMarketsRow)
-            Return rowDtMarketsRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtMarketsDataTable = CType(MyBase.Clone, DtMarketsDataTable)
             cln.InitVars
@@ -3794,18 +2468,12 @@ Partial Public Class DsObjects
             Me.columnMarketSymbol = New Global.System.Data.DataColumn("MarketSymbol", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarketSymbol)
         End Sub
-        Public Function NewDtMarketsRow() As DtMarketsRow
-            Return CType(Me.NewRow, DtMarketsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtMarketsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtMarketsRow)
         End Function
-        Public Sub RemoveDtMarketsRow(ByVal row As DtMarketsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtMarketsRow
@@ -3887,15 +2555,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtUserGroupRow)
             End Get
         End Property
-        Public Overloads Sub AddDtUserGroupRow(ByVal row As DtUserGroupRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtUserGroupRow(ByVal [UserId] As String, ByVal [Username] As String) As DtUserGroupRow
-            Dim rowDtUserGroupRow As DtUserGroupRow = CType(Me.NewRow, DtUserGroupRow)
-            rowDtUserGroupRow.ItemArray = New Object() {[UserId], [Username]}
-            Me.Rows.Add(rowDtUserGroupRow)
-            Return rowDtUserGroupRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtUserGroupDataTable = CType(MyBase.Clone, DtUserGroupDataTable)
             cln.InitVars
@@ -3914,18 +2573,12 @@ Partial Public Class DsObjects
             Me.columnUsername = New Global.System.Data.DataColumn("Username", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnUsername)
         End Sub
-        Public Function NewDtUserGroupRow() As DtUserGroupRow
-            Return CType(Me.NewRow, DtUserGroupRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtUserGroupRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtUserGroupRow)
         End Function
-        Public Sub RemoveDtUserGroupRow(ByVal row As DtUserGroupRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtUserGroupRow
@@ -3992,16 +2645,6 @@ Partial Public Class DsObjects
                 Return Me.columnCurrencyID
             End Get
         End Property
-        Public ReadOnly Property CurrencyDescColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnCurrencyDesc
-            End Get
-        End Property
-        Public ReadOnly Property CurrencyDescARColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnCurrencyDescAR
-            End Get
-        End Property
         <Global.System.ComponentModel.Browsable(False)>
         Public ReadOnly Property Count() As Integer
             Get
@@ -4013,15 +2656,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), dtCurnCRow)
             End Get
         End Property
-        Public Overloads Sub AdddtCurnCRow(ByVal row As dtCurnCRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AdddtCurnCRow(ByVal [CurrencyID] As String, ByVal [CurrencyDesc] As String, ByVal [CurrencyDescAR] As String) As dtCurnCRow
-            Dim rowdtCurnCRow As dtCurnCRow = CType(Me.NewRow, dtCurnCRow)
-            rowdtCurnCRow.ItemArray = New Object() {[CurrencyID], [CurrencyDesc], [CurrencyDescAR]}
-            Me.Rows.Add(rowdtCurnCRow)
-            Return rowdtCurnCRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As dtCurnCDataTable = CType(MyBase.Clone, dtCurnCDataTable)
             cln.InitVars
@@ -4043,18 +2677,12 @@ Partial Public Class DsObjects
             Me.columnCurrencyDescAR = New Global.System.Data.DataColumn("CurrencyDescAR", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnCurrencyDescAR)
         End Sub
-        Public Function NewdtCurnCRow() As dtCurnCRow
-            Return CType(Me.NewRow, dtCurnCRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New dtCurnCRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(dtCurnCRow)
         End Function
-        Public Sub RemovedtCurnCRow(ByVal row As dtCurnCRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class dtCurnCRow
@@ -4074,30 +2702,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tabledtCurnC.CurrencyIDColumn) = value
-            End Set
-        End Property
-        Public Property [CurrencyDesc]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tabledtCurnC.CurrencyDescColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CurrencyDesc' in table 'dtCurnC' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tabledtCurnC.CurrencyDescColumn) = value
-            End Set
-        End Property
-        Public Property [CurrencyDescAR]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tabledtCurnC.CurrencyDescARColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'CurrencyDescAR' in table 'dtCurnC' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tabledtCurnC.CurrencyDescARColumn) = value
             End Set
         End Property
     End Class
@@ -4136,15 +2740,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtItemsRow)
             End Get
         End Property
-        Public Overloads Sub AddDtItemsRow(ByVal row As DtItemsRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtItemsRow() As DtItemsRow
-            Dim rowDtItemsRow As DtItemsRow = CType(Me.NewRow, DtItemsRow)
-            rowDtItemsRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtItemsRow)
-            Return rowDtItemsRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtItemsDataTable = CType(MyBase.Clone, DtItemsDataTable)
             cln.InitVars
@@ -4157,18 +2752,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtItemsRow() As DtItemsRow
-            Return CType(Me.NewRow, DtItemsRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtItemsRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtItemsRow)
         End Function
-        Public Sub RemoveDtItemsRow(ByVal row As DtItemsRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtItemsRow
@@ -4214,15 +2803,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtCashInteRow)
             End Get
         End Property
-        Public Overloads Sub AddDtCashInteRow(ByVal row As DtCashInteRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtCashInteRow() As DtCashInteRow
-            Dim rowDtCashInteRow As DtCashInteRow = CType(Me.NewRow, DtCashInteRow)
-            rowDtCashInteRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtCashInteRow)
-            Return rowDtCashInteRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtCashInteDataTable = CType(MyBase.Clone, DtCashInteDataTable)
             cln.InitVars
@@ -4235,18 +2815,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtCashInteRow() As DtCashInteRow
-            Return CType(Me.NewRow, DtCashInteRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtCashInteRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtCashInteRow)
         End Function
-        Public Sub RemoveDtCashInteRow(ByVal row As DtCashInteRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtCashInteRow
@@ -4292,15 +2866,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtAccSummRow)
             End Get
         End Property
-        Public Overloads Sub AddDtAccSummRow(ByVal row As DtAccSummRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtAccSummRow() As DtAccSummRow
-            Dim rowDtAccSummRow As DtAccSummRow = CType(Me.NewRow, DtAccSummRow)
-            rowDtAccSummRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtAccSummRow)
-            Return rowDtAccSummRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtAccSummDataTable = CType(MyBase.Clone, DtAccSummDataTable)
             cln.InitVars
@@ -4313,18 +2878,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtAccSummRow() As DtAccSummRow
-            Return CType(Me.NewRow, DtAccSummRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtAccSummRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtAccSummRow)
         End Function
-        Public Sub RemoveDtAccSummRow(ByVal row As DtAccSummRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtAccSummRow
@@ -4370,15 +2929,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtPorfNewRow)
             End Get
         End Property
-        Public Overloads Sub AddDtPorfNewRow(ByVal row As DtPorfNewRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtPorfNewRow() As DtPorfNewRow
-            Dim rowDtPorfNewRow As DtPorfNewRow = CType(Me.NewRow, DtPorfNewRow)
-            rowDtPorfNewRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtPorfNewRow)
-            Return rowDtPorfNewRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtPorfNewDataTable = CType(MyBase.Clone, DtPorfNewDataTable)
             cln.InitVars
@@ -4391,18 +2941,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtPorfNewRow() As DtPorfNewRow
-            Return CType(Me.NewRow, DtPorfNewRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtPorfNewRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtPorfNewRow)
         End Function
-        Public Sub RemoveDtPorfNewRow(ByVal row As DtPorfNewRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtPorfNewRow
@@ -4468,39 +3012,14 @@ Partial Public Class DsObjects
                 Return Me.columnavailableForTrading
             End Get
         End Property
-        Public ReadOnly Property availableForWithdrawalColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnavailableForWithdrawal
-            End Get
-        End Property
         Public ReadOnly Property reservedColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnreserved
             End Get
         End Property
-        Public ReadOnly Property currencyDescColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columncurrencyDesc
-            End Get
-        End Property
-        Public ReadOnly Property suspendedCurrencyColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnsuspendedCurrency
-            End Get
-        End Property
         Public ReadOnly Property currencyIdColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columncurrencyId
-            End Get
-        End Property
-        Public ReadOnly Property overdraftColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnoverdraft
-            End Get
-        End Property
-        Public ReadOnly Property MarginExposureColumn() As Global.System.Data.DataColumn
-            Get
-                Return Me.columnMarginExposure
             End Get
         End Property
         <Global.System.ComponentModel.Browsable(False)>
@@ -4514,9 +3033,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtCashNewRow)
             End Get
         End Property
-        Public Overloads Sub AddDtCashNewRow(ByVal row As DtCashNewRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtCashNewRow(ByVal [UserId] As String, ByVal [currencySymbol] As String, ByVal [cashBalance] As String, ByVal [availableForTrading] As String, ByVal [availableForWithdrawal] As String, ByVal [reserved] As String, ByVal [currencyDesc] As String, ByVal [suspendedCurrency] As String, ByVal [currencyId] As String, ByVal [overdraft] As String, ByVal [MarginExposure] As String) As DtCashNewRow
             Dim rowDtCashNewRow As DtCashNewRow = CType(Me.NewRow, DtCashNewRow)
             rowDtCashNewRow.ItemArray = New Object() {[UserId], [currencySymbol], [cashBalance], [availableForTrading], [availableForWithdrawal], [reserved], [currencyDesc], [suspendedCurrency], [currencyId], [overdraft], [MarginExposure]}
@@ -4568,18 +3084,12 @@ Partial Public Class DsObjects
             Me.columnMarginExposure = New Global.System.Data.DataColumn("MarginExposure", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMarginExposure)
         End Sub
-        Public Function NewDtCashNewRow() As DtCashNewRow
-            Return CType(Me.NewRow, DtCashNewRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtCashNewRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtCashNewRow)
         End Function
-        Public Sub RemoveDtCashNewRow(ByVal row As DtCashNewRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtCashNewRow
@@ -4637,18 +3147,6 @@ Partial Public Class DsObjects
                 Me(Me.tableDtCashNew.availableForTradingColumn) = value
             End Set
         End Property
-        Public Property [availableForWithdrawal]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtCashNew.availableForWithdrawalColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'availableForWithdrawal' in table 'DtCashNew' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtCashNew.availableForWithdrawalColumn) = value
-            End Set
-        End Property
         Public Property [reserved]() As String
             Get
                 Try
@@ -4661,30 +3159,6 @@ Partial Public Class DsObjects
                 Me(Me.tableDtCashNew.reservedColumn) = value
             End Set
         End Property
-        Public Property [currencyDesc]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtCashNew.currencyDescColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'currencyDesc' in table 'DtCashNew' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtCashNew.currencyDescColumn) = value
-            End Set
-        End Property
-        Public Property [suspendedCurrency]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtCashNew.suspendedCurrencyColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'suspendedCurrency' in table 'DtCashNew' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtCashNew.suspendedCurrencyColumn) = value
-            End Set
-        End Property
         Public Property [currencyId]() As String
             Get
                 Try
@@ -4695,30 +3169,6 @@ Partial Public Class DsObjects
             End Get
             Set(ByVal value As String)
                 Me(Me.tableDtCashNew.currencyIdColumn) = value
-            End Set
-        End Property
-        Public Property [overdraft]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtCashNew.overdraftColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'overdraft' in table 'DtCashNew' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtCashNew.overdraftColumn) = value
-            End Set
-        End Property
-        Public Property [MarginExposure]() As String
-            Get
-                Try
-                    Return CType(Me(Me.tableDtCashNew.MarginExposureColumn), String)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'MarginExposure' in table 'DtCashNew' is DBNull.", e)
-                End Try
-            End Get
-            Set(ByVal value As String)
-                Me(Me.tableDtCashNew.MarginExposureColumn) = value
             End Set
         End Property
     End Class
@@ -4935,9 +3385,6 @@ Partial Public Class DsObjects
         Public Event DtNewPortfRowChanged As DtNewPortfRowChangeEventHandler
         Public Event DtNewPortfRowDeleting As DtNewPortfRowChangeEventHandler
         Public Event DtNewPortfRowDeleted As DtNewPortfRowChangeEventHandler
-        Public Overloads Sub AddDtNewPortfRow(ByVal row As DtNewPortfRow)
-            Me.Rows.Add(row)
-        End Sub
         Public Overloads Function AddDtNewPortfRow(ByVal [UserId] As String, ByVal [Symbol] As String, ByVal [Market] As String, ByVal [Curr] As String, ByVal [Qty] As String, ByVal [LastPrice] As String, ByVal [Change] As String, ByVal [Pers] As String, ByVal [TotalMarketValue] As String, ByVal [AvgCost] As String, ByVal [CustodianID] As String, ByVal [subuserid] As String, ByVal [contractsize] As String, ByVal [reserved] As String, ByVal [available] As String, ByVal [custodianName] As String, ByVal [TickerID] As String, ByVal [TP] As String, ByVal [TPQty] As String, ByVal [SL] As String, ByVal [SLQTY] As String, ByVal [BEP] As String, ByVal [LastBid] As String, ByVal [LastAsk] As String, ByVal [LastVolume] As String, ByVal [MarginPaid] As String, ByVal [PL] As String, ByVal [PLPer] As String, ByVal [TotalCost] As String, ByVal [Desc] As String, ByVal [PendingQuantity] As String, ByVal [ActualCost] As String, ByVal [PendingQuantityBuy] As String, ByVal [PendingQuantitySell] As String, ByVal [AverageCostComm] As String) As DtNewPortfRow
             Dim rowDtNewPortfRow As DtNewPortfRow = CType(Me.NewRow, DtNewPortfRow)
             rowDtNewPortfRow.ItemArray = New Object() {[UserId], [Symbol], [Market], [Curr], [Qty], [LastPrice], [Change], [Pers], [TotalMarketValue], [AvgCost], [CustodianID], [subuserid], [contractsize], [reserved], [available], [custodianName], [TickerID], [TP], [TPQty], [SL], [SLQTY], [BEP], [LastBid], [LastAsk], [LastVolume], [MarginPaid], [PL], [PLPer], [TotalCost], [Desc], [PendingQuantity], [ActualCost], [PendingQuantityBuy], [PendingQuantitySell], [AverageCostComm]}
@@ -5442,12 +3889,6 @@ Partial Public Class DsObjects
         End Property
     End Class
 
-    Partial Public Class DtWatchSymDataTable
-        Public Sub RemoveDtWatchSymRow(ByVal row As DtWatchSymRow)
-            Me.Rows.Remove(row)
-        End Sub
-    End Class
-
     Partial Public Class DtWatchSymRow
         Inherits Global.System.Data.DataRow
         Private tableDtWatchSym As DtWatchSymDataTable
@@ -5525,15 +3966,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtWatchPortRow)
             End Get
         End Property
-        Public Overloads Sub AddDtWatchPortRow(ByVal row As DtWatchPortRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDtWatchPortRow() As DtWatchPortRow
-            Dim rowDtWatchPortRow As DtWatchPortRow = CType(Me.NewRow, DtWatchPortRow)
-            rowDtWatchPortRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDtWatchPortRow)
-            Return rowDtWatchPortRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DtWatchPortDataTable = CType(MyBase.Clone, DtWatchPortDataTable)
             cln.InitVars
@@ -5546,18 +3978,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDtWatchPortRow() As DtWatchPortRow
-            Return CType(Me.NewRow, DtWatchPortRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtWatchPortRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DtWatchPortRow)
         End Function
-        Public Sub RemoveDtWatchPortRow(ByVal row As DtWatchPortRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DtWatchPortRow
@@ -5603,15 +4029,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DsSymbolsXRow)
             End Get
         End Property
-        Public Overloads Sub AddDsSymbolsXRow(ByVal row As DsSymbolsXRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddDsSymbolsXRow() As DsSymbolsXRow
-            Dim rowDsSymbolsXRow As DsSymbolsXRow = CType(Me.NewRow, DsSymbolsXRow)
-            rowDsSymbolsXRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowDsSymbolsXRow)
-            Return rowDsSymbolsXRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As DsSymbolsXDataTable = CType(MyBase.Clone, DsSymbolsXDataTable)
             cln.InitVars
@@ -5624,18 +4041,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewDsSymbolsXRow() As DsSymbolsXRow
-            Return CType(Me.NewRow, DsSymbolsXRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DsSymbolsXRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(DsSymbolsXRow)
         End Function
-        Public Sub RemoveDsSymbolsXRow(ByVal row As DsSymbolsXRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class DsSymbolsXRow
@@ -5681,15 +4092,6 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), TmpPreTradesRow)
             End Get
         End Property
-        Public Overloads Sub AddTmpPreTradesRow(ByVal row As TmpPreTradesRow)
-            Me.Rows.Add(row)
-        End Sub
-        Public Overloads Function AddTmpPreTradesRow() As TmpPreTradesRow
-            Dim rowTmpPreTradesRow As TmpPreTradesRow = CType(Me.NewRow, TmpPreTradesRow)
-            rowTmpPreTradesRow.ItemArray = New Object() {}
-            Me.Rows.Add(rowTmpPreTradesRow)
-            Return rowTmpPreTradesRow
-        End Function
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As TmpPreTradesDataTable = CType(MyBase.Clone, TmpPreTradesDataTable)
             cln.InitVars
@@ -5702,18 +4104,12 @@ Partial Public Class DsObjects
         End Sub
         Private Sub InitClass()
         End Sub
-        Public Function NewTmpPreTradesRow() As TmpPreTradesRow
-            Return CType(Me.NewRow, TmpPreTradesRow)
-        End Function
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New TmpPreTradesRow(builder)
         End Function
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(TmpPreTradesRow)
         End Function
-        Public Sub RemoveTmpPreTradesRow(ByVal row As TmpPreTradesRow)
-            Me.Rows.Remove(row)
-        End Sub
     End Class
 
     Partial Public Class TmpPreTradesRow
