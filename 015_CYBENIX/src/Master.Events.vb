@@ -17,6 +17,10 @@ Partial Module Master
         RaiseEvent TriggersOrdrsData(TList)
     End Sub
 
+    Public Sub CallTriggersAlrtsData(ByVal TList As System.ComponentModel.BindingList(Of ZalriVio.Triggers))
+        RaiseEvent TriggersAlrtsData(TList)
+    End Sub
+
     ''' <summary>
     ''' Declares a message: it goes to the main window's message grid (time, category, text, with the
     ''' next number) and is raised as MsgDeclare with the colour's name.

@@ -7,7 +7,8 @@ Partial Public Class MasterAPIConnection
     ''' Loads the user's conditional orders and alerts (TriggersListAPI.php, one "|*|" line per
     ''' trigger after the TimeStamp header): order triggers go to TriggersOfOrdrsList, the rest to
     ''' TriggersOfAlertsList. The order list is kept for the consoles (CatchTriggersData) and raised
-    ''' as Master.TriggersOrdrsData. A failed or empty reply keeps the lists as they were.
+    ''' as Master.TriggersOrdrsData, the alert list as Master.TriggersAlrtsData. A failed or empty
+    ''' reply keeps the lists as they were.
     ''' </summary>
     Public Sub GetTriggers()
         Try
@@ -75,6 +76,7 @@ Partial Public Class MasterAPIConnection
             TriggersOfAlertsList = Alerts
             CatchTriggersData(Orders)
             Master.CallTriggersOrdrsData(Orders)
+            Master.CallTriggersAlrtsData(Alerts)
         Catch ex As Exception
             Master.Logger("MasterAPIConnection.GetTriggers", Now, ex.ToString)
         End Try

@@ -212,8 +212,8 @@ Public Class frmManageTriggers
     End Sub
     ''' <summary>
     ''' Runs on a worker task. The first usable response builds TriggersList and binds it to the
-    ''' grid. Later responses add serials not seen before and update existing triggers in place.
-    ''' Nothing is removed from the list here.
+    ''' grid. Later responses add serials not seen before, update existing triggers in place and
+    ''' remove those reported deleted.
     ''' </summary>
     Private Sub GetTriggersData()
 
@@ -544,6 +544,10 @@ Public Class frmManageTriggers
                                         xmodify.Done = "Done"
                                     ElseIf arrayO(15) = "0" Then
                                         xmodify.Done = "Active"
+                                    Else
+                                        ' Any other status is a deleted trigger: it leaves the list
+                                        ' after this response.
+                                        ToRemoveTrigIDs.Add(arrayO(1).Trim)
                                     End If
                                     xmodify.CustodianId = arrayO(16)
                                     xmodify.OrderId = arrayO(17)
@@ -565,6 +569,11 @@ Public Class frmManageTriggers
                             End SyncLock
                         End If
                     Next
+                    SyncLock TriggersList
+                        For Each serial As String In ToRemoveTrigIDs
+                            TriggersList.Remove((From r As Triggers In TriggersList Where r.SerialNumber.Trim = serial).First)
+                        Next
+                    End SyncLock
 
                     Try
                         igridTriggersManage.Refresh()

@@ -10,6 +10,9 @@ Partial Public Class frmNewMaster3
         ' Alerts raised anywhere through Master.ShowDesktopAlert show on this window.
         RemoveHandler Master.DesktopAlert, AddressOf ShowingDesktopAlert
         AddHandler Master.DesktopAlert, AddressOf ShowingDesktopAlert
+        ' New system alerts (the SystemAlertsAPI poll) show as desktop alerts.
+        RemoveHandler Master.SendAnnouncements, AddressOf RecieveAnnouncemets
+        AddHandler Master.SendAnnouncements, AddressOf RecieveAnnouncemets
         ' This thread keeps the window's synchronization context. Under Mono a control made on a pool
         ' thread (as the pollers do) would otherwise leave that context on the pool thread, and a page
         ' that GetSKPage waits for on this thread would then time out behind that wait.

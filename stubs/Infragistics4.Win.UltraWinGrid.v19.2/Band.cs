@@ -305,6 +305,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (width > 0) v.Width = width;
             if (Header.VisiblePosition >= 0 && Header.VisiblePosition < v.DataGridView.Columns.Count) v.DisplayIndex = Header.VisiblePosition;
             if (!string.IsNullOrEmpty(Format)) v.DefaultCellStyle.Format = Format;
+            if (v is DataGridViewCheckBoxColumn) v.ReadOnly = true; // a click's toggling is left to the program (UltraGrid.OnMouseClick)
         }
 
         public void PerformAutoResize() { View?.DataGridView.AutoResizeColumn(View.Index); }

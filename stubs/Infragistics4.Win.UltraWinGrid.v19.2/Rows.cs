@@ -237,6 +237,7 @@ namespace Infragistics.Win.UltraWinGrid
                 if (v == null && Row.ListObject is DataRowView) v = DBNull.Value;
                 pd.SetValue(Row.ListObject, v);
                 (Row.ListObject as IEditableObject)?.EndEdit();
+                if (!(Row.ListObject is DataRowView || Row.ListObject is INotifyPropertyChanged)) Refresh(); // an item that does not tell of its changes is shown again
             }
         }
         public string Text { get { var v = Value; return v == null || v == DBNull.Value ? "" : Convert.ToString(v); } }

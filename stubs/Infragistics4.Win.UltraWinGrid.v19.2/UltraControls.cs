@@ -213,7 +213,26 @@ namespace Infragistics.Win.UltraWinGrid
             var hit = HitTest(e.X, e.Y);
             headerDrag = hit.Type == DataGridViewHitTestType.ColumnHeader;
             dragStart = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && base.Rows[hit.RowIndex].Selected ? e.Location : Point.Empty;
+            pressedCheck = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && Columns[hit.ColumnIndex] is DataGridViewCheckBoxColumn ? this[hit.ColumnIndex, hit.RowIndex] : null;
+            pressedValue = pressedCheck?.Value;
             base.OnMouseDown(e);
+        }
+
+        private DataGridViewCell pressedCheck;
+        private object pressedValue;
+
+        /// <summary>
+        /// A check box cell does not toggle itself: the program's ClickCell or MouseClick handler toggles it.
+        /// Only when no handler changed it and its column allows editing does a left click toggle it here.
+        /// </summary>
+        protected override void OnMouseClick(MouseEventArgs e)
+        {
+            var c = pressedCheck;
+            pressedCheck = null;
+            base.OnMouseClick(e);
+            if (c == null || e.Button != MouseButtons.Left || c.DataGridView != this || !Equals(c.Value, pressedValue)) return;
+            var column = DisplayLayout.Bands.Count > 0 ? DisplayLayout.Bands[0].Columns.Find(c.OwningColumn.Name) : null;
+            if (column == null || column.CellActivation == Activation.AllowEdit) c.Value = !(pressedValue is bool && (bool)pressedValue);
         }
 
         protected override void OnMouseUp(MouseEventArgs e)

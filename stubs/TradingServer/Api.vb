@@ -148,7 +148,7 @@
                     If qs.Count = 0 Then Return Text("")
                     Dim pick = qs(New Random().Next(qs.Count))
                     Return Text(pick(1) & "," & pick(2))
-                Case "systemalertsapi.php" : Return Text(String.Join(Environment.NewLine, S.Alerts.Select(Function(a) a(2) & "|" & a(0) & "|" & a(1) & "|1")))
+                Case "systemalertsapi.php" : Return Text(String.Join(Environment.NewLine, S.Alerts.Where(Function(a) a.Length < 4 OrElse S.MayActFor(u, CInt(a(3)))).Select(Function(a) a(2) & "|" & a(0) & "|" & a(1) & "|1")))
 
             ' ---- orders ----
                 Case "newordertoken.php", "generatetoken.php"
@@ -492,7 +492,8 @@
             Dim userId = If(q("apiUserId") = "", u.Id, CInt(Val(q("apiUserId"))))
             Dim price = Store.Num(If(q("apiPrice") <> "", q("apiPrice"), q("apilimitamount")))
             Dim reason As String = ""
-            Dim o = S.PlaceOrder(u, userId, CInt(Val(q("apiTickerId"))), CInt(Val(q("apiOrderType"))), Store.Num(q("apiQuantity")), price, reason)
+            Dim tickerId = If(q("apiTickerSymbol") <> "", If(S.FindTicker(q("apiTickerSymbol"))?.Id, 0), CInt(Val(q("apiTickerId"))))
+            Dim o = S.PlaceOrder(u, userId, tickerId, CInt(Val(q("apiOrderType"))), Store.Num(q("apiQuantity")), price, reason)
             If o Is Nothing Then Return "{""orderId"":0,""message"":" & Js(reason) & "}"
             o.ExpiryId = If(q("apiExpiryId") = "", "1", q("apiExpiryId"))
             o.ExpiryDays = If(q("apiExpiryDays") = "", "0", q("apiExpiryDays"))
@@ -628,6 +629,10 @@
                 If Not met Then Continue For
                 tr.Status = 1
                 tr.Seq = S.NextSeq()
+                ' The owner hears of it as a system alert (a desktop alert) and as a Message line of the orders list (the messages pane).
+                Dim text = If(tr.Type = "ALRT", "Alert ", "Conditional order ") & tr.Serial & ": " & t.SymbolAlias & "@" & S.MarketOf(t).Symbol & " " & tr.Condition & " " & tr.Op & " " & N(tr.OpAmount) & ", last " & N(t.Last)
+                S.Alerts.Add({"T" & tr.Serial, Dt(Now), text, tr.UserId.ToString})
+                S.Messages.Add({tr.Seq.ToString, tr.UserId.ToString, Dt(Now), t.SymbolAlias, text})
                 If tr.Type = "ORDR" AndAlso tr.Qty > 0 Then
                     Dim reason As String = ""
                     Dim n = S.PlaceOrder(S.FindUser(tr.UserId), tr.UserId, tr.TickerId, tr.Side, tr.Qty, tr.Limit, reason)
@@ -680,6 +685,9 @@
                     sb.Append(vbCrLf).Append(OrderLine(o, i))
                 Next
             Next
+            For Each m In S.Messages.Where(Function(x) since > 0 AndAlso CLng(x(0)) > since AndAlso accounts.Contains(CInt(x(1))))
+                sb.Append(vbCrLf).Append(String.Join("|*|", {"Message", m(2), m(1), m(3), m(4)}))
+            Next
             Return sb.ToString
         End Function
 
@@ -700,7 +708,7 @@
         Private Function TriggerAction(q As Args, u As User) As String
             Dim userId = If(q("userId") = "", u.Id, CInt(Val(q("userId"))))
             If Not S.MayActFor(u, userId) Then Return "You are not authorized to transact on behalf of account " & userId
-            Dim t = S.FindTicker(CInt(Val(q("tickerId"))))
+            Dim t = If(q("apiTickerSymbol") <> "", S.FindTicker(q("apiTickerSymbol")), S.FindTicker(CInt(Val(q("tickerId")))))
             If t Is Nothing Then Return "Unknown ticker"
             Dim op = q("operator").ToUpperInvariant
             If Not {"GT", "LT", "GTE", "LTE"}.Contains(op) Then Return "Unknown operator"
@@ -723,13 +731,14 @@
 
         Private Function TriggerLine(tr As Trigger) As String
             Return String.Join("|*|", {"Trigger", tr.Serial.ToString, tr.UserId.ToString, tr.TickerId.ToString, tr.Condition, tr.Op, N(tr.Limit), tr.Type, tr.Side.ToString,
-                N(tr.Qty), tr.Email, tr.Expiry, "0", Dt(tr.Created), N(tr.OpAmount), tr.Status.ToString, tr.CustodianId, tr.OrderId.ToString, "0", tr.Notes})
+                N(tr.Qty), tr.Email, tr.Expiry, "0", Dt(tr.Created), N(tr.OpAmount), If(tr.Deleted, "2", tr.Status.ToString), tr.CustodianId, tr.OrderId.ToString, "0", tr.Notes})
         End Function
 
+        ''' <summary>The full list (tstamp 0) holds the live triggers; a list since a stamp also reports the triggers deleted since, with status 2.</summary>
         Private Function TriggersList(since As Long, orderId As String, u As User) As String
             Dim accounts = S.AccountsOf(u).Select(Function(a) a.Id).ToList
             Dim sb As New StringBuilder("TimeStamp|*|" & S.Seq)
-            For Each tr In S.Triggers.Where(Function(x) accounts.Contains(x.UserId) AndAlso Not x.Deleted AndAlso x.Seq > since AndAlso (orderId = "" OrElse x.OrderId.ToString = orderId))
+            For Each tr In S.Triggers.Where(Function(x) accounts.Contains(x.UserId) AndAlso (since > 0 OrElse Not x.Deleted) AndAlso x.Seq > since AndAlso (orderId = "" OrElse x.OrderId.ToString = orderId))
                 sb.Append(vbCrLf).Append(TriggerLine(tr))
             Next
             Return sb.ToString

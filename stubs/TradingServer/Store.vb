@@ -110,7 +110,8 @@
         Public Groups As New List(Of String())           ' id, name, member ids
         Public Orders As New List(Of Order)
         Public Triggers As New List(Of Trigger)
-        Public Alerts As New List(Of String())           ' id, date, text
+        Public Alerts As New List(Of String())           ' id, date, text (and the user id, for a fired trigger's alert)
+        Public Messages As New List(Of String())         ' seq, user id, date, symbol, text (the orders list's Message lines)
 
         ''' <summary>Change counter: every order or trigger change takes the next value; list pages send it as their TimeStamp.</summary>
         Public Seq As Long = 1
