@@ -186,6 +186,8 @@ Partial Public Class frmLognew
             End If
             loged = True
             Master.isLogedToCybenix = True
+            ' A client trades for himself: the consoles and triggers take him as the mapped user.
+            If Master.UserType = "client" Then Master.mappedUserId = Master.tmpUserID.ToString
 
             ' What frmLog_Shown reads back next time.
             SaveSetting("NORVAREL" & Master.UserType & Master.IsOCLVersion, "Settings", "Server", server)

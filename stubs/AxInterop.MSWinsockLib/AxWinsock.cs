@@ -25,7 +25,7 @@ namespace AxMSWinsockLib
     public delegate void DMSWinsockControlEvents_DataArrivalEventHandler(object sender, DMSWinsockControlEvents_DataArrivalEvent e);
     public delegate void DMSWinsockControlEvents_ErrorEventHandler(object sender, DMSWinsockControlEvents_ErrorEvent e);
 
-    public class AxWinsock : Control
+    public class AxWinsock : Control, ISupportInitialize
     {
         // The control's StateConstants: sckClosed 0, sckConnecting 6, sckConnected 7, sckClosing 8, sckError 9.
         private const short sckClosed = 0, sckConnecting = 6, sckConnected = 7, sckClosing = 8, sckError = 9;
@@ -46,6 +46,10 @@ namespace AxMSWinsockLib
         {
             Visible = false;
         }
+
+        // The designer brackets the control's set-up with these, as for any ActiveX wrapper; nothing to defer.
+        public void BeginInit() { }
+        public void EndInit() { }
 
         /// <summary>The ActiveX control's saved state; there is none to apply here.</summary>
         [Browsable(false)]
