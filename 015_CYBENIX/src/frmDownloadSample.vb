@@ -110,6 +110,7 @@ Public Class frmDownloadSample
             End If
             SampleWindow = New FrmOutofMDI()
             SampleWindow.webBrowser1.Navigate(Master.ServerPath.ToString + "/brokers/mass_placing_orders_sample.php?" + isDone)
+            SampleWindow.Show()
 
         Catch exception As Exception
             MsgBox(exception.ToString())

@@ -160,8 +160,37 @@ Imports System.Xml
                 End SyncLock
             End If
 
+            If name = "mass_placing_orders_sample.php" Then Return SampleSheet(q)
             If name.EndsWith(".php") OrElse name = "" Then Return Page(path, req.Url.Query, sess)
             Return Api.Text("")
+        End Function
+
+        ''' <summary>
+        ''' The mass placing sample as CSV: the header that frmMassPlacingOrders reads, with the ticker named as the
+        ''' lookupType asks (SM symbol and market, IM ISIN and market, BC Bloomberg code), custodian and sub-user
+        ''' columns when asked, and a buy and a sell row of the first two tickers.
+        ''' </summary>
+        Private Function SampleSheet(q As Args) As Reply
+            Dim cols As New List(Of String) From {"UserID", "BuySell"}
+            cols.AddRange(If(q("lookupType") = "IM", {"ISIN", "MarketSymbol"}, If(q("lookupType") = "BC", {"BloombergCode"}, {"Symbol", "MarketSymbol"})))
+            cols.AddRange({"Quantity", "Price"})
+            If q("includeCustodian") = "1" Then cols.Add("CustodianID")
+            If q("includeSubUser") = "1" Then cols.Add("SubUserID")
+            Dim sb As New StringBuilder(String.Join(",", cols))
+            Dim side = "Buy"
+            SyncLock S.Lock
+                For Each t In S.Tickers.Where(Function(x) Not x.IsIndex).Take(2)
+                    Dim m = S.MarketOf(t)
+                    Dim v As New List(Of String) From {"1001", side}
+                    v.AddRange(If(q("lookupType") = "IM", {t.Isin, m.Symbol}, If(q("lookupType") = "BC", {t.Symbol & " " & m.Symbol}, {t.SymbolAlias, m.Symbol})))
+                    v.AddRange({"100", Store.Inv(t.Last)})
+                    If q("includeCustodian") = "1" Then v.Add("0")
+                    If q("includeSubUser") = "1" Then v.Add("0")
+                    sb.Append(vbCrLf).Append(String.Join(",", v))
+                    side = "Sell"
+                Next
+            End SyncLock
+            Return New Reply(sb.ToString, If(q("type") = "csv", "text/csv; charset=UTF-8", "application/vnd.ms-excel"))
         End Function
 
         ''' <summary>Any web page: plain HTML naming the page, its query and the signed-in user.</summary>

@@ -1,0 +1,144 @@
+Imports System.ComponentModel
+Imports Xunit
+
+Public Class TriggerTests
+    Private Shared Function Member(o As Object, name As String) As Object
+        Dim f = o.GetType().GetField(name, ClientSession.Flags)
+        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
+    End Function
+
+    Private Shared Sub Run(o As Object, handler As String)
+        o.GetType().GetMethod(handler, ClientSession.Flags).Invoke(o, New Object() {Nothing, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Answers every message box as the user would (Yes, or OK) while the body runs, letting the form's awaits come back.</summary>
+    Private Shared Sub Answering(body As Action, Optional done As Func(Of Boolean) = Nothing)
+        Dim answer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub()
+                                    For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray
+                                        If f.Modal Then f.DialogResult = Windows.Forms.DialogResult.Yes
+                                    Next
+                                End Sub
+        answer.Start()
+        body()
+        Dim until As DateTime = Now.AddSeconds(20)
+        While done IsNot Nothing AndAlso Not done() AndAlso Now < until
+            Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        answer.Stop()
+    End Sub
+
+    Private Shared Function SignedIn(ByRef server As Process) As Object
+        Dim httpPort As Integer
+        server = ClientSession.StartServer(httpPort)
+        ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+        Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
+        ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
+        Return conn
+    End Function
+
+    Private Shared Alerts As BindingList(Of ZalriVio.Triggers)
+    Private Shared Sub CatchAlerts(list As BindingList(Of ZalriVio.Triggers))
+        Alerts = list
+    End Sub
+
+    ' Job: a client fills in New Alert (AddTrigger) and submits it; the triggers list then raises the
+    ' alerts pane's event (TriggersAlrtsData) with the new alert.
+    <Fact>
+    Public Sub NewAlertIsSentAndFillsTheAlertsPane()
+        ClientSession.RunInCybenix(GetType(TriggerTests), "NewAlertIsSentAndFillsTheAlertsPaneBody")
+    End Sub
+
+    Private Shared Sub NewAlertIsSentAndFillsTheAlertsPaneBody()
+        Dim server As Process = Nothing
+        Dim conn = SignedIn(server)
+        Try
+            Dim form As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.AddTrigger"))
+            Dim symbols As Object = Member(form, "cbSymbols")
+            symbols.DataSource = ClientSession.Master.GetField("DtSymbols", ClientSession.Flags).GetValue(Nothing)
+            For Each r In symbols.Rows
+                If CStr(r.Cells(0).Value) = "101" Then symbols.SelectedRow = r
+            Next
+            Member(form, "RBAlert").Checked = True
+            Member(form, "txtUName").Text = "1001"
+            Member(form, "txtOpAmount").Text = "9.50"
+            Member(form, "txtEmail").Text = "demo@example.invalid"
+            Member(form, "CBOperator").SelectedIndex = 0
+            Member(form, "CBOCondition").SelectedIndex = 0
+            Member(form, "CBOTriggExp").SelectedIndex = 5
+
+            Dim evt = ClientSession.Master.GetEvent("TriggersAlrtsData")
+            evt.AddEventHandler(Nothing, [Delegate].CreateDelegate(evt.EventHandlerType, GetType(TriggerTests).GetMethod("CatchAlerts", ClientSession.Flags)))
+            Answering(Sub() Run(form, "BtnSubmit_Click"))
+            conn.GetTriggers()
+
+            Assert.NotNull(Alerts)
+            Assert.Contains(Alerts, Function(t) t.TickerId = "101" AndAlso t.TriggerType = "ALRT" AndAlso Val(t.OpAmount) = 9.5)
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
+    ' Job: Manage Conditional Orders lists a trigger; its Delete removes it on the server and the
+    ' next incremental list takes it out of the window's list (ToRemoveTrigIDs).
+    <Fact>
+    Public Sub DeletedTriggerLeavesManageConditionalOrders()
+        ClientSession.RunInCybenix(GetType(TriggerTests), "DeletedTriggerLeavesManageConditionalOrdersBody")
+    End Sub
+
+    Private Shared Sub DeletedTriggerLeavesManageConditionalOrdersBody()
+        Dim server As Process = Nothing
+        SignedIn(server)
+        Try
+            Dim path As String = ClientSession.Master.GetField("ServerPath", ClientSession.Flags).GetValue(Nothing).ToString
+            Dim added As String = ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {path & "/api/triggeractionapi.php?userId=1001&triggerType=ORDR&tickerId=102&operator=GT&opamount=7&condition=LAST&tradeMode=1&quantity=10&limitAmount=0&triggerAction=add&email=demo@example.invalid&expire=365", False, "", 0, "", "", "", 10000, False, False})
+            Dim serial As String = added.Split(" "c)(1)
+
+            Dim manage As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageTriggers"))
+            Dim listed = Function() CType(Member(manage, "TriggersList"), IEnumerable).Cast(Of ZalriVio.Triggers).Any(Function(t) t.SerialNumber = serial)
+            manage.GetType().GetMethod("GetTriggersData", ClientSession.Flags).Invoke(manage, Nothing)
+            Assert.True(listed())
+
+            Dim grid As Object = Member(manage, "igridTriggersManage")
+            For Each r In grid.Rows
+                If CStr(r.Cells("SerialNumber").Value) = serial Then manage.Selected_Row = r
+            Next
+            Member(manage, "ContextMenuStrip1").Tag = serial
+            Answering(Sub() Run(manage, "DeleteConditioanlOrderToolStripMenuItem_Click"))
+            manage.GetType().GetMethod("GetTriggersData", ClientSession.Flags).Invoke(manage, Nothing)
+            Assert.False(listed())
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
+    ' Job: Mass Placing Conditional Orders sends its ticked rows, naming the ticker SYMBOL@MARKET;
+    ' each row shows the server's answer and the trigger is placed.
+    <Fact>
+    Public Sub MassPlacedConditionalOrderIsPlaced()
+        ClientSession.RunInCybenix(GetType(TriggerTests), "MassPlacedConditionalOrderIsPlacedBody")
+    End Sub
+
+    Private Shared Sub MassPlacedConditionalOrderIsPlacedBody()
+        Dim server As Process = Nothing
+        Dim conn = SignedIn(server)
+        Try
+            Dim mass As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmMassPlacingTriggers"))
+            Dim row As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MassTriggers"))
+            For Each kv In {"CustomerNo=1001", "Type=BUY", "Symbol=DIB", "MarketSymbol=DFM", "Quantity=10", "T_Operator=LT", "Compare_Price=5.50", "Stop_Limit=0", "Email=demo@example.invalid", "HasError=0"}
+                CallByName(row, kv.Split("="c)(0), CallType.Set, kv.Split("="c)(1))
+            Next
+            row.Status = True
+            mass.MassTriggersDS.Add(row)
+            Run(mass, "frmMassPlacingTriggers_Shown")
+            Answering(Sub() Run(mass, "UltraButton3_Click"), Function() Not CBool(Member(mass, "IsSendingTriggers")))
+
+            Assert.Contains("successfully", CStr(row.Message))
+            conn.GetTriggers()
+            Assert.Contains(CType(conn.TriggersOfOrdrsList, IEnumerable).Cast(Of ZalriVio.Triggers), Function(t) t.TickerId = "102" AndAlso Val(t.OpAmount) = 5.5)
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+End Class
