@@ -184,6 +184,10 @@ Partial Public Class MasterAPIConnection
                 o.InvNum = Trim(strCustomerID)
                 o.Side = strBuySell
                 o.Buysell = strBuySell
+                ' The side's name as the order grids show it ("1" buys); MeldeTo's depth matches its own orders by it.
+                o.Type = If(strBuySell = "1", If(en, "Buy", "شراء"), If(en, "Sell", "بيع"))
+                o.mode1 = o.Type
+                o.TraderType = o.Type
                 o.TickerID = strTickerID
                 o.Symbol = TickerSymbol(strTickerID)
                 o.MKT = strMarketSymbol

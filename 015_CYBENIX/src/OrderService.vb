@@ -81,6 +81,8 @@ Public Class OrderService
     ''' </summary>
     Public Overloads Sub Trade(Symbol As String, TickerID As String, UserID As String, BuySell As String) Implements IOrdersService.Trade
         Try
+            ' Under Mono the service's calls arrive on a pool thread: the console opens on the main window's thread.
+            If Master.frm.InvokeRequired Then Master.frm.Invoke(Sub() Trade(Symbol, TickerID, UserID, BuySell)) : Return
             If Master.frm.TLConsoleTypeOptions.Checked = True Then
                 If Master.IsStreamEdtion = True Then Return
                 If Master.IsTradingDisabled = True Then Return
@@ -180,6 +182,7 @@ Public Class OrderService
     ''' There is no Catch here, so errors reach the caller.
     ''' </summary>
     Public Overloads Sub TradeExt(Symbol As String, TickerID As String, UserID As String, BuySell As String, Price As Double, Volume As Double) Implements IOrdersService.TradeExt
+        If Master.frm.InvokeRequired Then Master.frm.Invoke(Sub() TradeExt(Symbol, TickerID, UserID, BuySell, Price, Volume)) : Return
         If Master.frm.TLConsoleTypeOptions.Checked = True Then
             If Master.IsStreamEdtion = True Then Return
             Dim frmConsol As New frmConsol3

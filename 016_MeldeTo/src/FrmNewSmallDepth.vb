@@ -35,12 +35,38 @@ Public Class FrmNewSmallDepth
 #Region "Menu"
     Private Sub BuyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BuyToolStripMenuItem.Click
         Try
+            ' 015's data service opens its order console ("1" buys).
+            Definitions.CybenixServiceObj.Trade(SelectedSymbol, SelectedTicker, Master.mappeduserid, "1")
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub SellToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SellToolStripMenuItem.Click
         Try
+            Definitions.CybenixServiceObj.Trade(SelectedSymbol, SelectedTicker, Master.mappeduserid, "2")
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub Depth_DepthToBuy(Price As Double, Volume As Double) Handles SuperMDP1.DepthToBuy, Mdp1.DepthToBuy
+        Try
+            Definitions.CybenixServiceObj.TradeExt(SelectedSymbol, SelectedTicker, Master.mappeduserid, "1", Price, Volume)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub Depth_DepthToSell(Price As Double, Volume As Double) Handles SuperMDP1.DepthToSell, Mdp1.DepthToSell
+        Try
+            Definitions.CybenixServiceObj.TradeExt(SelectedSymbol, SelectedTicker, Master.mappeduserid, "2", Price, Volume)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>After the first book: the user's own orders of the symbol, from 015's data service.</summary>
+    Private Sub SuperMDP1_getAllOrder() Handles SuperMDP1.getAllOrder
+        Try
+            Master.myorder = ZalriVio.Serializer.DeserializeOrders(Definitions.CybenixServiceObj.GetData(SelectedSymbol, Master.mappeduserid))
+            SuperMDP1.getAllordersShares()
         Catch ex As Exception
         End Try
     End Sub

@@ -21,8 +21,9 @@ Public Class FrmNewTabbedDepth
         tDepth.Controls.Add(Mdp1)
         Controls.Add(TabControl1)
         TabControl1.BringToFront()
-        SaveMode = If(FQmode = 0, 0, 1)
-        TabControl1.SelectedIndex = If(FQmode = 0, 1, 0)
+        ' 015 asks for the full quote as mode 3; a saved full quote comes back as mode 0.
+        SaveMode = If(FQmode = 0 OrElse FQmode = 3, 0, 1)
+        TabControl1.SelectedIndex = If(SaveMode = 0, 1, 0)
     End Sub
 
     ''' <summary>The quote row moves to the tab that is shown.</summary>

@@ -26,6 +26,7 @@ Public Class QuoteWindow
     Friend WithEvents TickerRow41 As New TickerRow4
     Friend WithEvents SuperMDP1 As New SuperMDP
     Friend WithEvents Mdp1 As New MDP
+    Dim WithEvents frmclint As New RemotingEvents.Client.Form1
 
     Public Sub New()
         Size = New Size(520, 420)
@@ -78,6 +79,46 @@ Public Class QuoteWindow
     Private Sub QuoteWindow_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         If calledfromsetting AndAlso mysize.Width > 0 AndAlso mysize.Height > 0 Then Size = mysize
         ShowSymbol()
+        Task.Factory.StartNew(Sub()
+                                  frmclint.MyserverPort = Master.MasterClientPort
+                                  frmclint.Connect()
+                              End Sub)
+    End Sub
+
+    ''' <summary>015's ENDALL (sent as it closes) saves the window for LoadFile@ and closes it, as FrmNewSmallDepth does.</summary>
+    Private Sub frmclint_CodeWrapping(name As String) Handles frmclint.CodeWrapping
+        If name <> "ENDALL" Then Return
+        BeginInvoke(Sub()
+                        saveMyForm()
+                        Close()
+                    End Sub)
+    End Sub
+
+    ''' <summary>After the first book: the user's own orders of the symbol, from 015's data service, mark their price levels.</summary>
+    Private Sub SuperMDP1_getAllOrder() Handles SuperMDP1.getAllOrder
+        Try
+            Master.myorder = ZalriVio.Serializer.DeserializeOrders(Definitions.CybenixServiceObj.GetData(SelectedSymbol, Master.mappeduserid))
+            SuperMDP1.getAllordersShares()
+        Catch ex As Exception
+            Console.WriteLine(ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>A trade from the depth opens 015's order console at the chosen price and volume ("1" buys).</summary>
+    Private Sub Depth_DepthToBuy(Price As Double, Volume As Double) Handles SuperMDP1.DepthToBuy, Mdp1.DepthToBuy
+        Try
+            Definitions.CybenixServiceObj.TradeExt(SelectedSymbol, SelectedTicker, Master.mappeduserid, "1", Price, Volume)
+        Catch ex As Exception
+            Console.WriteLine(ex.ToString)
+        End Try
+    End Sub
+
+    Private Sub Depth_DepthToSell(Price As Double, Volume As Double) Handles SuperMDP1.DepthToSell, Mdp1.DepthToSell
+        Try
+            Definitions.CybenixServiceObj.TradeExt(SelectedSymbol, SelectedTicker, Master.mappeduserid, "2", Price, Volume)
+        Catch ex As Exception
+            Console.WriteLine(ex.ToString)
+        End Try
     End Sub
 
     ''' <summary>Picking another symbol in the box shows it in this window.</summary>
@@ -116,6 +157,7 @@ Public Class QuoteWindow
 
     Private Sub QuoteWindow_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Try
+            frmclint.Close()
             Definitions.objfrmConnectionManager.RemoveFlySymbol(SelectedSymbol & "@" & TickerMkt)
         Catch ex As Exception
         End Try

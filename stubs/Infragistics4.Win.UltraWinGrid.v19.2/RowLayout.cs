@@ -102,7 +102,12 @@ namespace Infragistics.Win.UltraWinGrid
             var rowElement = row.GetUIElement();
             ChildElements.Add(rowElement);
             var cell = row.Cells[grid.Columns[hit.ColumnIndex].Name];
-            return new CellUIElement(rowElement, grid.GetCellDisplayRectangle(hit.ColumnIndex, hit.RowIndex, false), cell) { Control = grid };
+            var cellElement = new CellUIElement(rowElement, grid.GetCellDisplayRectangle(hit.ColumnIndex, hit.RowIndex, false), cell) { Control = grid };
+            // An editor button under the point is the element (its context the button).
+            if (cell.Editor is EditorWithText editor)
+                foreach (var b in editor.ButtonRects(cellElement.Rect))
+                    if (b.Key.Enabled && b.Value.Contains(point)) return new UIElement(cellElement, b.Value, b.Key) { Control = grid };
+            return cellElement;
         }
     }
 }

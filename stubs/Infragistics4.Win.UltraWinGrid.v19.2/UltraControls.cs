@@ -332,10 +332,10 @@ namespace Infragistics.Win.UltraWinGrid
         {
             if (e.RowIndex < 0 || e.ColumnIndex < 0 || e.RowIndex >= Rows.Count) return;
             var cell = Rows[e.RowIndex].Cells.Created(Columns[e.ColumnIndex].Name);
-            var provider = cell?.EditorComponent as IProvidesEmbeddableEditor;
-            if (provider?.Editor == null) return;
+            var editor = (cell?.EditorComponent as IProvidesEmbeddableEditor)?.Editor ?? cell?.Editor as EmbeddableEditorBase;
+            if (editor == null) return;
             e.PaintBackground(e.CellBounds, false);
-            if (provider.Editor.PaintCell(e.Graphics, e.CellBounds, e.CellStyle.Font)) e.Handled = true;
+            if (editor.PaintCell(e.Graphics, e.CellBounds, e.CellStyle.Font)) e.Handled = true;
         }
 
         /// <summary>A column's value-based appearances colour the cells whose value meets their conditions.</summary>

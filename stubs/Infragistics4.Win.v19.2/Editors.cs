@@ -54,6 +54,33 @@ namespace Infragistics.Win
         }
         public Infragistics.Win.UltraWinEditors.EditorButtonsCollection ButtonsLeft { get; private set; }
         public Infragistics.Win.UltraWinEditors.EditorButtonsCollection ButtonsRight { get; private set; }
+
+        /// <summary>The right buttons' places in a cell: the first at the right edge, each as wide as its Width (16 when unset).</summary>
+        public IEnumerable<KeyValuePair<Infragistics.Win.UltraWinEditors.EditorButton, System.Drawing.Rectangle>> ButtonRects(System.Drawing.Rectangle bounds)
+        {
+            int right = bounds.Right;
+            foreach (var b in ButtonsRight)
+            {
+                int w = b.Width > 0 ? b.Width : 16;
+                right -= w;
+                yield return new KeyValuePair<Infragistics.Win.UltraWinEditors.EditorButton, System.Drawing.Rectangle>(b, new System.Drawing.Rectangle(right, bounds.Top, w, bounds.Height));
+            }
+        }
+
+        /// <summary>Draws the enabled right buttons (their image, or their key's first letter); a cell without buttons draws its text.</summary>
+        public override bool PaintCell(System.Drawing.Graphics g, System.Drawing.Rectangle bounds, System.Drawing.Font font)
+        {
+            if (ButtonsRight.Count == 0) return false;
+            foreach (var p in ButtonRects(bounds))
+            {
+                if (!p.Key.Enabled) continue;
+                var r = p.Value; r.Inflate(-1, -2);
+                System.Windows.Forms.ControlPaint.DrawButton(g, r, System.Windows.Forms.ButtonState.Normal);
+                if (p.Key.Appearance.Image is System.Drawing.Image img) g.DrawImage(img, r);
+                else System.Windows.Forms.TextRenderer.DrawText(g, (p.Key.Key ?? " ").Substring(0, 1), font, r, System.Drawing.Color.Black);
+            }
+            return true;
+        }
     }
 
     /// <summary>A text editor with a drop-down of its owner settings' value list.</summary>
