@@ -50,8 +50,9 @@ Public Class QuoteWindow
 
     ''' <summary>Fills the quote row and the depth for SelectedSymbol/SelectedTicker and subscribes to the feed.</summary>
     Public Overridable Sub ShowSymbol()
-        If SelectedTicker = "" AndAlso SelectedSymbol <> "" AndAlso Master.SymbolAtMarketVsTickerID.ContainsKey(SelectedSymbol & "@" & Definitions.SelectedMkt) Then
-            SelectedTicker = Master.SymbolAtMarketVsTickerID(SelectedSymbol & "@" & Definitions.SelectedMkt)
+        ' The map's keys are upper case (ReadMemoryMappedTickers), whatever case the symbol is typed in.
+        If SelectedTicker = "" AndAlso SelectedSymbol <> "" AndAlso Master.SymbolAtMarketVsTickerID.ContainsKey(UCase(SelectedSymbol & "@" & Definitions.SelectedMkt)) Then
+            SelectedTicker = Master.SymbolAtMarketVsTickerID(UCase(SelectedSymbol & "@" & Definitions.SelectedMkt))
         End If
         If TickerMkt = "" AndAlso Definitions.TidVsMKT.ContainsKey(CInt(Val(SelectedTicker))) Then TickerMkt = Definitions.TidVsMKT(CInt(Val(SelectedTicker)))
         Text = SelectedSymbol & "@" & TickerMkt

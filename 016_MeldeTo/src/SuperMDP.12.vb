@@ -31,7 +31,24 @@ Partial Public Class SuperMDP
         ' swallowed, so the caller gets no sign that the connection failed.
         If DontTryToConnect Then Exit Sub
         Try
+            ' One connection and its reader (as MDP.ConnectTASK starts) serve every symbol shown here;
+            ' Initlize2 asks for another symbol on it.
+            If Tcp1.State = Dart.Sockets.ConnectionState.Connected Then Exit Sub
             Tcp1.Connect(New Dart.Sockets.TcpSession(New Dart.Sockets.IPEndPoint(Definitions.StreamServer, CInt(Definitions.StreamPort))))
+            Tcp1.Start(AddressOf connectWriteRead, Nothing)
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    ''' <summary>Reads the feed until the connection ends; each block is raised as Tcp1.Data on the control's thread.</summary>
+    Private Sub connectWriteRead(state As Object)
+        Try
+            Dim tdata As Dart.Sockets.Data = Tcp1.Read(New Byte(102300) {})
+            While tdata IsNot Nothing
+                Tcp1.Marshal(tdata, Nothing, Nothing)
+                tdata = Tcp1.Read(New Byte(102300) {})
+            End While
         Catch ex As Exception
 
         End Try
