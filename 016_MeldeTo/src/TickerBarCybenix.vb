@@ -65,8 +65,8 @@ Public Class TickerBarCybenix
             Exit Sub
         End If
         Try
-            ' The row is added before its fields are set, so a flag image that fails to load
-            ' leaves a row with no image and no name.
+            ' The name is set before the flag image, so a flag that fails to load leaves the row
+            ' without its image only.
             Dim arow = UltraDataSource1.Rows.Add
             arow(0) = mktid
             ' This market always starts unticked, whatever Shown says.
@@ -81,8 +81,8 @@ Public Class TickerBarCybenix
             Else
                 arow(1) = Shown
             End If
-            arow(2) = Bitmap.FromFile(mktimagePath)
             arow(3) = mktName
+            arow(2) = Bitmap.FromFile(mktimagePath)
         Catch ex As Exception
 
         End Try

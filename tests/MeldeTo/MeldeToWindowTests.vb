@@ -147,7 +147,9 @@ Public Class MeldeToWindowTests
         Dim data = cybenix.GetType("CYBENIX.DataManager")
         cybenix.GetType("CYBENIX.Master").GetField("MarketsArr").SetValue(Nothing, data.GetMethod("Compress").Invoke(Nothing, New Object() {
             ZalriVio.Serializer.SerializeMarketsToByte("", New List(Of ZalriVio.Markets) From {New ZalriVio.Markets With {.MarketID = 7, .MarketSymbol = "DFM"}})}))
-        cybenix.GetType("CYBENIX.wcfserver").GetMethod("startWCFServer", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+        ' The service is opened once per test run (DepthWindowTests opens it too).
+        Dim host As Object = cybenix.GetType("CYBENIX.wcfserver").GetField("selfHost", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        If host.State.ToString() <> "Opened" Then cybenix.GetType("CYBENIX.wcfserver").GetMethod("startWCFServer", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
         RunInMeldeTo("MarketsComeFromCybenixDataServiceBody")
     End Sub
 

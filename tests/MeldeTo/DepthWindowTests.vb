@@ -1,0 +1,73 @@
+Imports System.Reflection
+Imports Xunit
+
+' MeldeTo's depth window: the user's own orders that 015's data service hands over mark their price
+' levels, and a symbol typed in the window's box switches it to that ticker. Master and Definitions are
+' Friend modules of MeldeTo, reached by reflection; each body runs in a domain that reads MeldeTo.exe.config.
+Public Class DepthWindowTests
+    Private Shared ReadOnly Asm As Assembly = GetType(MeldeTo.TickerRow4).Assembly
+    Private Shared ReadOnly Master As Type = Asm.GetType("MeldeTo.Master")
+    Private Shared ReadOnly Definitions As Type = Asm.GetType("MeldeTo.Definitions")
+    Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
+
+    Private Shared ReadOnly Meldeto As AppDomain = TestDomain.Create("MeldeTo", "MeldeTo.exe.config")
+
+    ' The data that 015 hands over at start: the connection manager and the tickers (EMAAR and DIB on DFM).
+    Private Shared Sub Prepare()
+        If Definitions.GetField("objfrmConnectionManager").GetValue(Nothing) Is Nothing Then
+            Definitions.GetField("objfrmConnectionManager").SetValue(Nothing, New MeldeTo.frmConnectionManager())
+        End If
+        Definitions.GetField("MyTickers").SetValue(Nothing, New List(Of ZalriVio.Tickers) From {
+            New ZalriVio.Tickers With {.TickerID = 101, .Symbol = "EMAAR", .SymbolAlias = "Emaar", .MarketSymbol = "DFM", .Prescion = 2},
+            New ZalriVio.Tickers With {.TickerID = 102, .Symbol = "DIB", .SymbolAlias = "DIB", .MarketSymbol = "DFM", .Prescion = 2}})
+        Master.GetField("isLoadingSymbolDone", Flags).SetValue(Nothing, True)
+    End Sub
+
+    ' Job: an order line of 015's order feed lands in 015's order list; the depth window, once its first
+    ' book is in, asks 015's data service (net.tcp, port 9658) for the user's orders of the symbol and
+    ' shows their quantity at their price level.
+    <Fact>
+    Public Sub OwnOrdersFromCybenixShowAtTheirPriceLevel()
+        Dim cybenix = Assembly.Load("CYBENIX")
+        Dim cMaster = cybenix.GetType("CYBENIX.Master")
+        cMaster.GetField("Lang").SetValue(Nothing, CInt(Charting.Language.en_US))
+        CType(cMaster.GetField("TIDVSSymbol").GetValue(Nothing), Dictionary(Of Integer, String))(101) = "EMAAR"
+        Dim connection = Activator.CreateInstance(cybenix.GetType("CYBENIX.MasterAPIConnection"))
+        cMaster.GetField("objMasterAPIConnection").SetValue(Nothing, connection)
+        connection.UpdateOrderStatusNORVAREL("2026-12-15 10:00:00", "1001", "5004", "0", "1", "101", "1000", "8.18", "DFM", "demo", "MO5004", "", "0", "0", "0", "0", "0", "1", "0", "A", "Demo", "0", "0", "", "1000", "0", "", "1", "", "0", "No")
+        Dim host As Object = cybenix.GetType("CYBENIX.wcfserver").GetField("selfHost", Flags).GetValue(Nothing)
+        If host.State.ToString() <> "Opened" Then cybenix.GetType("CYBENIX.wcfserver").GetMethod("startWCFServer", Flags).Invoke(Nothing, Nothing)
+        TestDomain.Run(Meldeto, GetType(DepthWindowTests), "OwnOrdersFromCybenixShowAtTheirPriceLevelBody")
+    End Sub
+
+    Private Shared Sub OwnOrdersFromCybenixShowAtTheirPriceLevelBody()
+        Prepare()
+        Master.GetField("mappeduserid").SetValue(Nothing, "1001")
+        Dim window As New MeldeTo.frmSuperMarketDepth With {.SelectedSymbol = "EMAAR", .SelectedTicker = "101"}
+        Dim depth As MeldeTo.SuperMDP = window.GetType().GetProperty("SuperMDP1", Flags).GetValue(window)
+        depth.Initlize("EMAAR", "101")
+        depth.DoProcessinThread("<MarketDepthMessage Type=""MBP"" Symbol=""EMAAR@DFM"" Market=""DFM"">" & vbCrLf &
+            "<Buy>" & vbCrLf & "<DepthData col1=""8.19"" col2=""150000"" col3=""3""/>" & vbCrLf & "<DepthData col1=""8.18"" col2=""225000"" col3=""1""/>" & vbCrLf & "</Buy>" & vbCrLf &
+            "<Sell>" & vbCrLf & "<DepthData col1=""8.21"" col2=""120000"" col3=""2""/>" & vbCrLf & "</Sell>" & vbCrLf & "</MarketDepthMessage>")
+
+        Dim bids = CType(depth.GetType().GetProperty("UltraGrid1", Flags).GetValue(depth).DataSource, IList)
+        Assert.Equal("1,000", CStr(bids(1).MyQTY))
+    End Sub
+
+    ' Job: a symbol typed in the window's box (in any case) and Enter switch the window to its ticker.
+    <Fact>
+    Public Sub TypedSymbolSwitchesTheWindow()
+        TestDomain.Run(Meldeto, GetType(DepthWindowTests), "TypedSymbolSwitchesTheWindowBody")
+    End Sub
+
+    Private Shared Sub TypedSymbolSwitchesTheWindowBody()
+        Prepare()
+        Definitions.GetField("SelectedMkt").SetValue(Nothing, "DFM")
+        CType(Master.GetField("SymbolAtMarketVsTickerID").GetValue(Nothing), Dictionary(Of String, Integer))("DIB@DFM") = 102
+        Dim window As New MeldeTo.frmSuperMarketDepth With {.SelectedSymbol = "EMAAR", .SelectedTicker = "101"}
+        window.cbSymbols.Text = "dib"
+        GetType(MeldeTo.QuoteWindow).GetMethod("cbSymbols_KeyDown", Flags).Invoke(window, New Object() {window.cbSymbols, New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.Enter)})
+        Assert.Equal("dib", window.SelectedSymbol)
+        Assert.Equal("102", window.SelectedTicker)
+    End Sub
+End Class
