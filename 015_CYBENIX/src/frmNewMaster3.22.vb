@@ -240,6 +240,7 @@ Partial Public Class frmNewMaster3
                                         Dim frm = New Charting.frmMainChartWpf(Master.Lang, Master.TidVsMKT(Hs.Item("TID")), Hs.Item("Symbol"), Hs.Item("TID"), Master.DiffTime, Master.SetFolder, Master.ServerPath, NORVARELExtream.PHPSK, SortOrder.Ascending, Pip, Master.UserType, Master.IndGrid, ServerTime, dowacNO, Master.showorderinchart, Master.isLogedToCybenix, IsRALMETEC)
 
                                         Dim Chartholder As New frmHostChart
+                                        Chartholder.SetData(Master.Lang, Master.ServerPath, NORVARELExtream.PHPSK, Master.UserType, Master.SetFolder, Master.DiffTime, Master.mappedUserId, Master.MyTickers.ToList, Master.MyMarkets)
                                         ' A saved width or height under 100 falls back to 940 ×
                                         ' 513. For example, W=0 and H=300 gives 940 × 300.
                                         If Hs.Item("W") < 100 Then

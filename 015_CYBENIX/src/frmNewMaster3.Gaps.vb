@@ -38,6 +38,7 @@ Partial Public Class frmNewMaster3
             Dim IsRALMETEC As Boolean = Master.objfrmConnectionManager.IsSymbolRALMETEC(TickerID)
             Dim frm = New Charting.frmMainChartWpf(Master.Lang, Master.TidVsMKT(TickerID), SymbolName, TickerID, Master.DiffTime, Master.SetFolder, Master.ServerPath, NORVARELExtream.PHPSK, SortOrder.Ascending, Pip, Master.UserType, Master.IndGrid, ServerTime, dowacNO, Master.showorderinchart, Master.isLogedToCybenix, IsRALMETEC)
             Dim Chartholder As New frmHostChart
+            Chartholder.SetData(Master.Lang, Master.ServerPath, NORVARELExtream.PHPSK, Master.UserType, Master.SetFolder, Master.DiffTime, Master.mappedUserId, Master.MyTickers.ToList, Master.MyMarkets)
             Chartholder.StartPosition = FormStartPosition.CenterScreen
             frm.MdiParent = Chartholder
             addDefHandlersTochart(frm)

@@ -842,6 +842,25 @@ Public Class frmHostChart
     ''' Unlike CallChart2, this sets no periods and no template file, so the new chart opens with
     ''' the child's own defaults.
     ''' </summary>
+    ''' <summary>
+    ''' Opened inside 015, the window reads MeldeTo's tables: 015 hands them its session and lists, as
+    ''' it does to the depth controls with SuperMDP.SetData.
+    ''' </summary>
+    Public Sub SetData(lang As Integer, spath As String, php As String, utype As String, folder As String, diff As Integer, userid As String, ticks As List(Of ZalriVio.Tickers), mk As List(Of ZalriVio.Markets))
+        Master.lang = lang
+        Definitions.ServerPath = spath
+        Definitions.PHPSK = php
+        Definitions.usertype = utype
+        Definitions.SetFolder = folder
+        Definitions.DiffTime = diff
+        Definitions.ServerTime = Now.AddMinutes(diff)
+        Master.mappeduserid = userid
+        Definitions.MyTickers = ticks
+        Definitions.MyMarkets = mk
+        If Definitions.objfrmConnectionManager Is Nothing Then Definitions.objfrmConnectionManager = New frmConnectionManager()
+        Master.BulidHashAtRunTime()
+    End Sub
+
     Public Sub CallChart(ByVal symbolId As String, ByVal SymbolName As String)
         Try
 
