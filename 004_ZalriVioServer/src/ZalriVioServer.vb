@@ -33,7 +33,7 @@ Public Class ZalriVioServer
             For Each p As Process In arrProcess
                 ' ProcessName has no ".exe" suffix, and the comparison is an exact, lower-cased
                 ' match, so "Cybenix.exe" matches but "cybenix2" does not.
-                If (LCase(p.ProcessName).ToLower.ToString.Equals(searchterm)) Then
+                If (LCase(ProgramName(p)).ToLower.ToString.Equals(searchterm)) Then
                     mycheck = True
                     Exit For
                 End If
@@ -45,6 +45,16 @@ Public Class ZalriVioServer
 
         End Try
     End Sub
+    ' A process's program name: under Mono every program's process is named after the runtime
+    ' (mono-sgen), and its program is the .exe that its command line names.
+    Private Function ProgramName(p As Process) As String
+        If p.ProcessName.StartsWith("mono") AndAlso File.Exists("/proc/" & p.Id & "/cmdline") Then
+            For Each arg In File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(ChrW(0))
+                If arg.EndsWith(".exe", StringComparison.OrdinalIgnoreCase) Then Return Path.GetFileNameWithoutExtension(arg)
+            Next
+        End If
+        Return p.ProcessName
+    End Function
     ''' <summary>
     ''' The server and client always use port 15000, whatever port is passed.
     ''' </summary>

@@ -32,7 +32,11 @@ Public Class UpgradeProcess
         proc.WorkingDirectory = GlobalVars.tmpFolder
         proc.WindowStyle = ProcessWindowStyle.Hidden
         proc.FileName = GlobalVars.tmpFolder & "\UpgradeCybenix.bat"
-        Dim _process As Process = System.Diagnostics.Process.Start(proc)
+        Try
+            Dim _process As Process = System.Diagnostics.Process.Start(proc)
+        Catch ex As Exception
+            ' Under Mono a batch file is not a program (no cmd.exe): the installer is not run there.
+        End Try
         Application.Exit()
     End Sub
 End Class

@@ -42,6 +42,10 @@ Public Class frmUpgrade
     Private Sub _Downloader_FileDownloadComplete() Handles _Downloader.FileDownloadComplete
         ProgBar.Value = ProgBar.Maximum
         Me.Hide()
+        ' The install step: the batch file runs the downloaded installer once UpgradeProcess has closed the platform.
+        System.IO.File.WriteAllText(GlobalVars.tmpFolder & "\UpgradeCybenix.bat", "msiexec /i """ & GlobalVars.LocalFileLocation & """" & vbCrLf)
+        Dim installStep As New UpgradeProcess()
+        installStep.Show()
 
     End Sub
 
@@ -96,6 +100,7 @@ Public Class frmUpgrade
             Try
 
                 Dim downloadLocalFname As String = GlobalVars.tmpFolder & "\LatestCybenix.msi"
+                GlobalVars.LocalFileLocation = downloadLocalFname
                 cmdDownload.Enabled = False
 
                 _Downloader = New WebFileDownloader()
@@ -110,6 +115,7 @@ Public Class frmUpgrade
             Try
 
                 Dim downloadLocalFname As String = GlobalVars.tmpFolder & "\LatestBrokerCybenix.msi"
+                GlobalVars.LocalFileLocation = downloadLocalFname
                 cmdDownload.Enabled = False
 
                 _Downloader = New WebFileDownloader()

@@ -21,6 +21,9 @@ Partial Module Master
     ''' stopped. The interval is 3000 ms, and the timer is not started here.
     ''' </summary>
     Public WithEvents ZalriVioServerAliveTimer As New System.Timers.Timer(3000)
+    ' The data server that Start_DataServer started: under Mono every program's process is named
+    ' mono-sgen, so the name checks below find no data server.
+    Public DataServerProcess As Process
 
     Public Function GetOrderListSettings(OrderID As String) As String
         Dim found As Boolean = False
@@ -68,6 +71,7 @@ Partial Module Master
                     FoundProcess = True
                 End If
             Next
+            If DataServerProcess IsNot Nothing AndAlso Not DataServerProcess.HasExited Then FoundProcess = True
         Catch ex As Exception
         End Try
 
@@ -76,12 +80,12 @@ Partial Module Master
             If FoundProcess = False Then
                 Dim vDataServerPath As New ProcessStartInfo
                 vDataServerPath.FileName = SetFolder & "\ZalriVioServer\ZalriVioServer.exe"
-                vDataServerPath.WorkingDirectory = SetFolder
+                vDataServerPath.WorkingDirectory = SetFolder.TrimEnd("\"c)
                 Dim myarr(2) As String
                 Dim SetAppVersion As String = AppVersion
                 ' The data path is the only command-line argument.
                 vDataServerPath.Arguments = DataPath
-                Diagnostics.Process.Start(vDataServerPath)
+                DataServerProcess = Diagnostics.Process.Start(vDataServerPath)
             Else
             End If
         Catch ex As Exception
@@ -148,6 +152,7 @@ Partial Module Master
                     Exit For
                 End If
             Next
+            If DataServerProcess IsNot Nothing AndAlso Not DataServerProcess.HasExited Then FoundProcess = True
 
             If FoundProcess = False Then
                 ' A restart also rewrites the "in" settings file and reconnects the client.
@@ -198,6 +203,8 @@ Partial Module Master
                 System.IO.File.Copy("winrunafterinstall.exe", MyDataPath & "winrunafterinstall.exe", True)
             Catch ex As Exception
             End Try
+            ' The upgrader runs from the copy, with the installed version, this program's folder and the user type.
+            Diagnostics.Process.Start(MyDataPath & "evsatra.exe", AppVersion & " """ & Application.StartupPath & """ " & UserType)
         Catch ex As Exception
         End Try
 
@@ -206,7 +213,7 @@ Partial Module Master
         Try
             Dim vProcessInf As New ProcessStartInfo
             vProcessInf.FileName = SetFolder & "\MeldeTo.exe"
-            vProcessInf.WorkingDirectory = SetFolder & "\"
+            vProcessInf.WorkingDirectory = SetFolder.TrimEnd("\"c)
 
             Dim myarr(2) As String
             Dim SetAppVersion As String = AppVersion
@@ -226,7 +233,7 @@ Partial Module Master
             Try
                 Dim vProcessInf As New ProcessStartInfo
                 vProcessInf.FileName = SetFolder & "\MeldeTo.exe"
-                vProcessInf.WorkingDirectory = SetFolder & "\"
+                vProcessInf.WorkingDirectory = SetFolder.TrimEnd("\"c)
 
                 ' Four fields joined by "@", for example "ABC@MKT@5@1".
                 vProcessInf.Arguments = symbol & "@" & market & "@" & tickerid & "@" & mode
@@ -300,7 +307,7 @@ Partial Module Master
     Public Sub start_MDP_Cached()
         Dim vProcessInf As New ProcessStartInfo
         vProcessInf.FileName = SetFolder & "\MeldeTo.exe"
-        vProcessInf.WorkingDirectory = SetFolder & "\"
+        vProcessInf.WorkingDirectory = SetFolder.TrimEnd("\"c)
         ' With shell execute off, FileName must point directly at the executable.
         vProcessInf.UseShellExecute = False
         ' Six "@"-separated fields, for example "Cache@1@1@1@1@1".
@@ -317,7 +324,7 @@ Partial Module Master
     Public Sub Start_MDP(ByVal tickerid As Integer, symbol As String, market As String, mode As Integer)
         Dim vProcessInf As New ProcessStartInfo
         vProcessInf.FileName = SetFolder & "\MeldeTo.exe"
-        vProcessInf.WorkingDirectory = SetFolder & "\"
+        vProcessInf.WorkingDirectory = SetFolder.TrimEnd("\"c)
 
         Dim myarr(2) As String
 

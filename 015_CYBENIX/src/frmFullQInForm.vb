@@ -34,7 +34,7 @@ Public Class FrmFullQInForm
         Dim startInfo As New ProcessStartInfo()
 
         startInfo.FileName = SetFolder & "\MeldeTo.exe"
-        startInfo.WorkingDirectory = SetFolder & "\"
+        startInfo.WorkingDirectory = SetFolder.TrimEnd("\"c)
 
         Dim sarg(2) As String
         Dim k As Integer = 2

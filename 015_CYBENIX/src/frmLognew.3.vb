@@ -124,6 +124,9 @@ Partial Public Class frmLognew
                 host = serverList(server)
             End If
             Master.ServerIP = host
+            ' The server's reference data (and the data server's lists) are kept in a folder named after it.
+            Master.DataPath = host & "\"
+            Directory.CreateDirectory(Master.SetFolder & Master.DataPath)
             Master.ServerPort = CInt(Val(txtPort.Text))
             If Master.ServerPort = 443 Then
                 Master.ServerPath = "https://" & host

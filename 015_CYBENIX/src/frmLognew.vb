@@ -354,6 +354,10 @@ Partial Public Class frmLognew
         Catch ex As Exception
         End Try
         Try
+            StartMDPServer()
+        Catch ex As Exception
+        End Try
+        Try
             Dim CServer, cPort, cUser, CVer As String
 
             CServer = GetSetting("NORVAREL" & Master.UserType & Master.IsOCLVersion, "Settings", "Server", "0")

@@ -36,7 +36,7 @@ Namespace CYBENIX
                                                             If File.Exists(Master.MyDataPath & "version.txt") Then File.Delete(Master.MyDataPath & "version.txt")
                                                             Dim parts() As String
                                                             Try
-                                                                wc.DownloadFile("http://feed.example/desktop/version.php?random=" & rndNum, Master.MyDataPath & "version.txt")
+                                                                wc.DownloadFile(My.Settings.UpdateServer & "version.php?random=" & rndNum, Master.MyDataPath & "version.txt")
                                                             Catch ex As Exception
                                                             End Try
                                                             serverVersion = File.ReadAllText(Master.MyDataPath & "version.txt")
@@ -45,7 +45,7 @@ Namespace CYBENIX
                                                             serverVersion = Trim(parts(0))
                                                             If Val(currentVersion.Replace(".", "")) < Val(serverVersion.Replace(".", "")) Then
                                                                 isNewVersion = True
-                                                                UpgradeFileURL = "http://feed.example/desktop/" & Trim(setupFile)
+                                                                UpgradeFileURL = My.Settings.UpdateServer & Trim(setupFile)
                                                             End If
                                                         Catch ex As Exception
                                                         End Try
@@ -57,7 +57,7 @@ Namespace CYBENIX
                                                             Try
                                                                 Dim rnd As New Random()
                                                                 Dim rndNum As Integer = rnd.Next()
-                                                                wc.DownloadFile("http://feed.example/desktop/BrokerVersion.php?random=" & rndNum, Master.MyDataPath & "BrokerVersion.txt")
+                                                                wc.DownloadFile(My.Settings.UpdateServer & "BrokerVersion.php?random=" & rndNum, Master.MyDataPath & "BrokerVersion.txt")
                                                             Catch ex As Exception
                                                             End Try
                                                             serverVersion = File.ReadAllText(Master.MyDataPath & "BrokerVersion.txt")
@@ -66,16 +66,16 @@ Namespace CYBENIX
                                                             serverVersion = Trim(parts(0))
                                                             If Val(currentVersion.Replace(".", "")) < Val(serverVersion.Replace(".", "")) Then
                                                                 isNewVersion = True
-                                                                UpgradeFileURL = "http://feed.example/desktop/" & Trim(setupFile)
+                                                                UpgradeFileURL = My.Settings.UpdateServer & Trim(setupFile)
                                                             End If
                                                         Catch ex As Exception
                                                         End Try
                                                     End If
                                                     If isNewVersion Then
                                                         If Val(Application.ProductVersion.Replace(".", "")) < Val(serverVersion.Replace(".", "").Trim()) Then
-                                                            Master.LatestAppVersionLink = "http://feed.example/desktop/" & Trim(setupFile).Replace(vbCrLf, "")
+                                                            Master.LatestAppVersionLink = My.Settings.UpdateServer & Trim(setupFile).Replace(vbCrLf, "")
                                                             Master.ShowDesktopAlert("New Update Available!", "A new version of the application is available " & Trim(setupFile).Replace(vbCrLf, "") & " click here to start downloading", "UpdateAvailable")
-                                                            ShowUpdateNotification("A new version of the application is available click here to start downloading!", "http://feed.example/desktop/" & Trim(setupFile).Replace(vbCrLf, ""))
+                                                            ShowUpdateNotification("A new version of the application is available click here to start downloading!", My.Settings.UpdateServer & Trim(setupFile).Replace(vbCrLf, ""))
                                                         End If
                                                     End If
                                                 Catch ex As Exception

@@ -18,6 +18,7 @@ Partial Public Class frmNewMaster3
 
     Private Sub frmNewMaster3_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         DelayedWork()
+        CheckMyUpdates()
     End Sub
 
     ''' <summary>

@@ -148,7 +148,7 @@ Partial Public Class frmNewMaster3
         WatchList1.DisableExtraSettings()
     End Sub
 
-    ''' <summary>Shows the new-version notice on the toolbar's bell; a click on it starts the download.</summary>
+    ''' <summary>Shows the new-version notice on the toolbar's bell; a click on it starts the upgrader (Master.Start_Upgrade).</summary>
     Private Sub ShowUpdateNotification(ByVal Msg As String, ByVal Url As String)
         If InvokeRequired Then
             BeginInvoke(New Action(Of String, String)(AddressOf ShowUpdateNotification), Msg, Url)
@@ -160,7 +160,7 @@ Partial Public Class frmNewMaster3
     End Sub
 
     Private Sub TLNewUpgrade_Click(sender As Object, e As EventArgs) Handles TLNewUpgrade.Click
-        If TLNewUpgrade.Tag IsNot Nothing Then StartDownload(TLNewUpgrade.Tag.ToString)
+        If TLNewUpgrade.Tag IsNot Nothing Then Master.Start_Upgrade()
     End Sub
 
     ''' <summary>Fits the main window to the working area of the monitor it is on (after a default layout is loaded).</summary>

@@ -42,6 +42,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        ' The folder URL of the update pages (version.php, BrokerVersion.php) and setup files, as 014's UpdateServer.
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("http://feed.example/desktop/")>
+        Public ReadOnly Property UpdateServer() As String
+            Get
+                Return CType(Me("UpdateServer"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
