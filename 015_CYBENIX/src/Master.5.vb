@@ -79,12 +79,13 @@ Partial Module Master
             ' The server is started only when no matching process was found above.
             If FoundProcess = False Then
                 Dim vDataServerPath As New ProcessStartInfo
-                vDataServerPath.FileName = SetFolder & "\ZalriVioServer\ZalriVioServer.exe"
-                vDataServerPath.WorkingDirectory = SetFolder.TrimEnd("\"c)
+                vDataServerPath.FileName = Path.GetFullPath(SetFolder & "\ZalriVioServer\ZalriVioServer.exe")
+                vDataServerPath.WorkingDirectory = Path.GetFullPath(SetFolder)
                 Dim myarr(2) As String
                 Dim SetAppVersion As String = AppVersion
-                ' The data path is the only command-line argument.
-                vDataServerPath.Arguments = DataPath
+                ' The data path is the only command-line argument, without its closing separator (Mono
+                ' reads a closing backslash as an unfinished escape).
+                vDataServerPath.Arguments = DataPath.TrimEnd("\"c)
                 DataServerProcess = Diagnostics.Process.Start(vDataServerPath)
             Else
             End If
@@ -203,8 +204,9 @@ Partial Module Master
                 System.IO.File.Copy("winrunafterinstall.exe", MyDataPath & "winrunafterinstall.exe", True)
             Catch ex As Exception
             End Try
-            ' The upgrader runs from the copy, with the installed version, this program's folder and the user type.
-            Diagnostics.Process.Start(MyDataPath & "evsatra.exe", AppVersion & " """ & Application.StartupPath & """ " & UserType)
+            ' The upgrader runs from the copy (named as built: Mono finds a program only by its exact name),
+            ' with the installed version, this program's folder and the user type.
+            Diagnostics.Process.Start(Path.GetFullPath(MyDataPath & "EvsaTra.exe"), AppVersion & " """ & Application.StartupPath & """ " & UserType)
         Catch ex As Exception
         End Try
 
@@ -212,8 +214,8 @@ Partial Module Master
     Public Sub Start_MDP_from_File(ByVal FileLocation As String)
         Try
             Dim vProcessInf As New ProcessStartInfo
-            vProcessInf.FileName = SetFolder & "\MeldeTo.exe"
-            vProcessInf.WorkingDirectory = SetFolder.TrimEnd("\"c)
+            vProcessInf.FileName = Path.GetFullPath(SetFolder & "\MeldeTo.exe")
+            vProcessInf.WorkingDirectory = Path.GetFullPath(SetFolder)
 
             Dim myarr(2) As String
             Dim SetAppVersion As String = AppVersion
@@ -232,8 +234,8 @@ Partial Module Master
         If IsloginAuto = False Then
             Try
                 Dim vProcessInf As New ProcessStartInfo
-                vProcessInf.FileName = SetFolder & "\MeldeTo.exe"
-                vProcessInf.WorkingDirectory = SetFolder.TrimEnd("\"c)
+                vProcessInf.FileName = Path.GetFullPath(SetFolder & "\MeldeTo.exe")
+                vProcessInf.WorkingDirectory = Path.GetFullPath(SetFolder)
 
                 ' Four fields joined by "@", for example "ABC@MKT@5@1".
                 vProcessInf.Arguments = symbol & "@" & market & "@" & tickerid & "@" & mode
@@ -306,8 +308,8 @@ Partial Module Master
     End Sub
     Public Sub start_MDP_Cached()
         Dim vProcessInf As New ProcessStartInfo
-        vProcessInf.FileName = SetFolder & "\MeldeTo.exe"
-        vProcessInf.WorkingDirectory = SetFolder.TrimEnd("\"c)
+        vProcessInf.FileName = Path.GetFullPath(SetFolder & "\MeldeTo.exe")
+        vProcessInf.WorkingDirectory = Path.GetFullPath(SetFolder)
         ' With shell execute off, FileName must point directly at the executable.
         vProcessInf.UseShellExecute = False
         ' Six "@"-separated fields, for example "Cache@1@1@1@1@1".
@@ -323,8 +325,8 @@ Partial Module Master
     End Enum
     Public Sub Start_MDP(ByVal tickerid As Integer, symbol As String, market As String, mode As Integer)
         Dim vProcessInf As New ProcessStartInfo
-        vProcessInf.FileName = SetFolder & "\MeldeTo.exe"
-        vProcessInf.WorkingDirectory = SetFolder.TrimEnd("\"c)
+        vProcessInf.FileName = Path.GetFullPath(SetFolder & "\MeldeTo.exe")
+        vProcessInf.WorkingDirectory = Path.GetFullPath(SetFolder)
 
         Dim myarr(2) As String
 

@@ -33,8 +33,8 @@ Public Class FrmFullQInForm
 
         Dim startInfo As New ProcessStartInfo()
 
-        startInfo.FileName = SetFolder & "\MeldeTo.exe"
-        startInfo.WorkingDirectory = SetFolder.TrimEnd("\"c)
+        startInfo.FileName = IO.Path.GetFullPath(SetFolder & "\MeldeTo.exe")
+        startInfo.WorkingDirectory = IO.Path.GetFullPath(SetFolder)
 
         Dim sarg(2) As String
         Dim k As Integer = 2

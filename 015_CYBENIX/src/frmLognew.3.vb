@@ -220,6 +220,10 @@ Partial Public Class frmLognew
             Else
                 ReadUserGroupList()
             End If
+            ' The data server's start (in ReadDATAFromNORVAREL) writes the connection manager's settings into "in".
+            Master.objfrmConnectionManager = New FrmConnectionManager
+            ' Its Invoke calls need a window handle, though the form is never shown.
+            Dim cmHandle As IntPtr = Master.objfrmConnectionManager.Handle
             Await ReadDATAFromNORVAREL()
             ReadMktCustodian()
             LoadExtraSettings()
@@ -227,9 +231,6 @@ Partial Public Class frmLognew
             Await LoadSetupFiles()
             If cancellogin Then Exit Sub
 
-            Master.objfrmConnectionManager = New FrmConnectionManager
-            ' Its Invoke calls need a window handle, though the form is never shown.
-            Dim cmHandle As IntPtr = Master.objfrmConnectionManager.Handle
             Master.objMasterAPIConnection = New MasterAPIConnection
             Master.frm = New frmNewMaster3
             Master.frm.Show()

@@ -102,6 +102,8 @@ Public Class FrmNewSmallDepth
                 saveMyForm()
                 Me.Close()
             End If
+            If name = "Minimize" Then Master.MinimizeMe(Me)
+            If name = "Restore" Then Master.RestoreMe(Me)
             If name = "ReLoadALL" Then
                 Master.BulidHashAtRunTime()
                 ' Refreshme only reinitialises SuperMDP1.
