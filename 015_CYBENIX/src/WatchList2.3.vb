@@ -224,6 +224,9 @@ Partial Public Class WatchList2
                     Dim X As String = Master.TidVsMKT.Item(CInt(WlGrid.Rows(i).Cells(17).Value.ToString))
                     listOfSymbol.Append(WlGrid.Rows(i).Cells(1).Value.ToString & "@" & X & ",")
                     listOfTickers.Append("," & WlGrid.Rows(i).Cells(17).Value.ToString)
+                    ' The web watchlist's rows are the symbols that addMarkets streams for it
+                    ' (ConnectMyWatchlist reads MyWebSymbolsHash).
+                    If MarketName = "My Web Watchlist" AndAlso Not Master.MyWebSymbolsHash.ContainsKey(WlGrid.Rows(i).Cells(1).Value.ToString & "@" & X) Then Master.MyWebSymbolsHash.Add(WlGrid.Rows(i).Cells(1).Value.ToString & "@" & X, 1)
                     Try
                         ' MyWLTickers keeps each id only once. A failure on one row is ignored and
                         ' the loop goes on.
@@ -240,6 +243,7 @@ Partial Public Class WatchList2
                 ' myIds is set only in this branch, and CloseWatchlistFrom passes it to
                 ' RemoveSMkt.
                 myIds = listOfTickers.ToString
+                If MarketName = "My Web Watchlist" Then Master.MyWebSymbols = Me.listOfSymbol
                 objfrmConnectionManager.addMarkets(MarketName, listOfSymbol.ToString, listOfTickers.ToString)
             Else
                 ' Custom lists start empty, so their ticker string begins with a comma, as in
