@@ -410,9 +410,12 @@ Partial Public Class frmNewMaster3
                             Next
                             If regandl Then
                                 Dim itm As New ToolStripMenuItem(wtch)
-                                ' This load is not wrapped in its own Try. A missing icon skips
-                                ' the market in both the menu and the combo.
-                                itm.Image = Image.FromFile(SetFolder & "\img\" & mktsi & ".png")
+                                ' A missing icon leaves the item without an image; the market
+                                ' stays in the menu and the combo.
+                                Try
+                                    itm.Image = Image.FromFile(SetFolder & "\img\" & mktsi & ".png")
+                                Catch ex As Exception
+                                End Try
                                 AddHandler itm.Click, AddressOf CustomWatchlist
                                 itm.Tag = mktsi
                                 reforX.DropDownItems.Add(itm)
@@ -433,7 +436,10 @@ Partial Public Class frmNewMaster3
                             Dim wtch As String = Trim(arr(lCounter)).ToString.TrimStart
                             Dim mktsi As String = Master.hsh(wtch)
                             Dim itm As New ToolStripMenuItem(wtch)
-                            itm.Image = Image.FromFile(SetFolder & "\img\" & mktsi & ".png")
+                            Try
+                                itm.Image = Image.FromFile(SetFolder & "\img\" & mktsi & ".png")
+                            Catch ex As Exception
+                            End Try
                             AddHandler itm.Click, AddressOf CustomWatchlist
                             itm.Tag = mktsi
                             ToolStripMenuItem4.DropDownItems.Add(itm)
