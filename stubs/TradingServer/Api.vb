@@ -81,7 +81,10 @@
                     Return Xml(ActiveTickers(S.Tickers.Where(Function(t) t.MarketId = Val(q("marketId")))))
                 Case "pricequoteapi.php" : Return Text(PriceQuote(q("tickerId"), q("marketId")))
                 Case "tickerinformationapi.php" : Return Xml(TickerInformation(Ids(q("tickerId"))))
-                Case "tickerinformationapi2.php" : Return Xml(TickerInformation(Ids(q("tickerIdCSV"))))
+                Case "tickerinformationapi2.php"
+                    ' By id (tickerIdCSV) or by SYMBOL@MARKET (tickerSymbolCSV).
+                    Dim bySymbol = q("tickerSymbolCSV").Split(","c).Select(Function(p) S.FindTicker(p)).Where(Function(t) t IsNot Nothing).Select(Function(t) t.Id)
+                    Return Xml(TickerInformation(Ids(q("tickerIdCSV")).Concat(bySymbol).ToList))
                 Case "searchtickerapi2.php" : Return Text(SearchTicker(q("st")))
                 Case "heatmapapi.php" : Return Xml(HeatMap(Ids(q("marketId"))))
                 Case "chartdataapi2.php" : Return Text(ChartData(CInt(Val(q("ticker_id"))), q("days"), q("resolution"), CInt(Val(q("limit")))))

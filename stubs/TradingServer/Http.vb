@@ -34,6 +34,7 @@ Imports System.Xml
 
     Public Class Reply
         Public Body As String, ContentType As String, Status As Integer = 200
+        Public Data As Byte()   ' sent instead of Body when set (images)
         Public Headers As New List(Of KeyValuePair(Of String, String))
         Public Sub New(body As String, contentType As String, Optional status As Integer = 200)
             Me.Body = body : Me.ContentType = contentType : Me.Status = status
@@ -52,6 +53,7 @@ Imports System.Xml
         Private ReadOnly Sessions As New Dictionary(Of String, Session)
         ''' <summary>Market data pages that some callers fetch without the session cookie (MeldeTo's depth, the compare chart).</summary>
         Private Shared ReadOnly OpenPages As String() = {"chartdataapi2.php", "marketdepthapi.php"}
+        Private Shared ReadOnly BlankGif As Byte() = Convert.FromBase64String("R0lGODlhAQABAIAAAAAAAP///yH5BAEAAAAALAAAAAABAAEAAAIBRAA7")
 
         Public Sub New(store As Store, api As Api, port As Integer, feedPort As Integer)
             S = store : Me.Api = api : Me.Port = port : Me.FeedPort = feedPort
@@ -85,7 +87,7 @@ Imports System.Xml
                 For Each h In r.Headers
                     resp.AppendHeader(h.Key, h.Value)
                 Next
-                Dim b = Encoding.UTF8.GetBytes(If(r.Body, ""))
+                Dim b = If(r.Data, Encoding.UTF8.GetBytes(If(r.Body, "")))
                 resp.ContentLength64 = b.Length
                 If ctx.Request.HttpMethod <> "HEAD" Then resp.OutputStream.Write(b, 0, b.Length)
                 resp.Close()
@@ -161,6 +163,8 @@ Imports System.Xml
             End If
 
             If name.EndsWith(".php") OrElse name = "" Then Return Page(path, req.Url.Query, sess)
+            ' Market flags (MarketRows gives /Images/flags/<market>.gif): a blank 1x1 GIF for each.
+            If lower.StartsWith("/images/flags/") Then Return New Reply("", "image/gif") With {.Data = BlankGif}
             Return Api.Text("")
         End Function
 
