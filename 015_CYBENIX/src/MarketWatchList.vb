@@ -198,7 +198,7 @@ Partial Public Class WatchList2
                                 DataManager.GetTickerWatchlistXML(MarketId.ToString())
                                 Master.MarketIDsCalledForTickers.Add(MarketId, MarketId)
                             End If
-                            For Each x As Tickers In From item As Tickers In Master.MyTickers Where item.SymbolAlias = mytab1.Rows(i)("MktSym").ToString()
+                            For Each x As Tickers In From item As Tickers In Master.MyTickers Where item.TickerID = t.TickerID
                                 mTickerdata = x
                                 MyRowAdded = True
                             Next
