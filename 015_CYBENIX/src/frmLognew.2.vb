@@ -73,8 +73,8 @@ Partial Public Class frmLognew
                                      ' Watchlists that share a market download it again and
                                      ' overwrite the same .MKT file.
                                      watchlistData.WriteXml(MyDataPath & "WLMKTS\" & marketCode & ".MKT")
-                                     ' Only this branch feeds tickers to DataManager; the fallback
-                                     ' and last-mini-watchlist downloads only write cache files.
+                                     ' The saved watchlists' markets (here) and DFM and ADX (below)
+                                     ' feed their tickers to DataManager.
                                      DataManager.LoadTickersFromWatchlistData(dadatatest)
                                  Catch er As Exception
 
@@ -100,6 +100,7 @@ Partial Public Class frmLognew
                                          Dim wlxmlReader As New IO.StringReader(dadatatest)
                                          wlxmlData.ReadXml(wlxmlReader)
                                          wlxmlData.WriteXml(MyDataPath & "WLMKTS\DFM.MKT")
+                                         DataManager.LoadTickersFromWatchlistData(dadatatest)
                                          Alfound = True
 
 
@@ -114,6 +115,7 @@ Partial Public Class frmLognew
                                          Dim wlxmlReader As New IO.StringReader(dadatatest)
                                          adxData.ReadXml(wlxmlReader)
                                          adxData.WriteXml(MyDataPath & "WLMKTS\ADX.MKT")
+                                         DataManager.LoadTickersFromWatchlistData(dadatatest)
                                          Alfound = True
 
                                      End If
