@@ -582,7 +582,7 @@ Partial Public Class frmNewMaster3
 
     End Sub
 
-    Public Sub WatchList1_FullQouteRequest(ByVal SymbolName As String, ByVal Tid As String) Handles Igroup1.FullQouteRequest, Igroup2.FullQouteRequest, IgroupComp.FullQouteRequest
+    Public Sub WatchList1_FullQouteRequest(ByVal SymbolName As String, ByVal Tid As String) Handles Igroup1.FullQouteRequest, Igroup2.FullQouteRequest, IgroupComp.FullQouteRequest, WatchList1.FullQouteRequest
         Start_MDP(Tid, SymbolName, mkt, 3)
     End Sub
 
@@ -619,7 +619,7 @@ Partial Public Class frmNewMaster3
         InLogout = False
     End Sub
 
-    Private Sub WatchList1_RemoveFromWatchlist(ByVal SymbolName As System.Collections.ArrayList)
+    Private Sub WatchList1_RemoveFromWatchlist(ByVal SymbolName As System.Collections.ArrayList) Handles WatchList1.RemoveFromWatchlist
         Dim TID As Object
         Dim i As Integer
         For i = 0 To SymbolName.Count - 1
@@ -636,7 +636,7 @@ Partial Public Class frmNewMaster3
         Next
     End Sub
 
-    Private Sub WatchList1_AddToWatchList(ByVal SymbolName As System.Collections.ArrayList)
+    Private Sub WatchList1_AddToWatchList(ByVal SymbolName As System.Collections.ArrayList) Handles WatchList1.AddToWatchList
         Dim i As Integer
         For i = 0 To SymbolName.Count - 1
             MyWebSymbols += "," & SymbolName(i)

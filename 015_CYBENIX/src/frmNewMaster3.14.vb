@@ -200,12 +200,12 @@ Partial Public Class frmNewMaster3
 
     End Sub
 
-    Private Sub WatchList1_ChartEvent(SymbolName As String, TickerID As String)
+    Private Sub WatchList1_ChartEvent(SymbolName As String, TickerID As String) Handles WatchList1.ChartEvent
         symb = SymbolName
         CallChart(TickerID, symb)
     End Sub
 
-    Private Sub WatchList1_EditWatchList()
+    Private Sub WatchList1_EditWatchList() Handles WatchList1.EditWatchList
         showEditEvent()
     End Sub
 
@@ -213,11 +213,11 @@ Partial Public Class frmNewMaster3
     ''' One handler serves all three grids' depth events. Start_MDP gets 1 here and 2 from the
     ''' pre-trades handler below.
     ''' </summary>
-    Public Sub WatchList1_MarketDepthEvent(SymbolName As String, TickerID As String) Handles Igroup1.MarketDepthEvent, Igroup2.MarketDepthEvent, IgroupComp.MarketDepthEvent
+    Public Sub WatchList1_MarketDepthEvent(SymbolName As String, TickerID As String) Handles Igroup1.MarketDepthEvent, Igroup2.MarketDepthEvent, IgroupComp.MarketDepthEvent, WatchList1.MarketDepthEvent
         Call Start_MDP(TickerID, SymbolName, mkt, 1)
     End Sub
 
-    Public Sub WatchList1_PreTradesEvent(SymbolName As String, TickerID As String) Handles Igroup1.PreTradesEvent, Igroup2.PreTradesEvent, IgroupComp.PreTradesEvent
+    Public Sub WatchList1_PreTradesEvent(SymbolName As String, TickerID As String) Handles Igroup1.PreTradesEvent, Igroup2.PreTradesEvent, IgroupComp.PreTradesEvent, WatchList1.PreTradesEvent
         Call Start_MDP(TickerID, SymbolName, mkt, 2)
     End Sub
 
