@@ -1,0 +1,57 @@
+Imports Xunit
+
+Public Class WatchlistTests
+    ' Job: the web watchlist, loaded from the server, asks the price stream for every one of its
+    ' tickers (WatchList2.addHandlers -> addMarkets -> the "My Web Watchlist" socket's symbol list).
+    <Fact>
+    Public Sub WebWatchlistStreamsEveryTicker()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "WebWatchlistStreamsEveryTickerBody")
+    End Sub
+
+    Private Shared Sub WebWatchlistStreamsEveryTickerBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.FrmConnectionManager"))
+            ClientSession.Master.GetField("objfrmConnectionManager", ClientSession.Flags).SetValue(Nothing, conn)
+
+            Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
+            wl.MarketName = "My Web Watchlist"
+            wl.MKTName = "My Web Watchlist" ' as LoadWL sets them
+            wl.isWebWatchlist = True
+            wl.GetType().GetMethod("PopulateWatchlistDataSet", ClientSession.Flags).Invoke(wl, Nothing)
+            Dim until As DateTime = Now.AddSeconds(20)
+            While wl.WlGrid.Rows.Count < 4 AndAlso Now < until
+                Windows.Forms.Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+            wl.addHandlers()
+
+            Dim symbols As String = CStr(conn.getflysym()).ToUpper
+            For Each s In {"EMAAR@DFM", "DIB@DFM", "FAB@ADX", "AAPL@NASDAQ"}
+                Assert.Contains(s, symbols)
+            Next
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
+    ' Job: a custom watchlist made in Manage (frmCustomeWatchlist) shows at once under the
+    ' Watchlists menu's custom lists (Master.ADDWL -> the main window).
+    <Fact>
+    Public Sub NewCustomListReachesTheMenu()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "NewCustomListReachesTheMenuBody")
+    End Sub
+
+    Private Shared Sub NewCustomListReachesTheMenuBody()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "wltest" & Guid.NewGuid.ToString("N")) & IO.Path.DirectorySeparatorChar
+        ClientSession.Master.GetField("SetFolder", ClientSession.Flags).SetValue(Nothing, folder)
+        Dim main As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+        main.GetType().GetMethod("frmNewMaster3_LoadCustomLists", ClientSession.Flags).Invoke(main, New Object() {Nothing, EventArgs.Empty})
+
+        Assert.True(CBool(ClientSession.App.GetType("CYBENIX.frmCustomeWatchlist").GetMethod("CreateList").Invoke(Nothing, New Object() {"Gulf"})))
+        Dim items = CType(main.GetType().GetProperty("MyWaToolStripMenuItem", ClientSession.Flags).GetValue(main), Windows.Forms.ToolStripMenuItem).DropDownItems
+        Assert.Contains("Gulf", items.Cast(Of Windows.Forms.ToolStripItem).Select(Function(i) i.Text))
+    End Sub
+End Class
