@@ -121,6 +121,9 @@ Namespace CYBENIX
                 Master.Logger("Master shown ", Now, ex.Message)
             End Try
             loadSettings()
+            ' The index strip's rows start here, as frmTickerBar starts its own.
+            IndexHolder1.IndexRow1.init()
+            IndexHolder1.IndexRow2.init()
             Try
                 UczPositions1.LoadPS()
             Catch ex As Exception
