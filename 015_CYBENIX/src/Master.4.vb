@@ -29,11 +29,17 @@ Partial Module Master
     ''' </summary>
     Public Sub ChangeToolStripColor(ByVal obj As ToolStripMenuItem)
         Dim p1 As Point
-        GetCursorPos(p1)
+        Try
+            GetCursorPos(p1)
+        Catch ex As Exception ' user32 is Windows only
+        End Try
 
         tmpFColor = obj.ForeColor
         obj.ForeColor = Color.White
-        SetCursorPos(p1.X + 3, p1.Y)
+        Try
+            SetCursorPos(p1.X + 3, p1.Y)
+        Catch ex As Exception ' user32 is Windows only
+        End Try
 
     End Sub
     Public Sub ChangeBackToolStripColor(ByVal obj As ToolStripMenuItem)
