@@ -23,6 +23,7 @@ Partial Public Class frmNewMaster3
         Master.MKtsVsMKTFullArName.Add(WLName, WLName)
         WatchList1.CboWl.EndUpdate()
         MyWaToolStripMenuItem.DropDownItems.Add(obj)
+        Master.ListOfCustomWLs = GetCustomWLs()
     End Sub
 
     Private Sub RemoveCustomList(ByVal WLName As String)
@@ -37,6 +38,7 @@ Partial Public Class frmNewMaster3
         WatchList1.myhash.Remove(WLName)
         Master.MktsVsMKTFullName.Remove(WLName)
         Master.MKtsVsMKTFullArName.Remove(WLName)
+        Master.ListOfCustomWLs = GetCustomWLs()
     End Sub
 
     ''' <summary>An open window of the saved list loads it again.</summary>
