@@ -14,6 +14,9 @@ Partial Public Class frmNewMaster3
         ' thread (as the pollers do) would otherwise leave that context on the pool thread, and a page
         ' that GetSKPage waits for on this thread would then time out behind that wait.
         WindowsFormsSynchronizationContext.AutoInstall = False
+        ' The designer opens the window maximized, which only a window manager does (not Mono under
+        ' a bare X server): it takes the monitor's working area itself.
+        FixSizeForMonitor2()
     End Sub
 
     Private Sub frmNewMaster3_Shown(sender As Object, e As EventArgs) Handles Me.Shown

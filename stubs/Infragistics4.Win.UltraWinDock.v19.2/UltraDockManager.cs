@@ -311,6 +311,11 @@ namespace Infragistics.Win.UltraWinDock
                     {
                         area.Host = new WindowDockingArea { Owner = this };
                         hostControl.Controls.Add(area.Host);
+                        // Behind the designer's own areas in the z-order, so it is docked as they are: inside the form's menu and tool strips.
+                        int last = -1;
+                        foreach (Control c in hostControl.Controls)
+                            if (c is WindowDockingArea && c != area.Host) last = Math.Max(last, hostControl.Controls.GetChildIndex(c));
+                        if (last >= 0) hostControl.Controls.SetChildIndex(area.Host, last + 1);
                     }
                     area.Tabs = new TabControl { Dock = DockStyle.Fill };
                     var tabs = area.Tabs;
