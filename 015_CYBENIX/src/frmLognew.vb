@@ -404,6 +404,9 @@ Partial Public Class frmLognew
                     End If
 
                 Next
+                ' Clients pick their server in cboClientServer; the same-server check below reads
+                ' txtServerIP.
+                txtServerIP.Text = cboClientServer.Text
             Else
 
                 If Master.IsZenratraHub Then
@@ -437,6 +440,8 @@ Partial Public Class frmLognew
             ' Option Compare Text makes these comparisons case-insensitive. The connection counts
             ' as the same server only when server, port, user and application version all match
             ' the saved values. Otherwise the server box is reset to the fixed host.
+            ' The check reads the user name box, which the saved name fills further down.
+            txtUserName.Text = GetSetting(Master.AppName & Master.UserType, "Login", "UserName", "")
             If Trim(CServer) = Trim(txtServerIP.Text) And Trim(cPort) = Trim(txtPort.Text) And Trim(cUser) = Trim(txtUserName.Text) And Trim(CVer) = Trim(PublicDiff.AppVersion) Then
                 Master.newServer = False
             Else

@@ -498,6 +498,7 @@ Partial Public Class frmNewMaster3
             ' SaveSetting stores Refresh = 0 under AppName & UserType before GoingOut and the
             ' exit.
             SaveSetting(AppName & UserType, "Login", "Refresh", 0)
+            LogoutFromServer()
             GoingOut()
 
             Application.Exit()

@@ -16,11 +16,14 @@ Partial Public Class frmNewMaster3
     Public Sub GoingOut()
         Try
 
-            Dim dc As Integer
-            Dim vhwnd As IntPtr = System.Diagnostics.Process.GetCurrentProcess.MainWindowHandle
-            Dim pnt As Integer = vhwnd.ToInt32
-            dc = GetWindowDC(pnt)
-            Master.ReleaseDC(pnt, dc)
+            Try
+                Dim dc As Integer
+                Dim vhwnd As IntPtr = System.Diagnostics.Process.GetCurrentProcess.MainWindowHandle
+                Dim pnt As Integer = vhwnd.ToInt32
+                dc = GetWindowDC(pnt)
+                Master.ReleaseDC(pnt, dc)
+            Catch ex As Exception ' user32 is Windows only
+            End Try
             Master.CallShoworderToggel(False, Nothing)
             SaveSetting("NORVAREL" & Master.UserType & IsOCLVersion, "Settings", "WASAR", CStr(Lang))
 
@@ -230,33 +233,7 @@ Partial Public Class frmNewMaster3
                     Select Case CType(marketwatch, Form).Tag
                         Case "Chart"
 
-                            Dim frmc As Charting.frmMainChartWpf = marketwatch
-
-                            hash = New Hashtable
-                            hash.Add("Symbol", frmc.symb)
-                            hash.Add("MasterPeriod", Val(frmc.MyMasterPeriod))
-                            hash.Add("MinorPeriod", Val(frmc.MyMinorPeriod))
-                            hash.Add("X", frmc.Location.X)
-                            hash.Add("Y", frmc.Location.Y)
-                            hash.Add("W", frmc.Width)
-                            hash.Add("H", frmc.Height)
-                            hash.Add("TID", frmc.tickId)
-                            ' The visible record count is stored only for MasterPeriod -1.
-                            ' loadChFromSetting reads it back and falls back to 365 when the key
-                            ' is absent.
-                            If frmc.MyMasterPeriod = -1 Then
-                                hash.Add("Recoreds", frmc._stockChartX.VisibleRecordCount)
-                            End If
-                            ' Symbol plus window handle gives each open chart its own name. For
-                            ' example, symbol "GOLD" with handle 1234 gives "GOLD1234", saved as
-                            ' "GOLD1234.CHR". The name also goes into the "File" key so
-                            ' loadChFromSetting can restore MyFile.
-                            Dim fileName As String = frmc._stockChartX.Symbol & frmc.Handle.ToString
-                            frmc.MyFile = fileName
-                            hash.Add("File", fileName)
-                            frmc.SaveFile1()
-
-                            Master.HashToXML(hash, Trim(frmc.MyFile) & ".CHR")
+                            SaveChartSettings(marketwatch)
 
                         Case "WL"
 
@@ -282,6 +259,42 @@ Partial Public Class frmNewMaster3
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Saves one chart window (SaveLastSettings' "Chart" case). A method of its own: where WPF is
+    ''' missing (Mono) the chart's StockChartX type cannot load, so only this call fails and the
+    ''' rest of the layout is still saved.
+    ''' </summary>
+    Private Sub SaveChartSettings(ByVal marketwatch As Form)
+        Dim hash As Hashtable
+        Dim frmc As Charting.frmMainChartWpf = marketwatch
+
+        hash = New Hashtable
+        hash.Add("Symbol", frmc.symb)
+        hash.Add("MasterPeriod", Val(frmc.MyMasterPeriod))
+        hash.Add("MinorPeriod", Val(frmc.MyMinorPeriod))
+        hash.Add("X", frmc.Location.X)
+        hash.Add("Y", frmc.Location.Y)
+        hash.Add("W", frmc.Width)
+        hash.Add("H", frmc.Height)
+        hash.Add("TID", frmc.tickId)
+        ' The visible record count is stored only for MasterPeriod -1.
+        ' loadChFromSetting reads it back and falls back to 365 when the key
+        ' is absent.
+        If frmc.MyMasterPeriod = -1 Then
+            hash.Add("Recoreds", frmc._stockChartX.VisibleRecordCount)
+        End If
+        ' Symbol plus window handle gives each open chart its own name. For
+        ' example, symbol "GOLD" with handle 1234 gives "GOLD1234", saved as
+        ' "GOLD1234.CHR". The name also goes into the "File" key so
+        ' loadChFromSetting can restore MyFile.
+        Dim fileName As String = frmc._stockChartX.Symbol & frmc.Handle.ToString
+        frmc.MyFile = fileName
+        hash.Add("File", fileName)
+        frmc.SaveFile1()
+
+        Master.HashToXML(hash, Trim(frmc.MyFile) & ".CHR")
     End Sub
 
 
