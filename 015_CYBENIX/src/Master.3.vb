@@ -89,7 +89,7 @@ Partial Module Master
 
         Using baseKey = Registry.LocalMachine.OpenSubKey(installKey & "\v4\Full")
             If baseKey Is Nothing Then
-                Return New Version(-1, -1, -1)
+                Return New Version(0, 0, 0)
             End If
             Dim buildNumber = CInt(If(baseKey.GetValue("Release"), 0))
             If buildNumber >= 528040 Then Return New Version(4, 8, 0)
@@ -102,10 +102,10 @@ Partial Module Master
             If buildNumber >= 379893 Then Return New Version(4, 5, 2)
             If buildNumber >= 378675 Then Return New Version(4, 5, 1)
             If buildNumber >= 378389 Then Return New Version(4, 5, 0)
-            If buildNumber < 378389 Then Return New Version(-1, -1, -1)
+            If buildNumber < 378389 Then Return New Version(0, 0, 0)
 
         End Using
-        Return New Version(-1, -1, -1)
+        Return New Version(0, 0, 0)
     End Function
 
     Public Sub MinimizeAllCybenixWindows()

@@ -13,7 +13,7 @@ Partial Module Master
             frm.Text = title.Replace("_", " ")
             frm.myurl = Url
             frm.isDialogMode = True
-            frm.TopMost = GetSetting("TaltaLor", "Options", "OpenWebPageInTopMostMode", "True")
+            frm.TopMost = GetSetting("CybenixTrader", "Options", "OpenWebPageInTopMostMode", "True")
             frm.UltraStatusBar1.Panels(0).Checked = frm.TopMost
             frm.UltraStatusBar1.Panels(0).Appearance.Image = If(frm.TopMost, My.Resources.pinfinal1, My.Resources.pinfinal2)
             frm.Activate()

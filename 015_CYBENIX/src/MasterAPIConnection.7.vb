@@ -341,7 +341,8 @@ Partial Public Class MasterAPIConnection
     ''' <summary>
     ''' For the one server name checked here, reference data and its time.stamp are restored from
     ''' the cybenix.ref folder. For any other server, the time.stamp under DataPath is deleted, and
-    ''' an error such as a missing file is ignored.
+    ''' an error such as a missing file is ignored; the main window then fetches the reference data
+    ''' again (ReloadAll, as process does on a "Start" message).
     ''' </summary>
     Public Sub ReloadData()
         If Master.ServerIP = "www.tradingserver.example" Then
@@ -355,6 +356,7 @@ Partial Public Class MasterAPIConnection
             Catch ex As Exception
 
             End Try
+            Master.frm.ReloadAll()
 
         End If
 

@@ -205,7 +205,7 @@ Partial Class frmCheckWebView2Ready
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(520, 268)
+        Me.ClientSize = New System.Drawing.Size(740, 407)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.ChkRememberIt)
         Me.Controls.Add(Me.BtnTryExternal)

@@ -377,9 +377,9 @@ Partial Public Class frmNewMaster3
     Private Sub DotNetFreamWorkVersionInstalledToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DotNetFramWorkVersionInstalledToolStripMenuItem.Click
         Try
             Dim Ver As Version = GetFrameworkVersion()
-            ' A Major of -1 from GetFrameworkVersion is read as no detectable framework. Any other
-            ' value is shown as Major.Minor.Build.
-            If Ver.Major = -1 Then
+            ' A Major of 0 from GetFrameworkVersion (a Version takes no negative part) is read as no
+            ' detectable framework. Any other value is shown as Major.Minor.Build.
+            If Ver.Major = 0 Then
                 MsgBox("A very old dot net version, or no dot net framework is installed !")
             Else
                 MsgBox("Installed .Net Version Number " & Ver.Major & "." & Ver.Minor & "." & Ver.Build)
