@@ -1,0 +1,37 @@
+Imports System.IO
+Imports Xunit
+
+Public Class LogoutTests
+    ' Job: File > Logout (the main window's LogoutToolStripMenuItem_Click) ends the session on the
+    ' server (logoutUser.php) and saves the main window's dock layout for the next start. It runs in
+    ' this, the default, domain: there the handler's AppDomain.Unload(CurrentDomain) throws and is
+    ' caught, as in the program, where in the tests' own domain it would unload that domain.
+    <Fact>
+    Public Sub LogoutEndsTheSessionAndSavesTheLayout()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim master = ClientSession.Master
+            Dim field = Function(name As String) master.GetField(name, ClientSession.Flags)
+            field("newServer").SetValue(Nothing, False) ' signed in again to the same server: its layout is kept
+            Dim main As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+            Dim layout As String = CStr(field("SetFolder").GetValue(Nothing)) & If(CInt(field("Lang").GetValue(Nothing)) = 1, "interfaceAR.EX1.norvarel", "interfaceEN.EX2.norvarel")
+            File.Delete(layout)
+
+            main.GetType().GetMethod("LogoutToolStripMenuItem_Click").Invoke(main, New Object() {Nothing, EventArgs.Empty})
+
+            Assert.True(File.Exists(layout))
+            ' The server logs each request it answers.
+            Dim logout = Task.Run(Function()
+                                      Do
+                                          Dim line As String = server.StandardOutput.ReadLine()
+                                          If line Is Nothing OrElse line.Contains("/API/logoutUser.php") Then Return line
+                                      Loop
+                                  End Function)
+            Assert.True(logout.Wait(10000) AndAlso logout.Result IsNot Nothing)
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+End Class
