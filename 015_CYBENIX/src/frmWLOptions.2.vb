@@ -298,7 +298,7 @@ Partial Public Class frmWLOptions
         WlDemoGrid.DisplayLayout.Save(stream, PropertyCategories.All)
         stream.Close()
     End Sub
-    Private Sub frmWLOptions_FormClosing(sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmWLOptions_FormClosing(sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not Closing Then
             ' While there are unsaved changes, the close is cancelled and routed through
             ' btnClose_Click instead.

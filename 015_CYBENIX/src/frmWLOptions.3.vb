@@ -130,7 +130,7 @@ Partial Public Class frmWLOptions
 
     Private Sub frmWLOptions_Load(
      ByVal sender As Object,
-     ByVal e As System.EventArgs)
+     ByVal e As System.EventArgs) Handles Me.Load
 
         Me.Icon = My.Resources.CybenixTrader_64
         AddHandler Master.TryPickedColor, AddressOf Me.CheckColor

@@ -72,7 +72,7 @@ Partial Public Class frmWLOptions
         End Try
     End Sub
 
-    Private Sub frmWLOptions_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmWLOptions_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Set the first time the form is displayed.
         IsShown = True
     End Sub

@@ -39,7 +39,7 @@ Partial Public Class frmWLOptions
                     ComboBox1.Text = tmpName
                     WLTemplateToHash()
                     If SearchforFile(tmpName) Then
-                        If MessageBox.Show("Template name already exists.  Do you want to replace it with this template ? ", "Template", MessageBoxButton.YesNo, MessageBoxImage.Question, MessageBoxResult.Yes, MessageBoxOptions.DefaultDesktopOnly) = MessageBoxResult.No Then
+                        If Forms.MessageBox.Show("Template name already exists.  Do you want to replace it with this template ? ", "Template", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, Forms.MessageBoxOptions.DefaultDesktopOnly) = Forms.DialogResult.No Then
                             Continue Do
                         End If
                     End If
@@ -64,11 +64,11 @@ Partial Public Class frmWLOptions
                         End Try
 
                         SavedName = tmpName
-                        MessageBox.Show("Template saved successfully", "Template Saved", MessageBoxButton.OK, MessageBoxImage.Information)
+                        Forms.MessageBox.Show("Template saved successfully", "Template Saved", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Changed = False
                         Return True
                     Else
-                        MessageBox.Show("Problem Saving Template !!", "Template Save Error", MessageBoxButton.OK, MessageBoxImage.Information)
+                        Forms.MessageBox.Show("Problem Saving Template !!", "Template Save Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Return False
                     End If
 
@@ -122,7 +122,7 @@ Partial Public Class frmWLOptions
 
     Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
         If Changed Then
-            If MessageBox.Show("Template is Not Saved, Do you want to save it before closing?", "Save Template?", MessageBoxButton.YesNo, MessageBoxImage.Question) = MessageBoxResult.Yes Then
+            If Forms.MessageBox.Show("Template is Not Saved, Do you want to save it before closing?", "Save Template?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Forms.DialogResult.Yes Then
                 BtnSave_Click(Nothing, Nothing)
             End If
         End If
@@ -190,7 +190,7 @@ Partial Public Class frmWLOptions
         ' The length is checked on the trimmed name. For example, "  ab " has 2 characters and is
         ' rejected.
         If tmpName.Length < 3 Then
-            MessageBox.Show("Invalid File Name, Minimum file length is 3 characters ", "INvalid File Name", MessageBoxButton.OK, MessageBoxImage.Error)
+            Forms.MessageBox.Show("Invalid File Name, Minimum file length is 3 characters ", "INvalid File Name", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ComboBox1.Focus()
         Else
             If FileNameIsOK(tmpName) Then
@@ -212,7 +212,7 @@ Partial Public Class frmWLOptions
 
                 End Try
             Else
-                MessageBox.Show("Invalid File Name, Valid characters are [A-Z, a-z, 0-9] inaddition to [ . , _ ] ", "Invalid File Name", MessageBoxButton.OK, MessageBoxImage.Error)
+                Forms.MessageBox.Show("Invalid File Name, Valid characters are [A-Z, a-z, 0-9] inaddition to [ . , _ ] ", "Invalid File Name", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ComboBox1.Focus()
             End If
         End If
@@ -356,16 +356,16 @@ Partial Public Class frmWLOptions
                 SaveSetting("NORVAREL", "SystemStyle", "Style2", coStyleLibraryFiles.Text)
                 WLUserTemplate = TmpTemplateName
                 UserStyle = coStyleLibraryFiles.Text
-                MessageBox.Show("The Default template for all Watchlists will be: " & TmpTemplateName, "Set as Default", MessageBoxButton.OK, MessageBoxImage.Information)
+                Forms.MessageBox.Show("The Default template for all Watchlists will be: " & TmpTemplateName, "Set as Default", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             ElseIf System.IO.File.Exists(SetFolder & "WLTemplates\" & TmpTemplateName & ".WLX") Then
                 SaveSetting("NORVAREL", "WLDefault", tmpUserID.ToString, TmpTemplateName)
                 SaveSetting("NORVAREL", "SystemStyle", "Style2", coStyleLibraryFiles.Text)
                 WLUserTemplate = TmpTemplateName
                 UserStyle = coStyleLibraryFiles.Text
-                MessageBox.Show("The Default template for all Watchlists will be: " & TmpTemplateName, "Set as Default", MessageBoxButton.OK, MessageBoxImage.Information)
+                Forms.MessageBox.Show("The Default template for all Watchlists will be: " & TmpTemplateName, "Set as Default", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                If MessageBox.Show("The Template must be saved before it can be set as default.", "Set as Default", MessageBoxButton.OKCancel, MessageBoxImage.Exclamation) = MessageBoxResult.OK Then
+                If Forms.MessageBox.Show("The Template must be saved before it can be set as default.", "Set as Default", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = Forms.DialogResult.OK Then
                     WLTemplateToHash()
                     SaveTempToFile()
                     ' Jumps back to the label after the save attempt. If the save dialog was
