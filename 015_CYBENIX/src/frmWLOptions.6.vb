@@ -411,12 +411,8 @@ Partial Public Class frmWLOptions
             dlgColor.SenderLable = sender
             sender.Appearance.BackColor = dlgColor.ShowDialog(sender.Appearance.BackColor)
             ' The picked colour is copied channel by channel, so the template gets the same A, R,
-            ' G and B values that the label shows.
-            Dim clr As New System.Windows.Media.Color
-            clr.A = sender.Appearance.BackColor.A
-            clr.R = sender.Appearance.BackColor.R
-            clr.G = sender.Appearance.BackColor.G
-            clr.B = sender.Appearance.BackColor.B
+            ' G and B values that the label shows (not through WPF's Color, which Mono lacks).
+            Dim clr As Drawing.Color = sender.Appearance.BackColor
             CurrentTemplate.PRowBackground = System.Drawing.Color.FromArgb(clr.A, clr.R, clr.G, clr.B)
             ApplyTemplateToDemo()
             ' Colours are compared by ARGB value rather than by Color equality, which also
