@@ -458,7 +458,7 @@ Namespace CYBENIX
 
         End Sub
 
-        Private Sub SharesToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles SharesToolStripMenuItem2.Click
+        Private Sub SharesToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles SharesToolStripMenuItem2.Click, SharesDistributionToolStripMenuItem.Click
             Dim URLpath As String = ServerPath.ToString() & "/brokers/shares_distribution.php?displayHeader=0&displayMenu=0&displayBreadCrumbs=0&displaySpace=0"
             Dim windowTitle As String = sender.text
             openWebPage(URLpath, windowTitle)
@@ -504,7 +504,7 @@ Namespace CYBENIX
 
             End Try
         End Sub
-        Private Sub SystemAlertsAnnouncementToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SystemAlertsAnnouncementToolStripMenuItem.Click
+        Private Sub SystemAlertsAnnouncementToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SystemAlertsAnnouncementToolStripMenuItem.Click, SystemAlertsToolStripMenuItem.Click
             Try
 
                 Dim AnnouncementFrom As frmAnnouncements
@@ -597,7 +597,7 @@ Namespace CYBENIX
 
         End Sub
 
-        Private Sub MarginRatioToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles MarginRatioToolStripMenuItem1.Click
+        Private Sub MarginRatioToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles MarginRatioToolStripMenuItem1.Click, MarginRatioToolStripMenuItem.Click
             Dim URLpath As String = ServerPath.ToString() & "/brokers/margin_ratio_report.php?displayHeader=0&displayMenu=0&displayBreadCrumbs=0&displaySpace=0"
             Dim windowTitle As String = sender.Text
             openWebPage(URLpath, windowTitle)

@@ -506,8 +506,9 @@ Partial Public Class frmNewMaster3
         End Try
     End Sub
 
-    Private Sub TradeDailySummaryToolStripMenuItem_Click_1(sender As Object, e As EventArgs)
-
+    Private Sub TradeDailySummaryToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles TradeDailySummaryToolStripMenuItem.Click
+        Dim page As String = ServerPath.ToString & "/brokers/trade_daily_summary.php?displayHeader=0&displayMenu=0&displayBreadCrumbs=0&displaySpace=0"
+        Call openWebPage(page, sender.Text)
     End Sub
 
     Private Sub AlwaysUseLimtUpDownWithMKTOrdersToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AlwaysUseLimtUpDownWithMKTOrdersToolStripMenuItem.Click

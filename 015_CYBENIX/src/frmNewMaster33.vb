@@ -181,7 +181,7 @@ Partial Public Class frmNewMaster3
 
         Master.Open_WEB_ContentPage(_ResPage, postData, -1, -1, -1, -1, 0)
     End Sub
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
+    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click, TLMenApproveOrders.Click
 
         OpenApproveOrders()
 
