@@ -184,6 +184,12 @@ Partial Public Class frmManagorderGrouped
 
 
         refreshed = True
+        ' The grid shows the orders pane's rows (Igroup2), as the workstation console's grid does.
+        Try
+            IgroupMaster.iGridgrouped.DataSource = Master.frm.Igroup2.UltraDataGrouped
+            IgroupMaster.ismangeorder = True
+        Catch ex As Exception
+        End Try
         ' Option Compare Text makes this comparison case-insensitive. Any user type other than
         ' "broker" gets the client view here.
         If Master.UserType = "broker" Then
