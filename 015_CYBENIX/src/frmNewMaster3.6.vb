@@ -504,11 +504,13 @@ Partial Public Class frmNewMaster3
     Public Sub showanmi()
         ' The WPF busy window needs an STA thread with its own Dispatcher loop. As a background
         ' thread it does not keep the process alive on exit.
-        ' Without WPF (not Windows) the window's assembly fails to load and no busy window shows.
+        ' Without WPF (not Windows) the window's assembly fails to load (its type, on a later call)
+        ' and no busy window shows.
         Dim animThread As New Thread(Sub()
                                          Try
                                              ThreadStartingPoint()
                                          Catch ex As IO.FileNotFoundException
+                                         Catch ex As TypeLoadException
                                          End Try
                                      End Sub)
         animThread.SetApartmentState(ApartmentState.STA)
