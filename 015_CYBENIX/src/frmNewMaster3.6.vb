@@ -19,8 +19,13 @@ Partial Public Class frmNewMaster3
             Dim dc As Integer
             Dim vhwnd As IntPtr = System.Diagnostics.Process.GetCurrentProcess.MainWindowHandle
             Dim pnt As Integer = vhwnd.ToInt32
-            dc = GetWindowDC(pnt)
-            Master.ReleaseDC(pnt, dc)
+            ' user32 is Windows-only: elsewhere the exit goes on without it.
+            Try
+                dc = GetWindowDC(pnt)
+                Master.ReleaseDC(pnt, dc)
+            Catch ex As DllNotFoundException
+            Catch ex As EntryPointNotFoundException
+            End Try
             Master.CallShoworderToggel(False, Nothing)
             SaveSetting("NORVAREL" & Master.UserType & IsOCLVersion, "Settings", "WASAR", CStr(Lang))
 
@@ -45,7 +50,11 @@ Partial Public Class frmNewMaster3
             Catch ex As Exception
 
             End Try
-            SaveLastSettings()
+            ' Without WPF (not Windows) SaveLastSettings, which also saves the charts, fails to load.
+            Try
+                SaveLastSettings()
+            Catch ex As IO.FileNotFoundException
+            End Try
 
 
             ' The layout is written only when newServer is False. Arabic and English layouts go to
