@@ -72,6 +72,7 @@ Public Class MainWindowItemsTests
             ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, main)
             Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
             ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
+            ClientSession.Master.GetField("TimeStamp", ClientSession.Flags).SetValue(Nothing, "0") ' all orders, not those since an earlier test's call
             conn.OrderResults(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {conn.CallURLOrderApi2(), False, "", 0, "", "", "", 10000, False, False}))
 
             main.Show() ' the Manage Orders window opens inside it (an MDI child)
@@ -87,6 +88,10 @@ Public Class MainWindowItemsTests
             manage.Close()
         Finally
             server.Kill()
+            ' The next tests in this domain read orders from timestamp 0 without a main window.
+            For Each kv In {New KeyValuePair(Of String, Object)("TimeStamp", "0"), New KeyValuePair(Of String, Object)("frm", Nothing), New KeyValuePair(Of String, Object)("objMasterAPIConnection", Nothing)}
+                ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
+            Next
         End Try
     End Sub
 End Class
