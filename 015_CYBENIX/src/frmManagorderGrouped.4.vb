@@ -238,7 +238,7 @@ Partial Public Class frmManagorderGrouped
     End Try
   End Sub
 
-  Private Sub cmdtopdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTopdf.Click
+  Private Sub cmdtopdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTopdf.Click, PicExportPdf.Click
     Dim myorders As String
     Try
 
@@ -514,6 +514,55 @@ Partial Public Class frmManagorderGrouped
   Private Sub ChkActive_CheckedChanged(sender As Object, e As EventArgs) Handles ChkActive.CheckedChanged
     MActive = ChkActive.Checked
     doFilter()
+  End Sub
+
+  Private Sub chkIsBasket_CheckedChanged(sender As Object, e As EventArgs) Handles chkIsBasket.CheckedChanged
+    MBasket = chkIsBasket.Checked
+    doFilter()
+  End Sub
+
+  Private Sub chkIsModified_CheckedChanged(sender As Object, e As EventArgs) Handles chkIsModified.CheckedChanged
+    MModified = chkIsModified.Checked
+    doFilter()
+  End Sub
+
+  Private Sub cbSymbols_RowSelected(sender As Object, e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs) Handles cbSymbols.RowSelected
+    ' As combSymbol: "All Symbols" (or nothing) switches the symbol filter off.
+    NeedSpSymbol = Not (cbSymbols.Text = "All Symbols" Or cbSymbols.Text.Length = 0)
+    doFilter()
+  End Sub
+
+  Private Sub cbSymbols_Leave(sender As Object, e As EventArgs) Handles cbSymbols.Leave
+    If cbSymbols.Text.Length = 0 Then cbSymbols.Text = "All Symbols"
+    cbSymbols_RowSelected(Nothing, Nothing)
+  End Sub
+
+  Private Sub cmdRefresh_Click(sender As Object, e As EventArgs) Handles cmdRefresh.Click
+    ' As the older Manage Orders window: the next orders call starts again from timestamp 0.
+    Master.TimeStamp = "0"
+    refreshed = True
+    Master.callingForMOTab = True
+  End Sub
+
+  Private Sub txtInvestorNumber_Leave(sender As Object, e As EventArgs) Handles txtInvestorNumber.Leave
+    ' The investor's orders are asked for, as Ctrl+F in the main window's client box does.
+    If txtInvestorNumber.Text <> "" Then Master.objMasterAPIConnection.ForceRefreshOrdersOfCustomer(txtInvestorNumber.Text)
+  End Sub
+
+  Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
+    ' Picks the investor with frmSearch, as the consoles' search picture does.
+    Dim frm As New frmSearch()
+    frm.StartPosition = FormStartPosition.CenterScreen
+    If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+      txtInvestorNumber.Text = lastselectedUserID
+    End If
+  End Sub
+
+  Private Sub PicExportExcel_Click(sender As Object, e As EventArgs) Handles PicExportExcel.Click
+    ' Exported through the main window's Excel exporter, as the multi-orders window does.
+    SaveFileDialog1.FileName = "ManageOrders-" & Now.ToString("yyyy-MM-dd-HH-mm") & ".xlsx"
+    If SaveFileDialog1.ShowDialog(Me) = DialogResult.Cancel Then Exit Sub
+    Master.frm.UltraGridExcelExporter1.Export(IgroupMaster.iGridgrouped, SaveFileDialog1.FileName)
   End Sub
 End Class
 End Namespace

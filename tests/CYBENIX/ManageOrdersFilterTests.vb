@@ -1,0 +1,52 @@
+Imports System.Windows.Forms
+Imports Xunit
+
+Public Class ManageOrdersFilterTests
+    Private Shared Function Member(o As Object, name As String) As Object
+        Dim f = o.GetType().GetField(name, ClientSession.Flags)
+        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
+    End Function
+
+    ' Job: choosing a symbol in the grouped Manage Orders window's symbol box leaves only that symbol's orders.
+    <Fact>
+    Public Sub GroupedSymbolBoxNarrowsTheOrders()
+        ClientSession.RunInCybenix(GetType(ManageOrdersFilterTests), "GroupedSymbolBoxNarrowsTheOrdersBody")
+    End Sub
+
+    Private Shared Sub GroupedSymbolBoxNarrowsTheOrdersBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim main As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, main)
+            Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
+            ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
+            ClientSession.Master.GetField("TimeStamp", ClientSession.Flags).SetValue(Nothing, "0")
+            conn.OrderResults(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {conn.CallURLOrderApi2(), False, "", 0, "", "", "", 10000, False, False}))
+            main.Show()
+            Dim manage As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManagorderGrouped"))
+            manage.MdiParent = main
+            manage.Show()
+            Application.DoEvents()
+
+            Dim shown = Function()
+                            Dim symbols As New List(Of String)
+                            For Each r In Member(Member(manage, "IgroupMaster"), "iGridgrouped").Rows
+                                If Not r.IsFilteredOut Then symbols.Add(CStr(r.Cells("Symbol").Value))
+                            Next
+                            Return symbols
+                        End Function
+            Assert.Contains("DIB", shown()) ' demo's pending order 5001
+            Member(manage, "cbSymbols").Text = "EMAAR"
+            manage.GetType().GetMethod("cbSymbols_RowSelected", ClientSession.Flags).Invoke(manage, New Object() {Nothing, Nothing})
+            Assert.DoesNotContain("DIB", shown())
+            manage.Close()
+        Finally
+            server.Kill()
+            For Each kv In {New KeyValuePair(Of String, Object)("TimeStamp", "0"), New KeyValuePair(Of String, Object)("frm", Nothing), New KeyValuePair(Of String, Object)("objMasterAPIConnection", Nothing)}
+                ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
+            Next
+        End Try
+    End Sub
+End Class
