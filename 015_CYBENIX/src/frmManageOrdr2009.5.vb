@@ -202,6 +202,15 @@ Partial Public Class frmManageOrdr2009
         End If
         doFilter()
     End Sub
+    Private Sub cbSymbols_RowSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs) Handles cbSymbols.RowSelected
+        ' As combSymbol: "All Symbols" (or nothing) turns the symbol filter off.
+        Master.NeedSpSymbol = Not (cbSymbols.Text = "All Symbols" Or cbSymbols.Text.Length = 0)
+        doFilter()
+    End Sub
+    Private Sub cbSymbols_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSymbols.Leave
+        If cbSymbols.Text.Length = 0 Then cbSymbols.Text = "All Symbols"
+        cbSymbols_RowSelected(Nothing, Nothing)
+    End Sub
     Private Sub combMarket_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combMarket.SelectedIndexChanged
         ' The literal "All Markets" must match the combo item text for the market filter to be
         ' turned off.
