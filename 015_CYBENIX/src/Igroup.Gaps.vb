@@ -28,7 +28,7 @@ Partial Public Class Igroup
     End Sub
 
     ''' <summary>Saves the grid layout to the file Master.getIgroupedLayOut reads for this control and language.</summary>
-    Public Sub SaveLayOut()
+    Public Sub SaveLayOut() Handles Me.SaveLayout4ConsoleEvent
         Try
             Dim langSuffix As String = If(Master.Lang = 1, "Ar", "En")
             iGridgrouped.DisplayLayout.Save(Master.SetFolder & Master.LayoutIgroupedFileName & Me.Name & langSuffix)
@@ -43,6 +43,12 @@ Partial Public Class Igroup
 
     Public Sub CallSaveLayout4ConsoleEvent()
         RaiseEvent SaveLayout4ConsoleEvent()
+    End Sub
+
+    ''' <summary>A grid error is logged under the control's name instead of the grid's own message box, as Manage Orders' pop-up grid cancels it.</summary>
+    Private Sub iGridgrouped_Error(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.ErrorEventArgs) Handles iGridgrouped.Error
+        e.Cancel = True
+        Master.Logger(Me.Name, Now, e.ErrorText)
     End Sub
 
     ''' <summary>

@@ -516,6 +516,14 @@ Partial Public Class frmManagorderGrouped
     doFilter()
   End Sub
 
+  Private Sub IgroupMaster_InSort() Handles IgroupMaster.InSort
+    ShowWaiting()
+  End Sub
+
+  Private Sub IgroupMaster_DoneSort() Handles IgroupMaster.DoneSort
+    HideWaiting()
+  End Sub
+
   Private Sub chkIsBasket_CheckedChanged(sender As Object, e As EventArgs) Handles chkIsBasket.CheckedChanged
     MBasket = chkIsBasket.Checked
     doFilter()
@@ -538,7 +546,10 @@ Partial Public Class frmManagorderGrouped
   End Sub
 
   Private Sub cmdRefresh_Click(sender As Object, e As EventArgs) Handles cmdRefresh.Click
-    ' As the older Manage Orders window: the next orders call starts again from timestamp 0.
+    ' As the older Manage Orders window: the next orders call starts again from timestamp 0;
+    ' the waiting ring shows until the orders are in (HideManageOrdersWaitting).
+    cmdRefresh.Enabled = False
+    ShowWaiting()
     Master.TimeStamp = "0"
     refreshed = True
     Master.callingForMOTab = True
