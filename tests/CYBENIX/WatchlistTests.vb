@@ -47,6 +47,8 @@ Public Class WatchlistTests
     Private Shared Sub NewCustomListReachesTheMenuBody()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "wltest" & Guid.NewGuid.ToString("N")) & IO.Path.DirectorySeparatorChar
         ClientSession.Master.GetField("SetFolder", ClientSession.Flags).SetValue(Nothing, folder)
+        ' Main windows of earlier tests in this domain stay subscribed; the program has one.
+        ClientSession.Master.GetField("AddNewCuWLEvent", ClientSession.Flags).SetValue(Nothing, Nothing)
         Dim main As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
         main.GetType().GetMethod("frmNewMaster3_LoadCustomLists", ClientSession.Flags).Invoke(main, New Object() {Nothing, EventArgs.Empty})
 
