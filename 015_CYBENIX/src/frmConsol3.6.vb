@@ -194,7 +194,7 @@ Partial Public Class frmConsol3
             ' has a leading comma, for example ",1234".
             Dim ss As String = "," & CInt(curTickerID)
             Dim objConnManager = objfrmConnectionManager
-            Dim objThread As New Thread(Sub(symbolList) objConnManager.AddFlySymbol(symbolList))
+            Dim objThread As New Thread(Sub(symbolList) objConnManager.GetTickerWatchlist(symbolList))
             objThread.Start(ss)
         Catch ex As Exception
             Logger("Consol: thrd fill  Function   ", Now, ex.StackTrace)

@@ -10,6 +10,9 @@ Partial Public Class frmNewMaster3
         ' Alerts raised anywhere through Master.ShowDesktopAlert show on this window.
         RemoveHandler Master.DesktopAlert, AddressOf ShowingDesktopAlert
         AddHandler Master.DesktopAlert, AddressOf ShowingDesktopAlert
+        ' Stop loss and take profit of a position (UCZPositions' menu, through Master) open frmTPSL here.
+        AddHandler Master.DoStopLoss4Positions, AddressOf DoSetStopLoss4PosCntrl
+        AddHandler Master.DoTakeProfit4Positions, AddressOf DoSetTakeProfit4PosCntrl
         ' This thread keeps the window's synchronization context. Under Mono a control made on a pool
         ' thread (as the pollers do) would otherwise leave that context on the pool thread, and a page
         ' that GetSKPage waits for on this thread would then time out behind that wait.

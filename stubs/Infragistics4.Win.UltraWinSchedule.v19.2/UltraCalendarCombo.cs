@@ -29,7 +29,7 @@ namespace Infragistics.Win.UltraWinSchedule
         public CalendarInfoCategories SaveSettingsCategories { get; set; }
     }
 
-    public class UltraCalendarCombo : DateTimePicker
+    public class UltraCalendarCombo : DateTimePicker, ISupportInitialize
     {
         public UltraCalendarCombo()
         {
@@ -45,6 +45,9 @@ namespace Infragistics.Win.UltraWinSchedule
         public UltraCalendarInfo CalendarInfo { get; set; }
         public Collection<CalendarCombo.DateButton> DateButtons { get; } = new Collection<CalendarCombo.DateButton>();
         public int NonAutoSizeHeight { get; set; }
+
+        public void BeginInit() { }
+        public void EndInit() { }
     }
 }
 

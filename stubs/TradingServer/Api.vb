@@ -642,12 +642,13 @@
             Dim broker = If(owner.BrokerId > 0, S.FindUser(owner.BrokerId), owner)
             Dim cust = S.Custodians.FirstOrDefault(Function(z) z(0) = o.CustodianId)
             Dim isFill = ext > 0
-            Dim qty = If(isFill, o.Fills(ext - 1).Key, o.Qty)
+            Dim qty = If(isFill, o.Fills(ext - 1).Key, o.Qty - o.FilledQty)   ' ext 0 carries the open rest, each fill its own quantity
             Dim px = If(isFill, o.Fills(ext - 1).Value, o.Price)
+            Dim live = o.Status = "Pending" OrElse o.Status = "Suspended"
             Dim f As String() = {"Order", Dt(o.Created), o.UserId.ToString, o.Id.ToString, ext.ToString, o.Side.ToString, t.Id.ToString, N(qty), N(px), m.Symbol,
-                broker.UserName, "MO" & o.Id, If(isFill, "T" & o.Id & "-" & ext, ""), If(isFill, "1", "0"), "0", If(o.Status = "Rejected", "1", "0"),
-                If(o.Status = "Cancelled" AndAlso Not isFill, "1", "0"), If(o.Modified, "1", "0"), If(o.Status = "Pending" OrElse o.Status = "Suspended", "1", "0"),
-                If(o.Status = "Cancelled" OrElse o.Status = "Rejected", "1", "0"), "A", owner.NameEn, o.SubUserId, If(o.Status = "Suspended", "1", "0"),
+                broker.UserName, "MO" & o.Id, If(isFill, "T" & o.Id & "-" & ext, ""), If(isFill OrElse o.Status = "Completed", "1", "0"), "0", If(o.Status = "Rejected", "1", "0"),
+                If(o.Status = "Cancelled" AndAlso Not isFill, "1", "0"), If(live, "E", "0"), If(live, "C", "0"),
+                If(o.Status = "Cancelled" OrElse o.Status = "Rejected", "R", "0"), "A", owner.NameEn, o.SubUserId, If(o.Status = "Suspended", "1", "0"),
                 o.CustodianId, o.ExpiryId, o.InstructionId, o.ExpiryDays, o.MaxFloor, o.MinQty, N(o.Qty), N(o.StopPx), "0", t.Description, t.ArName, t.Symbol, m.Symbol, "",
                 t.Isin, t.Symbol & " " & m.Symbol, t.Symbol, t.SymbolAlias, "1", If(cust Is Nothing, "", cust(1)), "0", "0", If(o.Modified, "1", "0"), "", Dt(o.Created), "0",
                 t.SecurityId.ToString, o.Created.AddDays(2).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture), S.FindCurrency(m.CurrencyId).Symbol, "", "0", "",
