@@ -221,6 +221,7 @@ Partial Module Master
         fields.Add("action", "sendToMarket")
         Dim tcs As New TaskCompletionSource(Of String)()
         Task.Factory.StartNew(Sub()
+                                  tcs.SetResult(PostSKPage(ServerPath.ToString & "/API/ReleaseBasketOrdersAPI.php", fields))
                               End Sub)
 
         Return tcs.Task

@@ -187,7 +187,7 @@ Partial Public Class MasterAPIConnection
                 o.TickerID = strTickerID
                 o.Symbol = TickerSymbol(strTickerID)
                 o.MKT = strMarketSymbol
-                o.Quantity = strQty
+                o.Quantity = If(Val(orginalQty) > 0, orginalQty, strQty)   ' the full quantity: an order line carries only its open rest
                 o.Price = strPrice
                 o.BrokerUserID = strBrokerUser
                 o.Broker = strBrokerUser

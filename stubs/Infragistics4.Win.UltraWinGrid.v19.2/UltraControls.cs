@@ -670,9 +670,26 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridRow ActiveRow { get { return SelectedRow; } set { SelectedRow = value; } }
         public object Value { get { return SelectedValue; } set { SelectedValue = value; } }
 
+        private bool binding;
+
+        /// <summary>As the combo it stands for, being bound selects no row (the ComboBox would select the first one).</summary>
+        protected override void OnBindingContextChanged(EventArgs e)
+        {
+            int before = SelectedIndex;
+            string text = Text;
+            binding = true;
+            try
+            {
+                base.OnBindingContextChanged(e);
+                if (before < 0 && SelectedIndex >= 0) { SelectedIndex = -1; Text = text; }
+            }
+            finally { binding = false; }
+        }
+
         protected override void OnSelectedIndexChanged(EventArgs e)
         {
             base.OnSelectedIndexChanged(e);
+            if (binding) return;
             RowSelected?.Invoke(this, new RowSelectedEventArgs(SelectedRow));
             ValueChanged?.Invoke(this, EventArgs.Empty);
         }

@@ -173,6 +173,13 @@
                     Dim idsList = If(q("orderId") <> "", Ids(q("orderId")), q.Where(Function(kv) kv.Key.StartsWith("data[")).Select(Function(kv) CInt(Val(kv.Value))).ToList)
                     Return Text("[" & String.Join(",", idsList.Select(Function(id) Resubmit(id, u))) & "]")
                 Case "orderslistapi2.php" : Return Html(OrdersList(q, u))
+                Case "releasebasketordersapi.php" ' action sendToMarket: the held basket orders go to the market
+                    Dim released = 0
+                    For Each o In Ids(q("orderIds")).Select(Function(id) S.FindOrder(id)).Where(Function(x) x IsNot Nothing AndAlso x.Held AndAlso S.MayActFor(u, x.UserId) AndAlso q("action") = "sendToMarket").ToList
+                        o.Held = False : o.Seq = S.NextSeq() : AfterOrderChange(o) : released += 1
+                    Next
+                    Return Text(If(released > 0, "1|" & released & " order(s) released to the market", "0|No held basket order among " & q("orderIds")))
+                Case "setcallrecordingdetailapi.php" : Return Text(CallRecording(q, u))
                 Case "orderrejectionreasonapi.php"
                     Dim o = S.FindOrder(CInt(Val(q("orderId"))))
                     If o Is Nothing OrElse Not S.MayActFor(u, o.UserId) Then Return Text("")
@@ -503,6 +510,7 @@
             o.CustodianId = If(q("apiCustodianId") = "", "0", q("apiCustodianId"))
             o.Source = If(q("apiOrderSource") = "", "1", q("apiOrderSource"))
             o.SubUserId = If(q("apiSubUserId") = "", "0", q("apiSubUserId"))
+            If q("apiBasketOrder") = "1" Then o.Basket = q("apiBasketName") : o.Held = True
             ' Take-profit and stop-loss prices come back as triggers tied to the order.
             For Each tp In {Tuple.Create("apiTriggerTakeProfitPx", "apiTPLimit", o.Side = 1), Tuple.Create("apiTriggerStopLossPx", "apiSLLimit", o.Side <> 1)}
                 Dim px = Store.Num(q(tp.Item1))
@@ -561,6 +569,27 @@
             o.Seq = S.NextSeq()
             AfterOrderChange(o)
             Return "Order " & o.Id & " modified Successfully"
+        End Function
+
+        ''' <summary>mode 1 adds a call recording to the order, 2 confirms it, -1 deletes it; "1|..." or "0|reason".</summary>
+        Private Function CallRecording(q As Args, u As User) As String
+            Dim o = S.FindOrder(CInt(Val(q("orderId"))))
+            Dim file = q("recordingFile")
+            If o Is Nothing OrElse Not S.MayActFor(u, o.UserId) Then Return "0|Order " & q("orderId") & " not found"
+            If file = "" Then Return "0|No call reference given"
+            Select Case q("mode")
+                Case "1"
+                    If o.CallRefs.ContainsKey(file) Then Return "0|Call reference " & file & " is already on order " & o.Id
+                    o.CallRefs(file) = False
+                Case "2"
+                    If Not o.CallRefs.ContainsKey(file) Then Return "0|Call reference " & file & " is not on order " & o.Id
+                    o.CallRefs(file) = True
+                Case "-1"
+                    If Not o.CallRefs.Remove(file) Then Return "0|Call reference " & file & " is not on order " & o.Id
+                Case Else
+                    Return "0|Unknown mode " & q("mode")
+            End Select
+            Return "1|Call reference " & file & " of order " & o.Id & " saved"
         End Function
 
         ''' <summary>mode cancel, suspend or resume. Returns the order id and the message shown to the user.</summary>
@@ -650,7 +679,7 @@
                 If(o.Status = "Cancelled" AndAlso Not isFill, "1", "0"), If(live, "E", "0"), If(live, "C", "0"),
                 If(o.Status = "Cancelled" OrElse o.Status = "Rejected", "R", "0"), "A", owner.NameEn, o.SubUserId, If(o.Status = "Suspended", "1", "0"),
                 o.CustodianId, o.ExpiryId, o.InstructionId, o.ExpiryDays, o.MaxFloor, o.MinQty, N(o.Qty), N(o.StopPx), "0", t.Description, t.ArName, t.Symbol, m.Symbol, "",
-                t.Isin, t.Symbol & " " & m.Symbol, t.Symbol, t.SymbolAlias, "1", If(cust Is Nothing, "", cust(1)), "0", "0", If(o.Modified, "1", "0"), "", Dt(o.Created), "0",
+                t.Isin, t.Symbol & " " & m.Symbol, t.Symbol, t.SymbolAlias, "1", If(cust Is Nothing, "", cust(1)), "0", If(o.Held, "1", "0"), If(o.Modified, "1", "0"), o.Basket, Dt(o.Created), "0",
                 t.SecurityId.ToString, o.Created.AddDays(2).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture), S.FindCurrency(m.CurrencyId).Symbol, "", "0", "",
                 t.PriceDecimals.ToString, broker.NameEn, "0", Dt(o.Created)}
             Return String.Join("|*|", f)

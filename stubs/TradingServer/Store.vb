@@ -70,6 +70,8 @@
         Public InstructionId As String = "0", MinQty As String = "0", MaxFloor As String = "0", StopPx As Double
         Public CustodianId As String = "0", SubUserId As String = "0", Source As String = "1"
         Public Modified As Boolean, Seq As Long, RejectReason As String = ""
+        Public Basket As String = "", Held As Boolean                   ' a basket order is held until released to the market
+        Public CallRefs As New Dictionary(Of String, Boolean)            ' call recording file -> confirmed
         Public Fills As New List(Of KeyValuePair(Of Double, Double))   ' quantity, price
 
         Public ReadOnly Property FilledQty As Double
@@ -311,7 +313,7 @@
         ''' and the ticker's last price, volume and trades. Returns True when it filled.
         ''' </summary>
         Public Function TryFill(o As Order) As Boolean
-            If o.Status <> "Pending" Then Return False
+            If o.Status <> "Pending" OrElse o.Held Then Return False
             Dim t = FindTicker(o.TickerId)
             Dim m = MarketOf(t)
             If Not m.Status.StartsWith("OPEN", StringComparison.OrdinalIgnoreCase) Then Return False
