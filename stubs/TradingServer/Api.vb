@@ -53,7 +53,8 @@
                 Case "securitytypesapi.php" : Return Text(String.Join(vbCrLf, S.SecurityTypes.Select(Function(t) t.Id & "," & t.QtyDecimals & "," & t.Description)))
                 Case "ordersourcesapi.php" : Return Text(String.Join(vbCrLf, S.OrderSources.Select(Function(e) String.Join(",", e))))
                 Case "authorizedgroupmembersapi.php"
-                    Return Text(String.Join(vbCrLf, S.Groups.Where(Function(g) Ids(g(2)).Contains(u.Id)).Select(Function(g) g(0) & "," & g(1))))
+                    Return Text(String.Join(vbCrLf, S.Groups.Where(Function(g) Ids(g(2)).Contains(u.Id)).SelectMany(Function(g) Ids(g(2))).Distinct _
+                                            .Select(Function(id) S.FindUser(id)).Where(Function(m) m IsNot Nothing).Select(Function(m) m.Id & "," & m.NameEn)))   ' the members (id, name) of the caller's groups
                 Case "allcurrenciesapi.php" : Return Text(String.Join(vbCrLf, S.Currencies.Select(Function(c) c.Id & "," & c.Symbol & "," & c.ArName & "," & c.Name & "," & c.Decimals)))
                 Case "groupsapi.php"
                     Dim sb As New StringBuilder("<response><Groups><count>" & S.Groups.Count & "</count>")
