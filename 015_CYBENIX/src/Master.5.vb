@@ -21,6 +21,9 @@ Partial Module Master
     ''' stopped. The interval is 3000 ms, and the timer is not started here.
     ''' </summary>
     Public WithEvents ZalriVioServerAliveTimer As New System.Timers.Timer(3000)
+    ' The data server that Start_DataServer started: under Mono every program's process is named
+    ' mono-sgen, so the name checks below find no data server.
+    Public DataServerProcess As Process
 
     Public Function GetOrderListSettings(OrderID As String) As String
         Dim found As Boolean = False
@@ -68,6 +71,7 @@ Partial Module Master
                     FoundProcess = True
                 End If
             Next
+            If DataServerProcess IsNot Nothing AndAlso Not DataServerProcess.HasExited Then FoundProcess = True
         Catch ex As Exception
         End Try
 
@@ -75,13 +79,14 @@ Partial Module Master
             ' The server is started only when no matching process was found above.
             If FoundProcess = False Then
                 Dim vDataServerPath As New ProcessStartInfo
-                vDataServerPath.FileName = SetFolder & "\ZalriVioServer\ZalriVioServer.exe"
-                vDataServerPath.WorkingDirectory = SetFolder
+                vDataServerPath.FileName = Path.GetFullPath(SetFolder & "\ZalriVioServer\ZalriVioServer.exe")
+                vDataServerPath.WorkingDirectory = Path.GetFullPath(SetFolder)
                 Dim myarr(2) As String
                 Dim SetAppVersion As String = AppVersion
-                ' The data path is the only command-line argument.
-                vDataServerPath.Arguments = DataPath
-                Diagnostics.Process.Start(vDataServerPath)
+                ' The data path is the only command-line argument, without its closing separator (Mono
+                ' reads a closing backslash as an unfinished escape).
+                vDataServerPath.Arguments = DataPath.TrimEnd("\"c)
+                DataServerProcess = Diagnostics.Process.Start(vDataServerPath)
             Else
             End If
         Catch ex As Exception
@@ -148,6 +153,7 @@ Partial Module Master
                     Exit For
                 End If
             Next
+            If DataServerProcess IsNot Nothing AndAlso Not DataServerProcess.HasExited Then FoundProcess = True
 
             If FoundProcess = False Then
                 ' A restart also rewrites the "in" settings file and reconnects the client.
@@ -198,6 +204,9 @@ Partial Module Master
                 System.IO.File.Copy("winrunafterinstall.exe", MyDataPath & "winrunafterinstall.exe", True)
             Catch ex As Exception
             End Try
+            ' The upgrader runs from the copy (named as built: Mono finds a program only by its exact name),
+            ' with the installed version, this program's folder and the user type.
+            Diagnostics.Process.Start(Path.GetFullPath(MyDataPath & "EvsaTra.exe"), AppVersion & " """ & Application.StartupPath & """ " & UserType)
         Catch ex As Exception
         End Try
 
@@ -205,8 +214,8 @@ Partial Module Master
     Public Sub Start_MDP_from_File(ByVal FileLocation As String)
         Try
             Dim vProcessInf As New ProcessStartInfo
-            vProcessInf.FileName = SetFolder & "\MeldeTo.exe"
-            vProcessInf.WorkingDirectory = SetFolder & "\"
+            vProcessInf.FileName = Path.GetFullPath(SetFolder & "\MeldeTo.exe")
+            vProcessInf.WorkingDirectory = Path.GetFullPath(SetFolder)
 
             Dim myarr(2) As String
             Dim SetAppVersion As String = AppVersion
@@ -225,8 +234,8 @@ Partial Module Master
         If IsloginAuto = False Then
             Try
                 Dim vProcessInf As New ProcessStartInfo
-                vProcessInf.FileName = SetFolder & "\MeldeTo.exe"
-                vProcessInf.WorkingDirectory = SetFolder & "\"
+                vProcessInf.FileName = Path.GetFullPath(SetFolder & "\MeldeTo.exe")
+                vProcessInf.WorkingDirectory = Path.GetFullPath(SetFolder)
 
                 ' Four fields joined by "@", for example "ABC@MKT@5@1".
                 vProcessInf.Arguments = symbol & "@" & market & "@" & tickerid & "@" & mode
@@ -299,8 +308,8 @@ Partial Module Master
     End Sub
     Public Sub start_MDP_Cached()
         Dim vProcessInf As New ProcessStartInfo
-        vProcessInf.FileName = SetFolder & "\MeldeTo.exe"
-        vProcessInf.WorkingDirectory = SetFolder & "\"
+        vProcessInf.FileName = Path.GetFullPath(SetFolder & "\MeldeTo.exe")
+        vProcessInf.WorkingDirectory = Path.GetFullPath(SetFolder)
         ' With shell execute off, FileName must point directly at the executable.
         vProcessInf.UseShellExecute = False
         ' Six "@"-separated fields, for example "Cache@1@1@1@1@1".
@@ -316,8 +325,8 @@ Partial Module Master
     End Enum
     Public Sub Start_MDP(ByVal tickerid As Integer, symbol As String, market As String, mode As Integer)
         Dim vProcessInf As New ProcessStartInfo
-        vProcessInf.FileName = SetFolder & "\MeldeTo.exe"
-        vProcessInf.WorkingDirectory = SetFolder & "\"
+        vProcessInf.FileName = Path.GetFullPath(SetFolder & "\MeldeTo.exe")
+        vProcessInf.WorkingDirectory = Path.GetFullPath(SetFolder)
 
         Dim myarr(2) As String
 

@@ -38,6 +38,7 @@ Partial Public Class frmNewMaster3
             Dim IsRALMETEC As Boolean = Master.objfrmConnectionManager.IsSymbolRALMETEC(TickerID)
             Dim frm = New Charting.frmMainChartWpf(Master.Lang, Master.TidVsMKT(TickerID), SymbolName, TickerID, Master.DiffTime, Master.SetFolder, Master.ServerPath, NORVARELExtream.PHPSK, SortOrder.Ascending, Pip, Master.UserType, Master.IndGrid, ServerTime, dowacNO, Master.showorderinchart, Master.isLogedToCybenix, IsRALMETEC)
             Dim Chartholder As New frmHostChart
+            Chartholder.SetData(Master.Lang, Master.ServerPath, NORVARELExtream.PHPSK, Master.UserType, Master.SetFolder, Master.DiffTime, Master.mappedUserId, Master.MyTickers.ToList, Master.MyMarkets)
             Chartholder.StartPosition = FormStartPosition.CenterScreen
             frm.MdiParent = Chartholder
             addDefHandlersTochart(frm)
@@ -60,13 +61,13 @@ Partial Public Class frmNewMaster3
         End Try
     End Sub
 
-    ''' <summary>Adds a row to the message grid's table (Number, Time, Category, Message), on the UI thread.</summary>
+    ''' <summary>Adds a row to the message grid's data source DtMesges (Number, Time, Category, Message), on the UI thread.</summary>
     Public Sub AddMessage(ByVal Tme As String, ByVal Cat As String, ByVal Body As String)
         If IGMesg.InvokeRequired Then
             IGMesg.BeginInvoke(New Action(Of String, String, String)(AddressOf AddMessage), Tme, Cat, Body)
         Else
             SyncLock IGMesg
-                DtMsgs.Rows.Add(DtMsgs.Rows.Count + 1, Tme, Cat, Body)
+                DtMesges.Rows.Add(DtMesges.Rows.Count + 1, Tme, Cat, Body)
             End SyncLock
         End If
     End Sub
@@ -148,7 +149,7 @@ Partial Public Class frmNewMaster3
         WatchList1.DisableExtraSettings()
     End Sub
 
-    ''' <summary>Shows the new-version notice on the toolbar's bell; a click on it starts the download.</summary>
+    ''' <summary>Shows the new-version notice on the toolbar's bell; a click on it starts the upgrader (Master.Start_Upgrade).</summary>
     Private Sub ShowUpdateNotification(ByVal Msg As String, ByVal Url As String)
         If InvokeRequired Then
             BeginInvoke(New Action(Of String, String)(AddressOf ShowUpdateNotification), Msg, Url)
@@ -160,7 +161,7 @@ Partial Public Class frmNewMaster3
     End Sub
 
     Private Sub TLNewUpgrade_Click(sender As Object, e As EventArgs) Handles TLNewUpgrade.Click
-        If TLNewUpgrade.Tag IsNot Nothing Then StartDownload(TLNewUpgrade.Tag.ToString)
+        If TLNewUpgrade.Tag IsNot Nothing Then Master.Start_Upgrade()
     End Sub
 
     ''' <summary>Fits the main window to the working area of the monitor it is on (after a default layout is loaded).</summary>

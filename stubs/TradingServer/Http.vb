@@ -34,6 +34,7 @@ Imports System.Xml
 
     Public Class Reply
         Public Body As String, ContentType As String, Status As Integer = 200
+        Public Data As Byte()   ' sent instead of Body when set (images)
         Public Headers As New List(Of KeyValuePair(Of String, String))
         Public Sub New(body As String, contentType As String, Optional status As Integer = 200)
             Me.Body = body : Me.ContentType = contentType : Me.Status = status
@@ -52,6 +53,7 @@ Imports System.Xml
         Private ReadOnly Sessions As New Dictionary(Of String, Session)
         ''' <summary>Market data pages that some callers fetch without the session cookie (MeldeTo's depth, the compare chart).</summary>
         Private Shared ReadOnly OpenPages As String() = {"chartdataapi2.php", "marketdepthapi.php"}
+        Private Shared ReadOnly BlankGif As Byte() = Convert.FromBase64String("R0lGODlhAQABAIAAAAAAAP///yH5BAEAAAAALAAAAAABAAEAAAIBRAA7")
 
         Public Sub New(store As Store, api As Api, port As Integer, feedPort As Integer)
             S = store : Me.Api = api : Me.Port = port : Me.FeedPort = feedPort
@@ -85,7 +87,7 @@ Imports System.Xml
                 For Each h In r.Headers
                     resp.AppendHeader(h.Key, h.Value)
                 Next
-                Dim b = Encoding.UTF8.GetBytes(If(r.Body, ""))
+                Dim b = If(r.Data, Encoding.UTF8.GetBytes(If(r.Body, "")))
                 resp.ContentLength64 = b.Length
                 If ctx.Request.HttpMethod <> "HEAD" Then resp.OutputStream.Write(b, 0, b.Length)
                 resp.Close()
@@ -160,8 +162,39 @@ Imports System.Xml
                 End SyncLock
             End If
 
+            If name = "mass_placing_orders_sample.php" Then Return SampleSheet(q)
             If name.EndsWith(".php") OrElse name = "" Then Return Page(path, req.Url.Query, sess)
+            ' Market flags (MarketRows gives /Images/flags/<market>.gif): a blank 1x1 GIF for each.
+            If lower.StartsWith("/images/flags/") Then Return New Reply("", "image/gif") With {.Data = BlankGif}
             Return Api.Text("")
+        End Function
+
+        ''' <summary>
+        ''' The mass placing sample as CSV: the header that frmMassPlacingOrders reads, with the ticker named as the
+        ''' lookupType asks (SM symbol and market, IM ISIN and market, BC Bloomberg code), custodian and sub-user
+        ''' columns when asked, and a buy and a sell row of the first two tickers.
+        ''' </summary>
+        Private Function SampleSheet(q As Args) As Reply
+            Dim cols As New List(Of String) From {"UserID", "BuySell"}
+            cols.AddRange(If(q("lookupType") = "IM", {"ISIN", "MarketSymbol"}, If(q("lookupType") = "BC", {"BloombergCode"}, {"Symbol", "MarketSymbol"})))
+            cols.AddRange({"Quantity", "Price"})
+            If q("includeCustodian") = "1" Then cols.Add("CustodianID")
+            If q("includeSubUser") = "1" Then cols.Add("SubUserID")
+            Dim sb As New StringBuilder(String.Join(",", cols))
+            Dim side = "Buy"
+            SyncLock S.Lock
+                For Each t In S.Tickers.Where(Function(x) Not x.IsIndex).Take(2)
+                    Dim m = S.MarketOf(t)
+                    Dim v As New List(Of String) From {"1001", side}
+                    v.AddRange(If(q("lookupType") = "IM", {t.Isin, m.Symbol}, If(q("lookupType") = "BC", {t.Symbol & " " & m.Symbol}, {t.SymbolAlias, m.Symbol})))
+                    v.AddRange({"100", Store.Inv(t.Last)})
+                    If q("includeCustodian") = "1" Then v.Add("0")
+                    If q("includeSubUser") = "1" Then v.Add("0")
+                    sb.Append(vbCrLf).Append(String.Join(",", v))
+                    side = "Sell"
+                Next
+            End SyncLock
+            Return New Reply(sb.ToString, If(q("type") = "csv", "text/csv; charset=UTF-8", "application/vnd.ms-excel"))
         End Function
 
         ''' <summary>Any web page: plain HTML naming the page, its query and the signed-in user.</summary>
