@@ -19,6 +19,7 @@ Public Class TradingPaneTests
     ''' window, without showing it) and raises the main window's Load.</summary>
     Private Shared Function OpenMainWindow(httpPort As Integer) As Object
         ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+        Saved = Kept.Select(Function(k) ClientSession.Master.GetField(k).GetValue(Nothing)).ToArray
         Dim app = ClientSession.App
         Dim cm As Windows.Forms.Control = Activator.CreateInstance(app.GetType("CYBENIX.FrmConnectionManager"))
         Dim h = cm.Handle
@@ -31,6 +32,30 @@ Public Class TradingPaneTests
         Invoke(frm, "OnLoad", EventArgs.Empty)
         Return frm
     End Function
+
+    Private Shared ReadOnly Kept As String() = {"frm", "objMasterAPIConnection", "objfrmConnectionManager", "LoadingSetting", "MarketsArr"}
+    Private Shared Saved As Object()
+
+    ''' <summary>Leaves the shared domain as the test found it: the main window and its connections gone, the orders list
+    ''' to be asked whole again (the next session's orders connection starts from its time stamp).</summary>
+    Private Shared Sub CloseMainWindow()
+        If Saved Is Nothing Then Exit Sub
+        Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
+        If conn IsNot Nothing Then conn.ClearTimeStamp()
+        Dim frm As Windows.Forms.Form = ClientSession.Master.GetField("frm").GetValue(Nothing)
+        For i = 0 To Kept.Length - 1
+            ClientSession.Master.GetField(Kept(i)).SetValue(Nothing, Saved(i))
+        Next
+        ' The window's handlers of Master's events (added by its Load) go with it.
+        For Each f In ClientSession.Master.GetFields(BindingFlags.Static Or BindingFlags.NonPublic).Where(Function(x) x.Name.EndsWith("Event"))
+            Dim d = TryCast(f.GetValue(Nothing), [Delegate])
+            If d Is Nothing Then Continue For
+            For Each h In d.GetInvocationList().Where(Function(x) x.Target Is frm)
+                d = [Delegate].Remove(d, h)
+            Next
+            f.SetValue(Nothing, d)
+        Next
+    End Sub
 
     ''' <summary>One orders poll (MasterAPIConnection.CallURLOrderApi2, OrderResults), which fills the main window's orders panes.</summary>
     Private Shared Sub PollOrders()
@@ -110,6 +135,7 @@ Public Class TradingPaneTests
             PollOrders()
             Assert.Equal(5.6, Val(PaneRow(frm, 5001).Cells("Price").Value.ToString))
         Finally
+            CloseMainWindow()
             server.Kill()
         End Try
     End Sub
@@ -147,6 +173,7 @@ Public Class TradingPaneTests
             Assert.Equal(5.94, Val(quotes.Rows(0)("bid").ToString))   ' the stand-in's DIB bid
             console.Dispose()
         Finally
+            CloseMainWindow()
             server.Kill()
         End Try
     End Sub
@@ -186,6 +213,7 @@ Public Class TradingPaneTests
             Invoke(conn, "GetTriggers")
             Assert.Contains(CType(Member(conn, "TriggersOfOrdrsList"), IEnumerable).Cast(Of Object), Function(t) t.Symbol.ToString.ToUpper = "EMAAR" AndAlso Val(t.OpAmount) = 7.5 AndAlso Val(t.Quantity) = 5000)
         Finally
+            CloseMainWindow()
             server.Kill()
         End Try
     End Sub
