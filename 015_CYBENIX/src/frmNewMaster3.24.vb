@@ -10,6 +10,9 @@ Partial Public Class frmNewMaster3
         ' Alerts raised anywhere through Master.ShowDesktopAlert show on this window.
         RemoveHandler Master.DesktopAlert, AddressOf ShowingDesktopAlert
         AddHandler Master.DesktopAlert, AddressOf ShowingDesktopAlert
+        ' Stop loss and take profit of a position (UCZPositions' menu, through Master) open frmTPSL here.
+        AddHandler Master.DoStopLoss4Positions, AddressOf DoSetStopLoss4PosCntrl
+        AddHandler Master.DoTakeProfit4Positions, AddressOf DoSetTakeProfit4PosCntrl
         ' New system alerts (the SystemAlertsAPI poll) show as desktop alerts.
         RemoveHandler Master.SendAnnouncements, AddressOf RecieveAnnouncemets
         AddHandler Master.SendAnnouncements, AddressOf RecieveAnnouncemets
