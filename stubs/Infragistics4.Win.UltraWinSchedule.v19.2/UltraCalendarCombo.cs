@@ -48,9 +48,6 @@ namespace Infragistics.Win.UltraWinSchedule
         public UltraCalendarInfo CalendarInfo { get; set; }
         public Collection<CalendarCombo.DateButton> DateButtons { get; } = new Collection<CalendarCombo.DateButton>();
         public int NonAutoSizeHeight { get; set; }
-
-        public void BeginInit() { }
-        public void EndInit() { }
     }
 }
 
