@@ -212,9 +212,10 @@ err:
 
         Try
             ' As LineWatchlist: the templates that the View menu applies or saves reach this list
-            ' (WatchList_Disposed removes these handlers).
+            ' (WatchList_Disposed removes these handlers), and its Templates item lists them.
             AddHandler Master.RefilctTemplateToAllWL, AddressOf Me.ReflictTemplate
             AddHandler Master.GetNewSavedTemplates, AddressOf Me.GetNewlySaved
+            LoadWLTemplates()
             ' IsDockedMarketTradesOpen must be set before the control loads. The trades panel, the
             ' menu check and the split panel are kept in step here.
             If (IsDockedMarketTradesOpen = True) Then

@@ -407,6 +407,9 @@ Partial Public Class frmWLOptions
 
 
             Next
+            ' The four files are now on disk: the fixed templates' table lists them, so the callers'
+            ' rebuild of their template menus (their GoTo 100) finds them and ends.
+            Master.ReadSystemTemplates()
 
         Catch ex As Exception
         End Try
