@@ -167,6 +167,16 @@ Partial Public Class frmMultiOrders2
         ResetTimer()
     End Sub
 
+    Private Sub LockOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LockOrderToolStripMenuItem.Click
+        If IsNothing(Selected_Row) Then Exit Sub
+        LockidOrder(Selected_Row.Cells("ID").Value.ToString)
+    End Sub
+
+    Private Sub UnlockToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UnlockToolStripMenuItem.Click
+        If IsNothing(Selected_Row) Then Exit Sub
+        UnlockIt(Selected_Row.Cells("ID").Value.ToString)
+    End Sub
+
     ''' <summary>
     ''' Shows the lock change on the row before the next poll brings the server's state.
     ''' </summary>
@@ -187,7 +197,7 @@ Partial Public Class frmMultiOrders2
     ''' <summary>
     ''' Opens the cancel dialog on the active and pending children of the selected parent.
     ''' </summary>
-    Private Sub CancelOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CancelOrderToolStripMenuItem.Click
+    Private Sub CancelOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CancelOrderToolStripMenuItem.Click, CancelMultiChildToolStripMenuItem.Click
         If IsNothing(Selected_Row) Then Exit Sub
         Dim ID As String = "ZT_MULTI_" + Selected_Row.Cells("ID").Value.ToString.Replace(" ", "")
         Dim orders As String = ""
@@ -206,7 +216,7 @@ Partial Public Class frmMultiOrders2
     ''' <summary>
     ''' Opens the parent order console on the selected parent.
     ''' </summary>
-    Private Sub NewAlgorithmToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewAlgorithmToolStripMenuItem.Click
+    Private Sub NewAlgorithmToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewAlgorithmToolStripMenuItem.Click, NewChildOrderToolStripMenuItem.Click, ModifyOrderToolStripMenuItem.Click, ModifyMultiChildToolStripMenuItem.Click
         If IsNothing(Selected_Row) Then Exit Sub
         Open_WEB_ContentPage("/brokers/multi_parent_order_console.php?concealedOrderId=" & Selected_Row.Cells("ID").Value.ToString, "New Algorithm", -1, -1, 1265, 500, 0)
     End Sub

@@ -33,6 +33,49 @@ Partial Public Class frmMultiOrders2
 
     End Sub
 
+    Private Sub txtISIN_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtISIN.TextChanged
+        FISIN = Not (txtISIN.Text = "" Or txtISIN.Text = " ")
+        DoParentFilter()
+    End Sub
+
+    Private Sub txtBBG_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBBG.TextChanged
+        FBBG = Not (txtBBG.Text = "" Or txtBBG.Text = " ")
+        DoParentFilter()
+    End Sub
+
+    Private Sub txtParentID_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtParentID.TextChanged
+        FParentID = Not (txtParentID.Text = "" Or txtParentID.Text = " ")
+        DoParentFilter()
+    End Sub
+
+    Private Sub txtISIN_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtISIN.Enter, txtParentID.Enter
+        CType(sender, Infragistics.Win.UltraWinEditors.UltraTextEditor).SelectAll()
+        SelectCustomTab()
+    End Sub
+
+    ''' <summary>
+    ''' The symbol filter, as the security type's: "All Symbols" or blank shows every symbol.
+    ''' </summary>
+    Private Sub cbSymbols_RowSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSymbols.RowSelected, cbSymbols.Leave
+        If UpdatingSymbols Then Exit Sub
+        If cbSymbols.Text = "All Symbols" Or cbSymbols.Text.Trim.Length = 0 Then
+            cbSymbols.Text = "All Symbols"
+            FSymbol = False
+        Else
+            FSymbol = True
+        End If
+        DoParentFilter()
+    End Sub
+
+    Private Sub cbSymbols_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cbSymbols.KeyDown
+        If e.KeyCode.Equals(Keys.Enter) Or e.KeyCode.Equals(Keys.Tab) Then cbSymbols_RowSelected(sender, e)
+    End Sub
+
+    Private Sub cbSymbols_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSymbols.GotFocus
+        cbSymbols.Textbox.SelectAll()
+        SelectCustomTab()
+    End Sub
+
     Private Sub txtClientRef_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtClientRef.Enter
         txtClientRef.TextRenderingMode = TextRenderingMode.GDI
         txtClientRef.SelectAll()

@@ -438,6 +438,25 @@ Partial Public Class frmMultiOrders2
         SelectCustomTab()
     End Sub
 
+    ''' <summary>
+    ''' A status, side, lock or sent box changed (by hand or by a tab): its flag follows it and the list is filtered again.
+    ''' </summary>
+    Private Sub chkFilters_CheckedChanged(sender As Object, e As EventArgs) Handles chkBuy.CheckedChanged, chkSell.CheckedChanged, chkCXLReq.CheckedChanged, chkExecuted.CheckedChanged, chkOpen.CheckedChanged, chkCancelled.CheckedChanged, ChkpFilled.CheckedChanged, chkLockedByMe.CheckedChanged, chkLockedByOthers.CheckedChanged, chkUnLocked.CheckedChanged, ChkExpired.CheckedChanged, ChkSentToOtherSystem.CheckedChanged
+        FBuy = chkBuy.Checked
+        FSell = chkSell.Checked
+        FCXLReq = chkCXLReq.Checked
+        FExecuted = chkExecuted.Checked
+        FOpen = chkOpen.Checked
+        FCancelled = chkCancelled.Checked
+        FPFill = ChkpFilled.Checked
+        FLockedByMe = chkLockedByMe.Checked
+        FlockedByOthers = chkLockedByOthers.Checked
+        FUnLocked = chkUnLocked.Checked
+        FExpired = ChkExpired.Checked
+        FSentToOtherSystem = ChkSentToOtherSystem.Checked
+        DoParentFilter()
+    End Sub
+
     Private Sub CopyISINToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopyISINToolStripMenuItem.Click
         ' With no row selected the menu does nothing. The same guard opens every copy and
         ' market-data handler below.

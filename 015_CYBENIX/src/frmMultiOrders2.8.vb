@@ -339,6 +339,54 @@ Partial Public Class frmMultiOrders2
     Private Sub iGridMultiOrders2_LocationChanged(sender As Object, e As EventArgs) Handles iGridMultiOrders2.LocationChanged
 
     End Sub
+    ''' <summary>
+    ''' A click selects the parent order (its children show below and the menu fits it); the right button opens the menu.
+    ''' </summary>
+    Private Sub iGridMultiOrders2_MouseClick(sender As Object, e As MouseEventArgs) Handles iGridMultiOrders2.MouseClick
+        If IsNothing(iGridMultiOrders2.ActiveRow) Then Exit Sub
+        Selected_Row = iGridMultiOrders2.ActiveRow
+        AfterSelectingRow()
+        If e.Button = Windows.Forms.MouseButtons.Right Then ContextM.Show(iGridMultiOrders2, e.Location)
+    End Sub
+
+    Private Sub iGridMultiOrders2_KeyUp(sender As Object, e As KeyEventArgs) Handles iGridMultiOrders2.KeyUp
+        If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Then
+            Selected_Row = iGridMultiOrders2.ActiveRow
+            AfterSelectingRow()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A double-click on an order with a cancel request asks whether to end it or reject the request; one with a
+    ''' modify request shows the request.
+    ''' </summary>
+    Private Sub iGridMultiOrders2_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles iGridMultiOrders2.MouseDoubleClick
+        If IsNothing(Selected_Row) Then Exit Sub
+        If Selected_Row.Cells("CXLReq").Value.ToString = "Mod Req" Then ModifyRequestToolStripMenuItem_Click(Nothing, Nothing)
+        If Selected_Row.Cells("CXLReq").Value.ToString <> "CXL Req" Then Exit Sub
+        lblCencelReject.Text = "Cancel Parent Order # " & Selected_Row.Cells("ID").Value.ToString & " ?"
+        PnlCancelReject.Visible = True
+        PnlCancelReject.BringToFront()
+    End Sub
+
+    Private Sub BtnCancelApprove_Click(sender As Object, e As EventArgs) Handles BtnCancelApprove.Click
+        PnlCancelReject.Visible = False
+        CancelOrderToolStripMenuItem_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub BtnCancelReject_Click(sender As Object, e As EventArgs) Handles BtnCancelReject.Click
+        PnlCancelReject.Visible = False
+        RejectCancelRequestToolStripMenuItem_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub BtnCancelClose_Click(sender As Object, e As EventArgs) Handles BtnCancelClose.Click
+        PnlCancelReject.Visible = False
+    End Sub
+
+    Private Sub chkAutoSortFirst_CheckedChanged(sender As Object, e As EventArgs) Handles chkAutoSortFirst.CheckedChanged
+        AutoSortLatestFirst = chkAutoSortFirst.Checked
+    End Sub
+
     Private Sub iGridMultiOrders2_MouseDown(sender As Object, e As MouseEventArgs) Handles iGridMultiOrders2.MouseDown
         ' Any button other than the left one is recorded as "right".
         If e.Button = Windows.Forms.MouseButtons.Left Then

@@ -14,7 +14,7 @@ Partial Public Class frmMultiOrders2
 
 #Region " Cancel Comments "
 
-    Private Async Sub HideChildOrdersToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HideChildOrdersToolStripMenuItem.Click
+    Private Async Sub HideChildOrdersToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HideChildOrdersToolStripMenuItem.Click, HideMultiChildToolStripMenuItem.Click
 
         Try
             If MessageBox.Show("Are you sure you want to hide this Order's Children?", "Hide?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
@@ -63,19 +63,19 @@ Partial Public Class frmMultiOrders2
         End Try
     End Sub
 
-    Private Async Sub RejectInvalidPriceToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Async Sub RejectInvalidPriceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BtnRejectPrice.Click
 
         Try
-
+            SendRejection(Selected_Row.Cells("id").Value.ToString(), "Invalid Price")
 
         Catch ex As Exception
 
         End Try
     End Sub
 
-    Private Async Sub RejectInvalidQuantityToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Async Sub RejectInvalidQuantityToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BtnRejectQty.Click
         Try
-
+            SendRejection(Selected_Row.Cells("id").Value.ToString(), "Invalid Quantity")
 
         Catch ex As Exception
 
@@ -104,6 +104,25 @@ Partial Public Class frmMultiOrders2
     End Sub
 
 #Region "Approve Rejection"
+
+    ''' <summary>
+    ''' Shows the order's modify request (new price and quantity) with its approve and reject buttons.
+    ''' </summary>
+    Private Sub ModifyRequestToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ModifyRequestToolStripMenuItem.Click
+        If IsNothing(Selected_Row) Then Exit Sub
+        txtNewPrice.Text = Selected_Row.Cells("ModifyRequestPrice").Value.ToString
+        txtNewQty.Text = Selected_Row.Cells("ModifyRequestQuantity").Value.ToString
+        txtOtherRejectionReason.Text = ""
+        UltraPopupControlContainer1.Show()
+    End Sub
+
+    Private Sub BtnCancel_Click(sender As Object, e As EventArgs) Handles BtnCancel.Click
+        UltraPopupControlContainer1.Close()
+    End Sub
+
+    Private Sub UltraPopupControlContainer1_Closed(sender As Object, e As EventArgs) Handles UltraPopupControlContainer1.Closed
+        ResetTimer()
+    End Sub
 
 
     Public Delegate Sub RefreshChildsSortEventHandler()

@@ -162,7 +162,8 @@
                     Return Text(String.Join(vbCrLf, Ids(q("orderId")).Select(Function(id) ChangeStatus(id, q("mode"), u).Value)))
                 Case "forcecancelorder.php" : Return Text(ChangeStatus(CInt(Val(q("orderId"))), "cancel", u).Value)
                 Case "cancelmultiorderapi.php"
-                    Dim parts = Ids(q("orderIds")).Select(Function(id) ChangeStatus(id, "cancel", u)).Select(Function(r) """" & r.Key & """:""" & If(r.Value.Contains("Successfully"), "1", "0") & "|" & r.Value.Replace("""", "'") & """")
+                    Dim parts = Ids(q("orderIds")).Select(Function(id) ChangeStatus(id, "cancel", u)).Select(Function(r) """" & r.Key & """:""" & If(r.Value.Contains("Successfully"), "1", "0") & "|" & r.Value.Replace("""", "'") & """").ToList
+                    MultiOrderAction(q("concealedOrderId"), "cancel", u) ' from the multi-order desk: the parent ends with its children
                     Return Text("{""code"":1,""data"":{" & String.Join(",", parts) & "}}")
                 Case "cancelorderscsv.php"
                     Return Text(String.Join(vbCrLf, Ids(q("orderIds")).Select(Function(id) ChangeStatus(id, "cancel", u)).Select(Function(r) If(r.Value.Contains("Successfully"), "1", "0") & "|" & r.Key & "|" & r.Value)))
@@ -199,6 +200,17 @@
                     Return Text(String.Join(vbCrLf, S.Triggers.Where(Function(tr) tr.UserId = id AndAlso Not tr.Deleted).Select(Function(tr) ViewTriggerLine(tr))))
 
                 Case "logoutuser.php", "logoutbroker.php" : Return Text("1")
+
+            ' ---- multi-order desk (parent orders) ----
+                Case "multi_client_order_action.php" : Return Text(MultiOrderView(u))
+                Case "getalgofields.php" ' the parent console's algorithm fields: price (tag 44) and quantity (tag 38)
+                    Return Text("{""code"":1,""data"":[" & String.Join(",", {"Price", "Quantity"}.Select(Function(f, i) "{""FieldID"":""" & (i + 1) & """,""AlgoID"":" & Js(q("algo_id")) & ",""TagID"":""" & (44 - i * 6) & """,""TagName"":" & Js(f) & ",""isRequired"":""1"",""SortOrder"":""" & (i + 1) & """}")) & "],""errors"":[],""extra"":[]}")
+                Case "multiclientorderunlockapi.php" : Return Text(MultiOrderAction(q("id"), q("action"), u))
+                Case "hidechildordersapi.php" : Return Text(MultiOrderAction(q("concealedOrderID"), "hide", u))
+                Case "multiorderacceptmodifyrequestapi.php" : Return Text(MultiOrderAction(q("concealedOrderId"), "acceptModify", u))
+                Case "multiorderrejectmodifyrequestapi.php" : Return Text(MultiOrderAction(q("concealedOrderId"), "rejectModify", u))
+                Case "multiorderforceexpiryapi.php" : Return Text(MultiOrderAction(q("ConcealedOrderID"), "expire", u))
+                Case "multiorderguirejectcancelrequestapi.php" : Return Text(MultiOrderAction(q("concealedOrderId"), "rejectCancel", u))
             End Select
             Return Text("")
         End Function
@@ -653,7 +665,7 @@
                 broker.UserName, "MO" & o.Id, If(isFill, "T" & o.Id & "-" & ext, ""), If(isFill, "1", "0"), "0", If(o.Status = "Rejected", "1", "0"),
                 If(o.Status = "Cancelled" AndAlso Not isFill, "1", "0"), If(o.Modified, "1", "0"), If(o.Status = "Pending" OrElse o.Status = "Suspended", "1", "0"),
                 If(o.Status = "Cancelled" OrElse o.Status = "Rejected", "1", "0"), "A", owner.NameEn, o.SubUserId, If(o.Status = "Suspended", "1", "0"),
-                o.CustodianId, o.ExpiryId, o.InstructionId, o.ExpiryDays, o.MaxFloor, o.MinQty, N(o.Qty), N(o.StopPx), "0", t.Description, t.ArName, t.Symbol, m.Symbol, "",
+                o.CustodianId, o.ExpiryId, o.InstructionId, o.ExpiryDays, o.MaxFloor, o.MinQty, N(o.Qty), N(o.StopPx), If(o.ParentId > 0 AndAlso Not S.FindMultiOrder(o.ParentId).HideChildren, "ZT_MULTI_" & o.ParentId, "0"), t.Description, t.ArName, t.Symbol, m.Symbol, "",
                 t.Isin, t.Symbol & " " & m.Symbol, t.Symbol, t.SymbolAlias, "1", If(cust Is Nothing, "", cust(1)), "0", "0", If(o.Modified, "1", "0"), "", Dt(o.Created), "0",
                 t.SecurityId.ToString, o.Created.AddDays(2).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture), S.FindCurrency(m.CurrencyId).Symbol, "", "0", "",
                 t.PriceDecimals.ToString, broker.NameEn, "0", Dt(o.Created)}
@@ -689,6 +701,77 @@
                 sb.Append(vbCrLf).Append(String.Join("|*|", {"Message", m(2), m(1), m(3), m(4)}))
             Next
             Return sb.ToString
+        End Function
+
+        ''' <summary>
+        ''' The multi-order desk's list (multi_client_order_action.php?action=multiOrderView&amp;outputType=csv): a header, one
+        ''' 48-field row per parent order of the caller's accounts, and the statistics header and values lines.
+        ''' </summary>
+        Private Function MultiOrderView(u As User) As String
+            Dim accounts = S.AccountsOf(u).Select(Function(a) a.Id).ToList
+            Dim sb As New StringBuilder("ID,Quantity,CreationDate,BuySell,TickerID,Symbol,Description,MarketID,MarketSymbol,BrokerID,BrokerName,Price,ExpiryID,Expiry,GTD,ByValue,AlgoID,InstructionID,Notes," &
+                                        "LockedByBrokerID,LockedBy,ClientRef,Currency,AllowManualFill,CancelRequest,ForceSend,ISIN,BBG,CompletedQuantity,CompletedValue,RemainQuantity,RemainValue,PendingQuantity," &
+                                        "Average,OrderValue,Variance,Status,SecurityTypeID,SentToOtherSystem,UserID,PercentFromArrival,ConcealedExpired,StopPrice,CounterPartyID,RemainingToFill,NoOfChilds,ModifyRequestQuantity,ModifyRequestPrice")
+            Dim stats As New Dictionary(Of String, Integer) From {{"UnLocked", 0}, {"All", 0}, {"LockedByMe", 0}, {"Executed", 0}, {"PartialFill", 0}, {"Open", 0}, {"Cancelled", 0}, {"Expired", 0}}
+            For Each p In S.MultiOrders.Where(Function(x) accounts.Contains(x.UserId)).OrderBy(Function(x) x.Id)
+                Dim t = S.FindTicker(p.TickerId), m = S.MarketOf(t), owner = S.FindUser(p.UserId)
+                Dim broker = If(owner.BrokerId > 0, S.FindUser(owner.BrokerId), owner)
+                Dim kids = S.Orders.Where(Function(o) o.ParentId = p.Id).ToList
+                Dim done = kids.Sum(Function(o) o.FilledQty), value = kids.Sum(Function(o) o.Fills.Sum(Function(x) x.Key * x.Value))
+                Dim pending = kids.Where(Function(o) o.Status = "Pending" OrElse o.Status = "Suspended").Sum(Function(o) o.Qty - o.FilledQty)
+                If p.Status = "Open" AndAlso done >= p.Qty Then p.Status = "Executed"
+                Dim locker = S.FindUser(p.LockedBy)
+                Dim f As String() = {p.Id.ToString, N(p.Qty), Dt(p.Created), If(p.Side = 1, "1", "2"), t.Id.ToString, t.SymbolAlias, t.Description.Replace(",", " "), m.Id.ToString, m.Symbol,
+                    broker.Id.ToString, broker.NameEn, N(p.Price), "1", "Day", "", "0", "10", "0", p.Notes.Replace(",", " "), p.LockedBy.ToString, If(locker Is Nothing, "NONE", locker.NameEn),
+                    p.ClientRef, S.FindCurrency(m.CurrencyId).Symbol, S.Setting("AllowManualFill"), If(p.CancelRequest, "1", "0"), "0", t.Isin, t.Symbol & " " & m.Symbol, N(done), N(value),
+                    N(p.Qty - done), N((p.Qty - done) * p.Price), N(pending), If(done > 0, N(Math.Round(value / done, 6)), "0"), N(p.Qty * p.Price), "0", p.Status, t.SecurityId.ToString, "0",
+                    p.UserId.ToString, "0", If(p.Status = "Expired", "1", "0"), "0", "0", N(p.Qty - done - pending), kids.Where(Function(o) o.Status = "Pending").Count.ToString, N(p.ModReqQty), N(p.ModReqPrice)}
+                sb.Append(vbLf).Append(String.Join(",", f))
+                stats("All") += 1
+                If p.LockedBy = 0 Then stats("UnLocked") += 1
+                If p.LockedBy = u.Id Then stats("LockedByMe") += 1
+                If p.Status = "Open" AndAlso done > 0 Then stats("PartialFill") += 1
+                If stats.ContainsKey(p.Status) Then stats(p.Status) += 1
+            Next
+            sb.Append(vbLf).Append("statistics,").Append(String.Join(",", stats.Keys))
+            sb.Append(vbLf).Append("statistics,").Append(String.Join(",", stats.Values))
+            Return sb.Append(vbLf).ToString
+        End Function
+
+        ''' <summary>
+        ''' One action of the multi-order desk on a parent order of the caller's accounts: addLock / removeLock, hide (its
+        ''' children leave the child grid), acceptModify / rejectModify (its modify request), expire, rejectCancel (its
+        ''' cancel request) and cancel (once its children are cancelled). Answers "1|message" or "0|message".
+        ''' </summary>
+        Private Function MultiOrderAction(id As String, action As String, u As User) As String
+            Dim p = S.FindMultiOrder(CInt(Val(id)))
+            If p Is Nothing OrElse Not S.MayActFor(u, p.UserId) Then Return "0|Parent order " & id & " not found"
+            Dim kids = S.Orders.Where(Function(o) o.ParentId = p.Id).ToList
+            Select Case action
+                Case "addLock", "removeLock"
+                    If p.LockedBy <> 0 AndAlso p.LockedBy <> u.Id Then Return "0|Parent order " & p.Id & " is locked by another user"
+                    p.LockedBy = If(action = "addLock", u.Id, 0)
+                    Return "1|Parent order " & p.Id & If(action = "addLock", " locked", " unlocked")
+                Case "hide"
+                    p.HideChildren = True
+                    For Each o In kids : o.Seq = S.NextSeq() : Next
+                    Return "{""code"":""R200"",""message"":""Children of " & p.Id & " hidden""}"
+                Case "acceptModify", "rejectModify"
+                    If p.ModReqQty <= 0 Then Return "0|Parent order " & p.Id & " has no modify request"
+                    If action = "acceptModify" Then p.Qty = p.ModReqQty : p.Price = p.ModReqPrice
+                    p.ModReqQty = 0 : p.ModReqPrice = 0
+                    Return "1|Modify request of parent order " & p.Id & If(action = "acceptModify", " accepted", " rejected")
+                Case "rejectCancel"
+                    If Not p.CancelRequest Then Return "0|Parent order " & p.Id & " has no cancel request"
+                    p.CancelRequest = False
+                    Return "1|Cancel request of parent order " & p.Id & " rejected"
+                Case "expire", "cancel"
+                    If p.Status <> "Open" Then Return "0|Parent order " & p.Id & " is " & p.Status
+                    If kids.Any(Function(o) o.Status = "Pending" OrElse o.Status = "Suspended") Then Return "0|Parent order " & p.Id & " has live child orders"
+                    p.Status = If(action = "expire", "Expired", "Cancelled") : p.CancelRequest = False
+                    Return "1|Parent order " & p.Id & If(action = "expire", " expired", " cancelled")
+            End Select
+            Return "0|Unknown action " & action
         End Function
 
         Private Function CalcCommission(q As Args) As String

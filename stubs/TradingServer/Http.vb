@@ -141,7 +141,7 @@ Imports System.Xml
             End If
             If name = "redirecturi.php" Then Return Redirect(q)
 
-            If lower.StartsWith("/api/") OrElse lower.StartsWith("/ebrokerage_lib/api/") Then
+            If lower.StartsWith("/api/") OrElse lower.StartsWith("/ebrokerage_lib/api/") OrElse name = "multi_client_order_action.php" Then
                 SyncLock S.Lock
                     If name = "checksecurityquestionanswerapi.php" AndAlso sess IsNot Nothing Then
                         Dim ok = S.Questions.Any(Function(e) e(0) = sess.UserId.ToString AndAlso e(1) = q("questionId") AndAlso String.Equals(e(3), q("answer").Trim, StringComparison.OrdinalIgnoreCase))

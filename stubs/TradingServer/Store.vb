@@ -70,6 +70,7 @@
         Public InstructionId As String = "0", MinQty As String = "0", MaxFloor As String = "0", StopPx As Double
         Public CustodianId As String = "0", SubUserId As String = "0", Source As String = "1"
         Public Modified As Boolean, Seq As Long, RejectReason As String = ""
+        Public ParentId As Integer   ' the multi-order (parent) whose child this is, 0 for none
         Public Fills As New List(Of KeyValuePair(Of Double, Double))   ' quantity, price
 
         Public ReadOnly Property FilledQty As Double
@@ -77,6 +78,13 @@
                 Return Fills.Sum(Function(f) f.Key)
             End Get
         End Property
+    End Class
+
+    ''' <summary>A multi-order (parent) of the multi-order desk; its children are the Orders whose ParentId is its id.</summary>
+    Public Class MultiOrder
+        Public Id As Integer, UserId As Integer, TickerId As Integer, Side As Integer, Qty As Double, Price As Double
+        Public Status As String = "Open", Created As DateTime, ClientRef As String = "", Notes As String = ""
+        Public LockedBy As Integer, CancelRequest As Boolean, ModReqQty As Double, ModReqPrice As Double, HideChildren As Boolean
     End Class
 
     Public Class Trigger
@@ -109,6 +117,7 @@
         Public BrokerOffices As New List(Of String())
         Public Groups As New List(Of String())           ' id, name, member ids
         Public Orders As New List(Of Order)
+        Public MultiOrders As New List(Of MultiOrder)
         Public Triggers As New List(Of Trigger)
         Public Alerts As New List(Of String())           ' id, date, text (and the user id, for a fired trigger's alert)
         Public Messages As New List(Of String())         ' seq, user id, date, symbol, text (the orders list's Message lines)
@@ -170,6 +179,7 @@
                         Dim o As New Order With {.Id = CInt(f(1)), .UserId = CInt(f(2)), .TickerId = CInt(f(3)), .Side = CInt(f(4)), .Qty = Num(f(5)),
                                                  .Price = Num(f(6)), .Status = f(7), .Created = Now.AddDays(-CInt(f(8))), .CustodianId = f(9), .Seq = NextSeq()}
                         If o.Status = "Completed" Then o.Fills.Add(New KeyValuePair(Of Double, Double)(o.Qty, o.Price))
+                        If f.Length > 10 Then o.ParentId = CInt(f(10))
                         Orders.Add(o)
                         NextOrderId = Math.Max(NextOrderId, o.Id + 1)
                     Case "trigger"
@@ -178,6 +188,10 @@
                                      .Notes = f(12), .Created = Now, .Seq = NextSeq()})
                         NextSerial = Math.Max(NextSerial, CInt(f(1)) + 1)
                     Case "alert" : Alerts.Add(f.Skip(1).ToArray)
+                    Case "multiorder"
+                        MultiOrders.Add(New MultiOrder With {.Id = CInt(f(1)), .UserId = CInt(f(2)), .TickerId = CInt(f(3)), .Side = CInt(f(4)), .Qty = Num(f(5)),
+                                        .Price = Num(f(6)), .Status = f(7), .Created = Now.AddDays(-CInt(f(8))), .ClientRef = f(9), .CancelRequest = f(10) = "1",
+                                        .ModReqQty = Num(f(11)), .ModReqPrice = Num(f(12))})
                 End Select
             Next
         End Sub
@@ -228,6 +242,9 @@
 
         Public Function FindOrder(id As Integer) As Order
             Return Orders.FirstOrDefault(Function(o) o.Id = id)
+        End Function
+        Public Function FindMultiOrder(id As Integer) As MultiOrder
+            Return MultiOrders.FirstOrDefault(Function(m) m.Id = id)
         End Function
 
         ''' <summary>A broker may act for the clients whose BrokerId is his; a client only for himself.</summary>
