@@ -113,8 +113,12 @@ namespace Infragistics.Win.UltraWinGrid
         private void SetVisible(DataGridViewRow r, bool visible)
         {
             var cm = host.View.BindingContext?[host.View.DataSource, host.View.DataMember] as CurrencyManager;
+            // The real grid hides any row; a DataGridView refuses to hide the row at its currency manager's position, so
+            // the position moves to another shown row first (with none left, that last row stays shown).
+            if (!visible && cm != null && cm.Position == r.Index)
+                foreach (DataGridViewRow o in host.View.Rows) if (o.Visible && o.Index != r.Index && o.Index < cm.Count) { cm.Position = o.Index; break; }
             if (cm != null) cm.SuspendBinding();
-            try { r.Visible = visible; } finally { if (cm != null) cm.ResumeBinding(); }
+            try { r.Visible = visible; } catch (InvalidOperationException) { } finally { if (cm != null) cm.ResumeBinding(); }
         }
 
         public void Activate()
