@@ -124,6 +124,9 @@ Partial Public Class frmLognew
                 host = serverList(server)
             End If
             Master.ServerIP = host
+            ' The server's reference data (and the data server's lists) are kept in a folder named after it.
+            Master.DataPath = host & "\"
+            Directory.CreateDirectory(Master.SetFolder & Master.DataPath)
             Master.ServerPort = CInt(Val(txtPort.Text))
             If Master.ServerPort = 443 Then
                 Master.ServerPath = "https://" & host
@@ -219,6 +222,10 @@ Partial Public Class frmLognew
             Else
                 ReadUserGroupList()
             End If
+            ' The data server's start (in ReadDATAFromNORVAREL) writes the connection manager's settings into "in".
+            Master.objfrmConnectionManager = New FrmConnectionManager
+            ' Its Invoke calls need a window handle, though the form is never shown.
+            Dim cmHandle As IntPtr = Master.objfrmConnectionManager.Handle
             Await ReadDATAFromNORVAREL()
             ReadMktCustodian()
             LoadExtraSettings()
@@ -226,9 +233,6 @@ Partial Public Class frmLognew
             Await LoadSetupFiles()
             If cancellogin Then Exit Sub
 
-            Master.objfrmConnectionManager = New FrmConnectionManager
-            ' Its Invoke calls need a window handle, though the form is never shown.
-            Dim cmHandle As IntPtr = Master.objfrmConnectionManager.Handle
             Master.objMasterAPIConnection = New MasterAPIConnection
             Master.frm = New frmNewMaster3
             Master.frm.Show()
