@@ -175,6 +175,7 @@ namespace Infragistics.Win.UltraWinGrid
             base.RowsAdded += (s, e) =>
             {
                 if (DisplayLayout.Bands.Count == 0 || DisplayLayout.Bands[0].ColumnFilters.Count == 0) return;
+                if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action(ApplyFilters)); return; }
                 for (int i = e.RowIndex; i < e.RowIndex + e.RowCount && i < Rows.Count; i++) { var r = Rows[i]; r.ShowFiltered(r.IsFilteredOut, hiddenByFilter); }
             };
             base.Sorted += (s, e) => { if (DisplayLayout.Bands.Count > 0) AfterSortChange?.Invoke(this, new BandEventArgs(DisplayLayout.Bands[0])); };
@@ -294,6 +295,8 @@ namespace Infragistics.Win.UltraWinGrid
         internal void ApplyFilters()
         {
             if (DisplayLayout.Bands.Count == 0 || base.Rows.Count == 0) return;
+            // Rows are shown and hidden on the grid's own thread (a list or filter changed on another thread comes here later).
+            if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action(ApplyFilters)); return; }
             foreach (var r in Rows) r.ShowFiltered(r.IsFilteredOut, hiddenByFilter);
         }
 
@@ -666,6 +669,16 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
         public void DataBind() { RefreshItems(); }
+
+        /// <summary>As the real combo, a typed text stays while the rows of its list are rebuilt between BeginUpdate and EndUpdate.</summary>
+        private string textBeforeUpdate;
+        public new void BeginUpdate() { textBeforeUpdate = Text; base.BeginUpdate(); }
+        public new void EndUpdate()
+        {
+            base.EndUpdate();
+            if (!string.IsNullOrEmpty(textBeforeUpdate) && Text != textBeforeUpdate) Text = textBeforeUpdate;
+            textBeforeUpdate = null;
+        }
 
         private CurrencyManager Manager
         {
