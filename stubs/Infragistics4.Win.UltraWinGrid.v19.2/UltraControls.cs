@@ -670,13 +670,13 @@ namespace Infragistics.Win.UltraWinGrid
         }
         public void DataBind() { RefreshItems(); }
 
-        /// <summary>As the real combo, the typed text stays while the rows of its list are rebuilt between BeginUpdate and EndUpdate.</summary>
+        /// <summary>As the real combo, a typed text stays while the rows of its list are rebuilt between BeginUpdate and EndUpdate.</summary>
         private string textBeforeUpdate;
         public new void BeginUpdate() { textBeforeUpdate = Text; base.BeginUpdate(); }
         public new void EndUpdate()
         {
             base.EndUpdate();
-            if (textBeforeUpdate != null && Text != textBeforeUpdate) Text = textBeforeUpdate;
+            if (!string.IsNullOrEmpty(textBeforeUpdate) && Text != textBeforeUpdate) Text = textBeforeUpdate;
             textBeforeUpdate = null;
         }
 
