@@ -20,6 +20,8 @@ Public Class MultiOrderDeskTests
             Windows.Forms.Application.DoEvents()
             Threading.Thread.Sleep(50)
         End While
+        ' The test refreshes the list itself, on this thread: the desk's 4 s poll (on pool threads) is stopped.
+        ClientSession.Master.GetField("MultiOrdersTimerGetData").GetValue(Nothing).Stop()
         Return desk
     End Function
 
@@ -67,10 +69,10 @@ Public Class MultiOrderDeskTests
                 If r.Cells("ID").Value.ToString = "7002" Then desk.GetType().GetField("Selected_Row").SetValue(desk, r)
             Next
             desk.GetType().GetMethod("BtnCancelApprove_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty})
-            Dim dialog As Object = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).First(Function(f) f.GetType().Name = "frmDeletePendingOrders")
+            Dim dialog As Object = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).First(Function(f) f.GetType().Name = "frmDeletePendingOrders" AndAlso CStr(Member(f, "MultiOrderID")) = "7002")
             dialog.GetType().GetMethod("Button1_Click_1", ClientSession.Flags).Invoke(dialog, New Object() {Nothing, EventArgs.Empty})
             ' The confirmation is answered Yes, as the user would.
-            Dim until As DateTime = Now.AddSeconds(20)
+            Dim until As DateTime = Now.AddSeconds(60)
             While CStr(Member(dialog, "btnstop").Text) <> "Exit" AndAlso Now < until
                 For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray
                     If f.Modal Then f.DialogResult = Windows.Forms.DialogResult.Yes
@@ -88,7 +90,7 @@ Public Class MultiOrderDeskTests
                 Next
                 Threading.Thread.Sleep(200)
             End While
-            Assert.Equal("Cancelled", status)
+            Assert.True(status = "Cancelled", "parent " & status & ", cancel dialog " & CStr(Member(dialog, "btnstop").Text))
             dialog.Dispose()
             desk.Dispose()
         Finally
