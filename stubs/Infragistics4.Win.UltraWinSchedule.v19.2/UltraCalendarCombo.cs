@@ -29,8 +29,11 @@ namespace Infragistics.Win.UltraWinSchedule
         public CalendarInfoCategories SaveSettingsCategories { get; set; }
     }
 
-    public class UltraCalendarCombo : DateTimePicker
+    public class UltraCalendarCombo : DateTimePicker, ISupportInitialize
     {
+        public void BeginInit() { }
+        public void EndInit() { }
+
         public UltraCalendarCombo()
         {
             Format = DateTimePickerFormat.Short;
