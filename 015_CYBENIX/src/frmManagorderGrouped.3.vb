@@ -183,6 +183,8 @@ Partial Public Class frmManagorderGrouped
         End SyncLock
 
 
+        ' The orders are the main window's orders pane's rows, as the workstation console shows them.
+        IgroupMaster.iGridgrouped.DataSource = Master.frm.Igroup2.UltraDataGrouped
         refreshed = True
         ' Option Compare Text makes this comparison case-insensitive. Any user type other than
         ' "broker" gets the client view here.
