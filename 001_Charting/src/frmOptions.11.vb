@@ -26,6 +26,16 @@ Partial Public Class frmOptions
         If i >= 0 Then ComboBox1.SelectedIndex = i
     End Sub
 
+    ''' <summary>Enter is taken by KeyUp, so the box gets no key press for it.</summary>
+    Private Sub ComboBox1_KeyDown(sender As Object, e As KeyEventArgs) Handles ComboBox1.KeyDown
+        If e.KeyCode = Keys.Enter Then e.SuppressKeyPress = True
+    End Sub
+
+    ''' <summary>The template name becomes its file name (SaveFile), so characters a file name cannot hold are not typed.</summary>
+    Private Sub ComboBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox1.KeyPress
+        If Not Char.IsControl(e.KeyChar) AndAlso IO.Path.GetInvalidFileNameChars.Contains(e.KeyChar) Then e.Handled = True
+    End Sub
+
     ''' <summary>Shows or hides the volume panel.</summary>
     Private Sub CheckBox1_CheckedChanged_1(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
         Try

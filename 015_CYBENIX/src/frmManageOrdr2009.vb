@@ -230,8 +230,8 @@ Partial Public Class frmManageOrdr2009
     End Sub
 
     Sub DoGetDatainitially()
-
-
+        ' The orders that MasterAPIConnection keeps, as the one-order window shows them.
+        If Master.objMasterAPIConnection IsNot Nothing Then iGrid1.DataSource = Master.objMasterAPIConnection.OrderList
     End Sub
 
     Private Sub cmdRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRefresh.Click

@@ -32,6 +32,9 @@ Partial Public Class MDP
         End Try
     End Sub
 
+    ''' <summary>As in SuperMDP, the depth rows' values are taken as they come.</summary>
+    Private Sub UltraGrid1_BeforeCellUpdate(sender As Object, e As BeforeCellUpdateEventArgs) Handles UltraGrid1.BeforeCellUpdate
+    End Sub
     ''' <summary>
     ''' The selection settings are reapplied every time a row is initialised.
     ''' </summary>
