@@ -1,0 +1,66 @@
+Imports Xunit
+
+Public Class ManageOrdersTests
+    Private Shared Function Member(o As Object, name As String) As Object
+        Dim f = o.GetType().GetField(name, ClientSession.Flags)
+        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
+    End Function
+
+    Private Shared Function Shown(grid As Object) As List(Of String)
+        Dim l As New List(Of String)
+        For Each r In grid.Rows
+            If Not r.IsFilteredOut Then l.Add(CStr(r.Cells("OrderID").Value))
+        Next
+        Return l
+    End Function
+
+    ' Job: Manage Orders (grouped) narrows its orders to the custodian picked in its custodian box.
+    <Fact>
+    Public Sub GroupedManageOrdersFiltersOnTheCustodian()
+        ClientSession.RunInCybenix(GetType(ManageOrdersTests), "GroupedManageOrdersFiltersOnTheCustodianBody")
+    End Sub
+
+    Private Shared Sub GroupedManageOrdersFiltersOnTheCustodianBody()
+        Dim form As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManagorderGrouped"))
+        Dim orders As Object = Member(form, "IgroupMaster")
+        Dim data As Object = Member(orders, "UltraDataGrouped")
+        Dim ordersGrid As Object = Member(orders, "iGridgrouped")
+        For Each o In {"1|CUST-A", "2|CUST-B", "3|CUST-A"}
+            Dim row = data.Rows.Add()
+            row("OrderID") = o.Split("|"c)(0)
+            row("CustodianName") = o.Split("|"c)(1)
+        Next
+        form.GetType().GetField("isloading", ClientSession.Flags).SetValue(form, False)
+        Dim custodians As Windows.Forms.ComboBox = Member(form, "ComboBox1")
+        custodians.Items.AddRange({"CUST-A", "CUST-B"})
+        Assert.Equal(3, Shown(ordersGrid).Count)
+        custodians.SelectedIndex = 1
+        Assert.Equal({"2"}, Shown(ordersGrid).ToArray)
+        form.Dispose()
+    End Sub
+
+    ' Job: the older Manage Orders window lists the client's orders and narrows them to the symbol
+    ' picked in its symbol box.
+    <Fact>
+    Public Sub ManageOrdersFiltersOnThePickedSymbol()
+        ClientSession.RunInCybenix(GetType(ManageOrdersTests), "ManageOrdersFiltersOnThePickedSymbolBody")
+    End Sub
+
+    Private Shared Sub ManageOrdersFiltersOnThePickedSymbolBody()
+        Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
+        ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
+        For Each o In {"11|EMAAR", "12|DIB", "13|EMAAR"}
+            conn.OrderList.Add(New ZalriVio.Orders With {.OrderID = CInt(o.Split("|"c)(0)), .Symbol = o.Split("|"c)(1)})
+        Next
+        Dim form As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
+        form.GetType().GetMethod("DoGetDatainitially", ClientSession.Flags).Invoke(form, Nothing)
+        form.GetType().GetField("isloading", ClientSession.Flags).SetValue(form, False)
+        Dim grid As Object = Member(form, "iGrid1")
+        Assert.Equal(3, Shown(grid).Count)
+        Member(form, "cbSymbols").Text = "DIB"
+        form.GetType().GetMethod("cbSymbols_RowSelected", ClientSession.Flags).Invoke(form, New Object() {Nothing, Nothing})
+        Assert.Equal({"12"}, Shown(grid).ToArray)
+
+        form.Dispose()
+    End Sub
+End Class
