@@ -34,8 +34,8 @@ Partial Public Class frmManageOrdr2009
     End Sub
 
     Private Sub cbSymbols_Leave(sender As Object, e As EventArgs) Handles cbSymbols.Leave
-        ' Text matching no symbol alias falls back to "All Symbols".
-        Dim Drow() As DataRow = ObjDsAll.DtSymbols.Select("SymbolAlias = '" & Trim(cbSymbols.Text).Replace("'", "''") & "'")
+        ' Text matching no symbol of the box's list (Master.DtSymbols) falls back to "All Symbols".
+        Dim Drow() As DataRow = Master.DtSymbols.Select("Symbol = '" & Trim(cbSymbols.Text).Replace("'", "''") & "'")
         If Drow.Length = 0 Then
             cbSymbols.Text = "All Symbols"
             LBLMKT.Text = ""
@@ -53,7 +53,7 @@ Partial Public Class frmManageOrdr2009
             Else
                 NeedSpSymbol = True
                 MSymbol = cbSymbols.Text
-                LBLMKT.Text = cbSymbols.SelectedRow.GetCellValue("MarketName").ToString
+                LBLMKT.Text = cbSymbols.SelectedRow.GetCellValue("Market").ToString
             End If
         Catch ex As Exception
         End Try

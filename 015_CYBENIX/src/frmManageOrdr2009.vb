@@ -173,6 +173,8 @@ Partial Public Class frmManageOrdr2009
             combMarket.DataSource = Master.MyMarketsForManageOrder
             combMarket.DisplayMember = "MarketSymbol"
             combMarket.Text = "All Markets"
+            ' Binding raised SelectedIndexChanged with the list's type name as its text.
+            Master.NeedSPMkt = False
             cboGroupID.DataSource = Master.objTickerAllForManageOrder.Groups
             cboGroupID.DisplayMember = "GName"
             combPlacedBy.DataSource = Master.objTickerAllForManageOrder.DtBrokers

@@ -52,9 +52,11 @@ Partial Public Class frmManagorderGrouped
 
 #Region "Filters"
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        ' doFilter drops the custodian filter for "All".
+        ' The custodians' names (the box is bound before its DisplayMember is set); doFilter drops
+        ' the filter for "All".
+        If ComboBox1.SelectedItem Is Nothing Then Exit Sub
         NeeddCust = True
-        SelectedCust = ComboBox1.Text
+        SelectedCust = CType(ComboBox1.SelectedItem, ZalriVio.Custodians).CustodianName
         doFilter()
     End Sub
 
@@ -97,8 +99,8 @@ Partial Public Class frmManagorderGrouped
     End Sub
 
     Private Sub cbSymbols_Leave(sender As Object, e As EventArgs) Handles cbSymbols.Leave
-        ' Text matching no symbol alias falls back to "All Symbols".
-        Dim Drow() As DataRow = ObjDsAll.DtSymbols.Select("SymbolAlias = '" & Trim(cbSymbols.Text).Replace("'", "''") & "'")
+        ' Text matching no symbol of the box's list (Master.DtSymbols) falls back to "All Symbols".
+        Dim Drow() As DataRow = Master.DtSymbols.Select("Symbol = '" & Trim(cbSymbols.Text).Replace("'", "''") & "'")
         If Drow.Length = 0 Then
             cbSymbols.Text = "All Symbols"
             LBLMKT.Text = ""
@@ -116,7 +118,7 @@ Partial Public Class frmManagorderGrouped
             Else
                 NeedSpSymbol = True
                 MSymbol = cbSymbols.Text
-                LBLMKT.Text = cbSymbols.SelectedRow.GetCellValue("MarketName").ToString
+                LBLMKT.Text = cbSymbols.SelectedRow.GetCellValue("Market").ToString
             End If
         Catch ex As Exception
         End Try

@@ -114,7 +114,29 @@ namespace Infragistics.Win.UltraWinGrid
         {
             var cm = host.View.BindingContext?[host.View.DataSource, host.View.DataMember] as CurrencyManager;
             if (cm != null) cm.SuspendBinding();
-            try { r.Visible = visible; } finally { if (cm != null) cm.ResumeBinding(); }
+            try
+            {
+                // Mono's DataGridView will not hide the row at its currency manager's position even
+                // while binding is suspended (.NET's will, and the grid filters any row): that row is
+                // hidden as a band, after the grid gives up its current cell there.
+                if (!visible && host.View.CurrentCell != null && host.View.CurrentCell.RowIndex == r.Index) host.View.CurrentCell = null;
+                if (!visible && cm != null && cm.Position == r.Index) HideBand(r); else r.Visible = visible;
+            }
+            finally { if (cm != null) cm.ResumeBinding(); }
+        }
+
+        private static readonly Action<DataGridViewBand, bool> HideBandCall = MakeBandVisibleCall();
+        private static void HideBand(DataGridViewRow r) { HideBandCall(r, false); }
+        private static Action<DataGridViewBand, bool> MakeBandVisibleCall()
+        {
+            var setter = typeof(DataGridViewBand).GetProperty("Visible").GetSetMethod();
+            var m = new System.Reflection.Emit.DynamicMethod("SetBandVisible", null, new[] { typeof(DataGridViewBand), typeof(bool) }, typeof(DataGridViewBand).Module, true);
+            var il = m.GetILGenerator();
+            il.Emit(System.Reflection.Emit.OpCodes.Ldarg_0);
+            il.Emit(System.Reflection.Emit.OpCodes.Ldarg_1);
+            il.Emit(System.Reflection.Emit.OpCodes.Call, setter);
+            il.Emit(System.Reflection.Emit.OpCodes.Ret);
+            return (Action<DataGridViewBand, bool>)m.CreateDelegate(typeof(Action<DataGridViewBand, bool>));
         }
 
         public void Activate()

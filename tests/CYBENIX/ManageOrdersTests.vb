@@ -32,7 +32,9 @@ Public Class ManageOrdersTests
         Next
         form.GetType().GetField("isloading", ClientSession.Flags).SetValue(form, False)
         Dim custodians As Windows.Forms.ComboBox = Member(form, "ComboBox1")
-        custodians.Items.AddRange({"CUST-A", "CUST-B"})
+        For Each c In {"CUST-A", "CUST-B"}
+            custodians.Items.Add(New ZalriVio.Custodians With {.CustodianName = c})
+        Next
         Assert.Equal(3, Shown(ordersGrid).Count)
         custodians.SelectedIndex = 1
         Assert.Equal({"2"}, Shown(ordersGrid).ToArray)
