@@ -17,10 +17,14 @@ Partial Public Class frmNewMaster3
         ' thread (as the pollers do) would otherwise leave that context on the pool thread, and a page
         ' that GetSKPage waits for on this thread would then time out behind that wait.
         WindowsFormsSynchronizationContext.AutoInstall = False
+        ' The designer opens the window maximized, which only a window manager does (not Mono under
+        ' a bare X server): it takes the monitor's working area itself.
+        FixSizeForMonitor2()
     End Sub
 
     Private Sub frmNewMaster3_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         DelayedWork()
+        CheckMyUpdates()
     End Sub
 
     ''' <summary>
@@ -87,6 +91,8 @@ Partial Public Class frmNewMaster3
     ''' </summary>
     Private Sub IntilizeDs()
         Try
+            ' The user's default watchlist template, as Set as Default and the Templates menu save it.
+            Master.WLUserTemplate = GetSetting("NORVAREL", "WLDefault", Master.tmpUserID.ToString, "Black")
             LoadSystemTemplates()
         Catch ex As Exception
             Master.Logger("IntilizeDs", Now, ex.ToString)
