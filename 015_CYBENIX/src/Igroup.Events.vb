@@ -8,10 +8,6 @@ Partial Public Class Igroup
         imgCancelSent = My.Resources.cmdCancel_1
     End Sub
 
-    Private Sub Igroup_SaveLayout4ConsoleEvent() Handles Me.SaveLayout4ConsoleEvent
-        SaveLayOut()
-    End Sub
-
     Private Sub iGridgrouped_AfterColPosChanged(sender As Object, e As AfterColPosChangedEventArgs) Handles iGridgrouped.AfterColPosChanged
         SaveLayOut()
     End Sub
@@ -34,10 +30,5 @@ Partial Public Class Igroup
         ContextMenuStrip1.Tag = Selected_Row_parent.Cells("OrderID").Value
     End Sub
 
-    Private Sub iGridgrouped_Error(sender As Object, e As ErrorEventArgs) Handles iGridgrouped.Error
-        ' The grid shows no dialog of its own; the error goes to the log.
-        e.Cancel = True
-        Master.Logger(Me.Name & ".iGridgrouped", Now, e.ErrorText)
-    End Sub
 End Class
 End Namespace

@@ -33,33 +33,6 @@ Partial Public Class frmManageOrdr2009
         If e.KeyCode.Equals(Keys.Enter) Then cbSymbols_RowSelected(sender, Nothing)
     End Sub
 
-    Private Sub cbSymbols_Leave(sender As Object, e As EventArgs) Handles cbSymbols.Leave
-        ' Text matching no symbol of the box's list (Master.DtSymbols) falls back to "All Symbols".
-        Dim Drow() As DataRow = Master.DtSymbols.Select("Symbol = '" & Trim(cbSymbols.Text).Replace("'", "''") & "'")
-        If Drow.Length = 0 Then
-            cbSymbols.Text = "All Symbols"
-            LBLMKT.Text = ""
-            NeedSpSymbol = False
-            doFilter()
-        End If
-    End Sub
-
-    Private Sub cbSymbols_RowSelected(ByVal sender As Object, ByVal e As RowSelectedEventArgs) Handles cbSymbols.RowSelected
-        Try
-            If cbSymbols.Text = "All Symbols" Or cbSymbols.Text.Length = 0 Then
-                cbSymbols.Text = "All Symbols"
-                NeedSpSymbol = False
-                LBLMKT.Text = ""
-            Else
-                NeedSpSymbol = True
-                MSymbol = cbSymbols.Text
-                LBLMKT.Text = cbSymbols.SelectedRow.GetCellValue("Market").ToString
-            End If
-        Catch ex As Exception
-        End Try
-        doFilter()
-    End Sub
-
     Private Sub cboGroupID_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboGroupID.SelectedIndexChanged
         NeedSpGroup = cboGroupID.SelectedIndex > 0
         MGroupId = cboGroupID.Text

@@ -7,14 +7,8 @@ Namespace CYBENIX
 Partial Public Class frmManagorderGrouped
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Reloads every order from the server (as the main window's refresh does); the waiting circle
-    ''' shows until MasterAPIConnection raises HideManageOrdersWaitting.
-    ''' </summary>
-    Private Sub cmdRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRefresh.Click, UltraButton1.Click
-        cmdRefresh.Enabled = False
-        ShowWaiting()
-        Master.objMasterAPIConnection.ForceRefreshingOrdersOnFilterForCustomer()
+    Private Sub UltraButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UltraButton1.Click
+        cmdRefresh_Click(sender, e)
     End Sub
 
     ''' <summary>Shows the rejected orders and reloads them all.</summary>
@@ -36,14 +30,6 @@ Partial Public Class frmManagorderGrouped
         If isShowing Then ShowWaiting()
     End Sub
 
-    Private Sub IgroupMaster_InSort() Handles IgroupMaster.InSort
-        inSort = True
-    End Sub
-
-    Private Sub IgroupMaster_DoneSort() Handles IgroupMaster.DoneSort
-        inSort = False
-    End Sub
-
     Private Sub IgroupMaster_EnableBtn(ByVal ok As Boolean) Handles IgroupMaster.EnableBtn
         cmdCancelAll.Enabled = ok
         btnModifySelected.Enabled = ok
@@ -60,31 +46,8 @@ Partial Public Class frmManagorderGrouped
         doFilter()
     End Sub
 
-    Private Sub txtInvestorNumber_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtInvestorNumber.Leave
-        txtInvestorNumber_ValueChanged(sender, e)
-    End Sub
-
-    ''' <summary>Picks a client in the search window, as the historical orders filter does.</summary>
-    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
-        Dim objSearch As New frmSearch
-        objSearch.StartPosition = FormStartPosition.CenterScreen
-        If objSearch.ShowDialog = DialogResult.OK Then
-            txtInvestorNumber.Text = Master.lastselectedUserID
-        End If
-    End Sub
-
     Private Sub checkScroll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkScroll.CheckedChanged
         ForceScroll = checkScroll.Checked
-    End Sub
-
-    Private Sub chkIsBasket_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkIsBasket.CheckedChanged
-        MBasket = chkIsBasket.Checked
-        doFilter()
-    End Sub
-
-    Private Sub chkIsModified_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkIsModified.CheckedChanged
-        MModified = chkIsModified.Checked
-        doFilter()
     End Sub
 
     Private Sub cbSymbols_GotFocus(sender As Object, e As EventArgs) Handles cbSymbols.GotFocus
@@ -96,33 +59,6 @@ Partial Public Class frmManagorderGrouped
 
     Private Sub cbSymbols_KeyDown(sender As Object, e As KeyEventArgs) Handles cbSymbols.KeyDown
         If e.KeyCode.Equals(Keys.Enter) Then cbSymbols_RowSelected(sender, Nothing)
-    End Sub
-
-    Private Sub cbSymbols_Leave(sender As Object, e As EventArgs) Handles cbSymbols.Leave
-        ' Text matching no symbol of the box's list (Master.DtSymbols) falls back to "All Symbols".
-        Dim Drow() As DataRow = Master.DtSymbols.Select("Symbol = '" & Trim(cbSymbols.Text).Replace("'", "''") & "'")
-        If Drow.Length = 0 Then
-            cbSymbols.Text = "All Symbols"
-            LBLMKT.Text = ""
-            NeedSpSymbol = False
-            doFilter()
-        End If
-    End Sub
-
-    Private Sub cbSymbols_RowSelected(ByVal sender As Object, ByVal e As RowSelectedEventArgs) Handles cbSymbols.RowSelected
-        Try
-            If cbSymbols.Text = "All Symbols" Or cbSymbols.Text.Length = 0 Then
-                cbSymbols.Text = "All Symbols"
-                NeedSpSymbol = False
-                LBLMKT.Text = ""
-            Else
-                NeedSpSymbol = True
-                MSymbol = cbSymbols.Text
-                LBLMKT.Text = cbSymbols.SelectedRow.GetCellValue("Market").ToString
-            End If
-        Catch ex As Exception
-        End Try
-        doFilter()
     End Sub
 #End Region
 
@@ -146,30 +82,15 @@ Partial Public Class frmManagorderGrouped
     End Sub
 #End Region
 
-#Region "Export"
-    ''' <summary>Writes the orders that the filters show to an Excel file, as the parent orders window does.</summary>
-    Private Sub PicExportExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicExportExcel.Click
-        Try
-            SaveFileDialog1.Filter = "Excel (*.xlsx)|*.xlsx"
-            SaveFileDialog1.FileName = "ManageOrders-" & Now.ToString("yyyy-MM-dd-HH-mm")
-            If SaveFileDialog1.ShowDialog(Me) = DialogResult.Cancel Then Exit Sub
-            frm.UltraGridExcelExporter1.Export(IgroupMaster.iGridgrouped, SaveFileDialog1.FileName)
-            Process.Start(SaveFileDialog1.FileName)
-        Catch ex As Exception
-        End Try
-    End Sub
-
+    ''' <summary>Writes the orders that the filters show to a PDF file, as the Excel picture does to a workbook.</summary>
     Private Sub PicExportPdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicExportPdf.Click
         Try
-            SaveFileDialog1.Filter = "PDF (*.pdf)|*.pdf"
-            SaveFileDialog1.FileName = "ManageOrders-" & Now.ToString("yyyy-MM-dd-HH-mm")
+            SaveFileDialog1.FileName = "ManageOrders-" & Now.ToString("yyyy-MM-dd-HH-mm") & ".pdf"
             If SaveFileDialog1.ShowDialog(Me) = DialogResult.Cancel Then Exit Sub
             UltraGridDocumentExporter1.Export(IgroupMaster.iGridgrouped, SaveFileDialog1.FileName, GridExportFileFormat.PDF)
-            Process.Start(SaveFileDialog1.FileName)
         Catch ex As Exception
         End Try
     End Sub
-#End Region
 
     Private Sub UltraButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UltraButton2.Click
         HideCompleted()

@@ -49,6 +49,7 @@ Public Class ManageOrdersTests
     End Sub
 
     Private Shared Sub ManageOrdersFiltersOnThePickedSymbolBody()
+        Dim saved = {"objMasterAPIConnection", "NeedSpSymbol", "MSymbol"}.ToDictionary(Function(n) n, Function(n) ClientSession.Master.GetField(n, ClientSession.Flags).GetValue(Nothing))
         Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
         ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
         For Each o In {"11|EMAAR", "12|DIB", "13|EMAAR"}
@@ -62,7 +63,10 @@ Public Class ManageOrdersTests
         Member(form, "cbSymbols").Text = "DIB"
         form.GetType().GetMethod("cbSymbols_RowSelected", ClientSession.Flags).Invoke(form, New Object() {Nothing, Nothing})
         Assert.Equal({"12"}, Shown(grid).ToArray)
-
         form.Dispose()
+        ' The next tests in this domain find the order state as it was.
+        For Each kv In saved
+            ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
+        Next
     End Sub
 End Class
