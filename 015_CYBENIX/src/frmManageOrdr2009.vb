@@ -173,6 +173,8 @@ Partial Public Class frmManageOrdr2009
             combMarket.DataSource = Master.MyMarketsForManageOrder
             combMarket.DisplayMember = "MarketSymbol"
             combMarket.Text = "All Markets"
+            ' Binding raised SelectedIndexChanged with the list's type name as its text.
+            Master.NeedSPMkt = False
             cboGroupID.DataSource = Master.objTickerAllForManageOrder.Groups
             cboGroupID.DisplayMember = "GName"
             combPlacedBy.DataSource = Master.objTickerAllForManageOrder.DtBrokers
@@ -230,8 +232,8 @@ Partial Public Class frmManageOrdr2009
     End Sub
 
     Sub DoGetDatainitially()
-
-
+        ' The orders that MasterAPIConnection keeps, as the one-order window shows them.
+        If Master.objMasterAPIConnection IsNot Nothing Then iGrid1.DataSource = Master.objMasterAPIConnection.OrderList
     End Sub
 
     Private Sub cmdRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRefresh.Click

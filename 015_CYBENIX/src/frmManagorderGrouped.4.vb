@@ -238,7 +238,7 @@ Partial Public Class frmManagorderGrouped
     End Try
   End Sub
 
-  Private Sub cmdtopdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTopdf.Click, PicExportPdf.Click
+  Private Sub cmdtopdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTopdf.Click
     Dim myorders As String
     Try
 
