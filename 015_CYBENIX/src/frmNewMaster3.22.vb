@@ -449,6 +449,9 @@ a1:
                         ' runs more than once.
                         RemoveHandler Master.objMasterAPIConnection.PortfolioReady, AddressOf UczPositions1.GetPositions
                         AddHandler Master.objMasterAPIConnection.PortfolioReady, AddressOf UczPositions1.GetPositions
+                        RemoveHandler Master.objMasterAPIConnection.NameReady, AddressOf catchname
+                        AddHandler Master.objMasterAPIConnection.NameReady, AddressOf catchname
+                        AddHandler Master.objMasterAPIConnection.NewOrders, AddressOf DoExecutions
                     Catch ex As Exception
                     End Try
                 Catch ex As Exception

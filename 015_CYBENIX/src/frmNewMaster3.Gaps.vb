@@ -175,10 +175,47 @@ Partial Public Class frmNewMaster3
         GetSKPage(ServerPath & "/api/MarketWatchActionAPI.php?mode=1&showstatus=2&tickerId=" & ToolStripUltraCombo.TickerId, False, "", 0, "", "", "", 10000, False, False)
     End Sub
 
-    ''' <summary>Shows the chosen client's name and balance on the toolbar (an empty record clears them).</summary>
+    ''' <summary>
+    ''' Shows the chosen client's name, balance and sub-accounts (TLAccs) on the toolbar (an empty record
+    ''' clears them); the client becomes the mapped user, whose executions the executions pane shows.
+    ''' MasterAPIConnection raises NameReady off the UI thread.
+    ''' </summary>
     Private Sub catchname(ByVal username As MasterAPIConnection.userData)
+        If InvokeRequired Then
+            If IsHandleCreated Then BeginInvoke(New Action(Of MasterAPIConnection.userData)(AddressOf catchname), username)
+            Exit Sub
+        End If
+        Master.mappedUserId = username.UserId
         TlAccountName.Text = username.Username
+        TLlblNAme.Text = username.Username
         TlAccValue.Text = username.Balnce
+        TLAccs.DropDownItems.Clear()
+        For Each s As String In If(username.subUsers, "").Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+            TLAccs.DropDownItems.Add(s.Split(","c).Last)
+        Next
+        DoExecutions()
+    End Sub
+
+    Private ExecutionsTotals As New UCZ_ExecutionsTotals
+
+    ''' <summary>
+    ''' The executions pane: its grid keeps the mapped client's executed orders (Igroup.DoFilterCompleted), and
+    ''' its totals and daily totals (DsTotals) are those of the symbol of the grid's active row, else of its
+    ''' first shown one, filled by UCZ_ExecutionsTotals.DoCalcs as the market-making window fills its own.
+    ''' Runs when the client is named, when the orders change (NewOrders, off the UI thread) and when the pane
+    ''' is first shown (the grid filters once it has a handle).
+    ''' </summary>
+    Private Sub DoExecutions() Handles IgroupComp.HandleCreated
+        If InvokeRequired Then
+            If IsHandleCreated Then BeginInvoke(New Action(AddressOf DoExecutions))
+            Exit Sub
+        End If
+        IgroupComp.DoFilterCompleted()
+        Dim r As Infragistics.Win.UltraWinGrid.UltraGridRow = If(IgroupComp.iGridgrouped.ActiveRow, IgroupComp.iGridgrouped.Rows.FirstOrDefault(Function(x) Not x.IsFilteredOut))
+        If r Is Nothing Then Exit Sub
+        If r.ParentRow IsNot Nothing Then r = r.ParentRow
+        ExecutionsTotals.DsTotals = DsTotals
+        ExecutionsTotals.DoCalcs(Master.mappedUserId, r.Cells("Symbol").Value.ToString, r.Cells("Mkt").Value.ToString)
     End Sub
 
     ''' <summary>Back in tabbed view: the tab group keeps its room after the tabs (as the new-chart tab button sets it).</summary>

@@ -32,7 +32,7 @@ namespace Infragistics.Win.UltraWinDataSource
             get
             {
                 if (DefaultValue != null) return DefaultValue;
-                return DataType.IsValueType ? Activator.CreateInstance(DataType) : null;
+                return DataType.IsValueType ? Activator.CreateInstance(DataType) : DBNull.Value;
             }
         }
     }
@@ -151,10 +151,11 @@ namespace Infragistics.Win.UltraWinDataSource
         public void SetCellValue(UltraDataColumn column, object value) { SetValue(column.Index, value); PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(column.Key)); }
         public void SetCellValue(int columnIndex, object value) { SetCellValue(band.Columns[columnIndex], value); }
 
+        /// <summary>A cell set to null holds DBNull, as an unset one reads.</summary>
         private void SetValue(int i, object value)
         {
             while (values.Count <= i) values.Add(NoValue);
-            values[i] = value;
+            values[i] = value ?? DBNull.Value;
         }
 
         /// <summary>The rows of the row's child band (by index or key), made when first asked for.</summary>

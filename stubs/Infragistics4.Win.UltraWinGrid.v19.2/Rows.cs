@@ -113,8 +113,12 @@ namespace Infragistics.Win.UltraWinGrid
         private void SetVisible(DataGridViewRow r, bool visible)
         {
             var cm = host.View.BindingContext?[host.View.DataSource, host.View.DataMember] as CurrencyManager;
+            // Mono hides no row at the currency manager's position, suspended or not: the position first
+            // moves to another shown row (with none left, that one row stays shown).
+            if (!visible && cm != null && cm.Position == r.Index)
+                foreach (DataGridViewRow o in host.View.Rows) if (o.Index != r.Index && o.Visible) { cm.Position = o.Index; break; }
             if (cm != null) cm.SuspendBinding();
-            try { r.Visible = visible; } finally { if (cm != null) cm.ResumeBinding(); }
+            try { r.Visible = visible; } catch (InvalidOperationException) { } finally { if (cm != null) cm.ResumeBinding(); }
         }
 
         public void Activate()

@@ -636,7 +636,7 @@
             Next
         End Sub
 
-        ''' <summary>One "Order|*|..." line of 60 fields; ext 0 is the order itself, ext n its n-th fill.</summary>
+        ''' <summary>One "Order|*|..." line of 60 fields (its date as the client writes one, dd/MM/yy HH:mm:ss); ext 0 is the order itself, ext n its n-th fill.</summary>
         Private Function OrderLine(o As Order, ext As Integer) As String
             Dim t = S.FindTicker(o.TickerId), m = S.MarketOf(t), owner = S.FindUser(o.UserId)
             Dim broker = If(owner.BrokerId > 0, S.FindUser(owner.BrokerId), owner)
@@ -644,8 +644,8 @@
             Dim isFill = ext > 0
             Dim qty = If(isFill, o.Fills(ext - 1).Key, o.Qty)
             Dim px = If(isFill, o.Fills(ext - 1).Value, o.Price)
-            Dim f As String() = {"Order", Dt(o.Created), o.UserId.ToString, o.Id.ToString, ext.ToString, o.Side.ToString, t.Id.ToString, N(qty), N(px), m.Symbol,
-                broker.UserName, "MO" & o.Id, If(isFill, "T" & o.Id & "-" & ext, ""), If(isFill, "1", "0"), "0", If(o.Status = "Rejected", "1", "0"),
+            Dim f As String() = {"Order", o.Created.ToString("dd/MM/yy HH:mm:ss", CultureInfo.InvariantCulture), o.UserId.ToString, o.Id.ToString, ext.ToString, o.Side.ToString, t.Id.ToString, N(qty), N(px), m.Symbol,
+                broker.UserName, "MO" & o.Id, If(isFill, "T" & o.Id & "-" & ext, ""), If(isFill OrElse o.Status = "Completed", "1", "0"), "0", If(o.Status = "Rejected", "1", "0"),
                 If(o.Status = "Cancelled" AndAlso Not isFill, "1", "0"), If(o.Modified, "1", "0"), If(o.Status = "Pending" OrElse o.Status = "Suspended", "1", "0"),
                 If(o.Status = "Cancelled" OrElse o.Status = "Rejected", "1", "0"), "A", owner.NameEn, o.SubUserId, If(o.Status = "Suspended", "1", "0"),
                 o.CustodianId, o.ExpiryId, o.InstructionId, o.ExpiryDays, o.MaxFloor, o.MinQty, N(o.Qty), N(o.StopPx), "0", t.Description, t.ArName, t.Symbol, m.Symbol, "",

@@ -35,15 +35,16 @@ Public Class ClientSession
     End Function
 
     ''' <summary>Types user, password, server and port into the login form and runs cmdok_Click up to its first await.</summary>
-    Public Shared Function SignIn(httpPort As Integer) As Windows.Forms.Form
+    Public Shared Function SignIn(httpPort As Integer, Optional user As String = "demo", Optional password As String = "demo123") As Windows.Forms.Form
         ' As the main window's Load does under Mono: no form installs its synchronization context on a pool
         ' thread, where a web request's continuation would wait for a message loop that never runs.
         Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False
         Dim login As Windows.Forms.Form = Activator.CreateInstance(App.GetType("CYBENIX.frmLognew"))
         Dim ctl = Function(name As String) CType(login.GetType().GetProperty(name, Flags).GetValue(login), Windows.Forms.Control)
-        ctl("txtUserName").Text = "demo"
-        ctl("txtPassword").Text = "demo123"
+        ctl("txtUserName").Text = user
+        ctl("txtPassword").Text = password
         ctl("cboClientServer").Text = "127.0.0.1"
+        ctl("txtServerIP").Text = "127.0.0.1" ' a broker's server box
         ctl("txtPort").Text = httpPort.ToString
         login.GetType().GetMethod("cmdok_Click", Flags).Invoke(login, New Object() {Nothing, Nothing})
         ' The sign-in is done when cmdok_Click first awaits; the rest (reference data, then the
