@@ -47,7 +47,8 @@ Public Class UCZCashCntrl
     ''' <summary>Shows the balances of a portdata (id, name, cash table) on the grid's thread.</summary>
     Public Sub doPortFromConsole(ByVal obj As Object)
         If CashGrid.InvokeRequired Then
-            CashGrid.BeginInvoke(New Action(Of Object)(AddressOf doPortFromConsole), obj)
+            ' After the window closes the grid has no handle to post to (the balances keep coming).
+            If CashGrid.IsHandleCreated Then CashGrid.BeginInvoke(New Action(Of Object)(AddressOf doPortFromConsole), obj)
             Exit Sub
         End If
         Dim p As frmConsol4.portdata = CType(obj, frmConsol4.portdata)

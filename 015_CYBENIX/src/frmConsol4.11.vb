@@ -334,17 +334,18 @@ Skipp3:
         While iG2.MoveNext
 
             Dim r As UltraGridRow = iG2.Current
-            If r.Cells("TickerID").Value.ToString = Tid Then
+            ' An empty cell (no value at all) reads as "".
+            If Convert.ToString(r.Cells("TickerID").Value) = Tid Then
                 ' Empty custodian cells are set to "0" so they can match the "0" used for a
                 ' missing custodian. Off the UI thread the write is posted and lands later.
-                If r.Cells("CustodianID").Value.ToString = "" Then
+                If Convert.ToString(r.Cells("CustodianID").Value) = "" Then
                     RaiseEvent UpdateHoldingGridCellValue(r.Cells("CustodianID"))
                 End If
             End If
-            If r.Cells("subuserid").Value.ToString = SubId And r.Cells("TickerID").Value.ToString = Tid _
-            And r.Cells("CustodianID").Value.ToString = Custodian Then
+            If Convert.ToString(r.Cells("subuserid").Value) = SubId And Convert.ToString(r.Cells("TickerID").Value) = Tid _
+            And Convert.ToString(r.Cells("CustodianID").Value) = Custodian Then
                 flag = True
-                Dim qty As String = r.Cells("Qty").Value.ToString.Replace(",", "")
+                Dim qty As String = Convert.ToString(r.Cells("Qty").Value).Replace(",", "")
                 ' A matching holding that is zero, or has the same sign as the order side, returns
                 ' False at once. Only opposite-signed matches leave flag set.
                 If Val(qty) >= 0 And BuySell = "1" Then

@@ -63,13 +63,16 @@ Partial Public Class frmConsol4
     End Sub
 
     Private Async Sub TheNewSub()
-        If RunTradeConsoleWithCommandConsole Then
-            ' Create a new console (Windows Standard)
-            AllocConsole()
-        Else
-            ' hide console if any
-            FreeConsole()
-        End If
+        Try
+            If RunTradeConsoleWithCommandConsole Then
+                ' Create a new console (Windows Standard)
+                AllocConsole()
+            Else
+                ' hide console if any
+                FreeConsole()
+            End If
+        Catch ex As Exception ' kernel32 is Windows only
+        End Try
 
         Try
             Await Task.Run(Sub()

@@ -1,0 +1,58 @@
+Imports Xunit
+
+Public Class ConsoleCommissionTests
+    Private Shared Function Member(o As Object, name As String) As Object
+        Dim f = o.GetType().GetField(name, ClientSession.Flags)
+        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
+    End Function
+
+    Private Shared Sub Pump(seconds As Double)
+        Dim until As DateTime = Now.AddSeconds(seconds)
+        While Now < until
+            Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ' Job: the advanced console (frmConsol4) shows the commission that the server computes for the
+    ' typed order (DoComm, CalculateCommissionAPI), with the client's holdings listed beside it.
+    <Fact>
+    Public Sub ConsoleShowsTheServersCommission()
+        ' A domain of its own: the main window that the console reads stays out of the other tests' way.
+        TestDomain.Run(TestDomain.Create("CYBENIX-console", "CYBENIX.exe.config"), GetType(ConsoleCommissionTests), "ConsoleShowsTheServersCommissionBody")
+    End Sub
+
+    Private Shared Sub ConsoleShowsTheServersCommissionBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim login = ClientSession.SignIn(httpPort)
+            login.GetType().GetField("cancellogin", ClientSession.Flags).SetValue(login, False)
+            ClientSession.WaitLoginEnd(login)
+            Pump(10)
+            ' The advanced console, its symbol chosen in the symbol box.
+            Dim frm As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol4"))
+            frm.Show()
+            Pump(5)
+            Member(Member(frm, "cbSymbols"), "UltraTextEditor1").Text = "EMAAR"
+            Pump(2)
+            Member(frm, "cbSymbols").SearchForID("101")
+            Pump(3)
+            frm.thrdFilling() ' its quote row, as FillAndConnectWL fills it once the box is left
+            Pump(3)
+            Assert.True(Member(frm, "Holding").Rows.Count > 0) ' the client's holdings beside it
+            Member(frm, "txtUName").Text = "1001"
+            Member(frm, "txtqty").Text = "1000"
+            Member(frm, "txtPrice").Text = "8.00"
+            ' Typing them asks the server (DoComm on its own thread): 0.15 % of 8,000, at least 10.
+            Dim until As DateTime = Now.AddSeconds(10)
+            While Member(frm, "lblCom").Text = "" AndAlso Now < until
+                Pump(0.2)
+            End While
+            Assert.Equal("12.00", Member(frm, "lblCom").Text)
+            frm.Close()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+End Class
