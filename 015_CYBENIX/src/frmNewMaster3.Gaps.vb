@@ -191,7 +191,7 @@ Partial Public Class frmNewMaster3
         TlAccValue.Text = username.Balnce
         TLAccs.DropDownItems.Clear()
         For Each s As String In If(username.subUsers, "").Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
-            TLAccs.DropDownItems.Add(s.Split(","c).Last)
+            If s.Split(","c).Length > 1 Then TLAccs.DropDownItems.Add(s.Split(","c)(1)) ' "id,name"
         Next
         DoExecutions()
     End Sub

@@ -149,6 +149,8 @@
                     Dim pick = qs(New Random().Next(qs.Count))
                     Return Text(pick(1) & "," & pick(2))
                 Case "systemalertsapi.php" : Return Text(String.Join(Environment.NewLine, S.Alerts.Select(Function(a) a(2) & "|" & a(0) & "|" & a(1) & "|1")))
+                Case "newsrssapi.php" ' the news bar's feed (NewsFeed.ini): the system alerts as RSS headlines, newest first
+                    Return Xml("<rss version=""2.0""><channel><title>News</title>" & String.Join("", S.Alerts.AsEnumerable.Reverse.Select(Function(a) "<item><title>" & X(a(2)) & "</title><link></link><pubDate>" & X(a(1)) & "</pubDate></item>")) & "</channel></rss>")
 
             ' ---- orders ----
                 Case "newordertoken.php", "generatetoken.php"
