@@ -26,10 +26,12 @@ Public Class ConsoleCommissionTests
         Dim httpPort As Integer
         Dim server = ClientSession.StartServer(httpPort)
         Try
-            Dim login = ClientSession.SignIn(httpPort)
-            login.GetType().GetField("cancellogin", ClientSession.Flags).SetValue(login, False)
-            ClientSession.WaitLoginEnd(login)
-            Pump(10)
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            ' What the login makes next, not shown (under Mono a main window shown in a second domain, as
+            ' ExecutionsPaneTests shows one, stops the first one's).
+            For Each kv In {"objfrmConnectionManager=FrmConnectionManager", "objMasterAPIConnection=MasterAPIConnection", "frm=frmNewMaster3"}
+                ClientSession.Master.GetField(kv.Split("="c)(0), ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX." & kv.Split("="c)(1))))
+            Next
             ' The advanced console, its symbol chosen in the symbol box.
             Dim frm As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol4"))
             frm.Show()
