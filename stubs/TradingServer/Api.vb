@@ -153,6 +153,8 @@
                     Dim pick = qs(New Random().Next(qs.Count))
                     Return Text(pick(1) & "," & pick(2))
                 Case "systemalertsapi.php" : Return Text(String.Join(Environment.NewLine, S.Alerts.Where(Function(a) a.Length < 4 OrElse S.MayActFor(u, CInt(a(3)))).Select(Function(a) a(2) & "|" & a(0) & "|" & a(1) & "|1")))
+                Case "newsrssapi.php" ' the news bar's feed (NewsFeed.ini): the system alerts as RSS headlines, newest first
+                    Return Xml("<rss version=""2.0""><channel><title>News</title>" & String.Join("", S.Alerts.AsEnumerable.Reverse.Select(Function(a) "<item><title>" & X(a(2)) & "</title><link></link><pubDate>" & X(a(1)) & "</pubDate></item>")) & "</channel></rss>")
 
             ' ---- orders ----
                 Case "newordertoken.php", "generatetoken.php"
@@ -686,7 +688,7 @@
             Next
         End Sub
 
-        ''' <summary>One "Order|*|..." line of 60 fields; ext 0 is the order itself, ext n its n-th fill.</summary>
+        ''' <summary>One "Order|*|..." line of 60 fields (its date as the client writes one, dd/MM/yy HH:mm:ss); ext 0 is the order itself, ext n its n-th fill.</summary>
         Private Function OrderLine(o As Order, ext As Integer) As String
             Dim t = S.FindTicker(o.TickerId), m = S.MarketOf(t), owner = S.FindUser(o.UserId)
             Dim broker = If(owner.BrokerId > 0, S.FindUser(owner.BrokerId), owner)
@@ -695,7 +697,7 @@
             Dim qty = If(isFill, o.Fills(ext - 1).Key, o.Qty - o.FilledQty)   ' ext 0 carries the open rest, each fill its own quantity
             Dim px = If(isFill, o.Fills(ext - 1).Value, o.Price)
             Dim live = o.Status = "Pending" OrElse o.Status = "Suspended"
-            Dim f As String() = {"Order", Dt(o.Created), o.UserId.ToString, o.Id.ToString, ext.ToString, o.Side.ToString, t.Id.ToString, N(qty), N(px), m.Symbol,
+            Dim f As String() = {"Order", o.Created.ToString("dd/MM/yy HH:mm:ss", CultureInfo.InvariantCulture), o.UserId.ToString, o.Id.ToString, ext.ToString, o.Side.ToString, t.Id.ToString, N(qty), N(px), m.Symbol,
                 broker.UserName, "MO" & o.Id, If(isFill, "T" & o.Id & "-" & ext, ""), If(isFill OrElse o.Status = "Completed", "1", "0"), "0", If(o.Status = "Rejected", "1", "0"),
                 If(o.Status = "Cancelled" AndAlso Not isFill, "1", "0"), If(live, "E", "0"), If(live, "C", "0"),
                 If(o.Status = "Cancelled" OrElse o.Status = "Rejected", "R", "0"), "A", owner.NameEn, o.SubUserId, If(o.Status = "Suspended", "1", "0"),
