@@ -18,6 +18,43 @@ Public Class ClientSession
     Public Shared ReadOnly App As Assembly = Assembly.Load("CYBENIX")
     Public Shared ReadOnly Master As Type = App.GetType("CYBENIX.Master")
 
+    ''' <summary>A field or property of the program's object, as its own code reads it.</summary>
+    Public Shared Function Member(o As Object, name As String) As Object
+        Dim f = o.GetType().GetField(name, Flags)
+        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, Flags).GetValue(o))
+    End Function
+
+    ''' <summary>Lets the program's timers and awaits run on this thread for a while.</summary>
+    Public Shared Sub Pump(seconds As Double)
+        Dim until As DateTime = Now.AddSeconds(seconds)
+        While Now < until
+            Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Runs an action while every modal window (a confirmation, the server's answer) is answered Yes, and lets its
+    ''' awaits come back until done (at most 20 s; 2 s when not given).</summary>
+    Public Shared Sub AnsweringYes(action As Action, Optional done As Func(Of Boolean) = Nothing)
+        Dim answer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub()
+                                    For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray
+                                        If f.Modal Then f.DialogResult = Windows.Forms.DialogResult.Yes
+                                    Next
+                                End Sub
+        answer.Start()
+        Try
+            action()
+            Dim until = Now.AddSeconds(If(done Is Nothing, 2, 20))
+            While Now < until AndAlso (done Is Nothing OrElse Not done())
+                Windows.Forms.Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+        Finally
+            answer.Stop()
+        End Try
+    End Sub
+
     Private Shared Function FreePort() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()

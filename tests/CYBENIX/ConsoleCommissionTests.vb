@@ -1,19 +1,6 @@
 Imports Xunit
 
 Public Class ConsoleCommissionTests
-    Private Shared Function Member(o As Object, name As String) As Object
-        Dim f = o.GetType().GetField(name, ClientSession.Flags)
-        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
-    End Function
-
-    Private Shared Sub Pump(seconds As Double)
-        Dim until As DateTime = Now.AddSeconds(seconds)
-        While Now < until
-            Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
-
     ' Job: the advanced console (frmConsol4) shows the commission that the server computes for the
     ' typed order (DoComm, CalculateCommissionAPI), with the client's holdings listed beside it.
     <Fact>
@@ -35,23 +22,23 @@ Public Class ConsoleCommissionTests
             ' The advanced console, its symbol chosen in the symbol box.
             Dim frm As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol4"))
             frm.Show()
-            Pump(5)
-            Member(Member(frm, "cbSymbols"), "UltraTextEditor1").Text = "EMAAR"
-            Pump(2)
-            Member(frm, "cbSymbols").SearchForID("101")
-            Pump(3)
+            ClientSession.Pump(5)
+            ClientSession.Member(ClientSession.Member(frm, "cbSymbols"), "UltraTextEditor1").Text = "EMAAR"
+            ClientSession.Pump(2)
+            ClientSession.Member(frm, "cbSymbols").SearchForID("101")
+            ClientSession.Pump(3)
             frm.thrdFilling() ' its quote row, as FillAndConnectWL fills it once the box is left
-            Pump(3)
-            Assert.True(Member(frm, "Holding").Rows.Count > 0) ' the client's holdings beside it
-            Member(frm, "txtUName").Text = "1001"
-            Member(frm, "txtqty").Text = "1000"
-            Member(frm, "txtPrice").Text = "8.00"
+            ClientSession.Pump(3)
+            Assert.True(ClientSession.Member(frm, "Holding").Rows.Count > 0) ' the client's holdings beside it
+            ClientSession.Member(frm, "txtUName").Text = "1001"
+            ClientSession.Member(frm, "txtqty").Text = "1000"
+            ClientSession.Member(frm, "txtPrice").Text = "8.00"
             ' Typing them asks the server (DoComm on its own thread): 0.15 % of 8,000, at least 10.
             Dim until As DateTime = Now.AddSeconds(10)
-            While Member(frm, "lblCom").Text = "" AndAlso Now < until
-                Pump(0.2)
+            While ClientSession.Member(frm, "lblCom").Text = "" AndAlso Now < until
+                ClientSession.Pump(0.2)
             End While
-            Assert.Equal("12.00", Member(frm, "lblCom").Text)
+            Assert.Equal("12.00", ClientSession.Member(frm, "lblCom").Text)
             frm.Close()
         Finally
             server.Kill()

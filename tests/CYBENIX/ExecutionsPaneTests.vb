@@ -1,29 +1,16 @@
 Imports Xunit
 
 Public Class ExecutionsPaneTests
-    Private Shared Function Member(o As Object, name As String) As Object
-        Dim f = o.GetType().GetField(name, ClientSession.Flags)
-        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
-    End Function
-
-    Private Shared Sub Pump(seconds As Double)
-        Dim until As DateTime = Now.AddSeconds(seconds)
-        While Now < until
-            Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
-
     ''' <summary>Places an order for client 1001 from the classic console, as OrderTests does.</summary>
     Private Shared Function Place(price As String) As Integer
         Dim console As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol3"))
         For Each kv In {"BuySell=1", "CustomerNumber=1001", "TickerId=101", "Expiry=1", "ExpireDay=0", "Instruction=0", "OrderSource=1", "custodian=0"}
             console.GetType().GetField(kv.Split("="c)(0), ClientSession.Flags).SetValue(console, kv.Split("="c)(1))
         Next
-        Member(console, "txtqty").Text = "100"
-        Member(console, "txtPrice").Text = price
+        ClientSession.Member(console, "txtqty").Text = "100"
+        ClientSession.Member(console, "txtPrice").Text = price
         console.GetType().GetMethod("doExecuteorderREST", ClientSession.Flags).Invoke(console, Nothing)
-        Return CInt(ClientSession.Master.GetMethod("GetPlaceOrderResponse").Invoke(Nothing, New Object() {Member(console, "Response")}).OrderId)
+        Return CInt(ClientSession.Master.GetMethod("GetPlaceOrderResponse").Invoke(Nothing, New Object() {ClientSession.Member(console, "Response")}).OrderId)
     End Function
 
     ' Job: in the main window, the executions pane (IgroupComp) lists only the named client's
@@ -45,9 +32,9 @@ Public Class ExecutionsPaneTests
             login.GetType().GetField("cancellogin", ClientSession.Flags).SetValue(login, False)
             ClientSession.WaitLoginEnd(login)
             Dim main As Object = ClientSession.Master.GetField("frm", ClientSession.Flags).GetValue(Nothing)
-            Pump(10)
+            ClientSession.Pump(10)
             ' The user opens the executions pane (its tab in the docked area).
-            Dim pane As Windows.Forms.Control = Member(main, "IgroupComp")
+            Dim pane As Windows.Forms.Control = ClientSession.Member(main, "IgroupComp")
             While Not TypeOf pane Is Windows.Forms.TabPage
                 pane = pane.Parent
             End While
@@ -55,15 +42,15 @@ Public Class ExecutionsPaneTests
             Dim filled As Integer = Place("8.25")
             Place("8.00") ' stays pending
             ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).GetValue(Nothing).GetUserInfo("1001", False)
-            Pump(15)
-            Dim grid As Object = Member(Member(main, "IgroupComp"), "iGridgrouped")
+            ClientSession.Pump(15)
+            Dim grid As Object = ClientSession.Member(ClientSession.Member(main, "IgroupComp"), "iGridgrouped")
             Dim shown As New List(Of Integer)
             For Each r In grid.Rows
                 If Not r.IsFilteredOut Then shown.Add(CInt(r.Cells(3).Value))
             Next
             Assert.Equal({filled}, shown.ToArray)
             ' The filled 100 at 8.25: a row of the symbol and the total, overall and of the day.
-            Dim ds As Data.DataSet = Member(main, "DsTotals")
+            Dim ds As Data.DataSet = ClientSession.Member(main, "DsTotals")
             For Each t In {"DtTotals", "DtDailyTotals"}
                 Assert.Equal({"EMAAR 825.0", "Total 825.0"}, ds.Tables(t).Rows.Cast(Of Data.DataRow).Select(Function(x) x(0) & " " & x(2)).ToArray)
             Next

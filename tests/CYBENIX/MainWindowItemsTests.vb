@@ -2,13 +2,8 @@ Imports System.Windows.Forms
 Imports Xunit
 
 Public Class MainWindowItemsTests
-    Private Shared Function Member(o As Object, name As String) As Object
-        Dim f = o.GetType().GetField(name, ClientSession.Flags)
-        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
-    End Function
-
     Private Shared Sub Click(frm As Object, handler As String, item As String)
-        frm.GetType().GetMethod(handler, ClientSession.Flags).Invoke(frm, New Object() {Member(frm, item), EventArgs.Empty})
+        frm.GetType().GetMethod(handler, ClientSession.Flags).Invoke(frm, New Object() {ClientSession.Member(frm, item), EventArgs.Empty})
     End Sub
 
     Private Shared Function OpenForm(typeName As String) As Form
@@ -42,7 +37,7 @@ Public Class MainWindowItemsTests
                                         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
                                             If f.Modal AndAlso f.GetType().Name = "FrmOutofMDI" Then
                                                 title = f.Text
-                                                url = CStr(Member(f, "myurl"))
+                                                url = CStr(ClientSession.Member(f, "myurl"))
                                                 f.Close()
                                             End If
                                         Next
@@ -50,7 +45,7 @@ Public Class MainWindowItemsTests
             answer.Start()
             Click(main, "GainLossReportToolStripMenuItem_Click", "GainLossReportToolStripMenuItem")
             answer.Stop()
-            Assert.Equal(CStr(Member(Member(main, "GainLossReportToolStripMenuItem"), "Text")), title)
+            Assert.Equal(CStr(ClientSession.Member(ClientSession.Member(main, "GainLossReportToolStripMenuItem"), "Text")), title)
             Assert.StartsWith("http://127.0.0.1:" & httpPort & "/clients/gain_loss_report.php?", url)
         Finally
             server.Kill()
@@ -79,7 +74,7 @@ Public Class MainWindowItemsTests
             Click(main, "ManageOrdersToolStripMenuItem_Click", "ManageOrdersToolStripMenuItem")
             Dim manage As Form = OpenForm("frmManagorderGrouped")
             Assert.NotNull(manage)
-            Dim grid As Object = Member(Member(manage, "IgroupMaster"), "iGridgrouped")
+            Dim grid As Object = ClientSession.Member(ClientSession.Member(manage, "IgroupMaster"), "iGridgrouped")
             Dim ids As New List(Of String)
             For Each r In grid.Rows
                 ids.Add(CStr(r.Cells("OrderID").Value))

@@ -2,11 +2,6 @@ Imports System.Windows.Forms
 Imports Xunit
 
 Public Class ManageOrdersFilterTests
-    Private Shared Function Member(o As Object, name As String) As Object
-        Dim f = o.GetType().GetField(name, ClientSession.Flags)
-        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
-    End Function
-
     ' Job: choosing a symbol in the grouped Manage Orders window's symbol box leaves only that symbol's orders.
     <Fact>
     Public Sub GroupedSymbolBoxNarrowsTheOrders()
@@ -32,13 +27,13 @@ Public Class ManageOrdersFilterTests
 
             Dim shown = Function()
                             Dim symbols As New List(Of String)
-                            For Each r In Member(Member(manage, "IgroupMaster"), "iGridgrouped").Rows
+                            For Each r In ClientSession.Member(ClientSession.Member(manage, "IgroupMaster"), "iGridgrouped").Rows
                                 If Not r.IsFilteredOut Then symbols.Add(CStr(r.Cells("Symbol").Value))
                             Next
                             Return symbols
                         End Function
             Assert.Contains("DIB", shown()) ' demo's pending order 5001
-            Member(manage, "cbSymbols").Text = "EMAAR"
+            ClientSession.Member(manage, "cbSymbols").Text = "EMAAR"
             manage.GetType().GetMethod("cbSymbols_RowSelected", ClientSession.Flags).Invoke(manage, New Object() {Nothing, Nothing})
             Assert.DoesNotContain("DIB", shown())
             manage.Close()

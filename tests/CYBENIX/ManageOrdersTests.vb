@@ -1,11 +1,6 @@
 Imports Xunit
 
 Public Class ManageOrdersTests
-    Private Shared Function Member(o As Object, name As String) As Object
-        Dim f = o.GetType().GetField(name, ClientSession.Flags)
-        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
-    End Function
-
     Private Shared Function Shown(grid As Object) As List(Of String)
         Dim l As New List(Of String)
         For Each r In grid.Rows
@@ -22,16 +17,16 @@ Public Class ManageOrdersTests
 
     Private Shared Sub GroupedManageOrdersFiltersOnTheCustodianBody()
         Dim form As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManagorderGrouped"))
-        Dim orders As Object = Member(form, "IgroupMaster")
-        Dim data As Object = Member(orders, "UltraDataGrouped")
-        Dim ordersGrid As Object = Member(orders, "iGridgrouped")
+        Dim orders As Object = ClientSession.Member(form, "IgroupMaster")
+        Dim data As Object = ClientSession.Member(orders, "UltraDataGrouped")
+        Dim ordersGrid As Object = ClientSession.Member(orders, "iGridgrouped")
         For Each o In {"1|CUST-A", "2|CUST-B", "3|CUST-A"}
             Dim row = data.Rows.Add()
             row("OrderID") = o.Split("|"c)(0)
             row("CustodianName") = o.Split("|"c)(1)
         Next
         form.GetType().GetField("isloading", ClientSession.Flags).SetValue(form, False)
-        Dim custodians As Windows.Forms.ComboBox = Member(form, "ComboBox1")
+        Dim custodians As Windows.Forms.ComboBox = ClientSession.Member(form, "ComboBox1")
         For Each c In {"CUST-A", "CUST-B"}
             custodians.Items.Add(New ZalriVio.Custodians With {.CustodianName = c})
         Next
@@ -58,9 +53,9 @@ Public Class ManageOrdersTests
         Dim form As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
         form.GetType().GetMethod("DoGetDatainitially", ClientSession.Flags).Invoke(form, Nothing)
         form.GetType().GetField("isloading", ClientSession.Flags).SetValue(form, False)
-        Dim grid As Object = Member(form, "iGrid1")
+        Dim grid As Object = ClientSession.Member(form, "iGrid1")
         Assert.Equal(3, Shown(grid).Count)
-        Member(form, "cbSymbols").Text = "DIB"
+        ClientSession.Member(form, "cbSymbols").Text = "DIB"
         form.GetType().GetMethod("cbSymbols_RowSelected", ClientSession.Flags).Invoke(form, New Object() {Nothing, Nothing})
         Assert.Equal({"12"}, Shown(grid).ToArray)
         form.Dispose()

@@ -1,11 +1,6 @@
 Imports Xunit
 
 Public Class MultiOrderDeskTests
-    Private Shared Function Member(o As Object, name As String) As Object
-        Dim f = o.GetType().GetField(name, ClientSession.Flags)
-        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
-    End Function
-
     ''' <summary>Signs in (English), fills the orders list and opens the multi-order desk, which lists the user's parent orders (Load, Shown).</summary>
     Private Shared Function OpenDesk(httpPort As Integer) As Windows.Forms.Form
         ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
@@ -16,7 +11,7 @@ Public Class MultiOrderDeskTests
         Dim desk As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmMultiOrders2"))
         desk.Show()
         Dim until As DateTime = Now.AddSeconds(20)
-        While CInt(Member(desk, "iGridMultiOrders2").Rows.Count) < 3 AndAlso Now < until
+        While CInt(ClientSession.Member(desk, "iGridMultiOrders2").Rows.Count) < 3 AndAlso Now < until
             Windows.Forms.Application.DoEvents()
             Threading.Thread.Sleep(50)
         End While
@@ -26,7 +21,7 @@ Public Class MultiOrderDeskTests
     End Function
 
     Private Shared Function Shown(desk As Object) As Integer
-        Return CInt(Member(desk, "iGridMultiOrders2").Rows.FilteredInRowCount)
+        Return CInt(ClientSession.Member(desk, "iGridMultiOrders2").Rows.FilteredInRowCount)
     End Function
 
     ' Job: the desk's side box and parent filter narrow the list of parent orders (frmMultiOrders2's own handlers).
@@ -41,10 +36,10 @@ Public Class MultiOrderDeskTests
         Try
             Dim desk As Object = OpenDesk(httpPort)
             Assert.Equal(3, Shown(desk))
-            Member(desk, "chkBuy").Checked = False ' the two buy orders go, the sell stays
+            ClientSession.Member(desk, "chkBuy").Checked = False ' the two buy orders go, the sell stays
             Assert.Equal(1, Shown(desk))
-            Member(desk, "chkBuy").Checked = True
-            Member(desk, "txtParentID").Text = "7003"
+            ClientSession.Member(desk, "chkBuy").Checked = True
+            ClientSession.Member(desk, "txtParentID").Text = "7003"
             Assert.Equal(1, Shown(desk))
             desk.Dispose()
         Finally

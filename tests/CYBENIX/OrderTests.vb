@@ -1,11 +1,6 @@
 Imports Xunit
 
 Public Class OrderTests
-    Private Shared Function Member(o As Object, name As String) As Object
-        Dim f = o.GetType().GetField(name, ClientSession.Flags)
-        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
-    End Function
-
     ''' <summary>Reads the orders page (MasterAPIConnection.CallURLOrderApi2) and parses it into OrderList (OrderResults); gives the order's state (Pending, Filled or Cancelled, whatever the interface language).</summary>
     Private Shared Function ListedStatus(conn As Object, orderId As Integer) As String
         Dim url As String = conn.CallURLOrderApi2()
@@ -34,12 +29,12 @@ Public Class OrderTests
             For Each kv In {"BuySell=1", "CustomerNumber=1001", "TickerId=101", "Expiry=1", "ExpireDay=0", "Instruction=0", "OrderSource=1", "custodian=0"}
                 console.GetType().GetField(kv.Split("="c)(0), ClientSession.Flags).SetValue(console, kv.Split("="c)(1))
             Next
-            Member(console, "txtqty").Text = "100"
-            Member(console, "txtPrice").Text = "8.00"
+            ClientSession.Member(console, "txtqty").Text = "100"
+            ClientSession.Member(console, "txtPrice").Text = "8.00"
             console.GetType().GetMethod("doExecuteorderREST", ClientSession.Flags).Invoke(console, Nothing)
-            Dim placed As Object = ClientSession.Master.GetMethod("GetPlaceOrderResponse").Invoke(Nothing, New Object() {Member(console, "Response")})
+            Dim placed As Object = ClientSession.Master.GetMethod("GetPlaceOrderResponse").Invoke(Nothing, New Object() {ClientSession.Member(console, "Response")})
             Dim orderId As Integer = CInt(placed.OrderId)
-            Assert.True(orderId > 0, CStr(Member(console, "Response")))
+            Assert.True(orderId > 0, CStr(ClientSession.Member(console, "Response")))
 
             Dim conn As Object = Activator.CreateInstance(app.GetType("CYBENIX.MasterAPIConnection"))
             ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)

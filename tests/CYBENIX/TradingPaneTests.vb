@@ -3,10 +3,6 @@ Imports Xunit
 
 ''' <summary>The main window's orders and positions panes and the classic console (frmConsol3), signed in to the stand-in as the client demo (1001).</summary>
 Public Class TradingPaneTests
-    Private Shared Function Member(o As Object, name As String) As Object
-        Dim f = o.GetType().GetField(name, ClientSession.Flags)
-        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
-    End Function
     Private Shared Sub SetMember(o As Object, name As String, value As Object)
         Dim f = o.GetType().GetField(name, ClientSession.Flags)
         If f IsNot Nothing Then f.SetValue(o, value) Else o.GetType().GetProperty(name, ClientSession.Flags).SetValue(o, value)
@@ -63,35 +59,13 @@ Public Class TradingPaneTests
         conn.OrderResults(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {conn.CallURLOrderApi2(), False, "", 0, "", "", "", 10000, False, False}))
     End Sub
 
-    ''' <summary>Runs an action while every modal window (a confirmation, the server's answer) is answered Yes, and lets its
-    ''' awaits come back until done (at most 15 s; 2 s when not given).</summary>
-    Private Shared Sub AnsweringYes(action As Action, Optional done As Func(Of Boolean) = Nothing)
-        Dim answer As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler answer.Tick, Sub()
-                                    For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray
-                                        If f.Modal Then f.DialogResult = Windows.Forms.DialogResult.Yes
-                                    Next
-                                End Sub
-        answer.Start()
-        Try
-            action()
-            Dim until = Now.AddSeconds(If(done Is Nothing, 2, 15))
-            While Now < until AndAlso (done Is Nothing OrElse Not done())
-                Windows.Forms.Application.DoEvents()
-                Threading.Thread.Sleep(20)
-            End While
-        Finally
-            answer.Stop()
-        End Try
-    End Sub
-
     Private Shared Function OpenForm(typeName As String) As Windows.Forms.Form
         Return Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).LastOrDefault(Function(f) f.GetType().Name = typeName)
     End Function
 
     ''' <summary>The orders pane's parent row of an order.</summary>
     Private Shared Function PaneRow(frm As Object, orderId As Integer) As Object
-        For Each r In CType(Member(Member(frm, "Igroup1"), "iGridgrouped").Rows, IEnumerable)
+        For Each r In CType(ClientSession.Member(ClientSession.Member(frm, "Igroup1"), "iGridgrouped").Rows, IEnumerable)
             If CInt(Val(r.Cells("OrderId").Value)) = orderId Then Return r
         Next
         Return Nothing
@@ -99,8 +73,8 @@ Public Class TradingPaneTests
 
     ''' <summary>Selects an order's row in the orders pane as its right click does (the row, its parent and its order line).</summary>
     Private Shared Sub SelectInPane(pane As Object, row As Object)
-        Member(pane, "iGridgrouped").Selected.Rows.Clear()
-        Member(pane, "iGridgrouped").Selected.Rows.Add(row)
+        ClientSession.Member(pane, "iGridgrouped").Selected.Rows.Clear()
+        ClientSession.Member(pane, "iGridgrouped").Selected.Rows.Add(row)
         SetMember(pane, "Selected_Row", row)
         SetMember(pane, "Selected_Row_parent", row)
         SetMember(pane, "Selected_Row_child", row.ChildBands(0).Rows(0))
@@ -122,14 +96,14 @@ Public Class TradingPaneTests
             Dim row = PaneRow(frm, 5001)   ' the seed's pending order: DIB, buy 1000 at 5.5
             Assert.Equal("E", row.ChildBands(0).Rows(0).Cells(6).Value.ToString)   ' the flag the pane's right click enables Modify on
 
-            Dim pane = Member(frm, "Igroup1")
+            Dim pane = ClientSession.Member(frm, "Igroup1")
             SelectInPane(pane, row)
-            Member(frm, "TLConsoleTypeOptions").Checked = True   ' Help > Options: the classic console
+            ClientSession.Member(frm, "TLConsoleTypeOptions").Checked = True   ' Help > Options: the classic console
             Invoke(pane, "ModifyOrderToolStripMenuItem_Click", Nothing, EventArgs.Empty)
             Dim console = OpenForm("frmConsol3")
             Assert.NotNull(console)
-            Member(console, "txtPrice").Text = "5.6"
-            AnsweringYes(Sub() Invoke(console, "cmdSubmit_Click", Nothing, EventArgs.Empty))
+            ClientSession.Member(console, "txtPrice").Text = "5.6"
+            ClientSession.AnsweringYes(Sub() Invoke(console, "cmdSubmit_Click", Nothing, EventArgs.Empty))
             console.Dispose()
 
             PollOrders()
@@ -153,23 +127,23 @@ Public Class TradingPaneTests
         Dim server = ClientSession.StartServer(httpPort)
         Try
             Dim frm = OpenMainWindow(httpPort)
-            Dim pane = Member(frm, "Igroup1")
+            Dim pane = ClientSession.Member(frm, "Igroup1")
             PollOrders()
             SelectInPane(pane, PaneRow(frm, 5001))   ' the seed's pending order: DIB (102), buy 1000 at 5.5
-            AnsweringYes(Sub() Invoke(pane, "CancelOrderToolStripMenuItem_Click", Nothing, EventArgs.Empty))
+            ClientSession.AnsweringYes(Sub() Invoke(pane, "CancelOrderToolStripMenuItem_Click", Nothing, EventArgs.Empty))
             PollOrders()
             SelectInPane(pane, PaneRow(frm, 5001))
             Dim console As Windows.Forms.Form = Nothing
             Dim quotes As DataTable = Nothing
-            AnsweringYes(Sub() Invoke(pane, "ResToolStripMenuItem_Click", Nothing, EventArgs.Empty),
+            ClientSession.AnsweringYes(Sub() Invoke(pane, "ResToolStripMenuItem_Click", Nothing, EventArgs.Empty),
                          Function()
                              console = OpenForm("frmConsol3")
-                             quotes = If(console Is Nothing, Nothing, Member(console, "DsWatchlist").DtWatchlistDs)
+                             quotes = If(console Is Nothing, Nothing, ClientSession.Member(console, "DsWatchlist").DtWatchlistDs)
                              Return quotes IsNot Nothing AndAlso quotes.Rows.Count > 0 AndAlso Val(quotes.Rows(0)("bid").ToString) > 0
                          End Function)
             Assert.NotNull(console)
-            Assert.Equal("1001 DIB 1000 5.5", Member(console, "txtUName").Text & " " & Member(Member(console, "cbSymbols"), "UltraTextEditor1").Text.ToUpper & " " &
-                         Val(Member(console, "txtqty").Text.Replace(",", "")) & " " & Member(console, "txtPrice").Text)
+            Assert.Equal("1001 DIB 1000 5.5", ClientSession.Member(console, "txtUName").Text & " " & ClientSession.Member(ClientSession.Member(console, "cbSymbols"), "UltraTextEditor1").Text.ToUpper & " " &
+                         Val(ClientSession.Member(console, "txtqty").Text.Replace(",", "")) & " " & ClientSession.Member(console, "txtPrice").Text)
             Assert.Equal(5.94, Val(quotes.Rows(0)("bid").ToString))   ' the stand-in's DIB bid
             console.Dispose()
         Finally
@@ -193,10 +167,10 @@ Public Class TradingPaneTests
             Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
             ClientSession.Master.GetField("LoadingSetting").SetValue(Nothing, False)   ' as the main window's loadSettings does once the workspace is restored
             conn.doCheckBalnces("1001", True)   ' the balances poll
-            Dim pane = Member(frm, "UczPositions1")
-            pane.GetPositions("1001", Member(conn, "dtPort1"))   ' as the main window's PortfolioReady handler (loadSettings)
+            Dim pane = ClientSession.Member(frm, "UczPositions1")
+            pane.GetPositions("1001", ClientSession.Member(conn, "dtPort1"))   ' as the main window's PortfolioReady handler (loadSettings)
             Dim emaar = Nothing
-            For Each r In CType(Member(pane, "UltraGrid2").Rows, IEnumerable)
+            For Each r In CType(ClientSession.Member(pane, "UltraGrid2").Rows, IEnumerable)
                 If r.Cells(1).Value.ToString.ToUpper = "EMAAR" Then emaar = r
             Next
             Assert.NotNull(emaar)
@@ -205,13 +179,13 @@ Public Class TradingPaneTests
             Invoke(pane, "StopLossToolStripMenuItem_Click", Nothing, EventArgs.Empty)
             Dim tpsl = OpenForm("frmTPSL")
             Assert.NotNull(tpsl)
-            Assert.Equal("5,000", Member(tpsl, "txtQty").Text)
-            Member(tpsl, "txtConditionPrice").Text = "7.5"
-            AnsweringYes(Sub() Invoke(tpsl, "btnSubmit_Click", Nothing, EventArgs.Empty))
+            Assert.Equal("5,000", ClientSession.Member(tpsl, "txtQty").Text)
+            ClientSession.Member(tpsl, "txtConditionPrice").Text = "7.5"
+            ClientSession.AnsweringYes(Sub() Invoke(tpsl, "btnSubmit_Click", Nothing, EventArgs.Empty))
             tpsl.Dispose()
 
             Invoke(conn, "GetTriggers")
-            Assert.Contains(CType(Member(conn, "TriggersOfOrdrsList"), IEnumerable).Cast(Of Object), Function(t) t.Symbol.ToString.ToUpper = "EMAAR" AndAlso Val(t.OpAmount) = 7.5 AndAlso Val(t.Quantity) = 5000)
+            Assert.Contains(CType(ClientSession.Member(conn, "TriggersOfOrdrsList"), IEnumerable).Cast(Of Object), Function(t) t.Symbol.ToString.ToUpper = "EMAAR" AndAlso Val(t.OpAmount) = 7.5 AndAlso Val(t.Quantity) = 5000)
         Finally
             CloseMainWindow()
             server.Kill()

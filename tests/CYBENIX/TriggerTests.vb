@@ -2,31 +2,8 @@ Imports System.ComponentModel
 Imports Xunit
 
 Public Class TriggerTests
-    Private Shared Function Member(o As Object, name As String) As Object
-        Dim f = o.GetType().GetField(name, ClientSession.Flags)
-        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
-    End Function
-
     Private Shared Sub Run(o As Object, handler As String)
         o.GetType().GetMethod(handler, ClientSession.Flags).Invoke(o, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
-    ''' <summary>Answers every message box as the user would (Yes, or OK) while the body runs, letting the form's awaits come back.</summary>
-    Private Shared Sub Answering(body As Action, Optional done As Func(Of Boolean) = Nothing)
-        Dim answer As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler answer.Tick, Sub()
-                                    For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray
-                                        If f.Modal Then f.DialogResult = Windows.Forms.DialogResult.Yes
-                                    Next
-                                End Sub
-        answer.Start()
-        body()
-        Dim until As DateTime = Now.AddSeconds(20)
-        While done IsNot Nothing AndAlso Not done() AndAlso Now < until
-            Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        answer.Stop()
     End Sub
 
     Private Shared Function SignedIn(ByRef server As Process) As Object
@@ -55,22 +32,22 @@ Public Class TriggerTests
         Dim conn = SignedIn(server)
         Try
             Dim form As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.AddTrigger"))
-            Dim symbols As Object = Member(form, "cbSymbols")
+            Dim symbols As Object = ClientSession.Member(form, "cbSymbols")
             symbols.DataSource = ClientSession.Master.GetField("DtSymbols", ClientSession.Flags).GetValue(Nothing)
             For Each r In symbols.Rows
                 If CStr(r.Cells(0).Value) = "101" Then symbols.SelectedRow = r
             Next
-            Member(form, "RBAlert").Checked = True
-            Member(form, "txtUName").Text = "1001"
-            Member(form, "txtOpAmount").Text = "9.50"
-            Member(form, "txtEmail").Text = "demo@example.invalid"
-            Member(form, "CBOperator").SelectedIndex = 0
-            Member(form, "CBOCondition").SelectedIndex = 0
-            Member(form, "CBOTriggExp").SelectedIndex = 5
+            ClientSession.Member(form, "RBAlert").Checked = True
+            ClientSession.Member(form, "txtUName").Text = "1001"
+            ClientSession.Member(form, "txtOpAmount").Text = "9.50"
+            ClientSession.Member(form, "txtEmail").Text = "demo@example.invalid"
+            ClientSession.Member(form, "CBOperator").SelectedIndex = 0
+            ClientSession.Member(form, "CBOCondition").SelectedIndex = 0
+            ClientSession.Member(form, "CBOTriggExp").SelectedIndex = 5
 
             Dim evt = ClientSession.Master.GetEvent("TriggersAlrtsData")
             evt.AddEventHandler(Nothing, [Delegate].CreateDelegate(evt.EventHandlerType, GetType(TriggerTests).GetMethod("CatchAlerts", ClientSession.Flags)))
-            Answering(Sub() Run(form, "BtnSubmit_Click"))
+            ClientSession.AnsweringYes(Sub() Run(form, "BtnSubmit_Click"))
             conn.GetTriggers()
 
             Assert.NotNull(Alerts)
@@ -96,16 +73,16 @@ Public Class TriggerTests
             Dim serial As String = added.Split(" "c)(1)
 
             Dim manage As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageTriggers"))
-            Dim listed = Function() CType(Member(manage, "TriggersList"), IEnumerable).Cast(Of ZalriVio.Triggers).Any(Function(t) t.SerialNumber = serial)
+            Dim listed = Function() CType(ClientSession.Member(manage, "TriggersList"), IEnumerable).Cast(Of ZalriVio.Triggers).Any(Function(t) t.SerialNumber = serial)
             manage.GetType().GetMethod("GetTriggersData", ClientSession.Flags).Invoke(manage, Nothing)
             Assert.True(listed())
 
-            Dim grid As Object = Member(manage, "igridTriggersManage")
+            Dim grid As Object = ClientSession.Member(manage, "igridTriggersManage")
             For Each r In grid.Rows
                 If CStr(r.Cells("SerialNumber").Value) = serial Then manage.Selected_Row = r
             Next
-            Member(manage, "ContextMenuStrip1").Tag = serial
-            Answering(Sub() Run(manage, "DeleteConditioanlOrderToolStripMenuItem_Click"))
+            ClientSession.Member(manage, "ContextMenuStrip1").Tag = serial
+            ClientSession.AnsweringYes(Sub() Run(manage, "DeleteConditioanlOrderToolStripMenuItem_Click"))
             manage.GetType().GetMethod("GetTriggersData", ClientSession.Flags).Invoke(manage, Nothing)
             Assert.False(listed())
         Finally
@@ -132,7 +109,7 @@ Public Class TriggerTests
             row.Status = True
             mass.MassTriggersDS.Add(row)
             Run(mass, "frmMassPlacingTriggers_Shown")
-            Answering(Sub() Run(mass, "UltraButton3_Click"), Function() Not CBool(Member(mass, "IsSendingTriggers")))
+            ClientSession.AnsweringYes(Sub() Run(mass, "UltraButton3_Click"), Function() Not CBool(ClientSession.Member(mass, "IsSendingTriggers")))
 
             Assert.Contains("successfully", CStr(row.Message))
             conn.GetTriggers()

@@ -2,11 +2,6 @@ Imports System.IO
 Imports Xunit
 
 Public Class WatchlistOptionsTests
-    Private Shared Function Member(o As Object, name As String) As Object
-        Dim f = o.GetType().GetField(name, ClientSession.Flags)
-        Return If(f IsNot Nothing, f.GetValue(o), o.GetType().GetProperty(name, ClientSession.Flags).GetValue(o))
-    End Function
-
     ' Job: in the watchlist's display options (frmWLOptions) a colour picked for the bid label goes
     ' into the template, Save writes the template, and picking it again reads the colour back.
     <Fact>
@@ -21,7 +16,7 @@ Public Class WatchlistOptionsTests
         Dim options As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmWLOptions"))
         options.Show()
         Dim blue As Drawing.Color = Drawing.Color.FromArgb(255, 1, 2, 200)
-        Member(options, "lblBidBackColor").Appearance.BackColor = blue ' as the colour dialog's pick
+        ClientSession.Member(options, "lblBidBackColor").Appearance.BackColor = blue ' as the colour dialog's pick
 
         ' The name dialog and the "saved" box are answered with OK, as the user would.
         Dim answer As New Windows.Forms.Timer With {.Interval = 100}
@@ -31,16 +26,16 @@ Public Class WatchlistOptionsTests
                                     Next
                                 End Sub
         answer.Start()
-        Member(options, "ComboBox1").Text = "TestBlue"
+        ClientSession.Member(options, "ComboBox1").Text = "TestBlue"
         options.GetType().GetMethod("BtnSave_Click", ClientSession.Flags).Invoke(options, New Object() {Nothing, EventArgs.Empty})
         answer.Stop()
         Assert.True(File.Exists(folder & "WLTemplates\TestBlue.WLX"))
 
         ' Back to the built-in template, then the saved one is picked again.
         options.GetType().GetMethod("BtnCybenixTemplate_Click", ClientSession.Flags).Invoke(options, New Object() {Nothing, EventArgs.Empty})
-        Member(options, "ComboBox1").Text = "TestBlue"
-        options.GetType().GetMethod("ComboBox1_SelectedIndexChanged", ClientSession.Flags).Invoke(options, New Object() {Member(options, "ComboBox1"), EventArgs.Empty})
-        Assert.Equal(blue.ToArgb, CType(Member(options, "CurrentTemplate").PBidBackColor, Drawing.Color).ToArgb)
+        ClientSession.Member(options, "ComboBox1").Text = "TestBlue"
+        options.GetType().GetMethod("ComboBox1_SelectedIndexChanged", ClientSession.Flags).Invoke(options, New Object() {ClientSession.Member(options, "ComboBox1"), EventArgs.Empty})
+        Assert.Equal(blue.ToArgb, CType(ClientSession.Member(options, "CurrentTemplate").PBidBackColor, Drawing.Color).ToArgb)
         options.Dispose()
     End Sub
 End Class
