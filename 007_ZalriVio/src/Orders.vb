@@ -354,4 +354,24 @@ Public Class Orders
             onPropertyChanged(Me, "oDate")
         End Set
     End Property
+    Private _Resumittable As String
+    Public Property Resumittable As String
+        Get
+            Return _Resumittable
+        End Get
+        Set(value As String)
+            _Resumittable = value
+            onPropertyChanged(Me, "Resumittable")
+        End Set
+    End Property
+    Private _EditHistory As String
+    Public Property EditHistory As String
+        Get
+            Return _EditHistory
+        End Get
+        Set(value As String)
+            _EditHistory = value
+            onPropertyChanged(Me, "EditHistory")
+        End Set
+    End Property
 End Class

@@ -209,6 +209,8 @@ Partial Public Class MasterAPIConnection
                 o.ContractSize = Val(ContractSize)
                 If Val(orginalQty) > 0 Then o.OrginQty = orginalQty
                 o.Cancellable = strCancellable
+                o.Resumittable = strResubmitable
+                o.EditHistory = strEditHistory
                 o.Status = If(strCompleted = "1", If(en, "Completed", "منجز"), If(strExpired = "1", If(en, "Expired", "انتهت مدته"), If(strCancelled = "1", If(en, "Cancelled", "ملغى"), If(strRejected = "1", If(en, "Rejected", "مرفوض"), If(strMarketOrderID.Length > 1, If(en, "Active", "فعّال"), If(en, "Pending", "قيد التنفيذ"))))))
                 If suspended = "1" And strCancelled <> "1" Then o.Status = If(en, "Suspended", "موقوف")
                 o.OrderState = If(strCompleted = "1", OrderStates.Filled, If(strCancelled = "1" Or strRejected = "1" Or strExpired = "1", OrderStates.Cancelled, OrderStates.Pending))

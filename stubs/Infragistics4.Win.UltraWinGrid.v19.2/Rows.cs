@@ -188,14 +188,14 @@ namespace Infragistics.Win.UltraWinGrid
                 return cells[key] = new UltraGridCell(row, pd);
             }
         }
-        /// <summary>The bound columns come first, then the band's unbound ones (the designer's columns no property fills).</summary>
+        /// <summary>The cells in the order of the band's columns (a designed band's order, else the bound columns, then the unbound ones).</summary>
         public UltraGridCell this[int index]
         {
             get
             {
                 var p = Props;
                 var columns = row.Band?.Columns;
-                return p != null && index >= p.Count && columns != null && index < columns.Count ? this[columns[index].Key] : this[p[index].Name];
+                return p != null && columns != null && index < columns.Count ? this[columns[index].Key] : this[p[index].Name];
             }
         }
         private UltraGridColumn Unbound(string key) { var c = row.Band?.Columns.Find(key); return c != null && c.Property == null ? c : null; }
