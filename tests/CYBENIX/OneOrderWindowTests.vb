@@ -1,0 +1,42 @@
+Imports Xunit
+
+''' <summary>The one-order window (frmManagePOPUP), opened from the orders pane, signed in to the stand-in as the client demo (1001).</summary>
+Partial Public Class TradingPaneTests
+    ' Job: the one-order window's right click offers Modify on a pending order (its edit flag "E" in the window's
+    ' EditHistory column); the console it opens sends the new price (ModifyOrderAPI) and the next poll shows it.
+    <Fact>
+    Public Sub PendingOrderIsModifiedFromTheOneOrderWindow()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "PendingOrderIsModifiedFromTheOneOrderWindowBody")
+    End Sub
+
+    Private Shared Sub PendingOrderIsModifiedFromTheOneOrderWindowBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim pane = ClientSession.Member(frm, "Igroup1")
+            SelectInPane(pane, PaneRow(frm, 5001))   ' the seed's pending order: DIB, buy 1000 at 5.5
+            Invoke(pane, "tlpop_Click", Nothing, EventArgs.Empty)
+            Dim popup = OpenForm("frmManagePOPUP")
+            ClientSession.Pump(1)
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(popup, "iGrid1")
+            Dim row = grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) r.Visible)   ' the filter shows the order alone
+            Dim place = grid.GetRowDisplayRectangle(row.Index, False)
+            Invoke(popup, "iGrid1_MouseClick", grid, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Right, 1, place.Width \ 2, place.Y + 5, 0))
+            ClientSession.Member(popup, "ContextMenuStrip1").Close()
+            Invoke(popup, "ModifyOrderToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim console = OpenForm("frmConsol")
+            ClientSession.Member(console, "txtPrice").Text = "5.6"
+            ClientSession.AnsweringYes(Sub() Invoke(console, "cmdSubmit_Click", Nothing, EventArgs.Empty))
+            console.Dispose()
+            popup.Dispose()
+
+            PollOrders()
+            Assert.Equal(5.6, Val(PaneRow(frm, 5001).Cells("Price").Value.ToString))
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+End Class
