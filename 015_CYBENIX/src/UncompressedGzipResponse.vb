@@ -49,6 +49,9 @@ Public Class UncompressedGzipResponse
             End If
             System.Windows.Forms.Application.DoEvents()
         Loop
+        ' Closing the read body frees the connection (under Mono a reply read to its end keeps it
+        ' until closed, and two such replies stall every later call to the server).
+        s.Close()
 
         ms1.Seek(0, SeekOrigin.Begin)
         Return ms1

@@ -273,25 +273,25 @@ Partial Public Class frmManageOrdr2009
                 band.ColumnFilters(2).FilterConditions.Add(FilterComparisionOperator.Equals, txtInvestorNumber.Text)
             End If
 
-            ' Column 13 holds the status text. Every unchecked status adds a DoesNotContain
+            ' Column 16 holds the status text. Every unchecked status adds a DoesNotContain
             ' condition, and the conditions are joined with And. For example, with Pending and
             ' Completed unchecked, a row is shown only if its status contains none of "Pending",
-            ' "Active" and "Completed". With every box checked, column 13 is left unfiltered.
-            band.Columns(13).AllowRowFiltering = Infragistics.Win.DefaultableBoolean.True
+            ' "Active" and "Completed". With every box checked, column 16 is left unfiltered.
+            band.Columns(16).AllowRowFiltering = Infragistics.Win.DefaultableBoolean.True
             band.Override.RowFilterMode = RowFilterMode.AllRowsInBand
-            band.ColumnFilters(13).FilterConditions.Clear()
-            band.ColumnFilters(13).LogicalOperator = FilterLogicalOperator.And
+            band.ColumnFilters(16).FilterConditions.Clear()
+            band.ColumnFilters(16).LogicalOperator = FilterLogicalOperator.And
             ' Unchecking Pending hides both pending and active orders.
             If Master.MPending = False Then
                 ' The strings must match the status text the grid shows in the current language. A
                 ' row in the other language would never be excluded.
                 If Master.Lang = 0 Then
-                    band.ColumnFilters(13).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Pending")
-                    band.ColumnFilters(13).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Active")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Pending")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Active")
                 Else
 
-                    band.ColumnFilters(13).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "قيد التنفيذ")
-                    band.ColumnFilters(13).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "فعال")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "قيد التنفيذ")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "فعال")
                 End If
 
             Else
@@ -299,9 +299,9 @@ Partial Public Class frmManageOrdr2009
             End If
             If Master.MCompleted = False Then
                 If Master.Lang = 0 Then
-                    band.ColumnFilters(13).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Completed")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Completed")
                 Else
-                    band.ColumnFilters(13).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "منجز")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "منجز")
                 End If
 
             Else
@@ -309,9 +309,9 @@ Partial Public Class frmManageOrdr2009
             End If
             If Master.MRejected = False Then
                 If Master.Lang = 0 Then
-                    band.ColumnFilters(13).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Rejected")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Rejected")
                 Else
-                    band.ColumnFilters(13).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "مرفوض")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "مرفوض")
                 End If
 
             Else
@@ -319,18 +319,18 @@ Partial Public Class frmManageOrdr2009
             End If
             If Master.MCancelled = False Then
                 If Master.Lang = 0 Then
-                    band.ColumnFilters(13).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Cancelled")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Cancelled")
                 Else
-                    band.ColumnFilters(13).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "ملغى")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "ملغى")
                 End If
 
             Else
             End If
             If Master.MExpired = False Then
                 If Master.Lang = 0 Then
-                    band.ColumnFilters(13).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Expired")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Expired")
                 Else
-                    band.ColumnFilters(13).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "انتهت مدته")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "انتهت مدته")
                 End If
 
             Else

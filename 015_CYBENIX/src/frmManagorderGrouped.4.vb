@@ -546,13 +546,15 @@ Partial Public Class frmManagorderGrouped
   End Sub
 
   Private Sub cmdRefresh_Click(sender As Object, e As EventArgs) Handles cmdRefresh.Click
-    ' As the older Manage Orders window: the next orders call starts again from timestamp 0;
-    ' the waiting ring shows until the orders are in (HideManageOrdersWaitting).
+    ' As the older Manage Orders window, the orders are read again from timestamp 0; as the
+    ' multi-order desk's refresh, they are read at once as "Refreshing", whose end hides the
+    ' waiting ring and enables the button again (HideManageOrdersWaitting).
     cmdRefresh.Enabled = False
     ShowWaiting()
     Master.TimeStamp = "0"
     refreshed = True
     Master.callingForMOTab = True
+    Master.objMasterAPIConnection.DoRefreshManageOrders()
   End Sub
 
   Private Sub txtInvestorNumber_Leave(sender As Object, e As EventArgs) Handles txtInvestorNumber.Leave

@@ -179,7 +179,10 @@
                 Case "reactivaterejectedorders.php", "resubmitordersapi.php"
                     Dim idsList = If(q("orderId") <> "", Ids(q("orderId")), q.Where(Function(kv) kv.Key.StartsWith("data[")).Select(Function(kv) CInt(Val(kv.Value))).ToList)
                     Return Text("[" & String.Join(",", idsList.Select(Function(id) Resubmit(id, u))) & "]")
-                Case "orderslistapi2.php" : Return Html(OrdersList(q, u))
+                Case "orderslistapi2.php"
+                    Dim r = Html(OrdersList(q, u))
+                    r.Gzip = True ' the client asks it gzipped, and reads a refresh's end only from a gzipped list
+                    Return r
                 Case "releasebasketordersapi.php" ' action sendToMarket: the held basket orders go to the market
                     Dim released = 0
                     For Each o In Ids(q("orderIds")).Select(Function(id) S.FindOrder(id)).Where(Function(x) x IsNot Nothing AndAlso x.Held AndAlso S.MayActFor(u, x.UserId) AndAlso q("action") = "sendToMarket").ToList

@@ -35,6 +35,7 @@ Imports System.Xml
     Public Class Reply
         Public Body As String, ContentType As String, Status As Integer = 200
         Public Data As Byte()   ' sent instead of Body when set (images)
+        Public Gzip As Boolean  ' sent gzipped when the request's Accept-Encoding names gzip (the orders list)
         Public Headers As New List(Of KeyValuePair(Of String, String))
         Public Sub New(body As String, contentType As String, Optional status As Integer = 200)
             Me.Body = body : Me.ContentType = contentType : Me.Status = status
@@ -88,6 +89,15 @@ Imports System.Xml
                     resp.AppendHeader(h.Key, h.Value)
                 Next
                 Dim b = If(r.Data, Encoding.UTF8.GetBytes(If(r.Body, "")))
+                If r.Gzip AndAlso If(ctx.Request.Headers("Accept-Encoding"), "").Contains("gzip") Then
+                    Using ms As New MemoryStream
+                        Using z As New IO.Compression.GZipStream(ms, IO.Compression.CompressionMode.Compress)
+                            z.Write(b, 0, b.Length)
+                        End Using
+                        b = ms.ToArray
+                    End Using
+                    resp.AppendHeader("Content-Encoding", "gzip")
+                End If
                 resp.ContentLength64 = b.Length
                 If ctx.Request.HttpMethod <> "HEAD" Then resp.OutputStream.Write(b, 0, b.Length)
                 resp.Close()
