@@ -291,7 +291,7 @@ Partial Public Class frmManageOrdr2009
                 Else
 
                     band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "قيد التنفيذ")
-                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "فعال")
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "فعّال")
                 End If
 
             Else
