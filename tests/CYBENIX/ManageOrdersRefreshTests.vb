@@ -1,0 +1,38 @@
+Imports System.Windows.Forms
+Imports Xunit
+
+Public Class ManageOrdersRefreshTests
+    ' Job: the grouped Manage Orders window's Refresh reads the orders again and, once they are in,
+    ' hides its waiting ring and lets the button be pressed again.
+    <Fact>
+    Public Sub GroupedRefreshEndsItsWait()
+        ClientSession.RunInCybenix(GetType(ManageOrdersRefreshTests), "GroupedRefreshEndsItsWaitBody")
+    End Sub
+
+    Private Shared Sub GroupedRefreshEndsItsWaitBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim main As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, main)
+            ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection")))
+            main.Show()
+            Dim manage As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManagorderGrouped"))
+            manage.MdiParent = main
+            manage.Show()
+            Application.DoEvents()
+            Dim refresh As Control = ClientSession.Member(manage, "cmdRefresh")
+            manage.GetType().GetMethod("cmdRefresh_Click", ClientSession.Flags).Invoke(manage, New Object() {refresh, EventArgs.Empty})
+            ClientSession.Pump(2)
+            Assert.True(refresh.Enabled)
+            Assert.False(ClientSession.Member(manage, "isShowing"))
+            manage.Close()
+        Finally
+            server.Kill()
+            For Each kv In {New KeyValuePair(Of String, Object)("TimeStamp", "0"), New KeyValuePair(Of String, Object)("frm", Nothing), New KeyValuePair(Of String, Object)("objMasterAPIConnection", Nothing)}
+                ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
+            Next
+        End Try
+    End Sub
+End Class
