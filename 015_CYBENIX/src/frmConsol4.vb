@@ -255,24 +255,24 @@ Partial Public Class frmConsol4
     Private token As String
     Private allDone As Boolean
     Private custodianFilled As Boolean
-    Private CashDataList As List(Of ConsoleCashData)
+    Private CashDataList As New List(Of ConsoleCashData)
     Private FirstTimeCashUpdate As Boolean
     ''' <summary>
     ''' The Dictionary indexer throws for a missing key, while assigning through the indexer adds or
     ''' overwrites an entry. Add throws if the key is already present.
     ''' </summary>
-    Private ExistingCurrencies As Dictionary(Of String, Integer)
+    Private ExistingCurrencies As New Dictionary(Of String, Integer)
     ''' <summary>
     ''' This field follows the same missing-key and duplicate-key rules as ExistingCurrencies.
     ''' </summary>
-    Private BalanceForModify As Dictionary(Of String, Decimal)
+    Private BalanceForModify As New Dictionary(Of String, Decimal)
     Private uchanged As Boolean
-    Private ConsolePositionsList As List(Of ConsolePositionsData)
+    Private ConsolePositionsList As New List(Of ConsolePositionsData)
     Private FirstTimePositionsUpdate As Boolean
     ''' <summary>
     ''' This field follows the same missing-key and duplicate-key rules as ExistingCurrencies.
     ''' </summary>
-    Private ExistingPositions As Dictionary(Of String, Integer)
+    Private ExistingPositions As New Dictionary(Of String, Integer)
     Public DoingComme As Boolean
     Public isshiftas As Boolean
     Private CountCommCalled As Long
