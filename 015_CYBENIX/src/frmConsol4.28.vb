@@ -91,6 +91,8 @@ Partial Public Class frmConsol4
             IgroupConsol2.Tag = "Console"
             IgroupConsol2.Dock = DockStyle.Fill
             Me.UltraTabPageControl8.Controls.Add(IgroupConsol2)
+            ' The grid shows the orders pane's rows (Igroup2), as the workstation console's grid does.
+            IgroupConsol2.iGridgrouped.DataSource = Master.frm.Igroup2.UltraDataGrouped
             IgroupConsol2.TabStop = False
             AddHandler IgroupConsol2.FullQouteRequest, AddressOf Master.frm.WatchList1_FullQouteRequest
             AddHandler IgroupConsol2.MarketDepthEvent, AddressOf Master.frm.WatchList1_MarketDepthEvent

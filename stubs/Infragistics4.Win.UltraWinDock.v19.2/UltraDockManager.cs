@@ -319,7 +319,7 @@ namespace Infragistics.Win.UltraWinDock
                     }
                     area.Tabs = new TabControl { Dock = DockStyle.Fill };
                     var tabs = area.Tabs;
-                    tabs.Selected += (s, e) => { var p = e.TabPage?.Tag as DockableControlPane; if (p != null) PaneActivate?.Invoke(this, new ControlPaneEventArgs()); };
+                    tabs.Selected += (s, e) => { var p = e.TabPage?.Tag as DockableControlPane; if (p != null) { PaneActivate?.Invoke(this, new ControlPaneEventArgs()); OnPaneDisplayed(); } }; // a selected tab brings its pane into view
                     tabs.Deselected += (s, e) => { var p = e.TabPage?.Tag as DockableControlPane; if (p != null) PaneDeactivate?.Invoke(this, new ControlPaneEventArgs()); };
                 }
                 foreach (var pane in panes)
