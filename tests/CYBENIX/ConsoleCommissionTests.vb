@@ -30,6 +30,7 @@ Public Class ConsoleCommissionTests
             frm.thrdFilling() ' its quote row, as FillAndConnectWL fills it once the box is left
             ClientSession.Pump(3)
             Assert.True(ClientSession.Member(frm, "Holding").Rows.Count > 0) ' the client's holdings beside it
+            Assert.True(ClientSession.Member(frm, "UltraGrid2").Rows.Count > 0) ' and his balances
             ClientSession.Member(frm, "txtUName").Text = "1001"
             ClientSession.Member(frm, "txtqty").Text = "1000"
             ClientSession.Member(frm, "txtPrice").Text = "8.00"
