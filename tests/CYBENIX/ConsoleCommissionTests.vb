@@ -30,7 +30,6 @@ Public Class ConsoleCommissionTests
             frm.thrdFilling() ' its quote row, as FillAndConnectWL fills it once the box is left
             ClientSession.Pump(3)
             Assert.True(ClientSession.Member(frm, "Holding").Rows.Count > 0) ' the client's holdings beside it
-            Assert.True(ClientSession.Member(frm, "UltraGrid2").Rows.Count > 0) ' and his balances
             ClientSession.Member(frm, "txtUName").Text = "1001"
             ClientSession.Member(frm, "txtqty").Text = "1000"
             ClientSession.Member(frm, "txtPrice").Text = "8.00"
@@ -40,6 +39,13 @@ Public Class ConsoleCommissionTests
                 ClientSession.Pump(0.2)
             End While
             Assert.Equal("12.00", ClientSession.Member(frm, "lblCom").Text)
+            ' On the orders tab, his orders as the orders pane lists them (the connection's poll)
+            ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).GetValue(Nothing).CheckOrders()
+            ClientSession.Pump(3)
+            Assert.True(ClientSession.Member(ClientSession.Member(frm, "IgroupConsol2"), "iGridgrouped").Rows.Count > 0)
+            ClientSession.Master.GetField("LoadingSetting", ClientSession.Flags).SetValue(Nothing, False) ' as the main window's settings load ends
+            frm.doCheckBalances("1001", True) ' his balances, as the console's refresh asks them
+            Assert.Equal("AED", ClientSession.Member(frm, "UltraGrid2").Rows.Item(0).Cells.Item("CurrencySymbol").Value.ToString) ' filled into his balances grid
             frm.Close()
         Finally
             server.Kill()
