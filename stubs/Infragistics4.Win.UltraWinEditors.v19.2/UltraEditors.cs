@@ -127,6 +127,17 @@ namespace Infragistics.Win.UltraWinEditors
         public string MaskInput { get; set; }
         public bool UseAppStyling { get; set; }
         public DefaultableBoolean UseOsThemes { get; set; }
+        /// <summary>Text set as a date is read through MaskInput (dd/mm/yyyy: day first, "-" or "/"), as the editor reads typed text.</summary>
+        public override string Text
+        {
+            get { return base.Text; }
+            set
+            {
+                DateTime d;
+                if (!string.IsNullOrEmpty(MaskInput) && DateTime.TryParseExact((value ?? "").Replace("-", "/"), MaskInput.Replace("mm", "MM"), System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, out d)) base.Value = d;
+                else base.Text = value;
+            }
+        }
         public void BeginInit() { }
         public void EndInit() { }
     }
