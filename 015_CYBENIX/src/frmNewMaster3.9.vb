@@ -58,21 +58,21 @@ Partial Public Class frmNewMaster3
                         Master.SelectLastCustomerinConsole = False
 
                     End If
-                    tlConsoleTpye = GetSetting("CybenixTrader" & Master.UserType, "Console", "PopUpOrder", "0")
-                    If (tlConsoleTpye = "1") Then
-                        PopUpOrderAfterAcceptToolStripMenuItem.Checked = True
-                        Master.popUpManageorderinConsole = True
-                    Else
-                        PopUpOrderAfterAcceptToolStripMenuItem.Checked = False
-                        Master.popUpManageorderinConsole = False
-
-                    End If
                 Else
-                    ' For clients the PopUpOrder key is not read, and
-                    ' Master.popUpManageorderinConsole is left as it was.
                     tlSelectCustomerinConsole.Visible = False
                     Master.SelectLastCustomerinConsole = False
                 End If
+                ' Brokers and clients both have the pop-up item (Options), which saves this key.
+                Dim tlPopUpOrder = GetSetting("CybenixTrader" & Master.UserType, "Console", "PopUpOrder", "0")
+                If (tlPopUpOrder = "1") Then
+                    PopUpOrderAfterAcceptToolStripMenuItem.Checked = True
+                    Master.popUpManageorderinConsole = True
+                Else
+                    PopUpOrderAfterAcceptToolStripMenuItem.Checked = False
+                    Master.popUpManageorderinConsole = False
+
+                End If
+                LoadSoundSettings()
                 Try
                     Dim st = GetSetting("NORVAREL" & Master.UserType & Master.IsOCLVersion, "Settings", "IsUsingClassicChart", "False")
                     Master.IsUsingClassicChart = CBool(st)

@@ -289,6 +289,15 @@ Partial Public Class frmNewMaster3
         Catch ex As Exception
         End Try
     End Sub
+
+    ''' <summary>View > the item above Templates: the watchlist options (frmWLOptions) for the active watchlist, as its own options item opens them.</summary>
+    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem5.Click
+        If TypeOf ActiveMdiChild Is FrmNewWatchlist Then
+            CType(ActiveMdiChild, FrmNewWatchlist).WatchList1.SaveWLLayoutOnFile()
+            Dim frm As New frmWLOptions
+            frm.Show()
+        End If
+    End Sub
 #End Region
 
 #Region "Setting items"
@@ -322,6 +331,26 @@ Partial Public Class frmNewMaster3
         PopUpOrderAfterAcceptToolStripMenuItem.Checked = Not PopUpOrderAfterAcceptToolStripMenuItem.Checked
         Master.popUpManageorderinConsole = PopUpOrderAfterAcceptToolStripMenuItem.Checked
         SaveSetting("CybenixTrader" & Master.UserType, "Console", "PopUpOrder", If(PopUpOrderAfterAcceptToolStripMenuItem.Checked, "1", "0"))
+    End Sub
+
+    ''' <summary>
+    ''' Options > Sound Options: a .wav file for each order event that the consoles and the orders
+    ''' panes play; Cancel keeps the standard sound ("0"). LoadDesktopSettings reads them back.
+    ''' </summary>
+    Private Sub SoundOptionsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SoundOptionsToolStripMenuItem.Click
+        For Each key As String In {"NewOrderSound", "CompletedOrderSound", "CanceledOrderSound", "RejectedOrderSound", "ActivatedOrderSound"}
+            Dim dlg As New OpenFileDialog With {.Title = SoundOptionsToolStripMenuItem.Text & ": " & key, .Filter = "Sounds (*.wav)|*.wav"}
+            SaveSetting("CybenixTrader", "Sounds", key, If(dlg.ShowDialog() = DialogResult.OK, dlg.FileName, "0"))
+        Next
+        LoadSoundSettings()
+    End Sub
+
+    Private Sub LoadSoundSettings()
+        Master.NewOrderSound = GetSetting("CybenixTrader", "Sounds", "NewOrderSound", "0")
+        Master.CompletedOrderSound = GetSetting("CybenixTrader", "Sounds", "CompletedOrderSound", "0")
+        Master.CanceledOrderSound = GetSetting("CybenixTrader", "Sounds", "CanceledOrderSound", "0")
+        Master.RejectedOrderSound = GetSetting("CybenixTrader", "Sounds", "RejectedOrderSound", "0")
+        Master.ActivatedOrderSound = GetSetting("CybenixTrader", "Sounds", "ActivatedOrderSound", "0")
     End Sub
 #End Region
 
@@ -365,6 +394,25 @@ Partial Public Class frmNewMaster3
             TLAccountNo.Text = lastselectedUserID
             TLAccountNo_Validated(Nothing, Nothing)
         End If
+    End Sub
+
+    ''' <summary>The toolbar's filter box (typing in a watchlist also fills it, Myfiter): the active watchlist shows only the symbols that start with its text.</summary>
+    Private Sub ttfilter_TextChanged(sender As Object, e As EventArgs) Handles ttfilter.TextChanged
+        ClearSymbolsFilter()
+        If ttfilter.Text <> "" AndAlso TypeOf ActiveMdiChild Is FrmNewWatchlist Then
+            CType(ActiveMdiChild, FrmNewWatchlist).WatchList1.WlGrid.DisplayLayout.Bands(0).ColumnFilters("Symbol").FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.StartsWith, ttfilter.Text)
+        End If
+    End Sub
+
+    ''' <summary>The toolbar's Popup button pops the active window out of the main window, as a watchlist's own pop-out does.</summary>
+    Private Sub TlPopup_Click(sender As Object, e As EventArgs) Handles TlPopup.Click
+        If ActiveMdiChild IsNot Nothing Then ActiveMdiChild.MdiParent = Nothing
+    End Sub
+
+    ''' <summary>The user icon beside the chosen client's name (brokers): that client's page, as Investors > Investor Profile opens it.</summary>
+    Private Sub Tlhead_Click(sender As Object, e As EventArgs) Handles Tlhead.Click
+        Dim URLpath As String = ServerPath.ToString() & "/brokers/investor_profile.php?userId=" & TLAccountNo.Text & "&displayHeader=0&displayMenu=0&displayBreadCrumbs=0&displaySpace=0"
+        openWebPage(URLpath, InvestorProfileToolStripMenuItem.Text & " " & TLlblNAme.Text)
     End Sub
 #End Region
 End Class
