@@ -28,6 +28,7 @@ Public Class SymbolFilterTests
                 If Not r.IsFilteredOut Then shown.Add(CStr(r.Cells("Symbol").Value))
             Next
             Assert.Equal({"DIB", "DU", "DFMGI"}, shown) ' of the stand-in's DFM tickers EMAAR, DIB, DU, ARAMEX, DFMGI
+            main.ActiveMdiChild.Close() ' its timers stop with it
         Finally
             ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, Nothing)
             server.Kill()
