@@ -6,6 +6,7 @@ Public Class MultiOrderDeskTests
         ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
         ClientSession.Master.GetField("Lang", ClientSession.Flags).SetValue(Nothing, 0)
         Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
+        conn.ClearTimeStamp() ' the whole orders list, not the orders since an earlier test's session last asked
         ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
         conn.OrderResults(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {conn.CallURLOrderApi2(), False, "", 0, "", "", "", 10000, False, False}))
         Dim desk As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmMultiOrders2"))
@@ -41,6 +42,47 @@ Public Class MultiOrderDeskTests
             ClientSession.Member(desk, "chkBuy").Checked = True
             ClientSession.Member(desk, "txtParentID").Text = "7003"
             Assert.Equal(1, Shown(desk))
+            desk.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
+    ' Job: a double-click on the order with a cancel request, then End/Cancel Parent and Yes in the desk's cancel dialog,
+    ' cancels its children and the parent, and the next refresh lists the parent cancelled.
+    <Fact>
+    Public Sub CancelFromDeskListsParentCancelled()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "CancelFromDeskListsParentCancelledBody")
+    End Sub
+
+    Private Shared Sub CancelFromDeskListsParentCancelledBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            Dim click As New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 2, 0, 0, 0)
+            For Each r In ClientSession.Member(desk, "iGridMultiOrders2").Rows
+                If r.Cells("ID").Value.ToString = "7002" Then r.Activate()
+            Next
+            For Each handler In {"iGridMultiOrders2_MouseClick", "iGridMultiOrders2_MouseDoubleClick"}
+                desk.GetType().GetMethod(handler, ClientSession.Flags).Invoke(desk, New Object() {Nothing, click})
+            Next
+            desk.GetType().GetMethod("BtnCancelApprove_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty})
+            Dim dialog As Object = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Last(Function(f) f.GetType().Name = "frmDeletePendingOrders")
+            ' Its confirmation (on a pool thread) is answered Yes; done when the dialog lists the children's results.
+            ClientSession.AnsweringYes(Sub() dialog.GetType().GetMethod("Button1_Click_1", ClientSession.Flags).Invoke(dialog, New Object() {Nothing, EventArgs.Empty}),
+                                       Function() CStr(ClientSession.Member(dialog, "btnstop").Text) = "Exit")
+            ' The desk's next refresh (its poll's own call; one still running from before lets it pass, so tried again).
+            Dim status As String = ""
+            Dim until As DateTime = Now.AddSeconds(10)
+            While status <> "Cancelled" AndAlso Now < until
+                desk.GetType().GetMethod("UpdateMultiOrders", ClientSession.Flags).Invoke(desk, Nothing)
+                For Each m In ClientSession.Master.GetField("MultiOrdersListDS").GetValue(Nothing)
+                    If m.ID = "7002" Then status = m.Status
+                Next
+            End While
+            Assert.True(status = "Cancelled", "parent " & status & ", cancel dialog's children " & CStr(ClientSession.Member(dialog, "Orders")))
+            dialog.Dispose()
             desk.Dispose()
         Finally
             server.Kill()
