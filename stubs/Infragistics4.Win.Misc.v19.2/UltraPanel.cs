@@ -65,6 +65,7 @@ namespace Infragistics.Win.Misc
                 dropDown.Closed += (s, e) => Closed?.Invoke(this, EventArgs.Empty);
             }
             PopupControl.Visible = true;
+            PopupControl.Location = Point.Empty; // at the pop-up's corner, not where the form's designer put it
             host.Size = PopupControl.Size;
             dropDown.Show(location);
         }
