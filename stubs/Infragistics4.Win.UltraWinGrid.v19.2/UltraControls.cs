@@ -656,6 +656,9 @@ namespace Infragistics.Win.UltraWinGrid
                 dataSource = value;
                 DisplayLayout.ResetBands();
                 string text = Text;
+                // Heard before the currency manager hears it: a first row added to an empty list selects no row.
+                var list = (value as IListSource)?.GetList() as IBindingList ?? value as IBindingList;
+                if (list != null) list.ListChanged += (s, e) => firstRowText = e.ListChangedType == ListChangedType.ItemAdded && list.Count == 1 && SelectedIndex < 0 ? Text : null;
                 base.DataSource = value;
                 if (!string.IsNullOrEmpty(DisplayMember) && value != null)
                 {
@@ -718,10 +721,22 @@ namespace Infragistics.Win.UltraWinGrid
             finally { binding = false; }
         }
 
+        private string firstRowText;
+
         protected override void OnSelectedIndexChanged(EventArgs e)
         {
             base.OnSelectedIndexChanged(e);
             if (binding) return;
+            if (firstRowText != null && SelectedIndex == 0)
+            {
+                // The ComboBox took the currency manager's move to the first row added; the combo it stands for selects none.
+                string text = firstRowText;
+                firstRowText = null;
+                binding = true;
+                try { SelectedIndex = -1; Text = text; } finally { binding = false; }
+                return;
+            }
+            firstRowText = null;
             RowSelected?.Invoke(this, new RowSelectedEventArgs(SelectedRow));
             ValueChanged?.Invoke(this, EventArgs.Empty);
         }
