@@ -67,7 +67,7 @@ Public Class MainWindowItemsTests
             ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, main)
             Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
             ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
-            ClientSession.Master.GetField("TimeStamp", ClientSession.Flags).SetValue(Nothing, "0") ' all orders, not those since an earlier test's call
+            conn.ClearTimeStamp() ' all orders, not those since an earlier test's call
             conn.OrderResults(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {conn.CallURLOrderApi2(), False, "", 0, "", "", "", 10000, False, False}))
 
             main.Show() ' the Manage Orders window opens inside it (an MDI child)

@@ -17,7 +17,7 @@ Public Class ManageOrdersFilterTests
             ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, main)
             Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
             ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
-            ClientSession.Master.GetField("TimeStamp", ClientSession.Flags).SetValue(Nothing, "0")
+            conn.ClearTimeStamp()
             conn.OrderResults(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {conn.CallURLOrderApi2(), False, "", 0, "", "", "", 10000, False, False}))
             main.Show()
             Dim manage As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManagorderGrouped"))
