@@ -621,7 +621,7 @@ Partial Public Class WatchList2
                                     MyWebSymbolsHash.Add(symbol, mcount)
                                 Else
                                     MyWebSymbolsHash.Remove(symbol)
-                                    WLTickers.Remove(ModAll.GetTickerID(symbol, "1", ModAll.mkt))
+                                    WLTickers.Remove(ModAll.GetTickerID(symbol, "0", ""))
                                 End If
                             End If
                             ' Only the first matching row is removed for each symbol. Leaving the

@@ -323,8 +323,15 @@ Partial Public Class WatchList2
                     EnabledSymbols.Add(j)
                     If Master.MyWebSymbolsHash.ContainsKey(j) = False Then
                         MyWebSymbolsHash.Add(j, 1)
+                        ' The web list's symbols stream as the connection manager's fly symbols
+                        ' (ConnectMyWatchlist reads MyWebSymbolsHash only when the list loads).
+                        ' A symbol with no known market makes AddFlySymbol throw; the edit goes on.
+                        Try
+                            objfrmConnectionManager.AddFlySymbol(j)
+                        Catch ex As Exception
+                        End Try
                         ' The ticker ID is registered only the first time a symbol is seen.
-                        WLTickers.Add(ModAll.GetTickerID(j, "1", ModAll.mkt), 1)
+                        WLTickers.Add(ModAll.GetTickerID(j, "0", ""), 1)
                     Else
                         ' This is a reference count per symbol. A symbol added twice goes from 1
                         ' to 2 by removing the entry and adding it back.
@@ -335,6 +342,9 @@ Partial Public Class WatchList2
                 Next
 
                 ' Formatting and refresh run once after the whole batch, not once per symbol.
+                ' GetRowDetails reads the older ticker tables, which nothing fills; the rows come
+                ' from the server's web watchlist, which AddSymbolToWatchlist has just added to.
+                PopulateWatchlistDataSet()
                 FormatMyDockedWatchlist()
                 RefreshWl()
             End If

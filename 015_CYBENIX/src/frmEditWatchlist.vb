@@ -23,7 +23,6 @@ Public Class frmEditWatchlist
         MinimizeBox = False
         ClientSize = New Size(300, 330)
         txtSymbol.SetBounds(12, 12, 180, 20)
-        txtSymbol.CharacterCasing = CharacterCasing.Upper
         cmdAdd.Text = "Add"
         cmdAdd.SetBounds(200, 10, 88, 24)
         lstSymbols.SetBounds(12, 42, 180, 240)

@@ -334,9 +334,11 @@ Partial Public Class frmNewMaster3
             ' InStr matches substrings, so a symbol counts as kept whenever its text occurs
             ' anywhere in symb, including inside a longer symbol.
             If InStr(symb, symbarry(i), CompareMethod.Text) <= 0 Then
-                removesymbols.Add(symbarry(i))
-                DockedWatchlistRemovedItems.Add(symbarry(i))
-                BigWatchlistARemovedItems.Add(symbarry(i))
+                ' A loaded row is held as "SYM@MKT" (the stream's form); the grid rows and
+                ' GetTickerID know the symbol alone.
+                removesymbols.Add(symbarry(i).Split("@"c)(0))
+                DockedWatchlistRemovedItems.Add(symbarry(i).Split("@"c)(0))
+                BigWatchlistARemovedItems.Add(symbarry(i).Split("@"c)(0))
             Else
             End If
 

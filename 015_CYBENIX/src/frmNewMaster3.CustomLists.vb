@@ -9,6 +9,8 @@ Partial Public Class frmNewMaster3
         AddHandler Master.AddNewCuWL, AddressOf AddCustomList
         AddHandler Master.RemoveCuWl, AddressOf RemoveCustomList
         AddHandler Master.UpdatCueWL, AddressOf UpdateCustomList
+        ' The docked list's Edit My Watchlist (WatchList1_EditWatchList -> Master.showEditEvent).
+        AddHandler Master.ShowEditWatchlist, AddressOf WatchList11_EditWatchList
     End Sub
 
     ''' <summary>One list, as DoSomeStuffFromLoad adds each name of all.WL.</summary>
