@@ -38,7 +38,9 @@ Public Class OrderTests
 
             Dim conn As Object = Activator.CreateInstance(app.GetType("CYBENIX.MasterAPIConnection"))
             ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
+            conn.ClearTimeStamp() ' the whole list of pending orders, not the changes since an earlier test's server
             Assert.Equal("Pending", ListedStatus(conn, orderId))
+            Dim since As Object = ClientSession.Master.GetField("TimeStamp", ClientSession.Flags).GetValue(Nothing)
 
             ' The market-making window cancels its parent order; its confirmation and the server's
             ' answer are answered as the user would (Yes, then OK).
@@ -55,6 +57,8 @@ Public Class OrderTests
             answer.Stop()
             algo.Dispose() ' here, not on the finalizer thread, where its drawing resources can no longer be freed
 
+            ' The changes since that reading (a main window left by an earlier test in this domain may have read them already).
+            ClientSession.Master.GetField("TimeStamp", ClientSession.Flags).SetValue(Nothing, since)
             Assert.Equal("Cancelled", ListedStatus(conn, orderId))
         Finally
             server.Kill()
