@@ -11,21 +11,7 @@ Public Class ClientSession
     Private Shared ReadOnly Cybenix As AppDomain = TestDomain.Create("CYBENIX", "CYBENIX.exe.config")
 
     Public Shared Sub RunInCybenix(owner As Type, body As String)
-        Try
-            TestDomain.Run(Cybenix, owner, body)
-        Finally
-            TestDomain.Run(Cybenix, GetType(ClientSession), "DisposeBrowsers")
-        End Try
-    End Sub
-
-    ''' <summary>The browser controls of the windows a test left open go with it: a later test's message box disables every
-    ''' open window, and a browser control (which has no engine under Mono, e.g. the main window's TV pane) throws then.</summary>
-    Private Shared Sub DisposeBrowsers()
-        Dim controls As New Stack(Of Windows.Forms.Control)(Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Control))
-        While controls.Count > 0
-            Dim c = controls.Pop()
-            If TypeOf c Is Windows.Forms.WebBrowser Then c.Dispose() Else c.Controls.Cast(Of Windows.Forms.Control).ToList.ForEach(AddressOf controls.Push)
-        End While
+        TestDomain.Run(Cybenix, owner, body)
     End Sub
 
     Public Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
