@@ -11,7 +11,22 @@ Public Class ClientSession
     Private Shared ReadOnly Cybenix As AppDomain = TestDomain.Create("CYBENIX", "CYBENIX.exe.config")
 
     Public Shared Sub RunInCybenix(owner As Type, body As String)
-        TestDomain.Run(Cybenix, owner, body)
+        Try
+            TestDomain.Run(Cybenix, owner, body)
+        Finally
+            TestDomain.Run(Cybenix, GetType(ClientSession), "DisableLeftWindows")
+        End Try
+    End Sub
+
+    ''' <summary>The windows a test left open are disabled once, here: a later test's message box disables every enabled
+    ''' window, and the main window's TV browser (which has no engine under Mono) throws when its window is disabled.</summary>
+    Private Shared Sub DisableLeftWindows()
+        For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray
+            Try
+                f.Enabled = False
+            Catch ex As NullReferenceException
+            End Try
+        Next
     End Sub
 
     Public Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
