@@ -22,6 +22,7 @@ Public Class TradingPaneTests
         ClientSession.Master.GetField("objfrmConnectionManager").SetValue(Nothing, cm)
         Dim conn As Object = Activator.CreateInstance(app.GetType("CYBENIX.MasterAPIConnection"))
         conn.ClearTimeStamp()   ' a new session asks for the whole orders list
+        Since = "0"
         ClientSession.Master.GetField("objMasterAPIConnection").SetValue(Nothing, conn)
         Dim frm As Object = Activator.CreateInstance(app.GetType("CYBENIX.frmNewMaster3"))
         ClientSession.Master.GetField("frm").SetValue(Nothing, frm)
@@ -56,8 +57,12 @@ Public Class TradingPaneTests
     ''' <summary>One orders poll (MasterAPIConnection.CallURLOrderApi2, OrderResults), which fills the main window's orders panes.</summary>
     Private Shared Sub PollOrders()
         Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
+        ' From this test's own last reading: a main window left by an earlier test may have read the changes since.
+        ClientSession.Master.GetField("TimeStamp").SetValue(Nothing, Since)
         conn.OrderResults(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {conn.CallURLOrderApi2(), False, "", 0, "", "", "", 10000, False, False}))
+        Since = ClientSession.Master.GetField("TimeStamp").GetValue(Nothing)
     End Sub
+    Private Shared Since As Object
 
     Private Shared Function OpenForm(typeName As String) As Windows.Forms.Form
         Return Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).LastOrDefault(Function(f) f.GetType().Name = typeName)
