@@ -7,6 +7,7 @@ dotnet build Cybenix.sln -c Release -nologo -v q
 runner="$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472)/xunit.console.exe"
 results="$(mktemp)"
 # The results file decides: after it is written, Mono's shutdown sometimes aborts a timer thread of a
-# program under test mid-sort and reports that as unhandled, which gives the runner a non-zero code.
-timeout 1200 xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -parallel none -noappdomain -xml "$results" || true
+# program under test mid-sort and reports that as unhandled, which gives the runner a non-zero code, or waits
+# on a poll of a server the tests have stopped (the run itself takes about two and a half minutes).
+timeout 600 xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -parallel none -noappdomain -xml "$results" || true
 grep -q '<assembly ' "$results" && ! grep -Eq '<assembly [^>]*(failed|errors)="[1-9]' "$results"
