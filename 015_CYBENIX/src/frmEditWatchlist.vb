@@ -45,9 +45,26 @@ Public Class frmEditWatchlist
         Next
     End Sub
 
-    Private Sub cmdAdd_Click(sender As Object, e As EventArgs) Handles cmdAdd.Click
-        Dim s As String = txtSymbol.Text.Trim
-        If s <> "" AndAlso Not lstSymbols.Items.Contains(s) Then lstSymbols.Items.Add(s)
+    Private Async Sub cmdAdd_Click(sender As Object, e As EventArgs) Handles cmdAdd.Click
+        ' "SYMBOL" or "SYMBOL@MARKET", as the custom-list form takes it; a ticker that no list has loaded yet is asked of
+        ' the server. The add and remove paths know a ticker by its alias (GetTickerID, the grid rows), with its market
+        ' where two markets share it.
+        Dim parts() As String = txtSymbol.Text.Trim.Split("@"c)
+        If parts(0) = "" Then Exit Sub
+        Dim find = Function() Master.MyTickers.FirstOrDefault(Function(x) String.Equals(x.SymbolAlias, parts(0), StringComparison.OrdinalIgnoreCase) AndAlso
+                                                                   (parts.Length = 1 OrElse String.Equals(x.MarketSymbol, parts(1), StringComparison.OrdinalIgnoreCase)))
+        Dim found As ZalriVio.Tickers = find()
+        If found Is Nothing Then
+            Await DataManager.GetTickersInfoFromServerBYSymbols(If(parts.Length > 1, txtSymbol.Text.Trim, String.Join(",", Master.MyMarkets.Select(Function(m) parts(0) & "@" & m.MarketSymbol))))
+            found = find()
+        End If
+        If found Is Nothing Then
+            MessageBox.Show(If(Master.Lang = 0, "Symbol not found.", "الرمز غير موجود."), Text)
+            Exit Sub
+        End If
+        Dim s As String = found.SymbolAlias
+        If Master.MyTickers.Where(Function(x) x.SymbolAlias = found.SymbolAlias).Count > 1 Then s &= "@" & found.MarketSymbol
+        If Not lstSymbols.Items.Contains(s) Then lstSymbols.Items.Add(s)
         txtSymbol.Clear()
         txtSymbol.Focus()
     End Sub
@@ -69,6 +86,10 @@ Public Class frmEditWatchlist
     Public Function SymbolsText() As String
         Return String.Join(",", lstSymbols.Items.Cast(Of Object).Select(Function(o) o.ToString))
     End Function
+
+    Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
+        Close() ' the editor is shown modeless, where a DialogResult does not close it
+    End Sub
 
     Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
         RaiseEvent newSymbols1(SymbolsText())
