@@ -115,6 +115,8 @@ Partial Public Class WatchList2
             ' extension.
             templateContent = New StreamReader(fileInfo.FullName.Remove(fileInfo.FullName.Length - 4, 4) + ".WLT")
             Dim content = templateContent.ReadToEnd
+            ' Closed at once: the next decompress of the same template (the main window's) rewrites this file.
+            templateContent.Close()
 
             WLTemplateHash = Master.XMLtoHashTable(content)
 

@@ -231,6 +231,9 @@ Partial Public Class frmLognew
             LoadExtraSettings()
             Await getWatchLists()
             Await LoadSetupFiles()
+            ' The user's default watchlist template (Set as Default, the Templates menus), looked up in the lists just
+            ' read, before the watchlists load and apply it.
+            Master.WLUserTemplate = GetSetting("NORVAREL", "WLDefault", Master.tmpUserID.ToString, "Black")
             If cancellogin Then Exit Sub
 
             Master.objMasterAPIConnection = New MasterAPIConnection

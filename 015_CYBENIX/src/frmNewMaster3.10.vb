@@ -233,6 +233,7 @@ Partial Public Class frmNewMaster3
             ' three-letter extension. For example, "Blue.abc" becomes "Blue.WLT".
             fr = New System.IO.StreamReader(tmpInfo.FullName.Remove(tmpInfo.FullName.Length - 4, 4) + ".WLT")
             xmlTemplate = fr.ReadToEnd()
+            fr.Close() ' a docked list's decompress of the same template rewrites this file
 
             tmpHash = Master.XMLtoHashTable(xmlTemplate)
             Master.WLtemplateDefault = Master.HashToWLTemplate(tmpHash)

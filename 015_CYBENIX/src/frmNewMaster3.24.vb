@@ -94,8 +94,6 @@ Partial Public Class frmNewMaster3
     ''' </summary>
     Private Sub IntilizeDs()
         Try
-            ' The user's default watchlist template, as Set as Default and the Templates menu save it.
-            Master.WLUserTemplate = GetSetting("NORVAREL", "WLDefault", Master.tmpUserID.ToString, "Black")
             LoadSystemTemplates()
         Catch ex As Exception
             Master.Logger("IntilizeDs", Now, ex.ToString)

@@ -38,4 +38,42 @@ Public Class WatchlistOptionsTests
         Assert.Equal(blue.ToArgb, CType(ClientSession.Member(options, "CurrentTemplate").PBidBackColor, Drawing.Color).ToArgb)
         options.Dispose()
     End Sub
+
+    ' Job: a template set as default in the display options (Set As default) is the docked list's look at the next
+    ' sign-in: the login reads the stored name before the docked list (its Load) and the main window (IntilizeDs)
+    ' apply it, and neither writes its fallback over it.
+    <Fact>
+    Public Sub DefaultTemplateIsReadBackAtTheNextSignIn()
+        ClientSession.RunInCybenix(GetType(WatchlistOptionsTests), "DefaultTemplateIsReadBackAtTheNextSignInBody")
+    End Sub
+
+    Private Shared Sub DefaultTemplateIsReadBackAtTheNextSignInBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim field = Function(name As String) ClientSession.Master.GetField(name, ClientSession.Flags)
+        Dim startUp = Sub()
+                          ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+                          Dim main As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+                          ClientSession.Member(main, "WatchList1").LoadWLTemplates()
+                          main.LoadSystemTemplates()
+                      End Sub
+        Dim stored As String = Nothing
+        Try
+            startUp()
+            stored = GetSetting("NORVAREL", "WLDefault", field("tmpUserID").GetValue(Nothing).ToString, "Black")
+            Dim options As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmWLOptions"))
+            options.Show()
+            ClientSession.Member(options, "ComboBox1").Text = "Twilight"
+            ClientSession.AnsweringYes(Sub() options.GetType().GetMethod("BtnSetAsDefault_Click", ClientSession.Flags).Invoke(options, New Object() {Nothing, EventArgs.Empty}))
+            options.Dispose()
+
+            field("WLUserTemplate").SetValue(Nothing, Nothing) ' a new start holds no name yet
+            startUp()
+            Assert.Equal("Twilight", field("WLtemplateDefault").GetValue(Nothing).PTemplateName)
+            Assert.Equal("Twilight", GetSetting("NORVAREL", "WLDefault", field("tmpUserID").GetValue(Nothing).ToString, "Black"))
+        Finally
+            If stored IsNot Nothing Then SaveSetting("NORVAREL", "WLDefault", field("tmpUserID").GetValue(Nothing).ToString, stored)
+            server.Kill()
+        End Try
+    End Sub
 End Class
