@@ -437,6 +437,13 @@ namespace Infragistics.Win.UltraWinGrid
         }
         public void DataBind() { OnBound(); }
 
+        /// <summary>A grid being disposed lets go of its data source first, as the real grid does (Mono's DataGridView stays subscribed to its list).</summary>
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing && dataSource != null) { dataSource = null; base.DataSource = null; }
+            base.Dispose(disposing);
+        }
+
         private CurrencyManager Manager
         {
             get

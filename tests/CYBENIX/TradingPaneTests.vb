@@ -68,9 +68,9 @@ Public Class TradingPaneTests
         Return Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).LastOrDefault(Function(f) f.GetType().Name = typeName)
     End Function
 
-    ''' <summary>The orders pane's parent row of an order.</summary>
-    Private Shared Function PaneRow(frm As Object, orderId As Integer) As Object
-        For Each r In CType(ClientSession.Member(ClientSession.Member(frm, "Igroup1"), "iGridgrouped").Rows, IEnumerable)
+    ''' <summary>The orders pane's parent row of an order (Igroup1; Igroup2 is the pane "orders1", whose rows the consoles share).</summary>
+    Private Shared Function PaneRow(frm As Object, orderId As Integer, Optional pane As String = "Igroup1") As Object
+        For Each r In CType(ClientSession.Member(ClientSession.Member(frm, pane), "iGridgrouped").Rows, IEnumerable)
             If CInt(Val(r.Cells("OrderId").Value)) = orderId Then Return r
         Next
         Return Nothing
@@ -113,6 +113,44 @@ Public Class TradingPaneTests
 
             PollOrders()
             Assert.Equal(5.6, Val(PaneRow(frm, 5001).Cells("Price").Value.ToString))
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
+    ' Job: after the advanced console (which shows the orders pane's rows) is closed, an order placed meanwhile
+    ' shows in the orders pane at the connection's next poll (CheckOrders).
+    <Fact>
+    Public Sub NewOrderShowsInTheOrdersPaneAfterAConsoleIsClosed()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "NewOrderShowsInTheOrdersPaneAfterAConsoleIsClosedBody")
+    End Sub
+
+    Private Shared Sub NewOrderShowsInTheOrdersPaneAfterAConsoleIsClosedBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim console As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol4"))
+            console.Show()
+            Dim until = Now.AddSeconds(20)
+            While ClientSession.Member(console, "IgroupConsol2") Is Nothing AndAlso Now < until
+                ClientSession.Pump(0.2)
+            End While
+            Assert.NotNull(ClientSession.Member(console, "IgroupConsol2"))   ' its orders tab, on the pane's rows
+            console.Close()   ' as Escape does
+
+            ' FAB, bought at the ask: the order fills at once.
+            Dim placed As String = ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/PlaceOrderAPI.php?apiTickerId=201&apiOrderType=1&apiQuantity=100&apiPrice=13.64", False, "", 0, "", "", "", 10000, False, False})
+            Dim orderId = CInt(Val(placed.Split(":"c)(1)))
+            ClientSession.Master.GetField("TimeStamp").SetValue(Nothing, Since)
+            ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing).CheckOrders()
+            until = Now.AddSeconds(20)
+            While PaneRow(frm, orderId, "Igroup2") Is Nothing AndAlso Now < until
+                ClientSession.Pump(0.2)
+            End While
+            Assert.NotNull(PaneRow(frm, orderId, "Igroup2"))
         Finally
             CloseMainWindow()
             server.Kill()
