@@ -357,12 +357,17 @@ Partial Public Class frmNewMaster3
 #Region "Form and toolbar events"
     ''' <summary>
     ''' Closing the main window ends the session as File > Exit does; the layout is saved first,
-    ''' unless a logout or restart already did it (restrating).
+    ''' unless a logout or restart already did it (restrating). The window's handlers of the shared
+    ''' connection (loadSettings) go with it, as the consoles' go on closing: a balances reply still on
+    ''' its way would reach the positions pane of a closed window.
     ''' </summary>
     Private Sub frmNewMaster3_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Master.isClosed = True
         If Not restrating Then GoingOut()
         Try
+            RemoveHandler Master.objMasterAPIConnection.PortfolioReady, AddressOf UczPositions1.GetPositions
+            RemoveHandler Master.objMasterAPIConnection.NameReady, AddressOf catchname
+            RemoveHandler Master.objMasterAPIConnection.NewOrders, AddressOf DoExecutions
             Master.objMasterAPIConnection.ApplicationGoingOut()
         Catch ex As Exception
         End Try
