@@ -21,8 +21,9 @@ Public Class ZalriVioServer
     Public isOuterExe As Boolean = False
     ''' <summary>
     ''' Runs every 3000 ms on a worker thread, not the UI thread. If no process named "cybenix" is
-    ''' running, End stops this process at once without closing forms. Errors are swallowed, so the
-    ''' check simply repeats on the next tick.
+    ''' running, this process is stopped at once without closing forms (killed: under Mono End, that is
+    ''' Environment.Exit, can hang for good while it suspends the other threads). Errors are swallowed,
+    ''' so the check simply repeats on the next tick.
     ''' </summary>
     Private Sub CheckParant(sender As Object, e As ElapsedEventArgs) Handles ParantCheckTimer.Elapsed
         Try
@@ -39,7 +40,7 @@ Public Class ZalriVioServer
                 End If
             Next
             If mycheck = False Then
-                End
+                Process.GetCurrentProcess.Kill()
             End If
         Catch ex As Exception
 
