@@ -221,8 +221,9 @@ Partial Module Master
             Dim SetAppVersion As String = AppVersion
 
             ' Spaces become "$" so the path stays one argument. For example "C:\My Files\a.dat" is
-            ' passed as "LoadFile@C:\My$Files\a.dat".
-            vProcessInf.Arguments = "LoadFile@" & FileLocation.Replace(" ", "$")
+            ' passed as "LoadFile@C:\My$Files\a.dat". GetFullPath writes it with the system's separators
+            ' (Mono's argument parser drops backslashes).
+            vProcessInf.Arguments = "LoadFile@" & Path.GetFullPath(FileLocation).Replace(" ", "$")
             Diagnostics.Process.Start(vProcessInf)
         Catch ex As Exception
 

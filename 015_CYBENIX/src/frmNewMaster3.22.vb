@@ -379,12 +379,8 @@ a1:
                                             IsNotFound = True
                                         Next
                                         If IsNotFound = False Then
-                                            ' The market name is taken after "@", so "EMAAR@DFM"
-                                            ' gives "DFM". A FULLName without "@" throws, and this
-                                            ' file is skipped.
-                                            Dim spltSYM() As String = (dx.Item("FULLName").ToString.Split("@"))
-
-                                            Dim mktname As String = spltSYM(1)
+                                            ' The market name is the one that the window saved (MKT).
+                                            Dim mktname As String = dx.Item("MKT").ToString
                                             Dim mktID As String = GetMarketID(mktname).ToString
                                             DataManager.GetTickerWatchlistXML(mktID)
                                         End If
