@@ -381,8 +381,11 @@ namespace Infragistics.Win.UltraWinDock
             var selected = tabs.SelectedTab?.Tag;
             tabs.SuspendLayout();
             foreach (TabPage page in tabs.TabPages.Cast<TabPage>().ToList()) { page.Controls.Clear(); tabs.TabPages.Remove(page); }
+            // A closed pane's window stays on the host, hidden, so its control keeps its form.
+            foreach (var pane in area.ControlPanes().Where(p => p.Closed)) { pane.Window.Visible = false; area.Host.Controls.Add(pane.Window); }
             foreach (var pane in open)
             {
+                pane.Window.Visible = true;
                 var page = new TabPage(pane.Text ?? pane.Key ?? "") { Tag = pane };
                 page.Controls.Add(pane.Window);
                 tabs.TabPages.Add(page);
@@ -452,7 +455,7 @@ namespace Infragistics.Win.UltraWinDock
                     string text = r.ReadString();
                     if (!ControlPanes.Contains(key)) continue;
                     var p = ControlPanes[key];
-                    p.Text = text;
+                    p.Text = text.Length > 0 ? text : null; // a caption that was not set when saved
                     p.Closed = closed;
                 }
             }
