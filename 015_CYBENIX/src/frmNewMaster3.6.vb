@@ -51,9 +51,14 @@ Partial Public Class frmNewMaster3
             SaveLastSettings()
 
 
-            ' The layout is written only when newServer is False. Arabic and English layouts go to
-            ' separate files, each with the matching CNBC pane title.
-            If newServer = False Then
+            ' The layout is written only when newServer is False and Options > Layout (SaveLayoutOption)
+            ' allows it: "1" always saves, "2" never, "0" (or no choice yet) asks. Arabic and English
+            ' layouts go to separate files, each with the matching CNBC pane title.
+            Dim layoutOption As String = GetSetting("NORVAREL", "Setting", "AlwaysSaveLayout", "0")
+            If newServer = False And layoutOption = "0" Then
+                layoutOption = If(MessageBox.Show(If(Lang = 1, "هل تريد حفظ تصميم الشاشة؟", "Do you want to save the window layout?"), LayoutToolStripMenuItem.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes, "1", "2")
+            End If
+            If newServer = False And layoutOption = "1" Then
                 If Lang = 1 Then
                     CType(UltraDockManager1.ControlPanes("CNBC"), Infragistics.Win.UltraWinDock.DockablePaneBase).Text = "الأخبار اليومية"
                     UltraDockManager1.SaveAsBinary(SetFolder & "interfaceAR.EX1.norvarel")

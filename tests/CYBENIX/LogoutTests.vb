@@ -3,7 +3,8 @@ Imports Xunit
 
 Public Class LogoutTests
     ' Job: File > Logout (the main window's LogoutToolStripMenuItem_Click) ends the session on the
-    ' server (logoutUser.php) and saves the main window's dock layout for the next start. It runs in
+    ' server (logoutUser.php) and saves the main window's dock layout for the next start (Options > Layout set
+    ' to ask, the question answered Yes). It runs in
     ' this, the default, domain: there the handler's AppDomain.Unload(CurrentDomain) throws and is
     ' caught, as in the program, where in the tests' own domain it would unload that domain.
     <Fact>
@@ -18,8 +19,9 @@ Public Class LogoutTests
             Dim main As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
             Dim layout As String = CStr(field("SetFolder").GetValue(Nothing)) & If(CInt(field("Lang").GetValue(Nothing)) = 1, "interfaceAR.EX1.norvarel", "interfaceEN.EX2.norvarel")
             File.Delete(layout)
+            SaveSetting("NORVAREL", "Setting", "AlwaysSaveLayout", "0") ' Options > Layout: ask, answered Yes
 
-            main.GetType().GetMethod("LogoutToolStripMenuItem_Click").Invoke(main, New Object() {Nothing, EventArgs.Empty})
+            ClientSession.AnsweringYes(Sub() main.GetType().GetMethod("LogoutToolStripMenuItem_Click").Invoke(main, New Object() {Nothing, EventArgs.Empty}))
 
             Assert.True(File.Exists(layout))
             ' The server logs each request it answers.

@@ -1,0 +1,79 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+
+' The main window's dock layout: View > Reset Layout, and Options > Layout's choice when the program ends.
+Public Class LayoutTests
+    Private Shared Sub Click(frm As Object, handler As String, item As String)
+        frm.GetType().GetMethod(handler, ClientSession.Flags).Invoke(frm, New Object() {ClientSession.Member(frm, item), EventArgs.Empty})
+    End Sub
+
+    ' Job: after panes are moved (closed from the View menu, an area resized), View > Reset Layout > Layout 1
+    ' (RestDefualteLayout) loads the default layout shipped with the program and puts the panes back as designed.
+    <Fact>
+    Public Sub ResetLayoutPutsThePanesBackAsDesigned()
+        ClientSession.RunInCybenix(GetType(LayoutTests), "ResetLayoutPutsThePanesBackAsDesignedBody")
+    End Sub
+
+    Private Shared Sub ResetLayoutPutsThePanesBackAsDesignedBody()
+        ' The tests' folder holds the shipped default layouts, as the sign-in's copy puts them in the data folder.
+        ClientSession.Master.GetField("SetFolder", ClientSession.Flags).SetValue(Nothing, Path.GetDirectoryName(GetType(LayoutTests).Assembly.Location) & "\")
+        Dim main As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+        Dim dock As Object = ClientSession.Member(main, "UltraDockManager1")
+        Dim designedWidth As Integer = dock.DockAreas(0).Size.Width
+        Click(main, "PosToolStrip_Click", "PosToolStrip")
+        Click(main, "MessagesToosStrip_Click", "MessagesToosStrip")
+        dock.DockAreas(0).Size = New Drawing.Size(designedWidth + 200, 600)
+        Assert.True(dock.ControlPanes("Panel2").Closed)
+
+        Dim answer As New Timer With {.Interval = 100} ' the dialog's Layout 1
+        AddHandler answer.Tick, Sub()
+                                    For Each f In Application.OpenForms.Cast(Of Form).ToArray
+                                        If f.Modal Then f.DialogResult = DialogResult.OK
+                                    Next
+                                End Sub
+        answer.Start()
+        main.GetType().GetMethod("RestDefualteLayout").Invoke(main, Nothing)
+        answer.Stop()
+        Assert.False(dock.ControlPanes("Panel2").Closed)
+        Assert.False(dock.ControlPanes("MSG").Closed)
+        Assert.Equal(designedWidth, CInt(dock.DockAreas(0).Size.Width))
+    End Sub
+
+    ' Job: Options > Layout (SaveLayoutOption) decides whether the program's end (GoingOut) saves the layout
+    ' for the next sign-in: with Never it is not written, with Always it is.
+    <Fact>
+    Public Sub TheLayoutOptionDecidesWhetherTheLayoutIsSaved()
+        ClientSession.RunInCybenix(GetType(LayoutTests), "TheLayoutOptionDecidesWhetherTheLayoutIsSavedBody")
+    End Sub
+
+    Private Shared Sub TheLayoutOptionDecidesWhetherTheLayoutIsSavedBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim field = Function(name As String) ClientSession.Master.GetField(name, ClientSession.Flags)
+            field("newServer").SetValue(Nothing, False) ' signed in again to the same server: its layout is kept
+            Dim main As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+            Dim layout As String = CStr(field("SetFolder").GetValue(Nothing)) & If(CInt(field("Lang").GetValue(Nothing)) = 1, "interfaceAR.EX1.norvarel", "interfaceEN.EX2.norvarel")
+            Dim choose = Sub(choice As String)
+                             Dim options As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.SaveLayoutOption"))
+                             options.Show()
+                             ClientSession.Member(options, choice).Checked = True
+                             Click(options, "ok_Click", "ok")
+                         End Sub
+            File.Delete(layout)
+            Click(main, "InfoPanelToolStripMenuItem_Click", "CashToolStrip") ' a pane moved
+
+            choose("NeverSave")
+            main.GetType().GetMethod("GoingOut").Invoke(main, Nothing)
+            Assert.False(File.Exists(layout))
+
+            choose("saveit")
+            main.GetType().GetMethod("GoingOut").Invoke(main, Nothing)
+            Assert.True(File.Exists(layout))
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+End Class
