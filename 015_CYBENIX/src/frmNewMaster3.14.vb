@@ -250,7 +250,12 @@ Partial Public Class frmNewMaster3
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
-        ' Closes every open form. A FormClosing handler that cancels can stop the exit.
+        ' The layout is saved (GoingOut, which may ask) before any form closes, as Logout does, and the main
+        ' window's FormClosing skips it: Mono closes the forms one by one, and the login form, closed first,
+        ' ends the message loop that the question needs. Closes every open form. A FormClosing handler that
+        ' cancels can stop the exit.
+        restrating = True
+        GoingOut()
         Application.Exit()
     End Sub
 
