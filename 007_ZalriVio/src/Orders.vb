@@ -2,7 +2,9 @@ Imports System.ComponentModel
 
 ''' <summary>
 ''' One order of the order list. Binding lists of it feed the order grids, and Serializer sends it
-''' to MeldeTo and through remoting, so the private fields make up the stored form.
+''' to MeldeTo and through remoting, so the private fields make up the stored form. The properties
+''' stand in the order of the order grids' designed columns (Chk to IDMASession), which the
+''' one-order and Manage Orders windows read by position.
 ''' </summary>
 <Serializable>
 Public Class Orders
@@ -14,64 +16,15 @@ Public Class Orders
     Private Sub onPropertyChanged(sender As Object, propertyName As String)
         RaiseEvent PropertyChanged(sender, New PropertyChangedEventArgs(propertyName))
     End Sub
-    Private _OrderID As Integer
-    Public Property OrderID As Integer
+    Public Property Chk As Boolean
+    Private _oDate As String
+    Public Property oDate As String
         Get
-            Return _OrderID
-        End Get
-        Set(value As Integer)
-            _OrderID = value
-            onPropertyChanged(Me, "OrderID")
-        End Set
-    End Property
-    Private _ExchOrdID As String
-    Public Property ExchOrdID As String
-        Get
-            Return _ExchOrdID
+            Return _oDate
         End Get
         Set(value As String)
-            _ExchOrdID = value
-            onPropertyChanged(Me, "ExchOrdID")
-        End Set
-    End Property
-    Private _ParentRemoteOrderID As String
-    Public Property ParentRemoteOrderID As String
-        Get
-            Return _ParentRemoteOrderID
-        End Get
-        Set(value As String)
-            _ParentRemoteOrderID = value
-            onPropertyChanged(Me, "ParentRemoteOrderID")
-        End Set
-    End Property
-    Private _IDMASession As String
-    Public Property IDMASession As String
-        Get
-            Return _IDMASession
-        End Get
-        Set(value As String)
-            _IDMASession = value
-            onPropertyChanged(Me, "IDMASession")
-        End Set
-    End Property
-    Private _BatchNo As String
-    Public Property BatchNo As String
-        Get
-            Return _BatchNo
-        End Get
-        Set(value As String)
-            _BatchNo = value
-            onPropertyChanged(Me, "BatchNo")
-        End Set
-    End Property
-    Private _OrderExt As Integer
-    Public Property OrderExt As Integer
-        Get
-            Return _OrderExt
-        End Get
-        Set(value As Integer)
-            _OrderExt = value
-            onPropertyChanged(Me, "OrderExt")
+            _oDate = value
+            onPropertyChanged(Me, "oDate")
         End Set
     End Property
     Private _InvNum As String
@@ -84,84 +37,24 @@ Public Class Orders
             onPropertyChanged(Me, "InvNum")
         End Set
     End Property
-    Private _SubUserID As String
-    Public Property SubUserID As String
+    Private _OrderID As Integer
+    Public Property OrderID As Integer
         Get
-            Return _SubUserID
-        End Get
-        Set(value As String)
-            _SubUserID = value
-            onPropertyChanged(Me, "SubUserID")
-        End Set
-    End Property
-    Private _SubAccountID As Integer
-    Public Property SubAccountID As Integer
-        Get
-            Return _SubAccountID
+            Return _OrderID
         End Get
         Set(value As Integer)
-            _SubAccountID = value
-            onPropertyChanged(Me, "SubAccountID")
+            _OrderID = value
+            onPropertyChanged(Me, "OrderID")
         End Set
     End Property
-    Private _BrokerUserID As String
-    Public Property BrokerUserID As String
+    Private _OrderExt As Integer
+    Public Property OrderExt As Integer
         Get
-            Return _BrokerUserID
+            Return _OrderExt
         End Get
-        Set(value As String)
-            _BrokerUserID = value
-            onPropertyChanged(Me, "BrokerUserID")
-        End Set
-    End Property
-    Private _Broker As String
-    Public Property Broker As String
-        Get
-            Return _Broker
-        End Get
-        Set(value As String)
-            _Broker = value
-            onPropertyChanged(Me, "Broker")
-        End Set
-    End Property
-    Private _custodian As String
-    Public Property custodian As String
-        Get
-            Return _custodian
-        End Get
-        Set(value As String)
-            _custodian = value
-            onPropertyChanged(Me, "custodian")
-        End Set
-    End Property
-    Private _TickerID As String
-    Public Property TickerID As String
-        Get
-            Return _TickerID
-        End Get
-        Set(value As String)
-            _TickerID = value
-            onPropertyChanged(Me, "TickerID")
-        End Set
-    End Property
-    Private _Symbol As String
-    Public Property Symbol As String
-        Get
-            Return _Symbol
-        End Get
-        Set(value As String)
-            _Symbol = value
-            onPropertyChanged(Me, "Symbol")
-        End Set
-    End Property
-    Private _MKT As String
-    Public Property MKT As String
-        Get
-            Return _MKT
-        End Get
-        Set(value As String)
-            _MKT = value
-            onPropertyChanged(Me, "MKT")
+        Set(value As Integer)
+            _OrderExt = value
+            onPropertyChanged(Me, "OrderExt")
         End Set
     End Property
     Private _Type As String
@@ -174,64 +67,24 @@ Public Class Orders
             onPropertyChanged(Me, "Type")
         End Set
     End Property
-    Private _Side As String
-    Public Property Side As String
+    Private _Symbol As String
+    Public Property Symbol As String
         Get
-            Return _Side
+            Return _Symbol
         End Get
         Set(value As String)
-            _Side = value
-            onPropertyChanged(Me, "Side")
+            _Symbol = value
+            onPropertyChanged(Me, "Symbol")
         End Set
     End Property
-    Private _Buysell As String
-    Public Property Buysell As String
+    Private _Quantity As String
+    Public Property Quantity As String
         Get
-            Return _Buysell
+            Return _Quantity
         End Get
         Set(value As String)
-            _Buysell = value
-            onPropertyChanged(Me, "Buysell")
-        End Set
-    End Property
-    Private _OrderType As String
-    Public Property OrderType As String
-        Get
-            Return _OrderType
-        End Get
-        Set(value As String)
-            _OrderType = value
-            onPropertyChanged(Me, "OrderType")
-        End Set
-    End Property
-    Private _TraderType As String
-    Public Property TraderType As String
-        Get
-            Return _TraderType
-        End Get
-        Set(value As String)
-            _TraderType = value
-            onPropertyChanged(Me, "TraderType")
-        End Set
-    End Property
-    Private _Mode As String
-    Public Property Mode As String
-        Get
-            Return _Mode
-        End Get
-        Set(value As String)
-            _Mode = value
-            onPropertyChanged(Me, "Mode")
-        End Set
-    End Property
-    Private _mode1 As String
-    Public Property mode1 As String
-        Get
-            Return _mode1
-        End Get
-        Set(value As String)
-            _mode1 = value
-            onPropertyChanged(Me, "mode1")
+            _Quantity = value
+            onPropertyChanged(Me, "Quantity")
         End Set
     End Property
     Private _Price As String
@@ -244,14 +97,14 @@ Public Class Orders
             onPropertyChanged(Me, "Price")
         End Set
     End Property
-    Private _Quantity As String
-    Public Property Quantity As String
+    Private _MKT As String
+    Public Property MKT As String
         Get
-            Return _Quantity
+            Return _MKT
         End Get
         Set(value As String)
-            _Quantity = value
-            onPropertyChanged(Me, "Quantity")
+            _MKT = value
+            onPropertyChanged(Me, "MKT")
         End Set
     End Property
     Private _OrginQty As String
@@ -284,16 +137,18 @@ Public Class Orders
             onPropertyChanged(Me, "Remaining")
         End Set
     End Property
-    Private _ContractSize As Double
-    Public Property ContractSize As Double
+    Public Property Origin As String
+    Private _ExchOrdID As String
+    Public Property ExchOrdID As String
         Get
-            Return _ContractSize
+            Return _ExchOrdID
         End Get
-        Set(value As Double)
-            _ContractSize = value
-            onPropertyChanged(Me, "ContractSize")
+        Set(value As String)
+            _ExchOrdID = value
+            onPropertyChanged(Me, "ExchOrdID")
         End Set
     End Property
+    Public Property MKTTicket As String
     Private _Status As String
     Public Property Status As String
         Get
@@ -304,14 +159,14 @@ Public Class Orders
             onPropertyChanged(Me, "Status")
         End Set
     End Property
-    Private _OrderState As Integer
-    Public Property OrderState As Integer
+    Private _OrderType As String
+    Public Property OrderType As String
         Get
-            Return _OrderState
+            Return _OrderType
         End Get
-        Set(value As Integer)
-            _OrderState = value
-            onPropertyChanged(Me, "OrderState")
+        Set(value As String)
+            _OrderType = value
+            onPropertyChanged(Me, "OrderType")
         End Set
     End Property
     Private _Cancellable As String
@@ -322,6 +177,190 @@ Public Class Orders
         Set(value As String)
             _Cancellable = value
             onPropertyChanged(Me, "Cancellable")
+        End Set
+    End Property
+    Private _Resumittable As String
+    Public Property Resumittable As String
+        Get
+            Return _Resumittable
+        End Get
+        Set(value As String)
+            _Resumittable = value
+            onPropertyChanged(Me, "Resumittable")
+        End Set
+    End Property
+    Private _TickerID As String
+    Public Property TickerID As String
+        Get
+            Return _TickerID
+        End Get
+        Set(value As String)
+            _TickerID = value
+            onPropertyChanged(Me, "TickerID")
+        End Set
+    End Property
+    Public Property TickerSerial As String
+    Private _EditHistory As String
+    Public Property EditHistory As String
+        Get
+            Return _EditHistory
+        End Get
+        Set(value As String)
+            _EditHistory = value
+            onPropertyChanged(Me, "EditHistory")
+        End Set
+    End Property
+    Public Property Rejected As String
+    Private _Buysell As String
+    Public Property Buysell As String
+        Get
+            Return _Buysell
+        End Get
+        Set(value As String)
+            _Buysell = value
+            onPropertyChanged(Me, "Buysell")
+        End Set
+    End Property
+    Public Property FullName As String
+    Private _SubUserID As String
+    Public Property SubUserID As String
+        Get
+            Return _SubUserID
+        End Get
+        Set(value As String)
+            _SubUserID = value
+            onPropertyChanged(Me, "SubUserID")
+        End Set
+    End Property
+    Public Property Suspended As String
+    Private _custodian As String
+    Public Property custodian As String
+        Get
+            Return _custodian
+        End Get
+        Set(value As String)
+            _custodian = value
+            onPropertyChanged(Me, "custodian")
+        End Set
+    End Property
+    Private _IDMASession As String
+    Public Property IDMASession As String
+        Get
+            Return _IDMASession
+        End Get
+        Set(value As String)
+            _IDMASession = value
+            onPropertyChanged(Me, "IDMASession")
+        End Set
+    End Property
+    Private _ContractSize As Double
+    Public Property ContractSize As Double
+        Get
+            Return _ContractSize
+        End Get
+        Set(value As Double)
+            _ContractSize = value
+            onPropertyChanged(Me, "ContractSize")
+        End Set
+    End Property
+    Private _BatchNo As String
+    Public Property BatchNo As String
+        Get
+            Return _BatchNo
+        End Get
+        Set(value As String)
+            _BatchNo = value
+            onPropertyChanged(Me, "BatchNo")
+        End Set
+    End Property
+    Private _ParentRemoteOrderID As String
+    Public Property ParentRemoteOrderID As String
+        Get
+            Return _ParentRemoteOrderID
+        End Get
+        Set(value As String)
+            _ParentRemoteOrderID = value
+            onPropertyChanged(Me, "ParentRemoteOrderID")
+        End Set
+    End Property
+    Private _SubAccountID As Integer
+    Public Property SubAccountID As Integer
+        Get
+            Return _SubAccountID
+        End Get
+        Set(value As Integer)
+            _SubAccountID = value
+            onPropertyChanged(Me, "SubAccountID")
+        End Set
+    End Property
+    Private _BrokerUserID As String
+    Public Property BrokerUserID As String
+        Get
+            Return _BrokerUserID
+        End Get
+        Set(value As String)
+            _BrokerUserID = value
+            onPropertyChanged(Me, "BrokerUserID")
+        End Set
+    End Property
+    Private _Broker As String
+    Public Property Broker As String
+        Get
+            Return _Broker
+        End Get
+        Set(value As String)
+            _Broker = value
+            onPropertyChanged(Me, "Broker")
+        End Set
+    End Property
+    Private _Side As String
+    Public Property Side As String
+        Get
+            Return _Side
+        End Get
+        Set(value As String)
+            _Side = value
+            onPropertyChanged(Me, "Side")
+        End Set
+    End Property
+    Private _TraderType As String
+    Public Property TraderType As String
+        Get
+            Return _TraderType
+        End Get
+        Set(value As String)
+            _TraderType = value
+            onPropertyChanged(Me, "TraderType")
+        End Set
+    End Property
+    Private _Mode As String
+    Public Property Mode As String
+        Get
+            Return _Mode
+        End Get
+        Set(value As String)
+            _Mode = value
+            onPropertyChanged(Me, "Mode")
+        End Set
+    End Property
+    Private _mode1 As String
+    Public Property mode1 As String
+        Get
+            Return _mode1
+        End Get
+        Set(value As String)
+            _mode1 = value
+            onPropertyChanged(Me, "mode1")
+        End Set
+    End Property
+    Private _OrderState As Integer
+    Public Property OrderState As Integer
+        Get
+            Return _OrderState
+        End Get
+        Set(value As Integer)
+            _OrderState = value
+            onPropertyChanged(Me, "OrderState")
         End Set
     End Property
     Private _IsUnderModifications As Boolean
@@ -342,36 +381,6 @@ Public Class Orders
         Set(value As Boolean)
             _IsUnderCancelations = value
             onPropertyChanged(Me, "IsUnderCancelations")
-        End Set
-    End Property
-    Private _oDate As String
-    Public Property oDate As String
-        Get
-            Return _oDate
-        End Get
-        Set(value As String)
-            _oDate = value
-            onPropertyChanged(Me, "oDate")
-        End Set
-    End Property
-    Private _Resumittable As String
-    Public Property Resumittable As String
-        Get
-            Return _Resumittable
-        End Get
-        Set(value As String)
-            _Resumittable = value
-            onPropertyChanged(Me, "Resumittable")
-        End Set
-    End Property
-    Private _EditHistory As String
-    Public Property EditHistory As String
-        Get
-            Return _EditHistory
-        End Get
-        Set(value As String)
-            _EditHistory = value
-            onPropertyChanged(Me, "EditHistory")
         End Set
     End Property
 End Class

@@ -108,16 +108,8 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 Override = designed.Override;
                 foreach (var c in designed.columns) if (Columns.Find(c.Key) == null) { c.Band = this; columns.Add(c); }
-                // A band designed for this data keeps the designer's column order (the code reads
-                // its columns by index); the data's other fields follow.
-                var order = designed.columns.Select(c => c.Key.ToLowerInvariant()).ToList();
-                if (p.Cast<PropertyDescriptor>().Count(pd => order.Contains(pd.Name.ToLowerInvariant())) * 2 >= order.Count)
-                {
-                    var sorted = columns.OrderBy(c => { int i = order.IndexOf(c.Key.ToLowerInvariant()); return i < 0 ? int.MaxValue : i; }).ToList();
-                    columns.Clear();
-                    columns.AddRange(sorted);
-                }
             }
+            Override.Band = this;
         }
 
         public void PerformAutoResizeColumns(bool sizeHiddenColumns, PerformAutoSizeType type) { Host?.AutoResizeColumns(); }

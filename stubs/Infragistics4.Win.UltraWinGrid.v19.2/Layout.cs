@@ -35,17 +35,22 @@ namespace Infragistics.Win.UltraWinGrid
     /// <summary>Default settings for the rows, cells and headers of a layout or band.</summary>
     public class UltraGridOverride
     {
-        private Appearance Make(ref Appearance a) { return a ?? (a = new Appearance()); }
+        private Appearance Make(ref Appearance a) { return a ?? (a = Watch(new Appearance())); }
+        /// <summary>A change to one of the appearances is a change of the settings.</summary>
+        private Appearance Watch(Appearance a) { if (a != null) a.Changed += (s, e) => OnChanged(); return a; }
         private Appearance activeCell, activeRow, activeRowCell, cardArea, cell, cellButton, filterCell, filterClear, filterPrompt, filteredIn, filteredOut,
             groupByHeader, groupByRow, header, hotCell, hotHeader, hotRow, hotRowCell, rowAlt, row, rowSelector, selectedCell, selectedRow,
             specialSep, summaryFooter, summaryFooterCaption, summaryValue, templateAddRow;
         internal event EventHandler Changed;
+        /// <summary>The bound band whose override this is: its grid shows a change at once.</summary>
+        internal UltraGridBand Band;
+        private void OnChanged() { Changed?.Invoke(this, EventArgs.Empty); Band?.Host?.LayoutChanged(); }
 
         public Appearance ActiveCellAppearance { get { return Make(ref activeCell); } set { activeCell = value; } }
         public Appearance ActiveRowAppearance { get { return Make(ref activeRow); } set { activeRow = value; } }
         public Appearance ActiveRowCellAppearance { get { return Make(ref activeRowCell); } set { activeRowCell = value; } }
         public Appearance CardAreaAppearance { get { return Make(ref cardArea); } set { cardArea = value; } }
-        public Appearance CellAppearance { get { return Make(ref cell); } set { cell = value; Changed?.Invoke(this, EventArgs.Empty); } }
+        public Appearance CellAppearance { get { return Make(ref cell); } set { cell = Watch(value); OnChanged(); } }
         public Appearance CellButtonAppearance { get { return Make(ref cellButton); } set { cellButton = value; } }
         public Appearance FilterCellAppearance { get { return Make(ref filterCell); } set { filterCell = value; } }
         public Appearance FilterClearButtonAppearance { get { return Make(ref filterClear); } set { filterClear = value; } }
@@ -54,16 +59,16 @@ namespace Infragistics.Win.UltraWinGrid
         public Appearance FilteredOutCellAppearance { get { return Make(ref filteredOut); } set { filteredOut = value; } }
         public Appearance GroupByColumnHeaderAppearance { get { return Make(ref groupByHeader); } set { groupByHeader = value; } }
         public Appearance GroupByRowAppearance { get { return Make(ref groupByRow); } set { groupByRow = value; } }
-        public Appearance HeaderAppearance { get { return Make(ref header); } set { header = value; Changed?.Invoke(this, EventArgs.Empty); } }
+        public Appearance HeaderAppearance { get { return Make(ref header); } set { header = Watch(value); OnChanged(); } }
         public Appearance HotTrackCellAppearance { get { return Make(ref hotCell); } set { hotCell = value; } }
         public Appearance HotTrackHeaderAppearance { get { return Make(ref hotHeader); } set { hotHeader = value; } }
         public Appearance HotTrackRowAppearance { get { return Make(ref hotRow); } set { hotRow = value; } }
         public Appearance HotTrackRowCellAppearance { get { return Make(ref hotRowCell); } set { hotRowCell = value; } }
-        public Appearance RowAlternateAppearance { get { return Make(ref rowAlt); } set { rowAlt = value; Changed?.Invoke(this, EventArgs.Empty); } }
-        public Appearance RowAppearance { get { return Make(ref row); } set { row = value; Changed?.Invoke(this, EventArgs.Empty); } }
+        public Appearance RowAlternateAppearance { get { return Make(ref rowAlt); } set { rowAlt = Watch(value); OnChanged(); } }
+        public Appearance RowAppearance { get { return Make(ref row); } set { row = Watch(value); OnChanged(); } }
         public Appearance RowSelectorAppearance { get { return Make(ref rowSelector); } set { rowSelector = value; } }
         public Appearance SelectedCellAppearance { get { return Make(ref selectedCell); } set { selectedCell = value; } }
-        public Appearance SelectedRowAppearance { get { return Make(ref selectedRow); } set { selectedRow = value; Changed?.Invoke(this, EventArgs.Empty); } }
+        public Appearance SelectedRowAppearance { get { return Make(ref selectedRow); } set { selectedRow = Watch(value); OnChanged(); } }
         public Appearance SpecialRowSeparatorAppearance { get { return Make(ref specialSep); } set { specialSep = value; } }
         public Appearance SummaryFooterAppearance { get { return Make(ref summaryFooter); } set { summaryFooter = value; } }
         public Appearance SummaryFooterCaptionAppearance { get { return Make(ref summaryFooterCaption); } set { summaryFooterCaption = value; } }

@@ -7,6 +7,7 @@ using System.Collections;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Data;
+using System.Linq;
 using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinGrid
@@ -114,9 +115,14 @@ namespace Infragistics.Win.UltraWinGrid
         {
             var cm = host.View.BindingContext?[host.View.DataSource, host.View.DataMember] as CurrencyManager;
             // The real grid hides any row; a DataGridView refuses to hide the row at its currency manager's position, so
-            // the position moves to another shown row first (with none left, that last row stays shown).
+            // the position moves to another row first, a shown one where there is one (a list of one row keeps it shown).
             if (!visible && cm != null && cm.Position == r.Index)
-                foreach (DataGridViewRow o in host.View.Rows) if (o.Visible && o.Index != r.Index && o.Index < cm.Count) { cm.Position = o.Index; break; }
+            {
+                var others = host.View.Rows.Cast<DataGridViewRow>().Where(o => o.Index != r.Index && o.Index < cm.Count).ToList();
+                var to = others.FirstOrDefault(o => o.Visible) ?? others.FirstOrDefault();
+                if (to != null) cm.Position = to.Index;
+            }
+            if (!visible && host.View.CurrentRow == r) host.View.CurrentCell = null; // a hidden row is not the active one
             if (cm != null) cm.SuspendBinding();
             try { r.Visible = visible; } catch (InvalidOperationException) { } finally { if (cm != null) cm.ResumeBinding(); }
         }
@@ -188,7 +194,7 @@ namespace Infragistics.Win.UltraWinGrid
                 return cells[key] = new UltraGridCell(row, pd);
             }
         }
-        /// <summary>The cells in the order of the band's columns (a designed band's order, else the bound columns, then the unbound ones).</summary>
+        /// <summary>The cells in the order of the band's columns: the bound ones in the data source's order, then the unbound ones.</summary>
         public UltraGridCell this[int index]
         {
             get

@@ -376,6 +376,21 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
 
+        /// <summary>
+        /// As the real grid, a cell is not put in edit mode when its click action selects (RowSelect or CellSelect: the
+        /// column's, else the band's or the layout's) or its column's activation allows no edit.
+        /// </summary>
+        protected override void OnCellBeginEdit(DataGridViewCellCancelEventArgs e)
+        {
+            var band = DisplayLayout.Bands.Count > 0 ? DisplayLayout.Bands[0] : null;
+            var column = e.ColumnIndex >= 0 ? band?.Columns.Find(Columns[e.ColumnIndex].Name) : null;
+            var action = column?.CellClickAction ?? CellClickAction.Default;
+            if (action == CellClickAction.Default) action = band != null && band.Override.CellClickAction != CellClickAction.Default ? band.Override.CellClickAction : DisplayLayout.Override.CellClickAction;
+            e.Cancel = action == CellClickAction.RowSelect || action == CellClickAction.CellSelect
+                || column != null && (column.CellActivation == Activation.NoEdit || column.CellActivation == Activation.Disabled);
+            if (!e.Cancel) base.OnCellBeginEdit(e);
+        }
+
         private UIElement CellElement(int row, int col)
         {
             var r = Rows[row];
@@ -448,15 +463,20 @@ namespace Infragistics.Win.UltraWinGrid
         PropertyDescriptorCollection IGridHost.ItemProperties { get { return Manager?.GetItemProperties(); } }
         IList IGridHost.List { get { return Manager?.List; } }
         DataGridView IGridHost.View { get { return this; } }
+        /// <summary>Shows the row appearances of the layout's override, then those of the band's, which the real grid puts over them.</summary>
         void IGridHost.LayoutChanged()
         {
-            var o = DisplayLayout.Override;
-            var rowApp = o.RowAppearance;
-            if (!rowApp.BackColor.IsEmpty) DefaultCellStyle.BackColor = rowApp.BackColor;
-            if (!rowApp.ForeColor.IsEmpty) DefaultCellStyle.ForeColor = rowApp.ForeColor;
-            if (!o.RowAlternateAppearance.BackColor.IsEmpty) AlternatingRowsDefaultCellStyle.BackColor = o.RowAlternateAppearance.BackColor;
-            if (!o.SelectedRowAppearance.BackColor.IsEmpty) DefaultCellStyle.SelectionBackColor = o.SelectedRowAppearance.BackColor;
-            if (!o.SelectedRowAppearance.ForeColor.IsEmpty) DefaultCellStyle.SelectionForeColor = o.SelectedRowAppearance.ForeColor;
+            var bands = DisplayLayout.Bands;
+            foreach (var o in bands.Count > 0 ? new[] { DisplayLayout.Override, bands[0].Override } : new[] { DisplayLayout.Override })
+            {
+                var rowApp = o.RowAppearance;
+                if (!rowApp.BackColor.IsEmpty) DefaultCellStyle.BackColor = rowApp.BackColor;
+                if (!rowApp.ForeColor.IsEmpty) DefaultCellStyle.ForeColor = rowApp.ForeColor;
+                if (!o.RowAlternateAppearance.BackColor.IsEmpty) AlternatingRowsDefaultCellStyle.BackColor = o.RowAlternateAppearance.BackColor;
+                if (!o.RowAlternateAppearance.ForeColor.IsEmpty) AlternatingRowsDefaultCellStyle.ForeColor = o.RowAlternateAppearance.ForeColor;
+                if (!o.SelectedRowAppearance.BackColor.IsEmpty) DefaultCellStyle.SelectionBackColor = o.SelectedRowAppearance.BackColor;
+                if (!o.SelectedRowAppearance.ForeColor.IsEmpty) DefaultCellStyle.SelectionForeColor = o.SelectedRowAppearance.ForeColor;
+            }
             if (!DisplayLayout.Appearance.BackColor.IsEmpty) BackgroundColor = DisplayLayout.Appearance.BackColor;
         }
         void IGridHost.AutoResizeColumns() { AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells); }
