@@ -38,6 +38,8 @@ Partial Public Class MasterAPIConnection
                         x.TradeType = "Buy"
                     ElseIf f(8) = "-1" Then
                         x.TradeType = "Sell"
+                    Else
+                        x.TradeType = ""   ' an alert has no side; the panes' Delete reads the cell as text
                     End If
                     x.Quantity = f(9)
                     x.ExpiryDate = f(11)

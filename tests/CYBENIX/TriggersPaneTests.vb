@@ -1,0 +1,34 @@
+Imports Xunit
+
+''' <summary>The main window's Triggers pane (TriggersCntrl), signed in to the stand-in as the client demo (1001).</summary>
+Partial Public Class TradingPaneTests
+    ' Job: Delete on a conditional order in the main window's Triggers pane (TriggersCntrl) deletes that trigger on the
+    ' server by the serial in the row's first cell, and the next triggers list no longer holds it.
+    <Fact>
+    Public Sub ConditionalOrderIsDeletedFromTheTriggersPane()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "ConditionalOrderIsDeletedFromTheTriggersPaneBody")
+    End Sub
+
+    Private Shared Sub ConditionalOrderIsDeletedFromTheTriggersPaneBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
+            Dim pane = ClientSession.Member(frm, "TriggersCntrl1")
+            Dim held = Function() CType(ClientSession.Member(conn, "TriggersOfOrdrsList"), IEnumerable).Cast(Of ZalriVio.Triggers).Any(Function(t) t.SerialNumber = "9001")
+            Invoke(conn, "GetTriggers")
+            Assert.True(held())   ' the seed's take profit on Emaar
+            Invoke(pane, "CatchTriggersData", ClientSession.Member(conn, "TriggersOfOrdrsList"))   ' as Master's TriggersOrdrsData does
+            Dim row = CType(ClientSession.Member(pane, "TriggersGrid").Rows, IEnumerable).Cast(Of Object).First(Function(r) r.Cells("SerialNumber").Value.ToString = "9001")
+            SetMember(pane, "Selected_Row", row)   ' as the pane's right click on the row
+            ClientSession.Member(pane, "TriggerMenuStrip1").Tag = "9001"
+            ClientSession.AnsweringYes(Sub() Invoke(pane, "DeleteTriggerToolStripMenuItem_Click", Nothing, EventArgs.Empty))
+            Invoke(conn, "GetTriggers")
+            Assert.False(held())
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+End Class
