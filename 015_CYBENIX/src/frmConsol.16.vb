@@ -47,11 +47,6 @@ Partial Public Class frmConsol
         Public dt As DsObjects.DtNewPortfDataTable
     End Structure
 
-    ' ok_Click shows the reply itself; a failure that it throws is logged here.
-    Private Sub abu(ByVal t As Task)
-        If t.IsFaulted Then Master.Logger("Consol: cmd Sumbit  Function   ", Now, t.Exception.ToString)
-    End Sub
-
     Public Async Function DoRestinThread() As Task
 
 
@@ -60,17 +55,12 @@ Partial Public Class frmConsol
         ' unchanged.
         allDone = False
         Try
-            ' The task is created unstarted so that abu can be chained before ok_Click runs; it is
-            ' started below.
-            Dim t As New Task(AddressOf ok_Click)
-            Dim t2 As Task = t.ContinueWith(AddressOf abu)
-            TaskScheduler.FromCurrentSynchronizationContext()
-
-            t.Start()
+            ' ok_Click runs on the form's thread: it sends the order off that thread and schedules its
+            ' handling of the reply on the form's synchronization context, which a task has none of.
+            ok_Click()
 
         Catch ex As Exception
-            ' Only failures raised while creating or starting the task reach this handler;
-            ' exceptions thrown inside ok_Click are held by the task instead; abu logs them.
+            ' Only failures raised before ok_Click hands the request off reach this handler.
             Master.Logger("Consol: cmd Sumbit  Function   ", Now, ex.ToString)
 
             ' Clears the order entry and refocuses quantity so the user can enter a new order.

@@ -286,11 +286,11 @@ Partial Public Class frmManageOrdr2009
         fo.Show()
         ' Lets pending messages run after Show, before the symbol combo's rows are scanned.
         System.Windows.Forms.Application.DoEvents()
-        ' A row must match both name (cell 1) and id (cell 15). The first such row wins. With no
+        ' A row must match both name (cell 1) and market (cell 2). The first such row wins. With no
         ' match, the combo keeps only the text set above.
         For Face As Integer = 0 To fo.cbSymbols.Rows.Count - 1
             If fo.cbSymbols.Rows(Face).Cells(1).Value = SecurityName Then
-                If fo.cbSymbols.Rows(Face).Cells(15).Value = SymID Then
+                If fo.cbSymbols.Rows(Face).Cells(2).Value = SymID Then
                     fo.cbSymbols.SelectedRow = fo.cbSymbols.Rows(Face)
                     Exit For
                 End If

@@ -316,12 +316,12 @@ Partial Public Class frmManagePOPUP
         ' Pumps pending messages after Show so the form's queued work runs before its cbSymbols
         ' rows are scanned.
         Application.DoEvents()
-        ' A row must match both the symbol (column 1) and the sub-asset (column 15), and the first
-        ' match wins. With no match SelectedRow is left unchanged and only the typed symbol text
+        ' A row must match both the symbol (column 1) and the sub-asset's market (column 2), and the
+        ' first match wins. With no match SelectedRow is left unchanged and only the typed symbol text
         ' remains.
         For I As Integer = 0 To InputForm.cbSymbols.Rows.Count - 1
             If InputForm.cbSymbols.Rows(I).Cells(1).Value = Symbol Then
-                If InputForm.cbSymbols.Rows(I).Cells(15).Value = SubAsset Then
+                If InputForm.cbSymbols.Rows(I).Cells(2).Value = SubAsset Then
                     InputForm.cbSymbols.SelectedRow = InputForm.cbSymbols.Rows(I)
                     Exit For
                 End If

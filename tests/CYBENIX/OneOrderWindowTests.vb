@@ -39,4 +39,45 @@ Partial Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: the one-order window's right click offers Resubmit on a cancelled order (its status and resubmit flag "R",
+    ' read by position); the console it opens takes the order's symbol (the symbols row of its name and market),
+    ' side, quantity and price, and its Submit places a new order with them.
+    <Fact>
+    Public Sub CancelledOrderIsResubmittedFromTheOneOrderWindow()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "CancelledOrderIsResubmittedFromTheOneOrderWindowBody")
+    End Sub
+
+    Private Shared Sub CancelledOrderIsResubmittedFromTheOneOrderWindowBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            Dim pane = ClientSession.Member(frm, "Igroup1")
+            PollOrders()
+            SelectInPane(pane, PaneRow(frm, 5001))   ' the seed's pending order: DIB, buy 1000 at 5.5
+            ClientSession.AnsweringYes(Sub() Invoke(pane, "CancelOrderToolStripMenuItem_Click", Nothing, EventArgs.Empty))
+            PollOrders()
+            SelectInPane(pane, PaneRow(frm, 5001))
+            Invoke(pane, "tlpop_Click", Nothing, EventArgs.Empty)
+            Dim popup = OpenForm("frmManagePOPUP")
+            ClientSession.Pump(1)
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(popup, "iGrid1")
+            Dim place = grid.GetRowDisplayRectangle(grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) r.Visible).Index, False)
+            Invoke(popup, "iGrid1_MouseClick", grid, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Right, 1, place.Width \ 2, place.Y + 5, 0))
+            ClientSession.Member(popup, "ContextMenuStrip1").Close()
+            Invoke(popup, "ResToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim console = OpenForm("frmConsol")
+            ClientSession.AnsweringYes(Sub() Invoke(console, "cmdSubmit_Click", Nothing, EventArgs.Empty))
+            console.Dispose()
+            popup.Dispose()
+
+            PollOrders()
+            Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
+            Assert.Contains(CType(conn.OrderList, IEnumerable).Cast(Of ZalriVio.Orders), Function(o) o.OrderID <> 5001 AndAlso o.Symbol.ToUpper = "DIB" AndAlso o.Buysell = "1" AndAlso Val(o.Quantity) = 1000 AndAlso Val(o.Price) = 5.5)
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
 End Class

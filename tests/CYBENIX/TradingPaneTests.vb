@@ -43,11 +43,11 @@ Public Class TradingPaneTests
         For i = 0 To Kept.Length - 1
             ClientSession.Master.GetField(Kept(i)).SetValue(Nothing, Saved(i))
         Next
-        ' The window's handlers of Master's events (added by its Load) go with it.
+        ' The window's handlers of Master's events (added by its Load) go with it, as do those of the windows a test disposed.
         For Each f In ClientSession.Master.GetFields(BindingFlags.Static Or BindingFlags.NonPublic).Where(Function(x) x.Name.EndsWith("Event"))
             Dim d = TryCast(f.GetValue(Nothing), [Delegate])
             If d Is Nothing Then Continue For
-            For Each h In d.GetInvocationList().Where(Function(x) x.Target Is frm)
+            For Each h In d.GetInvocationList().Where(Function(x) x.Target Is frm OrElse (TypeOf x.Target Is Windows.Forms.Control AndAlso CType(x.Target, Windows.Forms.Control).IsDisposed))
                 d = [Delegate].Remove(d, h)
             Next
             f.SetValue(Nothing, d)
