@@ -581,7 +581,7 @@ Partial Public Class Igroup
             End Try
             Try
                 row(20) = Custodian
-                row(12) = IDMASeesion
+                row("IDMA") = IDMASeesion
             Catch ex As Exception
             End Try
             Try

@@ -183,7 +183,8 @@ Partial Public Class frmMultiOrders2
         AddHandler Master.ReflictTemplateToTabs, AddressOf IgroupMultiOrderPage.ReflictTemplateView
 
         Try
-
+            ' The child grid shows the orders pane's rows (Igroup2); DoFiltier narrows them to the selected parent's.
+            IgroupMultiOrderPage.iGridgrouped.DataSource = Master.frm.Igroup2.UltraDataGrouped
         Catch ex As Exception
 
         End Try

@@ -95,6 +95,8 @@ Partial Public Class frmMultiOrders2
         End If
 
         ContextM.SuspendLayout()
+        ' The menu's title names the parent, as "100 - EMAAR".
+        OrderNumSymbolToolStripMenuItem.Text = Selected_Row.Cells("ID").Value.ToString & " - " & Selected_Row.Cells("Symbol").Value.ToString
 
         If Selected_Row.Cells("Status").Value.ToString = "Executed" Then
             ToolStripSeparator5.Visible = True
