@@ -221,6 +221,28 @@ Partial Public Class frmMultiOrders2
         Open_WEB_ContentPage("/brokers/multi_parent_order_console.php?concealedOrderId=" & Selected_Row.Cells("ID").Value.ToString, "New Algorithm", -1, -1, 1265, 500, 0)
     End Sub
 
+    ''' <summary>
+    ''' Shows the selected parent's notes.
+    ''' </summary>
+    Private Sub NotesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NotesToolStripMenuItem.Click
+        If IsNothing(Selected_Row) Then Exit Sub
+        Dim notes As New frmDisplayNotes
+        notes.txtText.Text = Selected_Row.Cells("Notes").Value.ToString
+        notes.ShowDialog(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Market Making Trade Station: opens the market making window on the selected parent and its symbol.
+    ''' </summary>
+    Private Sub NewMarketMakingAlgoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewMarketMakingAlgoToolStripMenuItem.Click
+        If IsNothing(Selected_Row) Then Exit Sub
+        Dim station As New frmMarketMakingAlgo
+        station.MultiOrderID = Selected_Row.Cells("ID").Value.ToString
+        station.Show()
+        station.ConnectASymbol(Selected_Row.Cells("TickerID").Value.ToString, Selected_Row.Cells("Symbol").Value.ToString, Selected_Row.Cells("MarketSymbol").Value.ToString,
+                               Selected_Row.Cells("UserID").Value.ToString, Selected_Row.Cells("Currency").Value.ToString)
+    End Sub
+
     Private Sub btnNewMultiOrder_Click(sender As Object, e As EventArgs) Handles btnNewMultiOrder.Click
         Open_WEB_ContentPage("/brokers/multi_parent_order_console.php", "New Parent Order", -1, -1, 1265, 500, 0)
     End Sub

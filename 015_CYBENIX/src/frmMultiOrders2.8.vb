@@ -383,6 +383,32 @@ Partial Public Class frmMultiOrders2
         PnlCancelReject.Visible = False
     End Sub
 
+    ''' <summary>
+    ''' Cancel/End Parent Order: asks whether to end the selected parent or reject it with a reason.
+    ''' </summary>
+    Private Sub EndOfDayToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EndOfDayToolStripMenuItem.Click
+        If IsNothing(Selected_Row) Then Exit Sub
+        lblRejectOrder.Text = "  Reject or Cancel Parent Order # " & Selected_Row.Cells("ID").Value.ToString & " ?"
+        txtRejectOrderReason.Text = ""
+        PnlRejectOrCancelParent.Visible = True
+        PnlRejectOrCancelParent.BringToFront()
+    End Sub
+
+    Private Sub BtnCancelParentOrder2_Click(sender As Object, e As EventArgs) Handles BtnCancelParentOrder2.Click
+        PnlRejectOrCancelParent.Visible = False
+        CancelOrderToolStripMenuItem_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub BtnRejectOrderWithReason_Click(sender As Object, e As EventArgs) Handles BtnRejectOrderWithReason.Click
+        PnlRejectOrCancelParent.Visible = False
+        If IsNothing(Selected_Row) Then Exit Sub
+        SendRejection(Selected_Row.Cells("ID").Value.ToString, txtRejectOrderReason.Text)
+    End Sub
+
+    Private Sub BtnClose2_Click(sender As Object, e As EventArgs) Handles BtnClose2.Click
+        PnlRejectOrCancelParent.Visible = False
+    End Sub
+
     Private Sub chkAutoSortFirst_CheckedChanged(sender As Object, e As EventArgs) Handles chkAutoSortFirst.CheckedChanged
         AutoSortLatestFirst = chkAutoSortFirst.Checked
     End Sub

@@ -125,6 +125,13 @@ Partial Public Class frmMultiOrders2
     End Sub
 
 
+    ''' <summary>
+    ''' The reason row's Reject button shows only while a reason is typed.
+    ''' </summary>
+    Private Sub txtOtherRejectionReason_TextChanged(sender As Object, e As EventArgs) Handles txtOtherRejectionReason.TextChanged
+        BtnRejectOther.Visible = txtOtherRejectionReason.Text <> ""
+    End Sub
+
     Public Delegate Sub RefreshChildsSortEventHandler()
     Private Async Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
 

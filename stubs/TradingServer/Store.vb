@@ -193,7 +193,7 @@
                     Case "multiorder"
                         MultiOrders.Add(New MultiOrder With {.Id = CInt(f(1)), .UserId = CInt(f(2)), .TickerId = CInt(f(3)), .Side = CInt(f(4)), .Qty = Num(f(5)),
                                         .Price = Num(f(6)), .Status = f(7), .Created = Now.AddDays(-CInt(f(8))), .ClientRef = f(9), .CancelRequest = f(10) = "1",
-                                        .ModReqQty = Num(f(11)), .ModReqPrice = Num(f(12))})
+                                        .ModReqQty = Num(f(11)), .ModReqPrice = Num(f(12)), .Notes = If(f.Length > 13, f(13), "")})
                 End Select
             Next
         End Sub
