@@ -88,4 +88,81 @@ Public Class MultiOrderDeskTests
             server.Kill()
         End Try
     End Sub
+
+    Private Shared Sub SelectParent(desk As Object, id As String)
+        For Each r In ClientSession.Member(desk, "iGridMultiOrders2").Rows
+            If r.Cells("ID").Value.ToString = id Then r.Activate()
+        Next
+        desk.GetType().GetMethod("iGridMultiOrders2_MouseClick", ClientSession.Flags).Invoke(desk, New Object() {Nothing, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0)})
+    End Sub
+
+    ' Job: a click on a parent shows its child orders (the orders pane's rows, narrowed to the parent) and names it in the menu's title.
+    <Fact>
+    Public Sub SelectedParentShowsItsChildOrders()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "SelectedParentShowsItsChildOrdersBody")
+    End Sub
+
+    Private Shared Sub SelectedParentShowsItsChildOrdersBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3")))
+            Dim desk As Object = OpenDesk(httpPort)
+            SelectParent(desk, "7001")
+            Dim children As New List(Of String)
+            For Each r In ClientSession.Member(ClientSession.Member(desk, "IgroupMultiOrderPage"), "iGridgrouped").Rows
+                If Not r.IsFilteredOut Then children.Add(CStr(r.Cells("OrderID").Value))
+            Next
+            Assert.Equal({"5004"}, children.ToArray)
+            Assert.Equal("7001 - Emaar", ClientSession.Member(desk, "OrderNumSymbolToolStripMenuItem").Text)
+            desk.Dispose()
+        Finally
+            server.Kill()
+            For Each kv In {New KeyValuePair(Of String, Object)("TimeStamp", "0"), New KeyValuePair(Of String, Object)("frm", Nothing), New KeyValuePair(Of String, Object)("objMasterAPIConnection", Nothing)}
+                ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
+            Next
+        End Try
+    End Sub
+
+    ' Job: Cancel/End Parent Order shows the panel on the parent; its Reject Order sends the typed reason to the server.
+    <Fact>
+    Public Sub PanelRejectSendsTheTypedReason()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "PanelRejectSendsTheTypedReasonBody")
+    End Sub
+
+    Private Shared Sub PanelRejectSendsTheTypedReasonBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim log As New Text.StringBuilder
+        Dim reader = Threading.Tasks.Task.Run(Sub()
+                                                  Dim line = server.StandardOutput.ReadLine()
+                                                  While line IsNot Nothing
+                                                      SyncLock log
+                                                          log.AppendLine(line)
+                                                      End SyncLock
+                                                      line = server.StandardOutput.ReadLine()
+                                                  End While
+                                              End Sub)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            SelectParent(desk, "7003")
+            desk.GetType().GetMethod("EndOfDayToolStripMenuItem_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty})
+            Assert.True(ClientSession.Member(desk, "PnlRejectOrCancelParent").Visible)
+            Assert.Contains("7003", CStr(ClientSession.Member(desk, "lblRejectOrder").Text))
+            ClientSession.Member(desk, "txtRejectOrderReason").Text = "Outside limits"
+            Dim sent = Function()
+                           SyncLock log
+                               Return log.ToString.Contains("MultiOrderRejectModifyRequestAPI.php?concealedOrderId=7003&cancelRequestReason=Outside%20limits")
+                           End SyncLock
+                       End Function
+            ' The server's answer (a message box, after the reply) is answered; done when the reply is in.
+            ClientSession.AnsweringYes(Sub() desk.GetType().GetMethod("BtnRejectOrderWithReason_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty}),
+                                       Function() sent() AndAlso CBool(ClientSession.Member(desk, "btnOK").Enabled))
+            Assert.False(ClientSession.Member(desk, "PnlRejectOrCancelParent").Visible)
+            Assert.True(sent(), log.ToString)
+            desk.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
 End Class
