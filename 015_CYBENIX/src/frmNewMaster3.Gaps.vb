@@ -160,7 +160,7 @@ Partial Public Class frmNewMaster3
         End If
     End Sub
 
-    Private Sub TLNewUpgrade_Click(sender As Object, e As EventArgs) Handles TLNewUpgrade.Click
+    Private Sub TLNewUpgrade_MouseUp(sender As Object, e As MouseEventArgs) Handles TLNewUpgrade.MouseUp
         If TLNewUpgrade.Tag IsNot Nothing Then Master.Start_Upgrade()
     End Sub
 

@@ -298,6 +298,24 @@ Partial Public Class frmWLOptions
         WlDemoGrid.DisplayLayout.Save(stream, PropertyCategories.All)
         stream.Close()
     End Sub
+    ''' <summary>
+    ''' The demo takes the default template's look, as the watchlists it previews do.
+    ''' </summary>
+    Private Sub WlDemoGrid_InitializeLayout(sender As Object, e As InitializeLayoutEventArgs) Handles WlDemoGrid.InitializeLayout
+        e.Layout.Bands(0).Override.RowAlternateAppearance.BackColor = Master.WLtemplateDefault.PRowAlternativeBackground
+        WlDemoGrid.DisplayLayout.Override.BorderStyleRow = Infragistics.Win.UIElementBorderStyle.None
+        WlDemoGrid.DisplayLayout.Override.BorderStyleCell = Master.WLtemplateDefault.BorderStyle
+        e.Layout.Override.SelectedAppearancesEnabled = Infragistics.Win.DefaultableBoolean.False
+    End Sub
+    ''' <summary>
+    ''' A resized column region keeps the demo's layout in TEMP.WLT, as the consoles keep theirs.
+    ''' </summary>
+    Private Sub WlDemoGrid_AfterColRegionSize(sender As Object, e As ColScrollRegionEventArgs) Handles WlDemoGrid.AfterColRegionSize
+        Try
+            SaveWLLayoutOnFile()
+        Catch ex As Exception
+        End Try
+    End Sub
     Private Sub frmWLOptions_FormClosing(sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not Closing Then
             ' While there are unsaved changes, the close is cancelled and routed through
