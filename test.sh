@@ -9,5 +9,10 @@ results="$(mktemp)"
 # The results file decides: after it is written, Mono's shutdown sometimes aborts a timer thread of a
 # program under test mid-sort and reports that as unhandled, which gives the runner a non-zero code, or waits
 # on a poll of a server the tests have stopped (the run itself takes about two and a half minutes).
-timeout 600 xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -parallel none -noappdomain -xml "$results" || true
+# timeout leads its own process group: once the runner has ended, however it ended, the programs that the
+# tests started (the stand-in server, MeldeTo, the data server) go with it and hold no pipe of the caller open.
+timeout 600 xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -parallel none -noappdomain -xml "$results" &
+run=$!
+wait "$run" || true
+kill -KILL -- "-$run" 2>/dev/null || true
 grep -q '<assembly ' "$results" && ! grep -Eq '<assembly [^>]*(failed|errors)="[1-9]' "$results"
