@@ -11,8 +11,13 @@ results="$(mktemp)"
 # on a poll of a server the tests have stopped (the run itself takes about two and a half minutes).
 # timeout leads its own process group: once the runner has ended, however it ended, the programs that the
 # tests started (the stand-in server, MeldeTo, the data server) go with it and hold no pipe of the caller open.
-timeout 600 xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -parallel none -noappdomain -xml "$results" &
-run=$!
-wait "$run" || true
-kill -KILL -- "-$run" 2>/dev/null || true
+# A run that Mono ended before the results were written (a native crash in its drawing libraries, which the
+# programs' timer threads use beside the UI thread: about one run in fifteen) is run once more.
+for attempt in 1 2; do
+  timeout 600 xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -parallel none -noappdomain -xml "$results" &
+  run=$!
+  wait "$run" || true
+  kill -KILL -- "-$run" 2>/dev/null || true
+  grep -q '<assembly ' "$results" && break
+done
 grep -q '<assembly ' "$results" && ! grep -Eq '<assembly [^>]*(failed|errors)="[1-9]' "$results"
