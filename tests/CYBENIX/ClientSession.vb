@@ -33,6 +33,15 @@ Public Class ClientSession
     Public Shared ReadOnly App As Assembly = Assembly.Load("CYBENIX")
     Public Shared ReadOnly Master As Type = App.GetType("CYBENIX.Master")
 
+    ''' <summary>Stops the stand-in server after a test that made the main window itself: the next tests in this domain
+    ''' read orders from timestamp 0 without a main window.</summary>
+    Public Shared Sub StopServerAndForgetMainWindow(server As Process)
+        server.Kill()
+        For Each kv In {New KeyValuePair(Of String, Object)("TimeStamp", "0"), New KeyValuePair(Of String, Object)("frm", Nothing), New KeyValuePair(Of String, Object)("objMasterAPIConnection", Nothing)}
+            Master.GetField(kv.Key, Flags).SetValue(Nothing, kv.Value)
+        Next
+    End Sub
+
     ''' <summary>A field or property of the program's object, as its own code reads it.</summary>
     Public Shared Function Member(o As Object, name As String) As Object
         Dim f = o.GetType().GetField(name, Flags)

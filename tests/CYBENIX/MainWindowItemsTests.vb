@@ -82,11 +82,7 @@ Public Class MainWindowItemsTests
             Assert.Contains("5001", ids) ' demo's pending order in the stand-in's seed
             manage.Close()
         Finally
-            server.Kill()
-            ' The next tests in this domain read orders from timestamp 0 without a main window.
-            For Each kv In {New KeyValuePair(Of String, Object)("TimeStamp", "0"), New KeyValuePair(Of String, Object)("frm", Nothing), New KeyValuePair(Of String, Object)("objMasterAPIConnection", Nothing)}
-                ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
-            Next
+            ClientSession.StopServerAndForgetMainWindow(server)
         End Try
     End Sub
 End Class

@@ -38,10 +38,7 @@ Public Class ManageOrdersFilterTests
             Assert.DoesNotContain("DIB", shown())
             manage.Close()
         Finally
-            server.Kill()
-            For Each kv In {New KeyValuePair(Of String, Object)("TimeStamp", "0"), New KeyValuePair(Of String, Object)("frm", Nothing), New KeyValuePair(Of String, Object)("objMasterAPIConnection", Nothing)}
-                ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
-            Next
+            ClientSession.StopServerAndForgetMainWindow(server)
         End Try
     End Sub
 End Class

@@ -117,10 +117,7 @@ Public Class MultiOrderDeskTests
             Assert.Equal("7001 - Emaar", ClientSession.Member(desk, "OrderNumSymbolToolStripMenuItem").Text)
             desk.Dispose()
         Finally
-            server.Kill()
-            For Each kv In {New KeyValuePair(Of String, Object)("TimeStamp", "0"), New KeyValuePair(Of String, Object)("frm", Nothing), New KeyValuePair(Of String, Object)("objMasterAPIConnection", Nothing)}
-                ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
-            Next
+            ClientSession.StopServerAndForgetMainWindow(server)
         End Try
     End Sub
 
