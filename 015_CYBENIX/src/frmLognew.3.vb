@@ -6,10 +6,12 @@ Partial Public Class frmLognew
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The language the main window saved on its way out (WASAR) is the one the login opens in.
+    ''' The language the main window saved on its way out (WASAR) is the one the login opens in, unless the
+    ''' language switch (Chang Lang) wrote another one to Language_setting.txt for this start.
     ''' </summary>
     Sub ReadAndApplyLanguageSettings()
         Master.Lang = Val(GetSetting("NORVAREL" & Master.UserType & Master.IsOCLVersion, "Settings", "WASAR", CStr(Master.Lang)))
+        If File.Exists(Master.MyDataPath & "Language_setting.txt") Then Master.Lang = Val(File.ReadAllText(Master.MyDataPath & "Language_setting.txt"))
         If Master.Lang = 1 Then
             Me.RightToLeft = System.Windows.Forms.RightToLeft.Yes
         Else

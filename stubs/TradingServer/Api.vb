@@ -41,9 +41,17 @@
         Private Function Dt(d As DateTime) As String
             Return d.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
         End Function
+        Private Arabic As Boolean   ' the page is asked in an Arabic session: the order replies are worded in Arabic
+        Private Function Say(en As String, ar As String) As String
+            Return If(Arabic, ar, en)
+        End Function
+        Private Shared Function Done(msg As String) As Boolean
+            Return msg.Contains("Successfully") OrElse msg.Contains("بنجاح")
+        End Function
 
-        ''' <summary>Answers one page; name is the lower-case file name (e.g. "placeorderapi.php"). Called under the Store lock.</summary>
-        Public Function Handle(name As String, q As Args, u As User) As Reply
+        ''' <summary>Answers one page; name is the lower-case file name (e.g. "placeorderapi.php"); lang is the session's language id (2 Arabic). Called under the Store lock.</summary>
+        Public Function Handle(name As String, q As Args, u As User, Optional lang As String = "") As Reply
+            Arabic = lang = "2"
             Select Case name
             ' ---- reference data ----
                 Case "markettickerinformationapi.php" : Return Xml(MarketTickerInformation(q("marketIndexOnly") = "1"))
@@ -168,14 +176,14 @@
                     Return Text(String.Join(vbCrLf, Ids(q("orderId")).Select(Function(id) ChangeStatus(id, q("mode"), u).Value)))
                 Case "forcecancelorder.php" : Return Text(ChangeStatus(CInt(Val(q("orderId"))), "cancel", u).Value)
                 Case "cancelmultiorderapi.php"
-                    Dim parts = Ids(q("orderIds")).Select(Function(id) ChangeStatus(id, "cancel", u)).Select(Function(r) """" & r.Key & """:""" & If(r.Value.Contains("Successfully"), "1", "0") & "|" & r.Value.Replace("""", "'") & """").ToList
+                    Dim parts = Ids(q("orderIds")).Select(Function(id) ChangeStatus(id, "cancel", u)).Select(Function(r) """" & r.Key & """:""" & If(Done(r.Value), "1", "0") & "|" & r.Value.Replace("""", "'") & """").ToList
                     MultiOrderAction(q("concealedOrderId"), "cancel", u) ' from the multi-order desk: the parent ends with its children
                     Return Text("{""code"":1,""data"":{" & String.Join(",", parts) & "}}")
                 Case "cancelorderscsv.php"
-                    Return Text(String.Join(vbCrLf, Ids(q("orderIds")).Select(Function(id) ChangeStatus(id, "cancel", u)).Select(Function(r) If(r.Value.Contains("Successfully"), "1", "0") & "|" & r.Key & "|" & r.Value)))
+                    Return Text(String.Join(vbCrLf, Ids(q("orderIds")).Select(Function(id) ChangeStatus(id, "cancel", u)).Select(Function(r) If(Done(r.Value), "1", "0") & "|" & r.Key & "|" & r.Value)))
                 Case "activateorderid.php"
                     Dim r = ChangeStatus(CInt(Val(q("orderId"))), "resume", u)
-                    Return Text(If(r.Value.Contains("Successfully"), "1", "0") & "|" & r.Value)
+                    Return Text(If(Done(r.Value), "1", "0") & "|" & r.Value)
                 Case "reactivaterejectedorders.php", "resubmitordersapi.php"
                     Dim idsList = If(q("orderId") <> "", Ids(q("orderId")), q.Where(Function(kv) kv.Key.StartsWith("data[")).Select(Function(kv) CInt(Val(kv.Value))).ToList)
                     Return Text("[" & String.Join(",", idsList.Select(Function(id) Resubmit(id, u))) & "]")
@@ -521,7 +529,7 @@
             Dim price = Store.Num(If(q("apiPrice") <> "", q("apiPrice"), q("apilimitamount")))
             Dim reason As String = ""
             Dim tickerId = If(q("apiTickerSymbol") <> "", If(S.FindTicker(q("apiTickerSymbol"))?.Id, 0), CInt(Val(q("apiTickerId"))))
-            Dim o = S.PlaceOrder(u, userId, tickerId, CInt(Val(q("apiOrderType"))), Store.Num(q("apiQuantity")), price, reason)
+            Dim o = S.PlaceOrder(u, userId, tickerId, CInt(Val(q("apiOrderType"))), Store.Num(q("apiQuantity")), price, reason, Arabic)
             If o Is Nothing Then Return "{""orderId"":0,""message"":" & Js(reason) & "}"
             o.ExpiryId = If(q("apiExpiryId") = "", "1", q("apiExpiryId"))
             o.ExpiryDays = If(q("apiExpiryDays") = "", "0", q("apiExpiryDays"))
@@ -543,13 +551,13 @@
                 tr.Notes = If(tp.Item1.Contains("Profit"), "Take profit", "Stop loss") & " of order " & o.Id
             Next
             AfterOrderChange(o)
-            Return "{""orderId"":" & o.Id & ",""message"":" & Js("Order placed Successfully. Order ID: " & o.Id & If(o.Status = "Completed", " (filled)", "")) & "}"
+            Return "{""orderId"":" & o.Id & ",""message"":" & Js(Say("Order placed Successfully. Order ID: ", "تم وضع الطلب بنجاح. رقم الطلب: ") & o.Id & If(o.Status = "Completed", Say(" (filled)", " (منفذ)"), "")) & "}"
         End Function
 
         ''' <summary>One order per member of the group: a fixed quantity, or holdingPercent of what the member holds; one "1|..." or "0|..." line each.</summary>
         Private Function PlaceGroupOrder(q As Args, u As User) As String
             Dim g = S.Groups.FirstOrDefault(Function(e) e(0) = q("groupId"))
-            If g Is Nothing Then Return "0|Group not found"
+            If g Is Nothing Then Return "0|" & Say("Group not found", "المجموعة غير موجودة")
             Dim lines As New List(Of String)
             Dim tickerId = CInt(Val(q("tickerId"))), side = CInt(Val(q("buySell")))
             Dim price = If(q("marketValue") = "1", 0, Store.Num(q("price")))
@@ -562,13 +570,13 @@
                     qty = Math.Floor(If(p Is Nothing, 0, p.Qty) * Store.Num(q("holdingPercent")) / 100)
                 End If
                 Dim reason As String = ""
-                Dim o = S.PlaceOrder(u, id, tickerId, side, qty, price, reason)
+                Dim o = S.PlaceOrder(u, id, tickerId, side, qty, price, reason, Arabic)
                 If o Is Nothing Then
-                    lines.Add("0|" & member.NameEn & ": " & reason)
+                    lines.Add("0|" & Say(member.NameEn, member.NameAr) & ": " & reason)
                 Else
                     o.ExpiryId = If(q("expiryId") = "", "1", q("expiryId")) : o.InstructionId = If(q("instructionId") = "", "0", q("instructionId"))
                     AfterOrderChange(o)
-                    lines.Add("1|" & member.NameEn & ": Order placed Successfully. Order ID: " & o.Id)
+                    lines.Add("1|" & Say(member.NameEn & ": Order placed Successfully. Order ID: ", member.NameAr & ": تم وضع الطلب بنجاح. رقم الطلب: ") & o.Id)
                 End If
             Next
             Return String.Join(vbCrLf, lines)
@@ -576,13 +584,13 @@
 
         Private Function ModifyOrder(q As Args, u As User) As String
             Dim o = S.FindOrder(CInt(Val(q("orderId"))))
-            If o Is Nothing OrElse Not S.MayActFor(u, o.UserId) Then Return "Order not found"
-            If o.Status <> "Pending" AndAlso o.Status <> "Suspended" Then Return "Order " & o.Id & " can not be modified, it is " & o.Status
+            If o Is Nothing OrElse Not S.MayActFor(u, o.UserId) Then Return Say("Order not found", "الطلب غير موجود")
+            If o.Status <> "Pending" AndAlso o.Status <> "Suspended" Then Return Say("Order " & o.Id & " can not be modified, it is ", "لا يمكن تعديل الطلب " & o.Id & "، حالته ") & o.Status
             Dim t = S.FindTicker(o.TickerId)
             Dim newQty = If(q("newQuantity") = "", o.Qty, Store.Num(q("newQuantity")))
             Dim newPrice = If(q("marketValue") = "1", 0, If(q("newPrice") = "", o.Price, Store.Num(q("newPrice"))))
-            If newQty <= o.FilledQty Then Return "New quantity must be greater than the filled quantity"
-            If newPrice > 0 AndAlso (newPrice > t.MaxPrice OrElse newPrice < t.MinPrice) Then Return "Price must be between " & N(t.MinPrice) & " and " & N(t.MaxPrice)
+            If newQty <= o.FilledQty Then Return Say("New quantity must be greater than the filled quantity", "يجب أن تكون الكمية الجديدة أكبر من الكمية المنفذة")
+            If newPrice > 0 AndAlso (newPrice > t.MaxPrice OrElse newPrice < t.MinPrice) Then Return Say("Price must be between " & N(t.MinPrice) & " and ", "يجب أن يكون السعر بين " & N(t.MinPrice) & " و ") & N(t.MaxPrice)
             o.Qty = newQty : o.Price = newPrice : o.Modified = True
             If q("newInstruction") <> "" Then o.InstructionId = q("newInstruction")
             If q("newExpiry") <> "" Then o.ExpiryId = q("newExpiry")
@@ -590,7 +598,7 @@
             If q("newMaxFloor") <> "" Then o.MaxFloor = q("newMaxFloor")
             o.Seq = S.NextSeq()
             AfterOrderChange(o)
-            Return "Order " & o.Id & " modified Successfully"
+            Return Say("Order " & o.Id & " modified Successfully", "تم تعديل الطلب " & o.Id & " بنجاح")
         End Function
 
         ''' <summary>mode 1 adds a call recording to the order, 2 confirms it, -1 deletes it; "1|..." or "0|reason".</summary>
@@ -619,7 +627,7 @@
             Dim o = S.FindOrder(id)
             Dim msg As String
             If o Is Nothing OrElse Not S.MayActFor(u, o.UserId) Then
-                msg = "Order " & id & " not found"
+                msg = Say("Order " & id & " not found", "الطلب " & id & " غير موجود")
             Else
                 Dim target = ""
                 Select Case If(mode, "").ToLowerInvariant
@@ -628,12 +636,12 @@
                     Case "resume" : If o.Status = "Suspended" Then target = "Pending"
                 End Select
                 If target = "" Then
-                    msg = "Order " & id & " can not be changed (" & mode & "), it is " & o.Status
+                    msg = Say("Order " & id & " can not be changed (" & mode & "), it is ", "لا يمكن تغيير الطلب " & id & " (" & mode & ")، حالته ") & o.Status
                 Else
                     o.Status = target
                     o.Seq = S.NextSeq()
                     AfterOrderChange(o)
-                    msg = "Order " & id & " " & If(target = "Pending", "resumed", target.ToLower) & " Successfully"
+                    msg = Say("Order " & id & " " & If(target = "Pending", "resumed", target.ToLower) & " Successfully", "تم " & If(target = "Pending", "استئناف", If(target = "Cancelled", "إلغاء", "إيقاف")) & " الطلب " & id & " بنجاح")
                 End If
             End If
             Return New KeyValuePair(Of String, String)(id.ToString, msg)
@@ -642,17 +650,17 @@
         ''' <summary>Places a cancelled or rejected order again as a new order.</summary>
         Private Function Resubmit(id As Integer, u As User) As String
             Dim o = S.FindOrder(id)
-            Dim reason As String = "Order not found"
+            Dim reason As String = Say("Order not found", "الطلب غير موجود")
             Dim n As Order = Nothing
             If o IsNot Nothing AndAlso S.MayActFor(u, o.UserId) Then
                 If o.Status = "Cancelled" OrElse o.Status = "Rejected" Then
-                    n = S.PlaceOrder(u, o.UserId, o.TickerId, o.Side, o.Qty - o.FilledQty, o.Price, reason)
+                    n = S.PlaceOrder(u, o.UserId, o.TickerId, o.Side, o.Qty - o.FilledQty, o.Price, reason, Arabic)
                     If n IsNot Nothing Then n.CustodianId = o.CustodianId : n.ExpiryId = o.ExpiryId : AfterOrderChange(n)
                 Else
-                    reason = "Order is " & o.Status
+                    reason = Say("Order is ", "حالة الطلب ") & o.Status
                 End If
             End If
-            Return "{""orderId"":" & Js(id.ToString) & ",""newOrderId"":" & Js(If(n Is Nothing, "0", n.Id.ToString)) & ",""message"":" & Js(If(n Is Nothing, reason, "Resubmitted Successfully")) & "}"
+            Return "{""orderId"":" & Js(id.ToString) & ",""newOrderId"":" & Js(If(n Is Nothing, "0", n.Id.ToString)) & ",""message"":" & Js(If(n Is Nothing, reason, Say("Resubmitted Successfully", "تمت إعادة إرسال الطلب بنجاح"))) & "}"
         End Function
 
         ''' <summary>After an order change: fill it when it crosses, fire triggers on the new price, and tell the feed.</summary>

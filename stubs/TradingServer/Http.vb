@@ -45,6 +45,7 @@ Imports System.Xml
     Public Class Session
         Public UserId As Integer
         Public Authenticated As Boolean   ' False while the user still has to answer a security question
+        Public Lang As String             ' the language id that the sign-in sent (1 English, 2 Arabic)
     End Class
 
     Public Class Http
@@ -120,10 +121,10 @@ Imports System.Xml
             Return Nothing
         End Function
 
-        Private Function NewSession(r As Reply, userId As Integer, authenticated As Boolean) As String
+        Private Function NewSession(r As Reply, userId As Integer, authenticated As Boolean, Optional lang As String = "") As String
             Dim id = Guid.NewGuid.ToString("N").Substring(0, 26)
             SyncLock Sessions
-                Sessions(id) = New Session With {.UserId = userId, .Authenticated = authenticated}
+                Sessions(id) = New Session With {.UserId = userId, .Authenticated = authenticated, .Lang = lang}
             End SyncLock
             r.Headers.Add(New KeyValuePair(Of String, String)("Set-Cookie", "PHPSESSID=" & id & "; path=/"))
             Return id
@@ -168,7 +169,7 @@ Imports System.Xml
                             For Each k In Sessions.Where(Function(kv) kv.Value Is sess).Select(Function(kv) kv.Key).ToList : Sessions.Remove(k) : Next
                         End SyncLock
                     End If
-                    Return Api.Handle(name, q, u)
+                    Return Api.Handle(name, q, u, If(sess Is Nothing, "", sess.Lang))
                 End SyncLock
             End If
 
@@ -263,7 +264,7 @@ Imports System.Xml
             Select Case method
                 Case "NORVARELExtreme.authenticate"
                     If p.Count < 10 Then Return RpcFault(-32602, "authenticate takes 10 parameters")
-                    Return Authenticate(p(0), If(p(7) <> "", p(7), p(1)), p(2))
+                    Return Authenticate(p(0), If(p(7) <> "", p(7), p(1)), p(2), p(4))
                 Case "NORVARELExtreme.getGeneralSystemSettings"
                     If sess Is Nothing OrElse Not sess.Authenticated Then Return New Reply("Error:Invalid Session", "text/html; charset=UTF-8", 403)
                     Return RpcString(GeneralSettings())
@@ -274,9 +275,9 @@ Imports System.Xml
         ''' <summary>
         ''' A user id on success, else "0|reason". Like PHP, every answer sets a PHPSESSID cookie (the client reads
         ''' it before the reply); only a good sign-in makes the session valid, and a user with a security question
-        ''' gets a session that opens the two question pages until answered.
+        ''' gets a session that opens the two question pages until answered. The session keeps the sign-in's language.
         ''' </summary>
-        Private Function Authenticate(userName As String, password As String, userType As String) As Reply
+        Private Function Authenticate(userName As String, password As String, userType As String, lang As String) As Reply
             Dim result As String
             Dim userId = 0, valid = False
             SyncLock S.Lock
@@ -296,7 +297,7 @@ Imports System.Xml
                 End If
             End SyncLock
             Dim r = RpcString(result)
-            NewSession(r, userId, valid)
+            NewSession(r, userId, valid, lang)
             Return r
         End Function
 

@@ -296,27 +296,27 @@
         ''' <summary>
         ''' Places an order after the checks the back end makes: a known ticker that is not an index, a positive
         ''' quantity, a limit price inside the day's limits, enough cash for a buy and enough free shares for a sell.
-        ''' Returns the new order, or Nothing with the refusal in reason.
+        ''' Returns the new order, or Nothing with the refusal in reason (in Arabic when arabic).
         ''' </summary>
-        Public Function PlaceOrder(actor As User, userId As Integer, tickerId As Integer, side As Integer, qty As Double, price As Double, ByRef reason As String) As Order
+        Public Function PlaceOrder(actor As User, userId As Integer, tickerId As Integer, side As Integer, qty As Double, price As Double, ByRef reason As String, Optional arabic As Boolean = False) As Order
             Dim t = FindTicker(tickerId)
-            If Not MayActFor(actor, userId) Then reason = "You are not authorized to transact on behalf of account " & userId : Return Nothing
-            If t Is Nothing Then reason = "Unknown ticker " & tickerId : Return Nothing
-            If t.IsIndex Then reason = "An index can not be traded" : Return Nothing
-            If side <> 1 AndAlso side <> -1 Then reason = "Unknown order type" : Return Nothing
-            If qty <= 0 Then reason = "Quantity must be greater than zero" : Return Nothing
+            If Not MayActFor(actor, userId) Then reason = If(arabic, "غير مصرح لك بالتداول نيابة عن الحساب ", "You are not authorized to transact on behalf of account ") & userId : Return Nothing
+            If t Is Nothing Then reason = If(arabic, "رمز غير معروف ", "Unknown ticker ") & tickerId : Return Nothing
+            If t.IsIndex Then reason = If(arabic, "لا يمكن تداول المؤشر", "An index can not be traded") : Return Nothing
+            If side <> 1 AndAlso side <> -1 Then reason = If(arabic, "نوع طلب غير معروف", "Unknown order type") : Return Nothing
+            If qty <= 0 Then reason = If(arabic, "يجب أن تكون الكمية أكبر من صفر", "Quantity must be greater than zero") : Return Nothing
             If price > 0 AndAlso (price > t.MaxPrice OrElse price < t.MinPrice) Then
-                reason = "Price must be between " & Inv(t.MinPrice) & " and " & Inv(t.MaxPrice) : Return Nothing
+                reason = If(arabic, "يجب أن يكون السعر بين " & Inv(t.MinPrice) & " و ", "Price must be between " & Inv(t.MinPrice) & " and ") & Inv(t.MaxPrice) : Return Nothing
             End If
             Dim m = MarketOf(t)
             If side = 1 Then
                 Dim value = qty * If(price > 0, price, t.Ask)
                 Dim available = Cash(userId, m.CurrencyId) - Reserved(userId, m.CurrencyId)
-                If value + Commission(value) > available Then reason = "Insufficient buying power: available " & Inv(Math.Round(available, 2)) : Return Nothing
+                If value + Commission(value) > available Then reason = If(arabic, "القوة الشرائية غير كافية: المتاح ", "Insufficient buying power: available ") & Inv(Math.Round(available, 2)) : Return Nothing
             Else
                 Dim p = FindPosition(userId, tickerId)
                 Dim free = If(p Is Nothing, 0, p.Qty) - PendingSellQty(userId, tickerId)
-                If qty > free Then reason = "Insufficient quantity: available " & Inv(free) : Return Nothing
+                If qty > free Then reason = If(arabic, "الكمية غير كافية: المتاح ", "Insufficient quantity: available ") & Inv(free) : Return Nothing
             End If
             Dim o As New Order With {.Id = NextOrderId, .UserId = userId, .TickerId = tickerId, .Side = side, .Qty = qty, .Price = price, .Created = Now, .Seq = NextSeq()}
             NextOrderId += 1
