@@ -243,7 +243,7 @@
             Return New Reply(body, "text/xml;charset=UTF-8") ' as the client's GetSKPage expects it for UTF-8 (else it reads code page 1256)
         End Function
         Public Shared Function Text(body As String) As Reply
-            Return New Reply(body, "text/html; charset=UTF-8")
+            Return New Reply(body, "text/html; charset=UTF-8;") ' the form that CYBENIX's and MeldeTo's GetSKPage both read as UTF-8 (else code page 1256)
         End Function
         Public Shared Function Html(body As String) As Reply
             Return New Reply(body, "text/html; charset=utf-8")
