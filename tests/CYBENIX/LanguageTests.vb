@@ -50,11 +50,12 @@ Public Class LanguageTests
         Dim master = ClientSession.Master
         Dim saved = GetSetting(SettingsKey(), "Settings", "WASAR", "")
         Dim lang = master.GetField("Lang").GetValue(Nothing)
-        Dim dataFile As String = CStr(master.GetField("MyDataPath").GetValue(Nothing)) & "Language_setting.txt"
+        Dim dataFile As String = Nothing
         Dim httpPort As Integer
         Dim server = ClientSession.StartServer(httpPort)
         Try
             ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            dataFile = CStr(master.GetField("MyDataPath").GetValue(Nothing)) & "Language_setting.txt"   ' the login form sets the data folder
             Dim first = CInt(master.GetField("Lang").GetValue(Nothing))
             For Each expected In {1 - first, first}
                 Dim main As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
@@ -65,7 +66,7 @@ Public Class LanguageTests
                 Assert.Equal(If(expected = 1, Windows.Forms.RightToLeft.Yes, Windows.Forms.RightToLeft.No), login.RightToLeft)
             Next
         Finally
-            File.Delete(dataFile)
+            If dataFile IsNot Nothing Then File.Delete(dataFile)
             If saved = "" Then DeleteSetting(SettingsKey(), "Settings", "WASAR") Else SaveSetting(SettingsKey(), "Settings", "WASAR", saved)
             master.GetField("Lang").SetValue(Nothing, lang)
             ClientSession.App.GetType("CYBENIX.ModAll").GetField("restrating").SetValue(Nothing, False)
