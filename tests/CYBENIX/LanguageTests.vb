@@ -31,10 +31,12 @@ Public Class LanguageTests
             ClientSession.Member(console, "txtPrice").Text = "8.00"
             Dim lblmsg As Windows.Forms.Label = ClientSession.Member(console, "lblmsg")
             lblmsg.Text = ""
+            ' ok_Click hands the reply to the form's thread, as on the program's UI thread.
+            Threading.SynchronizationContext.SetSynchronizationContext(New Windows.Forms.WindowsFormsSynchronizationContext())
             ClientSession.AnsweringYes(Sub() console.GetType().GetMethod("ok_Click", ClientSession.Flags).Invoke(console, Nothing), Function() lblmsg.Text <> "")
+            console.Dispose()
             Assert.Equal(Drawing.Color.Green, lblmsg.ForeColor)
             Assert.Matches("^تم وضع الطلب بنجاح - رقم الطلب: [1-9]", lblmsg.Text)
-            console.Dispose()
         Finally
             If saved = "" Then DeleteSetting(SettingsKey(), "Settings", "WASAR") Else SaveSetting(SettingsKey(), "Settings", "WASAR", saved)
             ClientSession.Master.GetField("Lang").SetValue(Nothing, lang)
