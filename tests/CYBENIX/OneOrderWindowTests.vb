@@ -68,6 +68,9 @@ Partial Public Class TradingPaneTests
             ClientSession.Member(popup, "ContextMenuStrip1").Close()
             Invoke(popup, "ResToolStripMenuItem_Click", Nothing, EventArgs.Empty)
             Dim console = OpenForm("frmConsol")
+            Dim subAccount As Object = ClientSession.Member(console, "cbosub")   ' the client's main account, as the console lists it first: a placed order's record reads it
+            subAccount.Items.Add("0", "Main")
+            subAccount.SelectedIndex = 0
             ClientSession.AnsweringYes(Sub() Invoke(console, "cmdSubmit_Click", Nothing, EventArgs.Empty))
             console.Dispose()
             popup.Dispose()
