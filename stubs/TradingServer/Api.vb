@@ -300,13 +300,14 @@
 
         ' ---------------- tickers ----------------
 
+        ''' <summary>"symbol" is the alias, as on the ticker page (TickerInformation): the watchlist's Symbol column, which GetTickerID and the feed know.</summary>
         Private Function ActiveTickers(tickers As IEnumerable(Of Ticker)) As String
             Dim sb As New StringBuilder("<tickers>")
             For Each t In tickers
                 Dim m = S.FindMarket(t.MarketId)
                 If m Is Nothing Then Continue For
                 Dim c = S.FindCurrency(m.CurrencyId)
-                Row(sb, "ticker", "tickerId", t.Id, "symbol", t.Symbol, "symbolAlias", t.SymbolAlias, "description", t.Description, "arabicName", t.ArName,
+                Row(sb, "ticker", "tickerId", t.Id, "symbol", t.SymbolAlias, "symbolAlias", t.SymbolAlias, "description", t.Description, "arabicName", t.ArName,
                     "price", N(t.Last), "volume", N(t.Volume), "direction", t.Direction, "bid", N(t.Bid), "ask", N(t.Ask), "delta", N(t.Change),
                     "fiftyHigh", N(t.High52), "fiftyLow", N(t.Low52), "close", N(t.PrevClose), "open", N(t.Open), "high", N(t.High), "low", N(t.Low),
                     "bidVol", N(t.BidVol), "askVol", N(t.AskVol), "trades", t.Trades, "lastValue", N(t.Value), "percent", N(t.Percent), "marketId", t.MarketId,
