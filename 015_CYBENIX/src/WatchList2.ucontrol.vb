@@ -330,8 +330,10 @@ Partial Public Class WatchList2
                             objfrmConnectionManager.AddFlySymbol(j)
                         Catch ex As Exception
                         End Try
-                        ' The ticker ID is registered only the first time a symbol is seen.
-                        WLTickers.Add(ModAll.GetTickerID(j, "0", ""), 1)
+                        ' The ticker ID is registered only the first time a symbol is seen; the list's load
+                        ' (ProcessWatchlistData) may have registered it already, its rows being SYM@MKT here.
+                        Dim tid As Integer = frmEditWatchlist.TickerIdOf(j)
+                        If Not WLTickers.ContainsKey(tid) Then WLTickers.Add(tid, 1)
                     Else
                         ' This is a reference count per symbol. A symbol added twice goes from 1
                         ' to 2 by removing the entry and adding it back.

@@ -87,6 +87,13 @@ Public Class frmEditWatchlist
         Return String.Join(",", lstSymbols.Items.Cast(Of Object).Select(Function(o) o.ToString))
     End Function
 
+    ''' <summary>The ticker id of a list entry, "ALIAS" or "ALIAS@MARKET": GetTickerID takes the market as its own parameters.</summary>
+    Public Shared Function TickerIdOf(ByVal entry As String) As Integer
+        Dim parts() As String = entry.Trim.Split("@"c)
+        If parts.Length = 1 Then Return GetTickerID(parts(0), "0", "")
+        Return GetTickerID(parts(0), CStr(GetMarketID(parts(1))), parts(1))
+    End Function
+
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
         Close() ' the editor is shown modeless, where a DialogResult does not close it
     End Sub

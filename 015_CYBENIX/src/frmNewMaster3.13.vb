@@ -401,7 +401,7 @@ Partial Public Class frmNewMaster3
             ' DoEvents runs between blocking requests so the window keeps repainting during long
             ' lists.
             Application.DoEvents()
-            TID = GetTickerID(CStr(symb(i)), "0", "")
+            TID = frmEditWatchlist.TickerIdOf(CStr(symb(i)))
             Dim s As String = ServerPath.ToString & "/api/MarketWatchActionAPI.php?mode=1&showstatus=2&tickerId=" & TID
             Dim t As String = GetSKPage(s, False, "", 0, "", "", "", 10000, False, False)
 
@@ -642,7 +642,7 @@ Partial Public Class frmNewMaster3
         Dim i As Integer
         For i = 0 To SymbolName.Count - 1
             MyWebSymbols += "," & SymbolName(i)
-            Dim tid As Object = GetTickerID(CStr(SymbolName(i)), "0", "")
+            Dim tid As Object = frmEditWatchlist.TickerIdOf(CStr(SymbolName(i)))
             Dim s As Object = ServerPath.ToString & "/api/MarketWatchActionAPI.php?mode=1&showstatus=2&tickerId=" & tid
             Dim t As String = GetSKPage(CStr(s), False, "", 0, "", "", "", 10000, False, False)
         Next
