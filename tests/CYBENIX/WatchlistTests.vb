@@ -37,6 +37,49 @@ Public Class WatchlistTests
         End Try
     End Sub
 
+    ' Job: a market list's right click > Add To My Watchlist sends the server the clicked row's ticker (WlGrid_MouseClick ->
+    ' AddToMyWatchlist_Click -> AddSymbols -> the main window's AddToWatchList), here Aramex, whose symbol is not its alias.
+    <Fact>
+    Public Sub AddToMyWatchlistAddsTheRowsTicker()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "AddToMyWatchlistAddsTheRowsTickerBody")
+    End Sub
+
+    Private Shared Sub AddToMyWatchlistAddsTheRowsTickerBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim frm As Object = ClientSession.Master.GetField("frm", ClientSession.Flags).GetValue(Nothing)
+        Dim host As New Windows.Forms.Form With {.Size = New Drawing.Size(1200, 500)}
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            ClientSession.Master.GetField("objfrmConnectionManager", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.FrmConnectionManager")))
+            Dim main As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, main)
+            ClientSession.Member(main, "WatchList1").MarketName = "My Web Watchlist" ' the docked list, as the main window's load names it
+
+            Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
+            wl.MarketName = "DFM"
+            wl.MKTName = "DFM"
+            wl.Dock = Windows.Forms.DockStyle.Fill
+            host.Controls.Add(wl)
+            host.Show()
+            wl.GetType().GetMethod("PopulateWatchlistDataSet", ClientSession.Flags).Invoke(wl, Nothing)
+            ClientSession.Pump(2)
+            Dim grid As Windows.Forms.DataGridView = wl.WlGrid
+            Dim row = grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) CStr(r.Cells(17).Value) = "104")
+            Dim place = grid.GetRowDisplayRectangle(row.Index, False)
+            wl.GetType().GetMethod("WlGrid_MouseClick", ClientSession.Flags).Invoke(wl, New Object() {grid, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Right, 1, place.Width \ 2, place.Y + 5, 0)})
+            CType(ClientSession.Member(wl, "MenStrp"), Windows.Forms.ContextMenuStrip).Close()
+            wl.GetType().GetMethod("AddToMyWatchlist_Click", ClientSession.Flags).Invoke(wl, New Object() {Nothing, EventArgs.Empty})
+
+            Dim webList As String = CStr(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/MarketActiveTickerInformationAPI.php?marketId=0&type=xml", False, "", 0, "", "", "", 10000, False, False}))
+            Assert.Contains("<tickerId>104</tickerId>", webList)
+        Finally
+            host.Dispose()
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, frm)
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: a custom watchlist made in Manage (frmCustomeWatchlist) shows at once under the
     ' Watchlists menu's custom lists (Master.ADDWL -> the main window).
     <Fact>
