@@ -325,9 +325,11 @@ Partial Public Class WatchList2
                         MyWebSymbolsHash.Add(j, 1)
                         ' The web list's symbols stream as the connection manager's fly symbols
                         ' (ConnectMyWatchlist reads MyWebSymbolsHash only when the list loads).
-                        ' A symbol with no known market makes AddFlySymbol throw; the edit goes on.
+                        ' AddFlySymbol looks a bare symbol's market up upper-cased, while SymbolsVsMarket knows
+                        ' the alias as it is: it gets ALIAS@MARKET. A symbol with no known market throws; the
+                        ' edit goes on.
                         Try
-                            objfrmConnectionManager.AddFlySymbol(j)
+                            objfrmConnectionManager.AddFlySymbol(If(InStr(j, "@") > 0, j, j & "@" & Master.SymbolsVsMarket(j)))
                         Catch ex As Exception
                         End Try
                         ' The ticker ID is registered only the first time a symbol is seen; the list's load
