@@ -333,7 +333,7 @@ Partial Public Class WatchList2
                         Catch ex As Exception
                         End Try
                         ' The ticker ID is registered only the first time a symbol is seen; the list's load
-                        ' (ProcessWatchlistData) may have registered it already, its rows being SYM@MKT here.
+                        ' (ProcessWatchlistData) registered its rows' IDs, which MyWebSymbolsHash knows as SYM@MKT.
                         Dim tid As Integer = frmEditWatchlist.TickerIdOf(j)
                         If Not WLTickers.ContainsKey(tid) Then WLTickers.Add(tid, 1)
                     Else
