@@ -99,7 +99,7 @@ Partial Public Class Igroup
 
                     ' This console gets 0 in the position where frmConsol4 gets the sub-account
                     ' number.
-                    cc.ModifyOrder(OrderId, Selected_Row_child.ParentRow.Cells(4).Value.ToString, Selected_Row_child.ParentRow.Cells(5).Value.ToString, OriginalPrice.ToString, Val(Selected_Row_child.Cells(2).Value.ToString.Replace(",", "")).ToString, True, Selected_Row_child.ParentRow.Cells(2).Value, 0, BranchValue, PremiumOpen, DTStr, Selected_Row_child.ParentRow.Cells(20).Value, secondaryKey)
+                    cc.ModifyOrder(OrderId, Selected_Row_child.ParentRow.Cells(4).Value.ToString, Selected_Row_child.ParentRow.Cells(5).Value.ToString, OriginalPrice.ToString, Val(Selected_Row_child.Cells(2).Value.ToString.Replace(",", "")).ToString, True, Selected_Row_child.ParentRow.Cells(2).Value, 0, BranchValue, PremiumOpen, Date.ParseExact(DTStr, {"dd/MM/yy HH:mm:ss", "dd/MM/yy"}, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None), Selected_Row_child.ParentRow.Cells(20).Value, secondaryKey)
                 Catch ex As Exception
                     Master.Logger("Igroupd : ModifyOrderToolsStripMenuItem ", Now, ex.Message & "|" & ex.StackTrace)
                 End Try
@@ -187,7 +187,7 @@ Partial Public Class Igroup
                         cc.SelectedParentRow_FOR_MODIFICATION = Selected_Row_child.ParentRow
                     Catch ex As Exception
                     End Try
-                    cc.ModifyOrder(OrderId, Selected_Row_child.ParentRow.Cells(4).Value.ToString, Selected_Row_child.ParentRow.Cells(5).Value.ToString, OriginalPrice.ToString, Val(Selected_Row_child.Cells(2).Value.ToString.Replace(",", "")).ToString, True, Selected_Row_child.ParentRow.Cells(2).Value, BrNumber, BranchValue, PremiumOpen, DTStr, Selected_Row_child.ParentRow.Cells(20).Value, secondaryKey)
+                    cc.ModifyOrder(OrderId, Selected_Row_child.ParentRow.Cells(4).Value.ToString, Selected_Row_child.ParentRow.Cells(5).Value.ToString, OriginalPrice.ToString, Val(Selected_Row_child.Cells(2).Value.ToString.Replace(",", "")).ToString, True, Selected_Row_child.ParentRow.Cells(2).Value, BrNumber, BranchValue, PremiumOpen, Date.ParseExact(DTStr, {"dd/MM/yy HH:mm:ss", "dd/MM/yy"}, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None), Selected_Row_child.ParentRow.Cells(20).Value, secondaryKey)
                     cc.GoToOrdersTab_ModifyMode(OrderId)
                 Catch ex As Exception
                     Master.Logger("Igroupd : ModifyOrderToolsStripMenuItem 4", Now, ex.Message & "|" & ex.StackTrace)

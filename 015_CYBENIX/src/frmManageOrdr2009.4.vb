@@ -36,7 +36,7 @@ Partial Public Class frmManageOrdr2009
                 ' Label text only, e.g. orderId 1532 and cell 4 value 2 give "1532-2". The server
                 ' calls use orderId alone.
                 Dim OrderID As String = Selected_Row.Cells("orderId").Value & "-" & Selected_Row.Cells(4).Value
-                Dim UserName As String = Selected_Row.Cells(22).Value
+                Dim UserName As String = Selected_Row.Cells(25).Value
 
                 If Lang = Charting.Language.en_US Then
                     Me.CancelOrderToolStripMenuItem.Text = "Cancel Order " + OrderID
@@ -59,9 +59,9 @@ Partial Public Class frmManageOrdr2009
 
                 ' The status cell holds text in the UI language, so each language branch matches
                 ' its own words. Trim lets padded values still hit a Case.
-                Dim status As String = Trim(Me.iGrid1.Selected.Rows(0).Cells(13).Value)
+                Dim status As String = Trim(Me.iGrid1.Selected.Rows(0).Cells(16).Value)
                 Dim AllowCancel As Boolean
-                If Me.iGrid1.Selected.Rows(0).Cells(15).Value = "C" Then
+                If Me.iGrid1.Selected.Rows(0).Cells(18).Value = "C" Then
                     AllowCancel = True
                 Else
                     AllowCancel = False
@@ -72,29 +72,29 @@ Partial Public Class frmManageOrdr2009
                 Else
                     MModifyMode = "تعديل الطلب " + OrderID + " (M)"
                 End If
-                If Me.iGrid1.Selected.Rows(0).Cells(19).Value = "E" Then
+                If Me.iGrid1.Selected.Rows(0).Cells(22).Value = "E" Then
                     EnableModify = True
                 Else
                     EnableModify = False
                 End If
                 ''Order Resubmit: R
                 Dim ReOrder As Boolean
-                If Me.iGrid1.Selected.Rows(0).Cells(16).Value = "R" Then
+                If Me.iGrid1.Selected.Rows(0).Cells(19).Value = "R" Then
                     ReOrder = True
                 Else
                     ReOrder = False
                 End If
                 Dim EnableReject As Boolean
-                If Val(Me.iGrid1.Selected.Rows(0).Cells(20).Value) = 1 Then
+                If Val(Me.iGrid1.Selected.Rows(0).Cells(23).Value) = 1 Then
                     EnableReject = True
                 Else
                     EnableReject = False
                 End If
 
                 If Lang = Charting.Language.en_US Then
-                    ' Val gives 0 for empty or non-numeric text, so only a numeric 1 in cell 24 on
+                    ' Val gives 0 for empty or non-numeric text, so only a numeric 1 in cell 27 on
                     ' a live order turns suspend on.
-                    If Val(Me.iGrid1.Selected.Rows(0).Cells(24).Value) = 1 And (status = "Pending" Or status = "Active" Or status = "Suspended") Then
+                    If Val(Me.iGrid1.Selected.Rows(0).Cells(27).Value) = 1 And (status = "Pending" Or status = "Active" Or status = "Suspended") Then
                         IsSuspendedEnable = True
                     End If
                     Select Case status
@@ -118,7 +118,7 @@ Partial Public Class frmManageOrdr2009
                                 Mnususpend.Text = "Resume"
                                 Mnususpend.Enabled = IsSuspendedEnable
                             End If
-                        ' Resubmit needs both the global right and an "R" in cell 16. With Option
+                        ' Resubmit needs both the global right and an "R" in cell 19. With Option
                         ' Compare Text, "r" matches too.
                         Case "Cancelled"
                             ResToolStripMenuItem.Enabled = CYBENIX.Master.AllowOrderResubmit And ReOrder
@@ -135,7 +135,7 @@ Partial Public Class frmManageOrdr2009
                     End Select
 
                 Else ''عربي
-                    If Val(Me.iGrid1.Selected.Rows(0).Cells(24).Value) = 1 And (status = "قيد التنفيذ" Or status = "فعّال" Or status = "موقوف") Then
+                    If Val(Me.iGrid1.Selected.Rows(0).Cells(27).Value) = 1 And (status = "قيد التنفيذ" Or status = "فعّال" Or status = "موقوف") Then
                         IsSuspendedEnable = True
                     End If
                     Select Case status
@@ -171,7 +171,7 @@ Partial Public Class frmManageOrdr2009
                             OrderRejectionResonToolStripMenuItem.Enabled = EnableReject
                     End Select
                 End If
-                Me.UserNameToolStripMenuItem.Text = Selected_Row.Cells(22).Value
+                Me.UserNameToolStripMenuItem.Text = Selected_Row.Cells(25).Value
 
                 Dim SecurityName As String = Selected_Row.Cells(2).Value
 
@@ -210,7 +210,7 @@ Partial Public Class frmManageOrdr2009
 
     Private Sub CancelOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CancelOrderToolStripMenuItem.Click
         Dim re As String
-        Dim OrderID As String, status As String = Trim(Me.iGrid1.Selected.Rows(0).Cells(13).Value)
+        Dim OrderID As String, status As String = Trim(Me.iGrid1.Selected.Rows(0).Cells(16).Value)
         If Lang = Charting.Language.en_US Then
             If status = "Pending" Or status = "Active" Or status = "Suspended" Then
                 ' The right is checked again at click time. Without it the method exits with no
@@ -376,9 +376,9 @@ Partial Public Class frmManageOrdr2009
         Dim OrderID As String = Trim(Me.iGrid1.Selected.Rows(0).Cells("orderId").Value)
         Dim Chprice As Integer = 0
         Dim SSF As String = "0.0"
-        Dim SubUid As String = Trim(Me.iGrid1.Selected.Rows(0).Cells(23).Value)
+        Dim SubUid As String = Trim(Me.iGrid1.Selected.Rows(0).Cells(26).Value)
         Dim OrderState As String
-        OrderState = Trim(Me.iGrid1.Selected.Rows(0).Cells(13).Value)
+        OrderState = Trim(Me.iGrid1.Selected.Rows(0).Cells(16).Value)
 
         ' Only pending or active orders, in either language, open the modify form.
         If OrderState = "Pending" Or OrderState = "Active" Or OrderState = "قيد التنفيذ" Or OrderState = "فعّال" Then
@@ -420,7 +420,7 @@ Partial Public Class frmManageOrdr2009
             Try
                 ' Each step here is wrapped on its own, so a failure filling the form still leaves
                 ' it open for manual entry.
-                frm.ModifyOrder(Me.iGrid1.Selected.Rows(0).Cells("orderId").Value, Me.iGrid1.Selected.Rows(0).Cells(5).Value, Me.iGrid1.Selected.Rows(0).Cells(6).Value, CStr(Chprice), Me.iGrid1.Selected.Rows(0).Cells(8).Value, True, Me.iGrid1.Selected.Rows(0).Cells(2).Value, Me.iGrid1.Selected.Rows(0).Cells(23).Value, Tfees, SSF, Selected_Row.Cells(1).Value, Selected_Row.Cells(25).Value)
+                frm.ModifyOrder(Me.iGrid1.Selected.Rows(0).Cells("orderId").Value, Me.iGrid1.Selected.Rows(0).Cells(5).Value, Me.iGrid1.Selected.Rows(0).Cells(6).Value, CStr(Chprice), Me.iGrid1.Selected.Rows(0).Cells(8).Value, True, Me.iGrid1.Selected.Rows(0).Cells(2).Value, Me.iGrid1.Selected.Rows(0).Cells(26).Value, Tfees, SSF, Selected_Row.Cells(1).Value, Selected_Row.Cells(28).Value)
             Catch ex As Exception
 
             End Try
