@@ -119,6 +119,42 @@ Public Class TradingPaneTests
         End Try
     End Sub
 
+    ' Job: Modify from the orders pane in the advanced console (frmConsol4, the default Console Mode) opens it on
+    ' the order, whose date the pane shows as dd/MM/yy, and sends the new price.
+    <Fact>
+    Public Sub PendingOrderIsModifiedInTheAdvancedConsole()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "PendingOrderIsModifiedInTheAdvancedConsoleBody")
+    End Sub
+
+    Private Shared Sub PendingOrderIsModifiedInTheAdvancedConsoleBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim pane = ClientSession.Member(frm, "Igroup1")
+            SelectInPane(pane, PaneRow(frm, 5001))   ' the seed's pending order: DIB, buy 1000 at 5.5
+            ClientSession.Member(frm, "TLConsoleTypeOptions").Checked = False
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")   ' as the watchlists' ApplyLocale leaves the UI thread (M/d)
+            Invoke(pane, "ModifyOrderToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim console = OpenForm("frmConsol4")
+            ClientSession.Pump(3)
+            Assert.Equal("1001 DIB 1000 5.5", ClientSession.Member(console, "txtUName").Text & " " & ClientSession.Member(ClientSession.Member(console, "cbSymbols"), "UltraTextEditor1").Text.ToUpper & " " &
+                         Val(ClientSession.Member(console, "txtqty").Text.Replace(",", "")) & " " & ClientSession.Member(console, "txtPrice").Text)
+            ClientSession.Member(console, "txtPrice").Text = "5.6"
+            ClientSession.AnsweringYes(Sub() Invoke(console, "cmdSubmit_Click", Nothing, EventArgs.Empty))
+            console.Dispose()
+
+            PollOrders()
+            Assert.Equal(5.6, Val(PaneRow(frm, 5001).Cells("Price").Value.ToString))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: after the advanced console (which shows the orders pane's rows) is closed, an order placed meanwhile
     ' shows in the orders pane at the connection's next poll (CheckOrders).
     <Fact>
