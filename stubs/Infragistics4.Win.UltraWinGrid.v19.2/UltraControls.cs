@@ -280,7 +280,8 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>BeforeCellActivate may keep a cell from becoming the current one.</summary>
         protected override bool SetCurrentCellAddressCore(int columnIndex, int rowIndex, bool setAnchorCellAddress, bool validateCurrentCell, bool throughMouseClick)
         {
-            if (BeforeCellActivate != null && columnIndex >= 0 && rowIndex >= 0 && rowIndex < Rows.Count)
+            // A column that its row no longer holds (the grid letting go of its data source) activates no cell.
+            if (BeforeCellActivate != null && columnIndex >= 0 && rowIndex >= 0 && rowIndex < Rows.Count && columnIndex < base.Rows[rowIndex].Cells.Count)
             {
                 var args = new CancelableCellEventArgs(CellAt(rowIndex, columnIndex));
                 BeforeCellActivate(this, args);
