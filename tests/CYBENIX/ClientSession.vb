@@ -19,13 +19,23 @@ Public Class ClientSession
     End Sub
 
     ''' <summary>The windows a test left open are disabled once, here: a later test's message box disables every enabled
-    ''' window, and the main window's TV browser (which has no engine under Mono) throws when its window is disabled.</summary>
+    ''' window, and the main window's TV browser (which has no engine under Mono) throws when its window is disabled.
+    ''' Their controls also stop hearing Master's events: they were made on this test's thread, which no later test pumps,
+    ''' so a handler that invokes on them (an orders grid's StartUpdate, raised by a console's placed order) would wait for ever.</summary>
     Private Shared Sub DisableLeftWindows()
         For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray
             Try
                 f.Enabled = False
             Catch ex As NullReferenceException
             End Try
+        Next
+        For Each f In Master.GetFields(BindingFlags.Static Or BindingFlags.NonPublic).Where(Function(x) x.Name.EndsWith("Event"))
+            Dim d = TryCast(f.GetValue(Nothing), [Delegate])
+            If d Is Nothing Then Continue For
+            For Each h In d.GetInvocationList().Where(Function(x) TypeOf x.Target Is Windows.Forms.Control)
+                d = [Delegate].Remove(d, h)
+            Next
+            f.SetValue(Nothing, d)
         Next
     End Sub
 

@@ -68,6 +68,11 @@ Partial Public Class TradingPaneTests
             ClientSession.Member(popup, "ContextMenuStrip1").Close()
             Invoke(popup, "ResToolStripMenuItem_Click", Nothing, EventArgs.Empty)
             Dim console = OpenForm("frmConsol")
+            ' Submit once the console shows the symbol's quote row (asked for on another thread), whose ticker it sends.
+            Dim until = Now.AddSeconds(20)
+            While ClientSession.Member(console, "DsWatchlist").DtWatchlistDs.Rows.Count = 0 AndAlso Now < until
+                ClientSession.Pump(0.2)
+            End While
             ClientSession.AnsweringYes(Sub() Invoke(console, "cmdSubmit_Click", Nothing, EventArgs.Empty))
             console.Dispose()
             popup.Dispose()

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Xunit
 
 ''' <summary>The main window's orders and positions panes and the classic console (frmConsol3), signed in to the stand-in as the client demo (1001).</summary>
@@ -39,19 +38,10 @@ Public Class TradingPaneTests
         If Saved Is Nothing Then Exit Sub
         Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
         If conn IsNot Nothing Then conn.ClearTimeStamp()
-        Dim frm As Windows.Forms.Form = ClientSession.Master.GetField("frm").GetValue(Nothing)
         For i = 0 To Kept.Length - 1
             ClientSession.Master.GetField(Kept(i)).SetValue(Nothing, Saved(i))
         Next
-        ' The window's handlers of Master's events (added by its Load) go with it, as do those of the windows a test disposed.
-        For Each f In ClientSession.Master.GetFields(BindingFlags.Static Or BindingFlags.NonPublic).Where(Function(x) x.Name.EndsWith("Event"))
-            Dim d = TryCast(f.GetValue(Nothing), [Delegate])
-            If d Is Nothing Then Continue For
-            For Each h In d.GetInvocationList().Where(Function(x) x.Target Is frm OrElse (TypeOf x.Target Is Windows.Forms.Control AndAlso CType(x.Target, Windows.Forms.Control).IsDisposed))
-                d = [Delegate].Remove(d, h)
-            Next
-            f.SetValue(Nothing, d)
-        Next
+        ' The window's handlers of Master's events go with the windows left (ClientSession.DisableLeftWindows).
     End Sub
 
     ''' <summary>One orders poll (MasterAPIConnection.CallURLOrderApi2, OrderResults), which fills the main window's orders panes.</summary>
