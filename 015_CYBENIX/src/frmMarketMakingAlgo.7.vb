@@ -72,11 +72,8 @@ Partial Public Class frmMarketMakingAlgo
             End If
             Me.SelectedCurrencySymbol = CurrencySymbol
             Me.UcZ_ExecutionsTotals1.ReflictTemplate()
-            ' This await covers SetupTheOrdersTab only up to its first Await, so the orders tab
-            ' may still be building when the next steps start.
-            Await Task.Factory.StartNew(Sub()
-                                            Call SetupTheOrdersTab()
-                                        End Sub)
+            SuperMDP1.SetData(Master.StreamServer, Master.StreamPort, Master.ServerPath, NORVARELExtream.PHPSK, Master.UserName, pass, Master.UserType, Master.MyTickers.ToList, Master.MyMarkets)
+            Mdp1.SetData(Master.StreamServer, Master.StreamPort, Master.ServerPath, NORVARELExtream.PHPSK, Master.UserName, pass, Master.UserType, Master.MyTickers.ToList, Master.MyMarkets)
         Catch ex As Exception
             Logger("connect a symbol() ", Now, ex.ToString)
         End Try

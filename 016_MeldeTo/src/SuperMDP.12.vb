@@ -21,6 +21,7 @@ Partial Public Class SuperMDP
         Definitions.MyTickers = ticks
         GrpByOpt = 0
         Definitions.MyMarkets = mk
+        If Definitions.objfrmConnectionManager Is Nothing Then Definitions.objfrmConnectionManager = New frmConnectionManager()
         ' Runs after MyTickers and MyMarkets have been assigned above.
         Master.BulidHashAtRunTime()
         UltraLabel1.Visible = False
