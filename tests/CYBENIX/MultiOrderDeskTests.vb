@@ -162,4 +162,31 @@ Public Class MultiOrderDeskTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: Market Making Trade Station opens the window on the selected parent's symbol, whose ticker row shows the symbol's quote.
+    <Fact>
+    Public Sub MarketMakingWindowShowsTheTickerRow()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "MarketMakingWindowShowsTheTickerRowBody")
+    End Sub
+
+    Private Shared Sub MarketMakingWindowShowsTheTickerRowBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            SelectParent(desk, "7001")
+            desk.GetType().GetMethod("NewMarketMakingAlgoToolStripMenuItem_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty})
+            Dim station As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Last(Function(f) f.GetType().Name = "frmMarketMakingAlgo")
+            Dim rows As Object = ClientSession.Member(ClientSession.Member(station, "TickerRow21"), "UltraGrid1").Rows
+            Dim until As DateTime = Now.AddSeconds(20)
+            While (rows.Count = 0 OrElse CStr(rows(0).Cells("cprice").Value) = "") AndAlso Now < until
+                ClientSession.Pump(0.2)
+            End While
+            Assert.Equal("8.2", CStr(rows(0).Cells("cprice").Value))
+            station.Dispose()
+            desk.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
 End Class
