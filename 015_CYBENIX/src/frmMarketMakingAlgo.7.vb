@@ -158,7 +158,7 @@ Partial Public Class frmMarketMakingAlgo
 
 
             Me.IgroupMM.iscomplted = True
-            ' Relies on mySelectedUser, which ConnectASymbol sets before starting this method.
+            ' Relies on mySelectedUser, which ConnectASymbol sets (right after Show) before the wait above ends.
             Me.IgroupMM.DoFiltier(Me.mySelectedUser)
             Call DoFilterCompleted()
 
