@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Quote window opened by CallFullQoute for modes other than 2: one tab for the depth and one for the
-''' full quote (quote row with the depth beside it); the mode chooses the tab shown first.
+''' full quote (the quote row); the mode chooses the tab shown first.
 ''' </summary>
 Public Class FrmNewTabbedDepth
     Inherits QuoteWindow
@@ -17,6 +17,9 @@ Public Class FrmNewTabbedDepth
         TabControl1.Dock = DockStyle.Fill
         Controls.Remove(SuperMDP1)
         Controls.Remove(Mdp1)
+        Controls.Remove(TickerRow41)
+        tQuote.Controls.Add(TickerRow41)
+        TickerRow41.Dock = DockStyle.Fill
         tDepth.Controls.Add(SuperMDP1)
         tDepth.Controls.Add(Mdp1)
         Controls.Add(TabControl1)
@@ -24,14 +27,5 @@ Public Class FrmNewTabbedDepth
         ' 015 asks for the full quote as mode 3; a saved full quote comes back as mode 0.
         SaveMode = If(FQmode = 0 OrElse FQmode = 3, 0, 1)
         TabControl1.SelectedIndex = If(SaveMode = 0, 1, 0)
-    End Sub
-
-    ''' <summary>The quote row moves to the tab that is shown.</summary>
-    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
-        TickerRow41.Visible = (TabControl1.SelectedIndex = 1)
-    End Sub
-
-    Private Sub FrmNewTabbedDepth_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        TickerRow41.Visible = (TabControl1.SelectedIndex = 1)
     End Sub
 End Class

@@ -65,7 +65,7 @@ Public Class QuoteWindow
                 Mdp1.GrpByOpt = 1
                 Mdp1.DepthSymbol = SelectedSymbol
                 Mdp1.Initlize(SelectedSymbol, SelectedTicker)
-            ElseIf SuperMDP1.Visible Then
+            ElseIf SuperMDP1.Visible OrElse TypeOf SuperMDP1.Parent Is TabPage Then ' on a tab page it is hidden while another tab is shown
                 SuperMDP1.GrpByOpt = 0
                 SuperMDP1.DepthSymbol = SelectedSymbol
                 SuperMDP1.Initlize(SelectedSymbol, SelectedTicker)

@@ -497,7 +497,7 @@ namespace Infragistics.Win.UltraWinGrid
             foreach (var c in DisplayLayout.Bands[0].Columns) c.Show();
             ((IGridHost)this).LayoutChanged();
             InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
-            if (InitializeRow != null) foreach (var r in Rows) InitializeRow(this, new InitializeRowEventArgs(r));
+            if (InitializeRow != null) foreach (var r in Rows) InitializeRow?.Invoke(this, new InitializeRowEventArgs(r)); // a handler may detach itself on the way
             hiddenByFilter.Clear();
             ApplyFilters();
         }
