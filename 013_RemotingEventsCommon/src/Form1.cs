@@ -1,13 +1,16 @@
 // The .NET Remoting client of the server in frm_Main.cs, as 004, 015 and 016 use it: Connect to
 // MyserverPort on this machine, SendData publishes a text to every connected client, and each text
-// that arrives (this client's own included) is raised as CodeWrapping, on a remoting thread.
+// that arrives (this client's own included) is raised as CodeWrapping, on a remoting thread;
+// PublishOrders and OrdersArrived do the same for a batch of orders.
 using System;
+using System.ComponentModel;
 using System.Linq;
 using System.Runtime.Remoting.Channels;
 using System.Runtime.Remoting.Channels.Tcp;
 using System.Windows.Forms;
 using RemotingEvents.Common;
 using RemotingEvents.Server;
+using ZalriVio;
 
 namespace RemotingEvents.Client
 {
@@ -17,6 +20,7 @@ namespace RemotingEvents.Client
     {
         public int MyserverPort;
         public event CodeWrappingEventHandler CodeWrapping;
+        public event OrdersArrivedEvent OrdersArrived;
 
         private static readonly object ChannelLock = new object();
         private IServerObject server;
@@ -36,11 +40,18 @@ namespace RemotingEvents.Client
             proxy = new EventProxy();
             proxy.MessageArrived += Proxy_MessageArrived;
             server.MessageArrived += proxy.LocallyHandleMessageArrived;
+            proxy.OrderArrived += Proxy_OrderArrived;
+            server.OrdersArrived += proxy.LocallyHandleOrderArrived;
         }
 
         public void SendData(string str)
         {
             server.PublishMessage(str);
+        }
+
+        public void PublishOrders(BindingList<Orders> orders)
+        {
+            server.PublishOrders(orders);
         }
 
         private void Proxy_MessageArrived(string Message)
@@ -49,11 +60,18 @@ namespace RemotingEvents.Client
             if (handler != null) handler(Message);
         }
 
+        private void Proxy_OrderArrived(BindingList<Orders> orders)
+        {
+            OrdersArrivedEvent handler = OrdersArrived;
+            if (handler != null) handler(orders);
+        }
+
         public new void Close()
         {
             try
             {
                 if (server != null) server.MessageArrived -= proxy.LocallyHandleMessageArrived;
+                if (server != null) server.OrdersArrived -= proxy.LocallyHandleOrderArrived;
             }
             catch (Exception) { }
             server = null;

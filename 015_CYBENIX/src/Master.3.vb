@@ -84,6 +84,14 @@ Partial Module Master
         End Try
          
     End Sub
+    ''' <summary>Hands the order list to the other programs through the data server (MeldeTo's open depth windows mark their own orders again).</summary>
+    Public Sub PublishOrders(ByVal orders As ComponentModel.BindingList(Of ZalriVio.Orders))
+        Try
+            frmclient.PublishOrders(orders)
+        Catch ex As Exception
+
+        End Try
+    End Sub
     Public Function GetFrameworkVersion() As Version
         Const installKey = "SOFTWARE\Microsoft\NET Framework Setup\NDP"
 

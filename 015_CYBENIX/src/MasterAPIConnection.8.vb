@@ -221,6 +221,7 @@ Partial Public Class MasterAPIConnection
                             End If
 
                             RaiseEvent NewOrders(Nothing)
+                            Master.PublishOrders(OrderList)
                             If Not startedone Then
                                 startedone = True
                             End If
@@ -230,6 +231,7 @@ Partial Public Class MasterAPIConnection
 
                             If changed Then
                                 RaiseEvent NewOrders(Nothing)
+                                Master.PublishOrders(OrderList)
                                 RaiseEvent SortManegOrder()
                                 RaiseEvent RefreshFiltersOnManageOrderGrids()
                                 checkDings1()

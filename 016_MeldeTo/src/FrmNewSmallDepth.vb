@@ -62,6 +62,11 @@ Public Class FrmNewSmallDepth
         End Try
     End Sub
 
+    ''' <summary>Each order list that 015 publishes (after its orders poll) marks the own orders again, as after the first book.</summary>
+    Private Sub frmclint_OrdersArrived(Orderdata As ComponentModel.BindingList(Of ZalriVio.Orders)) Handles frmclint.OrdersArrived
+        BeginInvoke(New MethodInvoker(AddressOf SuperMDP1_getAllOrder))
+    End Sub
+
     ''' <summary>After the first book: the user's own orders of the symbol, from 015's data service.</summary>
     Private Sub SuperMDP1_getAllOrder() Handles SuperMDP1.getAllOrder
         Try
