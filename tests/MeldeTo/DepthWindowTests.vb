@@ -70,4 +70,71 @@ Public Class DepthWindowTests
         Assert.Equal("dib", window.SelectedSymbol)
         Assert.Equal("102", window.SelectedTicker)
     End Sub
+    ' Job: with a depth window open, a new order that CYBENIX's orders poll brings in reaches the window through
+    ' the data server (004's remoting relay), and its quantity shows in My Qty at its price level.
+    <Fact>
+    Public Sub OpenWindowShowsANewOrderFromCybenix()
+        Dim cybenix = Assembly.Load("CYBENIX")
+        Dim cMaster = cybenix.GetType("CYBENIX.Master")
+        cMaster.GetField("Lang").SetValue(Nothing, CInt(Charting.Language.en_US))
+        CType(cMaster.GetField("TIDVSSymbol").GetValue(Nothing), Dictionary(Of Integer, String))(101) = "EMAAR"
+        Dim connection = Activator.CreateInstance(cybenix.GetType("CYBENIX.MasterAPIConnection"))
+        cMaster.GetField("objMasterAPIConnection").SetValue(Nothing, connection)
+        Dim host As Object = cybenix.GetType("CYBENIX.wcfserver").GetField("selfHost", Flags).GetValue(Nothing)
+        If host.State.ToString() <> "Opened" Then cybenix.GetType("CYBENIX.wcfserver").GetMethod("startWCFServer", Flags).Invoke(Nothing, Nothing)
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim port As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+        Dim relay As New RemotingEvents.Server.frm_Main(port)
+        relay.Show()
+        Dim client As New RemotingEvents.Client.Form1 With {.MyserverPort = port}
+        Try
+            client.Connect()
+            cMaster.GetProperty("frmclient").SetValue(Nothing, client)
+            Meldeto.SetData("port", port.ToString)
+            TestDomain.Run(Meldeto, GetType(DepthWindowTests), "OpenWindowBody")
+            connection.UpdateOrderStatusNORVAREL("2026-12-15 10:00:00", "1001", "5006", "0", "1", "101", "300", "8.17", "DFM", "demo", "MO5006", "", "0", "0", "0", "0", "0", "1", "0", "A", "Demo", "0", "0", "", "300", "0", "", "1", "", "0", "No")
+            cMaster.GetMethod("PublishOrders").Invoke(Nothing, New Object() {connection.OrderList})
+            TestDomain.Run(Meldeto, GetType(DepthWindowTests), "NewOrderShowsBody")
+        Finally
+            client.Close()
+            relay.Close()
+        End Try
+    End Sub
+
+    Private Shared OpenWindow As MeldeTo.frmSuperMarketDepth
+
+    Private Shared Function Bids() As IList
+        Dim depth As Object = GetType(MeldeTo.QuoteWindow).GetProperty("SuperMDP1", Flags).GetValue(OpenWindow)
+        Return CType(depth.GetType().GetProperty("UltraGrid1", Flags).GetValue(depth).DataSource, IList)
+    End Function
+
+    Private Shared Sub OpenWindowBody()
+        Prepare()
+        Master.GetField("mappeduserid").SetValue(Nothing, "1001")
+        Master.GetField("MasterClientPort").SetValue(Nothing, CStr(AppDomain.CurrentDomain.GetData("port")))
+        OpenWindow = New MeldeTo.frmSuperMarketDepth With {.SelectedSymbol = "EMAAR", .SelectedTicker = "101"}
+        OpenWindow.Show()
+        Dim relay As Object = GetType(MeldeTo.QuoteWindow).GetProperty("frmclint", Flags).GetValue(OpenWindow)
+        Dim until As DateTime = Now.AddSeconds(10)
+        While relay.GetType().GetField("server", Flags).GetValue(relay) Is Nothing AndAlso Now < until
+            Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        GetType(MeldeTo.QuoteWindow).GetProperty("SuperMDP1", Flags).GetValue(OpenWindow).DoProcessinThread("<MarketDepthMessage Type=""MBP"" Symbol=""EMAAR@DFM"" Market=""DFM"">" & vbCrLf &
+            "<Buy>" & vbCrLf & "<DepthData col1=""8.18"" col2=""225000"" col3=""1""/>" & vbCrLf & "<DepthData col1=""8.17"" col2=""300000"" col3=""1""/>" & vbCrLf & "</Buy>" & vbCrLf &
+            "<Sell>" & vbCrLf & "<DepthData col1=""8.21"" col2=""120000"" col3=""2""/>" & vbCrLf & "</Sell>" & vbCrLf & "</MarketDepthMessage>")
+        Assert.True(CStr(Bids()(1).MyQTY) = "") ' no own order at 8.17 yet
+    End Sub
+
+    Private Shared Sub NewOrderShowsBody()
+        Dim until As DateTime = Now.AddSeconds(10)
+        While CStr(Bids()(1).MyQTY) = "" AndAlso Now < until
+            Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.Equal("300", CStr(Bids()(1).MyQTY))
+        OpenWindow.Dispose()
+    End Sub
 End Class
