@@ -84,13 +84,16 @@ Partial Module Master
         End Try
          
     End Sub
-    ''' <summary>Hands the order list to the other programs through the data server (MeldeTo's open depth windows mark their own orders again).</summary>
+    ''' <summary>Hands the order list to the other programs through the data server (MeldeTo's open depth windows mark their own orders again), on its own thread as StartBroadCastmsg sends.</summary>
     Public Sub PublishOrders(ByVal orders As ComponentModel.BindingList(Of ZalriVio.Orders))
-        Try
-            frmclient.PublishOrders(orders)
-        Catch ex As Exception
+        Dim t = New Thread(Sub()
+                               Try
+                                   frmclient.PublishOrders(orders)
+                               Catch ex As Exception
 
-        End Try
+                               End Try
+                           End Sub)
+        t.Start()
     End Sub
     Public Function GetFrameworkVersion() As Version
         Const installKey = "SOFTWARE\Microsoft\NET Framework Setup\NDP"
