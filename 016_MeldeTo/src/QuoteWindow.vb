@@ -65,7 +65,7 @@ Public Class QuoteWindow
                 Mdp1.GrpByOpt = 1
                 Mdp1.DepthSymbol = SelectedSymbol
                 Mdp1.Initlize(SelectedSymbol, SelectedTicker)
-            ElseIf SuperMDP1.Visible Then
+            ElseIf SuperMDP1.Visible OrElse TypeOf SuperMDP1.Parent Is TabPage Then ' on a tab page it is hidden while another tab is shown
                 SuperMDP1.GrpByOpt = 0
                 SuperMDP1.DepthSymbol = SelectedSymbol
                 SuperMDP1.Initlize(SelectedSymbol, SelectedTicker)
@@ -93,6 +93,11 @@ Public Class QuoteWindow
                         saveMyForm()
                         Close()
                     End Sub)
+    End Sub
+
+    ''' <summary>Each order list that 015 publishes (after its orders poll) marks the own orders again, as after the first book.</summary>
+    Private Sub frmclint_OrdersArrived(Orderdata As ComponentModel.BindingList(Of ZalriVio.Orders)) Handles frmclint.OrdersArrived
+        BeginInvoke(New MethodInvoker(AddressOf SuperMDP1_getAllOrder))
     End Sub
 
     ''' <summary>After the first book: the user's own orders of the symbol, from 015's data service, mark their price levels.</summary>

@@ -280,7 +280,8 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>BeforeCellActivate may keep a cell from becoming the current one.</summary>
         protected override bool SetCurrentCellAddressCore(int columnIndex, int rowIndex, bool setAnchorCellAddress, bool validateCurrentCell, bool throughMouseClick)
         {
-            if (BeforeCellActivate != null && columnIndex >= 0 && rowIndex >= 0 && rowIndex < Rows.Count)
+            // A column that its row no longer holds (the grid letting go of its data source) activates no cell.
+            if (BeforeCellActivate != null && columnIndex >= 0 && rowIndex >= 0 && rowIndex < Rows.Count && columnIndex < base.Rows[rowIndex].Cells.Count)
             {
                 var args = new CancelableCellEventArgs(CellAt(rowIndex, columnIndex));
                 BeforeCellActivate(this, args);
@@ -497,7 +498,7 @@ namespace Infragistics.Win.UltraWinGrid
             foreach (var c in DisplayLayout.Bands[0].Columns) c.Show();
             ((IGridHost)this).LayoutChanged();
             InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
-            if (InitializeRow != null) foreach (var r in Rows) InitializeRow(this, new InitializeRowEventArgs(r));
+            if (InitializeRow != null) foreach (var r in Rows) InitializeRow?.Invoke(this, new InitializeRowEventArgs(r)); // a handler may detach itself on the way
             hiddenByFilter.Clear();
             ApplyFilters();
         }

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Xunit
 
 ''' <summary>The main window's orders and positions panes and the classic console (frmConsol3), signed in to the stand-in as the client demo (1001).</summary>
@@ -39,19 +38,10 @@ Public Class TradingPaneTests
         If Saved Is Nothing Then Exit Sub
         Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
         If conn IsNot Nothing Then conn.ClearTimeStamp()
-        Dim frm As Windows.Forms.Form = ClientSession.Master.GetField("frm").GetValue(Nothing)
         For i = 0 To Kept.Length - 1
             ClientSession.Master.GetField(Kept(i)).SetValue(Nothing, Saved(i))
         Next
-        ' The window's handlers of Master's events (added by its Load) go with it, as do those of the windows a test disposed.
-        For Each f In ClientSession.Master.GetFields(BindingFlags.Static Or BindingFlags.NonPublic).Where(Function(x) x.Name.EndsWith("Event"))
-            Dim d = TryCast(f.GetValue(Nothing), [Delegate])
-            If d Is Nothing Then Continue For
-            For Each h In d.GetInvocationList().Where(Function(x) x.Target Is frm OrElse (TypeOf x.Target Is Windows.Forms.Control AndAlso CType(x.Target, Windows.Forms.Control).IsDisposed))
-                d = [Delegate].Remove(d, h)
-            Next
-            f.SetValue(Nothing, d)
-        Next
+        ' The window's handlers of Master's events go with the windows left (ClientSession.DisableLeftWindows).
     End Sub
 
     ''' <summary>One orders poll (MasterAPIConnection.CallURLOrderApi2, OrderResults), which fills the main window's orders panes.</summary>
@@ -114,6 +104,42 @@ Public Class TradingPaneTests
             PollOrders()
             Assert.Equal(5.6, Val(PaneRow(frm, 5001).Cells("Price").Value.ToString))
         Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
+    ' Job: Modify from the orders pane in the advanced console (frmConsol4, the default Console Mode) opens it on
+    ' the order, whose date the pane shows as dd/MM/yy, and sends the new price.
+    <Fact>
+    Public Sub PendingOrderIsModifiedInTheAdvancedConsole()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "PendingOrderIsModifiedInTheAdvancedConsoleBody")
+    End Sub
+
+    Private Shared Sub PendingOrderIsModifiedInTheAdvancedConsoleBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim pane = ClientSession.Member(frm, "Igroup1")
+            SelectInPane(pane, PaneRow(frm, 5001))   ' the seed's pending order: DIB, buy 1000 at 5.5
+            ClientSession.Member(frm, "TLConsoleTypeOptions").Checked = False
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")   ' as the watchlists' ApplyLocale leaves the UI thread (M/d)
+            Invoke(pane, "ModifyOrderToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim console = OpenForm("frmConsol4")
+            ClientSession.Pump(3)
+            Assert.Equal("1001 DIB 1000 5.5", ClientSession.Member(console, "txtUName").Text & " " & ClientSession.Member(ClientSession.Member(console, "cbSymbols"), "UltraTextEditor1").Text.ToUpper & " " &
+                         Val(ClientSession.Member(console, "txtqty").Text.Replace(",", "")) & " " & ClientSession.Member(console, "txtPrice").Text)
+            ClientSession.Member(console, "txtPrice").Text = "5.6"
+            ClientSession.AnsweringYes(Sub() Invoke(console, "cmdSubmit_Click", Nothing, EventArgs.Empty))
+            console.Dispose()
+
+            PollOrders()
+            Assert.Equal(5.6, Val(PaneRow(frm, 5001).Cells("Price").Value.ToString))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
             CloseMainWindow()
             server.Kill()
         End Try
