@@ -440,10 +440,11 @@ namespace Infragistics.Win.UltraWinGrid
         public UpdateMode UpdateMode { get; set; }
         public string Text2 { get; set; }
 
+        /// <summary>A new source with the same fields keeps the band and what the code set on it; other fields bind a new band.</summary>
         public new object DataSource
         {
             get { return dataSource; }
-            set { dataSource = value; DisplayLayout.ResetBands(); base.DataSource = value; }
+            set { dataSource = value; base.DataSource = value; }
         }
         public new string DataMember
         {

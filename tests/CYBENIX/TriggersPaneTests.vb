@@ -31,4 +31,32 @@ Partial Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: a poll of the Triggers pane (CatchTriggersData binds the new list) keeps the columns that the pane's Load
+    ' and template set on the grid: Sub User ID hidden, the check-box column shown.
+    <Fact>
+    Public Sub TriggersPaneKeepsItsColumnsAcrossAPoll()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "TriggersPaneKeepsItsColumnsAcrossAPollBody")
+    End Sub
+
+    Private Shared Sub TriggersPaneKeepsItsColumnsAcrossAPollBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim pane As Object = Nothing
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
+            pane = ClientSession.Member(frm, "TriggersCntrl1")
+            Invoke(pane, "OnLoad", EventArgs.Empty)   ' as the pane's first showing
+            Invoke(conn, "GetTriggers")
+            Invoke(pane, "CatchTriggersData", ClientSession.Member(conn, "TriggersOfOrdrsList"))
+            Dim grid = ClientSession.Member(pane, "TriggersGrid")
+            Assert.False(grid.Columns("SubUserID").Visible)
+            Assert.True(grid.Columns("Chk").Visible)
+        Finally
+            If pane IsNot Nothing Then pane.Dispose()   ' its Load's handlers of Master's events go with it
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
 End Class
