@@ -39,19 +39,20 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>Whether the row fails one of its band's column filters.</summary>
         public bool IsFilteredOut { get { var b = Band; return b != null && !b.ColumnFilters.Passes(this); } }
         /// <summary>Shows or hides the row for the filters, leaving a row hidden by code hidden.</summary>
-        internal void ShowFiltered(bool filteredOut, HashSet<object> hiddenByFilter)
+        internal void ShowFiltered(bool filteredOut)
         {
             var r = ViewRow;
             if (r == null) return;
-            if (filteredOut && r.Visible) { SetVisible(r, false); hiddenByFilter.Add(ListObject); }
-            else if (!filteredOut && hiddenByFilter.Remove(ListObject)) SetVisible(r, true);
+            if (filteredOut && r.Visible) SetVisible(r, false);
+            else if (!filteredOut && !r.Visible && !hiddenByCode) SetVisible(r, true);
         }
+        private bool hiddenByCode;
         /// <summary>Whether the row has child bands to expand.</summary>
         public bool IsExpandable { get { return ChildBands.Count > 0; } }
         public bool Hidden
         {
             get { var r = ViewRow; return r != null && !r.Visible; }
-            set { var r = ViewRow; if (r != null) SetVisible(r, !value); }
+            set { hiddenByCode = value; var r = ViewRow; if (r != null) SetVisible(r, !value); }
         }
         public object Tag { get; set; }
         public string ToolTipText { get; set; }

@@ -176,7 +176,7 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 if (DisplayLayout.Bands.Count == 0 || DisplayLayout.Bands[0].ColumnFilters.Count == 0) return;
                 if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action(ApplyFilters)); return; }
-                for (int i = e.RowIndex; i < e.RowIndex + e.RowCount && i < Rows.Count; i++) { var r = Rows[i]; r.ShowFiltered(r.IsFilteredOut, hiddenByFilter); }
+                for (int i = e.RowIndex; i < e.RowIndex + e.RowCount && i < Rows.Count; i++) { var r = Rows[i]; r.ShowFiltered(r.IsFilteredOut); }
             };
             base.Sorted += (s, e) => { if (DisplayLayout.Bands.Count > 0) AfterSortChange?.Invoke(this, new BandEventArgs(DisplayLayout.Bands[0])); };
             base.ColumnDisplayIndexChanged += (s, e) => { if (headerDrag) ColumnPosChanged(e.Column); };
@@ -289,15 +289,13 @@ namespace Infragistics.Win.UltraWinGrid
             return base.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick);
         }
 
-        private readonly HashSet<object> hiddenByFilter = new HashSet<object>();
-
         /// <summary>Hides the rows that fail the band's column filters and shows those that pass again.</summary>
         internal void ApplyFilters()
         {
             if (DisplayLayout.Bands.Count == 0 || base.Rows.Count == 0) return;
             // Rows are shown and hidden on the grid's own thread (a list or filter changed on another thread comes here later).
             if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action(ApplyFilters)); return; }
-            foreach (var r in Rows) r.ShowFiltered(r.IsFilteredOut, hiddenByFilter);
+            foreach (var r in Rows) r.ShowFiltered(r.IsFilteredOut);
         }
 
         /// <summary>Asks BeforeRowInsert whether a row may be added to the band.</summary>
@@ -422,7 +420,7 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>Raised when a property of the grid's layout changes (kept for its handlers; not raised).</summary>
         public event EventHandler<Infragistics.Win.PropertyChangedEventArgs> PropertyChanged;
         /// <summary>Puts the layout back to its defaults: bands bound anew, no filters or sorting.</summary>
-        public void ResetLayouts() { DisplayLayout.ResetBands(); hiddenByFilter.Clear(); base.DataSource = null; base.DataSource = dataSource; }
+        public void ResetLayouts() { DisplayLayout.ResetBands(); base.DataSource = null; base.DataSource = dataSource; }
         private int summaryUpdatesSuspended;
         public void SuspendSummaryUpdates() { summaryUpdatesSuspended++; }
         public void ResumeSummaryUpdates(bool recalculate) { if (summaryUpdatesSuspended > 0) summaryUpdatesSuspended--; }
@@ -499,7 +497,6 @@ namespace Infragistics.Win.UltraWinGrid
             ((IGridHost)this).LayoutChanged();
             InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
             if (InitializeRow != null) foreach (var r in Rows) InitializeRow(this, new InitializeRowEventArgs(r));
-            hiddenByFilter.Clear();
             ApplyFilters();
         }
 
