@@ -55,9 +55,16 @@ namespace Infragistics.Win
         public Infragistics.Win.UltraWinEditors.EditorButtonsCollection ButtonsLeft { get; private set; }
         public Infragistics.Win.UltraWinEditors.EditorButtonsCollection ButtonsRight { get; private set; }
 
-        /// <summary>The right buttons' places in a cell: the first at the right edge, each as wide as its Width (16 when unset).</summary>
+        /// <summary>The buttons' places in a cell: the first right one at the right edge, the first left one at the left edge, each as wide as its Width (16 when unset).</summary>
         public IEnumerable<KeyValuePair<Infragistics.Win.UltraWinEditors.EditorButton, System.Drawing.Rectangle>> ButtonRects(System.Drawing.Rectangle bounds)
         {
+            int left = bounds.Left;
+            foreach (var b in ButtonsLeft)
+            {
+                int w = b.Width > 0 ? b.Width : 16;
+                yield return new KeyValuePair<Infragistics.Win.UltraWinEditors.EditorButton, System.Drawing.Rectangle>(b, new System.Drawing.Rectangle(left, bounds.Top, w, bounds.Height));
+                left += w;
+            }
             int right = bounds.Right;
             foreach (var b in ButtonsRight)
             {
@@ -67,10 +74,10 @@ namespace Infragistics.Win
             }
         }
 
-        /// <summary>Draws the enabled right buttons (their image, or their key's first letter); a cell without buttons draws its text.</summary>
+        /// <summary>Draws the enabled buttons (their image, or their key's first letter); a cell without buttons draws its text.</summary>
         public override bool PaintCell(System.Drawing.Graphics g, System.Drawing.Rectangle bounds, System.Drawing.Font font)
         {
-            if (ButtonsRight.Count == 0) return false;
+            if (ButtonsRight.Count == 0 && ButtonsLeft.Count == 0) return false;
             foreach (var p in ButtonRects(bounds))
             {
                 if (!p.Key.Enabled) continue;
