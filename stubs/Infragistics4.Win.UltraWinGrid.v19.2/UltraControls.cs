@@ -347,15 +347,17 @@ namespace Infragistics.Win.UltraWinGrid
         public event AfterUltraGridPerformActionEventHandler AfterPerformAction;
         public event AfterRowEditTemplateClosedEventHandler AfterRowEditTemplateClosed;
 
-        /// <summary>A cell whose editor component draws itself (a progress bar) is drawn by it.</summary>
+        /// <summary>A cell whose editor component draws itself (a progress bar) is drawn by it; a cell without one, by its column's, with the cell's value.</summary>
         private void PaintEditorComponent(object sender, DataGridViewCellPaintingEventArgs e)
         {
             if (e.RowIndex < 0 || e.ColumnIndex < 0 || e.RowIndex >= Rows.Count) return;
             var cell = Rows[e.RowIndex].Cells.Created(Columns[e.ColumnIndex].Name);
             var editor = (cell?.EditorComponent as IProvidesEmbeddableEditor)?.Editor ?? cell?.Editor as EmbeddableEditorBase;
-            if (editor == null) return;
+            var column = editor != null || DisplayLayout.Bands.Count == 0 ? null : DisplayLayout.Bands[0].Columns.Find(Columns[e.ColumnIndex].Name);
+            var shared = (column?.EditorComponent as IProvidesEmbeddableEditor)?.Editor ?? column?.Editor as EmbeddableEditorBase;
+            if (editor == null && shared == null) return;
             e.PaintBackground(e.CellBounds, false);
-            if (editor.PaintCell(e.Graphics, e.CellBounds, e.CellStyle.Font)) e.Handled = true;
+            if (editor != null ? editor.PaintCell(e.Graphics, e.CellBounds, e.CellStyle.Font) : shared.PaintCell(e.Graphics, e.CellBounds, e.CellStyle.Font, e.Value)) e.Handled = true;
         }
 
         /// <summary>A column's value-based appearances colour the cells whose value meets their conditions.</summary>

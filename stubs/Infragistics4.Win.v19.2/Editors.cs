@@ -36,6 +36,8 @@ namespace Infragistics.Win
 
         /// <summary>Draws the editor in a cell's bounds; false leaves the cell to draw its value as text.</summary>
         public virtual bool PaintCell(System.Drawing.Graphics g, System.Drawing.Rectangle bounds, System.Drawing.Font font) { return false; }
+        /// <summary>Draws the editor for one of the cells that share it (a column's editor), showing that cell's value.</summary>
+        public virtual bool PaintCell(System.Drawing.Graphics g, System.Drawing.Rectangle bounds, System.Drawing.Font font, object value) { return PaintCell(g, bounds, font); }
     }
 
     /// <summary>A component (a progress bar, an editor control) that lends its editor to grid cells.</summary>
