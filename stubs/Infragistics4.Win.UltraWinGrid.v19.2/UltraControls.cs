@@ -214,6 +214,7 @@ namespace Infragistics.Win.UltraWinGrid
             var hit = HitTest(e.X, e.Y);
             headerDrag = hit.Type == DataGridViewHitTestType.ColumnHeader;
             dragStart = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && base.Rows[hit.RowIndex].Selected ? e.Location : Point.Empty;
+            pressedRow = hit.Type == DataGridViewHitTestType.Cell && dragStart.IsEmpty ? hit.RowIndex : -1;
             pressedCheck = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && Columns[hit.ColumnIndex] is DataGridViewCheckBoxColumn ? this[hit.ColumnIndex, hit.RowIndex] : null;
             pressedValue = pressedCheck?.Value;
             base.OnMouseDown(e);
@@ -241,12 +242,23 @@ namespace Infragistics.Win.UltraWinGrid
             base.OnMouseUp(e);
             headerDrag = false;
             dragStart = Point.Empty;
+            pressedRow = -1;
         }
 
-        /// <summary>Moving the mouse past the drag size with a pressed button on selected rows raises SelectionDrag.</summary>
+        private int pressedRow = -1;
+
+        /// <summary>
+        /// Moving the mouse past the drag size with a pressed button on selected rows raises SelectionDrag; with the left
+        /// button held from another row, where the row select type is Extended, the rows from it to the one under the mouse are selected.
+        /// </summary>
         protected override void OnMouseMove(MouseEventArgs e)
         {
             base.OnMouseMove(e);
+            int at = pressedRow < 0 || e.Button != MouseButtons.Left ? -1 : HitTest(e.X, e.Y).RowIndex;
+            var o = at < 0 || DisplayLayout.Bands.Count == 0 ? SelectType.Default : DisplayLayout.Bands[0].Override.SelectTypeRow;
+            if (at >= 0 && (o == SelectType.Default ? DisplayLayout.Override.SelectTypeRow : o) == SelectType.Extended)
+                for (int i = 0; i < base.Rows.Count; i++)
+                    if (base.Rows[i].Visible && base.Rows[i].Selected != (i >= Math.Min(pressedRow, at) && i <= Math.Max(pressedRow, at))) base.Rows[i].Selected = !base.Rows[i].Selected;
             if (dragStart.IsEmpty || e.Button != MouseButtons.Left) return;
             var size = SystemInformation.DragSize;
             if (Math.Abs(e.X - dragStart.X) < size.Width && Math.Abs(e.Y - dragStart.Y) < size.Height) return;
