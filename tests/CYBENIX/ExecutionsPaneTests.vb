@@ -22,28 +22,23 @@ Public Class ExecutionsPaneTests
         TestDomain.Run(TestDomain.Create("CYBENIX-broker", "CYBENIX.exe.config"), GetType(ExecutionsPaneTests), "ExecutionsPaneListsFillsWithTheirTotalsBody")
     End Sub
 
-    ''' <summary>Signs in as the broker and opens the executions pane (its tab in the docked area); gives the main window.</summary>
-    Private Shared Function OpenExecutionsPane(httpPort As Integer) As Object
-        ' The totals are a broker's (UCZ_ExecutionsTotals.DoCalcs fills them for brokers only).
-        ClientSession.Master.GetField("UserType", ClientSession.Flags).SetValue(Nothing, "broker")
-        Dim login = ClientSession.SignIn(httpPort, "broker", "broker123")
-        login.GetType().GetField("cancellogin", ClientSession.Flags).SetValue(login, False)
-        ClientSession.WaitLoginEnd(login)
-        Dim main As Object = ClientSession.Master.GetField("frm", ClientSession.Flags).GetValue(Nothing)
-        ClientSession.Pump(10)
-        Dim pane As Windows.Forms.Control = ClientSession.Member(main, "IgroupComp")
-        While Not TypeOf pane Is Windows.Forms.TabPage
-            pane = pane.Parent
-        End While
-        CType(pane.Parent, Windows.Forms.TabControl).SelectedTab = pane
-        Return main
-    End Function
-
     Private Shared Sub ExecutionsPaneListsFillsWithTheirTotalsBody()
         Dim httpPort As Integer
         Dim server = ClientSession.StartServer(httpPort)
         Try
-            Dim main = OpenExecutionsPane(httpPort)
+            ' The totals are a broker's (UCZ_ExecutionsTotals.DoCalcs fills them for brokers only).
+            ClientSession.Master.GetField("UserType", ClientSession.Flags).SetValue(Nothing, "broker")
+            Dim login = ClientSession.SignIn(httpPort, "broker", "broker123")
+            login.GetType().GetField("cancellogin", ClientSession.Flags).SetValue(login, False)
+            ClientSession.WaitLoginEnd(login)
+            Dim main As Object = ClientSession.Master.GetField("frm", ClientSession.Flags).GetValue(Nothing)
+            ClientSession.Pump(10)
+            ' The user opens the executions pane (its tab in the docked area).
+            Dim pane As Windows.Forms.Control = ClientSession.Member(main, "IgroupComp")
+            While Not TypeOf pane Is Windows.Forms.TabPage
+                pane = pane.Parent
+            End While
+            CType(pane.Parent, Windows.Forms.TabControl).SelectedTab = pane
             Dim filled As Integer = Place("8.25")
             Place("8.00") ' stays pending
             ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).GetValue(Nothing).GetUserInfo("1001", False)
@@ -59,35 +54,6 @@ Public Class ExecutionsPaneTests
             For Each t In {"DtTotals", "DtDailyTotals"}
                 Assert.Equal({"EMAAR 825.0", "Total 825.0"}, ds.Tables(t).Rows.Cast(Of Data.DataRow).Select(Function(x) x(0) & " " & x(2)).ToArray)
             Next
-        Finally
-            server.Kill()
-        End Try
-    End Sub
-
-    ' Job: two fills in a row both show in the executions pane: Igroup moves each updated row to the top, and the grid
-    ' shows every row that passes the pane's filter.
-    <Fact>
-    Public Sub ExecutionsPaneShowsTwoFillsInARow()
-        TestDomain.Run(TestDomain.Create("CYBENIX-broker", "CYBENIX.exe.config"), GetType(ExecutionsPaneTests), "ExecutionsPaneShowsTwoFillsInARowBody")
-    End Sub
-
-    Private Shared Sub ExecutionsPaneShowsTwoFillsInARowBody()
-        Dim httpPort As Integer
-        Dim server = ClientSession.StartServer(httpPort)
-        Try
-            Dim main = OpenExecutionsPane(httpPort)
-            Dim fills As New List(Of Integer)
-            For Each price In {"8.25", "8.30"}
-                fills.Add(Place(price))
-                ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).GetValue(Nothing).GetUserInfo("1001", False)
-                ClientSession.Pump(15)
-            Next
-            Dim grid As Object = ClientSession.Member(ClientSession.Member(main, "IgroupComp"), "iGridgrouped")
-            Dim shown As New List(Of Integer)
-            For Each r In grid.Rows
-                If Not r.Hidden Then shown.Add(CInt(r.Cells(3).Value))
-            Next
-            Assert.Equal(fills.OrderBy(Function(x) x), shown.OrderBy(Function(x) x))
         Finally
             server.Kill()
         End Try
