@@ -176,7 +176,7 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 if (DisplayLayout.Bands.Count == 0 || DisplayLayout.Bands[0].ColumnFilters.Count == 0) return;
                 if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action(ApplyFilters)); return; }
-                for (int i = e.RowIndex; i < e.RowIndex + e.RowCount && i < Rows.Count; i++) { var r = Rows[i]; r.ShowFiltered(r.IsFilteredOut, hiddenByFilter); }
+                for (int i = e.RowIndex; i < e.RowIndex + e.RowCount && i < Rows.Count; i++) { var r = Rows[i]; r.ShowFiltered(r.IsFilteredOut); }
             };
             base.Sorted += (s, e) => { if (DisplayLayout.Bands.Count > 0) AfterSortChange?.Invoke(this, new BandEventArgs(DisplayLayout.Bands[0])); };
             base.ColumnDisplayIndexChanged += (s, e) => { if (headerDrag) ColumnPosChanged(e.Column); };
@@ -214,6 +214,7 @@ namespace Infragistics.Win.UltraWinGrid
             var hit = HitTest(e.X, e.Y);
             headerDrag = hit.Type == DataGridViewHitTestType.ColumnHeader;
             dragStart = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && base.Rows[hit.RowIndex].Selected ? e.Location : Point.Empty;
+            pressedRow = hit.Type == DataGridViewHitTestType.Cell && dragStart.IsEmpty ? hit.RowIndex : -1;
             pressedCheck = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && Columns[hit.ColumnIndex] is DataGridViewCheckBoxColumn ? this[hit.ColumnIndex, hit.RowIndex] : null;
             pressedValue = pressedCheck?.Value;
             base.OnMouseDown(e);
@@ -241,12 +242,23 @@ namespace Infragistics.Win.UltraWinGrid
             base.OnMouseUp(e);
             headerDrag = false;
             dragStart = Point.Empty;
+            pressedRow = -1;
         }
 
-        /// <summary>Moving the mouse past the drag size with a pressed button on selected rows raises SelectionDrag.</summary>
+        private int pressedRow = -1;
+
+        /// <summary>
+        /// Moving the mouse past the drag size with a pressed button on selected rows raises SelectionDrag; with the left
+        /// button held from another row, where the row select type is Extended, the rows from it to the one under the mouse are selected.
+        /// </summary>
         protected override void OnMouseMove(MouseEventArgs e)
         {
             base.OnMouseMove(e);
+            int at = pressedRow < 0 || e.Button != MouseButtons.Left ? -1 : HitTest(e.X, e.Y).RowIndex;
+            var o = at < 0 || DisplayLayout.Bands.Count == 0 ? SelectType.Default : DisplayLayout.Bands[0].Override.SelectTypeRow;
+            if (at >= 0 && (o == SelectType.Default ? DisplayLayout.Override.SelectTypeRow : o) == SelectType.Extended)
+                for (int i = 0; i < base.Rows.Count; i++)
+                    if (base.Rows[i].Visible && base.Rows[i].Selected != (i >= Math.Min(pressedRow, at) && i <= Math.Max(pressedRow, at))) base.Rows[i].Selected = !base.Rows[i].Selected;
             if (dragStart.IsEmpty || e.Button != MouseButtons.Left) return;
             var size = SystemInformation.DragSize;
             if (Math.Abs(e.X - dragStart.X) < size.Width && Math.Abs(e.Y - dragStart.Y) < size.Height) return;
@@ -290,15 +302,13 @@ namespace Infragistics.Win.UltraWinGrid
             return base.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick);
         }
 
-        private readonly HashSet<object> hiddenByFilter = new HashSet<object>();
-
         /// <summary>Hides the rows that fail the band's column filters and shows those that pass again.</summary>
         internal void ApplyFilters()
         {
             if (DisplayLayout.Bands.Count == 0 || base.Rows.Count == 0) return;
             // Rows are shown and hidden on the grid's own thread (a list or filter changed on another thread comes here later).
             if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action(ApplyFilters)); return; }
-            foreach (var r in Rows) r.ShowFiltered(r.IsFilteredOut, hiddenByFilter);
+            foreach (var r in Rows) r.ShowFiltered(r.IsFilteredOut);
         }
 
         /// <summary>Asks BeforeRowInsert whether a row may be added to the band.</summary>
@@ -350,15 +360,17 @@ namespace Infragistics.Win.UltraWinGrid
         public event AfterUltraGridPerformActionEventHandler AfterPerformAction;
         public event AfterRowEditTemplateClosedEventHandler AfterRowEditTemplateClosed;
 
-        /// <summary>A cell whose editor component draws itself (a progress bar) is drawn by it.</summary>
+        /// <summary>A cell whose editor component draws itself (a progress bar) is drawn by it; a cell without one, by its column's, with the cell's value.</summary>
         private void PaintEditorComponent(object sender, DataGridViewCellPaintingEventArgs e)
         {
             if (e.RowIndex < 0 || e.ColumnIndex < 0 || e.RowIndex >= Rows.Count) return;
             var cell = Rows[e.RowIndex].Cells.Created(Columns[e.ColumnIndex].Name);
             var editor = (cell?.EditorComponent as IProvidesEmbeddableEditor)?.Editor ?? cell?.Editor as EmbeddableEditorBase;
-            if (editor == null) return;
+            var column = editor != null || DisplayLayout.Bands.Count == 0 ? null : DisplayLayout.Bands[0].Columns.Find(Columns[e.ColumnIndex].Name);
+            var shared = (column?.EditorComponent as IProvidesEmbeddableEditor)?.Editor ?? column?.Editor as EmbeddableEditorBase;
+            if (editor == null && shared == null) return;
             e.PaintBackground(e.CellBounds, false);
-            if (editor.PaintCell(e.Graphics, e.CellBounds, e.CellStyle.Font)) e.Handled = true;
+            if (editor != null ? editor.PaintCell(e.Graphics, e.CellBounds, e.CellStyle.Font) : shared.PaintCell(e.Graphics, e.CellBounds, e.CellStyle.Font, e.Value)) e.Handled = true;
         }
 
         /// <summary>A column's value-based appearances colour the cells whose value meets their conditions.</summary>
@@ -423,7 +435,7 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>Raised when a property of the grid's layout changes (kept for its handlers; not raised).</summary>
         public event EventHandler<Infragistics.Win.PropertyChangedEventArgs> PropertyChanged;
         /// <summary>Puts the layout back to its defaults: bands bound anew, no filters or sorting.</summary>
-        public void ResetLayouts() { DisplayLayout.ResetBands(); hiddenByFilter.Clear(); base.DataSource = null; base.DataSource = dataSource; }
+        public void ResetLayouts() { DisplayLayout.ResetBands(); base.DataSource = null; base.DataSource = dataSource; }
         private int summaryUpdatesSuspended;
         public void SuspendSummaryUpdates() { summaryUpdatesSuspended++; }
         public void ResumeSummaryUpdates(bool recalculate) { if (summaryUpdatesSuspended > 0) summaryUpdatesSuspended--; }
@@ -441,10 +453,11 @@ namespace Infragistics.Win.UltraWinGrid
         public UpdateMode UpdateMode { get; set; }
         public string Text2 { get; set; }
 
+        /// <summary>A new source with the same fields keeps the band and what the code set on it; other fields bind a new band.</summary>
         public new object DataSource
         {
             get { return dataSource; }
-            set { dataSource = value; DisplayLayout.ResetBands(); base.DataSource = value; }
+            set { dataSource = value; base.DataSource = value; }
         }
         public new string DataMember
         {
@@ -499,7 +512,6 @@ namespace Infragistics.Win.UltraWinGrid
             ((IGridHost)this).LayoutChanged();
             InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
             if (InitializeRow != null) foreach (var r in Rows) InitializeRow?.Invoke(this, new InitializeRowEventArgs(r)); // a handler may detach itself on the way
-            hiddenByFilter.Clear();
             ApplyFilters();
         }
 
