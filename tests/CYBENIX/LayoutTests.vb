@@ -76,4 +76,35 @@ Public Class LayoutTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: an English layout that the program's end (GoingOut) saved, Options > Layout on always save, is applied
+    ' when the main window is made at the next sign-in: the panes closed before stay closed.
+    <Fact>
+    Public Sub TheSavedEnglishLayoutIsAppliedAtTheNextSignIn()
+        ClientSession.RunInCybenix(GetType(LayoutTests), "TheSavedEnglishLayoutIsAppliedAtTheNextSignInBody")
+    End Sub
+
+    Private Shared Sub TheSavedEnglishLayoutIsAppliedAtTheNextSignInBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim lang = ClientSession.Master.GetField("Lang", ClientSession.Flags)
+        Dim before As Object = lang.GetValue(Nothing)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            ClientSession.Master.GetField("newServer", ClientSession.Flags).SetValue(Nothing, False)
+            lang.SetValue(Nothing, 0) ' English
+            SaveSetting("NORVAREL", "Setting", "AlwaysSaveLayout", "1")
+            Dim main As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+            Click(main, "PosToolStrip_Click", "PosToolStrip")
+            Click(main, "MessagesToosStrip_Click", "MessagesToosStrip")
+            main.GetType().GetMethod("GoingOut").Invoke(main, Nothing)
+
+            Dim dock As Object = ClientSession.Member(Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3")), "UltraDockManager1")
+            Assert.True(dock.ControlPanes("Panel2").Closed)
+            Assert.True(dock.ControlPanes("MSG").Closed)
+        Finally
+            lang.SetValue(Nothing, before)
+            server.Kill()
+        End Try
+    End Sub
 End Class
