@@ -13,6 +13,7 @@ using System.ComponentModel;
 using System.Drawing;
 using System.IO;
 using System.Linq;
+using System.Runtime.Serialization.Formatters.Binary;
 using System.Windows.Forms;
 using Infragistics.Win.UltraWinTabs;
 
@@ -76,6 +77,8 @@ namespace Infragistics.Win.UltraWinDock
         public int Count { get { return panes.Count; } }
         public DockablePaneBase this[int index] { get { return panes[index]; } }
         public void AddRange(DockablePaneBase[] range) { foreach (var p in range) { p.Parent = owner; panes.Add(p); } }
+        internal void Remove(DockablePaneBase p) { panes.Remove(p); }
+        internal void Insert(int index, DockablePaneBase p) { p.Parent = owner; panes.Insert(index, p); }
         public IEnumerator<DockablePaneBase> GetEnumerator() { return panes.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
     }
@@ -302,7 +305,7 @@ namespace Infragistics.Win.UltraWinDock
             foreach (var area in DockAreas)
             {
                 var panes = area.ControlPanes().ToList();
-                if (panes.Count == 0) continue;
+                if (panes.Count == 0) { if (area.Tabs != null) ShowPanes(area); continue; }
                 foreach (var pane in panes) TakeWindow(pane);
                 if (area.Host == null)
                 {
@@ -420,45 +423,71 @@ namespace Infragistics.Win.UltraWinDock
             ShowPanes(area);
         }
 
-        /// <summary>Writes each pane's key, state and caption, and each area's size.</summary>
-        public void SaveAsBinary(string fileName)
+        /// <summary>What a saved layout holds of an area or a pane: its place, size, state and settings.</summary>
+        [Serializable]
+        private class PaneState
         {
-            using (var w = new BinaryWriter(File.Create(fileName)))
+            public string Key, Text;
+            public bool Closed, Pinned;
+            public int Area, Index;
+            public DockedLocation DockedLocation;
+            public Size Size;
+            public Point FloatingLocation;
+            public DefaultableBoolean AllowClose, AllowResize, AllowDragging, AllowFloating, AllowDockAsTab, AllowDockBottom, AllowDockLeft, AllowDockRight, AllowDockTop, AllowPin;
+
+            public PaneState(DockablePaneBase p, int area)
             {
-                w.Write("UltraDockManager");
-                w.Write(DockAreas.Count);
-                foreach (var a in DockAreas) { w.Write(a.Host != null ? a.Host.Width : a.Size.Width); w.Write(a.Host != null ? a.Host.Height : a.Size.Height); }
-                var panes = ControlPanes.ToList();
-                w.Write(panes.Count);
-                foreach (var p in panes) { w.Write(p.Key ?? ""); w.Write(p.Closed); w.Write(p.Text ?? ""); }
+                Key = p.Key; Text = p.Text; Closed = p.Closed; Area = area; Index = p.Index; Size = p.Size;
+                var s = p.Settings;
+                AllowClose = s.AllowClose; AllowResize = s.AllowResize; AllowDragging = s.AllowDragging; AllowFloating = s.AllowFloating; AllowDockAsTab = s.AllowDockAsTab;
+                AllowDockBottom = s.AllowDockBottom; AllowDockLeft = s.AllowDockLeft; AllowDockRight = s.AllowDockRight; AllowDockTop = s.AllowDockTop; AllowPin = s.AllowPin;
+            }
+
+            public void ApplyTo(DockablePaneBase p)
+            {
+                var s = p.Settings;
+                s.AllowClose = AllowClose; s.AllowResize = AllowResize; s.AllowDragging = AllowDragging; s.AllowFloating = AllowFloating; s.AllowDockAsTab = AllowDockAsTab;
+                s.AllowDockBottom = AllowDockBottom; s.AllowDockLeft = AllowDockLeft; s.AllowDockRight = AllowDockRight; s.AllowDockTop = AllowDockTop; s.AllowPin = AllowPin;
+                p.Size = Size;
             }
         }
 
-        /// <summary>Reads back what SaveAsBinary wrote and shows the panes as they were.</summary>
+        /// <summary>Writes, with the binary formatter, each area's edge, size and floating location, and each pane's key,
+        /// caption, state, area and place in it, size and settings.</summary>
+        public void SaveAsBinary(string fileName)
+        {
+            var areas = DockAreas.Select((a, i) => new PaneState(a, i) { DockedLocation = a.DockedLocation, FloatingLocation = a.FloatingLocation }).ToArray();
+            var panes = ControlPanes.Select(p => new PaneState(p, DockAreas.ToList().IndexOf(p.DockAreaPane)) { Pinned = p.Pinned }).ToArray();
+            using (var s = File.Create(fileName)) new BinaryFormatter().Serialize(s, new[] { areas, panes });
+        }
+
+        /// <summary>Reads back what SaveAsBinary wrote and shows the areas and panes as they were.</summary>
         public void LoadFromBinary(string fileName)
         {
-            using (var r = new BinaryReader(File.OpenRead(fileName)))
+            PaneState[][] saved;
+            using (var s = File.OpenRead(fileName)) saved = (PaneState[][])new BinaryFormatter().Deserialize(s);
+            foreach (var st in saved[0].Where(st => st.Area < DockAreas.Count))
             {
-                if (r.ReadString() != "UltraDockManager") throw new InvalidDataException(fileName + " is not a saved dock layout.");
-                int areas = r.ReadInt32();
-                for (int i = 0; i < areas; i++)
-                {
-                    var size = new Size(r.ReadInt32(), r.ReadInt32());
-                    if (i >= DockAreas.Count) continue;
-                    DockAreas[i].Size = size;
-                }
-                int count = r.ReadInt32();
-                for (int i = 0; i < count; i++)
-                {
-                    string key = r.ReadString();
-                    bool closed = r.ReadBoolean();
-                    string text = r.ReadString();
-                    if (!ControlPanes.Contains(key)) continue;
-                    var p = ControlPanes[key];
-                    p.Text = text.Length > 0 ? text : null; // a caption that was not set when saved
-                    p.Closed = closed;
-                }
+                var a = DockAreas[st.Area];
+                st.ApplyTo(a);
+                a.DockedLocation = st.DockedLocation;
+                a.FloatingLocation = st.FloatingLocation;
             }
+            foreach (var st in saved[1].Where(st => ControlPanes.Contains(st.Key)))
+            {
+                var p = ControlPanes[st.Key];
+                if (st.Area >= 0 && st.Area < DockAreas.Count && (p.DockAreaPane != DockAreas[st.Area] || p.Index != st.Index))
+                {
+                    var to = p.DockAreaPane == DockAreas[st.Area] ? p.Parent : DockAreas[st.Area];
+                    p.Parent.Panes.Remove(p);
+                    to.Panes.Insert(Math.Min(st.Index, to.Panes.Count), p);
+                }
+                st.ApplyTo(p);
+                p.Pinned = st.Pinned;
+                p.Text = st.Text;
+                p.Closed = st.Closed;
+            }
+            Arrange();
         }
     }
 
