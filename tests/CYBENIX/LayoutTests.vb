@@ -89,11 +89,14 @@ Public Class LayoutTests
         Dim server = ClientSession.StartServer(httpPort)
         Dim lang = ClientSession.Master.GetField("Lang", ClientSession.Flags)
         Dim before As Object = lang.GetValue(Nothing)
+        Dim layout As String = Nothing
         Try
             ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
             ClientSession.Master.GetField("newServer", ClientSession.Flags).SetValue(Nothing, False)
             lang.SetValue(Nothing, 0) ' English
             SaveSetting("NORVAREL", "Setting", "AlwaysSaveLayout", "1")
+            layout = CStr(ClientSession.Master.GetField("SetFolder", ClientSession.Flags).GetValue(Nothing)) & "interfaceEN.EX2.norvarel"
+            File.Delete(layout)
             Dim main As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
             Click(main, "PosToolStrip_Click", "PosToolStrip")
             Click(main, "MessagesToosStrip_Click", "MessagesToosStrip")
@@ -104,6 +107,7 @@ Public Class LayoutTests
             Assert.True(dock.ControlPanes("MSG").Closed)
         Finally
             lang.SetValue(Nothing, before)
+            If layout IsNot Nothing Then File.Delete(layout) ' later main windows open as designed
             server.Kill()
         End Try
     End Sub
