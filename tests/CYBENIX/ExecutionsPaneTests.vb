@@ -14,7 +14,7 @@ Public Class ExecutionsPaneTests
     End Function
 
     ' Job: in the main window, the executions pane (IgroupComp) lists only the named client's
-    ' executed orders, and its totals and daily totals grids show their sums (frmNewMaster3's
+    ' executed orders, a later fill beside the first, and its totals and daily totals grids show their sums (frmNewMaster3's
     ' catchname and the orders refresh, Igroup.DoFilterCompleted, UCZ_ExecutionsTotals.DoCalcs).
     <Fact>
     Public Sub ExecutionsPaneListsFillsWithTheirTotals()
@@ -54,6 +54,15 @@ Public Class ExecutionsPaneTests
             For Each t In {"DtTotals", "DtDailyTotals"}
                 Assert.Equal({"EMAAR 825.0", "Total 825.0"}, ds.Tables(t).Rows.Cast(Of Data.DataRow).Select(Function(x) x(0) & " " & x(2)).ToArray)
             Next
+            ' A second fill: Igroup moves each updated row to the top, and both fills stay shown.
+            Dim second As Integer = Place("8.30")
+            ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).GetValue(Nothing).GetUserInfo("1001", False)
+            ClientSession.Pump(15)
+            shown.Clear()
+            For Each r In grid.Rows
+                If Not r.Hidden Then shown.Add(CInt(r.Cells(3).Value))
+            Next
+            Assert.Equal({filled, second}, shown.OrderBy(Function(x) x).ToArray)
         Finally
             server.Kill()
         End Try
