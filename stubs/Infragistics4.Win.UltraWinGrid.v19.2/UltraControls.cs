@@ -302,13 +302,6 @@ namespace Infragistics.Win.UltraWinGrid
             return base.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick);
         }
 
-        /// <summary>A cell that its row no longer holds (the grid letting go of its data source) has nothing to leave.</summary>
-        protected override void OnCellLeave(DataGridViewCellEventArgs e)
-        {
-            if (e.RowIndex >= 0 && e.RowIndex < base.Rows.Count && e.ColumnIndex >= base.Rows[e.RowIndex].Cells.Count) return;
-            base.OnCellLeave(e);
-        }
-
         /// <summary>Hides the rows that fail the band's column filters and shows those that pass again.</summary>
         internal void ApplyFilters()
         {

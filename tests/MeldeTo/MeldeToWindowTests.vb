@@ -144,13 +144,19 @@ Public Class MeldeToWindowTests
     <Fact>
     Public Sub MarketsComeFromCybenixDataService()
         Dim cybenix = Reflection.Assembly.Load("CYBENIX")
-        Dim data = cybenix.GetType("CYBENIX.DataManager")
-        cybenix.GetType("CYBENIX.Master").GetField("MarketsArr").SetValue(Nothing, data.GetMethod("Compress").Invoke(Nothing, New Object() {
-            ZalriVio.Serializer.SerializeMarketsToByte("", New List(Of ZalriVio.Markets) From {New ZalriVio.Markets With {.MarketID = 7, .MarketSymbol = "DFM"}})}))
-        ' The service is opened once per test run (DepthWindowTests opens it too).
+        KeepOneMarket()
+        ' The service is opened once per test run, by the first of DepthWindowTests, this test and a sign-in, whose
+        ' domain then serves it: the CYBENIX tests' domain keeps the same market.
+        ClientSession.RunInCybenix(GetType(MeldeToWindowTests), "KeepOneMarket")
         Dim host As Object = cybenix.GetType("CYBENIX.wcfserver").GetField("selfHost", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
         If host.State.ToString() <> "Opened" Then cybenix.GetType("CYBENIX.wcfserver").GetMethod("startWCFServer", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
         RunInMeldeTo("MarketsComeFromCybenixDataServiceBody")
+    End Sub
+
+    Private Shared Sub KeepOneMarket()
+        Dim cybenix = Reflection.Assembly.Load("CYBENIX")
+        cybenix.GetType("CYBENIX.Master").GetField("MarketsArr").SetValue(Nothing, cybenix.GetType("CYBENIX.DataManager").GetMethod("Compress").Invoke(Nothing, New Object() {
+            ZalriVio.Serializer.SerializeMarketsToByte("", New List(Of ZalriVio.Markets) From {New ZalriVio.Markets With {.MarketID = 7, .MarketSymbol = "DFM"}})}))
     End Sub
 
     Private Shared Sub MarketsComeFromCybenixDataServiceBody()
