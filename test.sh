@@ -12,10 +12,11 @@ results="$(mktemp)"
 # timeout leads its own process group: once the runner has ended, however it ended, the programs that the
 # tests started (the stand-in server, MeldeTo, the data server) go with it and hold no pipe of the caller open.
 # A run that Mono ended before the results were written (a native crash in its drawing libraries, which the
-# programs' timer threads use beside the UI thread: about one run in fifteen) is run once more.
+# programs' timer threads use beside the UI thread: about one run in fifteen), or that hung past the timeout (a
+# hang not yet pinned, about one run in three: see issue 36), is run again, up to three times in all.
 # Each run starts with no saved settings (Mono's registry and the programs' files under HOME): what an earlier
 # run saved (the interface language, a layout) would send this run's sign-ins down other paths.
-for attempt in 1 2; do
+for attempt in 1 2 3; do
   HOME="$(mktemp -d)" timeout 600 xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -parallel none -noappdomain -xml "$results" &
   run=$!
   wait "$run" || true
