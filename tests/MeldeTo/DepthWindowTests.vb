@@ -23,20 +23,26 @@ Public Class DepthWindowTests
         Master.GetField("isLoadingSymbolDone", Flags).SetValue(Nothing, True)
     End Sub
 
-    ' Job: an order line of 015's order feed lands in 015's order list; the depth window, once its first
-    ' book is in, asks 015's data service (net.tcp, port 9658) for the user's orders of the symbol and
-    ' shows their quantity at their price level.
-    <Fact>
-    Public Sub OwnOrdersFromCybenixShowAtTheirPriceLevel()
+    ''' <summary>015's side, in English, with an order list of its own (a new connection) and its data service open; gives the connection.</summary>
+    Private Shared Function OpenCybenixService() As Object
         Dim cybenix = Assembly.Load("CYBENIX")
         Dim cMaster = cybenix.GetType("CYBENIX.Master")
         cMaster.GetField("Lang").SetValue(Nothing, CInt(Charting.Language.en_US))
         CType(cMaster.GetField("TIDVSSymbol").GetValue(Nothing), Dictionary(Of Integer, String))(101) = "EMAAR"
         Dim connection = Activator.CreateInstance(cybenix.GetType("CYBENIX.MasterAPIConnection"))
         cMaster.GetField("objMasterAPIConnection").SetValue(Nothing, connection)
-        connection.UpdateOrderStatusNORVAREL("2026-12-15 10:00:00", "1001", "5004", "0", "1", "101", "1000", "8.18", "DFM", "demo", "MO5004", "", "0", "0", "0", "0", "0", "1", "0", "A", "Demo", "0", "0", "", "1000", "0", "", "1", "", "0", "No")
         Dim host As Object = cybenix.GetType("CYBENIX.wcfserver").GetField("selfHost", Flags).GetValue(Nothing)
         If host.State.ToString() <> "Opened" Then cybenix.GetType("CYBENIX.wcfserver").GetMethod("startWCFServer", Flags).Invoke(Nothing, Nothing)
+        Return connection
+    End Function
+
+    ' Job: an order line of 015's order feed lands in 015's order list; the depth window, once its first
+    ' book is in, asks 015's data service (net.tcp, port 9658) for the user's orders of the symbol and
+    ' shows their quantity at their price level.
+    <Fact>
+    Public Sub OwnOrdersFromCybenixShowAtTheirPriceLevel()
+        Dim connection = OpenCybenixService()
+        connection.UpdateOrderStatusNORVAREL("2026-12-15 10:00:00", "1001", "5004", "0", "1", "101", "1000", "8.18", "DFM", "demo", "MO5004", "", "0", "0", "0", "0", "0", "1", "0", "A", "Demo", "0", "0", "", "1000", "0", "", "1", "", "0", "No")
         TestDomain.Run(Meldeto, GetType(DepthWindowTests), "OwnOrdersFromCybenixShowAtTheirPriceLevelBody")
     End Sub
 
@@ -74,14 +80,8 @@ Public Class DepthWindowTests
     ' the data server (004's remoting relay), and its quantity shows in My Qty at its price level.
     <Fact>
     Public Sub OpenWindowShowsANewOrderFromCybenix()
-        Dim cybenix = Assembly.Load("CYBENIX")
-        Dim cMaster = cybenix.GetType("CYBENIX.Master")
-        cMaster.GetField("Lang").SetValue(Nothing, CInt(Charting.Language.en_US))
-        CType(cMaster.GetField("TIDVSSymbol").GetValue(Nothing), Dictionary(Of Integer, String))(101) = "EMAAR"
-        Dim connection = Activator.CreateInstance(cybenix.GetType("CYBENIX.MasterAPIConnection"))
-        cMaster.GetField("objMasterAPIConnection").SetValue(Nothing, connection)
-        Dim host As Object = cybenix.GetType("CYBENIX.wcfserver").GetField("selfHost", Flags).GetValue(Nothing)
-        If host.State.ToString() <> "Opened" Then cybenix.GetType("CYBENIX.wcfserver").GetMethod("startWCFServer", Flags).Invoke(Nothing, Nothing)
+        Dim cMaster = Assembly.Load("CYBENIX").GetType("CYBENIX.Master")
+        Dim connection = OpenCybenixService()
         Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         listener.Start()
         Dim port As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
