@@ -18,7 +18,8 @@ Module RPCmethods
 
         Dim Result As String
         Try
-            proxyauth = CookComputing.XmlRpc.XmlRpcProxyGen.Create(GetType(CYBENIX.Authe))
+            ' A proxy of this call's own: a re-login on another thread (Relogin) must not swap it before its reply is read.
+            Dim proxyauth As Authe = CookComputing.XmlRpc.XmlRpcProxyGen.Create(GetType(CYBENIX.Authe))
             proxyauth.Url = Master.ServerPath + "/RPC/XML/general.php"
 
 

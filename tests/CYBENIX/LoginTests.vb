@@ -21,4 +21,23 @@ Public Class LoginTests
             server.Kill()
         End Try
     End Sub
+    ' A session's pollers that find it expired each re-login (Master.Relogin) on their own threads, at once: every
+    ' authenticate call (RPCmethods.Auth) gets the user id from its own reply.
+    <Fact>
+    Public Sub ReloginsAtOnceEachGetTheUserId()
+        ClientSession.RunInCybenix(GetType(LoginTests), "ReloginsAtOnceEachGetTheUserIdBody")
+    End Sub
+
+    Private Shared Sub ReloginsAtOnceEachGetTheUserIdBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim auth = ClientSession.App.GetType("CYBENIX.RPCmethods").GetMethod("Auth")
+            Dim replies = Enumerable.Range(0, 8).AsParallel().WithDegreeOfParallelism(8).Select(Function(i) CStr(auth.Invoke(Nothing, New Object() {"demo", "", "C", "0", "1", "", "", "demo123", "", ""}))).ToArray
+            Assert.All(replies, Sub(r) Assert.Equal("1001", r))
+        Finally
+            server.Kill()
+        End Try
+    End Sub
 End Class
