@@ -94,6 +94,12 @@ Public Class DepthWindowTests
             cMaster.GetProperty("frmclient").SetValue(Nothing, client)
             Meldeto.SetData("port", port.ToString)
             TestDomain.Run(Meldeto, GetType(DepthWindowTests), "OpenWindowBody")
+            ' The window subscribes on a pool thread (QuoteWindow_Shown): the list goes out once the relay holds both subscriptions.
+            Dim subscribers = Function() CType(GetType(RemotingEvents.Server.ServerObject).GetField("OrdersArrived", Flags).GetValue(relay.GetType().GetField("server", Flags).GetValue(relay)), [Delegate])?.GetInvocationList().Length
+            Dim until As DateTime = Now.AddSeconds(10)
+            While If(subscribers(), 0) < 2 AndAlso Now < until
+                Threading.Thread.Sleep(20)
+            End While
             connection.UpdateOrderStatusNORVAREL("2026-12-15 10:00:00", "1001", "5006", "0", "1", "101", "300", "8.17", "DFM", "demo", "MO5006", "", "0", "0", "0", "0", "0", "1", "0", "A", "Demo", "0", "0", "", "300", "0", "", "1", "", "0", "No")
             cMaster.GetMethod("PublishOrders").Invoke(Nothing, New Object() {connection.OrderList})
             TestDomain.Run(Meldeto, GetType(DepthWindowTests), "NewOrderShowsBody")
