@@ -23,6 +23,10 @@ Public Class ClientSession
     ''' Their controls also stop hearing Master's events: they were made on this test's thread, which no later test pumps,
     ''' so a handler that invokes on them (an orders grid's StartUpdate, raised by a console's placed order) would wait for ever.</summary>
     Private Shared Sub DisableLeftWindows()
+        ' The session's connection stops polling, as when its main window closes (ApplicationGoingOut): its timers would
+        ' go on asking the next test's server for this session's orders, balances and triggers, and hand them to that test's panes.
+        Dim conn As Object = Master.GetField("objMasterAPIConnection").GetValue(Nothing)
+        If conn IsNot Nothing Then conn.ApplicationGoingOut()
         For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray
             Try
                 f.Enabled = False

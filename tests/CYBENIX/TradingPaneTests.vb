@@ -38,6 +38,7 @@ Public Class TradingPaneTests
         If Saved Is Nothing Then Exit Sub
         Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
         If conn IsNot Nothing Then conn.ClearTimeStamp()
+        If conn IsNot Nothing Then conn.ApplicationGoingOut()   ' as the window's closing stops it
         For i = 0 To Kept.Length - 1
             ClientSession.Master.GetField(Kept(i)).SetValue(Nothing, Saved(i))
         Next

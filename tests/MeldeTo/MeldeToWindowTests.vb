@@ -155,6 +155,8 @@ Public Class MeldeToWindowTests
 
     Private Shared Sub KeepOneMarket()
         Dim cybenix = Reflection.Assembly.Load("CYBENIX")
+        ' As before any ticker was added: DataManager's 5 s TimerTask would otherwise build the list again from all the markets.
+        cybenix.GetType("CYBENIX.DataManager").GetField("IsDataUpdated").SetValue(Nothing, False)
         cybenix.GetType("CYBENIX.Master").GetField("MarketsArr").SetValue(Nothing, cybenix.GetType("CYBENIX.DataManager").GetMethod("Compress").Invoke(Nothing, New Object() {
             ZalriVio.Serializer.SerializeMarketsToByte("", New List(Of ZalriVio.Markets) From {New ZalriVio.Markets With {.MarketID = 7, .MarketSymbol = "DFM"}})}))
     End Sub
