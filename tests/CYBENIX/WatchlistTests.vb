@@ -99,4 +99,37 @@ Public Class WatchlistTests
         Dim items = CType(main.GetType().GetProperty("MyWaToolStripMenuItem", ClientSession.Flags).GetValue(main), Windows.Forms.ToolStripMenuItem).DropDownItems
         Assert.Contains("Gulf", items.Cast(Of Windows.Forms.ToolStripItem).Select(Function(i) i.Text))
     End Sub
+
+    ' Job: the custom-list form's Add (frmCustomeWatchlist) asks the server for a ticker that no list of the session has
+    ' loaded, as Edit My Watchlist does, and adds it to the list.
+    <Fact>
+    Public Sub CustomListAddsATickerNoListLoaded()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "CustomListAddsATickerNoListLoadedBody")
+    End Sub
+
+    Private Shared Sub CustomListAddsATickerNoListLoadedBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim form As Windows.Forms.Form = Nothing
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            ' A sign-in that loaded no DFM list: DU (103) is not among the tickers (earlier tests in this domain may have loaded it).
+            Dim tickers As Object = ClientSession.Master.GetField("MyTickers", ClientSession.Flags).GetValue(Nothing)
+            For Each t In CType(tickers, IEnumerable).Cast(Of Object).Where(Function(x) x.TickerID = 103).ToArray
+                tickers.Remove(t)
+            Next
+            ClientSession.Master.GetField("SetFolder", ClientSession.Flags).SetValue(Nothing, IO.Path.Combine(IO.Path.GetTempPath(), "wltest" & Guid.NewGuid.ToString("N")) & IO.Path.DirectorySeparatorChar)
+            Dim formType As Type = ClientSession.App.GetType("CYBENIX.frmCustomeWatchlist")
+            formType.GetMethod("CreateList").Invoke(Nothing, New Object() {"Telecom"})
+            form = Activator.CreateInstance(formType)
+            form.Show()
+            ClientSession.Member(form, "txtSymbol").Text = "DU"
+            Dim rows = CType(ClientSession.Member(form, "grdSymbols"), Windows.Forms.DataGridView).Rows
+            ClientSession.AnsweringYes(Sub() CType(ClientSession.Member(form, "cmdAdd"), Windows.Forms.Button).PerformClick(), Function() rows.Count > 0)
+            Assert.Equal({"DU"}, rows.Cast(Of Windows.Forms.DataGridViewRow).Select(Function(r) CStr(r.Cells("SymbolAlias").Value)))
+        Finally
+            If form IsNot Nothing Then form.Dispose()
+            server.Kill()
+        End Try
+    End Sub
 End Class
