@@ -214,14 +214,7 @@ Public Class frmCustomeWatchlist
     Private Async Sub cmdAdd_Click(sender As Object, e As EventArgs) Handles cmdAdd.Click
         If CurrentName = "" Then Exit Sub
         ' "SYMBOL" or "SYMBOL@MARKET", as the symbol boxes show them; a ticker that no list has loaded yet is asked of the server.
-        Dim parts() As String = txtSymbol.Text.Trim.Split("@"c)
-        Dim find = Function() Master.MyTickers.FirstOrDefault(Function(x) String.Equals(x.SymbolAlias, parts(0), StringComparison.OrdinalIgnoreCase) AndAlso
-                                                                   (parts.Length = 1 OrElse String.Equals(x.MarketSymbol, parts(1), StringComparison.OrdinalIgnoreCase)))
-        Dim found As Tickers = find()
-        If found Is Nothing Then
-            Await DataManager.GetTickersInfoFromServerBYSymbols(If(parts.Length > 1, txtSymbol.Text.Trim, String.Join(",", Master.MyMarkets.Select(Function(m) parts(0) & "@" & m.MarketSymbol))))
-            found = find()
-        End If
+        Dim found As Tickers = Await frmEditWatchlist.FindTicker(txtSymbol.Text)
         If found Is Nothing Then
             MessageBox.Show(If(Master.Lang = 0, "Symbol not found.", "الرمز غير موجود."), Text)
             Exit Sub

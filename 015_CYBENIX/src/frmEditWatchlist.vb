@@ -46,18 +46,10 @@ Public Class frmEditWatchlist
     End Sub
 
     Private Async Sub cmdAdd_Click(sender As Object, e As EventArgs) Handles cmdAdd.Click
-        ' "SYMBOL" or "SYMBOL@MARKET", as the custom-list form takes it; a ticker that no list has loaded yet is asked of
-        ' the server. The add and remove paths know a ticker by its alias (GetTickerID, the grid rows), with its market
-        ' where two markets share it.
-        Dim parts() As String = txtSymbol.Text.Trim.Split("@"c)
-        If parts(0) = "" Then Exit Sub
-        Dim find = Function() Master.MyTickers.FirstOrDefault(Function(x) String.Equals(x.SymbolAlias, parts(0), StringComparison.OrdinalIgnoreCase) AndAlso
-                                                                   (parts.Length = 1 OrElse String.Equals(x.MarketSymbol, parts(1), StringComparison.OrdinalIgnoreCase)))
-        Dim found As ZalriVio.Tickers = find()
-        If found Is Nothing Then
-            Await DataManager.GetTickersInfoFromServerBYSymbols(If(parts.Length > 1, txtSymbol.Text.Trim, String.Join(",", Master.MyMarkets.Select(Function(m) parts(0) & "@" & m.MarketSymbol))))
-            found = find()
-        End If
+        ' The add and remove paths know a ticker by its alias (GetTickerID, the grid rows), with its market where two
+        ' markets share it.
+        If txtSymbol.Text.Trim.Split("@"c)(0) = "" Then Exit Sub
+        Dim found As ZalriVio.Tickers = Await FindTicker(txtSymbol.Text)
         If found Is Nothing Then
             MessageBox.Show(If(Master.Lang = 0, "Symbol not found.", "الرمز غير موجود."), Text)
             Exit Sub
@@ -85,6 +77,16 @@ Public Class frmEditWatchlist
     ''' <summary>The list as the main window expects it: the symbols joined by commas.</summary>
     Public Function SymbolsText() As String
         Return String.Join(",", lstSymbols.Items.Cast(Of Object).Select(Function(o) o.ToString))
+    End Function
+
+    ''' <summary>The ticker of "SYMBOL" or "SYMBOL@MARKET", as this form and the custom-list form take it; one that no
+    ''' list has loaded yet is asked of the server first. Nothing when the server does not know it either.</summary>
+    Public Shared Async Function FindTicker(ByVal text As String) As Task(Of ZalriVio.Tickers)
+        Dim parts() As String = text.Trim.Split("@"c)
+        Dim find = Function() Master.MyTickers.FirstOrDefault(Function(x) String.Equals(x.SymbolAlias, parts(0), StringComparison.OrdinalIgnoreCase) AndAlso
+                                                                   (parts.Length = 1 OrElse String.Equals(x.MarketSymbol, parts(1), StringComparison.OrdinalIgnoreCase)))
+        If find() Is Nothing Then Await DataManager.GetTickersInfoFromServerBYSymbols(If(parts.Length > 1, text.Trim, String.Join(",", Master.MyMarkets.Select(Function(m) parts(0) & "@" & m.MarketSymbol))))
+        Return find()
     End Function
 
     ''' <summary>The ticker id of a list entry, "ALIAS" or "ALIAS@MARKET": GetTickerID takes the market as its own parameters.</summary>
