@@ -457,19 +457,19 @@ namespace Infragistics.Win.UltraWinGrid
         public new object DataSource
         {
             get { return dataSource; }
-            set { dataSource = value; base.DataSource = value; }
+            set { dataSource = value; base.DataSource = value; ListenToList(); }
         }
         public new string DataMember
         {
             get { return dataMember; }
-            set { dataMember = value ?? ""; DisplayLayout.ResetBands(); base.DataMember = dataMember; }
+            set { dataMember = value ?? ""; DisplayLayout.ResetBands(); base.DataMember = dataMember; ListenToList(); }
         }
         public void DataBind() { OnBound(); }
 
         /// <summary>A grid being disposed lets go of its data source first, as the real grid does (Mono's DataGridView stays subscribed to its list).</summary>
         protected override void Dispose(bool disposing)
         {
-            if (disposing && dataSource != null) { dataSource = null; base.DataSource = null; }
+            if (disposing && dataSource != null) { dataSource = null; base.DataSource = null; ListenToList(); }
             base.Dispose(disposing);
         }
 
@@ -480,6 +480,25 @@ namespace Infragistics.Win.UltraWinGrid
                 if (dataSource == null || BindingContext == null) return null;
                 try { return BindingContext[dataSource, dataMember] as CurrencyManager; } catch { return null; }
             }
+        }
+        protected override void OnBindingContextChanged(EventArgs e) { base.OnBindingContextChanged(e); ListenToList(); }
+
+        private CurrencyManager listened;
+
+        /// <summary>
+        /// A grid with column filters filters every row again when an item is added to, taken from or moved in its list, as the
+        /// real grid does (Mono's DataGridView raises no RowsAdded for an item added to its list, and a row's hidden state stays with its position).
+        /// </summary>
+        private void ListenToList()
+        {
+            if (listened != null) listened.ListChanged -= FilterOnListChange;
+            listened = Manager;
+            if (listened != null) listened.ListChanged += FilterOnListChange;
+        }
+        private void FilterOnListChange(object sender, ListChangedEventArgs e)
+        {
+            if (e.ListChangedType != ListChangedType.ItemAdded && e.ListChangedType != ListChangedType.ItemDeleted && e.ListChangedType != ListChangedType.ItemMoved) return;
+            if (DisplayLayout.Bands.Count > 0 && DisplayLayout.Bands[0].ColumnFilters.Count > 0) ApplyFilters();
         }
         PropertyDescriptorCollection IGridHost.ItemProperties { get { return Manager?.GetItemProperties(); } }
         IList IGridHost.List { get { return Manager?.List; } }

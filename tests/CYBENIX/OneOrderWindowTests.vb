@@ -88,4 +88,35 @@ Partial Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: the one-order window (filtered on its order id) still shows its order alone after a new order is put at the
+    ' top of the orders list it is bound to (an orders poll, OrderResults).
+    <Fact>
+    Public Sub OneOrderWindowKeepsItsOrderWhenAnOrderArrives()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "OneOrderWindowKeepsItsOrderWhenAnOrderArrivesBody")
+    End Sub
+
+    Private Shared Sub OneOrderWindowKeepsItsOrderWhenAnOrderArrivesBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim pane = ClientSession.Member(frm, "Igroup1")
+            SelectInPane(pane, PaneRow(frm, 5001))   ' the seed's pending order: DIB, buy 1000 at 5.5
+            Invoke(pane, "tlpop_Click", Nothing, EventArgs.Empty)
+            Dim popup = OpenForm("frmManagePOPUP")
+            ClientSession.Pump(1)
+            ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/PlaceOrderAPI.php?apiTickerId=102&apiOrderType=1&apiQuantity=100&apiPrice=5.40", False, "", 0, "", "", "", 10000, False, False})
+            PollOrders()
+            ClientSession.Pump(1)
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(popup, "iGrid1")
+            Dim shown = grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).Where(Function(r) r.Visible).Select(Function(r) CInt(Val(r.Cells("OrderID").Value))).ToArray
+            popup.Dispose()
+            Assert.Equal({5001}, shown)
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
 End Class
