@@ -149,7 +149,7 @@ namespace Infragistics.Win.UltraWinGrid
             ReadOnly = false;
             RowHeadersVisible = false;
             SelectionMode = DataGridViewSelectionMode.FullRowSelect;
-            base.DataBindingComplete += (s, e) => OnBound();
+            base.DataBindingComplete += (s, e) => { ListenToList(); OnBound(); };
             base.SelectionChanged += (s, e) => RefreshSelection();
             base.CellClick += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) ClickCell?.Invoke(this, new ClickCellEventArgs(CellAt(e.RowIndex, e.ColumnIndex))); };
             base.CellDoubleClick += (s, e) =>
@@ -488,12 +488,24 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>
         /// A grid with column filters filters every row again when an item is added to, taken from or moved in its list, as the
         /// real grid does (Mono's DataGridView raises no RowsAdded for an item added to its list, and a row's hidden state stays with its position).
+        /// Mono's DataGridView takes a list change on the thread that raises it, while its own thread may be painting those rows;
+        /// the real grid takes a change made on another thread, so here the view adds, takes away and reorders its rows on the grid's
+        /// own thread (a changed value only repaints, which any thread may ask for).
         /// </summary>
         private void ListenToList()
         {
-            if (listened != null) listened.ListChanged -= FilterOnListChange;
+            if (listened != null) listened.ListChanged -= OnListChange;
             listened = Manager;
-            if (listened != null) listened.ListChanged += FilterOnListChange;
+            if (listened == null) return;
+            if (viewListChanged != null) listened.ListChanged -= (ListChangedEventHandler)Delegate.CreateDelegate(typeof(ListChangedEventHandler), this, viewListChanged);
+            listened.ListChanged += OnListChange;
+        }
+        private static readonly System.Reflection.MethodInfo viewListChanged = typeof(DataGridView).GetMethod("OnListChanged", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic, null, new[] { typeof(object), typeof(ListChangedEventArgs) }, null);
+        private void OnListChange(object sender, ListChangedEventArgs e)
+        {
+            if (e.ListChangedType != ListChangedType.ItemChanged && IsHandleCreated && InvokeRequired) { Invoke(new ListChangedEventHandler(OnListChange), sender, e); return; }
+            viewListChanged?.Invoke(this, new[] { sender, e });
+            FilterOnListChange(sender, e);
         }
         private void FilterOnListChange(object sender, ListChangedEventArgs e)
         {
