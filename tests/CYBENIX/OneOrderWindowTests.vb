@@ -2,6 +2,16 @@ Imports Xunit
 
 ''' <summary>The one-order window (frmManagePOPUP), opened from the orders pane, signed in to the stand-in as the client demo (1001).</summary>
 Partial Public Class TradingPaneTests
+    ''' <summary>Opens the one-order window from the orders pane on the seed's order 5001 (DIB, buy 1000 at 5.5).</summary>
+    Private Shared Function OpenOneOrderWindow(frm As Object) As Windows.Forms.Form
+        Dim pane = ClientSession.Member(frm, "Igroup1")
+        SelectInPane(pane, PaneRow(frm, 5001))
+        Invoke(pane, "tlpop_Click", Nothing, EventArgs.Empty)
+        Dim popup = OpenForm("frmManagePOPUP")
+        ClientSession.Pump(1)
+        Return popup
+    End Function
+
     ' Job: the one-order window's right click offers Modify on a pending order (its edit flag "E" in the window's
     ' EditHistory column); the console it opens sends the new price (ModifyOrderAPI) and the next poll shows it.
     <Fact>
@@ -15,11 +25,7 @@ Partial Public Class TradingPaneTests
         Try
             Dim frm = OpenMainWindow(httpPort)
             PollOrders()
-            Dim pane = ClientSession.Member(frm, "Igroup1")
-            SelectInPane(pane, PaneRow(frm, 5001))   ' the seed's pending order: DIB, buy 1000 at 5.5
-            Invoke(pane, "tlpop_Click", Nothing, EventArgs.Empty)
-            Dim popup = OpenForm("frmManagePOPUP")
-            ClientSession.Pump(1)
+            Dim popup = OpenOneOrderWindow(frm)
             Dim grid As Windows.Forms.DataGridView = ClientSession.Member(popup, "iGrid1")
             Dim row = grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) r.Visible)   ' the filter shows the order alone
             Dim place = grid.GetRowDisplayRectangle(row.Index, False)
@@ -58,10 +64,7 @@ Partial Public Class TradingPaneTests
             SelectInPane(pane, PaneRow(frm, 5001))   ' the seed's pending order: DIB, buy 1000 at 5.5
             ClientSession.AnsweringYes(Sub() Invoke(pane, "CancelOrderToolStripMenuItem_Click", Nothing, EventArgs.Empty))
             PollOrders()
-            SelectInPane(pane, PaneRow(frm, 5001))
-            Invoke(pane, "tlpop_Click", Nothing, EventArgs.Empty)
-            Dim popup = OpenForm("frmManagePOPUP")
-            ClientSession.Pump(1)
+            Dim popup = OpenOneOrderWindow(frm)
             Dim grid As Windows.Forms.DataGridView = ClientSession.Member(popup, "iGrid1")
             Dim place = grid.GetRowDisplayRectangle(grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) r.Visible).Index, False)
             Invoke(popup, "iGrid1_MouseClick", grid, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Right, 1, place.Width \ 2, place.Y + 5, 0))
@@ -102,11 +105,7 @@ Partial Public Class TradingPaneTests
         Try
             Dim frm = OpenMainWindow(httpPort)
             PollOrders()
-            Dim pane = ClientSession.Member(frm, "Igroup1")
-            SelectInPane(pane, PaneRow(frm, 5001))   ' the seed's pending order: DIB, buy 1000 at 5.5
-            Invoke(pane, "tlpop_Click", Nothing, EventArgs.Empty)
-            Dim popup = OpenForm("frmManagePOPUP")
-            ClientSession.Pump(1)
+            Dim popup = OpenOneOrderWindow(frm)
             ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/PlaceOrderAPI.php?apiTickerId=102&apiOrderType=1&apiQuantity=100&apiPrice=5.40", False, "", 0, "", "", "", 10000, False, False})
             PollOrders()
             ClientSession.Pump(1)
