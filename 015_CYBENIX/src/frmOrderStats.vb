@@ -127,6 +127,7 @@ Public Class frmOrderStats
         Catch ex As Exception
 
         End Try
+        doFilter()
     End Sub
 
     Private Sub combPlacedBy_Leave(sender As Object, e As EventArgs) Handles combPlacedBy.Leave

@@ -1,0 +1,40 @@
+Imports Xunit
+
+''' <summary>Order Statistics (frmOrderStats, Trade > Order Statistics), signed in to the stand-in as the client demo (1001).</summary>
+Partial Public Class TradingPaneTests
+    ' Job: Order Statistics opens on the completed orders with Buy and Sell ticked, all markets and symbols: opened
+    ' once on a filled buy, then again after a sell filled, it shows both.
+    <Fact>
+    Public Sub OrderStatisticsShowsTheCompletedBuyAndSell()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "OrderStatisticsShowsTheCompletedBuyAndSellBody")
+    End Sub
+
+    Private Shared Sub OrderStatisticsShowsTheCompletedBuyAndSellBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim placed As New List(Of Integer)
+            Dim shown As New List(Of Integer)
+            ' EMAAR bought at the ask, then sold at the bid: each fills at once.
+            For Each sideAndPrice In {"1&apiPrice=8.21", "-1&apiPrice=8.19"}
+                Dim answer As String = ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/PlaceOrderAPI.php?apiTickerId=101&apiQuantity=100&apiOrderType=" & sideAndPrice, False, "", 0, "", "", "", 10000, False, False})
+                placed.Add(CInt(Val(answer.Split(":"c)(1))))
+                PollOrders()
+                Invoke(frm, "ToolStripMenuItem14_Click", Nothing, EventArgs.Empty)
+                Dim stats = OpenForm("frmOrderStats")
+                ClientSession.Pump(1)
+                shown.Clear()
+                For Each r In CType(ClientSession.Member(stats, "UltraGrid1").Rows, IEnumerable)
+                    If Not r.IsFilteredOut Then shown.Add(CInt(Val(r.Cells("OrderID").Value)))
+                Next
+                stats.Close()
+            Next
+            Assert.Equal(placed, shown.OrderBy(Function(id) id))
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+End Class
