@@ -23,6 +23,8 @@ Partial Public Class frmNewMaster3
         ' The designer opens the window maximized, which only a window manager does (not Mono under
         ' a bare X server): it takes the monitor's working area itself.
         FixSizeForMonitor2()
+        ' The orders polling (started from Shown) asks for the server's day before RunEverySecond first runs.
+        ServerTime = Now.AddMinutes(Master.DiffTime)
     End Sub
 
     Private Sub frmNewMaster3_Shown(sender As Object, e As EventArgs) Handles Me.Shown

@@ -40,4 +40,37 @@ Public Class LoginTests
             server.Kill()
         End Try
     End Sub
+    ' Job: after sign-in the main window's first orders request (MasterAPIConnection.Initialize, from loadSettings)
+    ' asks for the server's day, so the day's earlier orders and fills are listed.
+    <Fact>
+    Public Sub FirstOrdersRequestAsksForToday()
+        ' A domain of its own, as in ExecutionsPaneTests: the sign-in goes on to the main window.
+        TestDomain.Run(TestDomain.Create("CYBENIX-signin", "CYBENIX.exe.config"), GetType(LoginTests), "FirstOrdersRequestAsksForTodayBody")
+    End Sub
+
+    Private Shared Sub FirstOrdersRequestAsksForTodayBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            ' The server logs each request it answers.
+            Dim first = Task.Run(Function()
+                                     Do
+                                         Dim line As String = server.StandardOutput.ReadLine()
+                                         If line Is Nothing OrElse line.Contains("/API/OrdersListAPI2.php") Then Return line
+                                     Loop
+                                 End Function)
+            ' The login's awaits come back to this thread, as to the program's message loop: the main window is made here.
+            Threading.SynchronizationContext.SetSynchronizationContext(New Windows.Forms.WindowsFormsSynchronizationContext)
+            Dim login = ClientSession.SignIn(httpPort)
+            login.GetType().GetField("cancellogin", ClientSession.Flags).SetValue(login, False) ' on to the main window
+            Dim until As DateTime = Now.AddSeconds(30)
+            While Not first.IsCompleted AndAlso Now < until
+                ClientSession.Pump(0.2)
+            End While
+            Assert.True(first.IsCompleted)
+            Assert.Contains("startDay=" & Now.Day & "&startMonth=" & Now.Month & "&startYear=" & Now.Year & "&", first.Result)
+        Finally
+            server.Kill()
+        End Try
+    End Sub
 End Class
