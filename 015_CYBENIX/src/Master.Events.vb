@@ -22,12 +22,12 @@ Partial Module Master
     End Sub
 
     ''' <summary>
-    ''' Declares a message: it goes to the main window's message grid (time, category, text, with the
-    ''' next number) and is raised as MsgDeclare with the colour's name.
+    ''' Declares a message: it goes to the main window's message grid (frmNewMaster3.CatchMsg: once per
+    ''' category and text, newest on top) and is raised as MsgDeclare with the colour's name.
     ''' </summary>
     Public Sub DeclareMsg(ByVal Tme As String, ByVal Cat As String, ByVal Body As String, ByVal Colr As Color)
         Try
-            If frm IsNot Nothing Then frm.AddMessage(Tme, Cat, Body)
+            If frm IsNot Nothing Then frm.CatchMsg(Tme, Cat, Body, Colr.Name)
         Catch ex As Exception
             Logger("DeclareMsg", Now, ex.ToString)
         End Try

@@ -61,16 +61,6 @@ Partial Public Class frmNewMaster3
         End Try
     End Sub
 
-    ''' <summary>Adds a row to the message grid's data source DtMesges (Number, Time, Category, Message), on the UI thread.</summary>
-    Public Sub AddMessage(ByVal Tme As String, ByVal Cat As String, ByVal Body As String)
-        If IGMesg.InvokeRequired Then
-            IGMesg.BeginInvoke(New Action(Of String, String, String)(AddressOf AddMessage), Tme, Cat, Body)
-        Else
-            SyncLock IGMesg
-                DtMesges.Rows.Add(DtMesges.Rows.Count + 1, Tme, Cat, Body)
-            End SyncLock
-        End If
-    End Sub
     ''' <summary>
     ''' Runs when an MDI child is activated (and is rerun by hand after a chart's period or a
     ''' watchlist's columns change): the Templates menu marks the active watchlist's template.

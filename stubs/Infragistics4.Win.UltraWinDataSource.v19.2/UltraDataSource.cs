@@ -192,6 +192,8 @@ namespace Infragistics.Win.UltraWinDataSource
         protected override void InsertItem(int index, UltraDataRow item) { item.ParentCollection = this; base.InsertItem(index, item); }
 
         public UltraDataRow Add() { var r = new UltraDataRow(band); base.Add(r); return r; }
+        /// <summary>A row that a bound control adds (its band's AddNew).</summary>
+        protected override object AddNewCore() { return Add(); }
         public new UltraDataRow Add(UltraDataRow row) { base.Add(row); return row; }
         public UltraDataRow Add(params object[] cellValues) { return Add(false, cellValues); }
         /// <summary>Adds a row with the given cell values, in column order.</summary>

@@ -127,7 +127,7 @@ namespace Infragistics.Win.UltraWinEditors
         public string MaskInput { get; set; }
         public bool UseAppStyling { get; set; }
         public DefaultableBoolean UseOsThemes { get; set; }
-        /// <summary>Text set as a date is read through MaskInput (dd/mm/yyyy: day first, "-" or "/"), as the editor reads typed text.</summary>
+        /// <summary>Text set as a date is read through MaskInput (dd/mm/yyyy: day first, "-" or "/"), as the editor reads typed text; text it cannot read leaves the value as it is.</summary>
         public override string Text
         {
             get { return base.Text; }
@@ -135,7 +135,7 @@ namespace Infragistics.Win.UltraWinEditors
             {
                 DateTime d;
                 if (!string.IsNullOrEmpty(MaskInput) && DateTime.TryParseExact((value ?? "").Replace("-", "/"), MaskInput.Replace("mm", "MM"), System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, out d)) base.Value = d;
-                else base.Text = value;
+                else try { base.Text = value; } catch (FormatException) { }
             }
         }
         public void BeginInit() { }

@@ -264,4 +264,56 @@ Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: an order placed from the classic console that a position's Buy opens lets the console's submit return
+    ' (cmdSubmit_Click waits, While allDone = False, until the server's reply is shown and the console is cleared).
+    <Fact>
+    Public Sub OrderFromTheClassicConsoleEndsItsSubmit()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "OrderFromTheClassicConsoleEndsItsSubmitBody")
+    End Sub
+
+    Private Shared Sub OrderFromTheClassicConsoleEndsItsSubmitBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
+            ClientSession.Master.GetField("LoadingSetting").SetValue(Nothing, False)   ' as the main window's loadSettings does once the workspace is restored
+            conn.doCheckBalnces("1001", True)   ' the balances poll
+            Dim pane = ClientSession.Member(frm, "UczPositions1")
+            pane.GetPositions("1001", ClientSession.Member(conn, "dtPort1"))   ' as the main window's PortfolioReady handler
+            For Each r In CType(ClientSession.Member(pane, "UltraGrid2").Rows, IEnumerable)
+                If r.Cells(1).Value.ToString.ToUpper = "EMAAR" Then SetMember(pane, "Selected_Row", r)
+            Next
+            Dim console As Windows.Forms.Form = Nothing
+            ClientSession.AnsweringYes(Sub() Invoke(pane, "BuyOpt_Click", Nothing, EventArgs.Empty),
+                         Function()
+                             console = OpenForm("frmConsol3")
+                             Return console IsNot Nothing AndAlso ClientSession.Member(console, "DsWatchlist").DtWatchlistDs.Rows.Count > 0
+                         End Function)
+            conn.doCheckBalnces("1001", True)   ' the next balances poll: his name and sub-accounts reach the console (NameReady)
+            ClientSession.Pump(2)
+            ClientSession.Member(console, "txtqty").Text = "100"
+            ClientSession.Member(console, "txtPrice").Text = "8.3"
+            ' The reply comes back on the form's thread, as on the program's UI thread.
+            Threading.SynchronizationContext.SetSynchronizationContext(New Windows.Forms.WindowsFormsSynchronizationContext())
+            ' Should the wait not end, the test ends it after 30 s rather than hang.
+            Dim waitedOut As Boolean = False
+            Dim watchdog As New Windows.Forms.Timer With {.Interval = 30000}
+            AddHandler watchdog.Tick, Sub()
+                                          watchdog.Stop()
+                                          waitedOut = True
+                                          SetMember(console, "allDone", True)
+                                      End Sub
+            watchdog.Start()
+            ClientSession.AnsweringYes(Sub() Invoke(console, "cmdSubmit_Click", Nothing, EventArgs.Empty))
+            watchdog.Stop()
+            Assert.True(CBool(ClientSession.Member(console, "ok")))   ' placed
+            Assert.False(waitedOut)
+            console.Dispose()
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
 End Class
