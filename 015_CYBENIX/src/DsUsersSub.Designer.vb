@@ -53,7 +53,7 @@ Partial Public Class DsUsersSub
         Inherits Global.System.Data.TypedTableBase(Of DtSubUserRow)
         Private columnUserId As Global.System.Data.DataColumn
         Private columnSubID As Global.System.Data.DataColumn
-        Private columnnameEn As Global.System.Data.DataColumn
+        Private columnSubEnName As Global.System.Data.DataColumn
         Private columnnameAr As Global.System.Data.DataColumn
         Public Sub New()
             MyBase.New
@@ -76,9 +76,9 @@ Partial Public Class DsUsersSub
                 Return Me.columnSubID
             End Get
         End Property
-        Public ReadOnly Property nameEnColumn() As Global.System.Data.DataColumn
+        Public ReadOnly Property SubEnNameColumn() As Global.System.Data.DataColumn
             Get
-                Return Me.columnnameEn
+                Return Me.columnSubEnName
             End Get
         End Property
         Public ReadOnly Property nameArColumn() As Global.System.Data.DataColumn
@@ -97,9 +97,9 @@ Partial Public Class DsUsersSub
                 Return CType(Me.Rows(index), DtSubUserRow)
             End Get
         End Property
-        Public Overloads Function AddDtSubUserRow(ByVal [UserId] As String, ByVal [SubID] As String, ByVal [nameEn] As String, ByVal [nameAr] As String) As DtSubUserRow
+        Public Overloads Function AddDtSubUserRow(ByVal [UserId] As String, ByVal [SubID] As String, ByVal [SubEnName] As String, ByVal [nameAr] As String) As DtSubUserRow
             Dim rowDtSubUserRow As DtSubUserRow = CType(Me.NewRow, DtSubUserRow)
-            rowDtSubUserRow.ItemArray = New Object() {[UserId], [SubID], [nameEn], [nameAr]}
+            rowDtSubUserRow.ItemArray = New Object() {[UserId], [SubID], [SubEnName], [nameAr]}
             Me.Rows.Add(rowDtSubUserRow)
             Return rowDtSubUserRow
         End Function
@@ -114,7 +114,7 @@ Partial Public Class DsUsersSub
         Friend Sub InitVars()
             Me.columnUserId = MyBase.Columns("UserId")
             Me.columnSubID = MyBase.Columns("SubID")
-            Me.columnnameEn = MyBase.Columns("nameEn")
+            Me.columnSubEnName = MyBase.Columns("SubEnName")
             Me.columnnameAr = MyBase.Columns("nameAr")
         End Sub
         Private Sub InitClass()
@@ -122,8 +122,8 @@ Partial Public Class DsUsersSub
             MyBase.Columns.Add(Me.columnUserId)
             Me.columnSubID = New Global.System.Data.DataColumn("SubID", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnSubID)
-            Me.columnnameEn = New Global.System.Data.DataColumn("nameEn", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnnameEn)
+            Me.columnSubEnName = New Global.System.Data.DataColumn("SubEnName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnSubEnName)
             Me.columnnameAr = New Global.System.Data.DataColumn("nameAr", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnnameAr)
         End Sub
@@ -172,16 +172,16 @@ Partial Public Class DsUsersSub
                 Me(Me.tableDtSubUser.SubIDColumn) = value
             End Set
         End Property
-        Public Property [nameEn]() As String
+        Public Property [SubEnName]() As String
             Get
                 Try
-                    Return CType(Me(Me.tableDtSubUser.nameEnColumn), String)
+                    Return CType(Me(Me.tableDtSubUser.SubEnNameColumn), String)
                 Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'nameEn' in table 'DtSubUser' is DBNull.", e)
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'SubEnName' in table 'DtSubUser' is DBNull.", e)
                 End Try
             End Get
             Set(ByVal value As String)
-                Me(Me.tableDtSubUser.nameEnColumn) = value
+                Me(Me.tableDtSubUser.SubEnNameColumn) = value
             End Set
         End Property
         Public Property [nameAr]() As String

@@ -127,9 +127,10 @@ Public Class QuoteWindow
         End Try
     End Sub
 
-    ''' <summary>Picking another symbol in the box shows it in this window.</summary>
+    ''' <summary>Picking another symbol in the box shows it in this window; one not in the symbol map on the window's market leaves it on its own.</summary>
     Private Sub cbSymbols_KeyDown(sender As Object, e As KeyEventArgs) Handles cbSymbols.KeyDown
         If e.KeyCode <> Keys.Enter Then Return
+        If Not Master.SymbolAtMarketVsTickerID.ContainsKey(UCase(cbSymbols.Text.Split("@"c)(0) & "@" & Definitions.SelectedMkt)) Then cbSymbols.Text = SelectedSymbol : Return
         SelectedSymbol = cbSymbols.Text.Split("@"c)(0)
         SelectedTicker = ""
         TickerMkt = ""

@@ -1,6 +1,7 @@
 // Stand-in for Infragistics.Win.UltraWinEditors.UltraComboEditor (Infragistics4.Win.UltraWinEditors.v19.2):
 // a WinForms ComboBox listing ValueListItems by their display text, each drawn in its appearance's
-// back colour; ValueChanged is raised when the chosen item changes.
+// back colour, or the rows of its DataSource by DisplayMember (Value: the chosen row's ValueMember, where one is named);
+// ValueChanged is raised when the chosen item changes.
 using System;
 using System.ComponentModel;
 using System.Drawing;
@@ -71,9 +72,18 @@ namespace Infragistics.Win.UltraWinEditors
         }
         public object Value
         {
-            get { return SelectedItem?.DataValue; }
-            set { foreach (var i in Items) if (Equals(i.DataValue, value)) { SelectedItem = i; return; } SelectedIndex = -1; }
+            get { return Bound ? SelectedValue : SelectedItem?.DataValue; }
+            set
+            {
+                if (Bound)
+                {
+                    for (int r = 0; r < base.Items.Count; r++) if (Equals(FilterItemOnProperty(base.Items[r], ValueMember), value)) { SelectedIndex = r; return; }
+                }
+                else foreach (var i in Items) if (Equals(i.DataValue, value)) { SelectedItem = i; return; }
+                SelectedIndex = -1;
+            }
         }
+        private bool Bound { get { return DataSource != null && !string.IsNullOrEmpty(ValueMember); } }
         public bool UseAppStyling { get; set; }
         /// <summary>The width of the drop-down list; 0 leaves it as wide as the editor.</summary>
         public int DropDownListWidth { get { return DropDownWidth; } set { if (value > 0) DropDownWidth = value; } }
@@ -107,6 +117,8 @@ namespace Infragistics.Win.UltraWinEditors
                 if (!back.IsEmpty) using (var b = new SolidBrush(back)) e.Graphics.FillRectangle(b, e.Bounds);
                 TextRenderer.DrawText(e.Graphics, item.DisplayText, e.Font, e.Bounds, ForeColor, TextFormatFlags.VerticalCenter);
             }
+            else if (e.Index >= 0 && e.Index < base.Items.Count)
+                TextRenderer.DrawText(e.Graphics, GetItemText(base.Items[e.Index]), e.Font, e.Bounds, ForeColor, TextFormatFlags.VerticalCenter);
             e.DrawFocusRectangle();
         }
 

@@ -474,6 +474,7 @@
             Row(sb, "user", "englishName", t.NameEn, "arabicName", t.NameAr, "userId", t.Id, "mobile", t.Mobile, "phoneNumber", t.Mobile, "email", t.Email)
             For Each e In S.SubUsers.Where(Function(z) z(0) = t.Id.ToString)
                 Row(sb, "SubUsers", "id", e(1), "nameEn", e(2), "nameAr", e(3))
+                Row(sb, "subuser", "id", e(1), "nameEn", e(2), "nameAr", e(3))   ' as frmConsol4.getUserName reads them
             Next
             For Each c In S.Custodians
                 Row(sb, "custodian", "custodianId", c(0), "userId", t.Id, "code", c(1), "name", c(2), "marketId", c(3), "isDefault", 1)

@@ -187,6 +187,36 @@ Public Class TradingPaneTests
         End Try
     End Sub
 
+    ' Job: the advanced console's sub-account box (cbosub, bound to its DtSubUser by DisplayMember SubEnName) lists the
+    ' client's accounts by name: Main, then the stand-in's sub-accounts of 1001, as the console's user lookup fills it.
+    <Fact>
+    Public Sub AdvancedConsoleNamesTheSubAccounts()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "AdvancedConsoleNamesTheSubAccountsBody")
+    End Sub
+
+    Private Shared Sub AdvancedConsoleNamesTheSubAccountsBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            OpenMainWindow(httpPort)
+            Dim console As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol4"))
+            console.Show()
+            Dim box As Windows.Forms.ComboBox = ClientSession.Member(console, "cbosub")
+            Dim until = Now.AddSeconds(20)
+            While box.Items.Count < 3 AndAlso Now < until
+                ClientSession.Pump(0.2)
+            End While
+            Dim names = String.Join(", ", box.Items.Cast(Of Object).Select(Function(i) box.GetItemText(i)))
+            Dim shown = box.Text
+            console.Close()   ' before the checks: its thread that waits on its window would keep the run from ending
+            Assert.Equal("Main, Main Portfolio, Long Term", names)
+            Assert.Equal("Main", shown)
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: an order cancelled from the orders pane is resubmitted from it: Resubmit opens the classic console on
     ' the order's client, symbol, quantity and price, and the console shows the symbol's quotes, which it asks
     ' for on another thread (its ",<ticker id>" list).
