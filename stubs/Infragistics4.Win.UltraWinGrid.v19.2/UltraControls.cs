@@ -466,10 +466,11 @@ namespace Infragistics.Win.UltraWinGrid
         }
         public void DataBind() { OnBound(); }
 
-        /// <summary>A grid being disposed lets go of its data source first, as the real grid does (Mono's DataGridView stays subscribed to its list).</summary>
+        /// <summary>A grid being disposed lets go of its data source first, as the real grid does (Mono's DataGridView stays subscribed to its list),
+        /// throwing away a cell edit left open (Mono's DataGridView would commit it into rows whose list the grid no longer holds).</summary>
         protected override void Dispose(bool disposing)
         {
-            if (disposing && dataSource != null) { dataSource = null; base.DataSource = null; ListenToList(); }
+            if (disposing && dataSource != null) { CancelEdit(); dataSource = null; base.DataSource = null; ListenToList(); }
             base.Dispose(disposing);
         }
 
@@ -488,24 +489,54 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>
         /// A grid with column filters filters every row again when an item is added to, taken from or moved in its list, as the
         /// real grid does (Mono's DataGridView raises no RowsAdded for an item added to its list, and a row's hidden state stays with its position).
-        /// Mono's DataGridView takes a list change on the thread that raises it, while its own thread may be painting those rows;
-        /// the real grid takes a change made on another thread, so here the view adds, takes away and reorders its rows on the grid's
-        /// own thread (a changed value only repaints, which any thread may ask for).
+        /// Mono's DataGridView takes a list change, and moves its current cell to the list's new position, on the thread that changed
+        /// the list, while its own thread may be painting those rows (even a repaint asked from another thread frees the region of the
+        /// back buffer that it paints with); the real grid takes a change made on another thread, so here the view adds, takes away,
+        /// reorders and repaints its rows, and follows the position, on the grid's own thread. The change is handed over without waiting,
+        /// as the list's thread may hold what the grid's thread waits for; the rows, which show the list's items by position, then follow
+        /// the list as it stands by then.
         /// </summary>
         private void ListenToList()
         {
-            if (listened != null) listened.ListChanged -= OnListChange;
+            if (listened != null) { listened.ListChanged -= OnListChange; listened.PositionChanged -= OnPositionChange; }
             listened = Manager;
             if (listened == null) return;
             if (viewListChanged != null) listened.ListChanged -= (ListChangedEventHandler)Delegate.CreateDelegate(typeof(ListChangedEventHandler), this, viewListChanged);
+            if (viewPositionChanged != null) listened.PositionChanged -= (EventHandler)Delegate.CreateDelegate(typeof(EventHandler), this, viewPositionChanged);
             listened.ListChanged += OnListChange;
+            listened.PositionChanged += OnPositionChange;
         }
         private static readonly System.Reflection.MethodInfo viewListChanged = typeof(DataGridView).GetMethod("OnListChanged", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic, null, new[] { typeof(object), typeof(ListChangedEventArgs) }, null);
+        private static readonly System.Reflection.MethodInfo viewPositionChanged = typeof(DataGridView).GetMethod("OnListPositionChanged", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic, null, new[] { typeof(object), typeof(EventArgs) }, null);
+        private static readonly System.Reflection.MethodInfo moveCurrentCell = typeof(DataGridView).GetMethod("MoveCurrentCell", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
+
+        /// <summary>Whether the caller is off the grid's thread: the one that made its window, or its nearest parent's while it has none yet.</summary>
+        private bool OffThread
+        {
+            get { Control c = this; while (c != null && !c.IsHandleCreated) c = c.Parent; return c != null && c.InvokeRequired; }
+        }
         private void OnListChange(object sender, ListChangedEventArgs e)
         {
-            if (e.ListChangedType != ListChangedType.ItemChanged && IsHandleCreated && InvokeRequired) { Invoke(new ListChangedEventHandler(OnListChange), sender, e); return; }
-            viewListChanged?.Invoke(this, new[] { sender, e });
+            if (OffThread) { BeginInvoke(new ListChangedEventHandler(OnListChange), sender, e); return; }
+            if (sender != listened) return;   // the grid let go of that list meanwhile
+            if (e.ListChangedType == ListChangedType.ItemAdded || e.ListChangedType == ListChangedType.ItemDeleted) CatchUp();
+            else viewListChanged?.Invoke(this, new[] { sender, e });
             FilterOnListChange(sender, e);
+        }
+        /// <summary>The current row follows the list's position without scrolling the grid, as the real grid keeps its view when items put in
+        /// or taken out above the current row move it (a row made current through the grid, by the user or the code, is scrolled into view by the view itself).</summary>
+        private void OnPositionChange(object sender, EventArgs e)
+        {
+            if (OffThread) { BeginInvoke(new EventHandler(OnPositionChange), sender, e); return; }
+            if (sender != listened) return;
+            CatchUp();
+            moveCurrentCell?.Invoke(this, new object[] { Math.Max(CurrentCellAddress.X, 0), base.Rows.Count > 0 && Columns.Count > 0 ? listened.Position : -1, true, false, false, false });
+        }
+        private void CatchUp()
+        {
+            for (int n = listened.Count, r = base.Rows.Count; r != n; r += r < n ? 1 : -1)
+                viewListChanged?.Invoke(this, new object[] { listened, new ListChangedEventArgs(r < n ? ListChangedType.ItemAdded : ListChangedType.ItemDeleted, r < n ? r : r - 1) });
+            Invalidate();
         }
         private void FilterOnListChange(object sender, ListChangedEventArgs e)
         {
@@ -618,8 +649,9 @@ namespace Infragistics.Win.UltraWinGrid
             return CurrentCell != null && CurrentCell.RowIndex == row;
         }
         public void UpdateData() { EndEdit(); Manager?.EndCurrentEdit(); }
-        public void BeginUpdate() { SuspendLayout(); }
-        public void EndUpdate() { ResumeLayout(); Invalidate(); }
+        /// <summary>As the list's changes, the suspended layout and the repaint are done on the grid's own thread (the program updates the orders grid on a pool thread).</summary>
+        public void BeginUpdate() { if (OffThread) BeginInvoke(new Action(BeginUpdate)); else SuspendLayout(); }
+        public void EndUpdate() { if (OffThread) BeginInvoke(new Action(EndUpdate)); else { ResumeLayout(); Invalidate(); } }
         public void EndUpdate(bool invalidate) { EndUpdate(); }
         public void SuspendRowSynchronization() { }
         public void ResumeRowSynchronization() { }

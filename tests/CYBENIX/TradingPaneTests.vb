@@ -187,6 +187,40 @@ Public Class TradingPaneTests
         End Try
     End Sub
 
+    ' Job: orders that a poll puts at the top of the orders list show at the top of Manage Orders: the grid keeps its
+    ' view and does not scroll down after the row that was current (the newest order then, pushed out of view below).
+    <Fact>
+    Public Sub NewOrdersShowAtTheTopOfManageOrders()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "NewOrdersShowAtTheTopOfManageOrdersBody")
+    End Sub
+
+    Private Shared Sub NewOrdersShowAtTheTopOfManageOrdersBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            OpenMainWindow(httpPort)
+            PollOrders()
+            Dim manage As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
+            manage.Show()
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(manage, "iGrid1")
+            grid.Height = grid.ColumnHeadersHeight + 4 * grid.RowTemplate.Height   ' a grid a few orders high
+            ClientSession.Pump(1)
+            Dim placed As String = ""
+            For Each price In {"5.41", "5.42", "5.43", "5.44"}
+                placed = ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/PlaceOrderAPI.php?apiTickerId=102&apiOrderType=1&apiQuantity=100&apiPrice=" & price, False, "", 0, "", "", "", 10000, False, False})
+            Next
+            PollOrders()
+            ClientSession.Pump(1)
+            Dim top = grid.HitTest(grid.Width \ 2, grid.ColumnHeadersHeight + 2).RowIndex   ' the row shown first
+            Dim shown = CInt(Val(grid.Rows(top).Cells("OrderID").Value))
+            manage.Dispose()
+            Assert.Equal(CInt(Val(placed.Split(":"c)(1))), shown)   ' the newest order
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: an order cancelled from the orders pane is resubmitted from it: Resubmit opens the classic console on
     ' the order's client, symbol, quantity and price, and the console shows the symbol's quotes, which it asks
     ' for on another thread (its ",<ticker id>" list).
