@@ -67,6 +67,15 @@ Public Class TradingPaneTests
         Return Nothing
     End Function
 
+    ''' <summary>The positions pane (UczPositions1) filled from a balances poll, as the main window's loadSettings and PortfolioReady handler do.</summary>
+    Private Shared Function FillPositionsPane(frm As Object, conn As Object) As Object
+        ClientSession.Master.GetField("LoadingSetting").SetValue(Nothing, False)   ' as loadSettings does once the workspace is restored
+        conn.doCheckBalnces("1001", True)   ' the balances poll
+        Dim pane = ClientSession.Member(frm, "UczPositions1")
+        pane.GetPositions("1001", ClientSession.Member(conn, "dtPort1"))
+        Return pane
+    End Function
+
     ''' <summary>Selects an order's row in the orders pane as its right click does (the row, its parent and its order line).</summary>
     Private Shared Sub SelectInPane(pane As Object, row As Object)
         ClientSession.Member(pane, "iGridgrouped").Selected.Rows.Clear()
@@ -302,10 +311,7 @@ Public Class TradingPaneTests
         Try
             Dim frm = OpenMainWindow(httpPort)
             Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
-            ClientSession.Master.GetField("LoadingSetting").SetValue(Nothing, False)   ' as the main window's loadSettings does once the workspace is restored
-            conn.doCheckBalnces("1001", True)   ' the balances poll
-            Dim pane = ClientSession.Member(frm, "UczPositions1")
-            pane.GetPositions("1001", ClientSession.Member(conn, "dtPort1"))   ' as the main window's PortfolioReady handler (loadSettings)
+            Dim pane = FillPositionsPane(frm, conn)
             Dim emaar = Nothing
             For Each r In CType(ClientSession.Member(pane, "UltraGrid2").Rows, IEnumerable)
                 If r.Cells(1).Value.ToString.ToUpper = "EMAAR" Then emaar = r
@@ -342,10 +348,7 @@ Public Class TradingPaneTests
         Try
             Dim frm = OpenMainWindow(httpPort)
             Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
-            ClientSession.Master.GetField("LoadingSetting").SetValue(Nothing, False)   ' as the main window's loadSettings does once the workspace is restored
-            conn.doCheckBalnces("1001", True)   ' the balances poll
-            Dim pane = ClientSession.Member(frm, "UczPositions1")
-            pane.GetPositions("1001", ClientSession.Member(conn, "dtPort1"))   ' as the main window's PortfolioReady handler
+            Dim pane = FillPositionsPane(frm, conn)
             For Each r In CType(ClientSession.Member(pane, "UltraGrid2").Rows, IEnumerable)
                 If r.Cells(1).Value.ToString.ToUpper = "EMAAR" Then SetMember(pane, "Selected_Row", r)
             Next
