@@ -160,8 +160,7 @@ Partial Public Class WatchList2
 
 #Region "Layout"
     Public Sub RestWatchlistLayout()
-        ' A failure in any step, such as a missing template file, is swallowed, and the steps
-        ' after it do not run.
+        ' A failure in any step is swallowed, and the steps after it do not run.
         Try
             ' this use for edit
             If Not IsIndicesWL Then

@@ -102,7 +102,7 @@ Partial Public Class frmLognew
                             Dim z = fileName.Substring(Application.StartupPath.Length + 1)
                             System.IO.File.Copy(System.IO.Path.Combine(Application.StartupPath, z), System.IO.Path.Combine(Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType, z), False)
                         Next
-                        myFiles = Directory.GetFiles(Application.StartupPath, "*.set")
+                        myFiles = Directory.GetFiles(Application.StartupPath, "*.SET")
                         For Each fileName As String In myFiles
                             Dim z = fileName.Substring(Application.StartupPath.Length + 1)
                             System.IO.File.Copy(System.IO.Path.Combine(Application.StartupPath, z), System.IO.Path.Combine(Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType, z), False)
