@@ -132,4 +132,54 @@ Public Class WatchlistTests
             server.Kill()
         End Try
     End Sub
+    ' Job: a market list's row menu > Reset Watchlist Layout, its type dialog answered OK (Regular), copies the shipped
+    ' default layout (WLSettings2\DEFWL2.SET) over the list's own and lays the list out again: a column that the column
+    ' chooser showed is hidden again and the first columns show.
+    <Fact>
+    Public Sub ResetWatchlistLayoutBringsTheFirstColumnsBack()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "ResetWatchlistLayoutBringsTheFirstColumnsBackBody")
+    End Sub
+
+    Private Shared Sub ResetWatchlistLayoutBringsTheFirstColumnsBackBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim frm As Object = ClientSession.Master.GetField("frm", ClientSession.Flags).GetValue(Nothing)
+        Dim host As New Windows.Forms.Form With {.Size = New Drawing.Size(1200, 500)}
+        Dim answer As New Windows.Forms.Timer With {.Interval = 100} ' the type dialog's OK
+        AddHandler answer.Tick, Sub()
+                                    For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Where(Function(x) x.Modal).ToArray
+                                        CType(f.AcceptButton, Windows.Forms.Button).PerformClick()
+                                    Next
+                                End Sub
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            ClientSession.Master.GetField("objfrmConnectionManager", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.FrmConnectionManager")))
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3")))
+            ' A data folder holding the layouts that ship beside the program, as the first sign-in copies them.
+            Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "wltest" & Guid.NewGuid.ToString("N")) & IO.Path.DirectorySeparatorChar
+            My.Computer.FileSystem.CopyDirectory(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(WatchlistTests).Assembly.Location), "WLSettings2"), folder & "WLSettings2")
+            ClientSession.Master.GetField("SetFolder", ClientSession.Flags).SetValue(Nothing, folder)
+            Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
+            wl.MarketName = "DFM"
+            wl.MKTName = "DFM"
+            wl.WatchlistDocked = False
+            wl.Dock = Windows.Forms.DockStyle.Fill
+            host.Controls.Add(wl)
+            host.Show()
+            wl.GetType().GetMethod("PopulateWatchlistDataSet", ClientSession.Flags).Invoke(wl, Nothing)
+            ClientSession.Pump(2)
+            Dim shown = Function() CType(wl.WlGrid.DisplayLayout.Bands(0).Columns, IEnumerable).Cast(Of Object).Where(Function(c) Not c.Hidden).Select(Function(c) CStr(c.Key)).ToArray
+            Dim first = shown()
+            wl.WlGrid.DisplayLayout.Bands(0).Columns("Description").Hidden = False ' as the column chooser shows it
+
+            answer.Start()
+            wl.GetType().GetMethod("ResetWatchlistLayoutToolStripMenuItem_Click", ClientSession.Flags).Invoke(wl, New Object() {Nothing, EventArgs.Empty})
+            Assert.Equal(first, shown())
+        Finally
+            answer.Stop()
+            host.Dispose()
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, frm)
+            server.Kill()
+        End Try
+    End Sub
 End Class
