@@ -15,9 +15,11 @@ results="$(mktemp)"
 # programs' timer threads use beside the UI thread: about one run in fifteen), or that hung past the timeout (a
 # hang not yet pinned, about one run in three: see issue 36), is run again, up to three times in all.
 # Each run starts with no saved settings (Mono's registry and the programs' files under HOME): what an earlier
-# run saved (the interface language, a layout) would send this run's sign-ins down other paths.
+# run saved (the interface language, a layout) would send this run's sign-ins down other paths. Its HOME holds
+# the stand-in sound card (stubs/alsa/asoundrc) as .asoundrc, for a machine with none.
 for attempt in 1 2 3; do
-  HOME="$(mktemp -d)" timeout 600 xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -parallel none -noappdomain -xml "$results" &
+  home="$(mktemp -d)"; cp stubs/alsa/asoundrc "$home/.asoundrc"
+  HOME="$home" timeout 600 xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -parallel none -noappdomain -xml "$results" &
   run=$!
   wait "$run" || true
   kill -KILL -- "-$run" 2>/dev/null || true
