@@ -289,7 +289,7 @@ namespace Infragistics.Win.UltraWinGrid
             AfterColPosChanged?.Invoke(this, new AfterColPosChangedEventArgs());
         }
 
-        /// <summary>BeforeCellActivate may keep a cell from becoming the current one.</summary>
+        /// <summary>BeforeCellActivate may keep a cell from becoming the current one; the item of the row made current is the active one.</summary>
         protected override bool SetCurrentCellAddressCore(int columnIndex, int rowIndex, bool setAnchorCellAddress, bool validateCurrentCell, bool throughMouseClick)
         {
             // A column that its row no longer holds (the grid letting go of its data source) activates no cell.
@@ -299,7 +299,12 @@ namespace Infragistics.Win.UltraWinGrid
                 BeforeCellActivate(this, args);
                 if (args.Cancel) return false;
             }
-            return base.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick);
+            // Taken before the view sets its list's position to the row, which the grid then follows.
+            var was = activeItem;
+            if (!catchingUp) activeItem = rowIndex >= 0 && rowIndex < Rows.Count ? Rows[rowIndex].ListObject : null;
+            if (base.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)) return true;
+            activeItem = was;
+            return false;
         }
 
         /// <summary>Hides the rows that fail the band's column filters and shows those that pass again.</summary>
@@ -524,18 +529,29 @@ namespace Infragistics.Win.UltraWinGrid
             FilterOnListChange(sender, e);
         }
         /// <summary>The current row follows the list's position without scrolling the grid, as the real grid keeps its view when items put in
-        /// or taken out above the current row move it (a row made current through the grid, by the user or the code, is scrolled into view by the view itself).</summary>
+        /// or taken out above the current row move it (a row made current through the grid, by the user or the code, is scrolled into view by the view itself).
+        /// As the real grid keeps its active row on its item, the row of the active item stays current while the list holds it: the list's position
+        /// does not stay on it when items are taken out (Mono's currency manager puts it where the item taken out was), nor on an item moved (a row
+        /// moved to the top is taken out and put in again), and a grid that shares the currency manager keeps its own active row.</summary>
         private void OnPositionChange(object sender, EventArgs e)
         {
             if (OffThread) { BeginInvoke(new EventHandler(OnPositionChange), sender, e); return; }
-            if (sender != listened) return;
+            if (sender != listened || catchingUp) return;   // the view moving its current row off a row it takes away: followed once caught up
             CatchUp();
-            moveCurrentCell?.Invoke(this, new object[] { Math.Max(CurrentCellAddress.X, 0), base.Rows.Count > 0 && Columns.Count > 0 ? listened.Position : -1, true, false, false, false });
+            int at = activeItem == null ? -1 : listened.List.IndexOf(activeItem);
+            moveCurrentCell?.Invoke(this, new object[] { Math.Max(CurrentCellAddress.X, 0), base.Rows.Count > 0 && Columns.Count > 0 ? (at >= 0 ? at : listened.Position) : -1, true, false, false, false });
         }
+        private object activeItem;
+        private bool catchingUp;
         private void CatchUp()
         {
-            for (int n = listened.Count, r = base.Rows.Count; r != n; r += r < n ? 1 : -1)
-                viewListChanged?.Invoke(this, new object[] { listened, new ListChangedEventArgs(r < n ? ListChangedType.ItemAdded : ListChangedType.ItemDeleted, r < n ? r : r - 1) });
+            catchingUp = true;
+            try
+            {
+                for (int n = listened.Count, r = base.Rows.Count; r != n; r += r < n ? 1 : -1)
+                    viewListChanged?.Invoke(this, new object[] { listened, new ListChangedEventArgs(r < n ? ListChangedType.ItemAdded : ListChangedType.ItemDeleted, r < n ? r : r - 1) });
+            }
+            finally { catchingUp = false; }
             Invalidate();
         }
         private void FilterOnListChange(object sender, ListChangedEventArgs e)

@@ -260,6 +260,32 @@ Public Class TradingPaneTests
         End Try
     End Sub
 
+    ' Job: the order made current in the orders pane stays current, the one its menus act on, when new orders arrive
+    ' (each order a poll brings is moved to the top of the pane).
+    <Fact>
+    Public Sub CurrentOrderStaysCurrentWhenNewOrdersArrive()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "CurrentOrderStaysCurrentWhenNewOrdersArriveBody")
+    End Sub
+
+    Private Shared Sub CurrentOrderStaysCurrentWhenNewOrdersArriveBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim grid = ClientSession.Member(ClientSession.Member(frm, "Igroup1"), "iGridgrouped")
+            grid.ActiveRow = PaneRow(frm, 5004)   ' the seed's pending EMAAR order, as a click on it makes it current
+            For Each price In {"5.41", "5.42", "5.43"}
+                ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/PlaceOrderAPI.php?apiTickerId=102&apiOrderType=1&apiQuantity=100&apiPrice=" & price, False, "", 0, "", "", "", 10000, False, False})
+            Next
+            PollOrders()
+            Assert.Equal({5004, 5004}, {CInt(Val(grid.ActiveRow.Cells("OrderId").Value)), CInt(Val(grid.Selected.Rows(0).Cells("OrderId").Value))})   ' Cancel acts on the selected row
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: an order cancelled from the orders pane is resubmitted from it: Resubmit opens the classic console on
     ' the order's client, symbol, quantity and price, and the console shows the symbol's quotes, which it asks
     ' for on another thread (its ",<ticker id>" list).
