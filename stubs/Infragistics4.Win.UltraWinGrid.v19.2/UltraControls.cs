@@ -202,6 +202,11 @@ namespace Infragistics.Win.UltraWinGrid
                 e.ThrowException = false;
                 if (!args.Cancel && Error == null) MessageBox.Show(args.ErrorText, "Data Error");
             };
+            // The real grid shows its scroll bars at its right and bottom edges, its layout suspended or not. Mono's DataGridView places
+            // them in its layout, only those shown by then, and shows or hides them as it paints (a grid filled while hidden shows them
+            // first when it is shown): a scroll bar shown or hidden is placed by the view's layout then.
+            HorizontalScrollBar.VisibleChanged += (s, e) => OnLayout(new LayoutEventArgs(this, "Visible"));
+            VerticalScrollBar.VisibleChanged += (s, e) => OnLayout(new LayoutEventArgs(this, "Visible"));
         }
 
         private int changedRow = -1;
