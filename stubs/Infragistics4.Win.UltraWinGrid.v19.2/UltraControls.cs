@@ -175,7 +175,7 @@ namespace Infragistics.Win.UltraWinGrid
             base.RowsAdded += (s, e) =>
             {
                 if (DisplayLayout.Bands.Count == 0 || DisplayLayout.Bands[0].ColumnFilters.Count == 0) return;
-                if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action(ApplyFilters)); return; }
+                if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action<bool>(ApplyFilters), false); return; }
                 for (int i = e.RowIndex; i < e.RowIndex + e.RowCount && i < Rows.Count; i++) { var r = Rows[i]; r.ShowFiltered(r.IsFilteredOut); }
             };
             base.Sorted += (s, e) => { if (DisplayLayout.Bands.Count > 0) AfterSortChange?.Invoke(this, new BandEventArgs(DisplayLayout.Bands[0])); };
@@ -312,14 +312,21 @@ namespace Infragistics.Win.UltraWinGrid
             return false;
         }
 
-        /// <summary>Hides the rows that fail the band's column filters and shows those that pass again.</summary>
-        internal void ApplyFilters()
+        /// <summary>Hides the rows that fail the band's column filters and shows those that pass again. As the real grid, a changed filter
+        /// shows the rows that pass from the top (Mono's DataGridView keeps its first shown row, below which none may pass), while rows
+        /// filtered again as the list changes keep the grid's view.</summary>
+        internal void ApplyFilters() { ApplyFilters(true); }
+        private void ApplyFilters(bool fromTop)
         {
             if (DisplayLayout.Bands.Count == 0 || base.Rows.Count == 0) return;
             // Rows are shown and hidden on the grid's own thread (a list or filter changed on another thread comes here later).
-            if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action(ApplyFilters)); return; }
+            if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action<bool>(ApplyFilters), fromTop); return; }
             foreach (var r in Rows) r.ShowFiltered(r.IsFilteredOut);
+            if (!fromTop) return;
+            VerticalScrollBar.Value = VerticalScrollBar.Minimum;
+            viewScrolled?.Invoke(this, new object[] { this, new ScrollEventArgs(ScrollEventType.First, VerticalScrollBar.Minimum) });
         }
+        private static readonly System.Reflection.MethodInfo viewScrolled = typeof(DataGridView).GetMethod("OnVScrollBarScroll", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
 
         /// <summary>Asks BeforeRowInsert whether a row may be added to the band.</summary>
         internal bool AllowsInsert(UltraGridBand band)
@@ -562,7 +569,7 @@ namespace Infragistics.Win.UltraWinGrid
         private void FilterOnListChange(object sender, ListChangedEventArgs e)
         {
             if (e.ListChangedType != ListChangedType.ItemAdded && e.ListChangedType != ListChangedType.ItemDeleted && e.ListChangedType != ListChangedType.ItemMoved) return;
-            if (DisplayLayout.Bands.Count > 0 && DisplayLayout.Bands[0].ColumnFilters.Count > 0) ApplyFilters();
+            if (DisplayLayout.Bands.Count > 0 && DisplayLayout.Bands[0].ColumnFilters.Count > 0) ApplyFilters(false);
         }
         PropertyDescriptorCollection IGridHost.ItemProperties { get { return Manager?.GetItemProperties(); } }
         IList IGridHost.List { get { return Manager?.List; } }
