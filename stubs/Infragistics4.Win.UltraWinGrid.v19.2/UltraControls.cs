@@ -175,7 +175,7 @@ namespace Infragistics.Win.UltraWinGrid
             base.RowsAdded += (s, e) =>
             {
                 if (DisplayLayout.Bands.Count == 0 || DisplayLayout.Bands[0].ColumnFilters.Count == 0) return;
-                if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action(ApplyFilters)); return; }
+                if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action<bool>(ApplyFilters), false); return; }
                 for (int i = e.RowIndex; i < e.RowIndex + e.RowCount && i < Rows.Count; i++) { var r = Rows[i]; r.ShowFiltered(r.IsFilteredOut); }
             };
             base.Sorted += (s, e) => { if (DisplayLayout.Bands.Count > 0) AfterSortChange?.Invoke(this, new BandEventArgs(DisplayLayout.Bands[0])); };
@@ -202,6 +202,11 @@ namespace Infragistics.Win.UltraWinGrid
                 e.ThrowException = false;
                 if (!args.Cancel && Error == null) MessageBox.Show(args.ErrorText, "Data Error");
             };
+            // The real grid shows its scroll bars at its right and bottom edges, its layout suspended or not. Mono's DataGridView places
+            // them in its layout, only those shown by then, and shows or hides them as it paints (a grid filled while hidden shows them
+            // first when it is shown): a scroll bar shown or hidden is placed by the view's layout then.
+            HorizontalScrollBar.VisibleChanged += (s, e) => OnLayout(new LayoutEventArgs(this, "Visible"));
+            VerticalScrollBar.VisibleChanged += (s, e) => OnLayout(new LayoutEventArgs(this, "Visible"));
         }
 
         private int changedRow = -1;
@@ -289,7 +294,7 @@ namespace Infragistics.Win.UltraWinGrid
             AfterColPosChanged?.Invoke(this, new AfterColPosChangedEventArgs());
         }
 
-        /// <summary>BeforeCellActivate may keep a cell from becoming the current one.</summary>
+        /// <summary>BeforeCellActivate may keep a cell from becoming the current one; the item of the row made current is the active one.</summary>
         protected override bool SetCurrentCellAddressCore(int columnIndex, int rowIndex, bool setAnchorCellAddress, bool validateCurrentCell, bool throughMouseClick)
         {
             // A column that its row no longer holds (the grid letting go of its data source) activates no cell.
@@ -299,17 +304,29 @@ namespace Infragistics.Win.UltraWinGrid
                 BeforeCellActivate(this, args);
                 if (args.Cancel) return false;
             }
-            return base.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick);
+            // Taken before the view sets its list's position to the row, which the grid then follows.
+            var was = activeItem;
+            if (!catchingUp) activeItem = rowIndex >= 0 && rowIndex < Rows.Count ? Rows[rowIndex].ListObject : null;
+            if (base.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)) return true;
+            activeItem = was;
+            return false;
         }
 
-        /// <summary>Hides the rows that fail the band's column filters and shows those that pass again.</summary>
-        internal void ApplyFilters()
+        /// <summary>Hides the rows that fail the band's column filters and shows those that pass again. As the real grid, a changed filter
+        /// shows the rows that pass from the top (Mono's DataGridView keeps its first shown row, below which none may pass), while rows
+        /// filtered again as the list changes keep the grid's view.</summary>
+        internal void ApplyFilters() { ApplyFilters(true); }
+        private void ApplyFilters(bool fromTop)
         {
             if (DisplayLayout.Bands.Count == 0 || base.Rows.Count == 0) return;
             // Rows are shown and hidden on the grid's own thread (a list or filter changed on another thread comes here later).
-            if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action(ApplyFilters)); return; }
+            if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action<bool>(ApplyFilters), fromTop); return; }
             foreach (var r in Rows) r.ShowFiltered(r.IsFilteredOut);
+            if (!fromTop) return;
+            VerticalScrollBar.Value = VerticalScrollBar.Minimum;
+            viewScrolled?.Invoke(this, new object[] { this, new ScrollEventArgs(ScrollEventType.First, VerticalScrollBar.Minimum) });
         }
+        private static readonly System.Reflection.MethodInfo viewScrolled = typeof(DataGridView).GetMethod("OnVScrollBarScroll", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
 
         /// <summary>Asks BeforeRowInsert whether a row may be added to the band.</summary>
         internal bool AllowsInsert(UltraGridBand band)
@@ -524,24 +541,35 @@ namespace Infragistics.Win.UltraWinGrid
             FilterOnListChange(sender, e);
         }
         /// <summary>The current row follows the list's position without scrolling the grid, as the real grid keeps its view when items put in
-        /// or taken out above the current row move it (a row made current through the grid, by the user or the code, is scrolled into view by the view itself).</summary>
+        /// or taken out above the current row move it (a row made current through the grid, by the user or the code, is scrolled into view by the view itself).
+        /// As the real grid keeps its active row on its item, the row of the active item stays current while the list holds it: the list's position
+        /// does not stay on it when items are taken out (Mono's currency manager puts it where the item taken out was), nor on an item moved (a row
+        /// moved to the top is taken out and put in again), and a grid that shares the currency manager keeps its own active row.</summary>
         private void OnPositionChange(object sender, EventArgs e)
         {
             if (OffThread) { BeginInvoke(new EventHandler(OnPositionChange), sender, e); return; }
-            if (sender != listened) return;
+            if (sender != listened || catchingUp) return;   // the view moving its current row off a row it takes away: followed once caught up
             CatchUp();
-            moveCurrentCell?.Invoke(this, new object[] { Math.Max(CurrentCellAddress.X, 0), base.Rows.Count > 0 && Columns.Count > 0 ? listened.Position : -1, true, false, false, false });
+            int at = activeItem == null ? -1 : listened.List.IndexOf(activeItem);
+            moveCurrentCell?.Invoke(this, new object[] { Math.Max(CurrentCellAddress.X, 0), base.Rows.Count > 0 && Columns.Count > 0 ? (at >= 0 ? at : listened.Position) : -1, true, false, false, false });
         }
+        private object activeItem;
+        private bool catchingUp;
         private void CatchUp()
         {
-            for (int n = listened.Count, r = base.Rows.Count; r != n; r += r < n ? 1 : -1)
-                viewListChanged?.Invoke(this, new object[] { listened, new ListChangedEventArgs(r < n ? ListChangedType.ItemAdded : ListChangedType.ItemDeleted, r < n ? r : r - 1) });
+            catchingUp = true;
+            try
+            {
+                for (int n = listened.Count, r = base.Rows.Count; r != n; r += r < n ? 1 : -1)
+                    viewListChanged?.Invoke(this, new object[] { listened, new ListChangedEventArgs(r < n ? ListChangedType.ItemAdded : ListChangedType.ItemDeleted, r < n ? r : r - 1) });
+            }
+            finally { catchingUp = false; }
             Invalidate();
         }
         private void FilterOnListChange(object sender, ListChangedEventArgs e)
         {
             if (e.ListChangedType != ListChangedType.ItemAdded && e.ListChangedType != ListChangedType.ItemDeleted && e.ListChangedType != ListChangedType.ItemMoved) return;
-            if (DisplayLayout.Bands.Count > 0 && DisplayLayout.Bands[0].ColumnFilters.Count > 0) ApplyFilters();
+            if (DisplayLayout.Bands.Count > 0 && DisplayLayout.Bands[0].ColumnFilters.Count > 0) ApplyFilters(false);
         }
         PropertyDescriptorCollection IGridHost.ItemProperties { get { return Manager?.GetItemProperties(); } }
         IList IGridHost.List { get { return Manager?.List; } }
