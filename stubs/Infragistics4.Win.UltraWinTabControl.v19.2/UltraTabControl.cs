@@ -163,8 +163,9 @@ namespace Infragistics.Win.UltraWinTabControl
             public TabControlCollection(UltraTabControl owner) : base(owner) { this.owner = owner; }
             public override void Add(Control value)
             {
-                // Pages show once their tab is in Tabs; the shared page holds no tab of its own.
-                if (value is UltraTabSharedControlsPage) return;
+                // Pages show once their tab is in Tabs; the shared page holds no tab of its own, and no other
+                // control (an ErrorProvider's icon window for a page) has a place beside the pages here.
+                if (!(value is TabPage)) return;
                 if (value is UltraTabPageControl && !owner.syncing)
                 {
                     bool known = false;
@@ -173,6 +174,7 @@ namespace Infragistics.Win.UltraWinTabControl
                 }
                 base.Add(value);
             }
+            public override void SetChildIndex(Control child, int newIndex) { if (Contains(child)) base.SetChildIndex(child, newIndex); }
         }
     }
 }

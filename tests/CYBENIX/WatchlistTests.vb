@@ -182,4 +182,31 @@ Public Class WatchlistTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: with the work station console type saved (Console State "2" checks tlWorkStation), a watchlist row's Buy
+    ' (the main window's WatchList1_BuyEvent) opens the work station console (frmConsol5) on the row's ticker.
+    <Fact>
+    Public Sub BuyOpensTheWorkStationConsole()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "BuyOpensTheWorkStationConsoleBody")
+    End Sub
+
+    Private Shared Sub BuyOpensTheWorkStationConsoleBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim frm As Object = ClientSession.Master.GetField("frm", ClientSession.Flags).GetValue(Nothing)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim main As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, main)
+            ClientSession.Member(main, "tlWorkStation").Checked = True
+            main.WatchList1_BuyEvent("EMAAR", "101")
+            ClientSession.Pump(3)
+            Dim console = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Single(Function(f) f.GetType().Name = "frmConsol5")
+            Assert.Equal("EMAAR", ClientSession.Member(ClientSession.Member(console, "cbSymbols"), "UltraTextEditor1").Text)
+            console.Close()
+        Finally
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, frm)
+            server.Kill()
+        End Try
+    End Sub
 End Class
