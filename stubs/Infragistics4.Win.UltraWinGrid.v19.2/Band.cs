@@ -229,6 +229,8 @@ namespace Infragistics.Win.UltraWinGrid
         public DefaultableBoolean AllowGroupBy { get; set; }
         public ExcludeFromColumnChooser ExcludeFromColumnChooser { get; set; }
         public SortIndicator SortIndicator { get; set; }
+        /// <summary>Whether the band's rows are grouped by this column.</summary>
+        public bool IsGroupByColumn { get; internal set; }
         public ButtonDisplayStyle ButtonDisplayStyle { get; set; }
         public Nullable Nullable { get; set; }
         public string NullText { get; set; }
@@ -372,7 +374,16 @@ namespace Infragistics.Win.UltraWinGrid
         public void Add(string key, bool descending) { Add(band.Columns[key], descending); }
         public void Add(string key, bool descending, bool groupBy) { Add(band.Columns[key], descending); }
         public void Add(UltraGridColumn column, bool descending) { column.SortIndicator = descending ? SortIndicator.Descending : SortIndicator.Ascending; items.Remove(column); items.Add(column); }
-        public void Add(UltraGridColumn column, bool descending, bool groupBy) { Add(column, descending); }
+        /// <summary>Groups by the column (after the columns grouped by already), or sorts by it; grouping puts the grid's rows in the order of the groups.</summary>
+        public void Add(UltraGridColumn column, bool descending, bool groupBy)
+        {
+            if (!groupBy) { Add(column, descending); return; }
+            column.SortIndicator = descending ? SortIndicator.Descending : SortIndicator.Ascending;
+            items.Remove(column);
+            items.Insert(items.Count(c => c.IsGroupByColumn), column);
+            column.IsGroupByColumn = true;
+            (band.Host as UltraGrid)?.SortRows();
+        }
         /// <summary>Sorts the grid's rows again by the sorted columns (the first of them).</summary>
         public void RefreshSort(bool regroup)
         {
@@ -382,7 +393,13 @@ namespace Infragistics.Win.UltraWinGrid
             if (grid != null && grid.Columns.Contains(c.Key) && grid.DataSource != null)
                 grid.Sort(grid.Columns[c.Key], c.SortIndicator == SortIndicator.Descending ? ListSortDirection.Descending : ListSortDirection.Ascending);
         }
-        public void Clear() { items.Clear(); }
+        /// <summary>Takes away every sort and grouping; grouped rows are shown as a flat list again.</summary>
+        public void Clear()
+        {
+            foreach (var c in items) c.IsGroupByColumn = false;
+            items.Clear();
+            band.Host?.View?.Invalidate();
+        }
         public IEnumerator<UltraGridColumn> GetEnumerator() { return items.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return items.GetEnumerator(); }
     }

@@ -29,7 +29,8 @@ namespace Infragistics.Win.UltraWinGrid
         public Appearance PromptAppearance { get; set; }
         public UIElementBorderStyle BorderStyle { get; set; }
         public UIElementBorderStyle ButtonBorderStyle { get; set; }
-        public bool Hidden { get; set; } = true;
+        /// <summary>The box shows above a grid's column headers while its view style is OutlookGroupBy, unless hidden.</summary>
+        public bool Hidden { get; set; }
     }
 
     /// <summary>Default settings for the rows, cells and headers of a layout or band.</summary>

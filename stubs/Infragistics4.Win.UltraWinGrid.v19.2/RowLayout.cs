@@ -104,8 +104,10 @@ namespace Infragistics.Win.UltraWinGrid
             var cell = row.Cells[grid.Columns[hit.ColumnIndex].Name];
             var cellElement = new CellUIElement(rowElement, grid.GetCellDisplayRectangle(hit.ColumnIndex, hit.RowIndex, false), cell) { Control = grid };
             // An editor button under the point is the element (its context the button).
+            var r = cellElement.Rect;
+            var pad = ((DataGridView)grid)[hit.ColumnIndex, hit.RowIndex].InheritedStyle.Padding; // the room of a group line or footer holds no buttons
             if (cell.Editor is EditorWithText editor)
-                foreach (var b in editor.ButtonRects(cellElement.Rect))
+                foreach (var b in editor.ButtonRects(new Rectangle(r.X, r.Y + pad.Top, r.Width, r.Height - pad.Vertical)))
                     if (b.Key.Enabled && b.Value.Contains(point)) return new UIElement(cellElement, b.Value, b.Key) { Control = grid };
             return cellElement;
         }

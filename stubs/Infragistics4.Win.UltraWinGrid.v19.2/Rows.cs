@@ -34,8 +34,8 @@ namespace Infragistics.Win.UltraWinGrid
         public CellsCollection Cells { get; private set; }
         public int Index { get { return host.List == null ? -1 : host.List.IndexOf(ListObject); } }
         public UltraGridBand Band { get { var b = host.DisplayLayout.Bands; return b.Count > 0 ? b[0] : null; } }
-        /// <summary>The row whose child band this row is in; none for a row of the grid's own rows.</summary>
-        public UltraGridRow ParentRow { get { return (host as UltraGridChildBand.ChildRowsHost)?.ParentRow; } }
+        /// <summary>The row whose child band this row is in; for a row of the grid's own rows, the group-by row of its group while the rows are grouped.</summary>
+        public UltraGridRow ParentRow { get { return (host as UltraGridChildBand.ChildRowsHost)?.ParentRow ?? (ListObject == null ? null : (host as UltraGrid)?.GroupRowOf(this)); } }
         /// <summary>Whether the row fails one of its band's column filters.</summary>
         public bool IsFilteredOut { get { var b = Band; return b != null && !b.ColumnFilters.Passes(this); } }
         /// <summary>Shows or hides the row for the filters, leaving a row hidden by code hidden.</summary>
@@ -318,6 +318,9 @@ namespace Infragistics.Win.UltraWinGrid
         private readonly IGridHost host;
         private readonly Dictionary<object, UltraGridRow> rows = new Dictionary<object, UltraGridRow>();
         internal RowsCollection(IGridHost host) { this.host = host; }
+        /// <summary>The rows of a group.</summary>
+        internal RowsCollection(IGridHost host, UltraGridRow[] group) : this(host) { this.group = group; }
+        private readonly UltraGridRow[] group;
 
         internal UltraGridRow For(object item)
         {
@@ -327,8 +330,10 @@ namespace Infragistics.Win.UltraWinGrid
             return r;
         }
 
-        public int Count { get { return host.List == null ? 0 : host.List.Count; } }
-        public UltraGridRow this[int index] { get { return For(host.List[index]); } }
+        public int Count { get { return group != null ? group.Length : host.List == null ? 0 : host.List.Count; } }
+        public UltraGridRow this[int index] { get { return group != null ? group[index] : For(host.List[index]); } }
+        /// <summary>The values of the band's summaries over these rows.</summary>
+        public SummaryValuesCollection SummaryValues { get { return new SummaryValuesCollection(Band?.Summaries.Select(s => new SummaryValue(s, this))); } }
         public UltraGridBand Band { get { var b = host.DisplayLayout.Bands; return b.Count > 0 ? b[0] : null; } }
         public int IndexOf(UltraGridRow row) { return row.Index; }
         public UltraGridRow[] All

@@ -134,7 +134,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>The grid: a DataGridView bound to DataSource/DataMember, with the layout, rows and cells objects.</summary>
-    public class UltraGrid : UltraGridBase, IGridHost
+    public partial class UltraGrid : UltraGridBase, IGridHost
     {
         private object dataSource;
         private string dataMember = "";
@@ -213,6 +213,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             var hit = HitTest(e.X, e.Y);
             headerDrag = hit.Type == DataGridViewHitTestType.ColumnHeader;
+            pressedHeader = headerDrag && e.Y >= boxHeight ? hit.ColumnIndex : -1;
             dragStart = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && base.Rows[hit.RowIndex].Selected ? e.Location : Point.Empty;
             pressedRow = hit.Type == DataGridViewHitTestType.Cell && dragStart.IsEmpty ? hit.RowIndex : -1;
             pressedCheck = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && Columns[hit.ColumnIndex] is DataGridViewCheckBoxColumn ? this[hit.ColumnIndex, hit.RowIndex] : null;
@@ -239,7 +240,9 @@ namespace Infragistics.Win.UltraWinGrid
 
         protected override void OnMouseUp(MouseEventArgs e)
         {
+            dropped = DropOnGroupByBox(e);
             base.OnMouseUp(e);
+            dropped = false;
             headerDrag = false;
             dragStart = Point.Empty;
             pressedRow = -1;
@@ -266,9 +269,10 @@ namespace Infragistics.Win.UltraWinGrid
             SelectionDrag?.Invoke(this, new CancelEventArgs());
         }
 
-        /// <summary>A click on a column header sorts by it unless BeforeSortChange cancels.</summary>
+        /// <summary>A click on a column header sorts by it unless BeforeSortChange cancels (within the groups while grouped); a header dropped on the group-by box does not sort.</summary>
         protected override void OnColumnHeaderMouseClick(DataGridViewCellMouseEventArgs e)
         {
+            if (dropped) return;
             if (BeforeSortChange != null && DisplayLayout.Bands.Count > 0)
             {
                 var band = DisplayLayout.Bands[0];
@@ -276,7 +280,7 @@ namespace Infragistics.Win.UltraWinGrid
                 BeforeSortChange(this, args);
                 if (args.Cancel) return;
             }
-            base.OnColumnHeaderMouseClick(e);
+            if (!SortInGroups(e.ColumnIndex)) base.OnColumnHeaderMouseClick(e);
         }
 
         /// <summary>Raises BeforeColPosChanged and AfterColPosChanged for a column the user moved or sized.</summary>
@@ -347,7 +351,7 @@ namespace Infragistics.Win.UltraWinGrid
         public event ErrorEventHandler Error;
         public event CancelEventHandler SelectionDrag;
         public event BeforeRowInsertEventHandler BeforeRowInsert;
-        // The stand-in has no filter row, column regions, group-by rows, header check boxes, row edit
+        // The stand-in has no filter row, column regions, group-by row objects to initialise, header check boxes, row edit
         // template or external summaries: these events are kept for their handlers and not raised.
         public event AfterRowFilterChangedEventHandler AfterRowFilterChanged;
         public event BeforeCustomRowFilterDialogEventHandler BeforeCustomRowFilterDialog;
@@ -370,7 +374,8 @@ namespace Infragistics.Win.UltraWinGrid
             var shared = (column?.EditorComponent as IProvidesEmbeddableEditor)?.Editor ?? column?.Editor as EmbeddableEditorBase;
             if (editor == null && shared == null) return;
             e.PaintBackground(e.CellBounds, false);
-            if (editor != null ? editor.PaintCell(e.Graphics, e.CellBounds, e.CellStyle.Font) : shared.PaintCell(e.Graphics, e.CellBounds, e.CellStyle.Font, e.Value)) e.Handled = true;
+            var bounds = new Rectangle(e.CellBounds.X, e.CellBounds.Y + e.CellStyle.Padding.Top, e.CellBounds.Width, e.CellBounds.Height - e.CellStyle.Padding.Vertical); // within the room of group lines and footers
+            if (editor != null ? editor.PaintCell(e.Graphics, bounds, e.CellStyle.Font) : shared.PaintCell(e.Graphics, bounds, e.CellStyle.Font, e.Value)) e.Handled = true;
         }
 
         /// <summary>A column's value-based appearances colour the cells whose value meets their conditions.</summary>

@@ -37,4 +37,36 @@ Partial Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: Order Statistics grouped by Symbol (as a header dropped on its group-by box groups it) totals each symbol under
+    ' its group: two filled buys of EMAAR and a filled sell of FAB give EMAAR 300 bought for 2,463.0 and FAB 100 sold.
+    <Fact>
+    Public Sub OrderStatisticsGroupedBySymbolTotalsEachSymbol()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "OrderStatisticsGroupedBySymbolTotalsEachSymbolBody")
+    End Sub
+
+    Private Shared Sub OrderStatisticsGroupedBySymbolTotalsEachSymbolBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            For Each order In {"101&apiQuantity=100&apiOrderType=1&apiPrice=8.21", "101&apiQuantity=200&apiOrderType=1&apiPrice=8.21", "201&apiQuantity=100&apiOrderType=-1&apiPrice=13.50"}
+                ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/PlaceOrderAPI.php?apiTickerId=" & order, False, "", 0, "", "", "", 10000, False, False})
+            Next
+            PollOrders()
+            Invoke(frm, "ToolStripMenuItem14_Click", Nothing, EventArgs.Empty)
+            Dim stats = OpenForm("frmOrderStats")
+            ClientSession.Pump(1)
+            Dim grid = ClientSession.Member(stats, "UltraGrid1")
+            grid.DisplayLayout.Bands(0).SortedColumns.Add(grid.DisplayLayout.Bands(0).Columns("Symbol"), False, True)
+            ClientSession.Pump(1)
+            Dim totals = Function(symbol As String) CType(grid.Rows, IEnumerable).Cast(Of Object).First(Function(r) r.Cells("Symbol").Value = symbol).ParentRow.Rows.SummaryValues
+            Assert.Equal({"Total Buy Qty = 300", "Total Buy Value = 2,463.0", "Total Sell Qty = 100"}, {totals("EMAAR")("Total Buy Qty").SummaryText, totals("EMAAR")("Total Buy Value").SummaryText, totals("FAB")("Total Sell Qty").SummaryText})
+            stats.Close()
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
 End Class

@@ -1,0 +1,366 @@
+// Stand-in for the row grouping and summaries of Infragistics.Win.UltraWinGrid (Infragistics4.Win.UltraWinGrid.v19.2):
+// UltraGridGroupByRow, SummaryValue, SummaryValuesCollection, and the part of UltraGrid that shows them. The grid's rows
+// stay the items of its list: grouped, they are put in the order of the group-by columns (a list that sorts itself is
+// sorted, the items of another are put in that order), and the grid paints each group's line above the group's first shown
+// row and the group's summary footer below its last one, in room those rows take in height. The summary footer of the
+// ungrouped rows is painted below the last row (kept in view where it is fixed), and the group-by box above the headers.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Drawing;
+using System.Globalization;
+using System.Linq;
+using System.Text.RegularExpressions;
+using System.Windows.Forms;
+
+namespace Infragistics.Win.UltraWinGrid
+{
+    /// <summary>The row that heads a group: the rows with one value of the group-by column (and of the columns grouped by before it).</summary>
+    public class UltraGridGroupByRow : UltraGridRow
+    {
+        internal UltraGridGroupByRow(IGridHost host, UltraGridColumn column, object value, RowsCollection rows) : base(host, null) { Column = column; Value = value; Rows = rows; }
+        public UltraGridColumn Column { get; private set; }
+        public object Value { get; private set; }
+        public RowsCollection Rows { get; private set; }
+
+        /// <summary>The group's line: the description mask, "[caption] : [value] ([count] [count,items,item,items])" where none is set, filled in.</summary>
+        public string Description
+        {
+            get
+            {
+                var o = Column.Band?.Override.GroupByRowDescriptionMask ?? Column.Band?.Layout?.Override.GroupByRowDescriptionMask;
+                int count = Rows.All.Count(r => !r.Hidden);
+                string text = Regex.Replace(o ?? "[caption] : [value] ([count] [count,items,item,items])", @"\[count,([^,\]]*),([^,\]]*),([^,\]]*)\]", m => m.Groups[count == 0 ? 1 : count == 1 ? 2 : 3].Value);
+                return text.Replace("[caption]", Column.Header.Caption).Replace("[value]", Convert.ToString(Value)).Replace("[count]", count.ToString());
+            }
+        }
+    }
+
+    /// <summary>The value of a summary over rows: worked out from the rows of them shown, and its text by the summary's DisplayFormat.</summary>
+    public class SummaryValue
+    {
+        internal SummaryValue(SummarySettings settings, RowsCollection rows)
+        {
+            SummarySettings = settings;
+            var shown = rows.All.Where(r => !r.Hidden).ToArray();
+            var type = settings.SummaryType;
+            var calculator = settings.CustomSummaryCalculator as ICustomSummaryCalculator;
+            if (type == SummaryType.Custom && calculator != null)
+            {
+                calculator.BeginCustomSummary(settings, rows);
+                foreach (var r in shown) calculator.AggregateCustomSummary(settings, r);
+                Value = calculator.EndCustomSummary(settings, rows);
+            }
+            else
+            {
+                string key = settings.SourceColumn?.Key;
+                var numbers = shown.Select(r => key != null && r.Cells.Exists(key) ? Number(r.Cells[key].Value) : null).Where(d => d.HasValue).Select(d => d.Value).ToList();
+                if (type == SummaryType.Count) Value = shown.Length;
+                else if (type == SummaryType.Sum) Value = numbers.Sum();
+                else if (numbers.Count > 0 && type == SummaryType.Average) Value = numbers.Average();
+                else if (numbers.Count > 0 && type == SummaryType.Minimum) Value = numbers.Min();
+                else if (numbers.Count > 0 && type == SummaryType.Maximum) Value = numbers.Max();
+            }
+            string name = type == SummaryType.Average ? "Avg" : type == SummaryType.Minimum ? "Min" : type == SummaryType.Maximum ? "Max" : type.ToString();
+            string format = settings.DisplayFormat ?? (type == SummaryType.Custom || type == SummaryType.Formula || type == SummaryType.External ? "{0}" : name + " = {0}");
+            SummaryText = Value == null ? "" : string.Format(format, Value);
+        }
+
+        private static decimal? Number(object v)
+        {
+            decimal d;
+            return v != null && !(v is DBNull) && decimal.TryParse(Convert.ToString(v, CultureInfo.InvariantCulture), NumberStyles.Any, CultureInfo.InvariantCulture, out d) ? d : (decimal?)null;
+        }
+
+        public SummarySettings SummarySettings { get; private set; }
+        public string Key { get { return SummarySettings.Key; } }
+        public object Value { get; private set; }
+        public string SummaryText { get; private set; }
+    }
+
+    public class SummaryValuesCollection : IEnumerable<SummaryValue>
+    {
+        private readonly List<SummaryValue> values;
+        internal SummaryValuesCollection(IEnumerable<SummaryValue> values) { this.values = values == null ? new List<SummaryValue>() : values.ToList(); }
+        public int Count { get { return values.Count; } }
+        public SummaryValue this[int index] { get { return values[index]; } }
+        public SummaryValue this[string key] { get { return values.Find(v => v.Key == key); } }
+        public IEnumerator<SummaryValue> GetEnumerator() { return values.GetEnumerator(); }
+        IEnumerator IEnumerable.GetEnumerator() { return values.GetEnumerator(); }
+    }
+
+    public partial class UltraGrid
+    {
+        private int boxHeight, lastShown = -1;
+        private int pressedHeader = -1;
+        private bool dropped, decorated;
+        private int[] groupStart = new int[0];      // per row: the first group level whose line shows above it, -1 for none
+        private UltraGridColumn[] groupColumns = new UltraGridColumn[0];
+        private List<SummarySettings> groupFooter = new List<SummarySettings>(), rootFooter = new List<SummarySettings>(), inGroupRows = new List<SummarySettings>();
+        private bool fixedFooter;
+        private CurrencyManager watched;
+
+        private UltraGridBand Band0 { get { return DisplayLayout.Bands.Count > 0 ? DisplayLayout.Bands[0] : null; } }
+
+        private SummaryDisplayAreas Area(SummarySettings s, UltraGridBand band)
+        {
+            var a = s.SummaryDisplayArea != SummaryDisplayAreas.Default ? s.SummaryDisplayArea
+                : band.Override.SummaryDisplayArea != SummaryDisplayAreas.Default ? band.Override.SummaryDisplayArea : DisplayLayout.Override.SummaryDisplayArea;
+            return a == SummaryDisplayAreas.Default ? SummaryDisplayAreas.Bottom | SummaryDisplayAreas.InGroupByRows : a;
+        }
+
+        /// <summary>The group-by row of the row's group at that depth (1 for the first group-by column).</summary>
+        private UltraGridGroupByRow GroupRow(UltraGridRow row, int depth)
+        {
+            var by = groupColumns.Take(depth).ToArray();
+            var key = by.Select(c => row.GetCellValue(c)).ToArray();
+            var members = Rows.All.Where(r => by.Select(c => r.GetCellValue(c)).SequenceEqual(key)).ToArray();
+            return new UltraGridGroupByRow(this, by[depth - 1], key[depth - 1], new RowsCollection(this, members));
+        }
+
+        internal UltraGridGroupByRow GroupRowOf(UltraGridRow row)
+        {
+            var band = Band0;
+            groupColumns = band == null ? new UltraGridColumn[0] : band.SortedColumns.Where(c => c.IsGroupByColumn).ToArray();
+            return groupColumns.Length == 0 || row.Index < 0 ? null : GroupRow(row, groupColumns.Length);
+        }
+
+        /// <summary>Puts the rows in the order of the band's sorted columns, the group-by ones first, keeping the active row on its item.</summary>
+        internal void SortRows()
+        {
+            var band = Band0;
+            var m = Manager;
+            if (band == null || m == null) return;
+            if (OffThread) { BeginInvoke(new Action(SortRows)); return; }
+            var sorts = band.SortedColumns.Where(c => c.Property != null).Select(c => new ListSortDescription(c.Property,
+                c.SortIndicator == SortIndicator.Descending ? ListSortDirection.Descending : ListSortDirection.Ascending)).ToArray();
+            var list = m.List;
+            if (sorts.Length == 0 || list.Count == 0) return;
+            var current = CurrentRow != null && m.Position >= 0 && m.Position < list.Count ? list[m.Position] : null;
+            var view = list as IBindingListView;
+            var sortable = list as IBindingList;
+            if (view != null && view.SupportsAdvancedSorting) view.ApplySort(new ListSortDescriptionCollection(sorts));
+            else if (sortable != null && sortable.SupportsSorting) sortable.ApplySort(sorts[0].PropertyDescriptor, sorts[0].SortDirection);
+            else if (!list.IsReadOnly)
+            {
+                var sorted = list.Cast<object>().OrderBy(x => x, Comparer<object>.Create((x, y) => Compare(sorts, x, y))).ToList();
+                for (int i = 0; i < sorted.Count; i++) if (!ReferenceEquals(list[i], sorted[i])) list[i] = sorted[i];
+                m.Refresh();
+            }
+            int at = current == null ? -1 : list.IndexOf(current);
+            if (at >= 0) { m.Position = at; Rows[at].Activate(); }
+            Invalidate();
+        }
+
+        private static int Compare(ListSortDescription[] sorts, object x, object y)
+        {
+            foreach (var s in sorts)
+            {
+                object a = s.PropertyDescriptor.GetValue(x), b = s.PropertyDescriptor.GetValue(y);
+                bool noA = a == null || a is DBNull, noB = b == null || b is DBNull;
+                int c = noA || noB ? noB.CompareTo(noA) : a.GetType() == b.GetType() && a is IComparable ? ((IComparable)a).CompareTo(b)
+                    : string.Compare(Convert.ToString(a), Convert.ToString(b), StringComparison.CurrentCulture);
+                if (c != 0) return s.SortDirection == ListSortDirection.Descending ? -c : c;
+            }
+            return 0;
+        }
+
+        /// <summary>While grouped, a header click sorts the rows within their groups by its column (or turns a group-by column's order over).</summary>
+        private bool SortInGroups(int columnIndex)
+        {
+            var band = Band0;
+            var column = band == null || columnIndex < 0 ? null : band.Columns.Find(Columns[columnIndex].Name);
+            if (column == null || !band.SortedColumns.Any(c => c.IsGroupByColumn)) return false;
+            bool descending = band.SortedColumns.Contains(column) && column.SortIndicator == SortIndicator.Ascending;
+            if (column.IsGroupByColumn) band.SortedColumns.Add(column, descending, true);
+            else { band.SortedColumns.Add(column, descending); SortRows(); }
+            return true;
+        }
+
+        /// <summary>A column header dragged from its place onto the shown group-by box groups the rows by its column.</summary>
+        private bool DropOnGroupByBox(MouseEventArgs e)
+        {
+            int pressed = pressedHeader;
+            pressedHeader = -1;
+            var band = Band0;
+            if (pressed < 0 || pressed >= Columns.Count || boxHeight == 0 || e.Y < 0 || e.Y >= boxHeight || band == null) return false;
+            var column = band.Columns.Find(Columns[pressed].Name);
+            if (column != null && !column.IsGroupByColumn) band.SortedColumns.Add(column, false, true);
+            return column != null;
+        }
+
+        /// <summary>
+        /// Works out the groups and footers and gives the rows their room: a line for each group that starts at a row above it,
+        /// the footer of the group (or of all rows) that ends at a row below it; the column headers take the group-by box's room.
+        /// </summary>
+        private void LayoutGroups()
+        {
+            var band = Band0;
+            if (band == null) return;
+            var m = Manager;
+            if (m != watched)
+            {
+                if (watched != null) watched.ListChanged -= Repaint;
+                watched = m;
+                if (m != null) m.ListChanged += Repaint;
+            }
+            groupColumns = band.SortedColumns.Where(c => c.IsGroupByColumn).ToArray();
+            bool grouped = groupColumns.Length > 0;
+            var shows = band.Summaries.Where(s => s.SummaryType != SummaryType.Formula).Select(s => new { s, a = Area(s, band) }).ToList();
+            var bottom = SummaryDisplayAreas.Bottom | SummaryDisplayAreas.BottomFixed;
+            groupFooter = grouped ? shows.Where(x => (x.a & (bottom | SummaryDisplayAreas.GroupByRowsFooter)) != 0).Select(x => x.s).ToList() : new List<SummarySettings>();
+            rootFooter = grouped ? new List<SummarySettings>() : shows.Where(x => (x.a & bottom) != 0).Select(x => x.s).ToList();
+            inGroupRows = shows.Where(x => (x.a & SummaryDisplayAreas.InGroupByRows) != 0).Select(x => x.s).ToList();
+            fixedFooter = shows.Any(x => (x.a & SummaryDisplayAreas.BottomFixed) != 0);
+            int box = DisplayLayout.ViewStyleBand == ViewStyleBand.OutlookGroupBy && !DisplayLayout.GroupByBox.Hidden && ColumnHeadersVisible
+                && ColumnHeadersHeightSizeMode != DataGridViewColumnHeadersHeightSizeMode.AutoSize ? RowTemplate.Height + 6 : 0;
+            if (box != boxHeight) { ColumnHeadersHeight += box - boxHeight; boxHeight = box; }
+            if (!grouped && rootFooter.Count == 0 && !decorated) return;
+            int n = Math.Min(base.Rows.Count, Rows.Count), line = RowTemplate.Height;
+            int groupFooterHeight = FooterLines(groupFooter) * line, rootFooterHeight = FooterLines(rootFooter) * line;
+            var top = new int[n];
+            var below = new int[n];
+            groupStart = Enumerable.Repeat(-1, n).ToArray();
+            object[] previous = null;
+            lastShown = -1;
+            for (int i = 0; i < n; i++)
+            {
+                if (!base.Rows[i].Visible) continue;
+                var key = groupColumns.Select(c => Rows[i].GetCellValue(c)).ToArray();
+                int level = 0;
+                while (previous != null && level < key.Length && Equals(previous[level], key[level])) level++;
+                if (level < key.Length)
+                {
+                    groupStart[i] = level;
+                    top[i] = (key.Length - level) * line;
+                    if (lastShown >= 0) below[lastShown] = groupFooterHeight;
+                }
+                previous = key;
+                lastShown = i;
+            }
+            if (lastShown >= 0) below[lastShown] = grouped ? groupFooterHeight : rootFooterHeight;
+            bool changed = false;
+            for (int i = 0; i < n; i++)
+            {
+                var r = base.Rows[i];
+                var pad = r.HasDefaultCellStyle ? r.DefaultCellStyle.Padding : Padding.Empty;
+                if (pad.Top == top[i] && pad.Bottom == below[i]) continue;
+                int height = r.Height - pad.Top - pad.Bottom;
+                r.DefaultCellStyle = new DataGridViewCellStyle(r.DefaultCellStyle) { Padding = new Padding(pad.Left, top[i], pad.Right, below[i]) }; // its own: rows may share one
+                r.Height = height + top[i] + below[i];
+                changed = true;
+            }
+            decorated = grouped || rootFooter.Count > 0;
+            if (changed) Invalidate();
+        }
+
+        /// <summary>A changed list changes the summaries: the footers are painted again.</summary>
+        private void Repaint(object sender, ListChangedEventArgs e)
+        {
+            if (!decorated || !IsHandleCreated || IsDisposed) return;
+            try { BeginInvoke(new Action(Invalidate)); } catch (InvalidOperationException) { } // the grid's window went meanwhile
+        }
+
+        /// <summary>The column under which a summary shows, or none for one shown left, centre or right of its footer.</summary>
+        private string PlaceOf(SummarySettings s)
+        {
+            if (s.SummaryPosition != SummaryPosition.UseSummaryPositionColumn) return null;
+            return (s.SummaryPositionColumn ?? s.SourceColumn)?.Key ?? "";
+        }
+
+        /// <summary>The lines of a footer: those of the summaries under one column, one above another, and one line for the others.</summary>
+        private int FooterLines(List<SummarySettings> list)
+        {
+            var under = list.Select(PlaceOf).Where(k => k != null).GroupBy(k => k).Select(g => g.Count());
+            return (under.Any() ? under.Max() : 0) + (list.Any(s => PlaceOf(s) == null) ? 1 : 0);
+        }
+
+        protected override void OnPaint(PaintEventArgs e)
+        {
+            LayoutGroups();
+            base.OnPaint(e);
+            PaintGroups(e.Graphics);
+        }
+
+        /// <summary>With the group-by box shown the headers' texts sit below it.</summary>
+        protected override void OnCellPainting(DataGridViewCellPaintingEventArgs e)
+        {
+            if (e.RowIndex != -1 || e.ColumnIndex < 0 || boxHeight == 0) { base.OnCellPainting(e); return; }
+            e.PaintBackground(e.CellBounds, false);
+            var r = new Rectangle(e.CellBounds.X + 2, e.CellBounds.Y + boxHeight, e.CellBounds.Width - 4, e.CellBounds.Height - boxHeight);
+            TextRenderer.DrawText(e.Graphics, Convert.ToString(e.FormattedValue), e.CellStyle.Font, r, e.CellStyle.ForeColor, TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
+            e.Handled = true;
+        }
+
+        private void PaintGroups(Graphics g)
+        {
+            if (boxHeight > 0)
+            {
+                var box = new Rectangle(0, 0, ClientSize.Width, boxHeight);
+                g.FillRectangle(SystemBrushes.ControlDark, box);
+                string text = groupColumns.Length == 0 ? "Drag a column header here to group by that column." : string.Join(" > ", groupColumns.Select(c => c.Header.Caption));
+                TextRenderer.DrawText(g, text, Font, Rectangle.Inflate(box, -4, 0), SystemColors.ControlLightLight, TextFormatFlags.VerticalCenter);
+            }
+            if (!decorated || lastShown < 0 || lastShown >= base.Rows.Count) return;
+            int y0 = ColumnHeadersVisible ? ColumnHeadersHeight : 0, line = RowTemplate.Height;
+            int y1 = ClientSize.Height - (HorizontalScrollBar.Visible ? HorizontalScrollBar.Height : 0);
+            var area = new Rectangle(0, y0, ClientSize.Width - (VerticalScrollBar.Visible ? VerticalScrollBar.Width : 0), y1 - y0);
+            g.SetClip(area);
+            var back = DisplayLayout.Override.GroupByRowAppearance.BackColor;
+            using (var brush = new SolidBrush(back.IsEmpty ? SystemColors.Control : back))
+                for (int i = Math.Max(FirstDisplayedScrollingRowIndex, 0); i < groupStart.Length && i < base.Rows.Count; i++)
+                {
+                    var r = base.Rows[i];
+                    if (!r.Visible || !r.HasDefaultCellStyle) continue;
+                    var rect = GetRowDisplayRectangle(i, false);
+                    if (rect.Y > y1) break;
+                    for (int level = groupStart[i]; level >= 0 && level < groupColumns.Length; level++)
+                    {
+                        var group = GroupRow(Rows[i], level + 1);
+                        var lineRect = new Rectangle(area.X, rect.Y + (level - groupStart[i]) * line, area.Width, line);
+                        g.FillRectangle(brush, lineRect);
+                        string text = group.Description + string.Concat(inGroupRows.Select(s => " " + new SummaryValue(s, group.Rows).SummaryText));
+                        TextRenderer.DrawText(g, text, Font, new Rectangle(lineRect.X + 4 + level * 16, lineRect.Y, lineRect.Width, line), ForeColor, TextFormatFlags.VerticalCenter);
+                    }
+                    int footer = r.DefaultCellStyle.Padding.Bottom;
+                    if (footer > 0 && groupColumns.Length > 0)
+                        PaintFooter(g, new Rectangle(area.X, rect.Bottom - footer, area.Width, footer), GroupRow(Rows[i], groupColumns.Length).Rows, groupFooter);
+                }
+            if (rootFooter.Count > 0 && base.Rows[lastShown].HasDefaultCellStyle)
+            {
+                int footer = base.Rows[lastShown].DefaultCellStyle.Padding.Bottom;
+                var last = lastShown >= FirstDisplayedScrollingRowIndex ? GetRowDisplayRectangle(lastShown, false) : Rectangle.Empty;
+                int y = last.Height > 0 ? last.Bottom - footer : int.MaxValue;
+                if (fixedFooter) y = Math.Min(y, y1 - footer);
+                if (y < y1) PaintFooter(g, new Rectangle(area.X, y, area.Width, footer), Rows, rootFooter);
+            }
+            g.ResetClip();
+        }
+
+        /// <summary>Paints a footer's summary values: under their columns, or left, centre or right on its last line.</summary>
+        private void PaintFooter(Graphics g, Rectangle rect, RowsCollection rows, List<SummarySettings> list)
+        {
+            g.FillRectangle(SystemBrushes.ControlLight, rect);
+            g.DrawLine(SystemPens.ControlDark, rect.X, rect.Y, rect.Right, rect.Y);
+            int line = RowTemplate.Height;
+            var stacked = new Dictionary<string, int>();
+            var free = new Dictionary<SummaryPosition, List<string>>();
+            foreach (var s in list)
+            {
+                string text = new SummaryValue(s, rows).SummaryText, key = PlaceOf(s);
+                if (key == null) { if (!free.ContainsKey(s.SummaryPosition)) free[s.SummaryPosition] = new List<string>(); free[s.SummaryPosition].Add(text); continue; }
+                int k;
+                stacked.TryGetValue(key, out k);
+                stacked[key] = k + 1;
+                if (!Columns.Contains(key) || !Columns[key].Visible) continue;
+                var c = GetColumnDisplayRectangle(Columns[key].Index, false);
+                TextRenderer.DrawText(g, text, Font, new Rectangle(c.X + 2, rect.Y + k * line, rect.Right - c.X, line), ForeColor, TextFormatFlags.VerticalCenter);
+            }
+            var last = new Rectangle(rect.X + 4, rect.Y + (stacked.Count > 0 ? stacked.Values.Max() : 0) * line, rect.Width - 8, line);
+            foreach (var p in free)
+                TextRenderer.DrawText(g, string.Join("    ", p.Value), Font, last, ForeColor, TextFormatFlags.VerticalCenter
+                    | (p.Key == SummaryPosition.Right ? TextFormatFlags.Right : p.Key == SummaryPosition.Center ? TextFormatFlags.HorizontalCenter : TextFormatFlags.Left));
+        }
+    }
+}
