@@ -83,8 +83,6 @@ namespace Infragistics.Win.UltraWinGrid
     {
         private readonly List<SummaryValue> values;
         internal SummaryValuesCollection(IEnumerable<SummaryValue> values) { this.values = values == null ? new List<SummaryValue>() : values.ToList(); }
-        public int Count { get { return values.Count; } }
-        public SummaryValue this[int index] { get { return values[index]; } }
         public SummaryValue this[string key] { get { return values.Find(v => v.Key == key); } }
         public IEnumerator<SummaryValue> GetEnumerator() { return values.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return values.GetEnumerator(); }
