@@ -124,7 +124,7 @@ namespace Infragistics.Win.UltraWinGrid
             return groupColumns.Length == 0 || row.Index < 0 ? null : GroupRow(row, groupColumns.Length);
         }
 
-        /// <summary>Puts the rows in the order of the band's sorted columns, the group-by ones first, keeping the active row on its item.</summary>
+        /// <summary>Puts the rows in the order of the band's sorted columns, the group-by ones first, keeping the active and selected rows on their items.</summary>
         internal void SortRows()
         {
             var band = Band0;
@@ -136,6 +136,7 @@ namespace Infragistics.Win.UltraWinGrid
             var list = m.List;
             if (sorts.Length == 0 || list.Count == 0) return;
             var current = CurrentRow != null && m.Position >= 0 && m.Position < list.Count ? list[m.Position] : null;
+            var chosen = SelectedRows.Cast<DataGridViewRow>().Select(r => r.Index < list.Count ? list[r.Index] : null).ToList();
             var view = list as IBindingListView;
             var sortable = list as IBindingList;
             if (view != null && view.SupportsAdvancedSorting) view.ApplySort(new ListSortDescriptionCollection(sorts));
@@ -146,8 +147,10 @@ namespace Infragistics.Win.UltraWinGrid
                 for (int i = 0; i < sorted.Count; i++) if (!ReferenceEquals(list[i], sorted[i])) list[i] = sorted[i];
                 m.Refresh();
             }
+            foreach (var r in Rows) { r.ShowAppearance(); r.Cells.ShowAppearances(); } // the grid's rows were made anew
             int at = current == null ? -1 : list.IndexOf(current);
             if (at >= 0) { m.Position = at; Rows[at].Activate(); }
+            foreach (int i in chosen.Select(list.IndexOf)) if (i >= 0 && i < base.Rows.Count) base.Rows[i].Selected = true;
             Invalidate();
         }
 

@@ -91,7 +91,7 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
 
-        private void ShowAppearance()
+        internal void ShowAppearance()
         {
             var r = ViewRow;
             if (r == null || appearance == null) return;
@@ -207,6 +207,8 @@ namespace Infragistics.Win.UltraWinGrid
         }
         private UltraGridColumn Unbound(string key) { var c = row.Band?.Columns.Find(key); return c != null && c.Property == null ? c : null; }
         internal UltraGridCell Created(string key) { UltraGridCell c; return cells.TryGetValue(key, out c) ? c : null; }
+        /// <summary>Shows the appearances of the cells made so far on the grid's cells again (its rows made anew).</summary>
+        internal void ShowAppearances() { foreach (var c in cells.Values) c.ShowAppearance(); }
         public UltraGridCell this[UltraGridColumn column] { get { return this[column.Key]; } }
         public bool Exists(string key) { return Props?.Find(key, true) != null; }
         /// <summary>Whether this very cell object is one of the row's cells.</summary>
@@ -302,7 +304,7 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
 
-        private void ShowAppearance()
+        internal void ShowAppearance()
         {
             var c = ViewCell;
             if (c == null || appearance == null) return;
