@@ -230,7 +230,7 @@ namespace Infragistics.Win.UltraWinGrid
         public ExcludeFromColumnChooser ExcludeFromColumnChooser { get; set; }
         public SortIndicator SortIndicator { get; set; }
         /// <summary>Whether the band's rows are grouped by this column.</summary>
-        public bool IsGroupByColumn { get; internal set; }
+        internal bool IsGroupByColumn { get; set; }
         public ButtonDisplayStyle ButtonDisplayStyle { get; set; }
         public Nullable Nullable { get; set; }
         public string NullText { get; set; }

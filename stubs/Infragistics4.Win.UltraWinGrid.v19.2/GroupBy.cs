@@ -17,7 +17,7 @@ using System.Windows.Forms;
 namespace Infragistics.Win.UltraWinGrid
 {
     /// <summary>The row that heads a group: the rows with one value of the group-by column (and of the columns grouped by before it).</summary>
-    public class UltraGridGroupByRow : UltraGridRow
+    internal class UltraGridGroupByRow : UltraGridRow
     {
         internal UltraGridGroupByRow(IGridHost host, UltraGridColumn column, object value, RowsCollection rows) : base(host, null) { Column = column; Value = value; Rows = rows; }
         public UltraGridColumn Column { get; private set; }
@@ -38,7 +38,7 @@ namespace Infragistics.Win.UltraWinGrid
     }
 
     /// <summary>The value of a summary over rows: worked out from the rows of them shown, and its text by the summary's DisplayFormat.</summary>
-    public class SummaryValue
+    internal class SummaryValue
     {
         internal SummaryValue(SummarySettings settings, RowsCollection rows)
         {
@@ -79,13 +79,11 @@ namespace Infragistics.Win.UltraWinGrid
         public string SummaryText { get; private set; }
     }
 
-    public class SummaryValuesCollection : IEnumerable<SummaryValue>
+    internal class SummaryValuesCollection
     {
         private readonly List<SummaryValue> values;
         internal SummaryValuesCollection(IEnumerable<SummaryValue> values) { this.values = values == null ? new List<SummaryValue>() : values.ToList(); }
         public SummaryValue this[string key] { get { return values.Find(v => v.Key == key); } }
-        public IEnumerator<SummaryValue> GetEnumerator() { return values.GetEnumerator(); }
-        IEnumerator IEnumerable.GetEnumerator() { return values.GetEnumerator(); }
     }
 
     public partial class UltraGrid

@@ -335,7 +335,7 @@ namespace Infragistics.Win.UltraWinGrid
         public int Count { get { return group != null ? group.Length : host.List == null ? 0 : host.List.Count; } }
         public UltraGridRow this[int index] { get { return group != null ? group[index] : For(host.List[index]); } }
         /// <summary>The values of the band's summaries over these rows.</summary>
-        public SummaryValuesCollection SummaryValues { get { return new SummaryValuesCollection(Band?.Summaries.Select(s => new SummaryValue(s, this))); } }
+        internal SummaryValuesCollection SummaryValues { get { return new SummaryValuesCollection(Band?.Summaries.Select(s => new SummaryValue(s, this))); } }
         public UltraGridBand Band { get { var b = host.DisplayLayout.Bands; return b.Count > 0 ? b[0] : null; } }
         public int IndexOf(UltraGridRow row) { return row.Index; }
         public UltraGridRow[] All

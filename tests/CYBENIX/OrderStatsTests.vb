@@ -61,8 +61,9 @@ Partial Public Class TradingPaneTests
             Dim grid = ClientSession.Member(stats, "UltraGrid1")
             grid.DisplayLayout.Bands(0).SortedColumns.Add(grid.DisplayLayout.Bands(0).Columns("Symbol"), False, True)
             ClientSession.Pump(1)
-            Dim totals = Function(symbol As String) CType(grid.Rows, IEnumerable).Cast(Of Object).First(Function(r) r.Cells("Symbol").Value = symbol).ParentRow.Rows.SummaryValues
-            Assert.Equal({"Total Buy Qty = 300", "Total Buy Value = 2,463.0", "Total Sell Qty = 100"}, {totals("EMAAR")("Total Buy Qty").SummaryText, totals("EMAAR")("Total Buy Value").SummaryText, totals("FAB")("Total Sell Qty").SummaryText})
+            ' The values the grid shows in the group's footer (the stand-in's own, as the form's code reads none).
+            Dim total = Function(symbol As String, key As String) ClientSession.Member(ClientSession.Member(ClientSession.Member(CType(grid.Rows, IEnumerable).Cast(Of Object).First(Function(r) r.Cells("Symbol").Value = symbol).ParentRow, "Rows"), "SummaryValues").Item(key), "SummaryText")
+            Assert.Equal({"Total Buy Qty = 300", "Total Buy Value = 2,463.0", "Total Sell Qty = 100"}, {total("EMAAR", "Total Buy Qty"), total("EMAAR", "Total Buy Value"), total("FAB", "Total Sell Qty")})
             stats.Close()
         Finally
             CloseMainWindow()
