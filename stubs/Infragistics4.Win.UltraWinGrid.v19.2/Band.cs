@@ -384,6 +384,12 @@ namespace Infragistics.Win.UltraWinGrid
             column.IsGroupByColumn = true;
             (band.Host as UltraGrid)?.SortRows();
         }
+        /// <summary>Takes away the sorts by the columns the rows are not grouped by.</summary>
+        internal void ClearSorts()
+        {
+            foreach (var c in items.Where(c => !c.IsGroupByColumn)) c.SortIndicator = SortIndicator.None;
+            items.RemoveAll(c => !c.IsGroupByColumn);
+        }
         /// <summary>Sorts the grid's rows again by the sorted columns (the first of them).</summary>
         public void RefreshSort(bool regroup)
         {

@@ -165,16 +165,30 @@ namespace Infragistics.Win.UltraWinGrid
             return 0;
         }
 
-        /// <summary>While grouped, a header click sorts the rows within their groups by its column (or turns a group-by column's order over).</summary>
-        private bool SortInGroups(int columnIndex)
+        /// <summary>
+        /// A header click does what the header click action says (Select where none is set, SortMulti in the OutlookGroupBy view):
+        /// SortSingle and SortMulti sort the rows by its column alone, within their groups, and SortMulti with Shift (or Ctrl) held
+        /// after the columns sorted already; a sorted column's order is turned over. The External actions leave the sorting to the program.
+        /// </summary>
+        private void SortByHeader(int columnIndex)
         {
             var band = Band0;
             var column = band == null || columnIndex < 0 ? null : band.Columns.Find(Columns[columnIndex].Name);
-            if (column == null || !band.SortedColumns.Any(c => c.IsGroupByColumn)) return false;
+            var action = band == null || band.Override.HeaderClickAction == HeaderClickAction.Default ? DisplayLayout.Override.HeaderClickAction : band.Override.HeaderClickAction;
+            if (action == HeaderClickAction.Default) action = DisplayLayout.ViewStyleBand == ViewStyleBand.OutlookGroupBy ? HeaderClickAction.SortMulti : HeaderClickAction.Select;
+            if (column == null || action == HeaderClickAction.Select) return;
+            if (BeforeSortChange != null)
+            {
+                var args = new BeforeSortChangeEventArgs(band, band.SortedColumns);
+                BeforeSortChange(this, args);
+                if (args.Cancel) return;
+            }
             bool descending = band.SortedColumns.Contains(column) && column.SortIndicator == SortIndicator.Ascending;
+            bool multi = action == HeaderClickAction.SortMulti || action == HeaderClickAction.ExternalSortMulti;
+            if (!multi || (ModifierKeys & (Keys.Shift | Keys.Control)) == 0) band.SortedColumns.ClearSorts();
             if (column.IsGroupByColumn) band.SortedColumns.Add(column, descending, true);
-            else { band.SortedColumns.Add(column, descending); SortRows(); }
-            return true;
+            else { band.SortedColumns.Add(column, descending); if (action == HeaderClickAction.SortSingle || action == HeaderClickAction.SortMulti) SortRows(); }
+            AfterSortChange?.Invoke(this, new BandEventArgs(band));
         }
 
         /// <summary>A column header dragged from its place onto the shown group-by box groups the rows by its column.</summary>

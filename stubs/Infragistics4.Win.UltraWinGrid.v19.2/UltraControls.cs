@@ -274,18 +274,10 @@ namespace Infragistics.Win.UltraWinGrid
             SelectionDrag?.Invoke(this, new CancelEventArgs());
         }
 
-        /// <summary>A click on a column header sorts by it unless BeforeSortChange cancels (within the groups while grouped); a header dropped on the group-by box does not sort.</summary>
+        /// <summary>A click on a column header sorts by it as the header click action says (SortByHeader); a header dropped on the group-by box does not sort.</summary>
         protected override void OnColumnHeaderMouseClick(DataGridViewCellMouseEventArgs e)
         {
-            if (dropped) return;
-            if (BeforeSortChange != null && DisplayLayout.Bands.Count > 0)
-            {
-                var band = DisplayLayout.Bands[0];
-                var args = new BeforeSortChangeEventArgs(band, band.SortedColumns);
-                BeforeSortChange(this, args);
-                if (args.Cancel) return;
-            }
-            if (!SortInGroups(e.ColumnIndex)) base.OnColumnHeaderMouseClick(e);
+            if (!dropped) SortByHeader(e.ColumnIndex);
         }
 
         /// <summary>Raises BeforeColPosChanged and AfterColPosChanged for a column the user moved or sized.</summary>

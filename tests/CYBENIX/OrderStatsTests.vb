@@ -70,4 +70,41 @@ Partial Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: in Order Statistics grouped by MKT, a header click sorts each group's rows by the clicked column alone, also after
+    ' a click on another header (HeaderClickAction SortMulti): three filled EMAAR buys, shown by OrderID, then by Price.
+    <Fact>
+    Public Sub OrderStatisticsSortsByTheLastClickedHeader()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "OrderStatisticsSortsByTheLastClickedHeaderBody")
+    End Sub
+
+    Private Shared Sub OrderStatisticsSortsByTheLastClickedHeaderBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim placed As New List(Of Integer)
+            For Each quantityAndPrice In {"300&apiPrice=8.23", "100&apiPrice=8.21", "200&apiPrice=8.22"}
+                Dim answer As String = ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/PlaceOrderAPI.php?apiTickerId=101&apiOrderType=1&apiQuantity=" & quantityAndPrice, False, "", 0, "", "", "", 10000, False, False})
+                placed.Add(CInt(Val(answer.Split(":"c)(1))))
+            Next
+            PollOrders()
+            Invoke(frm, "ToolStripMenuItem14_Click", Nothing, EventArgs.Empty)
+            Dim stats = OpenForm("frmOrderStats")
+            ClientSession.Pump(1)
+            Dim grid = ClientSession.Member(stats, "UltraGrid1")
+            grid.DisplayLayout.Bands(0).SortedColumns.Add(grid.DisplayLayout.Bands(0).Columns("MKT"), False, True)
+            For Each key In {"OrderID", "Price"}
+                ' The user's click on the column's header, as the grid hears it.
+                Invoke(grid, "OnColumnHeaderMouseClick", New Windows.Forms.DataGridViewCellMouseEventArgs(grid.Columns(key).Index, -1, 5, 5, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 5, 5, 0)))
+            Next
+            Dim shown = CType(grid.Rows, IEnumerable).Cast(Of Object).Select(Function(r) CInt(r.Cells("OrderID").Value)).Where(Function(id) placed.Contains(id))
+            Assert.Equal({placed(1), placed(2), placed(0)}, shown)
+            stats.Close()
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
 End Class
