@@ -776,6 +776,19 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
 
+        /// <summary>
+        /// The combo raises its key events for every key, as the combo it stands for: Mono's ComboBox hands a key press straight
+        /// to its text box, raising none, while that box's autocomplete holds matches (an emptied box's Enter went unheard).
+        /// </summary>
+        protected override void WndProc(ref Message m)
+        {
+            var box = m.Msg == 0x100 || m.Msg == 0x101 ? textBox?.GetValue(this) as TextBox : null;
+            if (box != null && (bool)canNavigate.GetValue(box)) ProcessKeyEventArgs(ref m);
+            base.WndProc(ref m);
+        }
+        private static readonly System.Reflection.FieldInfo textBox = typeof(ComboBox).GetField("textbox_ctrl", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
+        private static readonly System.Reflection.PropertyInfo canNavigate = typeof(TextBox).GetProperty("CanNavigateAutoCompleteList", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
+
         public new object DataSource
         {
             get { return dataSource; }
