@@ -274,18 +274,10 @@ namespace Infragistics.Win.UltraWinGrid
             SelectionDrag?.Invoke(this, new CancelEventArgs());
         }
 
-        /// <summary>A click on a column header sorts by it unless BeforeSortChange cancels (within the groups while grouped); a header dropped on the group-by box does not sort.</summary>
+        /// <summary>A click on a column header sorts by it as the header click action says (SortByHeader); a header dropped on the group-by box does not sort.</summary>
         protected override void OnColumnHeaderMouseClick(DataGridViewCellMouseEventArgs e)
         {
-            if (dropped) return;
-            if (BeforeSortChange != null && DisplayLayout.Bands.Count > 0)
-            {
-                var band = DisplayLayout.Bands[0];
-                var args = new BeforeSortChangeEventArgs(band, band.SortedColumns);
-                BeforeSortChange(this, args);
-                if (args.Cancel) return;
-            }
-            if (!SortInGroups(e.ColumnIndex)) base.OnColumnHeaderMouseClick(e);
+            if (!dropped) SortByHeader(e.ColumnIndex);
         }
 
         /// <summary>Raises BeforeColPosChanged and AfterColPosChanged for a column the user moved or sized.</summary>
@@ -783,6 +775,19 @@ namespace Infragistics.Win.UltraWinGrid
                     : System.Windows.Forms.AutoCompleteMode.None;
             }
         }
+
+        /// <summary>
+        /// The combo raises its key events for every key, as the combo it stands for: Mono's ComboBox hands a key press straight
+        /// to its text box, raising none, while that box's autocomplete holds matches (an emptied box's Enter went unheard).
+        /// </summary>
+        protected override void WndProc(ref Message m)
+        {
+            var box = m.Msg == 0x100 || m.Msg == 0x101 ? textBox?.GetValue(this) as TextBox : null;
+            if (box != null && (bool)canNavigate.GetValue(box)) ProcessKeyEventArgs(ref m);
+            base.WndProc(ref m);
+        }
+        private static readonly System.Reflection.FieldInfo textBox = typeof(ComboBox).GetField("textbox_ctrl", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
+        private static readonly System.Reflection.PropertyInfo canNavigate = typeof(TextBox).GetProperty("CanNavigateAutoCompleteList", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
 
         public new object DataSource
         {
