@@ -32,8 +32,8 @@ Public Class CountSellCalculator
             Return
         End If
 
-        ' Any non-empty side other than BUY counts as a sell.
-        If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "BUY" Then
+        ' Any non-empty side other than BUY (شراء in an Arabic session) counts as a sell.
+        If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "BUY" OrElse hiddencellvalue.ToString = "شراء" Then
             Return
         Else
             total += row.GetCellValue("Quantity")
@@ -49,7 +49,7 @@ Public Class CountSellCalculator
 End Class
 
 ''' <summary>
-''' Buy counterpart of CountSellCalculator: any non-empty side other than SELL counts as a buy.
+''' Buy counterpart of CountSellCalculator: any non-empty side other than SELL (بيع in Arabic) counts as a buy.
 ''' </summary>
 Public Class CountBuyCalculator
     Implements ICustomSummaryCalculator
@@ -72,7 +72,7 @@ Public Class CountBuyCalculator
 
         ' The upper-cased value matches "Sell" only because Option Compare Text makes = ignore
         ' case. Under Option Compare Binary no row would be skipped here.
-        If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "Sell" Then
+        If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "Sell" OrElse hiddencellvalue.ToString = "بيع" Then
             Return
         Else
             total += row.GetCellValue("Quantity")
@@ -106,7 +106,7 @@ Public Class SellValueCalculator
             Return
         End If
 
-        If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "BUY" Then
+        If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "BUY" OrElse hiddencellvalue.ToString = "شراء" Then
             Return
         Else
             ' Val reads the leading number of the price text and ignores the rest, e.g. quantity
@@ -144,7 +144,7 @@ Public Class BuyValueCalculator
         End If
 
 
-        If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "Sell" Then
+        If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "Sell" OrElse hiddencellvalue.ToString = "بيع" Then
             Return
         Else
             total += row.GetCellValue("Quantity") * Val(row.GetCellValue("Price"))
@@ -184,7 +184,7 @@ Public Class SellAvgCalculator
         End If
 
 
-        If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "BUY" Then
+        If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "BUY" OrElse hiddencellvalue.ToString = "شراء" Then
             Return
         Else
             total += row.GetCellValue("Quantity") * Val(row.GetCellValue("Price"))
@@ -232,7 +232,7 @@ Public Class BuyAvgCalculator
 
         ' Like the check in CountBuyCalculator, this relies on Option Compare Text to match the
         ' upper-cased side.
-        If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "Sell" Then
+        If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "Sell" OrElse hiddencellvalue.ToString = "بيع" Then
             Return
         Else
             total += row.GetCellValue("Quantity") * Val(row.GetCellValue("Price"))
