@@ -440,8 +440,9 @@ Partial Public Class frmManagePOPUP
             End Try
 
             Try
-                ' An unparseable date in cell 1 makes CDate throw. The Catch then leaves the form
-                ' open without the order loaded.
+                ' Cell 1 holds the order's date as the orders list writes it (dd/MM/yy), read in that
+                ' form whatever the culture. An unparseable date throws, and the Catch then leaves the
+                ' form open without the order loaded.
                 InputForm2.ModifyOrder(Me.iGrid1.Selected.Rows(0).Cells("orderId").Value,
                                     Me.iGrid1.Selected.Rows(0).Cells(5).Value,
                                     Me.iGrid1.Selected.Rows(0).Cells(6).Value, price,
@@ -450,7 +451,7 @@ Partial Public Class frmManagePOPUP
                                     Me.iGrid1.Selected.Rows(0).Cells(2).Value,
                                     Me.iGrid1.Selected.Rows(0).Cells(26).Value,
                                     SubAsset,
-                                    ExistingStopPrice, CDate(Me.iGrid1.Selected.Rows(0).Cells(1).Value), ""
+                                    ExistingStopPrice, Date.ParseExact(Me.iGrid1.Selected.Rows(0).Cells(1).Value, {"dd/MM/yy HH:mm:ss", "dd/MM/yy"}, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None), ""
                                 )
             Catch
             End Try

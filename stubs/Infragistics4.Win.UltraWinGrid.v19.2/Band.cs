@@ -284,7 +284,7 @@ namespace Infragistics.Win.UltraWinGrid
         internal void CopyFrom(UltraGridColumn d)
         {
             hidden = d.hidden; width = d.width; Header.CopyFrom(d.Header); CellAppearance = d.CellAppearance; Format = d.Format;
-            CellActivation = d.CellActivation; Style = d.Style; Tag = d.Tag;
+            CellActivation = d.CellActivation; CellClickAction = d.CellClickAction; Style = d.Style; Tag = d.Tag;
         }
 
         private DataGridViewColumn View
