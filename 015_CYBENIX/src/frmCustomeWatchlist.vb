@@ -46,7 +46,7 @@ Public Class frmCustomeWatchlist
         grdSymbols.SelectionMode = DataGridViewSelectionMode.FullRowSelect
         grdSymbols.AutoGenerateColumns = False
         For Each c As String In {"SymbolAlias", "MktSym", "Description"}
-            grdSymbols.Columns.Add(New DataGridViewTextBoxColumn With {.DataPropertyName = c, .HeaderText = c, .Name = c, .Width = If(c = "Description", 180, 90)})
+            grdSymbols.Columns.Add(New DataGridViewTextBoxColumn With {.DataPropertyName = c, .HeaderText = If(c = "SymbolAlias", "Symbol", If(c = "MktSym", "Market", c)), .Name = c, .Width = If(c = "Description", 180, 90)})
         Next
         cmdRemove.Text = "Remove symbol"
         cmdRemove.SetBounds(220, 360, 110, 28)
