@@ -43,15 +43,18 @@ Partial Public Class frmNewMaster3
 #End Region
 
     ''' <summary>
-    ''' Each group below has its own Try so that a missing pane key or column leaves the other
-    ''' groups translated. Code sitting directly in the outer Try (the label at the top, the grid
-    ''' toggle, the NetPosGrid bands) is different: a failure there skips everything after it up to
-    ''' the menu item at the end.
+    ''' Each group below has its own Try so that a missing pane key, column or toolbar label (the
+    ''' buying power label at the top, which this toolbar lacks) leaves the other groups translated.
+    ''' Code sitting directly in the outer Try (the grid toggle, the NetPosGrid bands) is different:
+    ''' a failure there skips everything after it up to the menu item at the end.
     ''' </summary>
     Private Sub ChangeOthersLang()
         Try
-            TLM1mm.Items.Item("ToolStripLabel6").Text = "القـدرة الشـرائـية :"
-            TLM1mm.Items.Item("ToolStripLabel6").Font = New Font("Simplified Arabic", 9, FontStyle.Regular)
+            Try
+                TLM1mm.Items.Item("ToolStripLabel6").Text = "القـدرة الشـرائـية :"
+                TLM1mm.Items.Item("ToolStripLabel6").Font = New Font("Simplified Arabic", 9, FontStyle.Regular)
+            Catch ex As Exception
+            End Try
             tlFilter.Text = "مصفي شاشة التداول"
             tlFilter.Font = New Font("Simplified Arabic", 9, FontStyle.Regular)
             TLUserIDLabel.Text = "الحساب"
