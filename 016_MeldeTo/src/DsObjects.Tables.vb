@@ -1082,8 +1082,8 @@ Partial Public Class DsObjects
     Partial Public Class DtSecurity_TypesDataTable
         Inherits Global.System.Data.TypedTableBase(Of DtSecurity_TypesRow)
         Private columnSec_Type_id As Global.System.Data.DataColumn
+        Private columnquantityDecimals As Global.System.Data.DataColumn
         Private columnSec_Type_Desc As Global.System.Data.DataColumn
-        Private columnSec_Type_Desc_AR As Global.System.Data.DataColumn
         Public Sub New()
             MyBase.New
             Me.TableName = "DtSecurity_Types"
@@ -1125,9 +1125,9 @@ Partial Public Class DsObjects
                 Return CType(Me.Rows(index), DtSecurity_TypesRow)
             End Get
         End Property
-        Public Overloads Function AddDtSecurity_TypesRow(ByVal [Sec_Type_id] As String, ByVal [Sec_Type_Desc] As String, ByVal [Sec_Type_Desc_AR] As String) As DtSecurity_TypesRow
+        Public Overloads Function AddDtSecurity_TypesRow(ByVal [Sec_Type_id] As String, ByVal [quantityDecimals] As String, ByVal [Sec_Type_Desc] As String) As DtSecurity_TypesRow
             Dim rowDtSecurity_TypesRow As DtSecurity_TypesRow = CType(Me.NewRow, DtSecurity_TypesRow)
-            rowDtSecurity_TypesRow.ItemArray = New Object() {[Sec_Type_id], [Sec_Type_Desc], [Sec_Type_Desc_AR]}
+            rowDtSecurity_TypesRow.ItemArray = New Object() {[Sec_Type_id], [quantityDecimals], [Sec_Type_Desc]}
             Me.Rows.Add(rowDtSecurity_TypesRow)
             Return rowDtSecurity_TypesRow
         End Function
@@ -1141,16 +1141,16 @@ Partial Public Class DsObjects
         End Function
         Friend Sub InitVars()
             Me.columnSec_Type_id = MyBase.Columns("Sec_Type_id")
+            Me.columnquantityDecimals = MyBase.Columns("quantityDecimals")
             Me.columnSec_Type_Desc = MyBase.Columns("Sec_Type_Desc")
-            Me.columnSec_Type_Desc_AR = MyBase.Columns("Sec_Type_Desc_AR")
         End Sub
         Private Sub InitClass()
             Me.columnSec_Type_id = New Global.System.Data.DataColumn("Sec_Type_id", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnSec_Type_id)
+            Me.columnquantityDecimals = New Global.System.Data.DataColumn("quantityDecimals", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnquantityDecimals)
             Me.columnSec_Type_Desc = New Global.System.Data.DataColumn("Sec_Type_Desc", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnSec_Type_Desc)
-            Me.columnSec_Type_Desc_AR = New Global.System.Data.DataColumn("Sec_Type_Desc_AR", GetType(String), Nothing, Global.System.Data.MappingType.Element)
-            MyBase.Columns.Add(Me.columnSec_Type_Desc_AR)
         End Sub
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New DtSecurity_TypesRow(builder)

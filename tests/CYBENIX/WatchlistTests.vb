@@ -209,4 +209,38 @@ Public Class WatchlistTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: a market list's rows show their security type's name from the server's list (the sign-in's SecurityTypesAPI
+    ' -> DtSecurity_Types, read by WatchList2.ProcessWatchlistData).
+    <Fact>
+    Public Sub WatchlistRowShowsItsSecurityTypesName()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "WatchlistRowShowsItsSecurityTypesNameBody")
+    End Sub
+
+    Private Shared Sub WatchlistRowShowsItsSecurityTypesNameBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim host As New Windows.Forms.Form With {.Size = New Drawing.Size(1200, 500)} ' left open: the list's Disposed wants a main window
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
+            wl.MarketName = "DFM"
+            wl.MKTName = "DFM"
+            wl.Dock = Windows.Forms.DockStyle.Fill
+            host.Controls.Add(wl)
+            host.Show()
+            wl.GetType().GetMethod("PopulateWatchlistDataSet", ClientSession.Flags).Invoke(wl, Nothing)
+            Dim grid As Windows.Forms.DataGridView = wl.WlGrid
+            Dim until As DateTime = Now.AddSeconds(20)
+            While grid.Rows.Count < 5 AndAlso Now < until
+                Windows.Forms.Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+            Dim types = grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).ToDictionary(Function(r) CStr(r.Cells("TickerID").Value), Function(r) CStr(r.Cells("SecurityType").Value))
+            Assert.Equal("Equity", types("101")) ' EMAAR
+            Assert.Equal("Index", types("105")) ' DFMGI
+        Finally
+            server.Kill()
+        End Try
+    End Sub
 End Class
