@@ -108,7 +108,7 @@ Partial Public Class MasterAPIConnection
     End Sub
     ''' <summary>
     ''' Takes one client's balance/portfolio reply (doBL): its "Balance" table (or the third table of a
-    ''' three-table reply) becomes dtCash1 (and, one currency a line, the client's Balnce), its "position"
+    ''' three-table reply) becomes dtCash1 (and, its currencies on one line, the client's Balnce), its "position"
     ''' rows dtPort1, the client fullname; then
     ''' NameReady, Cashready and PortfolioReady are raised (ForcRaiseConsolData), as the consoles do
     ''' with the same reply. A reply that is not XML, or "-1", changes nothing.
@@ -136,7 +136,7 @@ Partial Public Class MasterAPIConnection
                 dp.AddDtNewPortfRow(ar.UserId, r(0), r(1), r(2), r(3), r(4), r(5), r(6), r(7), r(8), r(10), col(r, "subUserId"), If(col(r, "contractSize") = "", "1", col(r, "contractSize")), col(r, "reserved"), col(r, "available"), col(r, "custodianName"), col(r, "tickerId"), "", "", "", "", col(r, "BEP"), col(r, "LastBid"), col(r, "LastAsk"), col(r, "LastVolume"), col(r, "MarginPaid"), col(r, "UnrealizedPL"), col(r, "UnrealizedPLPercent"), col(r, "totalCost"), col(r, "DescriptionEN"), col(r, "PendingQuantity"), col(r, "actualCost"), col(r, "PendingQuantityBuy"), col(r, "PendingQuantitySell"), col(r, "AverageCostComm"))
             Next
         End If
-        ar.Balnce = String.Join(vbCrLf, dc.Select(Function(r) r.currencySymbol & " " & r.cashBalance))
+        ar.Balnce = String.Join("   ", dc.Select(Function(r) r.currencySymbol & " " & r.cashBalance))
         fullname = ar
         dtCash1 = dc
         dtPort1 = dp
