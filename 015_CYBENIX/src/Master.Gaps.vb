@@ -23,23 +23,28 @@ Partial Module Master
 
     ''' <summary>
     ''' Fills the look-up tables of the manage-orders filters: markets from MyMarkets, groups from
-    ''' AllGroups and brokers from BrokerNameVsID. Each table is refilled from scratch.
+    ''' AllGroups and brokers from BrokerNameVsID. A table is filled while it is empty: the boxes of
+    ''' the order windows already open are bound to it, and emptying it would raise their selection
+    ''' handlers, which set the filters of those windows again.
     ''' </summary>
     Public Sub initilize_Ds_For_Manage_Order()
         Try
             With objTickerAllForManageOrder
-                .DtMKT.Clear()
-                For Each m In MyMarkets.ToList
-                    .DtMKT.Rows.Add(CStr(m.MarketID), m.MarketSymbol, m.MarketSymbol)
-                Next
-                .Groups.Clear()
-                For Each g In AllGroups.ToList
-                    .Groups.Rows.Add(g.Id, g.Name)
-                Next
-                .DtBrokers.Clear()
-                For Each b In BrokerNameVsID.ToList
-                    .DtBrokers.Rows.Add(CStr(b.Value), b.Key)
-                Next
+                If .DtMKT.Rows.Count = 0 Then
+                    For Each m In MyMarkets.ToList
+                        .DtMKT.Rows.Add(CStr(m.MarketID), m.MarketSymbol, m.MarketSymbol)
+                    Next
+                End If
+                If .Groups.Rows.Count = 0 Then
+                    For Each g In AllGroups.ToList
+                        .Groups.Rows.Add(g.Id, g.Name)
+                    Next
+                End If
+                If .DtBrokers.Rows.Count = 0 Then
+                    For Each b In BrokerNameVsID.ToList
+                        .DtBrokers.Rows.Add(CStr(b.Value), b.Key)
+                    Next
+                End If
             End With
         Catch ex As Exception
             Logger("Master.initilize_Ds_For_Manage_Order", Now, ex.ToString)

@@ -118,4 +118,48 @@ Partial Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: opening the one-order window on two orders (the orders pane's double-click) leaves the rows of Manage Orders
+    ' (frmManageOrdr2009, bound to the same orders list) as they were, also when it filters them again.
+    <Fact>
+    Public Sub OneOrderWindowLeavesTheRowsOfManageOrders()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "OneOrderWindowLeavesTheRowsOfManageOrdersBody")
+    End Sub
+
+    Private Shared Sub OneOrderWindowLeavesTheRowsOfManageOrdersBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim manage As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
+            manage.Show()
+            Dim until = Now.AddSeconds(20)
+            While CBool(ClientSession.Member(manage, "isloading")) AndAlso Now < until   ' its Shown binds the orders
+                ClientSession.Pump(0.2)
+            End While
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(manage, "iGrid1")
+            Dim shown = Function() grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).Where(Function(r) r.Visible).Select(Function(r) CInt(Val(r.Cells("OrderID").Value))).ToArray
+            Dim before = shown()
+            Dim pane = ClientSession.Member(frm, "Igroup1")
+            For Each id In {5004, 5001}
+                SelectInPane(pane, PaneRow(frm, id))
+                Invoke(pane, "iGridgrouped_DoubleClickRow", Nothing, Nothing)
+                While Not Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Any(Function(f) f.Text.EndsWith(" - " & id)) AndAlso Now < until   ' the end of its Shown
+                    ClientSession.Pump(0.2)
+                End While
+            Next
+            Invoke(manage, "doFilter")   ' as each of its filter boxes does
+            Dim after = shown()
+            For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Where(Function(x) x.GetType().Name = "frmManagePOPUP").ToArray
+                f.Dispose()
+            Next
+            manage.Dispose()
+            Assert.Equal({5005, 5004, 5001}, before)
+            Assert.Equal(before, after)
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
 End Class
