@@ -48,8 +48,11 @@ Public Class ClientSession
     Public Shared ReadOnly Master As Type = App.GetType("CYBENIX.Master")
 
     ''' <summary>Stops the stand-in server after a test that made the main window itself: the next tests in this domain
-    ''' read orders from timestamp 0 without a main window.</summary>
+    ''' read orders from timestamp 0 without a main window. Its connection stops polling first, as when the main window
+    ''' closes: its timers would go on asking the next tests' servers for orders and hand them to their panes on pool threads.</summary>
     Public Shared Sub StopServerAndForgetMainWindow(server As Process)
+        Dim conn As Object = Master.GetField("objMasterAPIConnection").GetValue(Nothing)
+        If conn IsNot Nothing Then conn.ApplicationGoingOut()
         server.Kill()
         For Each kv In {New KeyValuePair(Of String, Object)("TimeStamp", "0"), New KeyValuePair(Of String, Object)("frm", Nothing), New KeyValuePair(Of String, Object)("objMasterAPIConnection", Nothing)}
             Master.GetField(kv.Key, Flags).SetValue(Nothing, kv.Value)
