@@ -137,11 +137,8 @@ Partial Public Class frmManagePOPUP
             ' runs.
             Master.initilize_Ds_For_Manage_Order()
             cmdCancelAll.Enabled = False
-            Dim marketFilter As Boolean = Master.NeedSPMkt
             combMarket.DataSource = Master.objTickerAllForManageOrder.DtMKT
             combMarket.DisplayMember = "MKTSym"
-            ' Binding raised SelectedIndexChanged, which set the market filter flag that Manage Orders filters by.
-            Master.NeedSPMkt = marketFilter
             cboGroupID.DataSource = Master.objTickerAllForManageOrder.Groups
             cboGroupID.DisplayMember = "GName"
             combPlacedBy.DataSource = Master.objTickerAllForManageOrder.DtBrokers

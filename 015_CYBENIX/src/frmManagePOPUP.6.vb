@@ -10,6 +10,22 @@ Partial Public Class frmManagePOPUP
     Inherits OwnTitleBar.Form1
 
 #Region "Declarations"
+    ' The window's own filter values, which its filter boxes set (as frmManagorderGrouped's); its doFilter filters by its order alone.
+    Public MOrderID As String = ""
+    Public NeedSpInv As Boolean = False
+    Public MInvId As String
+    Public NeedSpSymbol As Boolean = False
+    Public MSymbol As String
+    Public NeedSPMkt As Boolean = False
+    Public MMkt As String = ""
+    Public NeedPlacBy As Boolean = False
+    Public MPlaceBy As String
+    Public MRejected As Boolean = True
+    Public MCancelled As Boolean = True
+    Public MCompleted As Boolean = True
+    Public MPending As Boolean = True
+    Public MExpired As Boolean = True
+    Public MSuspended As Boolean = True
 #End Region
 
 #Region "MenuBar Routine"
