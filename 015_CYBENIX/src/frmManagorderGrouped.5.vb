@@ -449,6 +449,7 @@ Partial Public Class frmManagorderGrouped
         If Lang = 1 Then
             ApplyLocale("ar-JO")
             IgroupMaster.ChangeLang()
+            ext = "Ar"
 
         End If
     End Sub

@@ -257,10 +257,10 @@ Partial Public Class frmNewMaster3
         SaveSetting("CybenixTrader", "Options", "ShowDailyAndTotal", ShowDailyAndTotal.ToString)
         SaveSetting("CybenixTrader", "Options", "HideDailyShowTotal", HideDailyShowTotal.ToString)
         SaveSetting("CybenixTrader", "Options", "HideTotalShowDaily", HideTotalShowDaily.ToString)
-        ' Daily-only keeps tab 0 and hides tab 1. The two total handlers below do the opposite and
-        ' show both.
-        UltraTabControl1.Tabs(1).Visible = False
-        UltraTabControl1.Tabs(0).Visible = True
+        ' Daily-only hides tab 0 (the totals) and keeps tab 1 (the daily totals), as the saved option does
+        ' at sign-in. The total-only handler below does the opposite; the last one shows both.
+        UltraTabControl1.Tabs(0).Visible = False
+        UltraTabControl1.Tabs(1).Visible = True
     End Sub
 
     ''' <summary>
@@ -277,8 +277,8 @@ Partial Public Class frmNewMaster3
         SaveSetting("CybenixTrader", "Options", "ShowDailyAndTotal", ShowDailyAndTotal.ToString)
         SaveSetting("CybenixTrader", "Options", "HideDailyShowTotal", HideDailyShowTotal.ToString)
         SaveSetting("CybenixTrader", "Options", "HideTotalShowDaily", HideTotalShowDaily.ToString)
-        UltraTabControl1.Tabs(0).Visible = False
-        UltraTabControl1.Tabs(1).Visible = True
+        UltraTabControl1.Tabs(1).Visible = False
+        UltraTabControl1.Tabs(0).Visible = True
     End Sub
 
     ''' <summary>
