@@ -882,8 +882,10 @@ namespace Infragistics.Win.UltraWinGrid
             ValueChanged?.Invoke(this, EventArgs.Empty);
         }
 
+        /// <summary>Simulates what a user can do: a disabled combo takes no action but the closing of its list.</summary>
         public bool PerformAction(UltraComboAction action)
         {
+            if (!Enabled && action != UltraComboAction.CloseDropdown) return false;
             switch (action)
             {
                 case UltraComboAction.Dropdown: DroppedDown = true; return true;
