@@ -305,13 +305,22 @@ namespace Infragistics.Win.UltraWinGrid
             v.Visible = !hidden;
             v.HeaderText = Header.Caption;
             if (minWidth > 0) v.MinimumWidth = minWidth;
-            if (width > 0) v.Width = width;
+            if (width > 0) { v.FillWeight = width; v.Width = Math.Max(width, v.MinimumWidth); } // MinWidth limits the width, as the real grid's does
             if (Header.VisiblePosition >= 0 && Header.VisiblePosition < v.DataGridView.Columns.Count) v.DisplayIndex = Header.VisiblePosition;
             if (!string.IsNullOrEmpty(Format)) v.DefaultCellStyle.Format = Format;
             if (v is DataGridViewCheckBoxColumn) v.ReadOnly = true; // a click's toggling is left to the program (UltraGrid.OnMouseClick)
+            if (v.InheritedAutoSizeMode == DataGridViewAutoSizeColumnMode.Fill) v.DataGridView.PerformLayout(); // fits the columns again
         }
 
-        public void PerformAutoResize() { View?.DataGridView.AutoResizeColumn(View.Index); }
+        public void PerformAutoResize() { var v = View; if (v == null) return; v.DataGridView.AutoResizeColumn(v.Index); TakeViewWidth(); }
+        /// <summary>Keeps the width that the grid's column was sized to, which is its share where the columns fit the grid's width.</summary>
+        internal void TakeViewWidth()
+        {
+            var v = View;
+            if (v == null || !v.Visible) return;
+            width = v.Width; v.FillWeight = width;
+            if (v.InheritedAutoSizeMode == DataGridViewAutoSizeColumnMode.Fill) v.DataGridView.PerformLayout();
+        }
         public void PerformAutoResize(PerformAutoSizeType type) { PerformAutoResize(); }
     }
 

@@ -201,7 +201,9 @@ namespace Infragistics.Win.UltraWinGrid
         }
         private Appearance captionAppearance;
         public Appearance CaptionAppearance { get { return captionAppearance ?? (captionAppearance = new Appearance()); } set { captionAppearance = value; } }
-        public AutoFitStyle AutoFitStyle { get; set; }
+        private AutoFitStyle autoFitStyle;
+        /// <summary>ResizeAllColumns fits the visible columns to the grid's width, each in proportion to its set width.</summary>
+        public AutoFitStyle AutoFitStyle { get { return autoFitStyle; } set { autoFitStyle = value; Host?.LayoutChanged(); } }
         public UIElementBorderStyle BorderStyle { get; set; }
         public UIElementBorderStyle BorderStyleCaption { get; set; }
         public DefaultableBoolean CaptionVisible { get; set; }

@@ -571,7 +571,7 @@ namespace Infragistics.Win.UltraWinGrid
         PropertyDescriptorCollection IGridHost.ItemProperties { get { return Manager?.GetItemProperties(); } }
         IList IGridHost.List { get { return Manager?.List; } }
         DataGridView IGridHost.View { get { return this; } }
-        /// <summary>Shows the row appearances of the layout's override, then those of the band's, which the real grid puts over them.</summary>
+        /// <summary>Shows the row appearances of the layout's override, then those of the band's, which the real grid puts over them, and fits the columns to the width where AutoFitStyle asks.</summary>
         void IGridHost.LayoutChanged()
         {
             var bands = DisplayLayout.Bands;
@@ -586,8 +586,14 @@ namespace Infragistics.Win.UltraWinGrid
                 if (!o.SelectedRowAppearance.ForeColor.IsEmpty) DefaultCellStyle.SelectionForeColor = o.SelectedRowAppearance.ForeColor;
             }
             if (!DisplayLayout.Appearance.BackColor.IsEmpty) BackgroundColor = DisplayLayout.Appearance.BackColor;
+            var fit = DisplayLayout.AutoFitStyle == AutoFitStyle.ResizeAllColumns ? DataGridViewAutoSizeColumnsMode.Fill : DataGridViewAutoSizeColumnsMode.None;
+            if (AutoSizeColumnsMode != fit) { AutoSizeColumnsMode = fit; PerformLayout(); }
         }
-        void IGridHost.AutoResizeColumns() { AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells); }
+        void IGridHost.AutoResizeColumns()
+        {
+            AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells);
+            if (DisplayLayout.Bands.Count > 0) foreach (var c in DisplayLayout.Bands[0].Columns) c.TakeViewWidth();
+        }
 
         private UltraGridCell CellAt(int row, int col) { return Rows[row].Cells[Columns[col].Name]; }
 
