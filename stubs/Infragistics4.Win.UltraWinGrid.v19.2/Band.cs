@@ -190,9 +190,13 @@ namespace Infragistics.Win.UltraWinGrid
         public HeaderCheckBoxSynchronization CheckBoxSynchronization { get; set; }
         public UltraGridColumn Column { get { return column; } }
         public string ForceApplyResources { get; set; }
+        /// <summary>The state its check box shows (its own while kept in synch with no cells: CheckBoxSynchronization None); Checking while its column's cells are set from it.</summary>
+        internal CheckState CheckState;
+        internal bool Checking;
         internal ColumnHeader CopyFrom(ColumnHeader d)
         {
             caption = d.caption; visiblePosition = d.visiblePosition; Appearance = d.Appearance; Fixed = d.Fixed; ToolTipText = d.ToolTipText;
+            CheckBoxAlignment = d.CheckBoxAlignment; CheckBoxVisibility = d.CheckBoxVisibility; CheckBoxSynchronization = d.CheckBoxSynchronization;
             return this;
         }
     }
@@ -267,17 +271,26 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         /// <summary>Checks or clears the column's cells of the rows, as a click on its header check box would.</summary>
-        public void SetHeaderCheckedState(RowsCollection rows, bool check)
+        public void SetHeaderCheckedState(RowsCollection rows, bool check) { CheckRows(rows, check, false); }
+        /// <summary>Checks or clears the column's cells of the rows (of the shown ones alone, as a click on its header check box does); then the grid
+        /// shows the header's new state, once.</summary>
+        internal void CheckRows(RowsCollection rows, bool check, bool shownOnly)
         {
-            if (rows != null) foreach (var r in rows) if (r.Cells.Exists(Key)) r.Cells[Key].Value = check;
+            if (rows == null) return;
+            Header.Checking = true;
+            try { foreach (var r in rows) if (r.Cells.Exists(Key) && !(shownOnly && (r.Hidden || r.IsFilteredOut))) r.Cells[Key].Value = check; }
+            finally { Header.Checking = false; }
+            (Band?.Host as UltraGrid)?.ShowHeaderCheckState(this, check ? CheckState.Checked : CheckState.Unchecked);
         }
         public void SetHeaderCheckedState(RowsCollection rows, CheckState state) { SetHeaderCheckedState(rows, state == CheckState.Checked); }
-        /// <summary>Checked when every cell of the column in the rows is True, unchecked when none is, else indeterminate.</summary>
+        /// <summary>Checked when every shown row's cell of the column is True, unchecked when none is, else indeterminate; a header kept
+        /// in synch with no cells (CheckBoxSynchronization None) has a state of its own.</summary>
         public CheckState GetHeaderCheckedState(RowsCollection rows)
         {
+            if (Header.CheckBoxSynchronization == HeaderCheckBoxSynchronization.None) return Header.CheckState;
             if (rows == null) return CheckState.Unchecked;
             int on = 0, n = 0;
-            foreach (var r in rows) { if (!r.Cells.Exists(Key)) continue; n++; var v = r.Cells[Key].Value; if (v is bool && (bool)v) on++; }
+            foreach (var r in rows) { if (!r.Cells.Exists(Key) || r.Hidden || r.IsFilteredOut) continue; n++; var v = r.Cells[Key].Value; if (v is bool && (bool)v) on++; }
             return on == 0 ? CheckState.Unchecked : on == n ? CheckState.Checked : CheckState.Indeterminate;
         }
 

@@ -254,6 +254,7 @@ namespace Infragistics.Win.UltraWinGrid
                 pd.SetValue(Row.ListObject, v);
                 (Row.ListObject as IEditableObject)?.EndEdit();
                 if (!(Row.ListObject is DataRowView || Row.ListObject is INotifyPropertyChanged)) Refresh(); // an item that does not tell of its changes is shown again
+                (Row.Host as UltraGrid)?.HeaderCellChanged(pd.Name);
             }
         }
         public string Text { get { var v = Value; return v == null || v == DBNull.Value ? "" : Convert.ToString(v); } }

@@ -189,6 +189,8 @@ namespace Infragistics.Win.UltraWinGrid
             base.CurrentCellDirtyStateChanged += (s, e) => { if (IsCurrentCellDirty && CurrentCell != null) CellChange?.Invoke(this, new CellEventArgs(CellAt(CurrentCell.RowIndex, CurrentCell.ColumnIndex))); };
             base.RowEnter += (s, e) => { if (e.RowIndex >= 0 && e.RowIndex < Rows.Count) BeforeRowActivate?.Invoke(this, new RowEventArgs(Rows[e.RowIndex])); };
             base.CellValueChanged += (s, e) => { if (e.RowIndex >= 0) changedRow = e.RowIndex; };
+            base.CellValueChanged += (s, e) => { if (e.RowIndex >= 0 && e.ColumnIndex >= 0) HeaderCellChanged(Columns[e.ColumnIndex].Name); };
+            base.CellPainting += PaintHeaderCheckBox;
             base.RowValidated += (s, e) =>
             {
                 if (changedRow != e.RowIndex) return;
@@ -274,10 +276,77 @@ namespace Infragistics.Win.UltraWinGrid
             SelectionDrag?.Invoke(this, new CancelEventArgs());
         }
 
-        /// <summary>A click on a column header sorts by it as the header click action says (SortByHeader); a header dropped on the group-by box does not sort.</summary>
+        /// <summary>A click on a column header sorts by it as the header click action says (SortByHeader); a header dropped on the group-by box
+        /// does not sort, nor does a click on the header's check box.</summary>
         protected override void OnColumnHeaderMouseClick(DataGridViewCellMouseEventArgs e)
         {
-            if (!dropped) SortByHeader(e.ColumnIndex);
+            if (!dropped && !ClickHeaderCheckBox(e)) SortByHeader(e.ColumnIndex);
+        }
+
+        /// <summary>The column of a view column whose header shows its check box: a check box column whose header's CheckBoxVisibility is Always.</summary>
+        private UltraGridColumn HeaderCheckColumn(int viewColumn)
+        {
+            if (viewColumn < 0 || viewColumn >= Columns.Count || !(Columns[viewColumn] is DataGridViewCheckBoxColumn) || DisplayLayout.Bands.Count == 0) return null;
+            var column = DisplayLayout.Bands[0].Columns.Find(Columns[viewColumn].Name);
+            return column?.Header.CheckBoxVisibility == HeaderCheckBoxVisibility.Always ? column : null;
+        }
+
+        /// <summary>Where a header's check box sits in a header cell of that size: left of the caption, or as its CheckBoxAlignment says.</summary>
+        private static Rectangle HeaderCheckBox(UltraGridColumn column, Size cell)
+        {
+            const int side = 13;
+            var a = column.Header.CheckBoxAlignment;
+            int x = a == HeaderCheckBoxAlignment.Right ? cell.Width - side - 3 : a == HeaderCheckBoxAlignment.Center || a == HeaderCheckBoxAlignment.Top || a == HeaderCheckBoxAlignment.Bottom ? (cell.Width - side) / 2 : 3;
+            return new Rectangle(x, (cell.Height - side) / 2, side, side);
+        }
+
+        /// <summary>A left click on a header's check box ticks every shown row's cell of its column, or clears them when all are ticked; a header kept
+        /// in synch with no cells (CheckBoxSynchronization None) turns its own state over.</summary>
+        private bool ClickHeaderCheckBox(DataGridViewCellMouseEventArgs e)
+        {
+            var column = e.Button == MouseButtons.Left ? HeaderCheckColumn(e.ColumnIndex) : null;
+            if (column == null || !HeaderCheckBox(column, GetCellDisplayRectangle(e.ColumnIndex, -1, false).Size).Contains(e.X, e.Y)) return false;
+            bool check = column.GetHeaderCheckedState(Rows) != CheckState.Checked;
+            if (column.Header.CheckBoxSynchronization == HeaderCheckBoxSynchronization.None) ShowHeaderCheckState(column, check ? CheckState.Checked : CheckState.Unchecked);
+            else column.CheckRows(Rows, check, true);
+            return true;
+        }
+
+        /// <summary>A cell took a value, from the user or the code: where its column's header shows its check box, the header shows its new state.</summary>
+        internal void HeaderCellChanged(string key)
+        {
+            var column = Columns.Contains(key) ? HeaderCheckColumn(Columns[key].Index) : null;
+            if (column == null || column.Header.Checking) return;
+            if (OffThread) BeginInvoke(new Action<UltraGridColumn, CheckState>(ShowHeaderCheckState), column, column.Header.CheckState);
+            else ShowHeaderCheckState(column, column.Header.CheckState);
+        }
+
+        /// <summary>Shows the header check box's new state and raises AfterHeaderCheckStateChanged when it changed; the state of a header kept in synch
+        /// with its cells is that of the shown rows' cells, that of one kept in synch with none the state given.</summary>
+        internal void ShowHeaderCheckState(UltraGridColumn column, CheckState state)
+        {
+            if (!Columns.Contains(column.Key) || HeaderCheckColumn(Columns[column.Key].Index) != column) return;
+            if (column.Header.CheckBoxSynchronization != HeaderCheckBoxSynchronization.None) state = column.GetHeaderCheckedState(Rows);
+            if (state == column.Header.CheckState) return;
+            column.Header.CheckState = state;
+            InvalidateCell(Columns[column.Key].HeaderCell);
+            AfterHeaderCheckStateChanged?.Invoke(this, new AfterHeaderCheckStateChangedEventArgs(column, Rows));
+        }
+
+        /// <summary>A header that shows its check box draws it, in the state last shown, before its caption.</summary>
+        private void PaintHeaderCheckBox(object sender, DataGridViewCellPaintingEventArgs e)
+        {
+            var column = e.RowIndex == -1 ? HeaderCheckColumn(e.ColumnIndex) : null;
+            if (column == null) return;
+            e.Paint(e.ClipBounds, DataGridViewPaintParts.All & ~DataGridViewPaintParts.ContentForeground);
+            var box = HeaderCheckBox(column, e.CellBounds.Size);
+            box.Offset(e.CellBounds.Location);
+            var state = column.Header.CheckState;
+            ControlPaint.DrawCheckBox(e.Graphics, box, (state == CheckState.Unchecked ? ButtonState.Normal : ButtonState.Checked) | (state == CheckState.Indeterminate ? ButtonState.Inactive : 0));
+            var text = box.X - e.CellBounds.X < e.CellBounds.Width / 3 ? Rectangle.FromLTRB(box.Right + 2, e.CellBounds.Y, e.CellBounds.Right, e.CellBounds.Bottom)
+                : Rectangle.FromLTRB(e.CellBounds.X + 2, e.CellBounds.Y, box.X, e.CellBounds.Bottom);
+            TextRenderer.DrawText(e.Graphics, Convert.ToString(e.FormattedValue), e.CellStyle.Font, text, e.CellStyle.ForeColor, TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
+            e.Handled = true;
         }
 
         /// <summary>Raises BeforeColPosChanged and AfterColPosChanged for a column the user moved or sized.</summary>
@@ -360,8 +429,9 @@ namespace Infragistics.Win.UltraWinGrid
         public event ErrorEventHandler Error;
         public event CancelEventHandler SelectionDrag;
         public event BeforeRowInsertEventHandler BeforeRowInsert;
-        // The stand-in has no filter row, column regions, group-by row objects to initialise, header check boxes, row edit
-        // template or external summaries: these events are kept for their handlers and not raised.
+        public event AfterHeaderCheckStateChangedEventHandler AfterHeaderCheckStateChanged;
+        // The stand-in has no filter row, column regions, group-by row objects to initialise, row edit template or external
+        // summaries: these events are kept for their handlers and not raised.
         public event AfterRowFilterChangedEventHandler AfterRowFilterChanged;
         public event BeforeCustomRowFilterDialogEventHandler BeforeCustomRowFilterDialog;
         public event BeforeRowFilterDropDownPopulateEventHandler BeforeRowFilterDropDownPopulate;
@@ -369,7 +439,6 @@ namespace Infragistics.Win.UltraWinGrid
         public event ExternalSummaryValueEventHandler ExternalSummaryValueRequested;
         public event InitializeGroupByRowEventHandler InitializeGroupByRow;
         public event AfterGroupPosChangedEventHandler AfterGroupPosChanged;
-        public event AfterHeaderCheckStateChangedEventHandler AfterHeaderCheckStateChanged;
         public event AfterUltraGridPerformActionEventHandler AfterPerformAction;
         public event AfterRowEditTemplateClosedEventHandler AfterRowEditTemplateClosed;
 

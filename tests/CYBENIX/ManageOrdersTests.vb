@@ -64,4 +64,43 @@ Public Class ManageOrdersTests
             ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
         Next
     End Sub
+
+    ' Job: ticking two orders in the older Manage Orders window (Trade > Manage) enables Cancel All, which hands those
+    ' two orders to the cancel window.
+    <Fact>
+    Public Sub TickedOrdersAreHandedToCancelAll()
+        ClientSession.RunInCybenix(GetType(ManageOrdersTests), "TickedOrdersAreHandedToCancelAllBody")
+    End Sub
+
+    Private Shared Sub TickedOrdersAreHandedToCancelAllBody()
+        Dim saved = {"objMasterAPIConnection", "NeedSpSymbol", "NeedSPMkt"}.ToDictionary(Function(n) n, Function(n) ClientSession.Master.GetField(n, ClientSession.Flags).GetValue(Nothing))
+        Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
+        ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
+        For Each id In {31, 32, 33}
+            conn.OrderList.Add(New ZalriVio.Orders With {.OrderID = id, .Symbol = "DIB"})
+        Next
+        Dim form As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
+        form.Show()
+        ClientSession.Pump(1)
+        Dim grid As Windows.Forms.DataGridView = ClientSession.Member(form, "iGrid1")
+        For Each id In {31, 33}
+            ' The user's click on the order's check box, as the grid hears it.
+            Dim row = grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) CInt(r.Cells("OrderID").Value) = id)
+            Dim place = grid.GetCellDisplayRectangle(grid.Columns("Chk").Index, row.Index, False)
+            Dim click As New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, place.X + place.Width \ 2, place.Y + place.Height \ 2, 0)
+            For Each m In {"OnMouseDown", "OnMouseClick", "OnMouseUp"}
+                grid.GetType().GetMethod(m, ClientSession.Flags).Invoke(grid, New Object() {click})
+            Next
+        Next
+        Dim cancelAll As Windows.Forms.Button = ClientSession.Member(form, "cmdCancelAll")
+        Assert.True(cancelAll.Enabled)
+        cancelAll.PerformClick()
+        Dim dialog As Object = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Last(Function(f) f.GetType().Name = "frmDeletePendingOrders")
+        Assert.Equal({"31", "33"}, CStr(dialog.Orders).Split(","c).Where(Function(o) o <> "").OrderBy(Function(o) o).ToArray)
+        dialog.Dispose()
+        form.Dispose()
+        For Each kv In saved
+            ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
+        Next
+    End Sub
 End Class
