@@ -1,7 +1,7 @@
 // Stand-in for the row grouping and summaries of Infragistics.Win.UltraWinGrid (Infragistics4.Win.UltraWinGrid.v19.2):
 // UltraGridGroupByRow, SummaryValue, SummaryValuesCollection, and the part of UltraGrid that shows them. The grid's rows
 // stay the items of its list: grouped, they are put in the order of the group-by columns (a list that sorts itself is
-// sorted, the items of another are put in that order), and the grid paints each group's line above the group's first shown
+// sorted; the grid shows another through its own order of the list's items), and the grid paints each group's line above the group's first shown
 // row and the group's summary footer below its last one, in room those rows take in height. The summary footer of the
 // ungrouped rows is painted below the last row (kept in view where it is fixed), and the group-by box above the headers.
 using System;
@@ -122,7 +122,8 @@ namespace Infragistics.Win.UltraWinGrid
             return groupColumns.Length == 0 || row.Index < 0 ? null : GroupRow(row, groupColumns.Length);
         }
 
-        /// <summary>Puts the rows in the order of the band's sorted columns, the group-by ones first, keeping the active and selected rows on their items.</summary>
+        /// <summary>Puts the rows in the order of the band's sorted columns, the group-by ones first, keeping the active and selected rows on their items.
+        /// A list that does not sort itself stays as it is, for the other grids bound to it too: the grid shows its own order of the list's items.</summary>
         internal void SortRows()
         {
             var band = Band0;
@@ -132,24 +133,87 @@ namespace Infragistics.Win.UltraWinGrid
             var sorts = band.SortedColumns.Where(c => c.Property != null).Select(c => new ListSortDescription(c.Property,
                 c.SortIndicator == SortIndicator.Descending ? ListSortDirection.Descending : ListSortDirection.Ascending)).ToArray();
             var list = m.List;
-            if (sorts.Length == 0 || list.Count == 0) return;
+            if (sorts.Length == 0) return;
             var current = CurrentRow != null && m.Position >= 0 && m.Position < list.Count ? list[m.Position] : null;
             var chosen = SelectedRows.Cast<DataGridViewRow>().Select(r => r.Index < list.Count ? list[r.Index] : null).ToList();
             var view = list as IBindingListView;
             var sortable = list as IBindingList;
             if (view != null && view.SupportsAdvancedSorting) view.ApplySort(new ListSortDescriptionCollection(sorts));
             else if (sortable != null && sortable.SupportsSorting) sortable.ApplySort(sorts[0].PropertyDescriptor, sorts[0].SortDirection);
-            else if (!list.IsReadOnly)
+            else
             {
-                var sorted = list.Cast<object>().OrderBy(x => x, Comparer<object>.Create((x, y) => Compare(sorts, x, y))).ToList();
-                for (int i = 0; i < sorted.Count; i++) if (!ReferenceEquals(list[i], sorted[i])) list[i] = sorted[i];
-                m.Refresh();
+                var ordered = list as OrderedItems;
+                if (ordered == null)
+                {
+                    ordered = new OrderedItems(this, m);
+                    boundSource.SetValue(this, ordered);   // the view's rows show it from now on (made anew as it is sorted)
+                    boundMember.SetValue(this, "");
+                    ListenToList();
+                }
+                ordered.Sort((x, y) => Compare(sorts, x, y));
             }
+            m = Manager;
+            list = m.List;
             foreach (var r in Rows) { r.ShowAppearance(); r.Cells.ShowAppearances(); } // the grid's rows were made anew
             int at = current == null ? -1 : list.IndexOf(current);
             if (at >= 0) { m.Position = at; Rows[at].Activate(); }
             foreach (int i in chosen.Select(list.IndexOf)) if (i >= 0 && i < base.Rows.Count) base.Rows[i].Selected = true;
             Invalidate();
+        }
+        private static readonly System.Reflection.FieldInfo boundSource = typeof(DataGridView).GetField("dataSource", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
+        private static readonly System.Reflection.FieldInfo boundMember = typeof(DataGridView).GetField("dataMember", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
+
+        /// <summary>
+        /// The grid's own order of the items of a list that does not sort itself, as the real grid keeps its own sorted rows: the grid
+        /// shows this list, which follows the items that the bound list gains and loses (on the grid's thread, putting a new one in its
+        /// place by the order), and leaves that list, and other grids bound to it, as they are. Items put in or taken out through it go to the bound list.
+        /// </summary>
+        private class OrderedItems : BindingList<object>, ITypedList
+        {
+            private readonly UltraGrid grid;
+            private readonly CurrencyManager source;
+            private Comparison<object> order;
+            internal OrderedItems(UltraGrid grid, CurrencyManager source) { this.grid = grid; this.source = source; source.ListChanged += Follow; }
+
+            /// <summary>Puts the bound list's items in this order (items that compare equal keep theirs) and has the grid make its rows anew.</summary>
+            internal void Sort(Comparison<object> comparison)
+            {
+                order = comparison;
+                Items.Clear();
+                foreach (var x in source.List.Cast<object>().OrderBy(x => x, Comparer<object>.Create(comparison)).ToList()) Items.Add(x);
+                ResetBindings();
+            }
+
+            private void Follow(object sender, ListChangedEventArgs e)
+            {
+                if (grid.OffThread) { grid.BeginInvoke(new ListChangedEventHandler(Follow), sender, e); return; }
+                if (!ReferenceEquals(boundSource.GetValue(grid), this)) { source.ListChanged -= Follow; return; }   // the grid was bound anew meanwhile
+                if (e.ListChangedType == ListChangedType.Reset) { Sort(order); return; }
+                if (e.ListChangedType == ListChangedType.ItemChanged)
+                {
+                    int changed = e.NewIndex >= 0 && e.NewIndex < source.Count ? IndexOf(source.List[e.NewIndex]) : -1;
+                    if (changed >= 0) OnListChanged(new ListChangedEventArgs(ListChangedType.ItemChanged, changed));
+                    return;
+                }
+                var now = source.List.Cast<object>().ToList();
+                var kept = new HashSet<object>(now);
+                for (int i = Count - 1; i >= 0; i--) if (!kept.Contains(Items[i])) { Items.RemoveAt(i); OnListChanged(new ListChangedEventArgs(ListChangedType.ItemDeleted, i)); }
+                var had = new HashSet<object>(Items);
+                foreach (var x in now.Where(x => !had.Contains(x)))
+                {
+                    int at = 0;
+                    while (at < Count && order(Items[at], x) <= 0) at++;
+                    Items.Insert(at, x);
+                    OnListChanged(new ListChangedEventArgs(ListChangedType.ItemAdded, at));
+                }
+            }
+
+            private void Followed() { Follow(this, new ListChangedEventArgs(ListChangedType.ItemMoved, -1)); }
+            protected override void RemoveItem(int index) { source.List.Remove(Items[index]); Followed(); }
+            protected override void InsertItem(int index, object item) { source.List.Insert(Math.Min(index, source.Count), item); Followed(); }
+            protected override object AddNewCore() { var item = (source.List as IBindingList)?.AddNew(); Followed(); return item; }
+            public PropertyDescriptorCollection GetItemProperties(PropertyDescriptor[] listAccessors) { return source.GetItemProperties(); }
+            public string GetListName(PropertyDescriptor[] listAccessors) { return ""; }
         }
 
         private static int Compare(ListSortDescription[] sorts, object x, object y)

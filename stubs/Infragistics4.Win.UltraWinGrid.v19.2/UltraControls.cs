@@ -237,6 +237,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             var c = pressedCheck;
             pressedCheck = null;
+            dropped = DropOnGroupByBox(e);   // Mono's view raises the click, and with it the header click under the pointer, before the mouse-up
             base.OnMouseClick(e);
             if (c == null || e.Button != MouseButtons.Left || c.DataGridView != this || !Equals(c.Value, pressedValue)) return;
             var column = DisplayLayout.Bands.Count > 0 ? DisplayLayout.Bands[0].Columns.Find(c.OwningColumn.Name) : null;
@@ -493,7 +494,7 @@ namespace Infragistics.Win.UltraWinGrid
             get
             {
                 if (dataSource == null || BindingContext == null) return null;
-                try { return BindingContext[dataSource, dataMember] as CurrencyManager; } catch { return null; }
+                try { return BindingContext[base.DataSource, base.DataMember] as CurrencyManager; } catch { return null; }   // the list its rows show
             }
         }
         protected override void OnBindingContextChanged(EventArgs e) { base.OnBindingContextChanged(e); ListenToList(); }
@@ -501,8 +502,8 @@ namespace Infragistics.Win.UltraWinGrid
         private CurrencyManager listened;
 
         /// <summary>
-        /// A grid with column filters filters every row again when an item is added to, taken from or moved in its list, as the
-        /// real grid does (Mono's DataGridView raises no RowsAdded for an item added to its list, and a row's hidden state stays with its position).
+        /// A grid with column filters filters every row again when an item is added to, taken from or moved in its list, or the list is made anew, as the
+        /// real grid does (Mono's DataGridView raises no RowsAdded for an item added to its list, a row's hidden state stays with its position, and the rows made anew for a moved item or a reset are all shown).
         /// Mono's DataGridView takes a list change, and moves its current cell to the list's new position, on the thread that changed
         /// the list, while its own thread may be painting those rows (even a repaint asked from another thread frees the region of the
         /// back buffer that it paints with); the real grid takes a change made on another thread, so here the view adds, takes away,
@@ -565,7 +566,7 @@ namespace Infragistics.Win.UltraWinGrid
         }
         private void FilterOnListChange(object sender, ListChangedEventArgs e)
         {
-            if (e.ListChangedType != ListChangedType.ItemAdded && e.ListChangedType != ListChangedType.ItemDeleted && e.ListChangedType != ListChangedType.ItemMoved) return;
+            if (e.ListChangedType != ListChangedType.ItemAdded && e.ListChangedType != ListChangedType.ItemDeleted && e.ListChangedType != ListChangedType.ItemMoved && e.ListChangedType != ListChangedType.Reset) return;
             if (DisplayLayout.Bands.Count > 0 && DisplayLayout.Bands[0].ColumnFilters.Count > 0) ApplyFilters(false);
         }
         PropertyDescriptorCollection IGridHost.ItemProperties { get { return Manager?.GetItemProperties(); } }

@@ -162,4 +162,43 @@ Partial Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: a header click in Manage Orders filtered to a symbol orders that symbol's rows by the clicked column, the others
+    ' staying hidden, and leaves the rows of the one-order window, bound to the same orders list, as they were.
+    <Fact>
+    Public Sub HeaderClickSortsOnlyTheFilteredRowsOfItsWindow()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "HeaderClickSortsOnlyTheFilteredRowsOfItsWindowBody")
+    End Sub
+
+    Private Shared Sub HeaderClickSortsOnlyTheFilteredRowsOfItsWindowBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim manage As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
+            manage.Show()
+            Dim until = Now.AddSeconds(20)
+            While CBool(ClientSession.Member(manage, "isloading")) AndAlso Now < until   ' its Shown binds the orders
+                ClientSession.Pump(0.2)
+            End While
+            ClientSession.Member(manage, "cbSymbols").Text = "DIB"
+            Invoke(manage, "cbSymbols_RowSelected", Nothing, Nothing)
+            Dim popup = OpenOneOrderWindow(frm)
+            Dim ids = Function(f As Object, shownOnly As Boolean) CType(ClientSession.Member(f, "iGrid1"), Windows.Forms.DataGridView).Rows.Cast(Of Windows.Forms.DataGridViewRow).Where(Function(r) r.Visible OrElse Not shownOnly).Select(Function(r) CInt(Val(r.Cells("OrderID").Value))).ToArray
+            Dim before = ids(popup, False)
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(manage, "iGrid1")
+            Invoke(grid, "OnColumnHeaderMouseClick", New Windows.Forms.DataGridViewCellMouseEventArgs(grid.Columns("OrderID").Index, -1, 5, 5, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 5, 5, 0)))
+            ClientSession.Pump(1)
+            Dim shown = ids(manage, True)
+            Dim after = ids(popup, False)
+            popup.Dispose()
+            manage.Dispose()
+            Assert.Equal({5001, 5005}, shown)   ' DIB's orders, 5005 first before the click
+            Assert.Equal(before, after)
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
 End Class
