@@ -238,6 +238,8 @@ namespace Infragistics.Win.UltraWinGrid
         private bool hidden;
         /// <summary>A hidden cell shows no value.</summary>
         public bool Hidden { get { return hidden; } set { hidden = value; Refresh(); } }
+        private bool updating;
+        /// <summary>A new value set by the code raises BeforeCellUpdate, which may refuse it, and then AfterCellUpdate, as an edit by the user does.</summary>
         public object Value
         {
             get { return pd.GetValue(Row.ListObject); }
@@ -251,10 +253,18 @@ namespace Infragistics.Win.UltraWinGrid
                     else if (t != typeof(object)) v = Convert.ChangeType(v, t);
                 }
                 if (v == null && Row.ListObject is DataRowView) v = DBNull.Value;
+                if (updating) return;   // read-only while its BeforeCellUpdate runs
+                var grid = Equals(Value, v) ? null : Row.Host as UltraGrid;   // a value it holds already raises no update events
+                if (grid != null)
+                {
+                    updating = true;
+                    try { if (!grid.CellUpdating(this, v)) return; } finally { updating = false; }
+                }
                 pd.SetValue(Row.ListObject, v);
                 (Row.ListObject as IEditableObject)?.EndEdit();
                 if (!(Row.ListObject is DataRowView || Row.ListObject is INotifyPropertyChanged)) Refresh(); // an item that does not tell of its changes is shown again
                 (Row.Host as UltraGrid)?.HeaderCellChanged(pd.Name);
+                grid?.CellUpdated(this);
             }
         }
         public string Text { get { var v = Value; return v == null || v == DBNull.Value ? "" : Convert.ToString(v); } }

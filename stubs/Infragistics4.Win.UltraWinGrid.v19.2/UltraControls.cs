@@ -312,6 +312,16 @@ namespace Infragistics.Win.UltraWinGrid
             return true;
         }
 
+        /// <summary>Raises BeforeCellUpdate for a value the code gives a cell; false when a handler refuses it.</summary>
+        internal bool CellUpdating(UltraGridCell cell, object value)
+        {
+            if (BeforeCellUpdate == null) return true;
+            var args = new BeforeCellUpdateEventArgs(cell, value);
+            BeforeCellUpdate(this, args);
+            return !args.Cancel;
+        }
+        internal void CellUpdated(UltraGridCell cell) { AfterCellUpdate?.Invoke(this, new CellEventArgs(cell)); }
+
         /// <summary>A cell took a value, from the user or the code: where its column's header shows its check box, the header shows its new state.</summary>
         internal void HeaderCellChanged(string key)
         {
