@@ -107,9 +107,13 @@ Partial Public Class WatchList2
         GetTickersCashMap(listOfTickers)
     End Sub
 
-    ''' <summary>Every 2 s: puts the rows' template colours back (Reset_Cells) on the grid's thread.</summary>
+    ''' <summary>Every 2 s, on the grid's thread: puts the rows' template colours back (Reset_Cells) and those of the cells that a
+    ''' quote coloured (BeforeCellUpdate's queue: RestByClass), as LineWatchlist's timer task does.</summary>
     Private Sub RestCellsTimerCallback(ByVal state As Object)
-        If WlGrid.IsHandleCreated Then WlGrid.BeginInvoke(Sub() Reset_Cells())
+        If WlGrid.IsHandleCreated Then WlGrid.BeginInvoke(Sub()
+                                                              Reset_Cells()
+                                                              RestByClass()
+                                                          End Sub)
     End Sub
     ''' <summary>As LineWatchlist.addHandlers after addMarkets: fetches the current quotes of this list's tickers once (listOfTickers, ",id,id").</summary>
     Private Sub MakeLinks()
