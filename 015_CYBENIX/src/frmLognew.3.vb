@@ -219,6 +219,7 @@ Partial Public Class frmLognew
             ReadMktInsructions()
             ReadSecurityTypes()
             ReadMktOrderSource()
+            GetWebVersion()
             If Master.UserType = "broker" Then
                 ReadBrokerUsers()
             Else

@@ -172,6 +172,13 @@
                 Case "placeorderapi.php" : Return Text(PlaceOrder(q, u))
                 Case "placeordergroupapi.php" : Return Text(PlaceGroupOrder(q, u))
                 Case "modifyorderapi.php" : Return Text(ModifyOrder(q, u))
+                Case "modifymultiorderapi.php" ' Modify Selected: each order of orderCSV to newPrice; one <result> (order id, 1 or 0, message) each
+                    Dim sb As New StringBuilder("<results>")
+                    For Each id In Ids(q("orderCSV"))
+                        Dim msg = ModifyOrder(New Args From {{"orderId", id.ToString}, {"newPrice", q("newPrice")}}, u)
+                        Row(sb, "result", "orderId", id, "code", If(Done(msg), 1, 0), "message", If(Done(msg), Say("Successfully Modified", "تم التعديل بنجاح"), msg))
+                    Next
+                    Return Xml(sb.Append("</results>").ToString)
                 Case "changeorderstatusapi.php"
                     Return Text(String.Join(vbCrLf, Ids(q("orderId")).Select(Function(id) ChangeStatus(id, q("mode"), u).Value)))
                 Case "forcecancelorder.php" : Return Text(ChangeStatus(CInt(Val(q("orderId"))), "cancel", u).Value)

@@ -1,7 +1,7 @@
 ' Stand-in for the back end's web server: the XML-RPC login channel on /RPC/XML/general.php
 ' (NORVARELExtreme.authenticate, which sets the PHPSESSID cookie, and getGeneralSystemSettings), the /api
 ' pages (see Api.vb), which ask for that cookie and answer 403 "Error:Invalid Session" without it, the
-' version pages of the updater, the external-browser redirect, and every other web page as plain HTML that
+' version pages of the updater and the web server's own (/Component/version.php), the external-browser redirect, and every other web page as plain HTML that
 ' names the page and its query. Paths are matched without regard to case.
 Imports System.Xml
 
@@ -146,6 +146,11 @@ Imports System.Xml
             Dim sess = SessionOf(req)
 
             If lower = "/rpc/xml/general.php" Then Return XmlRpc(body, sess)
+            If lower = "/component/version.php" Then ' the web server's own version, "<name> v<version> © ...", read by Master.GetWebVersion
+                SyncLock S.Lock
+                    Return Api.Text("Trading Web v" & S.Setting("WebVersion") & " © stand-in")
+                End SyncLock
+            End If
             If name = "version.php" OrElse name = "brokerversion.php" Then
                 Dim prefix = If(name = "version.php", "Desktop", "BrokerDesktop")
                 SyncLock S.Lock
