@@ -159,13 +159,15 @@ Partial Public Class MasterAPIConnection
 
     ''' <summary>
     ''' Hands one order line to the main window's order grids (Igroup1, Igroup2, IgroupComp), which
-    ''' each keep their own grouped rows.
+    ''' each keep their own grouped rows. The orders poll runs on a pool thread: each grid's rows are
+    ''' changed on the grid's own thread, where they are painted.
     ''' </summary>
     Public Sub UpdateOrderStatusGrouped2(ByVal strDate As String, ByVal strCustomerID As String, ByVal strOrderID As String, ByVal strOrderExtension As String, ByVal strBuySell As String, ByVal strTickerID As String, ByVal strQty As String, ByVal strPrice As String, ByVal strMarketSymbol As String, ByVal strBrokerUser As String, ByVal strMarketOrderID As String, ByVal strMarketTicketID As String, ByVal strCompleted As String, ByVal strExpired As String, ByVal strRejected As String, ByVal strCancelled As String, ByVal strEditHistory As String, ByVal strCancellable As String, ByVal strResubmitable As String, ByVal strAutoManual As String, ByVal strFullName As String, ByVal subUserId As String, ByVal suspended As String, ByVal orginalQty As String, ByVal IDMASeesion As String, ByVal Custodian As String, ByVal currentTimeStamp As String, ByVal ExpiryID As String, ByVal alldata As String, ByVal OrderIsClose As String, ByVal DaysToExpire As String, ByVal StopPrice As String, ByVal isBasket As String, ByVal isModified As String, ByVal BatchNo As String, Optional ByVal IsRefreshing As String = "No")
         If Master.frm Is Nothing Then Exit Sub
         For Each g As Igroup In {Master.frm.Igroup1, Master.frm.Igroup2, Master.frm.IgroupComp}
             If g Is Nothing Then Continue For
-            g.UpdateOrderStatusGrouped2(strDate, strCustomerID, strOrderID, strOrderExtension, strBuySell, strTickerID, strQty, strPrice, strMarketSymbol, strBrokerUser, strMarketOrderID, strMarketTicketID, strCompleted, strExpired, strRejected, strCancelled, strEditHistory, strCancellable, strResubmitable, strAutoManual, strFullName, subUserId, suspended, orginalQty, IDMASeesion, Custodian, currentTimeStamp, ExpiryID, alldata, OrderIsClose, DaysToExpire, StopPrice, isBasket, isModified, BatchNo)
+            Dim update As Action = Sub() g.UpdateOrderStatusGrouped2(strDate, strCustomerID, strOrderID, strOrderExtension, strBuySell, strTickerID, strQty, strPrice, strMarketSymbol, strBrokerUser, strMarketOrderID, strMarketTicketID, strCompleted, strExpired, strRejected, strCancelled, strEditHistory, strCancellable, strResubmitable, strAutoManual, strFullName, subUserId, suspended, orginalQty, IDMASeesion, Custodian, currentTimeStamp, ExpiryID, alldata, OrderIsClose, DaysToExpire, StopPrice, isBasket, isModified, BatchNo)
+            If g.InvokeRequired Then g.Invoke(update) Else update()
         Next
     End Sub
 

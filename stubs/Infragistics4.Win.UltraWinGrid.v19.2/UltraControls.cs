@@ -552,15 +552,23 @@ namespace Infragistics.Win.UltraWinGrid
         }
         private object activeItem;
         private bool catchingUp;
+        /// <summary>The view takes its last rows away or adds rows at its end until it holds as many as the list, keeping where it is scrolled
+        /// to (the view scrolls to the row it makes current when it takes the current one away; the real grid keeps its view).</summary>
         private void CatchUp()
         {
             catchingUp = true;
+            int offset = VerticalScrollBar.Value;
             try
             {
                 for (int n = listened.Count, r = base.Rows.Count; r != n; r += r < n ? 1 : -1)
                     viewListChanged?.Invoke(this, new object[] { listened, new ListChangedEventArgs(r < n ? ListChangedType.ItemAdded : ListChangedType.ItemDeleted, r < n ? r : r - 1) });
             }
             finally { catchingUp = false; }
+            if (VerticalScrollBar.Value != offset && offset <= VerticalScrollBar.Maximum)
+            {
+                VerticalScrollBar.Value = offset;
+                viewScrolled?.Invoke(this, new object[] { this, new ScrollEventArgs(ScrollEventType.ThumbPosition, offset) });
+            }
             Invalidate();
         }
         private void FilterOnListChange(object sender, ListChangedEventArgs e)
@@ -674,7 +682,7 @@ namespace Infragistics.Win.UltraWinGrid
             return CurrentCell != null && CurrentCell.RowIndex == row;
         }
         public void UpdateData() { EndEdit(); Manager?.EndCurrentEdit(); }
-        /// <summary>As the list's changes, the suspended layout and the repaint are done on the grid's own thread (the program updates the orders grid on a pool thread).</summary>
+        /// <summary>As the list's changes, the suspended layout and the repaint are done on the grid's own thread (a program may update a grid on a pool thread).</summary>
         public void BeginUpdate() { if (OffThread) BeginInvoke(new Action(BeginUpdate)); else SuspendLayout(); }
         public void EndUpdate() { if (OffThread) BeginInvoke(new Action(EndUpdate)); else { ResumeLayout(); Invalidate(); } }
         public void EndUpdate(bool invalidate) { EndUpdate(); }
