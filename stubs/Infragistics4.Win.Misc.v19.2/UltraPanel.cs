@@ -48,7 +48,13 @@ namespace Infragistics.Win.Misc
         public UltraPopupControlContainer() { }
         public UltraPopupControlContainer(System.ComponentModel.IContainer container) { container?.Add(this); }
 
-        public Control PopupControl { get; set; }
+        private Control popupControl;
+        /// <summary>The control that Show shows in the pop-up window; it is kept out of sight where its form put it.</summary>
+        public Control PopupControl
+        {
+            get { return popupControl; }
+            set { popupControl = value; if (value != null) value.Visible = false; }
+        }
         /// <summary>Raised when the pop-up window closes.</summary>
         public event EventHandler Closed;
         public bool IsDisplayed { get { return dropDown != null && dropDown.Visible; } }
