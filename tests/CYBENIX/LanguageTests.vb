@@ -57,6 +57,7 @@ Public Class LanguageTests
         Dim server = ClientSession.StartServer(httpPort)
         Try
             ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            master.GetProperty("ZalriVioServerAliveTimer").GetValue(Nothing).Stop() ' the data server watch, as in LogoutTests
             dataFile = CStr(master.GetField("MyDataPath").GetValue(Nothing)) & "Language_setting.txt"   ' the login form sets the data folder
             Dim first = CInt(master.GetField("Lang").GetValue(Nothing))
             For Each expected In {1 - first, first}

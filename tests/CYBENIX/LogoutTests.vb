@@ -14,6 +14,10 @@ Public Class LogoutTests
         Try
             ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
             Dim master = ClientSession.Master
+            ' The domain outlives the session, as the program's process does not: the sign-in's data server watch (its server
+            ' ends at once here, with no CYBENIX process) would start it again every 3 s and replace Master.frmclient, also the
+            ' one a later test sets (DepthWindowTests). Stopped this early, a restart under way ends within this test.
+            master.GetProperty("ZalriVioServerAliveTimer").GetValue(Nothing).Stop()
             Dim field = Function(name As String) master.GetField(name, ClientSession.Flags)
             field("newServer").SetValue(Nothing, False) ' signed in again to the same server: its layout is kept
             Dim main As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
