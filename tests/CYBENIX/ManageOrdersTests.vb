@@ -44,12 +44,7 @@ Public Class ManageOrdersTests
     End Sub
 
     Private Shared Sub ManageOrdersFiltersOnThePickedSymbolBody()
-        Dim saved = {"objMasterAPIConnection", "NeedSpSymbol", "MSymbol"}.ToDictionary(Function(n) n, Function(n) ClientSession.Master.GetField(n, ClientSession.Flags).GetValue(Nothing))
-        Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
-        ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
-        For Each o In {"11|EMAAR", "12|DIB", "13|EMAAR"}
-            conn.OrderList.Add(New ZalriVio.Orders With {.OrderID = CInt(o.Split("|"c)(0)), .Symbol = o.Split("|"c)(1)})
-        Next
+        Dim saved = UseOrders({"NeedSpSymbol", "MSymbol"}, {"11|EMAAR", "12|DIB", "13|EMAAR"})
         Dim form As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
         form.GetType().GetMethod("DoGetDatainitially", ClientSession.Flags).Invoke(form, Nothing)
         form.GetType().GetField("isloading", ClientSession.Flags).SetValue(form, False)
@@ -59,10 +54,7 @@ Public Class ManageOrdersTests
         form.GetType().GetMethod("cbSymbols_RowSelected", ClientSession.Flags).Invoke(form, New Object() {Nothing, Nothing})
         Assert.Equal({"12"}, Shown(grid).ToArray)
         form.Dispose()
-        ' The next tests in this domain find the order state as it was.
-        For Each kv In saved
-            ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
-        Next
+        Restore(saved)
     End Sub
 
     ' Job: ticking two orders in the older Manage Orders window (Trade > Manage) enables Cancel All, which hands those
@@ -73,12 +65,7 @@ Public Class ManageOrdersTests
     End Sub
 
     Private Shared Sub TickedOrdersAreHandedToCancelAllBody()
-        Dim saved = {"objMasterAPIConnection", "NeedSpSymbol", "NeedSPMkt"}.ToDictionary(Function(n) n, Function(n) ClientSession.Master.GetField(n, ClientSession.Flags).GetValue(Nothing))
-        Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
-        ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
-        For Each id In {31, 32, 33}
-            conn.OrderList.Add(New ZalriVio.Orders With {.OrderID = id, .Symbol = "DIB"})
-        Next
+        Dim saved = UseOrders({"NeedSpSymbol", "NeedSPMkt"}, {"31|DIB", "32|DIB", "33|DIB"})
         Dim form As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
         form.Show()
         ClientSession.Pump(1)
@@ -99,6 +86,22 @@ Public Class ManageOrdersTests
         Assert.Equal({"31", "33"}, CStr(dialog.Orders).Split(","c).Where(Function(o) o <> "").OrderBy(Function(o) o).ToArray)
         dialog.Dispose()
         form.Dispose()
+        Restore(saved)
+    End Sub
+
+    ''' <summary>A connection of its own whose order list holds the orders ("id|symbol"); returns what it and the named
+    ''' Master fields were, for Restore, so the next tests in this domain find the order state as it was.</summary>
+    Private Shared Function UseOrders(fields As String(), orders As String()) As Dictionary(Of String, Object)
+        Dim saved = fields.Concat({"objMasterAPIConnection"}).ToDictionary(Function(n) n, Function(n) ClientSession.Master.GetField(n, ClientSession.Flags).GetValue(Nothing))
+        Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
+        ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
+        For Each o In orders
+            conn.OrderList.Add(New ZalriVio.Orders With {.OrderID = CInt(o.Split("|"c)(0)), .Symbol = o.Split("|"c)(1)})
+        Next
+        Return saved
+    End Function
+
+    Private Shared Sub Restore(saved As Dictionary(Of String, Object))
         For Each kv In saved
             ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
         Next

@@ -119,6 +119,17 @@ Partial Public Class TradingPaneTests
         End Try
     End Sub
 
+    ''' <summary>Trade > Manage (frmManageOrdr2009) shown, once its Shown has bound the orders.</summary>
+    Private Shared Function OpenManageOrders() As Windows.Forms.Form
+        Dim manage As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
+        manage.Show()
+        Dim until = Now.AddSeconds(20)
+        While CBool(ClientSession.Member(manage, "isloading")) AndAlso Now < until
+            ClientSession.Pump(0.2)
+        End While
+        Return manage
+    End Function
+
     ' Job: opening the one-order window on two orders (the orders pane's double-click) leaves the rows of Manage Orders
     ' (frmManageOrdr2009, bound to the same orders list) as they were, also when it filters them again.
     <Fact>
@@ -132,12 +143,8 @@ Partial Public Class TradingPaneTests
         Try
             Dim frm = OpenMainWindow(httpPort)
             PollOrders()
-            Dim manage As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
-            manage.Show()
+            Dim manage = OpenManageOrders()
             Dim until = Now.AddSeconds(20)
-            While CBool(ClientSession.Member(manage, "isloading")) AndAlso Now < until   ' its Shown binds the orders
-                ClientSession.Pump(0.2)
-            End While
             Dim grid As Windows.Forms.DataGridView = ClientSession.Member(manage, "iGrid1")
             Dim shown = Function() grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).Where(Function(r) r.Visible).Select(Function(r) CInt(Val(r.Cells("OrderID").Value))).ToArray
             Dim before = shown()
@@ -176,12 +183,7 @@ Partial Public Class TradingPaneTests
         Try
             Dim frm = OpenMainWindow(httpPort)
             PollOrders()
-            Dim manage As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
-            manage.Show()
-            Dim until = Now.AddSeconds(20)
-            While CBool(ClientSession.Member(manage, "isloading")) AndAlso Now < until   ' its Shown binds the orders
-                ClientSession.Pump(0.2)
-            End While
+            Dim manage = OpenManageOrders()
             ClientSession.Member(manage, "cbSymbols").Text = "DIB"
             Invoke(manage, "cbSymbols_RowSelected", Nothing, Nothing)
             Dim popup = OpenOneOrderWindow(frm)
