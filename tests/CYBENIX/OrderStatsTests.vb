@@ -55,11 +55,8 @@ Partial Public Class TradingPaneTests
                 ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/PlaceOrderAPI.php?apiTickerId=" & order, False, "", 0, "", "", "", 10000, False, False})
             Next
             PollOrders()
-            Invoke(frm, "ToolStripMenuItem14_Click", Nothing, EventArgs.Empty)
-            Dim stats = OpenForm("frmOrderStats")
-            ClientSession.Pump(1)
+            Dim stats = OpenOrderStatsGroupedBy(frm, "Symbol")
             Dim grid = ClientSession.Member(stats, "UltraGrid1")
-            grid.DisplayLayout.Bands(0).SortedColumns.Add(grid.DisplayLayout.Bands(0).Columns("Symbol"), False, True)
             ClientSession.Pump(1)
             ' The values the grid shows in the group's footer (the stand-in's own, as the form's code reads none).
             Dim total = Function(symbol As String, key As String) ClientSession.Member(ClientSession.Member(ClientSession.Member(CType(grid.Rows, IEnumerable).Cast(Of Object).First(Function(r) r.Cells("Symbol").Value = symbol).ParentRow, "Rows"), "SummaryValues").Item(key), "SummaryText")
@@ -90,11 +87,8 @@ Partial Public Class TradingPaneTests
                 placed.Add(CInt(Val(answer.Split(":"c)(1))))
             Next
             PollOrders()
-            Invoke(frm, "ToolStripMenuItem14_Click", Nothing, EventArgs.Empty)
-            Dim stats = OpenForm("frmOrderStats")
-            ClientSession.Pump(1)
+            Dim stats = OpenOrderStatsGroupedBy(frm, "MKT")
             Dim grid = ClientSession.Member(stats, "UltraGrid1")
-            grid.DisplayLayout.Bands(0).SortedColumns.Add(grid.DisplayLayout.Bands(0).Columns("MKT"), False, True)
             For Each key In {"OrderID", "Price"}
                 ' The user's click on the column's header, as the grid hears it.
                 Invoke(grid, "OnColumnHeaderMouseClick", New Windows.Forms.DataGridViewCellMouseEventArgs(grid.Columns(key).Index, -1, 5, 5, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 5, 5, 0)))
@@ -107,4 +101,14 @@ Partial Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ''' <summary>Trade > Order Statistics opened from the main window, its rows grouped by the column.</summary>
+    Private Shared Function OpenOrderStatsGroupedBy(frm As Object, column As String) As Object
+        Invoke(frm, "ToolStripMenuItem14_Click", Nothing, EventArgs.Empty)
+        Dim stats = OpenForm("frmOrderStats")
+        ClientSession.Pump(1)
+        Dim grid = ClientSession.Member(stats, "UltraGrid1")
+        grid.DisplayLayout.Bands(0).SortedColumns.Add(grid.DisplayLayout.Bands(0).Columns(column), False, True)
+        Return stats
+    End Function
 End Class

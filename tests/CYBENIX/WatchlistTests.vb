@@ -56,13 +56,7 @@ Public Class WatchlistTests
             ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, main)
             ClientSession.Member(main, "WatchList1").MarketName = "My Web Watchlist" ' the docked list, as the main window's load names it
 
-            Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
-            wl.MarketName = "DFM"
-            wl.MKTName = "DFM"
-            wl.Dock = Windows.Forms.DockStyle.Fill
-            host.Controls.Add(wl)
-            host.Show()
-            wl.GetType().GetMethod("PopulateWatchlistDataSet", ClientSession.Flags).Invoke(wl, Nothing)
+            Dim wl = ShowDfmWatchlist(host)
             ClientSession.Pump(2)
             Dim grid As Windows.Forms.DataGridView = wl.WlGrid
             Dim row = grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) CStr(r.Cells(17).Value) = "104")
@@ -223,13 +217,7 @@ Public Class WatchlistTests
         Dim host As New Windows.Forms.Form With {.Size = New Drawing.Size(1200, 500)} ' left open: the list's Disposed wants a main window
         Try
             ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
-            Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
-            wl.MarketName = "DFM"
-            wl.MKTName = "DFM"
-            wl.Dock = Windows.Forms.DockStyle.Fill
-            host.Controls.Add(wl)
-            host.Show()
-            wl.GetType().GetMethod("PopulateWatchlistDataSet", ClientSession.Flags).Invoke(wl, Nothing)
+            Dim wl = ShowDfmWatchlist(host)
             Dim grid As Windows.Forms.DataGridView = wl.WlGrid
             Dim until As DateTime = Now.AddSeconds(20)
             While grid.Rows.Count < 5 AndAlso Now < until
@@ -243,4 +231,16 @@ Public Class WatchlistTests
             server.Kill()
         End Try
     End Sub
+
+    ''' <summary>The DFM market watchlist (WatchList2) filling the host window, its rows asked for.</summary>
+    Private Shared Function ShowDfmWatchlist(host As Windows.Forms.Form) As Object
+        Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
+        wl.MarketName = "DFM"
+        wl.MKTName = "DFM"
+        wl.Dock = Windows.Forms.DockStyle.Fill
+        host.Controls.Add(wl)
+        host.Show()
+        wl.GetType().GetMethod("PopulateWatchlistDataSet", ClientSession.Flags).Invoke(wl, Nothing)
+        Return wl
+    End Function
 End Class
