@@ -91,6 +91,13 @@ Public Class DepthWindowTests
         Dim client As New RemotingEvents.Client.Form1 With {.MyserverPort = port}
         Try
             client.Connect()
+            ' A sign-in made earlier in this domain left its data server watch running (LogoutTests stops its own): each of its
+            ' restarts replaces Master.frmclient, so it is stopped and a restart under way given the time to end.
+            Dim watch = cMaster.GetProperty("ZalriVioServerAliveTimer").GetValue(Nothing)
+            If watch IsNot Nothing AndAlso watch.Enabled Then
+                watch.Stop()
+                Threading.Thread.Sleep(3000)
+            End If
             cMaster.GetProperty("frmclient").SetValue(Nothing, client)
             Meldeto.SetData("port", port.ToString)
             TestDomain.Run(Meldeto, GetType(DepthWindowTests), "OpenWindowBody")
