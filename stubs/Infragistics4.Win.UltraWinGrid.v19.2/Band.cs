@@ -39,15 +39,18 @@ namespace Infragistics.Win.UltraWinGrid
         public bool GroupHeadersVisible { get; set; } = true;
         public RowLayoutsCollection RowLayouts { get; } = new RowLayoutsCollection();
 
-        /// <summary>Adds a new item to the bound list and gives its row.</summary>
+        /// <summary>Adds a new item to the bound list and gives its row, initialised once it is made (InitializeRow).</summary>
         public UltraGridRow AddNew()
         {
             var list = Host?.List as IBindingList;
             if (list == null) return null;
             var grid = Host as UltraGrid;
             if (grid != null && !grid.AllowsInsert(this)) return null;
-            var item = list is DataView view ? AddTo(view) : list.AddNew();
-            return ((UltraGrid)Host).Rows.For(item);
+            object item = null;
+            grid.Quietly(() => item = list is DataView view ? AddTo(view) : list.AddNew());
+            var row = grid.Rows.For(item);
+            grid.RaiseInitializeRow(row);
+            return row;
         }
 
         /// <summary>

@@ -366,11 +366,17 @@ namespace Infragistics.Win.UltraWinGrid
         public void Refresh(RefreshRow action, bool recursive, bool fireInitializeRow) { Refresh(action); }
         public void ExpandAll(bool recursive) { }
 
-        /// <summary>Moves a row to another place in the bound list; a data table's row is put back in at that place.</summary>
+        /// <summary>Moves a row to another place in the bound list; a data table's row is put back in at that place. The row stays the same
+        /// row (no InitializeRow), and one moved where it is stays as it is.</summary>
         public void Move(UltraGridRow row, int index)
         {
             var list = host.List;
-            if (list == null || row == null) return;
+            if (list == null || row == null || row.Index == index) return;
+            var grid = host as UltraGrid;
+            if (grid != null) grid.Quietly(() => MoveItem(list, row, index)); else MoveItem(list, row, index);
+        }
+        private void MoveItem(IList list, UltraGridRow row, int index)
+        {
             rows.Remove(row.ListObject);
             var view = row.ListObject as DataRowView;
             if (view != null)

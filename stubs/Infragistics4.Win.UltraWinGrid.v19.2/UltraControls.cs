@@ -458,6 +458,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             if (e.RowIndex < 0 || e.ColumnIndex < 0 || e.RowIndex >= Rows.Count) return;
             var cell = Rows[e.RowIndex].Cells.Created(Columns[e.ColumnIndex].Name);
+            if (cell != null && cell.Hidden) return;   // a hidden cell shows neither its value nor its editor's buttons
             var editor = (cell?.EditorComponent as IProvidesEmbeddableEditor)?.Editor ?? cell?.Editor as EmbeddableEditorBase;
             var column = editor != null || DisplayLayout.Bands.Count == 0 ? null : DisplayLayout.Bands[0].Columns.Find(Columns[e.ColumnIndex].Name);
             var shared = (column?.EditorComponent as IProvidesEmbeddableEditor)?.Editor ?? column?.Editor as EmbeddableEditorBase;
@@ -609,13 +610,33 @@ namespace Infragistics.Win.UltraWinGrid
         {
             get { Control c = this; while (c != null && !c.IsHandleCreated) c = c.Parent; return c != null && c.InvokeRequired; }
         }
-        private void OnListChange(object sender, ListChangedEventArgs e)
+        private void OnListChange(object sender, ListChangedEventArgs e) { OnListChange(sender, e, ChangedItem(sender, e)); }
+        private void OnListChange(object sender, ListChangedEventArgs e, object item)
         {
-            if (OffThread) { BeginInvoke(new ListChangedEventHandler(OnListChange), sender, e); return; }
+            if (OffThread) { BeginInvoke(new Action<object, ListChangedEventArgs, object>(OnListChange), sender, e, item); return; }
             if (sender != listened) return;   // the grid let go of that list meanwhile
             if (e.ListChangedType == ListChangedType.ItemAdded || e.ListChangedType == ListChangedType.ItemDeleted) CatchUp();
             else viewListChanged?.Invoke(this, new[] { sender, e });
             FilterOnListChange(sender, e);
+            if (item != null && listened.List.Contains(item)) RaiseInitializeRow(Rows.For(item));
+        }
+        /// <summary>The item added to the list, or one of whose values changed, taken at the change (the grid's thread hears of it later).</summary>
+        private object ChangedItem(object sender, ListChangedEventArgs e)
+        {
+            var list = InitializeRow == null || (e.ListChangedType != ListChangedType.ItemAdded && e.ListChangedType != ListChangedType.ItemChanged) ? null : (sender as CurrencyManager)?.List;
+            return list != null && e.NewIndex >= 0 && e.NewIndex < list.Count ? list[e.NewIndex] : null;
+        }
+        private bool initializingRows;
+        /// <summary>
+        /// Raises InitializeRow as the real grid: once for each row made, and again for each value of a row that changes; not again for
+        /// the values that its handler sets, nor for a row moved (a list item the stand-in takes out and puts back).
+        /// </summary>
+        internal void RaiseInitializeRow(UltraGridRow row) { if (InitializeRow != null && !initializingRows) Quietly(() => InitializeRow?.Invoke(this, new InitializeRowEventArgs(row))); }
+        internal void Quietly(Action change)
+        {
+            bool was = initializingRows;
+            initializingRows = true;
+            try { change(); } finally { initializingRows = was; }
         }
         /// <summary>The current row follows the list's position without scrolling the grid, as the real grid keeps its view when items put in
         /// or taken out above the current row move it (a row made current through the grid, by the user or the code, is scrolled into view by the view itself).
@@ -692,7 +713,7 @@ namespace Infragistics.Win.UltraWinGrid
             foreach (var c in DisplayLayout.Bands[0].Columns) c.Show();
             ((IGridHost)this).LayoutChanged();
             InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
-            if (InitializeRow != null) foreach (var r in Rows) InitializeRow?.Invoke(this, new InitializeRowEventArgs(r)); // a handler may detach itself on the way
+            if (InitializeRow != null) foreach (var r in Rows) RaiseInitializeRow(r); // a handler may detach itself on the way
             ApplyFilters();
         }
 

@@ -286,6 +286,38 @@ Public Class TradingPaneTests
         End Try
     End Sub
 
+    ' Job: an order that reaches the orders pane after sign-in gets its cancel button in the Action column (Igroup's
+    ' InitializeRow, raised as its row is made and as its values change), and loses it once a poll shows it cancelled.
+    <Fact>
+    Public Sub NewOrderGetsItsCancelButtonAndLosesItWhenCancelled()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "NewOrderGetsItsCancelButtonAndLosesItWhenCancelledBody")
+    End Sub
+
+    Private Shared Sub NewOrderGetsItsCancelButtonAndLosesItWhenCancelledBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim placed As String = ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/PlaceOrderAPI.php?apiTickerId=102&apiOrderType=1&apiQuantity=100&apiPrice=5.41", False, "", 0, "", "", "", 10000, False, False})
+            Dim orderId = CInt(Val(placed.Split(":"c)(1)))
+            PollOrders()
+            Dim action = PaneRow(frm, orderId).Cells("Action")
+            Assert.False(action.Hidden)
+            Assert.NotNull(action.Editor)
+            Assert.Equal("Cancel", action.Editor.ButtonsRight(0).Key)
+
+            Dim pane = ClientSession.Member(frm, "Igroup1")
+            SelectInPane(pane, PaneRow(frm, orderId))
+            ClientSession.AnsweringYes(Sub() Invoke(pane, "CancelOrderToolStripMenuItem_Click", Nothing, EventArgs.Empty))
+            PollOrders()
+            Assert.True(PaneRow(frm, orderId).Cells("Action").Hidden)
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: an order cancelled from the orders pane is resubmitted from it: Resubmit opens the classic console on
     ' the order's client, symbol, quantity and price, and the console shows the symbol's quotes, which it asks
     ' for on another thread (its ",<ticker id>" list).
