@@ -193,6 +193,7 @@ Partial Public Class frmConsol
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Me.Close()
     End Sub
 
     Private Sub txtqty_KeyPress1(sender As Object, e As KeyPressEventArgs) Handles txtqty.KeyPress
