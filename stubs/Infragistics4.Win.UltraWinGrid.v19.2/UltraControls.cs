@@ -453,7 +453,7 @@ namespace Infragistics.Win.UltraWinGrid
         public event AfterUltraGridPerformActionEventHandler AfterPerformAction;
         public event AfterRowEditTemplateClosedEventHandler AfterRowEditTemplateClosed;
 
-        /// <summary>A cell whose editor component draws itself (a progress bar) is drawn by it; a cell without one, by its column's, with the cell's value.</summary>
+        /// <summary>A cell whose editor component draws itself (a progress bar, editor buttons) is drawn by it; a cell without one, by its column's, with the cell's value.</summary>
         private void PaintEditorComponent(object sender, DataGridViewCellPaintingEventArgs e)
         {
             if (e.RowIndex < 0 || e.ColumnIndex < 0 || e.RowIndex >= Rows.Count) return;
@@ -465,6 +465,9 @@ namespace Infragistics.Win.UltraWinGrid
             e.PaintBackground(e.CellBounds, false);
             var bounds = new Rectangle(e.CellBounds.X, e.CellBounds.Y + e.CellStyle.Padding.Top, e.CellBounds.Width, e.CellBounds.Height - e.CellStyle.Padding.Vertical); // within the room of group lines and footers
             if (editor != null ? editor.PaintCell(e.Graphics, bounds, e.CellStyle.Font) : shared.PaintCell(e.Graphics, bounds, e.CellStyle.Font, e.Value)) e.Handled = true;
+            if (e.Handled && (editor ?? shared) is EditorWithText text) // the text has the room beside the buttons, in the cell's alignment
+                TextRenderer.DrawText(e.Graphics, Convert.ToString(e.FormattedValue), e.CellStyle.Font, text.TextRect(bounds), e.CellStyle.ForeColor, TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis
+                    | (e.CellStyle.Alignment.ToString().EndsWith("Right") ? TextFormatFlags.Right : e.CellStyle.Alignment.ToString().EndsWith("Center") ? TextFormatFlags.HorizontalCenter : TextFormatFlags.Left));
         }
 
         /// <summary>A column's value-based appearances colour the cells whose value meets their conditions.</summary>

@@ -76,10 +76,21 @@ namespace Infragistics.Win
             }
         }
 
-        /// <summary>Draws the enabled buttons (their image, or their key's first letter); a cell without buttons draws its text.</summary>
+        /// <summary>The room of the cell's text: the cell less its buttons (none where they fill it).</summary>
+        public System.Drawing.Rectangle TextRect(System.Drawing.Rectangle bounds)
+        {
+            int left = bounds.Left, right = bounds.Right;
+            foreach (var b in ButtonsLeft) left += b.Width > 0 ? b.Width : 16;
+            foreach (var b in ButtonsRight) right -= b.Width > 0 ? b.Width : 16;
+            return new System.Drawing.Rectangle(left, bounds.Top, Math.Max(0, right - left), bounds.Height);
+        }
+
+        /// <summary>Draws the enabled buttons (their image, or their key's first letter), cut off at the cell's edges; a cell without buttons draws its text.</summary>
         public override bool PaintCell(System.Drawing.Graphics g, System.Drawing.Rectangle bounds, System.Drawing.Font font)
         {
             if (ButtonsRight.Count == 0 && ButtonsLeft.Count == 0) return false;
+            var clip = g.Clip;
+            g.SetClip(bounds, System.Drawing.Drawing2D.CombineMode.Intersect);
             foreach (var p in ButtonRects(bounds))
             {
                 if (!p.Key.Enabled) continue;
@@ -88,6 +99,7 @@ namespace Infragistics.Win
                 if (p.Key.Appearance.Image is System.Drawing.Image img) g.DrawImage(img, r);
                 else System.Windows.Forms.TextRenderer.DrawText(g, (p.Key.Key ?? " ").Substring(0, 1), font, r, System.Drawing.Color.Black);
             }
+            g.Clip = clip;
             return true;
         }
     }
