@@ -467,7 +467,6 @@ Public Class frmDeletePendingOrders
                                             Dim selectedOrderIds As String = ""
                                             Dim delimiter As String = ""
                                             Dim orderid As String
-                                            If Master.Lang = Charting.Language.en_US Then
                                                 For i = 0 To UltraGrid1.Rows.Count - 1
                                                     ' Checked before each row is touched, so btnstop
                                                     ' halts the pass at the current row.
@@ -476,7 +475,7 @@ Public Class frmDeletePendingOrders
                                                     ' Every row is marked here whether it is ticked or
                                                     ' not. The response handling below rewrites only the
                                                     ' rows it names.
-                                                    UltraGrid1.Rows(i).Cells(1).Value = "Cancelling"
+                                                    UltraGrid1.Rows(i).Cells(1).Value = If(Master.Lang = Charting.Language.en_US, "Cancelling", "قيد الإلغاء")
                                                     UltraGrid1.Rows(i).Cells(1).Appearance.ForeColor = WLtemplateDefault.PRowForeColor
 
                                                     orderid = UltraGrid1.Rows(i).Cells(0).Value.ToString
@@ -529,7 +528,7 @@ Public Class frmDeletePendingOrders
                                                             ' skipped.
                                                             If rowtochek Is Nothing Then Continue For
 
-                                                            rowtochek.Cells(1).Value = "Cancelled"
+                                                            rowtochek.Cells(1).Value = If(Master.Lang = Charting.Language.en_US, "Cancelled", "ملغى")
                                                             rowtochek.Cells(1).Appearance.ForeColor = Color.White
                                                             rowtochek.Cells(2).Appearance.ForeColor = Color.White
                                                             rowtochek.Cells(2).Value = arrItem(2)
@@ -547,7 +546,7 @@ Public Class frmDeletePendingOrders
                                                             End With
                                                         Else
 
-                                                            rowtochek.Cells(1).Value = "Not Cancelled"
+                                                            rowtochek.Cells(1).Value = If(Master.Lang = Charting.Language.en_US, "Not Cancelled", "غير ملغى")
                                                             rowtochek.Cells(1).Appearance.ForeColor = Color.White
                                                             rowtochek.Cells(1).Appearance.FontData.Bold = Infragistics.Win.DefaultableBoolean.True
 
@@ -571,11 +570,7 @@ Public Class frmDeletePendingOrders
                                                         End If
                                                     Next
                                                 End If
-                                                btnstop.Text = "Exit"
-                                            Else
-
-
-                                            End If
+                                                btnstop.Text = If(Master.Lang = Charting.Language.en_US, "Exit", "خروج")
                                         Catch ex As Exception
 
                                         End Try
