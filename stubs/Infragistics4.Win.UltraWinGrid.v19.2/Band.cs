@@ -178,6 +178,7 @@ namespace Infragistics.Win.UltraWinGrid
         public override int VisiblePosition { get { return visiblePosition; } set { visiblePosition = value; column?.Show(); } }
         public override Appearance Appearance { get; set; }
         public void SetVisiblePosition(int position, bool adjustOthers) { VisiblePosition = position; }
+        internal void KeepPosition(int position) { visiblePosition = position; }
         public bool FixOnRight { get; set; }
         public FixedHeaderIndicator FixedHeaderIndicator { get; set; }
         public bool Fixed { get; set; }
@@ -335,6 +336,8 @@ namespace Infragistics.Win.UltraWinGrid
             if (v.InheritedAutoSizeMode == DataGridViewAutoSizeColumnMode.Fill) v.DataGridView.PerformLayout();
         }
         public void PerformAutoResize(PerformAutoSizeType type) { PerformAutoResize(); }
+        /// <summary>Keeps the width and position that the grid's column shows, for the layout of a grid letting go of its data.</summary>
+        internal void KeepView() { var v = View; if (v == null) return; width = v.Width; Header.KeepPosition(v.DisplayIndex); }
     }
 
     public class SummarySettings : KeyedSubObjectBase

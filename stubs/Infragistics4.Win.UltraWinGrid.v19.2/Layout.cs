@@ -233,13 +233,13 @@ namespace Infragistics.Win.UltraWinGrid
         public Image FixedRowOnImage { get; set; }
         public Image SummaryButtonImage { get; set; }
 
-        /// <summary>The bands of the bound data, or the designer's bands while nothing is bound.</summary>
+        /// <summary>The bands of the bound data, or the designer's bands while nothing is bound; a disposed grid, which has let go of its data, keeps the bands it had.</summary>
         public BandsCollection Bands
         {
             get
             {
                 var props = Host?.ItemProperties;
-                if (props == null) return new BandsCollection(serialized);
+                if (props == null) return new BandsCollection(bound.Count > 0 && (Host as System.Windows.Forms.Control)?.IsDisposed == true ? bound : serialized);
                 if (bound.Count == 0 || !bound[0].Matches(props))
                 {
                     var filters = bound.Count > 0 ? bound[0].ColumnFilters : null;

@@ -561,9 +561,11 @@ namespace Infragistics.Win.UltraWinGrid
         public void DataBind() { OnBound(); }
 
         /// <summary>A grid being disposed lets go of its data source first, as the real grid does (Mono's DataGridView stays subscribed to its list),
-        /// throwing away a cell edit left open (Mono's DataGridView would commit it into rows whose list the grid no longer holds).</summary>
+        /// throwing away a cell edit left open (Mono's DataGridView would commit it into rows whose list the grid no longer holds); its layout keeps
+        /// the columns' widths and positions as shown (Mono's Application.Exit raises FormClosing again on an MDI child already disposed, where a layout is saved).</summary>
         protected override void Dispose(bool disposing)
         {
+            if (disposing && dataSource != null && DisplayLayout.Bands.Count > 0) foreach (var c in DisplayLayout.Bands[0].Columns) c.KeepView();
             if (disposing && dataSource != null) { CancelEdit(); dataSource = null; base.DataSource = null; ListenToList(); }
             base.Dispose(disposing);
         }
