@@ -30,7 +30,7 @@ Partial Public Class frmNewMaster3
             SaveLastMiniWL()
             Try
                 ' With no active MDI child this throws, and nothing is recorded.
-                Dim lastOpenFile As New StreamWriter("LastOpen")
+                Dim lastOpenFile As New StreamWriter(Master.SetFolder & "LastOpen")
                 lastOpenFile.WriteLine(Me.ActiveMdiChild.Text)
                 lastOpenFile.Close()
             Catch ex As Exception
