@@ -580,6 +580,7 @@ Partial Class frmManageOrdr2009
         Me.iGrid1.DisplayLayout.GroupByBox.PromptAppearance = Appearance36
         Me.iGrid1.DisplayLayout.MaxColScrollRegions = 1
         Me.iGrid1.DisplayLayout.MaxRowScrollRegions = 1
+        Me.iGrid1.DisplayLayout.NewColumnLoadStyle = Infragistics.Win.UltraWinGrid.NewColumnLoadStyle.Hide
         Appearance37.BackColor = System.Drawing.SystemColors.Window
         Appearance37.ForeColor = System.Drawing.SystemColors.ControlText
         Me.iGrid1.DisplayLayout.Override.ActiveCellAppearance = Appearance37

@@ -101,6 +101,7 @@ namespace Infragistics.Win.UltraWinGrid
                 var col = new UltraGridColumn(pd.Name) { Band = this, Property = pd };
                 var d = designed?.Columns.Find(pd.Name);
                 if (d != null) col.CopyFrom(d);
+                else if (Layout?.NewColumnLoadStyle == NewColumnLoadStyle.Hide) col.Hidden = true;
                 columns.Add(col);
                 col.Show();
             }
@@ -326,13 +327,15 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         public void PerformAutoResize() { var v = View; if (v == null) return; v.DataGridView.AutoResizeColumn(v.Index); TakeViewWidth(); }
-        /// <summary>Keeps the width that the grid's column was sized to, which is its share where the columns fit the grid's width.</summary>
+        /// <summary>Keeps the width that the grid's column was sized to, which is its share where the columns fit the grid's width; a header
+        /// that shows its check box holds it (13 px, 3 each side, as UltraGrid draws it), which the view's header cell leaves out of its size.</summary>
         internal void TakeViewWidth()
         {
             var v = View;
             if (v == null || !v.Visible) return;
-            width = v.Width; v.FillWeight = width;
-            if (v.InheritedAutoSizeMode == DataGridViewAutoSizeColumnMode.Fill) v.DataGridView.PerformLayout();
+            width = v is DataGridViewCheckBoxColumn && Header.CheckBoxVisibility == HeaderCheckBoxVisibility.Always ? Math.Max(v.Width, 13 + 2 * 3) : v.Width;
+            v.FillWeight = width;
+            if (v.InheritedAutoSizeMode == DataGridViewAutoSizeColumnMode.Fill) v.DataGridView.PerformLayout(); else v.Width = width;
         }
         public void PerformAutoResize(PerformAutoSizeType type) { PerformAutoResize(); }
     }

@@ -39,6 +39,7 @@ namespace Infragistics.Win.UltraWinGrid
     public enum LoadStyle { PreloadRows, LoadOnDemand }
     public enum MergedCellStyle { Default, Never, Always, OnlyWhenSorted }
     public enum MultipleBandSupport { SingleBandOnly, ShowBandSelectionUI, DisplayColumnsFromAllBands, AllUniqueLeafColumns, HideUnReferencedBands }
+    public enum NewColumnLoadStyle { Show, Hide }
     public enum Nullable { Automatic, Null, EmptyString, Nothing, Disallow }
     public enum PerformAutoSizeType { None, VisibleRows, AllRowsInBand }
     public enum PropertyCategories { None = 0, AppearanceCollection = 1, All = -1 }

@@ -225,6 +225,8 @@ namespace Infragistics.Win.UltraWinGrid
         public ViewStyle ViewStyle { get; set; }
         public ViewStyleBand ViewStyleBand { get; set; }
         public LoadStyle LoadStyle { get; set; }
+        /// <summary>Hide: the fields of the data source that the layout's band doesn't hold are bound hidden (default Show).</summary>
+        public NewColumnLoadStyle NewColumnLoadStyle { get; set; }
         public Image FilterDropDownButtonImage { get; set; }
         public Image FilterDropDownButtonImageActive { get; set; }
         public Image FixedHeaderOffImage { get; set; }

@@ -677,10 +677,13 @@ namespace Infragistics.Win.UltraWinGrid
             var fit = DisplayLayout.AutoFitStyle == AutoFitStyle.ResizeAllColumns ? DataGridViewAutoSizeColumnsMode.Fill : DataGridViewAutoSizeColumnsMode.None;
             if (AutoSizeColumnsMode != fit) { AutoSizeColumnsMode = fit; PerformLayout(); }
         }
+        /// <summary>Sizes the columns to their content; every column takes its size before they are fitted to the grid's width again.</summary>
         void IGridHost.AutoResizeColumns()
         {
             AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells);
-            if (DisplayLayout.Bands.Count > 0) foreach (var c in DisplayLayout.Bands[0].Columns) c.TakeViewWidth();
+            SuspendLayout();
+            try { if (DisplayLayout.Bands.Count > 0) foreach (var c in DisplayLayout.Bands[0].Columns) c.TakeViewWidth(); }
+            finally { ResumeLayout(); }
         }
 
         private UltraGridCell CellAt(int row, int col) { return Rows[row].Cells[Columns[col].Name]; }
