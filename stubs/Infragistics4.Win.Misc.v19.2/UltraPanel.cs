@@ -39,11 +39,12 @@ namespace Infragistics.Win.Misc
         public void EndInit() { }
     }
 
-    /// <summary>Shows a control as a pop-up window at a point on the screen, until it is clicked away.</summary>
+    /// <summary>Shows a control as a pop-up window at a point on the screen, until it is clicked away. The pop-up takes
+    /// neither the activation nor the keyboard: keys go to the control that the program focuses, in the pop-up or in the
+    /// form that opened it.</summary>
     public class UltraPopupControlContainer : System.ComponentModel.Component
     {
-        private ToolStripDropDown dropDown;
-        private ToolStripControlHost host;
+        private PopupWindow window;
 
         public UltraPopupControlContainer() { }
         public UltraPopupControlContainer(System.ComponentModel.IContainer container) { container?.Add(this); }
@@ -57,27 +58,82 @@ namespace Infragistics.Win.Misc
         }
         /// <summary>Raised when the pop-up window closes.</summary>
         public event EventHandler Closed;
-        public bool IsDisplayed { get { return dropDown != null && dropDown.Visible; } }
+        public bool IsDisplayed { get { return window != null && window.Visible; } }
 
         public void Show(Control owner, Point location)
         {
             if (PopupControl == null) return;
-            if (dropDown == null || host == null || host.Control != PopupControl)
-            {
-                // One drop-down holds the pop-up control for the container's life; it is shown and closed again.
-                dropDown = new ToolStripDropDown { Padding = Padding.Empty, AutoClose = true };
-                host = new ToolStripControlHost(PopupControl) { Margin = Padding.Empty, Padding = Padding.Empty, AutoSize = false };
-                dropDown.Items.Add(host);
-                dropDown.Closed += (s, e) => Closed?.Invoke(this, EventArgs.Empty);
-            }
+            if (window == null) window = new PopupWindow(this);
+            if (PopupControl.Parent != window) window.Controls.Add(PopupControl);
             PopupControl.Visible = true;
             PopupControl.Location = Point.Empty; // at the pop-up's corner, not where the form's designer put it
-            host.Size = PopupControl.Size;
-            dropDown.Show(location);
+            window.ClientSize = PopupControl.Size;
+            window.Location = location;
+            if (!window.Visible)
+            {
+                window.Show();
+                Application.AddMessageFilter(window);
+            }
         }
 
         public void Show() { Show(null, Cursor.Position); }
 
-        public void Close() { if (dropDown != null) dropDown.Close(); }
+        public void Close()
+        {
+            if (!IsDisplayed) return;
+            Application.RemoveMessageFilter(window);
+            window.Hide();
+            Closed?.Invoke(this, EventArgs.Empty);
+        }
+
+        /// <summary>The pop-up window goes with the container, as the form that holds it is disposed.</summary>
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing && window != null) { Application.RemoveMessageFilter(window); window.Dispose(); window = null; }
+            base.Dispose(disposing);
+        }
+
+        /// <summary>A borderless top-level window, shown without activation and without taking the focus, that closes its
+        /// container on a mouse press outside it.</summary>
+        private sealed class PopupWindow : Control, IMessageFilter
+        {
+            private readonly UltraPopupControlContainer container;
+
+            public PopupWindow(UltraPopupControlContainer container)
+            {
+                this.container = container;
+                Visible = false;
+                SetTopLevel(true);
+            }
+
+            protected override CreateParams CreateParams
+            {
+                get
+                {
+                    CreateParams cp = base.CreateParams;
+                    cp.Style = unchecked((int)0x82000000); // WS_POPUP | WS_CLIPCHILDREN
+                    cp.ExStyle |= 0x08000088; // WS_EX_NOACTIVATE | WS_EX_TOOLWINDOW | WS_EX_TOPMOST
+                    return cp;
+                }
+            }
+
+            protected override void WndProc(ref Message m)
+            {
+                if (m.Msg == 0x21) { m.Result = (IntPtr)3; return; } // WM_MOUSEACTIVATE: MA_NOACTIVATE
+                base.WndProc(ref m);
+            }
+
+            public bool PreFilterMessage(ref Message m)
+            {
+                // a button pressed in the client or frame area (WM_xBUTTONDOWN, WM_NCxBUTTONDOWN) of another window
+                bool press = m.Msg == 0x201 || m.Msg == 0x204 || m.Msg == 0x207 || m.Msg == 0xA1 || m.Msg == 0xA4 || m.Msg == 0xA7;
+                if (press)
+                {
+                    Control target = Control.FromChildHandle(m.HWnd);
+                    if (target == null || (target != this && !Contains(target))) container.Close();
+                }
+                return false;
+            }
+        }
     }
 }
