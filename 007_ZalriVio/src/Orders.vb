@@ -138,15 +138,22 @@ Public Class Orders
         End Set
     End Property
     Public Property Origin As String
-    Private _ExchOrdID As String
-    Public Property ExchOrdID As String
+    Private _MKTOrdID As String
+    Public Property MKTOrdID As String
         Get
-            Return _ExchOrdID
+            Return _MKTOrdID
         End Get
         Set(value As String)
-            _ExchOrdID = value
-            onPropertyChanged(Me, "ExchOrdID")
+            _MKTOrdID = value
+            onPropertyChanged(Me, "MKTOrdID")
         End Set
+    End Property
+    ''' <summary>The market order number under the name that the order feed's matching reads; no column of the grids.</summary>
+    <Browsable(False)>
+    Public ReadOnly Property ExchOrdID As String
+        Get
+            Return _MKTOrdID
+        End Get
     End Property
     Public Property MKTTicket As String
     Private _Status As String
@@ -234,13 +241,13 @@ Public Class Orders
     End Property
     Public Property Suspended As String
     Private _custodian As String
-    Public Property custodian As String
+    Public Property Custodian As String
         Get
             Return _custodian
         End Get
         Set(value As String)
             _custodian = value
-            onPropertyChanged(Me, "custodian")
+            onPropertyChanged(Me, "Custodian")
         End Set
     End Property
     Private _IDMASession As String

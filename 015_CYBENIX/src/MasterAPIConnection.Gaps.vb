@@ -203,7 +203,7 @@ Partial Public Class MasterAPIConnection
                 o.Price = strPrice
                 o.BrokerUserID = strBrokerUser
                 o.Broker = strBrokerUser
-                o.ExchOrdID = strMarketOrderID
+                o.MKTOrdID = strMarketOrderID
                 o.OrderType = strAutoManual
                 o.SubUserID = Trim(subUserId)
                 o.SubAccountID = CInt(Val(subUserId))
