@@ -390,7 +390,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         /// <summary>Hides the rows that fail the band's column filters and shows those that pass again. As the real grid, a changed filter
         /// shows the rows that pass from the top (Mono's DataGridView keeps its first shown row, below which none may pass), while rows
-        /// filtered again as the list changes keep the grid's view.</summary>
+        /// filtered again as the list changes keep the grid's view, among the rows shown.</summary>
         internal void ApplyFilters() { ApplyFilters(true); }
         private void ApplyFilters(bool fromTop)
         {
@@ -398,9 +398,13 @@ namespace Infragistics.Win.UltraWinGrid
             // Rows are shown and hidden on the grid's own thread (a list or filter changed on another thread comes here later).
             if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action<bool>(ApplyFilters), fromTop); return; }
             foreach (var r in Rows) r.ShowFiltered(r.IsFilteredOut);
-            if (!fromTop) return;
-            VerticalScrollBar.Value = VerticalScrollBar.Minimum;
-            viewScrolled?.Invoke(this, new object[] { this, new ScrollEventArgs(ScrollEventType.First, VerticalScrollBar.Minimum) });
+            // Mono's view counts hidden rows as it scrolls: a filter that hid every row put its first shown row past the rows that new orders showed
+            // again, with no scroll bar to reach them. It is put back where the offset falls among the rows shown, no lower than their last ones need.
+            int shown = 0, room = ClientSize.Height - (ColumnHeadersVisible ? ColumnHeadersHeight : 0) - (HorizontalScrollBar.Visible ? HorizontalScrollBar.Height : 0);
+            foreach (DataGridViewRow r in base.Rows) if (r.Visible) shown += r.Height;
+            int offset = fromTop ? VerticalScrollBar.Minimum : Math.Max(VerticalScrollBar.Minimum, Math.Min(VerticalScrollBar.Value, shown - room));
+            VerticalScrollBar.Value = offset;
+            viewScrolled?.Invoke(this, new object[] { this, new ScrollEventArgs(fromTop ? ScrollEventType.First : ScrollEventType.ThumbPosition, offset) });
         }
         private static readonly System.Reflection.MethodInfo viewScrolled = typeof(DataGridView).GetMethod("OnVScrollBarScroll", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
 

@@ -41,4 +41,35 @@ Public Class ManageOrdersFilterTests
             ClientSession.StopServerAndForgetMainWindow(server)
         End Try
     End Sub
+
+    ' Job: in Trade > Manage, an order that comes in with the number looked for in the Order ID box, which no order had, is in view.
+    <Fact>
+    Public Sub AnOrderComingInWithTheNumberLookedForIsInView()
+        ClientSession.RunInCybenix(GetType(ManageOrdersFilterTests), "AnOrderComingInWithTheNumberLookedForIsInViewBody")
+    End Sub
+
+    Private Shared Sub AnOrderComingInWithTheNumberLookedForIsInViewBody()
+        Dim flags = {"NeedSpSymbol", "NeedSPMkt", "NeedSpInv"}
+        Dim saved = flags.Concat({"objMasterAPIConnection"}).ToDictionary(Function(n) n, Function(n) ClientSession.Master.GetField(n, ClientSession.Flags).GetValue(Nothing))
+        For Each n In flags
+            ClientSession.Master.GetField(n, ClientSession.Flags).SetValue(Nothing, False)
+        Next
+        Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
+        ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
+        For id = 1 To 80 ' more than the grid holds in view
+            conn.OrderList.Add(New ZalriVio.Orders With {.OrderID = id})
+        Next
+        Dim form As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
+        form.Show()
+        ClientSession.Pump(1)
+        ClientSession.Member(form, "txtOrderID").Text = "81"
+        conn.OrderList.Insert(0, New ZalriVio.Orders With {.OrderID = 81}) ' where MasterAPIConnection puts a new order
+        ClientSession.Pump(0.5)
+        Dim grid As DataGridView = ClientSession.Member(form, "iGrid1")
+        Assert.True(grid.GetRowDisplayRectangle(0, False).Height > 0)
+        form.Dispose()
+        For Each kv In saved
+            ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
+        Next
+    End Sub
 End Class
