@@ -49,16 +49,11 @@ Public Class ManageOrdersFilterTests
     End Sub
 
     Private Shared Sub AnOrderComingInWithTheNumberLookedForIsInViewBody()
-        Dim flags = {"NeedSpSymbol", "NeedSPMkt", "NeedSpInv"}
-        Dim saved = flags.Concat({"objMasterAPIConnection"}).ToDictionary(Function(n) n, Function(n) ClientSession.Master.GetField(n, ClientSession.Flags).GetValue(Nothing))
-        For Each n In flags
+        Dim saved = ManageOrdersTests.UseOrders({"NeedSpSymbol", "NeedSPMkt", "NeedSpInv"}, Enumerable.Range(1, 80).Select(Function(id) id & "|").ToArray) ' more than the grid holds in view
+        For Each n In {"NeedSpSymbol", "NeedSPMkt", "NeedSpInv"}
             ClientSession.Master.GetField(n, ClientSession.Flags).SetValue(Nothing, False)
         Next
-        Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
-        ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
-        For id = 1 To 80 ' more than the grid holds in view
-            conn.OrderList.Add(New ZalriVio.Orders With {.OrderID = id})
-        Next
+        Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).GetValue(Nothing)
         Dim form As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
         form.Show()
         ClientSession.Pump(1)
@@ -68,8 +63,6 @@ Public Class ManageOrdersFilterTests
         Dim grid As DataGridView = ClientSession.Member(form, "iGrid1")
         Assert.True(grid.GetRowDisplayRectangle(0, False).Height > 0)
         form.Dispose()
-        For Each kv In saved
-            ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
-        Next
+        ManageOrdersTests.Restore(saved)
     End Sub
 End Class

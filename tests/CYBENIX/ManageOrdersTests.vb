@@ -91,7 +91,7 @@ Public Class ManageOrdersTests
 
     ''' <summary>A connection of its own whose order list holds the orders ("id|symbol"); returns what it and the named
     ''' Master fields were, for Restore, so the next tests in this domain find the order state as it was.</summary>
-    Private Shared Function UseOrders(fields As String(), orders As String()) As Dictionary(Of String, Object)
+    Friend Shared Function UseOrders(fields As String(), orders As String()) As Dictionary(Of String, Object)
         Dim saved = fields.Concat({"objMasterAPIConnection"}).ToDictionary(Function(n) n, Function(n) ClientSession.Master.GetField(n, ClientSession.Flags).GetValue(Nothing))
         Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
         ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).SetValue(Nothing, conn)
@@ -101,7 +101,7 @@ Public Class ManageOrdersTests
         Return saved
     End Function
 
-    Private Shared Sub Restore(saved As Dictionary(Of String, Object))
+    Friend Shared Sub Restore(saved As Dictionary(Of String, Object))
         For Each kv In saved
             ClientSession.Master.GetField(kv.Key, ClientSession.Flags).SetValue(Nothing, kv.Value)
         Next
