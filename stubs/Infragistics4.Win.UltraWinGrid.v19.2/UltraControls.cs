@@ -246,6 +246,22 @@ namespace Infragistics.Win.UltraWinGrid
             if (column == null || column.CellActivation == Activation.AllowEdit) c.Value = !(pressedValue is bool && (bool)pressedValue);
         }
 
+        /// <summary>A grid whose shown columns fit its width (as AutoFitStyle fits them) shows them all, with no horizontal offset, as the real
+        /// grid. Mono's view scrolls sideways to a current cell that it counts past its displayed columns, counting hidden columns before it
+        /// (a click or Down on the depth window's actions cell left only that column in view): its offset goes back to the first column.</summary>
+        protected override void OnScroll(ScrollEventArgs e)
+        {
+            int room = ClientSize.Width - (VerticalScrollBar.Visible ? VerticalScrollBar.Width : 0) - (RowHeadersVisible ? RowHeadersWidth : 0);
+            bool scrolled = HorizontalScrollingOffset != 0 || (int)(viewFirstColumn?.GetValue(this) ?? 0) != 0;
+            if (!scrolled || unscrolling || Columns.GetColumnsWidth(DataGridViewElementStates.Visible) > room) { base.OnScroll(e); return; }
+            unscrolling = true;
+            try { HorizontalScrollBar.Value = 0; viewHScrolled?.Invoke(this, new object[] { this, new ScrollEventArgs(ScrollEventType.First, 0) }); }
+            finally { unscrolling = false; }
+        }
+        private bool unscrolling;
+        private static readonly System.Reflection.FieldInfo viewFirstColumn = typeof(DataGridView).GetField("first_col_index", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
+        private static readonly System.Reflection.MethodInfo viewHScrolled = typeof(DataGridView).GetMethod("OnHScrollBarScroll", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
+
         protected override void OnMouseUp(MouseEventArgs e)
         {
             dropped = DropOnGroupByBox(e);
