@@ -420,7 +420,7 @@ Partial Public Class frmManageOrdr2009
             Try
                 ' Each step here is wrapped on its own, so a failure filling the form still leaves
                 ' it open for manual entry.
-                frm.ModifyOrder(Me.iGrid1.Selected.Rows(0).Cells("orderId").Value, Me.iGrid1.Selected.Rows(0).Cells(5).Value, Me.iGrid1.Selected.Rows(0).Cells(6).Value, CStr(Chprice), Me.iGrid1.Selected.Rows(0).Cells(8).Value, True, Me.iGrid1.Selected.Rows(0).Cells(2).Value, Me.iGrid1.Selected.Rows(0).Cells(26).Value, Tfees, SSF, Selected_Row.Cells(1).Value, Selected_Row.Cells(28).Value)
+                frm.ModifyOrder(Me.iGrid1.Selected.Rows(0).Cells("orderId").Value, Me.iGrid1.Selected.Rows(0).Cells(5).Value, Me.iGrid1.Selected.Rows(0).Cells(6).Value, CStr(Chprice), Me.iGrid1.Selected.Rows(0).Cells(8).Value, True, Me.iGrid1.Selected.Rows(0).Cells(2).Value, Me.iGrid1.Selected.Rows(0).Cells(26).Value, Tfees, SSF, Date.ParseExact(Selected_Row.Cells(1).Value, {"dd/MM/yy HH:mm:ss", "dd/MM/yy"}, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None), Selected_Row.Cells(28).Value)
             Catch ex As Exception
 
             End Try
