@@ -81,9 +81,9 @@ namespace Infragistics.Win.Misc
         public void Close()
         {
             if (!IsDisplayed) return;
-            Application.RemoveMessageFilter(window);
             window.Hide();
             Closed?.Invoke(this, EventArgs.Empty);
+            Application.RemoveMessageFilter(window); // after Closed, whose handlers' messages it still sees; one reopened there keeps its own
         }
 
         /// <summary>The pop-up window goes with the container, as the form that holds it is disposed.</summary>
@@ -127,12 +127,31 @@ namespace Infragistics.Win.Misc
             {
                 // a button pressed in the client or frame area (WM_xBUTTONDOWN, WM_NCxBUTTONDOWN) of another window
                 bool press = m.Msg == 0x201 || m.Msg == 0x204 || m.Msg == 0x207 || m.Msg == 0xA1 || m.Msg == 0xA4 || m.Msg == 0xA7;
+                // a button released while the container closes is held until the press that closed it has reached its control:
+                // a handler of Closed that lets messages run (DoEvents) would hand the control the release before its press
+                if (closing && (m.Msg == 0x202 || m.Msg == 0x205 || m.Msg == 0x208)) { heldUp = m; return true; }
                 if (press)
                 {
                     Control target = Control.FromChildHandle(m.HWnd);
-                    if (target == null || (target != this && !Contains(target))) container.Close();
+                    if (target == null || (target != this && !Contains(target)))
+                    {
+                        closing = true;
+                        container.Close();
+                        closing = false;
+                        if (heldUp.HasValue) { Message up = heldUp.Value; heldUp = null; BeginInvoke(new Action(() => Deliver(up))); }
+                    }
                 }
                 return false;
+            }
+
+            private bool closing;
+            private Message? heldUp;
+            private static readonly System.Reflection.MethodInfo wndProc = typeof(Control).GetMethod("WndProc", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
+
+            private static void Deliver(Message up)
+            {
+                Control to = Control.FromHandle(up.HWnd);
+                if (to != null && !to.IsDisposed) wndProc.Invoke(to, new object[] { up });
             }
         }
     }
