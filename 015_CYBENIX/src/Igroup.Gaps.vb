@@ -2,13 +2,12 @@ Option Compare Text
 Imports System.IO
 Namespace CYBENIX
 Partial Public Class Igroup
-    ''' <summary>Suspends painting and row sync of the grid until StopUpdate; calls must be paired.</summary>
+    ''' <summary>Suspends the grid's row sync until StopUpdate. InitializeRow calls it unpaired, so it leaves the grid's layout alone (a layout suspended for good kept the grid's scroll bars and fitted columns where they were).</summary>
     Public Sub StartUpdate()
         Try
             If iGridgrouped.InvokeRequired = True Then
                 iGridgrouped.Invoke(New Definitions.GeneralDelegate(AddressOf StartUpdate))
             Else
-                iGridgrouped.SuspendLayout()
                 iGridgrouped.SuspendRowSynchronization()
             End If
         Catch ex As Exception
@@ -21,7 +20,6 @@ Partial Public Class Igroup
                 iGridgrouped.Invoke(New Definitions.GeneralDelegate(AddressOf StopUpdate))
             Else
                 iGridgrouped.ResumeRowSynchronization()
-                iGridgrouped.ResumeLayout()
             End If
         Catch ex As Exception
         End Try
