@@ -619,7 +619,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             get { Control c = this; while (c != null && !c.IsHandleCreated) c = c.Parent; return c != null && c.InvokeRequired; }
         }
-        private void OnListChange(object sender, ListChangedEventArgs e) { OnListChange(sender, e, ChangedItem(sender, e)); }
+        private void OnListChange(object sender, ListChangedEventArgs e) { OnListChange(sender, e, initializingRows.Value ? null : ChangedItem(sender, e)); }
         private void OnListChange(object sender, ListChangedEventArgs e, object item)
         {
             if (OffThread) { BeginInvoke(new Action<object, ListChangedEventArgs, object>(OnListChange), sender, e, item); return; }
@@ -635,17 +635,18 @@ namespace Infragistics.Win.UltraWinGrid
             var list = InitializeRow == null || (e.ListChangedType != ListChangedType.ItemAdded && e.ListChangedType != ListChangedType.ItemChanged) ? null : (sender as CurrencyManager)?.List;
             return list != null && e.NewIndex >= 0 && e.NewIndex < list.Count ? list[e.NewIndex] : null;
         }
-        private bool initializingRows;
+        /// <summary>Whether the thread is in a change that raises no InitializeRow; each thread's own, as a list changed on another thread is taken on the grid's.</summary>
+        private readonly System.Threading.ThreadLocal<bool> initializingRows = new System.Threading.ThreadLocal<bool>();
         /// <summary>
         /// Raises InitializeRow as the real grid: once for each row made, and again for each value of a row that changes; not again for
-        /// the values that its handler sets, nor for a row moved (a list item the stand-in takes out and puts back).
+        /// the values that its handler sets, nor for a row moved (a list item the stand-in takes out and puts back), on whichever thread they change.
         /// </summary>
-        internal void RaiseInitializeRow(UltraGridRow row) { if (InitializeRow != null && !initializingRows) Quietly(() => InitializeRow?.Invoke(this, new InitializeRowEventArgs(row))); }
+        internal void RaiseInitializeRow(UltraGridRow row) { if (InitializeRow != null && !initializingRows.Value) Quietly(() => InitializeRow?.Invoke(this, new InitializeRowEventArgs(row))); }
         internal void Quietly(Action change)
         {
-            bool was = initializingRows;
-            initializingRows = true;
-            try { change(); } finally { initializingRows = was; }
+            bool was = initializingRows.Value;
+            initializingRows.Value = true;
+            try { change(); } finally { initializingRows.Value = was; }
         }
         /// <summary>The current row follows the list's position without scrolling the grid, as the real grid keeps its view when items put in
         /// or taken out above the current row move it (a row made current through the grid, by the user or the code, is scrolled into view by the view itself).

@@ -318,6 +318,42 @@ Public Class TradingPaneTests
         End Try
     End Sub
 
+    ' Job: orders that reach the orders pane several to one poll each get their cancel button, and the buttons follow their
+    ' orders' status when the pane moves another order to the top; the polls run off the window's thread, as the program's
+    ' do, and the pane's grid, not shown yet, takes their changes on the window's thread meanwhile.
+    <Fact>
+    Public Sub CancelButtonsFollowTheirOrdersWhenOneMovesToTheTop()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "CancelButtonsFollowTheirOrdersWhenOneMovesToTheTopBody")
+    End Sub
+
+    Private Shared Sub CancelButtonsFollowTheirOrdersWhenOneMovesToTheTopBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim h = CType(frm, Windows.Forms.Form).Handle   ' the window made, its orders pane not shown yet
+            Dim url = "http://127.0.0.1:" & httpPort & "/api/"
+            Dim ask = Function(q As String) CStr(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {url & q, False, "", 0, "", "", "", 10000, False, False}))
+            Dim poll = Sub()
+                           Dim t As New Threading.Thread(AddressOf PollOrders)
+                           t.Start()
+                           While t.IsAlive : Windows.Forms.Application.DoEvents() : End While
+                           ClientSession.Pump(0.5)
+                       End Sub
+            Dim ids = {"5.41", "5.42", "5.43", "5.44", "5.45"}.Select(Function(p) CInt(Val(ask("PlaceOrderAPI.php?apiTickerId=102&apiOrderType=1&apiQuantity=100&apiPrice=" & p).Split(":"c)(1)))).ToArray
+            poll()
+            Assert.All(ids, Sub(id) Assert.Equal("False Cancel", PaneRow(frm, id).Cells("Action").Hidden & " " & PaneRow(frm, id).Cells("Action").Editor?.ButtonsRight(0).Key))
+            ask("ForceCancelOrder.php?orderId=" & ids(1))
+            ask("ModifyOrderAPI.php?orderId=" & ids(3) & "&newPrice=5.5")   ' the next poll moves it to the top
+            poll()
+            Assert.Equal({False, True, False, False, False}, ids.Select(Function(id) CBool(PaneRow(frm, id).Cells("Action").Hidden)).ToArray)
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: an order cancelled from the orders pane is resubmitted from it: Resubmit opens the classic console on
     ' the order's client, symbol, quantity and price, and the console shows the symbol's quotes, which it asks
     ' for on another thread (its ",<ticker id>" list).
