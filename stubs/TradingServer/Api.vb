@@ -90,6 +90,7 @@
                     Return Xml(ActiveTickers(S.Tickers.Where(Function(t) t.MarketId = Val(q("marketId")))))
                 Case "pricequoteapi.php" : Return Text(PriceQuote(q("tickerId"), q("marketId")))
                 Case "tickerinformationapi.php" : Return Xml(TickerInformation(Ids(q("tickerId"))))
+                Case "marketmakinginfoapi.php" : Return Text(MarketMakingInfo(CInt(Val(q("tickerId")))))
                 Case "tickerinformationapi2.php"
                     ' By id (tickerIdCSV) or by SYMBOL@MARKET (tickerSymbolCSV).
                     Dim bySymbol = q("tickerSymbolCSV").Split(","c).Select(Function(p) S.FindTicker(p)).Where(Function(t) t IsNot Nothing).Select(Function(t) t.Id)
@@ -152,6 +153,7 @@
                 Case "userbalancesportfolioapi3.php", "userbalancesapi.php"
                     Dim id = CInt(Val(q("userId")))
                     If Not S.MayActFor(u, id) Then Return Text("0")
+                    If q("outputType") = "json" Then Return Text(AsJson(Portfolio(id, name = "userbalancesportfolioapi3.php")))
                     Return Xml(Portfolio(id, name = "userbalancesportfolioapi3.php"))
                 Case "passwordexpiryinquiryapi.php"
                     Return Text("{""code"":1,""data"":[{""ExpirationDate"":" & Js(u.PasswordExpiry) & ",""isLimited"":""1""}],""errors"":[],""extra"":[]}")
@@ -363,6 +365,22 @@
             Return sb.Append("</response>").ToString
         End Function
 
+        ''' <summary>
+        ''' One CSV line for the ticker (none for an unknown one): id, minimum order value, its market's currency id and symbol,
+        ''' minor flag and ratio (0, 1: the seed holds no minor currency), price decimals, daily max and min price, then from its
+        ''' marketmaking seed record (zeros without one) max short and long holdings, max spread, daily and monthly presence,
+        ''' daily and monthly traded value %, and violation id, buys and sells (0).
+        ''' </summary>
+        Private Function MarketMakingInfo(tickerId As Integer) As String
+            Dim t = S.FindTicker(tickerId)
+            If t Is Nothing Then Return ""
+            Dim c = S.FindCurrency(S.MarketOf(t).CurrencyId)
+            Dim mm As String() = Nothing
+            If Not S.MarketMaking.TryGetValue(t.Id, mm) Then mm = Enumerable.Repeat("0", 10).ToArray
+            Return String.Join(",", {t.Id.ToString, mm(2), c.Id.ToString, c.Symbol, "0", "1", t.PriceDecimals.ToString, N(t.MaxPrice), N(t.MinPrice),
+                                     mm(3), mm(4), mm(5), mm(6), mm(7), mm(8), mm(9), "0", "0", "0"})
+        End Function
+
         ''' <summary>Header line, then one LF-separated CSV row of 25 fields per ticker whose alias, symbol or description holds the text.</summary>
         Private Function SearchTicker(st As String) As String
             Dim lines As New List(Of String) From {"tickerId,symbol,symbolAlias,marketId,priceDecimals,contractSize,price,minPrice,maxPrice,bid,ask,isin,bloomberg,description,arabicName,marketSymbol,sector,currency,securityType,ralmetecSymbol,feedMarketSymbol,initialMargin,hasFutures,isIndex,securityId"}
@@ -529,6 +547,12 @@
                 sb.Append("</Positions>")
             End If
             Return sb.Append("</Portfolio>").ToString
+        End Function
+
+        ''' <summary>outputType=json: the same page with each group an array of objects, {"Balances":[{"currencySymbol":"AED",...}],"Positions":[...]}, every value a string.</summary>
+        Private Shared Function AsJson(xml As String) As String
+            Return "{" & String.Join(",", System.Xml.Linq.XElement.Parse(xml).Elements.Select(Function(g) Js(g.Name.LocalName) & ":[" & String.Join(",", g.Elements.Select(
+                Function(r) "{" & String.Join(",", r.Elements.Select(Function(f) Js(f.Name.LocalName) & ":" & Js(f.Value))) & "}")) & "]")) & "}"
         End Function
 
         ' ---------------- orders ----------------

@@ -122,6 +122,7 @@
         Public MultiOrders As New List(Of MultiOrder)
         Public Triggers As New List(Of Trigger)
         Public Alerts As New List(Of String())           ' id, date, text (and the user id, for a fired trigger's alert)
+        Public MarketMaking As New Dictionary(Of Integer, String())   ' ticker id -> its market-making seed record
         Public Messages As New List(Of String())         ' seq, user id, date, symbol, text (the orders list's Message lines)
 
         ''' <summary>Change counter: every order or trigger change takes the next value; list pages send it as their TimeStamp.</summary>
@@ -190,6 +191,7 @@
                                      .Notes = f(12), .Created = Now, .Seq = NextSeq()})
                         NextSerial = Math.Max(NextSerial, CInt(f(1)) + 1)
                     Case "alert" : Alerts.Add(f.Skip(1).ToArray)
+                    Case "marketmaking" : MarketMaking(CInt(f(1))) = f
                     Case "multiorder"
                         MultiOrders.Add(New MultiOrder With {.Id = CInt(f(1)), .UserId = CInt(f(2)), .TickerId = CInt(f(3)), .Side = CInt(f(4)), .Qty = Num(f(5)),
                                         .Price = Num(f(6)), .Status = f(7), .Created = Now.AddDays(-CInt(f(8))), .ClientRef = f(9), .CancelRequest = f(10) = "1",
