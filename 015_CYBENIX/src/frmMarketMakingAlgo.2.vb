@@ -48,13 +48,13 @@ Partial Public Class frmMarketMakingAlgo
                     Dim ThisBidRow As CYBENIX.MM_BidSide
                     ' Matching needs price, volume and OrderID together. A matched row is marked
                     ' Cloned and, at the end of the pass, removed or blanked.
-                    ThisBidRow = BidSide.FirstOrDefault(Function(r) r.Price = ThisOrder.Price And r.Volume = ThisOrder.Quantity And r.OrderID = ThisOrder.OrderID)
+                    ThisBidRow = BidSide.FirstOrDefault(Function(r) r.Price = ThisOrder.Price And r.Volume = ThisOrder.Quantity And r.OrderID = ThisOrder.OrderID.ToString)
                     If ThisBidRow Is Nothing = False Then
                         ThisBidRow.Cloned = True
                         tmpBidsToAdd.Add(ThisBidRow)
                     End If
                     Dim ThisAskRow As CYBENIX.MM_AskSide
-                    ThisAskRow = AskSide.FirstOrDefault(Function(r) r.Price = ThisOrder.Price And r.Volume = ThisOrder.Quantity And r.OrderID = ThisOrder.OrderID)
+                    ThisAskRow = AskSide.FirstOrDefault(Function(r) r.Price = ThisOrder.Price And r.Volume = ThisOrder.Quantity And r.OrderID = ThisOrder.OrderID.ToString)
                     If ThisAskRow Is Nothing = False Then
                         ThisAskRow.Cloned = True
                         tmpAsksToAdd.Add(ThisAskRow)
@@ -62,7 +62,7 @@ Partial Public Class frmMarketMakingAlgo
                     ' Every order that gets here counts as live. A row whose OrderID is missing
                     ' from this list is dropped after the loop.
                     CurrentInMKT.Add(ThisOrder.OrderID)
-                    If ThisOrder.Type.ToLower = "buy" Then
+                    If ThisOrder.Type.ToLower = "buy" Or ThisOrder.Type = "شراء" Then
                         ' ExistingOrderIDs decides between inserting a new row on first sighting
                         ' and updating the existing row afterwards.
                         If ExistingOrderIDs.Contains(ThisOrder.OrderID.ToString) = False Then
@@ -95,7 +95,7 @@ Partial Public Class frmMarketMakingAlgo
                             Next
                         Else
                             Dim ThisBidRow2 As CYBENIX.MM_BidSide
-                            ThisBidRow2 = BidSide.FirstOrDefault(Function(r) r.OrderID = ThisOrder.OrderID)
+                            ThisBidRow2 = BidSide.FirstOrDefault(Function(r) r.OrderID = ThisOrder.OrderID.ToString)
                             If ThisBidRow2 Is Nothing = False Then
                                 ThisBidRow2.Status = ThisOrder.Status
                                 ThisBidRow2.Volume = ThisOrder.Quantity
@@ -115,7 +115,7 @@ Partial Public Class frmMarketMakingAlgo
                                 End Try
                             End If
                         End If
-                    ElseIf ThisOrder.Type.ToLower = "sell" Then
+                    ElseIf ThisOrder.Type.ToLower = "sell" Or ThisOrder.Type = "بيع" Then
                         If ExistingOrderIDs.Contains(ThisOrder.OrderID.ToString) = False Then
                             ExistingOrderIDs.Add(ThisOrder.OrderID.ToString)
                             Dim fillQtytmp As String = ""
@@ -137,7 +137,7 @@ Partial Public Class frmMarketMakingAlgo
                             Next
                         Else
                             Dim ThisAskRow2 As CYBENIX.MM_AskSide
-                            ThisAskRow2 = AskSide.FirstOrDefault(Function(r) r.OrderID = ThisOrder.OrderID)
+                            ThisAskRow2 = AskSide.FirstOrDefault(Function(r) r.OrderID = ThisOrder.OrderID.ToString)
                             If ThisAskRow2 Is Nothing = False Then
                                 ThisAskRow2.Status = ThisOrder.Status
                                 ThisAskRow2.Volume = ThisOrder.Quantity

@@ -44,6 +44,10 @@ Partial Public Class frmMarketMakingAlgo
                 MsgBox("Unable to collect the symbol info !")
                 Exit Sub  ' STOP HERE AND EXIT !!!
             Else
+                ' The market-making info sets the currency fields compared below, the tick and the price decimals.
+                Await Task.Factory.StartNew(Sub()
+                                                Call GetMarketMakingInfo()
+                                            End Sub)
                 Dim tempprice As String
                 tempprice = Me.myTickerInfo.CurrencySymbol
                 If Me.myTickerInfo.CurrencySymbol = Me.SelectedCurrencySymbol Then
@@ -119,6 +123,8 @@ Partial Public Class frmMarketMakingAlgo
         Catch ex As Exception
 
         End Try
+        DoItEveryXTimer = New System.Threading.Timer(AddressOf DoItEveryX, Nothing, StartingAt, Timeout.Infinite)
+        DoItEveryXTimer2 = New System.Threading.Timer(AddressOf DoItEveryX2, Nothing, StartingAt, Timeout.Infinite)
     End Sub
 
 
@@ -133,6 +139,7 @@ Partial Public Class frmMarketMakingAlgo
             Me.IgroupMM.Tag = Me.Name & "Orders"
             Me.IgroupMM.Dock = DockStyle.Fill
             Me.Panel1.Controls.Add(Me.IgroupMM)
+            Me.IgroupMM.iGridgrouped.DataSource = Master.frm.Igroup2.UltraDataGrouped
             Me.IgroupMM.TabStop = False
             AddHandler Me.IgroupMM.TemplateChanged, AddressOf FixIgroupTemplate
             AddHandler Me.IgroupMM.FullQouteRequest, AddressOf frm.WatchList1_FullQouteRequest

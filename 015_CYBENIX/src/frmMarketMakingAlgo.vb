@@ -58,6 +58,24 @@ Partial Public Class frmMarketMakingAlgo
     Private DoItEveryXTimer As System.Threading.Timer
     Private DoItEveryXTimer2 As System.Threading.Timer
 
+    ''' <summary>
+    ''' The balances, and on every 50th pass the market-making info (which fills the balance row's
+    ''' limits and presence once that row is in); then the open orders into the bid and ask grids.
+    ''' Each timer is re-armed 1200 ms on until the form closes.
+    ''' </summary>
+    Private Sub DoItEveryX(ByVal state As Object)
+        If isClosed Or Me.IsDisposed Then Exit Sub
+        If Not excutingBalancecs Then doCheckBalances(mySelectedUser)
+        GetMarketMakingInfo_No_of_Calls += 1
+        If GetMarketMakingInfo_No_of_Calls Mod 50 = 1 Then GetMarketMakingInfo()
+        If Not isClosed Then DoItEveryXTimer.Change(1200, Timeout.Infinite)
+    End Sub
+
+    Private Sub DoItEveryX2(ByVal state As Object)
+        If isClosed Or Me.IsDisposed Then Exit Sub
+        UpdateMyOrders()
+        If Not isClosed Then DoItEveryXTimer2.Change(1200, Timeout.Infinite)
+    End Sub
 
 #End Region
 
