@@ -241,7 +241,7 @@ namespace Infragistics.Win.UltraWinGrid
             pressedCheck = null;
             dropped = DropOnGroupByBox(e);   // Mono's view raises the click, and with it the header click under the pointer, before the mouse-up
             base.OnMouseClick(e);
-            if (c == null || e.Button != MouseButtons.Left || c.DataGridView != this || !Equals(c.Value, pressedValue)) return;
+            if (c == null || e.Button != MouseButtons.Left || c.DataGridView != this || !Equals(c.Value, pressedValue) || HiddenCell(c.RowIndex, c.ColumnIndex)) return;
             var column = DisplayLayout.Bands.Count > 0 ? DisplayLayout.Bands[0].Columns.Find(c.OwningColumn.Name) : null;
             if (column == null || column.CellActivation == Activation.AllowEdit) c.Value = !(pressedValue is bool && (bool)pressedValue);
         }
@@ -462,7 +462,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             if (e.RowIndex < 0 || e.ColumnIndex < 0 || e.RowIndex >= Rows.Count) return;
             var cell = Rows[e.RowIndex].Cells.Created(Columns[e.ColumnIndex].Name);
-            if (cell != null && cell.Hidden) return;   // a hidden cell shows neither its value nor its editor's buttons
+            if (cell != null && cell.Hidden) { e.Paint(e.CellBounds, e.PaintParts & ~(DataGridViewPaintParts.ContentBackground | DataGridViewPaintParts.ContentForeground)); e.Handled = true; return; } // a hidden cell shows neither its value (nor a check box) nor its editor's buttons
             var editor = (cell?.EditorComponent as IProvidesEmbeddableEditor)?.Editor ?? cell?.Editor as EmbeddableEditorBase;
             var column = editor != null || DisplayLayout.Bands.Count == 0 ? null : DisplayLayout.Bands[0].Columns.Find(Columns[e.ColumnIndex].Name);
             var shared = (column?.EditorComponent as IProvidesEmbeddableEditor)?.Editor ?? column?.Editor as EmbeddableEditorBase;
@@ -501,9 +501,16 @@ namespace Infragistics.Win.UltraWinGrid
             var column = e.ColumnIndex >= 0 ? band?.Columns.Find(Columns[e.ColumnIndex].Name) : null;
             var action = column?.CellClickAction ?? CellClickAction.Default;
             if (action == CellClickAction.Default) action = band != null && band.Override.CellClickAction != CellClickAction.Default ? band.Override.CellClickAction : DisplayLayout.Override.CellClickAction;
-            e.Cancel = action == CellClickAction.RowSelect || action == CellClickAction.CellSelect
+            e.Cancel = action == CellClickAction.RowSelect || action == CellClickAction.CellSelect || HiddenCell(e.RowIndex, e.ColumnIndex)
                 || column != null && (column.CellActivation == Activation.NoEdit || column.CellActivation == Activation.Disabled);
             if (!e.Cancel) base.OnCellBeginEdit(e);
+        }
+
+        /// <summary>Whether the grid's cell there is hidden (UltraGridCell.Hidden): drawn empty, and no click or edit changes it.</summary>
+        private bool HiddenCell(int row, int col)
+        {
+            var cell = row >= 0 && col >= 0 && row < Rows.Count ? Rows[row].Cells.Created(Columns[col].Name) : null;
+            return cell != null && cell.Hidden;
         }
 
         private UIElement CellElement(int row, int col)

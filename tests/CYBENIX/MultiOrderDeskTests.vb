@@ -96,6 +96,40 @@ Public Class MultiOrderDeskTests
         desk.GetType().GetMethod("iGridMultiOrders2_MouseClick", ClientSession.Flags).Invoke(desk, New Object() {Nothing, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0)})
     End Sub
 
+    ' Job: a parent no longer open has its check box hidden by the desk's InitializeRow, and a click on that cell doesn't tick it.
+    <Fact>
+    Public Sub HiddenCheckBoxOfCancelledParentTakesNoClick()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "HiddenCheckBoxOfCancelledParentTakesNoClickBody")
+    End Sub
+
+    Private Shared Sub HiddenCheckBoxOfCancelledParentTakesNoClickBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            Dim list As Object = ClientSession.Master.GetField("MultiOrdersListDS").GetValue(Nothing)
+            Dim i As Integer = Enumerable.Range(0, list.Count).First(Function(n) list(n).ID = "7001")
+            list(i).Status = "Cancelled"
+            list.ResetItem(i) ' the desk's InitializeRow hides the parent's check cell
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(desk, "iGridMultiOrders2")
+            Dim row = grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) CStr(r.Cells("ID").Value) = "7001")
+            Dim chk As Object = Nothing
+            For Each r In ClientSession.Member(desk, "iGridMultiOrders2").Rows
+                If r.Cells("ID").Value.ToString = "7001" Then chk = r.Cells("Chk")
+            Next
+            Assert.True(CBool(chk.Hidden))
+            Dim place = grid.GetCellDisplayRectangle(grid.Columns("Chk").Index, row.Index, False)
+            Dim click As New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, place.X + place.Width \ 2, place.Y + place.Height \ 2, 0)
+            For Each m In {"OnMouseDown", "OnMouseClick", "OnMouseUp"}
+                grid.GetType().GetMethod(m, ClientSession.Flags).Invoke(grid, New Object() {click})
+            Next
+            Assert.False(CBool(chk.Value))
+            desk.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: a click on a parent shows its child orders (the orders pane's rows, narrowed to the parent) and names it in the menu's title.
     <Fact>
     Public Sub SelectedParentShowsItsChildOrders()
