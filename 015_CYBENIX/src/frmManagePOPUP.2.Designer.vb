@@ -266,6 +266,7 @@ Partial Class frmManagePOPUP
         Appearance2.BorderColor = System.Drawing.SystemColors.InactiveCaption
         Me.iGrid1.DisplayLayout.Appearance = Appearance2
         Me.iGrid1.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
+        Me.iGrid1.DisplayLayout.NewColumnLoadStyle = Infragistics.Win.UltraWinGrid.NewColumnLoadStyle.Hide
         Column_25.AllowGroupBy = Infragistics.Win.DefaultableBoolean.[False]
         Column_25.CellClickAction = Infragistics.Win.UltraWinGrid.CellClickAction.RowSelect
         Column_25.Header.CheckBoxVisibility = Infragistics.Win.UltraWinGrid.HeaderCheckBoxVisibility.Never
