@@ -691,12 +691,23 @@ namespace Infragistics.Win.UltraWinGrid
                     viewListChanged?.Invoke(this, new object[] { listened, new ListChangedEventArgs(r < n ? ListChangedType.ItemAdded : ListChangedType.ItemDeleted, r < n ? r : r - 1) });
             }
             finally { catchingUp = false; }
-            if (VerticalScrollBar.Value != offset && offset <= VerticalScrollBar.Maximum)
-            {
-                VerticalScrollBar.Value = offset;
-                viewScrolled?.Invoke(this, new object[] { this, new ScrollEventArgs(ScrollEventType.ThumbPosition, offset) });
-            }
+            ScrollBackTo(offset);
             Invalidate();
+        }
+        private void ScrollBackTo(int offset)
+        {
+            if (VerticalScrollBar.Value == offset || offset > VerticalScrollBar.Maximum) return;
+            VerticalScrollBar.Value = offset;
+            viewScrolled?.Invoke(this, new object[] { this, new ScrollEventArgs(ScrollEventType.ThumbPosition, offset) });
+        }
+        /// <summary>Mono's view binds its rows anew when its window is made (a grid first shown, as on a tab not shown before, or made again
+        /// for a right-to-left change) and scrolls to its current row; the real grid keeps where it is scrolled to and its active row, and
+        /// does not scroll to that row for being shown.</summary>
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            int offset = VerticalScrollBar.Value;
+            base.OnHandleCreated(e);
+            ScrollBackTo(offset);
         }
         private void FilterOnListChange(object sender, ListChangedEventArgs e)
         {
