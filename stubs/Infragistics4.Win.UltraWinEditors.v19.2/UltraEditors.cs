@@ -28,6 +28,14 @@ namespace Infragistics.Win.UltraWinEditors
         protected override void OnEnter(EventArgs e) { base.OnEnter(e); AfterEnterEditMode?.Invoke(this, EventArgs.Empty); }
         protected override void OnLeave(EventArgs e) { base.OnLeave(e); AfterExitEditMode?.Invoke(this, EventArgs.Empty); }
 
+        /// <summary>A press whose release was already handled while the editor took the focus (a focus handler that lets
+        /// messages run) leaves the mouse free, as the real editor does; else the editor would keep every later click.</summary>
+        protected override void WndProc(ref Message m)
+        {
+            base.WndProc(ref m);
+            if (m.Msg == 0x201 && Capture && (MouseButtons & MouseButtons.Left) == 0) Capture = false; // WM_LBUTTONDOWN
+        }
+
         public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
         /// <summary>The editor's value: its text.</summary>
         public object Value { get { return Text; } set { Text = value == null || value is DBNull ? "" : Convert.ToString(value); } }
