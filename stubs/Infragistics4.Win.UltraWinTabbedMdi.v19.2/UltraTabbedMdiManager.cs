@@ -1,9 +1,13 @@
 // Stand-in for Infragistics.Win.UltraWinTabbedMdi.UltraTabbedMdiManager (Infragistics4.Win.UltraWinTabbedMdi.v19.2):
 // the component that shows the children of an MDI parent as tabs. While enabled, the stand-in shows
-// each child the parent activates maximised, one at a time, as a tab page would be. Also the tab
+// each child the parent activates as a tab page: in its Normal state, filling the MDI area (a form its
+// manager tabs is not maximised; the stand-in keeps its caption, the close button a tab would give);
+// disabled, the children are free windows again. Also the tab
 // settings it keeps, MdiTab (a child form's tab) and MdiTabEventArgs.
 using System;
+using System.Collections.Generic;
 using System.ComponentModel;
+using System.Drawing;
 using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinTabbedMdi
@@ -15,7 +19,16 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         public UltraTabbedMdiManager() { }
         public UltraTabbedMdiManager(IContainer container) { container?.Add(this); }
 
-        public bool Enabled { get; set; } = true;
+        private bool enabled = true;
+        /// <summary>Enabled shows the children as tab pages, disabled gives them back their places: once the change that
+        /// set it has settled, as a child's Resize handler may set it while the child is being moved, which then ends at
+        /// the bounds it was moved to.</summary>
+        public bool Enabled
+        {
+            get { return enabled; }
+            set { enabled = value; Application.Idle -= PlaceAll; Application.Idle += PlaceAll; }
+        }
+        private void PlaceAll(object sender, EventArgs e) { Application.Idle -= PlaceAll; if (mdiParent != null) foreach (var f in mdiParent.MdiChildren) Place(f); }
         public Appearance Appearance { get; set; } = new Appearance();
         public string SettingsKey { get; set; }
         public bool UseMnemonics { get; set; }
@@ -47,7 +60,24 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         private void ChildActivated(object sender, EventArgs e)
         {
             var child = mdiParent.ActiveMdiChild;
-            if (Enabled && updating == 0 && child != null && child.WindowState != FormWindowState.Maximized) child.WindowState = FormWindowState.Maximized;
+            if (updating == 0 && child != null) Place(child);
+        }
+        private void AreaResized(object sender, EventArgs e) { foreach (var f in ((MdiClient)sender).MdiChildren) if (untabbed.ContainsKey(f)) Place(f); }
+
+        /// <summary>Each tabbed child's bounds as a free window.</summary>
+        private readonly Dictionary<Form, Rectangle> untabbed = new Dictionary<Form, Rectangle>();
+        /// <summary>While enabled, shows the child as a tab page filling the MDI area; else gives a tabbed child its place back.</summary>
+        private void Place(Form f)
+        {
+            var area = f.Parent as MdiClient;
+            if (enabled && area != null && !f.IsDisposed)
+            {
+                if (f.WindowState != FormWindowState.Normal) f.WindowState = FormWindowState.Normal;
+                if (!untabbed.ContainsKey(f)) { untabbed[f] = f.Bounds; f.FormClosed += (s, e) => untabbed.Remove(f); }
+                area.Resize -= AreaResized; area.Resize += AreaResized;   // the tab pages follow the MDI area's size
+                f.Bounds = area.ClientRectangle;
+            }
+            else if (!enabled && untabbed.ContainsKey(f)) { f.Bounds = untabbed[f]; untabbed.Remove(f); }
         }
 
         public void BeginInit() { }
