@@ -176,7 +176,7 @@ Partial Public Class frmNewMaster3
                 If Lang = Charting.Language.en_US Then
                     SwitchToWindowViewToolStripMenuItem.Text = "Switch To Window View"
                 Else
-                    SwitchToWindowViewToolStripMenuItem.Text = "تغيير إلى نمط عرض الصفحات"
+                    SwitchToWindowViewToolStripMenuItem.Text = "تغيير إلى نمط عرض النوافذ"
                 End If
                 SwitchToWindowViewToolStripMenuItem.Tag = "1"
                 TabbedMDIToolStripMenuItem.Enabled = False
