@@ -248,12 +248,14 @@ namespace Infragistics.Win.UltraWinGrid
 
         /// <summary>A grid whose shown columns fit its width (as AutoFitStyle fits them) shows them all, with no horizontal offset, as the real
         /// grid. Mono's view scrolls sideways to a current cell that it counts past its displayed columns, counting hidden columns before it
-        /// (a click or Down on the depth window's actions cell left only that column in view): its offset goes back to the first column.</summary>
+        /// (a click or Down on the depth window's actions cell left only that column in view): its offset goes back to the first column.
+        /// A grid whose shown columns overrun its width scrolls sideways (Mono's GetColumnsWidth counts no column as visible: their widths are summed here).</summary>
         protected override void OnScroll(ScrollEventArgs e)
         {
-            int room = ClientSize.Width - (VerticalScrollBar.Visible ? VerticalScrollBar.Width : 0) - (RowHeadersVisible ? RowHeadersWidth : 0);
+            int room = ClientSize.Width - (VerticalScrollBar.Visible ? VerticalScrollBar.Width : 0) - (RowHeadersVisible ? RowHeadersWidth : 0), shown = 0;
+            foreach (DataGridViewColumn c in Columns) if (c.Visible) shown += c.Width;
             bool scrolled = HorizontalScrollingOffset != 0 || (int)(viewFirstColumn?.GetValue(this) ?? 0) != 0;
-            if (!scrolled || unscrolling || Columns.GetColumnsWidth(DataGridViewElementStates.Visible) > room) { base.OnScroll(e); return; }
+            if (!scrolled || unscrolling || shown > room) { base.OnScroll(e); return; }
             unscrolling = true;
             try { HorizontalScrollBar.Value = 0; viewHScrolled?.Invoke(this, new object[] { this, new ScrollEventArgs(ScrollEventType.First, 0) }); }
             finally { unscrolling = false; }

@@ -232,6 +232,35 @@ Public Class WatchlistTests
         End Try
     End Sub
 
+    ' Job: a market list narrower than its shown columns scrolls sideways: Page Down pressed on its horizontal scroll bar
+    ' brings the Last column into view, and the list stays scrolled there.
+    <Fact>
+    Public Sub NarrowWatchlistScrollsSidewaysToLast()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "NarrowWatchlistScrollsSidewaysToLastBody")
+    End Sub
+
+    Private Shared Sub NarrowWatchlistScrollsSidewaysToLastBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim host As New Windows.Forms.Form With {.Size = New Drawing.Size(500, 300)} ' left open: the list's Disposed wants a main window
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim wl = ShowDfmWatchlist(host)
+            ClientSession.Pump(2)
+            Dim grid As Windows.Forms.DataGridView = wl.WlGrid
+            Dim last = grid.Columns("Last")
+            Dim bar As Windows.Forms.ScrollBar = ClientSession.Member(grid, "HorizontalScrollBar")
+            Dim keyDown = GetType(Windows.Forms.Control).GetMethod("OnKeyDown", ClientSession.Flags)
+            For i = 1 To 2 ' the user's Page Down on the focused scroll bar, twice: Last starts about two widths to the right
+                keyDown.Invoke(bar, New Object() {New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.PageDown)})
+                ClientSession.Pump(0.5)
+            Next
+            Assert.True(last.Displayed)
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
     ''' <summary>The DFM market watchlist (WatchList2) filling the host window, its rows asked for.</summary>
     Private Shared Function ShowDfmWatchlist(host As Windows.Forms.Form) As Object
         Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
