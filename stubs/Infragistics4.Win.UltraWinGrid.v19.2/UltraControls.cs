@@ -651,6 +651,7 @@ namespace Infragistics.Win.UltraWinGrid
             else viewListChanged?.Invoke(this, new[] { sender, e });
             FilterOnListChange(sender, e);
             if (item != null && listened.List.Contains(item)) RaiseInitializeRow(Rows.For(item));
+            else if (e.ListChangedType == ListChangedType.Reset) foreach (var r in Rows) RaiseInitializeRow(r); // its rows made anew, as a list source given its filled list
         }
         /// <summary>The item added to the list, or one of whose values changed, taken at the change (the grid's thread hears of it later).</summary>
         private object ChangedItem(object sender, ListChangedEventArgs e)

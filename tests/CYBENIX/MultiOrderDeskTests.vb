@@ -96,7 +96,7 @@ Public Class MultiOrderDeskTests
         desk.GetType().GetMethod("iGridMultiOrders2_MouseClick", ClientSession.Flags).Invoke(desk, New Object() {Nothing, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0)})
     End Sub
 
-    ' Job: a parent no longer open has its check box hidden by the desk's InitializeRow, and a click on that cell doesn't tick it.
+    ' Job: a parent no longer open has its check box hidden by the desk's InitializeRow, also in a desk reopened on the filled list, and a click on that cell doesn't tick it.
     <Fact>
     Public Sub HiddenCheckBoxOfCancelledParentTakesNoClick()
         ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "HiddenCheckBoxOfCancelledParentTakesNoClickBody")
@@ -110,7 +110,12 @@ Public Class MultiOrderDeskTests
             Dim list As Object = ClientSession.Master.GetField("MultiOrdersListDS").GetValue(Nothing)
             Dim i As Integer = Enumerable.Range(0, list.Count).First(Function(n) list(n).ID = "7001")
             list(i).Status = "Cancelled"
-            list.ResetItem(i) ' the desk's InitializeRow hides the parent's check cell
+            desk.Dispose() ' reopened on the list already filled: the desk's InitializeRow at its binding hides the parent's check cell
+            ClientSession.Master.GetField("MultiOrdersIsUpdating").SetValue(Nothing, True) ' its first refresh leaves the list as it is
+            desk = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmMultiOrders2"))
+            desk.Show()
+            ClientSession.Pump(1)
+            ClientSession.Master.GetField("MultiOrdersIsUpdating").SetValue(Nothing, False)
             Dim grid As Windows.Forms.DataGridView = ClientSession.Member(desk, "iGridMultiOrders2")
             Dim row = grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) CStr(r.Cells("ID").Value) = "7001")
             Dim chk As Object = Nothing
