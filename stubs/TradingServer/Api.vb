@@ -173,6 +173,8 @@
                     Return Text(If(name = "newordertoken.php", "token=" & tok, tok))
                 Case "placeorderapi.php" : Return Text(PlaceOrder(q, u))
                 Case "placeordergroupapi.php" : Return Text(PlaceGroupOrder(q, u))
+                Case "verifymarketmakingorder.php" : Return Text(VerifyMarketMaking(q, u))
+                Case "marketmakingorderapi.php" : Return Text(MarketMakingOrder(q, u))
                 Case "modifyorderapi.php" : Return Text(ModifyOrder(q, u))
                 Case "modifymultiorderapi.php" ' Modify Selected: each order of orderCSV to newPrice; one <result> (order id, 1 or 0, message) each
                     Dim sb As New StringBuilder("<results>")
@@ -611,6 +613,62 @@
                     AfterOrderChange(o)
                     lines.Add("1|" & Say(member.NameEn & ": Order placed Successfully. Order ID: ", member.NameAr & ": تم وضع الطلب بنجاح. رقم الطلب: ") & o.Id)
                 End If
+            Next
+            Return String.Join(vbCrLf, lines)
+        End Function
+
+        ''' <summary>
+        ''' The market making window's risk check of what it is about to send: the caller's holdings of the ticker (position
+        ''' and live orders), with the quantities to send added and those to cancel taken off each side, must stay within the
+        ''' ticker's marketmaking record's maximum long and short holdings. "1" when they do, else "0|reason".
+        ''' </summary>
+        Private Function VerifyMarketMaking(q As Args, u As User) As String
+            Dim t = S.FindTicker(CInt(Val(q("tickerId"))))
+            Dim mm As String() = Nothing
+            If t Is Nothing OrElse Not S.MarketMaking.TryGetValue(t.Id, mm) Then Return "0|" & Say("Ticker " & q("tickerId") & " is not open to market making", "الرمز " & q("tickerId") & " غير متاح لصناعة السوق")
+            Dim p = S.FindPosition(u.Id, t.Id)
+            Dim held = If(p Is Nothing, 0, p.Qty)
+            Dim live = S.Orders.Where(Function(o) o.UserId = u.Id AndAlso o.TickerId = t.Id AndAlso (o.Status = "Pending" OrElse o.Status = "Suspended")).ToList
+            Dim longQty = held + live.Where(Function(o) o.Side = 1).Sum(Function(o) o.Qty - o.FilledQty) + Store.Num(q("BidToSendQty")) - Store.Num(q("PendingBIDCancelQty"))
+            Dim shortQty = live.Where(Function(o) o.Side = -1).Sum(Function(o) o.Qty - o.FilledQty) + Store.Num(q("AskToSendQty")) - Store.Num(q("PendingASKCancelQty")) - held
+            Dim reasons As New List(Of String)
+            If longQty > Store.Num(mm(4)) Then reasons.Add(Say("The bids would take the long holdings of " & t.SymbolAlias & " to " & N(longQty) & ", above the maximum long holdings of " & mm(4) & ".",
+                                                              "أوامر الشراء ترفع الحيازة في " & t.SymbolAlias & " إلى " & N(longQty) & "، فوق الحد الأقصى لحيازة الشراء " & mm(4) & "."))
+            If shortQty > Store.Num(mm(3)) Then reasons.Add(Say("The asks would take the short holdings of " & t.SymbolAlias & " to " & N(shortQty) & ", above the maximum short holdings of " & mm(3) & ".",
+                                                               "أوامر البيع ترفع البيع على المكشوف في " & t.SymbolAlias & " إلى " & N(shortQty) & "، فوق الحد الأقصى للبيع على المكشوف " & mm(3) & "."))
+            If reasons.Count > 0 Then Return "0|" & String.Join(" ", reasons)
+            Return "1"
+        End Function
+
+        ''' <summary>
+        ''' The market making window's request for an account the caller may act for: each of the five bid (side 1) and ask
+        ''' (side 2) levels, data[level][side][...], is carried out by its action: 1 places a new order at its price and volume
+        ''' (an ask may sell short up to the ticker's maximum short holdings), 2 modifies its order id to the new price and
+        ''' volume, -1 cancels that order, 0 does nothing. One "1|..." or "0|..." line per level acted on.
+        ''' </summary>
+        Private Function MarketMakingOrder(q As Args, u As User) As String
+            Dim userId = CInt(Val(q("UserID"))), tickerId = CInt(Val(q("TickerID")))
+            If Not S.MayActFor(u, userId) Then Return "0|You are not authorized to transact on behalf of account " & userId
+            Dim mm As String() = Nothing
+            Dim shortAllowance = If(S.MarketMaking.TryGetValue(tickerId, mm), Store.Num(mm(3)), 0)
+            Dim lines As New List(Of String)
+            For level = 1 To 5
+                For Each sd In {"Bid", "Ask"}
+                    Dim side = If(sd = "Bid", 1, 2), lv = level
+                    Dim f = Function(field As String) q("data[" & lv & "][" & side & "][" & field.Replace("#", sd) & "]")
+                    Dim msg As String
+                    Select Case f("#Action")
+                        Case "1"
+                            Dim reason As String = ""
+                            Dim o = S.PlaceOrder(u, userId, tickerId, If(side = 1, 1, -1), Store.Num(f("#Volume")), Store.Num(f("#Price")), reason, Arabic, shortAllowance)
+                            If o IsNot Nothing Then AfterOrderChange(o)
+                            msg = If(o Is Nothing, reason, Say("Order placed Successfully. Order ID: ", "تم وضع الطلب بنجاح. رقم الطلب: ") & o.Id)
+                        Case "2" : msg = ModifyOrder(New Args From {{"orderId", f("#OrderID")}, {"newPrice", f("New#")}, {"newQuantity", f("New#Volume")}}, u)
+                        Case "-1" : msg = ChangeStatus(CInt(Val(f("#OrderID"))), "cancel", u).Value
+                        Case Else : Continue For
+                    End Select
+                    lines.Add(If(Done(msg), "1|", "0|") & sd & " " & level & ": " & msg)
+                Next
             Next
             Return String.Join(vbCrLf, lines)
         End Function

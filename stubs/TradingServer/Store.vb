@@ -297,10 +297,11 @@
 
         ''' <summary>
         ''' Places an order after the checks the back end makes: a known ticker that is not an index, a positive
-        ''' quantity, a limit price inside the day's limits, enough cash for a buy and enough free shares for a sell.
+        ''' quantity, a limit price inside the day's limits, enough cash for a buy and enough free shares for a sell
+        ''' (a market maker's sell may go short by up to shortAllowance).
         ''' Returns the new order, or Nothing with the refusal in reason (in Arabic when arabic).
         ''' </summary>
-        Public Function PlaceOrder(actor As User, userId As Integer, tickerId As Integer, side As Integer, qty As Double, price As Double, ByRef reason As String, Optional arabic As Boolean = False) As Order
+        Public Function PlaceOrder(actor As User, userId As Integer, tickerId As Integer, side As Integer, qty As Double, price As Double, ByRef reason As String, Optional arabic As Boolean = False, Optional shortAllowance As Double = 0) As Order
             Dim t = FindTicker(tickerId)
             If Not MayActFor(actor, userId) Then reason = If(arabic, "غير مصرح لك بالتداول نيابة عن الحساب ", "You are not authorized to transact on behalf of account ") & userId : Return Nothing
             If t Is Nothing Then reason = If(arabic, "رمز غير معروف ", "Unknown ticker ") & tickerId : Return Nothing
@@ -317,7 +318,7 @@
                 If value + Commission(value) > available Then reason = If(arabic, "القوة الشرائية غير كافية: المتاح ", "Insufficient buying power: available ") & Inv(Math.Round(available, 2)) : Return Nothing
             Else
                 Dim p = FindPosition(userId, tickerId)
-                Dim free = If(p Is Nothing, 0, p.Qty) - PendingSellQty(userId, tickerId)
+                Dim free = If(p Is Nothing, 0, p.Qty) - PendingSellQty(userId, tickerId) + shortAllowance
                 If qty > free Then reason = If(arabic, "الكمية غير كافية: المتاح ", "Insufficient quantity: available ") & Inv(free) : Return Nothing
             End If
             Dim o As New Order With {.Id = NextOrderId, .UserId = userId, .TickerId = tickerId, .Side = side, .Qty = qty, .Price = price, .Created = Now, .Seq = NextSeq()}
