@@ -193,6 +193,8 @@ Partial Public Class frmLognew
             Master.isLogedToCybenix = True
             ' A client trades for himself: the consoles and triggers take him as the mapped user.
             If Master.UserType = "client" Then Master.mappedUserId = Master.tmpUserID.ToString
+            ' The signed-in user is the broker user that the market making window's request names (BrokerNameVsID, by user name).
+            Master.BrokerNameVsID(Master.UserName.ToLower) = CInt(Master.tmpUserID)
 
             ' What frmLog_Shown reads back next time.
             SaveSetting("NORVAREL" & Master.UserType & Master.IsOCLVersion, "Settings", "Server", server)
