@@ -223,4 +223,49 @@ Public Class MultiOrderDeskTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: the market making window's Submit, with two bid levels typed and its confirmation answered Yes, passes the server's
+    ' check and places both orders through it; its Verify and Submit lie inside their panel at the window's opening size.
+    <Fact>
+    Public Sub MarketMakingSubmitPlacesTheTypedBids()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "MarketMakingSubmitPlacesTheTypedBidsBody")
+    End Sub
+
+    Private Shared Sub MarketMakingSubmitPlacesTheTypedBidsBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            SelectParent(desk, "7002")
+            desk.GetType().GetMethod("NewMarketMakingAlgoToolStripMenuItem_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty})
+            Dim station As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Last(Function(f) f.GetType().Name = "frmMarketMakingAlgo")
+            Dim panel As Windows.Forms.Control = ClientSession.Member(station, "UltraPanel5")
+            Dim inPanel As Boolean = True
+            For Each name In {"BtnVerify", "BtnSubmit"}
+                Dim button As Windows.Forms.Control = ClientSession.Member(station, name)
+                inPanel = inPanel AndAlso panel.ClientRectangle.Contains(panel.RectangleToClient(button.RectangleToScreen(button.ClientRectangle)))
+            Next
+            ClientSession.Pump(3) ' the ticker's limits come in
+            Dim bids As Object = ClientSession.Member(station, "iGridBid").Rows
+            bids(0).Cells("Price").Value = "5.93" : bids(0).Cells("Volume").Value = "1000"
+            bids(1).Cells("Price").Value = "5.92" : bids(1).Cells("Volume").Value = "1000"
+            ' The window's notes (the ask side is empty) and its confirmation are answered; done when the request's reply is in.
+            ClientSession.AnsweringYes(Sub() station.GetType().GetMethod("BtnSubmit_Click", ClientSession.Flags).Invoke(station, New Object() {Nothing, EventArgs.Empty}),
+                                       Function() CBool(ClientSession.Member(station, "BtnSubmit").Enabled))
+            Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).GetValue(Nothing)
+            conn.OrderResults(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {conn.CallURLOrderApi2(), False, "", 0, "", "", "", 10000, False, False}))
+            Dim placed As New List(Of String)
+            For Each o In CType(conn.OrderList, IEnumerable)
+                If o.Symbol = "DIB" AndAlso o.OrderID > 5005 Then placed.Add(o.Type & " " & Val(o.Quantity) & " @ " & Val(o.Price))
+            Next
+            placed.Sort()
+            Assert.Equal({"Buy 1000 @ 5.92", "Buy 1000 @ 5.93"}, placed.ToArray)
+            station.GetType().GetField("isClosed", ClientSession.Flags).SetValue(station, True) ' as its closing does: its order poll (a pool timer) stops invoking on it
+            station.Dispose()
+            desk.Dispose()
+            Assert.True(inPanel, "Verify and Submit are out of their panel")
+        Finally
+            server.Kill()
+        End Try
+    End Sub
 End Class
