@@ -19,6 +19,14 @@ namespace Infragistics.Win.Misc
 
         public Panel ClientArea { get; private set; }
 
+        /// <summary>The client area takes the panel's size as soon as the panel is sized, even while their layout is
+        /// suspended, as the library's does: children anchored to its right or bottom keep their designed gaps.</summary>
+        protected override void OnSizeChanged(EventArgs e)
+        {
+            if (ClientArea != null && ClientArea.Dock == DockStyle.Fill) ClientArea.Bounds = DisplayRectangle;
+            base.OnSizeChanged(e);
+        }
+
         public Appearance Appearance { get { return appearance.Value; } set { appearance.Value = value; } }
 
         private UIElementBorderStyle borderStyle;
