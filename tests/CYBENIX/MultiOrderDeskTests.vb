@@ -222,6 +222,7 @@ Public Class MultiOrderDeskTests
                 ClientSession.Pump(0.2)
             End While
             Assert.Equal("8.2", CStr(rows(0).Cells("cprice").Value))
+            station.GetType().GetField("isClosed", ClientSession.Flags).SetValue(station, True) ' as its closing does: its order poll stops invoking on it
             station.Dispose()
             desk.Dispose()
         Finally
