@@ -39,9 +39,9 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         public void ResetOrientation() { TabGroupSettings.TabOrientation = Infragistics.Win.UltraWinTabs.TabOrientation.Default; }
 
         private int updating;
-        /// <summary>Between BeginUpdate and EndUpdate activated children are left as they are.</summary>
+        /// <summary>Between BeginUpdate and EndUpdate activated children are left as they are; the update's end places them all.</summary>
         public void BeginUpdate() { updating++; }
-        public void EndUpdate() { if (updating > 0) updating--; }
+        public void EndUpdate() { if (updating > 0 && --updating == 0 && mdiParent != null) foreach (var f in mdiParent.MdiChildren) Place(f); }
 
         /// <summary>The tab of a child form of the MDI parent, or null.</summary>
         public MdiTab TabFromForm(Form form) { return form != null && mdiParent != null && form.MdiParent == mdiParent ? new MdiTab(form) : null; }
