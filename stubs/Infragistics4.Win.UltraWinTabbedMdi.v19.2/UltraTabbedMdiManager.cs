@@ -28,7 +28,34 @@ namespace Infragistics.Win.UltraWinTabbedMdi
             get { return enabled; }
             set { enabled = value; Application.Idle -= PlaceAll; Application.Idle += PlaceAll; }
         }
-        private void PlaceAll(object sender, EventArgs e) { Application.Idle -= PlaceAll; if (mdiParent != null) foreach (var f in mdiParent.MdiChildren) Place(f); }
+        private void PlaceAll(object sender, EventArgs e)
+        {
+            Application.Idle -= PlaceAll;
+            if (mdiParent != null) foreach (var f in mdiParent.MdiChildren) { if (maximised.Contains(f) && f.WindowState == FormWindowState.Normal) Renormalise(f); Place(f); }
+            maximised.Clear();
+        }
+        /// <summary>Children seen maximised since the last view switch, and each child's bounds in its Normal state before.
+        /// Mono hides a child's caption buttons when it maximises it, after its Resize handlers ran, and ends at the
+        /// maximised bounds, so a handler that sets it Normal again from there (and switches the view) leaves a Normal
+        /// child over the whole MDI area, its caption above it, whose close, minimize and maximize buttons do nothing.</summary>
+        private readonly HashSet<Form> maximised = new HashSet<Form>();
+        private readonly Dictionary<Form, Rectangle> normal = new Dictionary<Form, Rectangle>();
+        private void ChildBoundsChanged(object sender, EventArgs e)
+        {
+            var f = (Form)sender;
+            if (f.WindowState == FormWindowState.Maximized) maximised.Add(f);
+            else if (f.WindowState == FormWindowState.Normal && !maximised.Contains(f)) normal[f] = f.Bounds;
+        }
+        private void ChildClosed(object sender, FormClosedEventArgs e) { normal.Remove((Form)sender); maximised.Remove((Form)sender); }
+        /// <summary>Passes the child through Minimized back to Normal, where Mono shows its caption buttons again, at its
+        /// bounds before it was maximised.</summary>
+        private void Renormalise(Form f)
+        {
+            var bounds = normal.ContainsKey(f) ? normal[f] : f.Bounds;
+            f.WindowState = FormWindowState.Minimized;
+            f.WindowState = FormWindowState.Normal;
+            f.Bounds = bounds;
+        }
         public Appearance Appearance { get; set; } = new Appearance();
         public string SettingsKey { get; set; }
         public bool UseMnemonics { get; set; }
@@ -60,6 +87,12 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         private void ChildActivated(object sender, EventArgs e)
         {
             var child = mdiParent.ActiveMdiChild;
+            if (child != null)
+            {
+                child.Move -= ChildBoundsChanged; child.Move += ChildBoundsChanged; child.Resize -= ChildBoundsChanged; child.Resize += ChildBoundsChanged;
+                child.FormClosed -= ChildClosed; child.FormClosed += ChildClosed;
+                ChildBoundsChanged(child, e);
+            }
             if (updating == 0 && child != null) Place(child);
         }
         private void AreaResized(object sender, EventArgs e) { foreach (var f in ((MdiClient)sender).MdiChildren) if (untabbed.ContainsKey(f)) Place(f); }
