@@ -100,7 +100,7 @@ Public Class MeldeToWindowTests
         row.Initilize("EMAAR", "101")
         Dim table As DataTable = Member(row, "DsWatchlist").DtWatchlistDs
         Dim until = Now.AddSeconds(10)
-        While table.Rows.Count = 0 AndAlso Now < until
+        While row.GetType().GetField("TimerItem", Flags).GetValue(row) Is Nothing AndAlso Now < until ' Con (on a pool thread) has filled the row: its timer, its last step, runs
             Threading.Thread.Sleep(50)
         End While
         Assert.Equal("EMAAR", table.Rows(0)(0))
