@@ -554,6 +554,7 @@ Partial Public Class frmManagorderGrouped
     Master.TimeStamp = "0"
     refreshed = True
     Master.callingForMOTab = True
+    Master.OrdersURLHash.Clear() ' as the forced refresh does: a poll's fetch in flight would make this one skip, and the wait never end
     Master.objMasterAPIConnection.DoRefreshManageOrders()
   End Sub
 

@@ -3,7 +3,7 @@ Imports Xunit
 
 Public Class ManageOrdersRefreshTests
     ' Job: the grouped Manage Orders window's Refresh reads the orders again and, once they are in,
-    ' hides its waiting ring and lets the button be pressed again.
+    ' hides its waiting ring and lets the button be pressed again, also when pressed during the poll's read.
     <Fact>
     Public Sub GroupedRefreshEndsItsWait()
         ClientSession.RunInCybenix(GetType(ManageOrdersRefreshTests), "GroupedRefreshEndsItsWaitBody")
@@ -23,6 +23,7 @@ Public Class ManageOrdersRefreshTests
             manage.Show()
             Application.DoEvents()
             Dim refresh As Control = ClientSession.Member(manage, "cmdRefresh")
+            ClientSession.Master.GetField("OrdersURLHash").GetValue(Nothing)("orders poll in flight") = 1 ' pressed while the 5 s poll reads the orders
             manage.GetType().GetMethod("cmdRefresh_Click", ClientSession.Flags).Invoke(manage, New Object() {refresh, EventArgs.Empty})
             ClientSession.Pump(2)
             Assert.True(refresh.Enabled)
