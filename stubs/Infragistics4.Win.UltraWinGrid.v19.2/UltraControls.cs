@@ -215,9 +215,11 @@ namespace Infragistics.Win.UltraWinGrid
         private bool headerDrag;
         private Point dragStart = Point.Empty;
 
-        /// <summary>A mouse press on a column header starts a user's column move or resize; on selected rows, a possible drag.</summary>
+        /// <summary>A mouse press on a column header starts a user's column move or resize; on selected rows, a possible drag.
+        /// A left press gives the grid the keyboard focus, as the real grid takes it (Mono's press selects the grid only where its window holds the focus).</summary>
         protected override void OnMouseDown(MouseEventArgs e)
         {
+            if (e.Button == MouseButtons.Left && !Focused) Focus();
             var hit = HitTest(e.X, e.Y);
             headerDrag = hit.Type == DataGridViewHitTestType.ColumnHeader;
             pressedHeader = headerDrag && e.Y >= boxHeight ? hit.ColumnIndex : -1;
