@@ -261,6 +261,40 @@ Public Class WatchlistTests
         End Try
     End Sub
 
+    ' Job (issue 86): with two lists open as MDI children and the focus taken by another window (a desktop alert shown
+    ' after them), a click into the front list's grid gives it the keys, so Ctrl+Tab (the child's ProcessCmdKey) brings the other list forward.
+    <Fact>
+    Public Sub ClickIntoFrontListLetsCtrlTabSwitchLists()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "ClickIntoFrontListLetsCtrlTabSwitchListsBody")
+    End Sub
+
+    Private Shared Sub ClickIntoFrontListLetsCtrlTabSwitchListsBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim main As New Windows.Forms.Form With {.IsMdiContainer = True, .Size = New Drawing.Size(900, 500)} ' left open, as the lists' Disposed wants
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            main.Show()
+            Dim lists = {"ADX", "DFM"}.Select(Function(m) ShowDfmWatchlist(New Windows.Forms.Form With {.MdiParent = main, .Text = m})).ToArray
+            ClientSession.Pump(2)
+            Dim other As New Windows.Forms.Form With {.Size = New Drawing.Size(200, 100)}
+            other.Show() ' as an alert window: Mono gives a shown window the focus
+            ClientSession.Pump(0.5)
+            Dim grid As Windows.Forms.DataGridView = lists(1).WlGrid
+            Dim wndProc = GetType(Windows.Forms.Control).GetMethod("WndProc", ClientSession.Flags)
+            For Each msg In {&H201, &H202} ' a left press and release into the grid's first row
+                wndProc.Invoke(grid, New Object() {Windows.Forms.Message.Create(grid.Handle, msg, New IntPtr(If(msg = &H201, 1, 0)), New IntPtr((grid.ColumnHeadersHeight + 5) << 16 Or 20))})
+            Next
+            ClientSession.Pump(0.5)
+            Assert.True(grid.Focused)
+            GetType(Windows.Forms.Control).GetMethod("ProcessCmdKey", ClientSession.Flags).Invoke(grid, New Object() {Windows.Forms.Message.Create(grid.Handle, &H100, New IntPtr(9), IntPtr.Zero), Windows.Forms.Keys.Control Or Windows.Forms.Keys.Tab})
+            Assert.Equal("ADX", main.ActiveMdiChild.Text)
+            other.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
     ''' <summary>The DFM market watchlist (WatchList2) filling the host window, its rows asked for.</summary>
     Private Shared Function ShowDfmWatchlist(host As Windows.Forms.Form) As Object
         Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
