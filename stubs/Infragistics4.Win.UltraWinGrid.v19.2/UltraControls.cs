@@ -226,6 +226,12 @@ namespace Infragistics.Win.UltraWinGrid
             pressedCheck = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && Columns[hit.ColumnIndex] is DataGridViewCheckBoxColumn ? this[hit.ColumnIndex, hit.RowIndex] : null;
             pressedValue = pressedCheck?.Value;
             base.OnMouseDown(e);
+            // As the real grid, a left press into a cell whose click action edits (Edit, EditAndSelectText) puts it in edit mode, its editor taking
+            // the keys typed next. Mono's view begins an edit only on a press into the cell already current, and gives the focus only to its editor
+            // (a press into one grid while the other's editor had the focus left it with none).
+            var action = e.Button == MouseButtons.Left && hit.Type == DataGridViewHitTestType.Cell && CurrentCellAddress == new Point(hit.ColumnIndex, hit.RowIndex) && !IsCurrentCellInEditMode
+                ? ClickAction(hit.ColumnIndex) : CellClickAction.Default;
+            if (action == CellClickAction.Edit || action == CellClickAction.EditAndSelectText) BeginEdit(action == CellClickAction.EditAndSelectText);
         }
 
         private DataGridViewCell pressedCheck;
@@ -515,13 +521,20 @@ namespace Infragistics.Win.UltraWinGrid
         /// </summary>
         protected override void OnCellBeginEdit(DataGridViewCellCancelEventArgs e)
         {
-            var band = DisplayLayout.Bands.Count > 0 ? DisplayLayout.Bands[0] : null;
-            var column = e.ColumnIndex >= 0 ? band?.Columns.Find(Columns[e.ColumnIndex].Name) : null;
-            var action = column?.CellClickAction ?? CellClickAction.Default;
-            if (action == CellClickAction.Default) action = band != null && band.Override.CellClickAction != CellClickAction.Default ? band.Override.CellClickAction : DisplayLayout.Override.CellClickAction;
+            var column = e.ColumnIndex >= 0 && DisplayLayout.Bands.Count > 0 ? DisplayLayout.Bands[0].Columns.Find(Columns[e.ColumnIndex].Name) : null;
+            var action = ClickAction(e.ColumnIndex);
             e.Cancel = action == CellClickAction.RowSelect || action == CellClickAction.CellSelect || HiddenCell(e.RowIndex, e.ColumnIndex)
                 || column != null && (column.CellActivation == Activation.NoEdit || column.CellActivation == Activation.Disabled);
             if (!e.Cancel) base.OnCellBeginEdit(e);
+        }
+
+        /// <summary>The click action of a view column's cells: its column's, else the band's or the layout's.</summary>
+        private CellClickAction ClickAction(int viewColumn)
+        {
+            var band = DisplayLayout.Bands.Count > 0 ? DisplayLayout.Bands[0] : null;
+            var action = (viewColumn >= 0 ? band?.Columns.Find(Columns[viewColumn].Name) : null)?.CellClickAction ?? CellClickAction.Default;
+            if (action == CellClickAction.Default) action = band != null && band.Override.CellClickAction != CellClickAction.Default ? band.Override.CellClickAction : DisplayLayout.Override.CellClickAction;
+            return action;
         }
 
         /// <summary>Whether the grid's cell there is hidden (UltraGridCell.Hidden): drawn empty, and no click or edit changes it.</summary>

@@ -274,4 +274,57 @@ Public Class MultiOrderDeskTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: in the market making window, after a price is typed into a cell of the ask grid, one click into a Price cell of the bid grid
+    ' (a press and release through the grid's own messages) gives the bid grid the keys typed next (issue 86).
+    <Fact>
+    Public Sub MarketMakingClickIntoTheOtherGridTakesTheKeys()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "MarketMakingClickIntoTheOtherGridTakesTheKeysBody")
+    End Sub
+
+    Private Shared Sub ClickCell(grid As Windows.Forms.DataGridView, row As Integer, column As String)
+        Dim r As Drawing.Rectangle = grid.GetCellDisplayRectangle(grid.Columns(column).Index, row, False)
+        Dim at As New IntPtr((r.Y + r.Height \ 2) << 16 Or (r.X + r.Width \ 2))
+        For Each msg In {&H201, &H202} ' WM_LBUTTONDOWN, WM_LBUTTONUP
+            GetType(Windows.Forms.Control).GetMethod("WndProc", ClientSession.Flags).Invoke(grid, New Object() {Windows.Forms.Message.Create(grid.Handle, msg, New IntPtr(1), at)})
+        Next
+        ClientSession.Pump(0.3)
+    End Sub
+
+    ''' <summary>Types the text as the keyboard does: each character (WM_CHAR) to the window that has the keyboard focus.</summary>
+    Private Shared Sub TypeKeys(text As String)
+        Dim focus As IntPtr = GetType(Windows.Forms.Control).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("GetFocus", ClientSession.Flags).Invoke(Nothing, Nothing)
+        Dim target As Windows.Forms.Control = Windows.Forms.Control.FromHandle(focus)
+        Assert.True(target IsNot Nothing, "no window has the keyboard focus")
+        For Each c In text
+            GetType(Windows.Forms.Control).GetMethod("WndProc", ClientSession.Flags).Invoke(target, New Object() {Windows.Forms.Message.Create(focus, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+        Next
+        ClientSession.Pump(0.3)
+    End Sub
+
+    Private Shared Sub MarketMakingClickIntoTheOtherGridTakesTheKeysBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            SelectParent(desk, "7002")
+            desk.GetType().GetMethod("NewMarketMakingAlgoToolStripMenuItem_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty})
+            Dim station As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Last(Function(f) f.GetType().Name = "frmMarketMakingAlgo")
+            ClientSession.Pump(3) ' the ticker's limits come in
+            Dim ask As Object = ClientSession.Member(station, "iGridAsk"), bid As Object = ClientSession.Member(station, "iGridBid")
+            ClickCell(ask, 0, "Price")
+            TypeKeys("6.03")
+            ClickCell(bid, 1, "Price")
+            TypeKeys("5.92")
+            bid.UpdateData()
+            Dim asks As Object = ask.Rows, bids As Object = bid.Rows
+            Assert.Equal(6.03, Val(asks(0).Cells("Price").Value))
+            Assert.Equal(5.92, Val(bids(1).Cells("Price").Value))
+            station.GetType().GetField("isClosed", ClientSession.Flags).SetValue(station, True) ' as its closing does: its order poll (a pool timer) stops invoking on it
+            station.Dispose()
+            desk.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
 End Class
