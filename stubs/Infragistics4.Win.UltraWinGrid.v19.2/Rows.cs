@@ -342,7 +342,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             if (item == null) return null;
             UltraGridRow r;
-            if (!rows.TryGetValue(item, out r)) rows[item] = r = new UltraGridRow(host, item);
+            lock (rows) if (!rows.TryGetValue(item, out r)) rows[item] = r = new UltraGridRow(host, item);
             return r;
         }
 
@@ -367,7 +367,7 @@ namespace Infragistics.Win.UltraWinGrid
         public void ExpandAll(bool recursive) { }
 
         /// <summary>Moves a row to another place in the bound list; a data table's row is put back in at that place. The row stays the same
-        /// row (no InitializeRow), and one moved where it is stays as it is.</summary>
+        /// row (no InitializeRow), also to a grid's thread that asks for it while another thread moves it, and one moved where it is stays as it is.</summary>
         public void Move(UltraGridRow row, int index)
         {
             var list = host.List;
@@ -377,7 +377,7 @@ namespace Infragistics.Win.UltraWinGrid
         }
         private void MoveItem(IList list, UltraGridRow row, int index)
         {
-            rows.Remove(row.ListObject);
+            var item = row.ListObject;
             var view = row.ListObject as DataRowView;
             if (view != null)
             {
@@ -394,7 +394,7 @@ namespace Infragistics.Win.UltraWinGrid
                 list.Remove(row.ListObject);
                 list.Insert(index, row.ListObject);
             }
-            rows[row.ListObject] = row;
+            lock (rows) { rows.Remove(item); rows[row.ListObject] = row; }
         }
 
         public RowEnumerator GetEnumerator() { return new RowEnumerator(All); }
