@@ -202,6 +202,12 @@ Public Class MultiOrderDeskTests
         End Try
     End Sub
 
+    ''' <summary>The desk's Market Making Trade Station on its selected parent: the window it opens.</summary>
+    Private Shared Function OpenMarketMaking(desk As Object) As Windows.Forms.Form
+        desk.GetType().GetMethod("NewMarketMakingAlgoToolStripMenuItem_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty})
+        Return Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Last(Function(f) f.GetType().Name = "frmMarketMakingAlgo")
+    End Function
+
     ' Job: Market Making Trade Station opens the window on the selected parent's symbol, whose ticker row shows the symbol's quote.
     <Fact>
     Public Sub MarketMakingWindowShowsTheTickerRow()
@@ -214,8 +220,7 @@ Public Class MultiOrderDeskTests
         Try
             Dim desk As Object = OpenDesk(httpPort)
             SelectParent(desk, "7001")
-            desk.GetType().GetMethod("NewMarketMakingAlgoToolStripMenuItem_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty})
-            Dim station As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Last(Function(f) f.GetType().Name = "frmMarketMakingAlgo")
+            Dim station As Windows.Forms.Form = OpenMarketMaking(desk)
             Dim rows As Object = ClientSession.Member(ClientSession.Member(station, "TickerRow21"), "UltraGrid1").Rows
             Dim until As DateTime = Now.AddSeconds(20)
             While (rows.Count = 0 OrElse CStr(rows(0).Cells("cprice").Value) = "") AndAlso Now < until
@@ -243,8 +248,7 @@ Public Class MultiOrderDeskTests
         Try
             Dim desk As Object = OpenDesk(httpPort)
             SelectParent(desk, "7002")
-            desk.GetType().GetMethod("NewMarketMakingAlgoToolStripMenuItem_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty})
-            Dim station As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Last(Function(f) f.GetType().Name = "frmMarketMakingAlgo")
+            Dim station As Windows.Forms.Form = OpenMarketMaking(desk)
             Dim panel As Windows.Forms.Control = ClientSession.Member(station, "UltraPanel5")
             Dim inPanel As Boolean = True
             For Each name In {"BtnVerify", "BtnSubmit"}
@@ -308,8 +312,7 @@ Public Class MultiOrderDeskTests
         Try
             Dim desk As Object = OpenDesk(httpPort)
             SelectParent(desk, "7002")
-            desk.GetType().GetMethod("NewMarketMakingAlgoToolStripMenuItem_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty})
-            Dim station As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Last(Function(f) f.GetType().Name = "frmMarketMakingAlgo")
+            Dim station As Windows.Forms.Form = OpenMarketMaking(desk)
             ClientSession.Pump(3) ' the ticker's limits come in
             Dim ask As Object = ClientSession.Member(station, "iGridAsk"), bid As Object = ClientSession.Member(station, "iGridBid")
             ClickCell(ask, 0, "Price")
