@@ -229,8 +229,7 @@ namespace Infragistics.Win.UltraWinGrid
             pressedValue = pressedCheck?.Value;
             base.OnMouseDown(e);
             // As the real grid, a left press into a cell whose click action edits (Edit, EditAndSelectText) puts it in edit mode, its editor taking
-            // the keys typed next. Mono's view begins an edit only on a press into the cell already current, and gives the focus only to its editor
-            // (a press into one grid while the other's editor had the focus left it with none).
+            // the keys typed next (Mono's view begins an edit only on a press into the cell already current).
             var action = e.Button == MouseButtons.Left && hit.Type == DataGridViewHitTestType.Cell && CurrentCellAddress == new Point(hit.ColumnIndex, hit.RowIndex) && !IsCurrentCellInEditMode
                 ? ClickAction(hit.ColumnIndex) : CellClickAction.Default;
             if (action == CellClickAction.Edit || action == CellClickAction.EditAndSelectText) BeginEdit(action == CellClickAction.EditAndSelectText);
