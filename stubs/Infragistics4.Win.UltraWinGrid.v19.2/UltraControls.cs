@@ -220,6 +220,8 @@ namespace Infragistics.Win.UltraWinGrid
         protected override void OnMouseDown(MouseEventArgs e)
         {
             if (e.Button == MouseButtons.Left && !Focused) Focus();
+            pressTime = e.Button == MouseButtons.Left && e.Clicks == 1 ? Environment.TickCount : 0;
+            pressAt = PointToScreen(e.Location);
             var hit = HitTest(e.X, e.Y);
             headerDrag = hit.Type == DataGridViewHitTestType.ColumnHeader;
             pressedHeader = headerDrag && e.Y >= boxHeight ? hit.ColumnIndex : -1;
@@ -233,6 +235,41 @@ namespace Infragistics.Win.UltraWinGrid
             var action = e.Button == MouseButtons.Left && hit.Type == DataGridViewHitTestType.Cell && CurrentCellAddress == new Point(hit.ColumnIndex, hit.RowIndex) && !IsCurrentCellInEditMode
                 ? ClickAction(hit.ColumnIndex) : CellClickAction.Default;
             if (action == CellClickAction.Edit || action == CellClickAction.EditAndSelectText) BeginEdit(action == CellClickAction.EditAndSelectText);
+        }
+
+        private int pressTime;
+        private Point pressAt;
+        private bool editorDoubleClick;
+
+        /// <summary>The second press of a double-click lands on the editing control that the first press put over the cell: as the real grid,
+        /// the grid raises the double-click for that cell, as Mono raises it for a double-click on the grid (DoubleClick with the cell's
+        /// DoubleClickRow/DoubleClickCell, then MouseDoubleClick) at its release.</summary>
+        protected override void OnEditingControlShowing(DataGridViewEditingControlShowingEventArgs e)
+        {
+            base.OnEditingControlShowing(e);
+            e.Control.MouseDown -= EditorMouseDown;
+            e.Control.MouseDown += EditorMouseDown;
+            e.Control.MouseUp -= EditorMouseUp;
+            e.Control.MouseUp += EditorMouseUp;
+        }
+
+        private void EditorMouseDown(object sender, MouseEventArgs e)
+        {
+            var at = ((Control)sender).PointToScreen(e.Location);
+            var size = SystemInformation.DoubleClickSize;
+            editorDoubleClick = e.Button == MouseButtons.Left && pressTime != 0 && unchecked(Environment.TickCount - pressTime) <= SystemInformation.DoubleClickTime
+                && Math.Abs(at.X - pressAt.X) <= size.Width / 2 && Math.Abs(at.Y - pressAt.Y) <= size.Height / 2;
+            pressTime = 0;
+        }
+
+        private void EditorMouseUp(object sender, MouseEventArgs e)
+        {
+            if (!editorDoubleClick || e.Button != MouseButtons.Left) return;
+            editorDoubleClick = false;
+            var at = PointToClient(((Control)sender).PointToScreen(e.Location));
+            var args = new MouseEventArgs(e.Button, 2, at.X, at.Y, e.Delta);
+            OnDoubleClick(args);
+            OnMouseDoubleClick(args);
         }
 
         private DataGridViewCell pressedCheck;
