@@ -330,4 +330,38 @@ Public Class MultiOrderDeskTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: a double-click on a parent with a cancel request asks to cancel it (the desk's MouseDoubleClick), also on its Type cell, whose
+    ' click action edits: the first press puts the cell in edit mode, the second lands on its editor (issue 89).
+    <Fact>
+    Public Sub DoubleClickOnAnEditingCellShowsTheCancelParentPanel()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "DoubleClickOnAnEditingCellShowsTheCancelParentPanelBody")
+    End Sub
+
+    Private Shared Sub DoubleClickOnAnEditingCellShowsTheCancelParentPanelBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(desk, "iGridMultiOrders2")
+            Dim row = grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) CStr(r.Cells("ID").Value) = "7002")
+            Dim cell As Drawing.Rectangle = grid.GetCellDisplayRectangle(grid.Columns("Type").Index, row.Index, False)
+            Dim point As Drawing.Point = grid.PointToScreen(New Drawing.Point(cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2))
+            For press = 1 To 2 ' each press and release to the window under the point, as the X server sends them
+                Dim target As Windows.Forms.Control = grid
+                While target.GetChildAtPoint(target.PointToClient(point)) IsNot Nothing
+                    target = target.GetChildAtPoint(target.PointToClient(point))
+                End While
+                Dim at As Drawing.Point = target.PointToClient(point)
+                For Each msg In {&H201, &H202} ' WM_LBUTTONDOWN, WM_LBUTTONUP
+                    GetType(Windows.Forms.Control).GetMethod("WndProc", ClientSession.Flags).Invoke(target, New Object() {Windows.Forms.Message.Create(target.Handle, msg, New IntPtr(1), New IntPtr(at.Y << 16 Or at.X))})
+                Next
+                Windows.Forms.Application.DoEvents()
+            Next
+            Assert.True(CBool(ClientSession.Member(desk, "PnlCancelReject").Visible), "no cancel-parent panel")
+            desk.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
 End Class
