@@ -421,10 +421,11 @@ namespace Infragistics.Win.UltraWinGrid
             foreach (var c in items.Where(c => !c.IsGroupByColumn)) c.SortIndicator = SortIndicator.None;
             items.RemoveAll(c => !c.IsGroupByColumn);
         }
-        /// <summary>Sorts the grid's rows again by the sorted columns (the first of them).</summary>
+        /// <summary>Sorts the grid's rows again by the sorted columns (an UltraGrid's as a header click does, else by the first of them).</summary>
         public void RefreshSort(bool regroup)
         {
             if (items.Count == 0) return;
+            if (band.Host is UltraGrid) { ((UltraGrid)band.Host).SortRows(); return; }
             var c = items[0];
             var grid = c.Band?.Host?.View;
             if (grid != null && grid.Columns.Contains(c.Key) && grid.DataSource != null)

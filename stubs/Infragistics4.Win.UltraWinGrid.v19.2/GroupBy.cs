@@ -123,23 +123,25 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         /// <summary>Puts the rows in the order of the band's sorted columns, the group-by ones first, keeping the active and selected rows on their items.
-        /// A list that does not sort itself stays as it is, for the other grids bound to it too: the grid shows its own order of the list's items.</summary>
+        /// A list that does not sort itself, or one sorted by a column's SortComparer, stays as it is, for the other grids bound to it too: the grid shows its own order of the list's items.</summary>
         internal void SortRows()
         {
             var band = Band0;
             var m = Manager;
             if (band == null || m == null) return;
             if (OffThread) { BeginInvoke(new Action(SortRows)); return; }
-            var sorts = band.SortedColumns.Where(c => c.Property != null).Select(c => new ListSortDescription(c.Property,
+            var columns = band.SortedColumns.Where(c => c.Property != null).ToArray();
+            var sorts = columns.Select(c => new ListSortDescription(c.Property,
                 c.SortIndicator == SortIndicator.Descending ? ListSortDirection.Descending : ListSortDirection.Ascending)).ToArray();
+            bool own = columns.Any(c => c.SortComparer != null);   // a column's SortComparer orders its cells: the grid keeps its own order
             var list = m.List;
             if (sorts.Length == 0) return;
             var current = CurrentRow != null && m.Position >= 0 && m.Position < list.Count ? list[m.Position] : null;
             var chosen = SelectedRows.Cast<DataGridViewRow>().Select(r => r.Index < list.Count ? list[r.Index] : null).ToList();
             var view = list as IBindingListView;
             var sortable = list as IBindingList;
-            if (view != null && view.SupportsAdvancedSorting) view.ApplySort(new ListSortDescriptionCollection(sorts));
-            else if (sortable != null && sortable.SupportsSorting) sortable.ApplySort(sorts[0].PropertyDescriptor, sorts[0].SortDirection);
+            if (!own && view != null && view.SupportsAdvancedSorting) view.ApplySort(new ListSortDescriptionCollection(sorts));
+            else if (!own && sortable != null && sortable.SupportsSorting) sortable.ApplySort(sorts[0].PropertyDescriptor, sorts[0].SortDirection);
             else
             {
                 var ordered = list as OrderedItems;
@@ -150,7 +152,7 @@ namespace Infragistics.Win.UltraWinGrid
                     boundMember.SetValue(this, "");
                     ListenToList();
                 }
-                ordered.Sort((x, y) => Compare(sorts, x, y));
+                ordered.Sort((x, y) => Compare(columns, sorts, x, y));
             }
             m = Manager;
             list = m.List;
@@ -178,9 +180,10 @@ namespace Infragistics.Win.UltraWinGrid
             /// <summary>Puts the bound list's items in this order (items that compare equal keep theirs) and has the grid make its rows anew.</summary>
             internal void Sort(Comparison<object> comparison)
             {
+                var sorted = source.List.Cast<object>().OrderBy(x => x, Comparer<object>.Create(comparison)).ToList();   // a comparer that throws leaves the order as it was
                 order = comparison;
                 Items.Clear();
-                foreach (var x in source.List.Cast<object>().OrderBy(x => x, Comparer<object>.Create(comparison)).ToList()) Items.Add(x);
+                foreach (var x in sorted) Items.Add(x);
                 ResetBindings();
             }
 
@@ -216,13 +219,16 @@ namespace Infragistics.Win.UltraWinGrid
             public string GetListName(PropertyDescriptor[] listAccessors) { return ""; }
         }
 
-        private static int Compare(ListSortDescription[] sorts, object x, object y)
+        /// <summary>Compares two items by the sorted columns: by the column's SortComparer given the items' cells of it where it has one, else by value.</summary>
+        private int Compare(UltraGridColumn[] columns, ListSortDescription[] sorts, object x, object y)
         {
-            foreach (var s in sorts)
+            for (int i = 0; i < sorts.Length; i++)
             {
+                var s = sorts[i];
                 object a = s.PropertyDescriptor.GetValue(x), b = s.PropertyDescriptor.GetValue(y);
                 bool noA = a == null || a is DBNull, noB = b == null || b is DBNull;
-                int c = noA || noB ? noB.CompareTo(noA) : a.GetType() == b.GetType() && a is IComparable ? ((IComparable)a).CompareTo(b)
+                int c = columns[i].SortComparer != null ? columns[i].SortComparer.Compare(Rows.For(x).Cells[columns[i].Key], Rows.For(y).Cells[columns[i].Key])
+                    : noA || noB ? noB.CompareTo(noA) : a.GetType() == b.GetType() && a is IComparable ? ((IComparable)a).CompareTo(b)
                     : string.Compare(Convert.ToString(a), Convert.ToString(b), StringComparison.CurrentCulture);
                 if (c != 0) return s.SortDirection == ListSortDirection.Descending ? -c : c;
             }
