@@ -295,6 +295,39 @@ Public Class WatchlistTests
         End Try
     End Sub
 
+    ' Job (issue 90): a click on a market list's Low header sorts its rows by the column's comparer that the list sets
+    ' (WatchList2.implementOurSort: NORVARELCompare, by number), not by text.
+    <Fact>
+    Public Sub LowHeaderClickSortsByNumber()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "LowHeaderClickSortsByNumberBody")
+    End Sub
+
+    Private Shared Sub LowHeaderClickSortsByNumberBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim host As New Windows.Forms.Form With {.Size = New Drawing.Size(1200, 500)} ' left open: the list's Disposed wants a main window
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim wl = ShowDfmWatchlist(host)
+            Dim grid As Windows.Forms.DataGridView = wl.WlGrid
+            Dim until As DateTime = Now.AddSeconds(20)
+            While grid.Rows.Count < 5 AndAlso Now < until
+                Windows.Forms.Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+            Dim lows = {"13.4", "5.55", "8.75", "9330", "2.48"} ' as the price stream gives them (ADX's lows of the issue)
+            For i = 0 To 4
+                ClientSession.Member(wl, "WatchlistBindingSource")(i).Low = lows(i)
+            Next
+            Dim low = grid.Columns("Low")
+            GetType(Windows.Forms.DataGridView).GetMethod("OnColumnHeaderMouseClick", ClientSession.Flags).Invoke(grid, New Object() {New Windows.Forms.DataGridViewCellMouseEventArgs(low.Index, -1, 5, 5, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 5, 5, 0))})
+            ClientSession.Pump(0.5)
+            Assert.Equal({"2.48", "5.55", "8.75", "13.4", "9330"}, grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).Select(Function(r) CStr(r.Cells(low.Index).Value)))
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
     ''' <summary>The DFM market watchlist (WatchList2) filling the host window, its rows asked for.</summary>
     Private Shared Function ShowDfmWatchlist(host As Windows.Forms.Form) As Object
         Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
