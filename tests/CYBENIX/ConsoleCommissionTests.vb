@@ -45,7 +45,14 @@ Public Class ConsoleCommissionTests
             Assert.True(ClientSession.Member(ClientSession.Member(frm, "IgroupConsol2"), "iGridgrouped").Rows.Count > 0)
             ClientSession.Master.GetField("LoadingSetting", ClientSession.Flags).SetValue(Nothing, False) ' as the main window's settings load ends
             frm.doCheckBalances("1001", True) ' his balances, as the console's refresh asks them
-            Assert.Equal("AED", ClientSession.Member(frm, "UltraGrid2").Rows.Item(0).Cells.Item("CurrencySymbol").Value.ToString) ' filled into his balances grid
+            ' (the console's own timer may be asking them already: then this returns at once, and its answer
+            ' fills the grid once the form's thread takes it)
+            Dim balances As Object = ClientSession.Member(frm, "UltraGrid2")
+            until = Now.AddSeconds(10)
+            While (balances.Rows.Count = 0 OrElse balances.Rows.Item(0).Cells.Item("CurrencySymbol").Text = "") AndAlso Now < until
+                ClientSession.Pump(0.2)
+            End While
+            Assert.Equal("AED", balances.Rows.Item(0).Cells.Item("CurrencySymbol").Value.ToString) ' filled into his balances grid
             frm.Close()
         Finally
             server.Kill()
