@@ -248,8 +248,8 @@ namespace Infragistics.Win.UltraWinGrid
                     bound.Clear();
                     var band = new UltraGridBand("Band 0", -1) { Layout = this };
                     if (filters != null) band.ColumnFilters = filters;
+                    bound.Add(band); // before its binding: a column shown meanwhile asks for the bands being bound
                     band.BindTo(props, serialized.Count > 0 ? serialized[0] : null);
-                    bound.Add(band);
                     for (int i = 1; i < serialized.Count; i++) bound.Add(serialized[i]); // the designer's child bands
                 }
                 return new BandsCollection(bound);

@@ -223,13 +223,14 @@ namespace Infragistics.Win.UltraWinGrid
             pressTime = e.Button == MouseButtons.Left && e.Clicks == 1 ? Environment.TickCount : 0;
             pressAt = PointToScreen(e.Location);
             var hit = HitTest(e.X, e.Y);
-            headerDrag = hit.Type == DataGridViewHitTestType.ColumnHeader;
-            pressedHeader = headerDrag && e.Y >= boxHeight ? hit.ColumnIndex : -1;
+            headerDrag = false; // a rebind by the press's handlers (ResetLayouts) moves or sizes no column of the user's
+            pressedHeader = hit.Type == DataGridViewHitTestType.ColumnHeader && e.Y >= boxHeight ? hit.ColumnIndex : -1;
             dragStart = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && base.Rows[hit.RowIndex].Selected ? e.Location : Point.Empty;
             pressedRow = hit.Type == DataGridViewHitTestType.Cell && dragStart.IsEmpty ? hit.RowIndex : -1;
             pressedCheck = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && Columns[hit.ColumnIndex] is DataGridViewCheckBoxColumn ? this[hit.ColumnIndex, hit.RowIndex] : null;
             pressedValue = pressedCheck?.Value;
             base.OnMouseDown(e);
+            headerDrag = hit.Type == DataGridViewHitTestType.ColumnHeader && e.Button == MouseButtons.Left && (MouseButtons & MouseButtons.Left) != 0; // not released in them
             // As the real grid, a left press into a cell whose click action edits (Edit, EditAndSelectText) puts it in edit mode, its editor taking
             // the keys typed next (Mono's view begins an edit only on a press into the cell already current).
             var action = e.Button == MouseButtons.Left && hit.Type == DataGridViewHitTestType.Cell && CurrentCellAddress == new Point(hit.ColumnIndex, hit.RowIndex) && !IsCurrentCellInEditMode
