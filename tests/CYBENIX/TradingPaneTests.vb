@@ -477,4 +477,36 @@ Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: a click on a positions header (the pane's left press rebinds the grid: ResetLayouts) sorts the holdings, and a right-click
+    ' on a holding then opens the pane's menu, the program running on.
+    <Fact>
+    Public Sub PositionsHeaderClickThenRightClickOpensTheMenu()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "PositionsHeaderClickThenRightClickOpensTheMenuBody")
+    End Sub
+
+    Private Shared Sub PositionsHeaderClickThenRightClickOpensTheMenuBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            Dim pane = FillPositionsPane(frm, ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing))
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(pane, "UltraGrid2")
+            Dim header As Drawing.Rectangle = grid.GetCellDisplayRectangle(grid.Columns("Shares").Index, -1, False)
+            Dim cell As Drawing.Rectangle = grid.GetCellDisplayRectangle(grid.Columns("Shares").Index, 0, False)
+            For Each press In {({&H201, &H202}, header), ({&H204, &H205}, cell)} ' left on the header, then right on the first row, as the X server sends them
+                Dim at = New Drawing.Point(press.Item2.X + press.Item2.Width \ 2, press.Item2.Y + press.Item2.Height \ 2)
+                For Each msg In press.Item1
+                    GetType(Windows.Forms.Control).GetMethod("WndProc", ClientSession.Flags).Invoke(grid, New Object() {Windows.Forms.Message.Create(grid.Handle, msg, New IntPtr(If(msg = &H201, 1, If(msg = &H204, 2, 0))), New IntPtr(at.Y << 16 Or at.X))})
+                Next
+                Windows.Forms.Application.DoEvents()
+            Next
+            Assert.True(grid.Rows.Count > 0)
+            Assert.True(CBool(ClientSession.Member(pane, "MenStrp").Visible), "no menu")
+            ClientSession.Member(pane, "MenStrp").Close()
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
 End Class
