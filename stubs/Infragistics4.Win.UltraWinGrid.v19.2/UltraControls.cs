@@ -223,7 +223,7 @@ namespace Infragistics.Win.UltraWinGrid
             pressTime = e.Button == MouseButtons.Left && e.Clicks == 1 ? Environment.TickCount : 0;
             pressAt = PointToScreen(e.Location);
             var hit = HitTest(e.X, e.Y);
-            headerDrag = false; // a rebind by the press's handlers (ResetLayouts) moves or sizes no column of the user's
+            headerDrag = false; // a rebind by the press's handlers moves or sizes no column of the user's
             pressedHeader = hit.Type == DataGridViewHitTestType.ColumnHeader && e.Y >= boxHeight ? hit.ColumnIndex : -1;
             dragStart = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && base.Rows[hit.RowIndex].Selected ? e.Location : Point.Empty;
             pressedRow = hit.Type == DataGridViewHitTestType.Cell && dragStart.IsEmpty ? hit.RowIndex : -1;
@@ -613,8 +613,9 @@ namespace Infragistics.Win.UltraWinGrid
         public AlphaBlendMode AlphaBlendMode { get; set; }
         /// <summary>Raised when a property of the grid's layout changes (kept for its handlers; not raised).</summary>
         public event EventHandler<Infragistics.Win.PropertyChangedEventArgs> PropertyChanged;
-        /// <summary>Puts the layout back to its defaults: bands bound anew, no filters or sorting.</summary>
-        public void ResetLayouts() { DisplayLayout.ResetBands(); base.DataSource = null; base.DataSource = dataSource; }
+        /// <summary>Empties the grid's collection of stored layouts (Layouts), of which the stand-in keeps none: the display layout, its bound
+        /// bands, their columns' positions, comparers and sorting stay (ResetDisplayLayout would reset those).</summary>
+        public void ResetLayouts() { }
         private int summaryUpdatesSuspended;
         public void SuspendSummaryUpdates() { summaryUpdatesSuspended++; }
         public void ResumeSummaryUpdates(bool recalculate) { if (summaryUpdatesSuspended > 0) summaryUpdatesSuspended--; }
