@@ -478,8 +478,8 @@ Public Class TradingPaneTests
         End Try
     End Sub
 
-    ' Job: a click on a positions header (the pane's left press rebinds the grid: ResetLayouts) sorts the holdings, and a right-click
-    ' on a holding then opens the pane's menu, the program running on.
+    ' Job: a click on the positions pane's Shares header (its press handler calls ResetLayouts) sorts the holdings by their shares, and
+    ' a right-click on a holding then opens the pane's menu, the program running on.
     <Fact>
     Public Sub PositionsHeaderClickThenRightClickOpensTheMenu()
         ClientSession.RunInCybenix(GetType(TradingPaneTests), "PositionsHeaderClickThenRightClickOpensTheMenuBody")
@@ -492,16 +492,18 @@ Public Class TradingPaneTests
             Dim frm = OpenMainWindow(httpPort)
             Dim pane = FillPositionsPane(frm, ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing))
             Dim grid As Windows.Forms.DataGridView = ClientSession.Member(pane, "UltraGrid2")
-            Dim header As Drawing.Rectangle = grid.GetCellDisplayRectangle(grid.Columns("Shares").Index, -1, False)
-            Dim cell As Drawing.Rectangle = grid.GetCellDisplayRectangle(grid.Columns("Shares").Index, 0, False)
-            For Each press In {({&H201, &H202}, header), ({&H204, &H205}, cell)} ' left on the header, then right on the first row, as the X server sends them
-                Dim at = New Drawing.Point(press.Item2.X + press.Item2.Width \ 2, press.Item2.Y + press.Item2.Height \ 2)
-                For Each msg In press.Item1
-                    GetType(Windows.Forms.Control).GetMethod("WndProc", ClientSession.Flags).Invoke(grid, New Object() {Windows.Forms.Message.Create(grid.Handle, msg, New IntPtr(If(msg = &H201, 1, If(msg = &H204, 2, 0))), New IntPtr(at.Y << 16 Or at.X))})
-                Next
-                Windows.Forms.Application.DoEvents()
-            Next
-            Assert.True(grid.Rows.Count > 0)
+            Dim shares = grid.Columns("Shares")
+            Dim press = Sub(down As Integer, y As Integer) ' a press and release on the Shares column at that height, as the X server sends them
+                            Dim at = Enumerable.Range(0, grid.Width).First(Function(x) grid.HitTest(x, y).ColumnIndex = shares.Index)
+                            For Each msg In {down, down + 1}
+                                GetType(Windows.Forms.Control).GetMethod("WndProc", ClientSession.Flags).Invoke(grid, New Object() {Windows.Forms.Message.Create(grid.Handle, msg, New IntPtr(If(msg = down, If(down = &H201, 1, 2), 0)), New IntPtr(y << 16 Or at))})
+                            Next
+                            Windows.Forms.Application.DoEvents()
+                        End Sub
+            press(&H201, 5) ' left on the header, its click as Mono's view raises it
+            GetType(Windows.Forms.DataGridView).GetMethod("OnColumnHeaderMouseClick", ClientSession.Flags).Invoke(grid, New Object() {New Windows.Forms.DataGridViewCellMouseEventArgs(shares.Index, -1, 5, 5, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 5, 5, 0))})
+            press(&H204, grid.ColumnHeadersHeight + 5) ' right on the first row
+            Assert.Equal({1000.0, 5000.0}, grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).Select(Function(r) CDbl(r.Cells("Shares").Value)))
             Assert.True(CBool(ClientSession.Member(pane, "MenStrp").Visible), "no menu")
             ClientSession.Member(pane, "MenStrp").Close()
         Finally
