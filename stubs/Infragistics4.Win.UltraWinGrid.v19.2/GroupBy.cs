@@ -131,7 +131,8 @@ namespace Infragistics.Win.UltraWinGrid
             if (band == null || m == null) return;
             if (OffThread) { BeginInvoke(new Action(SortRows)); return; }
             var columns = band.SortedColumns.Where(c => c.Property != null).ToArray();
-            var sorts = columns.Select(c => new ListSortDescription(c.Property,
+            var props = m.GetItemProperties();   // those of the list bound now: a band kept for a new list of the same fields holds the old list's
+            var sorts = columns.Select(c => new ListSortDescription(props.Find(c.Key, false) ?? c.Property,
                 c.SortIndicator == SortIndicator.Descending ? ListSortDirection.Descending : ListSortDirection.Ascending)).ToArray();
             bool own = columns.Any(c => c.SortComparer != null);   // a column's SortComparer orders its cells: the grid keeps its own order
             var list = m.List;
