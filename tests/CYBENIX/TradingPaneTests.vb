@@ -477,4 +477,38 @@ Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: a click on the positions pane's Shares header (its press handler calls ResetLayouts) sorts the holdings by their shares, and
+    ' a right-click on a holding then opens the pane's menu, the program running on.
+    <Fact>
+    Public Sub PositionsHeaderClickThenRightClickOpensTheMenu()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "PositionsHeaderClickThenRightClickOpensTheMenuBody")
+    End Sub
+
+    Private Shared Sub PositionsHeaderClickThenRightClickOpensTheMenuBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            Dim pane = FillPositionsPane(frm, ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing))
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(pane, "UltraGrid2")
+            Dim shares = grid.Columns("Shares")
+            Dim press = Sub(down As Integer, y As Integer) ' a press and release on the Shares column at that height, as the X server sends them
+                            Dim at = Enumerable.Range(0, grid.Width).First(Function(x) grid.HitTest(x, y).ColumnIndex = shares.Index)
+                            For Each msg In {down, down + 1}
+                                GetType(Windows.Forms.Control).GetMethod("WndProc", ClientSession.Flags).Invoke(grid, New Object() {Windows.Forms.Message.Create(grid.Handle, msg, New IntPtr(If(msg = down, If(down = &H201, 1, 2), 0)), New IntPtr(y << 16 Or at))})
+                            Next
+                            Windows.Forms.Application.DoEvents()
+                        End Sub
+            press(&H201, 5) ' left on the header, its click as Mono's view raises it
+            GetType(Windows.Forms.DataGridView).GetMethod("OnColumnHeaderMouseClick", ClientSession.Flags).Invoke(grid, New Object() {New Windows.Forms.DataGridViewCellMouseEventArgs(shares.Index, -1, 5, 5, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 5, 5, 0))})
+            press(&H204, grid.ColumnHeadersHeight + 5) ' right on the first row
+            Assert.Equal({1000.0, 5000.0}, grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).Select(Function(r) CDbl(r.Cells("Shares").Value)))
+            Assert.True(CBool(ClientSession.Member(pane, "MenStrp").Visible), "no menu")
+            ClientSession.Member(pane, "MenStrp").Close()
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
 End Class
