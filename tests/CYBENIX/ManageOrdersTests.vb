@@ -66,6 +66,9 @@ Public Class ManageOrdersTests
 
     Private Shared Sub TickedOrdersAreHandedToCancelAllBody()
         Dim saved = UseOrders({"NeedSpSymbol", "NeedSPMkt"}, {"31|DIB", "32|DIB", "33|DIB"})
+        ' The symbol table that the window's Load binds its symbol box to, as the main window's loadSettings builds it before
+        ' Trade > Manage can be opened: without its columns Load throws, and Mono closes every open window for it.
+        ClientSession.Master.GetMethod("FillConsoleSymbols").Invoke(Nothing, Nothing)
         Dim form As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
         form.Show()
         ClientSession.Pump(1)
