@@ -267,7 +267,17 @@ namespace Infragistics.Win.UltraWinGrid
                 grid?.CellUpdated(this);
             }
         }
-        public string Text { get { var v = Value; return v == null || v == DBNull.Value ? "" : Convert.ToString(v); } }
+        /// <summary>The cell's value as text; while the cell is in edit mode, the text in its editor, as the real grid gives it.</summary>
+        public string Text
+        {
+            get
+            {
+                var c = ViewCell;
+                var editor = c != null && c.IsInEditMode ? c.DataGridView.EditingControl : null;
+                if (editor != null) return editor.Text;
+                var v = Value; return v == null || v == DBNull.Value ? "" : Convert.ToString(v);
+            }
+        }
         public object OriginalValue { get { return Value; } }
         public Activation Activation { get; set; }
         public object Tag { get; set; }

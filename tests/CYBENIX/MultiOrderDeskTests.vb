@@ -331,6 +331,35 @@ Public Class MultiOrderDeskTests
         End Try
     End Sub
 
+    ' Job: in the market making window, the keys typed into a Price cell that one click put in edit mode pass the window's digit filter
+    ' (the grid's KeyPress): a letter and a second decimal point are refused (issue 93).
+    <Fact>
+    Public Sub MarketMakingDigitFilterRefusesALetterTypedIntoACell()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "MarketMakingDigitFilterRefusesALetterTypedIntoACellBody")
+    End Sub
+
+    Private Shared Sub MarketMakingDigitFilterRefusesALetterTypedIntoACellBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            SelectParent(desk, "7002")
+            Dim station As Windows.Forms.Form = OpenMarketMaking(desk)
+            ClientSession.Pump(3) ' the ticker's limits come in
+            Dim ask As Object = ClientSession.Member(station, "iGridAsk")
+            ClickCell(ask, 0, "Price")
+            TypeKeys("6.x0.1")
+            ask.UpdateData()
+            Dim asks As Object = ask.Rows
+            Assert.Equal("6.01", CStr(asks(0).Cells("Price").Value))
+            station.GetType().GetField("isClosed", ClientSession.Flags).SetValue(station, True) ' as its closing does: its order poll (a pool timer) stops invoking on it
+            station.Dispose()
+            desk.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: a double-click on a parent with a cancel request asks to cancel it (the desk's MouseDoubleClick), also on its Type cell, whose
     ' click action edits: the first press puts the cell in edit mode, the second lands on its editor (issue 89).
     <Fact>
