@@ -254,52 +254,6 @@ namespace Infragistics.Win.UltraWinGrid
             e.Control.MouseUp += EditorMouseUp;
         }
 
-        /// <summary>As the real grid, a key typed into the cell in edit mode is the grid's own: its KeyDown (Tab, Enter and Escape too, which
-        /// Mono's view takes as dialog keys before the editor sees them), KeyPress and KeyUp are raised for the grid, before the view or the
-        /// editor acts on the key, and a key a handler marks handled (or whose key press it suppresses) goes no further.</summary>
-        protected override bool ProcessCmdKey(ref Message msg, Keys keyData)
-        {
-            if (base.ProcessCmdKey(ref msg, keyData)) return true;
-            if (!EditorKey(msg)) return false;
-            var e = new KeyEventArgs(keyData);
-            (Events[keyDownEvent] as KeyEventHandler)?.Invoke(this, e);
-            return e.Handled || e.SuppressKeyPress;
-        }
-
-        protected override bool ProcessKeyPreview(ref Message m)
-        {
-            if ((m.Msg == 0x102 || m.Msg == 0x106) && EditorKey(m))   // WM_CHAR, WM_SYSCHAR
-            {
-                var e = new KeyPressEventArgs((char)m.WParam.ToInt32());
-                (Events[keyPressEvent] as KeyPressEventHandler)?.Invoke(this, e);
-                if (e.Handled) return true;
-            }
-            else if ((m.Msg == 0x101 || m.Msg == 0x105) && EditorKey(m))   // WM_KEYUP, WM_SYSKEYUP
-            {
-                var e = new KeyEventArgs((Keys)m.WParam.ToInt32() | ModifierKeys);
-                (Events[keyUpEvent] as KeyEventHandler)?.Invoke(this, e);
-                if (e.Handled) return true;
-            }
-            return base.ProcessKeyPreview(ref m);
-        }
-
-        /// <summary>A key typed on the grid itself, which the view passes on to the editor it opens for it, raises the grid's key events once, as the grid's.</summary>
-        protected override bool ProcessKeyEventArgs(ref Message m)
-        {
-            passingKey = true;
-            try { return base.ProcessKeyEventArgs(ref m); } finally { passingKey = false; }
-        }
-
-        private bool passingKey;
-        private bool EditorKey(Message m)
-        {
-            var c = IsCurrentCellInEditMode && !passingKey ? EditingControl : null;
-            return c != null && (m.HWnd == c.Handle || c.Contains(FromHandle(m.HWnd)));
-        }
-        private static readonly System.Reflection.BindingFlags controlEvent = System.Reflection.BindingFlags.Static | System.Reflection.BindingFlags.NonPublic;
-        private static readonly object keyDownEvent = typeof(Control).GetField("KeyDownEvent", controlEvent).GetValue(null),
-            keyPressEvent = typeof(Control).GetField("KeyPressEvent", controlEvent).GetValue(null), keyUpEvent = typeof(Control).GetField("KeyUpEvent", controlEvent).GetValue(null);
-
         private void EditorMouseDown(object sender, MouseEventArgs e)
         {
             var at = ((Control)sender).PointToScreen(e.Location);
@@ -672,6 +626,52 @@ namespace Infragistics.Win.UltraWinGrid
             if (keyData == Keys.Escape && IsCurrentCellInEditMode && !KeyActionMappings.Maps(Keys.Escape)) return true;
             return base.ProcessDialogKey(keyData);
         }
+
+        /// <summary>As the real grid, a key typed into the cell in edit mode is the grid's own: its KeyDown (Tab, Enter and Escape too, which
+        /// Mono's view takes as dialog keys before the editor sees them), KeyPress and KeyUp are raised for the grid, before the view or the
+        /// editor acts on the key, and a key a handler marks handled (or whose key press it suppresses) goes no further.</summary>
+        protected override bool ProcessCmdKey(ref Message msg, Keys keyData)
+        {
+            if (base.ProcessCmdKey(ref msg, keyData)) return true;
+            if (!EditorKey(msg)) return false;
+            var e = new KeyEventArgs(keyData);
+            (Events[keyDownEvent] as KeyEventHandler)?.Invoke(this, e);
+            return e.Handled || e.SuppressKeyPress;
+        }
+
+        protected override bool ProcessKeyPreview(ref Message m)
+        {
+            if ((m.Msg == 0x102 || m.Msg == 0x106) && EditorKey(m))   // WM_CHAR, WM_SYSCHAR
+            {
+                var e = new KeyPressEventArgs((char)m.WParam.ToInt32());
+                (Events[keyPressEvent] as KeyPressEventHandler)?.Invoke(this, e);
+                if (e.Handled) return true;
+            }
+            else if ((m.Msg == 0x101 || m.Msg == 0x105) && EditorKey(m))   // WM_KEYUP, WM_SYSKEYUP
+            {
+                var e = new KeyEventArgs((Keys)m.WParam.ToInt32() | ModifierKeys);
+                (Events[keyUpEvent] as KeyEventHandler)?.Invoke(this, e);
+                if (e.Handled) return true;
+            }
+            return base.ProcessKeyPreview(ref m);
+        }
+
+        /// <summary>A key typed on the grid itself, which the view passes on to the editor it opens for it, raises the grid's key events once, as the grid's.</summary>
+        protected override bool ProcessKeyEventArgs(ref Message m)
+        {
+            passingKey = true;
+            try { return base.ProcessKeyEventArgs(ref m); } finally { passingKey = false; }
+        }
+
+        private bool passingKey;
+        private bool EditorKey(Message m)
+        {
+            var c = IsCurrentCellInEditMode && !passingKey ? EditingControl : null;
+            return c != null && (m.HWnd == c.Handle || c.Contains(FromHandle(m.HWnd)));
+        }
+        private static readonly System.Reflection.BindingFlags controlEvent = System.Reflection.BindingFlags.Static | System.Reflection.BindingFlags.NonPublic;
+        private static readonly object keyDownEvent = typeof(Control).GetField("KeyDownEvent", controlEvent).GetValue(null),
+            keyPressEvent = typeof(Control).GetField("KeyPressEvent", controlEvent).GetValue(null), keyUpEvent = typeof(Control).GetField("KeyUpEvent", controlEvent).GetValue(null);
         public DefaultableBoolean UseFlatMode { get; set; }
         public bool UseAppStyling { get; set; }
         public DefaultableBoolean UseOsThemes { get; set; }
