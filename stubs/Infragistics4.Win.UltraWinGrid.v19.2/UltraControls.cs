@@ -460,6 +460,12 @@ namespace Infragistics.Win.UltraWinGrid
             if (DisplayLayout.Bands.Count == 0 || base.Rows.Count == 0) return;
             // Rows are shown and hidden on the grid's own thread (a list or filter changed on another thread comes here later).
             if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action<bool>(ApplyFilters), fromTop); return; }
+            if (rowSyncSuspended > 0 && IsHandleCreated) // filtered once, as they stand at the resume or when the grid's thread is free again
+            {
+                filtersFromTop |= fromTop;
+                if (!filtersPending) { filtersPending = true; BeginInvoke(new Action(ApplyPendingFilters)); }
+                return;
+            }
             foreach (var r in Rows) r.ShowFiltered(r.IsFilteredOut);
             // Mono's view counts hidden rows as it scrolls: a filter that hid every row put its first shown row past the rows that new orders showed
             // again, with no scroll bar to reach them. It is put back where the offset falls among the rows shown, no lower than their last ones need.
@@ -896,8 +902,21 @@ namespace Infragistics.Win.UltraWinGrid
         public void BeginUpdate() { if (OffThread) BeginInvoke(new Action(BeginUpdate)); else SuspendLayout(); }
         public void EndUpdate() { if (OffThread) BeginInvoke(new Action(EndUpdate)); else { ResumeLayout(); Invalidate(); } }
         public void EndUpdate(bool invalidate) { EndUpdate(); }
-        public void SuspendRowSynchronization() { }
-        public void ResumeRowSynchronization() { }
+        /// <summary>While row synchronization is suspended the rows are not filtered again for each change of the filters or the list, as the real
+        /// grid re-creates its rows once, later: at the resume, or when its thread is free again, they are filtered by the filters as they stand
+        /// then (filters built up condition by condition hid the active row for a moment, and it was active no more).</summary>
+        public void SuspendRowSynchronization() { rowSyncSuspended++; }
+        public void ResumeRowSynchronization() { if (rowSyncSuspended > 0 && --rowSyncSuspended == 0) ApplyPendingFilters(); }
+        private void ApplyPendingFilters()
+        {
+            if (!filtersPending || IsDisposed) return;
+            int suspended = rowSyncSuspended;
+            filtersPending = false;
+            rowSyncSuspended = 0;
+            try { ApplyFilters(filtersFromTop); } finally { rowSyncSuspended = suspended; filtersFromTop = false; }
+        }
+        private int rowSyncSuspended;
+        private bool filtersPending, filtersFromTop;
     }
 
     /// <summary>The combo: a ComboBox listing the rows of DataSource; SelectedRow gives the chosen row's cells.</summary>

@@ -364,4 +364,30 @@ Public Class MultiOrderDeskTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: the desk's parent filter, run by each poll while a double-click may be under way, leaves the parent pressed active: its filters,
+    ' built up condition by condition, keep every parent they pass in the end (issue 93: the double-click's first press found no active row).
+    <Fact>
+    Public Sub ParentFilterKeepsTheActiveParent()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "ParentFilterKeepsTheActiveParentBody")
+    End Sub
+
+    Private Shared Sub ParentFilterKeepsTheActiveParentBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            Dim grid As Object = ClientSession.Member(desk, "iGridMultiOrders2")
+            For Each r In grid.Rows
+                If r.Cells("ID").Value.ToString = "7003" Then r.Activate()
+            Next
+            desk.GetType().GetMethod("DoParentFilter", ClientSession.Flags).Invoke(desk, Nothing)
+            ClientSession.Pump(0.3)
+            Assert.True(grid.ActiveRow IsNot Nothing, "no active parent")
+            Assert.Equal("7003", grid.ActiveRow.Cells("ID").Value.ToString)
+            desk.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
 End Class
