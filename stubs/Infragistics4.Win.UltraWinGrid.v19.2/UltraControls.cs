@@ -229,7 +229,9 @@ namespace Infragistics.Win.UltraWinGrid
             pressedRow = hit.Type == DataGridViewHitTestType.Cell && dragStart.IsEmpty ? hit.RowIndex : -1;
             pressedCheck = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && Columns[hit.ColumnIndex] is DataGridViewCheckBoxColumn ? this[hit.ColumnIndex, hit.RowIndex] : null;
             pressedValue = pressedCheck?.Value;
+            otherPress = e.Button != MouseButtons.Left;
             base.OnMouseDown(e);
+            otherPress = false;
             headerDrag = hit.Type == DataGridViewHitTestType.ColumnHeader && e.Button == MouseButtons.Left && (MouseButtons & MouseButtons.Left) != 0; // not released in them
             // As the real grid, a left press into a cell whose click action edits (Edit, EditAndSelectText) puts it in edit mode, its editor taking
             // the keys typed next (Mono's view begins an edit only on a press into the cell already current).
@@ -240,6 +242,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         private int pressTime;
         private Point pressAt;
+        private bool otherPress;
         private bool editorDoubleClick;
 
         /// <summary>The second press of a double-click lands on the editing control that the first press put over the cell: as the real grid,
@@ -436,6 +439,8 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>BeforeCellActivate may keep a cell from becoming the current one; the item of the row made current is the active one.</summary>
         protected override bool SetCurrentCellAddressCore(int columnIndex, int rowIndex, bool setAnchorCellAddress, bool validateCurrentCell, bool throughMouseClick)
         {
+            // A press of another button than the left into the current cell begins no edit (Mono's view begins one on any press into it).
+            if (throughMouseClick && otherPress && CurrentCellAddress == new Point(columnIndex, rowIndex)) return true;
             // A column that its row no longer holds (the grid letting go of its data source) activates no cell.
             if (BeforeCellActivate != null && columnIndex >= 0 && rowIndex >= 0 && rowIndex < Rows.Count && columnIndex < base.Rows[rowIndex].Cells.Count)
             {

@@ -390,4 +390,35 @@ Public Class MultiOrderDeskTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: a right press selects the parent and opens the menu, also a press into the current cell, whose click action edits: it begins no edit
+    ' that the keys typed next would go into (issue 93).
+    <Fact>
+    Public Sub RightPressIntoTheCurrentCellBeginsNoEdit()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "RightPressIntoTheCurrentCellBeginsNoEditBody")
+    End Sub
+
+    Private Shared Sub RightPressIntoTheCurrentCellBeginsNoEditBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(desk, "iGridMultiOrders2")
+            Dim row = grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) CStr(r.Cells("ID").Value) = "7002")
+            Dim cell As Drawing.Rectangle = grid.GetCellDisplayRectangle(grid.Columns("Type").Index, row.Index, False)
+            Dim at As New IntPtr((cell.Y + cell.Height \ 2) << 16 Or (cell.X + cell.Width \ 2))
+            For press = 1 To 2 ' the second press is into the cell that the first made current
+                For Each msg In {&H204, &H205} ' WM_RBUTTONDOWN, WM_RBUTTONUP
+                    GetType(Windows.Forms.Control).GetMethod("WndProc", ClientSession.Flags).Invoke(grid, New Object() {Windows.Forms.Message.Create(grid.Handle, msg, New IntPtr(2), at)})
+                Next
+                ClientSession.Member(desk, "ContextM").Close()
+                ClientSession.Pump(0.3)
+            Next
+            Assert.Equal(row.Index, grid.CurrentCellAddress.Y)
+            Assert.False(grid.IsCurrentCellInEditMode, "the right press began an edit")
+            desk.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
 End Class
