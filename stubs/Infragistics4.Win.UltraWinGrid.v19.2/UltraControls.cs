@@ -229,7 +229,9 @@ namespace Infragistics.Win.UltraWinGrid
             pressedRow = hit.Type == DataGridViewHitTestType.Cell && dragStart.IsEmpty ? hit.RowIndex : -1;
             pressedCheck = hit.Type == DataGridViewHitTestType.Cell && hit.RowIndex >= 0 && Columns[hit.ColumnIndex] is DataGridViewCheckBoxColumn ? this[hit.ColumnIndex, hit.RowIndex] : null;
             pressedValue = pressedCheck?.Value;
+            otherPress = e.Button != MouseButtons.Left;
             base.OnMouseDown(e);
+            otherPress = false;
             headerDrag = hit.Type == DataGridViewHitTestType.ColumnHeader && e.Button == MouseButtons.Left && (MouseButtons & MouseButtons.Left) != 0; // not released in them
             // As the real grid, a left press into a cell whose click action edits (Edit, EditAndSelectText) puts it in edit mode, its editor taking
             // the keys typed next (Mono's view begins an edit only on a press into the cell already current).
@@ -240,6 +242,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         private int pressTime;
         private Point pressAt;
+        private bool otherPress;
         private bool editorDoubleClick;
 
         /// <summary>The second press of a double-click lands on the editing control that the first press put over the cell: as the real grid,
@@ -436,6 +439,8 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>BeforeCellActivate may keep a cell from becoming the current one; the item of the row made current is the active one.</summary>
         protected override bool SetCurrentCellAddressCore(int columnIndex, int rowIndex, bool setAnchorCellAddress, bool validateCurrentCell, bool throughMouseClick)
         {
+            // A press of another button than the left into the current cell begins no edit (Mono's view begins one on any press into it).
+            if (throughMouseClick && otherPress && CurrentCellAddress == new Point(columnIndex, rowIndex)) return true;
             // A column that its row no longer holds (the grid letting go of its data source) activates no cell.
             if (BeforeCellActivate != null && columnIndex >= 0 && rowIndex >= 0 && rowIndex < Rows.Count && columnIndex < base.Rows[rowIndex].Cells.Count)
             {
@@ -460,6 +465,12 @@ namespace Infragistics.Win.UltraWinGrid
             if (DisplayLayout.Bands.Count == 0 || base.Rows.Count == 0) return;
             // Rows are shown and hidden on the grid's own thread (a list or filter changed on another thread comes here later).
             if (IsHandleCreated && InvokeRequired) { BeginInvoke(new Action<bool>(ApplyFilters), fromTop); return; }
+            if (rowSyncSuspended > 0 && IsHandleCreated) // filtered once, as they stand at the resume or when the grid's thread is free again
+            {
+                filtersFromTop |= fromTop;
+                if (!filtersPending) { filtersPending = true; BeginInvoke(new Action(ApplyPendingFilters)); }
+                return;
+            }
             foreach (var r in Rows) r.ShowFiltered(r.IsFilteredOut);
             // Mono's view counts hidden rows as it scrolls: a filter that hid every row put its first shown row past the rows that new orders showed
             // again, with no scroll bar to reach them. It is put back where the offset falls among the rows shown, no lower than their last ones need.
@@ -942,8 +953,21 @@ namespace Infragistics.Win.UltraWinGrid
         public void BeginUpdate() { if (OffThread) BeginInvoke(new Action(BeginUpdate)); else SuspendLayout(); }
         public void EndUpdate() { if (OffThread) BeginInvoke(new Action(EndUpdate)); else { ResumeLayout(); Invalidate(); } }
         public void EndUpdate(bool invalidate) { EndUpdate(); }
-        public void SuspendRowSynchronization() { }
-        public void ResumeRowSynchronization() { }
+        /// <summary>While row synchronization is suspended the rows are not filtered again for each change of the filters or the list, as the real
+        /// grid re-creates its rows once, later: at the resume, or when its thread is free again, they are filtered by the filters as they stand
+        /// then (filters built up condition by condition hid the active row for a moment, and it was active no more).</summary>
+        public void SuspendRowSynchronization() { rowSyncSuspended++; }
+        public void ResumeRowSynchronization() { if (rowSyncSuspended > 0 && --rowSyncSuspended == 0) ApplyPendingFilters(); }
+        private void ApplyPendingFilters()
+        {
+            if (!filtersPending || IsDisposed) return;
+            int suspended = rowSyncSuspended;
+            filtersPending = false;
+            rowSyncSuspended = 0;
+            try { ApplyFilters(filtersFromTop); } finally { rowSyncSuspended = suspended; filtersFromTop = false; }
+        }
+        private int rowSyncSuspended;
+        private bool filtersPending, filtersFromTop;
     }
 
     /// <summary>The combo: a ComboBox listing the rows of DataSource; SelectedRow gives the chosen row's cells.</summary>
