@@ -268,11 +268,11 @@ Partial Public Class frmMarketTrades
                 resources.ApplyResources(ctrl, ctrl.Name, New System.Globalization.CultureInfo(lang))
 
             Next
-            Igrid1.DisplayLayout.Bands.Item(0).Columns.Item(0).Header.Caption = "�����"
-            Igrid1.DisplayLayout.Bands.Item(0).Columns.Item(1).Header.Caption = "�����"
-            Igrid1.DisplayLayout.Bands.Item(0).Columns.Item(2).Header.Caption = "�����"
-            Igrid1.DisplayLayout.Bands.Item(0).Columns.Item(3).Header.Caption = "�����"
-            Igrid1.DisplayLayout.Bands.Item(0).Columns.Item(4).Header.Caption = "������"
+            Igrid1.DisplayLayout.Bands.Item(0).Columns.Item(0).Header.Caption = "الوقت"
+            Igrid1.DisplayLayout.Bands.Item(0).Columns.Item(1).Header.Caption = "السعر"
+            Igrid1.DisplayLayout.Bands.Item(0).Columns.Item(2).Header.Caption = "الرمز"
+            Igrid1.DisplayLayout.Bands.Item(0).Columns.Item(3).Header.Caption = "الاسم"
+            Igrid1.DisplayLayout.Bands.Item(0).Columns.Item(4).Header.Caption = "الكمية"
 
             Me.Icon = Nothing
 

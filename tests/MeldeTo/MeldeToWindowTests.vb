@@ -222,4 +222,33 @@ Public Class MeldeToWindowTests
             trades.Close()
         End Try
     End Sub
+
+    ' Job: in Arabic (Master.lang 1) the market trades window names its columns in Arabic.
+    <Fact>
+    Public Sub MarketTradesHeadersInArabic()
+        RunInMeldeTo("MarketTradesHeadersInArabicBody")
+    End Sub
+
+    Private Shared Sub MarketTradesHeadersInArabicBody()
+        Prepare()
+        Definitions.GetField("MyMarkets").SetValue(Nothing, New List(Of ZalriVio.Markets) From {
+            New ZalriVio.Markets With {.MarketID = 1, .MarketSymbol = "DFM", .MarketName = "Dubai Financial Market", .MArketArabicName = "سوق دبي المالي"}})
+        Dim lang = Master.GetField("lang").GetValue(Nothing)
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture, uiCulture = Threading.Thread.CurrentThread.CurrentUICulture
+        Master.GetField("lang").SetValue(Nothing, 1)
+        Master.GetMethod("BulidHashAtRunTime").Invoke(Nothing, Nothing) ' the Arabic market names, as at an Arabic start
+        Dim trades As New CYBENIX.frmMarketTrades With {.mymkt = "DFM", .OutCalled = True}
+        Try
+            trades.Show()
+            Windows.Forms.Application.DoEvents()
+            Dim columns = Member(trades, "Igrid1").DisplayLayout.Bands(0).Columns
+            Assert.Equal({"الوقت", "السعر", "الرمز", "الاسم", "الكمية"}, Enumerable.Range(0, 5).Select(Function(i) CStr(columns(i).Header.Caption)).ToArray())
+        Finally
+            trades.Close()
+            Master.GetField("lang").SetValue(Nothing, lang)
+            Master.GetMethod("BulidHashAtRunTime").Invoke(Nothing, Nothing)
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            Threading.Thread.CurrentThread.CurrentUICulture = uiCulture
+        End Try
+    End Sub
 End Class
