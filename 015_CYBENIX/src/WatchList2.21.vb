@@ -104,6 +104,9 @@ Partial Public Class WatchList2
                     Await ContinueLoadingWLAsync()
                 ElseIf IsMarket Then
                     PopulateMarketDataSet3(MarketName)
+                    ' As the other loaders, the bound rows are formatted and an undocked list gets its
+                    ' saved layout (or the default one).
+                    FormatAfterPop()
                     Await ContinueLoadingWLAsync()
                     ' A failure in the market trades panel is ignored so that the grid stays
                     ' loaded.
