@@ -328,6 +328,55 @@ Public Class WatchlistTests
         End Try
     End Sub
 
+    ' Job (issue 94): a market list opened from the menu (WatchList2.LoadWL of a market) lays its rows out as its saved
+    ' layout (WLSettings2\DFMWL2.SET, DFMWLAR2.SET in Arabic, as SaveWlSettings wrote it at the last exit) says: a
+    ' Symbol Alias column widened and saved comes back at that width when the list opens again.
+    <Fact>
+    Public Sub MarketListOpensWithItsSavedWidth()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "MarketListOpensWithItsSavedWidthBody")
+    End Sub
+
+    Private Shared Sub MarketListOpensWithItsSavedWidthBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim frm As Object = ClientSession.Master.GetField("frm", ClientSession.Flags).GetValue(Nothing)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            ClientSession.Master.GetField("objfrmConnectionManager", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.FrmConnectionManager")))
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3")))
+            ' A data folder holding the layouts that ship beside the program, as the first sign-in copies them.
+            Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "wltest" & Guid.NewGuid.ToString("N")) & IO.Path.DirectorySeparatorChar
+            My.Computer.FileSystem.CopyDirectory(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(WatchlistTests).Assembly.Location), "WLSettings2"), folder & "WLSettings2")
+            ClientSession.Master.GetField("SetFolder", ClientSession.Flags).SetValue(Nothing, folder)
+            Dim open = Function() ' the DFM list as the Watchlists menu opens it, in a window of its own (left open: its Disposed wants a main window)
+                           Dim host As New Windows.Forms.Form With {.Size = New Drawing.Size(1200, 500)}
+                           Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
+                           wl.Dock = Windows.Forms.DockStyle.Fill
+                           host.Controls.Add(wl)
+                           host.Show()
+                           wl.IsMarket = True
+                           wl.MarketName = "DFM"
+                           wl.WatchlistDocked = False
+                           wl.LoadWL(False)
+                           ClientSession.Pump(2)
+                           Return wl
+                       End Function
+            Dim first = open()
+            Dim symbolAlias = first.WlGrid.DisplayLayout.Bands(0).Columns("SymbolAlias")
+            symbolAlias.Width = symbolAlias.Width + 80 ' as a drag of its header's edge widens it
+            ClientSession.Pump(0.5)
+            first.SaveWlSettings() ' as File > Exit saves every open list
+            Dim file As String = If(CInt(ClientSession.Master.GetField("Lang", ClientSession.Flags).GetValue(Nothing)) = 1, "DFMWLAR2.SET", "DFMWL2.SET")
+            Dim saved As Integer = CInt(XElement.Load(folder & "WLSettings2\" & file).Descendants("Column").Single(Function(c) CStr(c.Attribute("Key")) = "SymbolAlias").Attribute("Width"))
+
+            Dim again = open()
+            Assert.Equal(saved, CInt(again.WlGrid.DisplayLayout.Bands(0).Columns("SymbolAlias").Width))
+        Finally
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, frm)
+            server.Kill()
+        End Try
+    End Sub
+
     ''' <summary>The DFM market watchlist (WatchList2) filling the host window, its rows asked for.</summary>
     Private Shared Function ShowDfmWatchlist(host As Windows.Forms.Form) As Object
         Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
