@@ -237,7 +237,11 @@ namespace Infragistics.Win.UltraWinGrid
         public DefaultableBoolean AllowRowFiltering { get; set; }
         public DefaultableBoolean AllowGroupBy { get; set; }
         public ExcludeFromColumnChooser ExcludeFromColumnChooser { get; set; }
-        public SortIndicator SortIndicator { get; set; }
+        private SortIndicator sortIndicator;
+        /// <summary>Ascending or Descending sorts the band's rows by the column, which joins the band's sorted columns; None takes it out of them.</summary>
+        public SortIndicator SortIndicator { get { return sortIndicator; } set { sortIndicator = value; Band?.SortedColumns.SortBy(this); } }
+        /// <summary>The sorted columns' own setting of the value, which sorts nothing.</summary>
+        internal SortIndicator Indicator { set { sortIndicator = value; } }
         /// <summary>Whether the band's rows are grouped by this column.</summary>
         internal bool IsGroupByColumn { get; set; }
         public ButtonDisplayStyle ButtonDisplayStyle { get; set; }
@@ -404,12 +408,12 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>Sorts by the band's column of that key.</summary>
         public void Add(string key, bool descending) { Add(band.Columns[key], descending); }
         public void Add(string key, bool descending, bool groupBy) { Add(band.Columns[key], descending); }
-        public void Add(UltraGridColumn column, bool descending) { column.SortIndicator = descending ? SortIndicator.Descending : SortIndicator.Ascending; items.Remove(column); items.Add(column); }
+        public void Add(UltraGridColumn column, bool descending) { column.Indicator = descending ? SortIndicator.Descending : SortIndicator.Ascending; items.Remove(column); items.Add(column); }
         /// <summary>Groups by the column (after the columns grouped by already), or sorts by it; grouping puts the grid's rows in the order of the groups.</summary>
         public void Add(UltraGridColumn column, bool descending, bool groupBy)
         {
             if (!groupBy) { Add(column, descending); return; }
-            column.SortIndicator = descending ? SortIndicator.Descending : SortIndicator.Ascending;
+            column.Indicator = descending ? SortIndicator.Descending : SortIndicator.Ascending;
             items.Remove(column);
             items.Insert(items.Count(c => c.IsGroupByColumn), column);
             column.IsGroupByColumn = true;
@@ -418,8 +422,18 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>Takes away the sorts by the columns the rows are not grouped by.</summary>
         internal void ClearSorts()
         {
-            foreach (var c in items.Where(c => !c.IsGroupByColumn)) c.SortIndicator = SortIndicator.None;
+            foreach (var c in items.Where(c => !c.IsGroupByColumn)) c.Indicator = SortIndicator.None;
             items.RemoveAll(c => !c.IsGroupByColumn);
+        }
+        /// <summary>A column's SortIndicator set: Ascending or Descending sorts the rows by it, after the columns sorted already where it is not one of them;
+        /// else it is taken out of them (a group-by column stays, its rows grouped). Done on the grid's thread.</summary>
+        internal void SortBy(UltraGridColumn column)
+        {
+            var grid = band.Host as UltraGrid;
+            if (grid != null && grid.OffThread) { grid.BeginInvoke(new Action<UltraGridColumn>(SortBy), column); return; }
+            if (column.SortIndicator != SortIndicator.Ascending && column.SortIndicator != SortIndicator.Descending) { if (!column.IsGroupByColumn) items.Remove(column); return; }
+            if (!items.Contains(column)) items.Add(column);
+            grid?.SortRows();
         }
         /// <summary>Sorts the grid's rows again by the sorted columns (an UltraGrid's as a header click does, else by the first of them).</summary>
         public void RefreshSort(bool regroup)

@@ -693,7 +693,7 @@ namespace Infragistics.Win.UltraWinGrid
         private static readonly System.Reflection.MethodInfo moveCurrentCell = typeof(DataGridView).GetMethod("MoveCurrentCell", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
 
         /// <summary>Whether the caller is off the grid's thread: the one that made its window, or its nearest parent's while it has none yet.</summary>
-        private bool OffThread
+        internal bool OffThread
         {
             get { Control c = this; while (c != null && !c.IsHandleCreated) c = c.Parent; return c != null && c.InvokeRequired; }
         }
