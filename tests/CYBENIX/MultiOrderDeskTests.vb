@@ -279,6 +279,41 @@ Public Class MultiOrderDeskTests
         End Try
     End Sub
 
+    ' Job: the market making window's Verify puts the typed levels in price order, bids down and asks up, by the sort indicators
+    ' that its SortGrid sets, so that the first priced row of each grid is its best level (issue 93).
+    <Fact>
+    Public Sub MarketMakingVerifyPutsTheLevelsInPriceOrder()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "MarketMakingVerifyPutsTheLevelsInPriceOrderBody")
+    End Sub
+
+    Private Shared Sub MarketMakingVerifyPutsTheLevelsInPriceOrderBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            SelectParent(desk, "7002")
+            Dim station As Windows.Forms.Form = OpenMarketMaking(desk)
+            ClientSession.Pump(3) ' the ticker's limits come in
+            Dim bid As Windows.Forms.DataGridView = ClientSession.Member(station, "iGridBid"), ask As Windows.Forms.DataGridView = ClientSession.Member(station, "iGridAsk")
+            Dim bids As Object = CObj(bid).Rows, asks As Object = CObj(ask).Rows
+            For i = 0 To 2
+                bids(i).Cells("Price").Value = {"5.91", "5.93", "5.92"}(i) : bids(i).Cells("Volume").Value = "1000"
+                asks(i).Cells("Price").Value = {"6.05", "6.03", "6.04"}(i) : asks(i).Cells("Volume").Value = "1000"
+            Next
+            ' Verify's notes are answered.
+            ClientSession.AnsweringYes(Sub() station.GetType().GetMethod("BtnVerify_Click", ClientSession.Flags).Invoke(station, New Object() {Nothing, EventArgs.Empty}))
+            ' The priced rows, top down (the window's blank rows, priced 0, sort among them).
+            Dim prices = Function(g As Windows.Forms.DataGridView) g.Rows.Cast(Of Windows.Forms.DataGridViewRow).Select(Function(r) CStr(r.Cells("Price").Value)).Where(Function(p) Val(p) > 0).ToArray
+            Assert.Equal({"5.93", "5.92", "5.91"}, prices(bid))
+            Assert.Equal({"6.03", "6.04", "6.05"}, prices(ask))
+            station.GetType().GetField("isClosed", ClientSession.Flags).SetValue(station, True) ' as its closing does: its order poll (a pool timer) stops invoking on it
+            station.Dispose()
+            desk.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: in the market making window, after a price is typed into a cell of the ask grid, one click into a Price cell of the bid grid
     ' (a press and release through the grid's own messages) gives the bid grid the keys typed next (issue 86).
     <Fact>
