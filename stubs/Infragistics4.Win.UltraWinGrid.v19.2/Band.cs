@@ -116,6 +116,27 @@ namespace Infragistics.Win.UltraWinGrid
             Override.Band = this;
         }
 
+        /// <summary>Puts the grid's columns in the order of the band's visible positions in one pass, as the real grid lays out a loaded layout:
+        /// a column with a position stands there among the others, which keep their order (Mono's view, given the positions one column after
+        /// another, settles a tie of display indexes either way: a list whose layout was loaded before its window showed had a column a place off).</summary>
+        internal void ShowPositions()
+        {
+            var grid = Host?.View;
+            if (grid == null) return;
+            var shown = grid.Columns.Cast<DataGridViewColumn>().OrderBy(v => v.DisplayIndex).ToList();
+            var placed = columns.Where(c => c.Header.VisiblePosition >= 0 && c.Header.VisiblePosition < shown.Count && grid.Columns.Contains(c.Key))
+                .OrderBy(c => c.Header.VisiblePosition).ToList();
+            var order = new List<DataGridViewColumn>();
+            int i = 0;
+            foreach (var v in shown.Except(placed.Select(c => grid.Columns[c.Key])).ToList())
+            {
+                while (i < placed.Count && placed[i].Header.VisiblePosition <= order.Count) order.Add(grid.Columns[placed[i++].Key]);
+                order.Add(v);
+            }
+            order.AddRange(placed.Skip(i).Select(c => grid.Columns[c.Key]));
+            if (!order.SequenceEqual(shown)) foreach (var v in order) v.DisplayIndex = order.Count; // each sent past the last: no tie to settle
+        }
+
         public void PerformAutoResizeColumns(bool sizeHiddenColumns, PerformAutoSizeType type) { Host?.AutoResizeColumns(); }
         public void PerformAutoResizeColumns(bool sizeHiddenColumns, PerformAutoSizeType type, bool includeHeader) { Host?.AutoResizeColumns(); }
     }

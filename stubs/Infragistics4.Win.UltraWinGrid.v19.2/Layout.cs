@@ -303,6 +303,9 @@ namespace Infragistics.Win.UltraWinGrid
             return v != null && v.Columns.Contains(c.Key) ? v.Columns[c.Key].DisplayIndex : c.Header.VisiblePosition;
         }
 
+        /// <summary>Whether a saved layout was put on the grid: its columns stand in its positions at each binding too.</summary>
+        internal bool Loaded;
+
         /// <summary>Puts the saved column settings on the bands; a column not bound yet is kept for binding.</summary>
         private void Read(Stream stream)
         {
@@ -332,6 +335,8 @@ namespace Infragistics.Win.UltraWinGrid
                     if (col != null) band.SortedColumns.Add(col, (bool)s.Attribute("Descending"));
                 }
             }
+            Loaded = true;
+            if (bands.Count > 0) bands[0].ShowPositions();
             Host?.LayoutChanged();
         }
 

@@ -871,6 +871,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             if (DisplayLayout.Bands.Count == 0) return;
             foreach (var c in DisplayLayout.Bands[0].Columns) c.Show();
+            if (DisplayLayout.Loaded) DisplayLayout.Bands[0].ShowPositions(); // a view made again (its window first shown) binds anew
             ((IGridHost)this).LayoutChanged();
             InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
             if (InitializeRow != null) foreach (var r in Rows) RaiseInitializeRow(r); // a handler may detach itself on the way
