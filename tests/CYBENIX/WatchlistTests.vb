@@ -377,6 +377,45 @@ Public Class WatchlistTests
         End Try
     End Sub
 
+    ' Job (issue 94): a market list reopened at sign-in (its layout loaded before its window shows) puts its columns in the
+    ' order of its layout (WLSettings2\DEFWL2.SET, DEFWLAR2.SET in Arabic): Open stays between Bid and Bid Volume.
+    <Fact>
+    Public Sub ReopenedMarketListKeepsItsLayoutsColumnOrder()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "ReopenedMarketListKeepsItsLayoutsColumnOrderBody")
+    End Sub
+
+    Private Shared Sub ReopenedMarketListKeepsItsLayoutsColumnOrderBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim frm As Object = ClientSession.Master.GetField("frm", ClientSession.Flags).GetValue(Nothing)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            ClientSession.Master.GetField("objfrmConnectionManager", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.FrmConnectionManager")))
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3")))
+            Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "wltest" & Guid.NewGuid.ToString("N")) & IO.Path.DirectorySeparatorChar
+            My.Computer.FileSystem.CopyDirectory(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(WatchlistTests).Assembly.Location), "WLSettings2"), folder & "WLSettings2")
+            ClientSession.Master.GetField("SetFolder", ClientSession.Flags).SetValue(Nothing, folder)
+            ' The DFM list loaded in its window before the window shows, as the lists open at the last exit come back (left open: its Disposed wants a main window).
+            Dim host As New Windows.Forms.Form With {.Size = New Drawing.Size(1200, 500)}
+            Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
+            wl.Dock = Windows.Forms.DockStyle.Fill
+            host.Controls.Add(wl)
+            wl.IsMarket = True
+            wl.MarketName = "DFM"
+            wl.WatchlistDocked = False
+            wl.LoadWL(False)
+            ClientSession.Pump(2)
+            host.Show()
+            ClientSession.Pump(1)
+            Dim grid As Windows.Forms.DataGridView = wl.WlGrid
+            Dim at = Function(key As String) grid.Columns(key).DisplayIndex
+            Assert.True(at("Bid") < at("Open") AndAlso at("Open") < at("BidVolume"), String.Join(",", grid.Columns.Cast(Of Windows.Forms.DataGridViewColumn).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.Name)))
+        Finally
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, frm)
+            server.Kill()
+        End Try
+    End Sub
+
     ''' <summary>The DFM market watchlist (WatchList2) filling the host window, its rows asked for.</summary>
     Private Shared Function ShowDfmWatchlist(host As Windows.Forms.Form) As Object
         Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
