@@ -61,14 +61,15 @@ Partial Public Class WatchList2
     Private Q2 As New Queue(Of NewQ)
     Public Q1 As New clsQueue
     Private Customized As Boolean = False
-    Public SetClass As New WLSET
+    ' The column settings that startAll reads from SysSet.xml and SysSetMkt.xml, shared by every list.
+    Public SetClass As WLSET = Master.SetClass
 
     'declare bool variable LightWL
 
     Public LightWL As Boolean = True
 
     Public HeadersDone As Boolean = False
-    Public SetClassMkt As New WLSETMKT
+    Public SetClassMkt As WLSETMKT = Master.SetClassMkt
     Private WLTickers As New System.Collections.Generic.Dictionary(Of Integer, Integer)
     Private WLSymbolAtMkt As New System.Collections.Generic.List(Of String)
     Public WLDT2 As New BindingList(Of ZalriVio.Watchlist)

@@ -107,6 +107,10 @@ Partial Public Class WatchList2
                     ' As the other loaders, the bound rows are formatted and an undocked list gets its
                     ' saved layout (or the default one).
                     FormatAfterPop()
+                    ' The column settings are read (a list reopened at sign-in comes before startAll), then
+                    ' Manage Columns lists the columns by their captions, which CmdOkHide and CmdOkShow look up.
+                    Master.frm.startAll()
+                    ChanLang(0)
                     Await ContinueLoadingWLAsync()
                     ' A failure in the market trades panel is ignored so that the grid stays
                     ' loaded.

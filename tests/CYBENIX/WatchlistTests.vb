@@ -377,6 +377,52 @@ Public Class WatchlistTests
         End Try
     End Sub
 
+    ' Job (issue 94): a market list opened from the menu (WatchList2.LoadWL of a market) offers its visible columns in
+    ' the options panel's Manage Columns (CboHide), and its Hide button (CmdOkHide) hides the one picked there.
+    <Fact>
+    Public Sub MarketListOffersItsColumnsToHide()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "MarketListOffersItsColumnsToHideBody")
+    End Sub
+
+    Private Shared Sub MarketListOffersItsColumnsToHideBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim frm As Object = ClientSession.Master.GetField("frm", ClientSession.Flags).GetValue(Nothing)
+        Dim directory As String = Environment.CurrentDirectory
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            ClientSession.Master.GetField("objfrmConnectionManager", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.FrmConnectionManager")))
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3")))
+            ' A data folder holding the layouts that ship beside the program, and the working folder of the column settings.
+            Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "wltest" & Guid.NewGuid.ToString("N")) & IO.Path.DirectorySeparatorChar
+            My.Computer.FileSystem.CopyDirectory(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(WatchlistTests).Assembly.Location), "WLSettings2"), folder & "WLSettings2")
+            ClientSession.Master.GetField("SetFolder", ClientSession.Flags).SetValue(Nothing, folder)
+            Environment.CurrentDirectory = folder
+            ' The DFM list as the Watchlists menu opens it, in a window of its own (left open: its Disposed wants a main window).
+            Dim host As New Windows.Forms.Form With {.Size = New Drawing.Size(1200, 500)}
+            Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
+            wl.Dock = Windows.Forms.DockStyle.Fill
+            host.Controls.Add(wl)
+            host.Show()
+            wl.IsMarket = True
+            wl.MarketName = "DFM"
+            wl.WatchlistDocked = False
+            wl.WlLang = 1 ' as the menu's FrmNewWatchlist sets it
+            wl.LoadWL(False)
+            ClientSession.Pump(2)
+
+            Dim hide As Windows.Forms.ComboBox = wl.CboHide
+            Assert.Contains("Low", hide.Items.Cast(Of Object).Select(Function(i) CStr(i)))
+            hide.Text = "Low"
+            wl.CmdOkHide_Click(Nothing, EventArgs.Empty)
+            Assert.True(CBool(wl.WlGrid.DisplayLayout.Bands(0).Columns("Low").Hidden))
+        Finally
+            Environment.CurrentDirectory = directory
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, frm)
+            server.Kill()
+        End Try
+    End Sub
+
     ''' <summary>The DFM market watchlist (WatchList2) filling the host window, its rows asked for.</summary>
     Private Shared Function ShowDfmWatchlist(host As Windows.Forms.Form) As Object
         Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.WatchList2"))
