@@ -74,7 +74,7 @@ Partial Public Class WatchList2
         End Try
     End Sub
 
-    ''' <summary>Switches the thread to the given culture and applies this control's localized resources, where there are any.</summary>
+    ''' <summary>Switches the thread to the given culture and applies this control's localized resources, where there are any, to it and each child control.</summary>
     Public Sub ApplyLocale(ByVal locale_name As String)
         Dim new_culture As New Globalization.CultureInfo(locale_name)
         Threading.Thread.CurrentThread.CurrentUICulture = new_culture
@@ -82,6 +82,9 @@ Partial Public Class WatchList2
         Try
             Dim resources As New System.ComponentModel.ComponentResourceManager(Me.GetType())
             resources.ApplyResources(Me, "$this", new_culture)
+            For Each ctl As Control In Me.Controls
+                ApplyLocaleToControl(ctl, resources, new_culture)
+            Next ctl
         Catch ex As Exception
         End Try
     End Sub
