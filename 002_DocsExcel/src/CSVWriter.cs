@@ -33,7 +33,7 @@ namespace Docs.Excel
                     data = workbook._Worksheets[0]._Rows[r][c].Value;
                     if (data != null)
                     {
-                        if (data.ToString().Contains(workbook._Options.CsvDelimiter.ToString()) || data.ToString().Contains("\n"))
+                        if (data.ToString().Contains(workbook._Options.CsvDelimiter.ToString()) || data.ToString().Contains("\n") || data.ToString().Contains("\"") || data.ToString().Contains("\r"))
                         {
                             // Embedded quotes are doubled so the quoted field stays parseable.
                             row += "\"" + data.ToString().Replace("\"", "\"\"") + "\"";
