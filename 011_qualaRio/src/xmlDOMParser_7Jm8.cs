@@ -17,10 +17,10 @@ namespace qualaRio
         INTERNET_FLAG_IGNORE_CERT_CN_INVALID = 0x00001000,
         INTERNET_FLAG_IGNORE_CERT_DATE_INVALID = 0x00002000,
         /// <summary>
-        /// Negative value, unlike the other flags: combining it with others by bitwise OR sets all
-        /// high bits, so test membership with a mask rather than equality.
+        /// Single-bit value like the other flags: combine it with others by bitwise OR, and
+        /// test membership with a mask rather than equality.
         /// </summary>
-        INTERNET_FLAG_IGNORE_REDIRECT_TO_HTTP = -0x00008000,
+        INTERNET_FLAG_IGNORE_REDIRECT_TO_HTTP = 0x00008000,
         INTERNET_FLAG_IGNORE_REDIRECT_TO_HTTPS = 0x00004000,
         INTERNET_FLAG_KEEP_CONNECTION = 0x00400000,
         INTERNET_FLAG_NEED_FILE = 0x00000010,
