@@ -275,6 +275,7 @@ namespace CYBENIX
 			this._ClrDlg_UltraFormManager_Dock_Area_Right.Name = "_ClrDlg_UltraFormManager_Dock_Area_Right";
 			this._ClrDlg_UltraFormManager_Dock_Area_Right.Size = new System.Drawing.Size(4, 368);
 			this.ClientSize = new System.Drawing.Size(897, 403);
+			this.Controls.Add(this.WebBrowser1);
 			this.Controls.Add(this._ClrDlg_UltraFormManager_Dock_Area_Left);
 			this.Controls.Add(this._ClrDlg_UltraFormManager_Dock_Area_Right);
 			this.Controls.Add(this._ClrDlg_UltraFormManager_Dock_Area_Top);
