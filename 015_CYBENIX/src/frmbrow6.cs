@@ -407,10 +407,10 @@ namespace CYBENIX
 			// The form's own events are hooked here, before InitializeComponent. The control
 			// events are hooked inside the property setters, which run when InitializeComponent
 			// assigns each control.
-			this.FormClosing += new FormClosingEventHandler(this.frmbrow6_FormClosing1);
+			this.FormClosing += new FormClosingEventHandler(this.frmbrow6_FormClosing);
 			KeyEventHandler value = new KeyEventHandler(this.frmbrow6_KeyUp);
 			base.KeyUp += value;
-			this.Load += new EventHandler(this.frmbrow6_Load1);
+			this.Load += new EventHandler(this.frmbrow6_Load);
 			base.Paint += new PaintEventHandler(this.frmbrow6_Paint);
 			base.Resize += new EventHandler(this.frmbrow6_Resize);
 			this.InitializeComponent();
@@ -960,13 +960,12 @@ namespace CYBENIX
 						}
 						else
 						{
-							// PDF links go to a new browser that is never added to any form. The
+							// PDF links are loaded into this form's hidden ExBrowser1. The
 							// "pdf" test runs before the "funding_history.php" rule, so a URL
 							// matching both is treated as a PDF.
 							if (Strings.InStr(1, e.Url.ToString(), "pdf", CompareMethod.Text) > 0)
 							{
-								exBrowser exBrowser = new exBrowser();
-								exBrowser.Navigate(e.Url);
+								this.ExBrowser1.Navigate(e.Url);
 								e.Cancel = true;
 							}
 							else
@@ -1137,6 +1136,8 @@ namespace CYBENIX
 					}
 				}
 			}
+			frmExtendNivagiting.Dispose();
+			frmExtendNivagiting2.Dispose();
 		}
 
 		private void PopItBackToolStripMenuItem_Click(object sender, EventArgs e)
