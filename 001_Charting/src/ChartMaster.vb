@@ -175,7 +175,7 @@ Module ChartMaster
                         ResponseStr = reader.ReadToEnd()
                         reader.Close()
                     Catch ex As Exception
-
+                        ResponseStr = "-1"
                     End Try
                 Else
                     Dim dataStream As System.IO.Stream = response.GetResponseStream()
@@ -185,13 +185,14 @@ Module ChartMaster
                     reader.Close()
 
                 End If
-                ' Nothing when gzip decoding fails, since ResponseStr is then never set.
+                response.Close()
+                ' "-1" when gzip decoding fails.
                 Return ResponseStr
             End If
         Catch ex As Net.WebException
-            ' A 403 is recognised only by this exact message text; any other web error gives "-1".
+            ' A 403 status gives "-2"; any other web error gives "-1".
             ' Exceptions other than WebException reach the caller.
-            If ex.Message = "The remote server returned an error: (403) Forbidden." Then
+            If TypeOf ex.Response Is Net.HttpWebResponse AndAlso CType(ex.Response, Net.HttpWebResponse).StatusCode = Net.HttpStatusCode.Forbidden Then
                 Return "-2"
             Else
                 Return "-1"
@@ -230,7 +231,7 @@ Module ChartMaster
                         ResponseStr = reader.ReadToEnd()
                         reader.Close()
                     Catch ex As Exception
-
+                        ResponseStr = "-1"
                     End Try
                 Else
                     Dim dataStream As System.IO.Stream = response.GetResponseStream()
@@ -240,10 +241,11 @@ Module ChartMaster
                     reader.Close()
 
                 End If
+                response.Close()
                 Return ResponseStr
             End If
         Catch ex As Net.WebException
-            If ex.Message = "The remote server returned an error: (403) Forbidden." Then
+            If TypeOf ex.Response Is Net.HttpWebResponse AndAlso CType(ex.Response, Net.HttpWebResponse).StatusCode = Net.HttpStatusCode.Forbidden Then
                 Return "-2"
             Else
                 Return "-1"
