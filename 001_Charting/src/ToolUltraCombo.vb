@@ -68,7 +68,7 @@ Public Class ToolUltraCombo
             Exit Sub
         End If
         Dim q2 = cbSymbols.Text
-        Dim q3 As String
+        Dim q3 As String = ""
         Try
             Dim fgh = q2.Split
             ' Joins the first SelectionStart whitespace-separated words. A word past the end
