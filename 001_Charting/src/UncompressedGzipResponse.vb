@@ -43,6 +43,8 @@ Public Class UncompressedGzipResponse
             End If
         End While
 
+        zipStream.Close()
+
         ' Rewind so the caller reads from the first byte.
         UncompressedStream.Seek(0, SeekOrigin.Begin)
         Return UncompressedStream
@@ -72,5 +74,9 @@ Public Class UncompressedGzipResponse
             Return Me.cCompressedGzipResponse.Headers
         End Get
     End Property
+
+    Public Overrides Sub Close()
+        Me.cCompressedGzipResponse.Close()
+    End Sub
 
 End Class
