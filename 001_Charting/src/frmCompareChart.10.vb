@@ -64,9 +64,9 @@ Partial Public Class frmCompareChart
 
         End Try
 
-        ' The clearing runs on a pool thread, and Wait blocks the caller until it has finished.
+        ' The clearing runs on the form's own thread through Invoke, which returns only once it has finished.
         ' That way, the checks set below are never overwritten by a late clear.
-        Task.Factory.StartNew(Sub()
+        Me.Invoke(New Action(Sub()
                                   Me.TD1.Checked = False
                                   Me.TH4.Checked = False
                                   Me.TH1.Checked = False
@@ -82,7 +82,7 @@ Partial Public Class frmCompareChart
                                   Me.TPeriod6M.Checked = False
                                   Me.TPeriod1Y.Checked = False
                                   Me.TPeriod2Y.Checked = False
-                              End Sub).Wait()
+                              End Sub))
 
 
 
@@ -285,6 +285,7 @@ Partial Public Class frmCompareChart
             Next
             Updating = False
         Catch ex As Exception
+            Updating = False
             ' Errors are logged with the "UpdateSymbolData" label and are not rethrown.
             ChartMaster.Logger("COmpareChart", Now, "UpdateSymbolData: " & ex.ToString)
         End Try
