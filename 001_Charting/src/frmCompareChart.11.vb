@@ -209,12 +209,12 @@ Partial Public Class frmCompareChart
                     Case sFD.FileName.EndsWith("tif")
                         cIF = ChartImageFormat.Tiff
                 End Select
-                ' Any save failure, such as a locked or read-only path, is swallowed and the user
-                ' gets no message.
+                ' Any save failure, such as a locked or read-only path, is reported to the user
+                ' in a message.
                 Chart1.SaveImage(sFD.FileName, cIF)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
