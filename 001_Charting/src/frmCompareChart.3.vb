@@ -290,7 +290,7 @@ Partial Public Class frmCompareChart
                                 ' symbol can use it.
                                 AvailableColors.Add(Chart1.Series.Item(k).Color)
                                 SeriesList.Remove(Chart1.Series.Item(k).Name)
-                                TLCRemoveSeries.Items.Remove(TLCRemoveSeries.Text)
+                                TLCRemoveSeries.Items.Remove(Chart1.Series.Item(k).Name)
 
                                 NewSerieses.Remove(ToRemove(j).Name)
                                 Chart1.Series.Remove(Chart1.Series.Item(k))
