@@ -66,10 +66,10 @@ Partial Public Class frmCompareChart
             MenuStrip2.Items.Remove(ToolStripMenuItem2)
             MenuStrip1.Items.Add(ToolSip)
             MenuStrip2.Items.Add(ToolStripMenuItem2)
-            MenuStrip1.Items.Add(ToolSip)
+            MenuStrip1.Items.Add(New ToolStripSeparator())
             MenuStrip1.Items.Add(MyToolStripUltraCombo)
             MenuStrip1.Items.Add(AddSymbol)
-            MenuStrip1.Items.Add(ToolSip)
+            MenuStrip1.Items.Add(New ToolStripSeparator())
             MenuStrip1.Items.Add(MyTLLabel)
             MenuStrip1.Items.Add(MyToolStripCheckComboList)
             MenuStrip1.ResumeLayout()
@@ -111,9 +111,9 @@ Partial Public Class frmCompareChart
                                                                                       objr.Method = "GET"
                                                                                       objr.ServicePoint.Expect100Continue = False
                                                                                       objr.Credentials = CredentialCache.DefaultCredentials
-                                                                                      Dim s As Stream = objr.GetResponse().GetResponseStream
-                                                                                      Dim reader As New StreamReader(s)
-                                                                                      data_as_str = reader.ReadToEnd
+                                                                                      Using resp As WebResponse = objr.GetResponse(), s As Stream = resp.GetResponseStream, reader As New StreamReader(s)
+                                                                                          data_as_str = reader.ReadToEnd
+                                                                                      End Using
 
                                                                                   End Sub)
 
@@ -125,9 +125,9 @@ Partial Public Class frmCompareChart
                                                                                        objr.Method = "GET"
                                                                                        objr.ServicePoint.Expect100Continue = False
                                                                                        objr.Credentials = CredentialCache.DefaultCredentials
-                                                                                       Dim s As Stream = objr.GetResponse().GetResponseStream
-                                                                                       Dim reader As New StreamReader(s)
-                                                                                       data_as_str2 = reader.ReadToEnd
+                                                                                       Using resp As WebResponse = objr.GetResponse(), s As Stream = resp.GetResponseStream, reader As New StreamReader(s)
+                                                                                           data_as_str2 = reader.ReadToEnd
+                                                                                       End Using
 
                                                                                    End Sub)
             t.Wait()
@@ -603,7 +603,7 @@ Partial Public Class frmCompareChart
 
                 Dim menu_strip As MenuStrip = CType(ctl, MenuStrip)
 
-                For Each menu_item As ToolStripMenuItem In menu_strip.Items
+                For Each menu_item As ToolStripItem In menu_strip.Items
                     ApplyLocaleToToolStripItem(menu_item, component_resource_manager, culture_info)
                 Next
 
