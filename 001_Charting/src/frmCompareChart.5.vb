@@ -266,7 +266,7 @@ Partial Public Class frmCompareChart
                         GetNewSymbolData(TicId5, NumberOfRecords.ToString(), SelectedPeriod, SelectedMasterPeriod)
                 End Select
             Catch ex As Exception
-                NumberOfSeries += 1
+                NumberOfSeries -= 1
             End Try
 
         Catch ex As Exception
