@@ -67,7 +67,7 @@ Partial Public Class frmCompareChart
             ' An empty reply clears the symbol box, runs TryFixSymbols, reports the symbol and
             ' takes it back out of NumberOfSeries.
             If data.Length = 0 Then
-                ToolStripUltraCombo.cbSymbols.Text = ""
+                Me.Invoke(New MethodInvoker(Sub() ToolStripUltraCombo.cbSymbols.Text = ""))
                 Dim ex As KeyEventArgs = New KeyEventArgs(Keys.OemMinus)
                 TryFixSymbols(ex)
                 System.Windows.Forms.MessageBox.Show("Symbol: " & SelectedSymbol & " has no data.", "Compare Chart", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -236,13 +236,13 @@ Partial Public Class frmCompareChart
                         If NewSerieses(thekeys(1)).containskey(d) And NewSerieses(thekeys(0)).containskey(d) Then
                             Exit For
                         ElseIf Not NewSerieses(thekeys(1)).containskey(d) And NewSerieses(thekeys(0)).containskey(d) Then
-                            If NewSerieses(thekeys(1))(bigggggger) <> 0 Then
+                            If NewSerieses(thekeys(1)).ContainsKey(bigggggger) AndAlso NewSerieses(thekeys(1))(bigggggger) <> 0 Then
                                 NewSerieses(thekeys(1)).Add(d, NewSerieses(thekeys(1))(bigggggger))
                             Else
                                 NewSerieses(thekeys(1)).Add(d, 0)
                             End If
                         ElseIf NewSerieses(thekeys(1)).containskey(d) And Not (NewSerieses(thekeys(0)).containskey(d)) Then
-                            If NewSerieses(thekeys(0))(bigggggger) <> 0 Then
+                            If NewSerieses(thekeys(0)).ContainsKey(bigggggger) AndAlso NewSerieses(thekeys(0))(bigggggger) <> 0 Then
                                 NewSerieses(thekeys(0)).Add(d, NewSerieses(thekeys(0))(bigggggger))
                             Else
                                 NewSerieses(thekeys(0)).Add(d, 0)
