@@ -234,7 +234,8 @@ Partial Public Class frmCompareChart
                 BKUpdateCalc.RunWorkerAsync()
             End If
         Catch ex As Exception
-
+            ' A worker that left no result (a symbol with no data, already reported) gets no box here.
+            If e.Result IsNot Nothing Then MsgBox("CompareCharts.BKWorkerGetNewChart_RunWorkerCompleted(): " + ex.ToString)
         Finally
             ' Runs on success and on failure, so the waiting indicator is always hidden.
             HideWaiting()
@@ -282,13 +283,13 @@ Partial Public Class frmCompareChart
                             SeriesList.Remove(Chart1.Series(i).Name)
                             TLCRemoveSeries.Items.Remove(TLCRemoveSeries.Text)
                             Chart1.Series.Remove(Chart1.Series(i))
+                            NumberOfSeries -= 1
                             Exit For
                         End If
                     Next
                 Catch ex As Exception
 
                 End Try
-                NumberOfSeries -= 1
             End If
             TLCRemoveSeries.Text = ""
         Catch ex As Exception
