@@ -257,9 +257,9 @@ Partial Public Class frmCompareChart
                     End Select
                 End If
 
-                ' A series that parsed no rows ends the run without setting SeriesFailedToUpdate,
-                ' and no reference values are computed.
-                If Chartdates.Count = 0 Then Exit Sub
+                ' A series that parsed no rows flags failure and ends the run, and no reference
+                ' values are computed.
+                If Chartdates.Count = 0 Then SeriesFailedToUpdate = True : Exit Sub
                 NewSerieses.Add(stQuote, Chartdates)
                 FirstToUpdate = False
             Next
@@ -487,6 +487,7 @@ Partial Public Class frmCompareChart
         Catch ex As Exception
             ' Any exception shows its text and hides the waiting indicator that was shown at the
             ' start.
+            SeriesFailedToUpdate = True
             MsgBox(ex.ToString)
             HideWaiting()
         End Try
