@@ -294,6 +294,7 @@ Partial Public Class frmCompareChart
                 Next
             End If
         Catch ex As Exception
+            Logger("COmpareChart", Now, "BKUpdateCalc_RunWorkerCompleted: " & ex.ToString)
 
         Finally
             Cursor.Current = Cursors.Default
