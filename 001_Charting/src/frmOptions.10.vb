@@ -12,7 +12,7 @@ Partial Public Class frmOptions
     Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
         Me.SaveFile()
 
-        CType(Me.FindForm(), frmMainChartWpf).RefreshTemplates()
+        caller.RefreshTemplates()
     End Sub
 
     Private Sub Button2_Click_1(sender As Object, e As EventArgs) Handles Button2.Click
@@ -182,8 +182,11 @@ Partial Public Class frmOptions
                 End If
 
                 ' Removes the first selected object as a series. With nothing selected, the index
-                ' throws and the Catch ignores it.
-                _stockChartX.RemoveSeries(CType(_stockChartX.SelectedObjectsCollection, List(Of Object))(0))
+                ' throws and the inner Catch ignores it, so the chart is still updated.
+                Try
+                    _stockChartX.RemoveSeries(CType(_stockChartX.SelectedObjectsCollection, List(Of Object))(0))
+                Catch
+                End Try
 
                 UpdateIt()
             End If
@@ -246,22 +249,24 @@ Partial Public Class frmOptions
     ''' </summary>
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim TmpName As String = SaveTempTemplate()
+        If TmpName Is Nothing Then Exit Sub
 
         With caller
             .ShowLoading()
             Dim stmplFile As String = tempFile
             Dim sr As New System.IO.StreamReader(stmplFile)
             Dim xml As String
-            xml = sr.ReadToEnd()
+            Try
+                xml = sr.ReadToEnd()
+            Finally
+                sr.Close()
+            End Try
             hs = (ChartMaster.XMLtoHashTable(xml))
             Dim ct As ChTemplate = XmlToTemplate(hs)
             currntTempalte = XmlToTemplate(hs)
             .implementMyTemplate(ct, TmpName & ".Scg", False)
             ' Uses the same file-name pattern as the second SaveFile call in SaveTempTemplate.
-            ._stockChartX.LoadFile(TmpName & ".SKTmp" & ".Scg" & ".ex", ModulusFE.StockChartX.SerializationTypeEnum.Binary)
-
-
-            sr.Close()
+            ._stockChartX.LoadFile(ChartMaster.SetFolder & "Templates\" & TmpName & ".SKTmp" & ".Scg" & ".ex", ModulusFE.StockChartX.SerializationTypeEnum.Binary)
 
             .paintLineStudyByCode()
             .HideLoading()
