@@ -20,7 +20,7 @@ Partial Public Class frmOptions
             myFilename = fileName
             myTextName = Templatename
             ComboBox1.Text = Templatename
-            ShowDialog()
+            Return ShowDialog()
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
