@@ -92,7 +92,7 @@ Partial Public Class frmOptions
 
             End Try
             Try
-                lblPriceLineColor.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.PlineColor.A, currntTempalte.PlineColor.R, currntTempalte.PlineColor.G, currntTempalte.PlineColor.B)
+                If currntTempalte IsNot Nothing Then lblPriceLineColor.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.PlineColor.A, currntTempalte.PlineColor.R, currntTempalte.PlineColor.G, currntTempalte.PlineColor.B)
                 lblTitleBackColor.Appearance.BackColor = Drawing.ColorTranslator.FromHtml(_stockChartX.GetPanelByIndex(1).TitleBarBackground.ToString)
             Catch ex As Exception
 
@@ -145,11 +145,11 @@ Partial Public Class frmOptions
                 Try
 
 
-                    lblindicator1.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.Indicator1Color.Color.A, currntTempalte.Indicator1Color.Color.R, currntTempalte.Indicator1Color.Color.G, currntTempalte.Indicator1Color.Color.B)
-                    lblindicator2.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.Indicator2Color.Color.A, currntTempalte.Indicator2Color.Color.R, currntTempalte.Indicator2Color.Color.G, currntTempalte.Indicator2Color.Color.B)
-                    lblindicator3.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.Indicator3Color.Color.A, currntTempalte.Indicator3Color.Color.R, currntTempalte.Indicator3Color.Color.G, currntTempalte.Indicator3Color.Color.B)
-                    lblindicator4.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.Indicator4Color.Color.A, currntTempalte.Indicator4Color.Color.R, currntTempalte.Indicator4Color.Color.G, currntTempalte.Indicator4Color.Color.B)
-                    lblindicator5.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.Indicator5Color.Color.A, currntTempalte.Indicator5Color.Color.R, currntTempalte.Indicator5Color.Color.G, currntTempalte.Indicator5Color.Color.B)
+                    If currntTempalte.Indicator1Color IsNot Nothing Then lblindicator1.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.Indicator1Color.Color.A, currntTempalte.Indicator1Color.Color.R, currntTempalte.Indicator1Color.Color.G, currntTempalte.Indicator1Color.Color.B)
+                    If currntTempalte.Indicator2Color IsNot Nothing Then lblindicator2.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.Indicator2Color.Color.A, currntTempalte.Indicator2Color.Color.R, currntTempalte.Indicator2Color.Color.G, currntTempalte.Indicator2Color.Color.B)
+                    If currntTempalte.Indicator3Color IsNot Nothing Then lblindicator3.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.Indicator3Color.Color.A, currntTempalte.Indicator3Color.Color.R, currntTempalte.Indicator3Color.Color.G, currntTempalte.Indicator3Color.Color.B)
+                    If currntTempalte.Indicator4Color IsNot Nothing Then lblindicator4.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.Indicator4Color.Color.A, currntTempalte.Indicator4Color.Color.R, currntTempalte.Indicator4Color.Color.G, currntTempalte.Indicator4Color.Color.B)
+                    If currntTempalte.Indicator5Color IsNot Nothing Then lblindicator5.Appearance.BackColor = Drawing.Color.FromArgb(currntTempalte.Indicator5Color.Color.A, currntTempalte.Indicator5Color.Color.R, currntTempalte.Indicator5Color.Color.G, currntTempalte.Indicator5Color.Color.B)
 
                 Catch ex As Exception
 
@@ -209,9 +209,9 @@ Partial Public Class frmOptions
             End If
 
 
-            ' From here on the template is read directly. With no template, the outer Catch ends
-            ' the method, so the check boxes, series type and the record below are left unset.
-            If currntTempalte.ThreeD Then
+            ' From here on the template is read directly. With no template, the 3D box is cleared
+            ' and the volume box keeps its state.
+            If currntTempalte IsNot Nothing AndAlso currntTempalte.ThreeD Then
                 Me.chk3d.Checked = currntTempalte.ThreeD
             Else
                 chk3d.Checked = False
@@ -231,7 +231,7 @@ Partial Public Class frmOptions
                 Case 4
                     Me.RadioButton1.Checked = True
             End Select
-            Me.CheckBox1.Checked = currntTempalte.VolVisable
+            If currntTempalte IsNot Nothing Then Me.CheckBox1.Checked = currntTempalte.VolVisable
             ' Raising the height and restoring it leaves the size unchanged, but the resize in
             ' between makes the host lay out its WPF content again with the new settings.
             ElementHost1.Height = ElementHost1.Height + 1
