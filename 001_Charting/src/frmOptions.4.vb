@@ -291,7 +291,7 @@ tryAgain:
                     Dim filename As String = myFilename 'Path link
 
 
-                    Dim sr As New IO.StreamReader(filename)
+                    Using sr As New IO.StreamReader(filename)
                     Dim str As String = sr.ReadToEnd()
                     hs = XMLtoHashTable(str)
 
@@ -303,7 +303,7 @@ tryAgain:
                     implementMyTemplateold(currntTempalte, filename, False)
                     LoadColors()
 
-                    sr.Close()
+                    End Using
 
                 Catch ex As Exception
 
