@@ -61,7 +61,7 @@ Partial Public Class frmOptions
             Dim panel As ChartPanel
             ' Overlay indicators are drawn on the price panel at index 0. Other indicators go on a
             ' new panel.
-            panel = IIf(_stockChartX.IsOverlayIndicator _
+            panel = If(_stockChartX.IsOverlayIndicator _
                         (newIndicatorKind.IndicatorType), _
                         _stockChartX.GetPanelByIndex(0), _
                         _stockChartX.AddChartPanel)
@@ -227,19 +227,19 @@ Partial Public Class frmOptions
                         Select Case ttt Mod 5
                             Case 4
                                 Dim clr3 = Me.lblindicator5.Appearance.BackColor
-                                i.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
+                                indi2.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
                             Case 3
                                 Dim clr3 = Me.lblindicator4.Appearance.BackColor
-                                i.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
+                                indi2.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
                             Case 2
                                 Dim clr3 = Me.lblindicator3.Appearance.BackColor
-                                i.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
+                                indi2.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
                             Case 1
                                 Dim clr3 = Me.lblindicator2.Appearance.BackColor
-                                i.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
+                                indi2.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
                             Case 0
                                 Dim clr3 = Me.lblindicator1.Appearance.BackColor
-                                i.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
+                                indi2.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
                         End Select
                     Catch ex As Exception
 
@@ -304,19 +304,19 @@ Partial Public Class frmOptions
                         Select Case ttt Mod 5
                             Case 4
                                 Dim clr3 = Me.lblindicator5.Appearance.BackColor
-                                i.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
+                                indi2.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
                             Case 3
                                 Dim clr3 = Me.lblindicator4.Appearance.BackColor
-                                i.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
+                                indi2.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
                             Case 2
                                 Dim clr3 = Me.lblindicator3.Appearance.BackColor
-                                i.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
+                                indi2.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
                             Case 1
                                 Dim clr3 = Me.lblindicator2.Appearance.BackColor
-                                i.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
+                                indi2.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
                             Case 0
                                 Dim clr3 = Me.lblindicator1.Appearance.BackColor
-                                i.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
+                                indi2.StrokeColor = Windows.Media.Color.FromArgb(clr3.A, clr3.R, clr3.G, clr3.B)
                         End Select
                     Catch ex As Exception
 
