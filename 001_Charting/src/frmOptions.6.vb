@@ -360,7 +360,8 @@ Partial Public Class frmOptions
                     Next
                 End If
 
-
+                frmtempstockchart.Close()
+                frmtempstockchart.Dispose()
 
             End If
         Catch ex As Exception
@@ -432,7 +433,7 @@ Partial Public Class frmOptions
                                 ' height.
                                 If InStr(_stockChartX.GetPanelByIndex(zv4).Title, t3(0)) > 0 Then
                                     Try
-                                        Dim vy1 As Integer = hs.Item(t3(0))
+                                        Dim vy1 As Double = CDbl(hs.Item(t3(0)))
                                         _stockChartX.SetPanelHeight(zv4, 0)
 
                                         _stockChartX.Update(True)
