@@ -195,10 +195,11 @@ Partial Public Class frmOptions
                     End Try
 
                 Next
-                CType(ind, Series).StrokeColor = currntTempalte.LineStudyColor.Color
+                CType(ind, Series).StrokeColor = temp.LineStudyColor.Color
                 CType(ind, Series).StrokeThickness = 2
 
             Next
+            frmOp.Dispose()
 
             ' Runs after the indicators are added, so panels created for them get the template
             ' look too.
