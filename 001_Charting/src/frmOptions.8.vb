@@ -121,16 +121,15 @@ Partial Public Class frmOptions
                 If MyATemplate.TitleBarColor.Color = MyATemplate.Background.Color Then MyATemplate.TitleBarColor = New SolidColorBrush(Colors.Black)
                 MyATemplate.VolVisable = HshTemplate("VolVisable")
                 If HshTemplate.ContainsKey("PriceStyle") Then MyATemplate.Mystyle = HshTemplate("PriceStyle") Else MyATemplate.Mystyle = 3
-                MyATemplate.LineStudyColor = New SolidColorBrush(conv.ConvertFromInvariantString(HshTemplate("LineColor")))
+                If HshTemplate.ContainsKey("LineColor") Then MyATemplate.LineStudyColor = New SolidColorBrush(conv.ConvertFromInvariantString(HshTemplate("LineColor"))) Else MyATemplate.LineStudyColor = New SolidColorBrush(Colors.Red)
                 If MyATemplate.LineStudyColor Is Nothing Then MyATemplate.LineStudyColor = New SolidColorBrush(Colors.Red)
-                ' Alpha is ignored here, so any colour whose red, green and blue are all 0 becomes
-                ' red, even if it is opaque.
-                If MyATemplate.LineStudyColor.Color.G = 0 And MyATemplate.LineStudyColor.Color.R = 0 And MyATemplate.LineStudyColor.Color.B = 0 Then
+                ' Only fully transparent black (all four channels 0) becomes red, as in the check
+                ' at the end.
+                If MyATemplate.LineStudyColor.Color.A = 0 And MyATemplate.LineStudyColor.Color.G = 0 And MyATemplate.LineStudyColor.Color.R = 0 And MyATemplate.LineStudyColor.Color.B = 0 Then
                     MyATemplate.LineStudyColor = New SolidColorBrush(Colors.Red)
                 End If
-                ' lineCol is captured before LineColor is read again below. For "#FF000000",
-                ' lineCol is red while the final LineStudyColor is black, because the check at the
-                ' end needs alpha 0 too.
+                ' lineCol is captured before LineColor is read again below, and both apply the
+                ' same rule, so lineCol matches the final LineStudyColor.
                 lineCol = MyATemplate.LineStudyColor.Color
                 If HshTemplate.ContainsKey("PLineColor") Then
                     MyATemplate.PlineColor = conv.ConvertFromInvariantString(HshTemplate("PLineColor"))
