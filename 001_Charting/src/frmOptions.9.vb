@@ -147,7 +147,7 @@ Partial Public Class frmOptions
             HshTemplate.Add("GridY", _stockChartX.YGrid)
             HshTemplate.Add("CandelOutLineColor", _stockChartX.CandleDownOutlineColor.ToString)
             HshTemplate.Add("TextColor", _stockChartX.FontForeground.ToString)
-            HshTemplate.Add("LineColor", lblLineStudyColor.Appearance.BackColor.ToString)
+            HshTemplate.Add("LineColor", System.Windows.Media.Color.FromArgb(lblLineStudyColor.Appearance.BackColor.A, lblLineStudyColor.Appearance.BackColor.R, lblLineStudyColor.Appearance.BackColor.G, lblLineStudyColor.Appearance.BackColor.B).ToString)
             HshTemplate.Add("VolVisable", _stockChartX.GetPanelByIndex(1).Visible)
             HshTemplate.Add("ThreeD", _stockChartX.ThreeDStyle)
             HshTemplate.Add("TitleBarColor", PP.TitleBarBackground.ToString)
