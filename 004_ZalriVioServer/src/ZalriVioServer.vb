@@ -168,7 +168,7 @@ Public Class ZalriVioServer
     Sub createMemoryTickerFile()
         Try
 
-            ' If a list item is not serializable, this throws, the catch below swallows it, and no
+            ' If a list item is not serializable, this throws, the catch below logs it, and no
             ' mapping is published for this list.
             Dim serializedObject As Byte() = ObjectToByteArray(MyTickers)
             Dim binaryFormatter As New BinaryFormatter
@@ -194,7 +194,7 @@ Public Class ZalriVioServer
 
 
         Catch ex As Exception
-
+            Console.WriteLine("Exception : " & ex.ToString)
         End Try
     End Sub
     Function ObjectToByteArray(ByVal inputObject As Object) As Byte()
