@@ -64,6 +64,7 @@ Public Class Watchlist
         End Get
         Set(value As String)
             _Desc = value
+            onPropertyChanged(Me, "Description")
         End Set
     End Property
     Private _Desc As String
@@ -728,7 +729,7 @@ Public Class WatclistDataSource
 
     Public ReadOnly Property IsSynchronized As Boolean Implements IBindingList.IsSynchronized
         Get
-            Return True
+            Return False
         End Get
     End Property
 
@@ -778,11 +779,19 @@ Public Class WatclistDataSource
 
     Public ReadOnly Property SyncRoot As Object Implements IBindingList.SyncRoot
         Get
-            Throw New NotImplementedException()
+            Return DirectCast(WLDT2, ICollection).SyncRoot
         End Get
     End Property
 
     Public Event ListChanged As ListChangedEventHandler Implements IBindingList.ListChanged
+
+    Public Sub New()
+        AddHandler WLDT2.ListChanged, AddressOf WLDT2_ListChanged
+    End Sub
+
+    Private Sub WLDT2_ListChanged(sender As Object, e As ListChangedEventArgs)
+        RaiseEvent ListChanged(Me, e)
+    End Sub
 
     Public Sub AddIndex(ByVal [property] As PropertyDescriptor) Implements IBindingList.AddIndex
         Throw New NotImplementedException()
@@ -838,6 +847,7 @@ Public Class WatclistDataSource
 
     Public Function Add(ByVal value As Object) As Integer Implements IBindingList.Add
         WLDT2.Add(value)
+        Return WLDT2.Count - 1
     End Function
 
     ''' <summary>
