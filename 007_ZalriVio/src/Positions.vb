@@ -75,7 +75,7 @@ Public Class Positions
             onPropertyChanged(Me, "Price")
             Total_Cost = Price * ContractSize * Shares
             Profit = MarketValue - Total_Cost
-            GainLossPer = Profit / MarketValue
+            GainLossPer = If(MarketValue <> 0, Profit / MarketValue, 0)
         End Set
     End Property
     Private _Change As Double
@@ -119,7 +119,7 @@ Public Class Positions
             onPropertyChanged(Me, "Avg_Cost")
             MarketValue = Avg_Cost * Shares * ContractSize
             Profit = MarketValue - Total_Cost
-            GainLossPer = Profit / MarketValue
+            GainLossPer = If(MarketValue <> 0, Profit / MarketValue, 0)
 
         End Set
     End Property
