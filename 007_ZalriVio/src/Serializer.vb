@@ -11,6 +11,8 @@ Public Class Serializer
             BF.Serialize(fSstream, myFile)
             fSstream.Close()
         Catch ex As System.Runtime.Serialization.SerializationException
+        Finally
+            fSstream.Close()
         End Try
 
 
@@ -23,6 +25,8 @@ Public Class Serializer
             BF.Serialize(fSstream, myFile)
             fSstream.Close()
         Catch ex As System.Runtime.Serialization.SerializationException
+        Finally
+            fSstream.Close()
         End Try
 
 
@@ -37,6 +41,8 @@ Public Class Serializer
             Return myTiker
         Catch ex As System.Runtime.Serialization.SerializationException
             Return myTiker
+        Finally
+            fSstream.Close()
         End Try
 
     End Function
@@ -53,7 +59,7 @@ Public Class Serializer
         Catch ex As System.Runtime.Serialization.SerializationException
             Return myTiker
         Finally
-
+            fSstream.Close()
         End Try
     End Function
 
@@ -67,6 +73,8 @@ Public Class Serializer
             fSstream.Close()
         Catch ex As System.Runtime.Serialization.SerializationException
 
+        Finally
+            fSstream.Close()
         End Try
 
 
@@ -220,6 +228,8 @@ Public Class Serializer
             Return myTiker
         Catch ex As System.Runtime.Serialization.SerializationException
             Return myTiker
+        Finally
+            fSstream.Close()
         End Try
 
     End Function
