@@ -1,8 +1,11 @@
 Imports System.Runtime.InteropServices
 Imports System.Threading
+Imports System.Collections.Generic
 
 Module Module1
     Public Declare Auto Function SetProcessWorkingSetSize Lib "kernel32.dll" (ByVal procHandle As IntPtr, ByVal min As Integer, ByVal max As Integer) As Boolean
+
+    Private ActiveTimers As New List(Of Timer)
 
     Public Sub RunTimer()
 
@@ -19,6 +22,9 @@ Module Module1
 
         ' set the StateObj's TimerReference so it can cancel itself.
         StateObj.TimerReference = TimerItem
+        SyncLock ActiveTimers
+            ActiveTimers.Add(TimerItem)
+        End SyncLock
 
     End Sub
 
