@@ -4,6 +4,7 @@ Imports System.Windows.Controls
 Imports System.ComponentModel
 Imports Infragistics.Controls.Charts
 Imports System.Collections.ObjectModel
+Imports System.Globalization
 
 Partial Public Class HeatMap
     Public ServerPath As String
@@ -18,7 +19,8 @@ Partial Public Class HeatMap
     Public WithEvents UpdateTimer As New System.Windows.Threading.DispatcherTimer() With {.Interval = TimeSpan.FromSeconds(37)}
 
     Public Sub UpdateTimer_tick(sender As Object, args As EventArgs) Handles UpdateTimer.Tick
-        ' UpdateIsWorking is set True in UpdateHeatMap and cleared only in Data_Client_Completed.
+        ' UpdateIsWorking is set True in UpdateHeatMap and cleared in Data_Client_Completed, or when
+        ' loading or processing the response fails.
         ' Timer ticks therefore queue nothing more until a response has been processed. Checkbox
         ' clicks call UpdateHeatMap without this check.
         If UpdateIsWorking = False Then
@@ -282,7 +284,7 @@ Partial Public Class HeatMap
             Console.WriteLine(" After CALLING Process MKT " & Now)
 
         Catch ex As Exception
-
+            UpdateIsWorking = False
         End Try
 
     End Sub
@@ -324,21 +326,21 @@ Partial Public Class HeatMap
                     Dim Child = New MapInfo
                     Child.Name = Tickers(i).Attribute("Symbol")
                     Child.TickerId = Int32.Parse(Tickers(i).Attribute("TickerID"))
-                    Child.Price = Double.Parse(Tickers(i).Attribute("Price"))
-                    Child.Change = Double.Parse(Tickers(i).Attribute("Change"))
+                    Child.Price = Double.Parse(CStr(Tickers(i).Attribute("Price")), CultureInfo.InvariantCulture)
+                    Child.Change = Double.Parse(CStr(Tickers(i).Attribute("Change")), CultureInfo.InvariantCulture)
                     ' Name becomes three lines: symbol, price, then "%" with the percent rounded
                     ' to 2 places. Menu_Opening relies on the symbol being the first line.
                     Child.Name &= Chr(13) & Chr(10) & Child.Price
-                    Child.Percent = Double.Parse(Tickers(i).Attribute("ChangePercent"))
+                    Child.Percent = Double.Parse(CStr(Tickers(i).Attribute("ChangePercent")), CultureInfo.InvariantCulture)
                     Child.Name &= Chr(13) & Chr(10) & "%" & Math.Round(Child.Percent, 2)
                     Child.Description = Tickers(i).Attribute("Name")
                     ' Size may arrive fractional. Convert.ToInt64 rounds half to even, so 2.5
                     ' becomes 2 and 3.5 becomes 4.
-                    Dim sz As Long = Convert.ToInt64(Double.Parse(Tickers(i).Attribute("Size")))
+                    Dim sz As Long = Convert.ToInt64(Double.Parse(CStr(Tickers(i).Attribute("Size")), CultureInfo.InvariantCulture))
                     Child.IsParent = False
                     Child.Size = sz
 
-                    If i = 0 Then
+                    If bFirst Then
                         If bFirst Then
                             maxParent = Child.Size
                             minParent = Child.Size
@@ -366,7 +368,7 @@ Partial Public Class HeatMap
                 Next
                 Parent.SubItems = Subitem
                 ' A duplicate group Name makes Add throw. The Catch then skips queuing
-                ' Data_Client_Completed, so UpdateIsWorking stays True.
+                ' Data_Client_Completed and clears UpdateIsWorking itself.
                 MainDS.Add(Parent.Name, Parent)
 
             Next
@@ -375,6 +377,7 @@ Partial Public Class HeatMap
 
         Catch ex As Exception
             Console.WriteLine(" HeatMap Error in Processing markets : " & ex.Message & " \ " & ex.StackTrace)
+            UpdateIsWorking = False
         End Try
 
     End Sub
