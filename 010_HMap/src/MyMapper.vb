@@ -53,6 +53,7 @@ Public Class MyMapper
                 System.Windows.Controls.ToolTipService.SetToolTip(node, str)
 
                 If dataItem.Percent > 0 Then
+                    node.Foreground = Windows.Media.Brushes.Black
                     ' Cases are tested top down and the first match wins, so the thresholds must
                     ' stay in descending order. For example, 4.2 matches >= 3, not >= 1.
                     Select Case dataItem.Percent
