@@ -84,8 +84,7 @@ Partial Public Class MD
                     RaiseEvent StreamConnected(True)
                 End If
 
-                ' A chunk that holds the reply skips line splitting, and any partial line in the
-                ' queue is kept as it is.
+                ' A chunk that holds the reply still goes on to line splitting below.
                 If InStr(msg, "AuthenticationReply Value") > 0 Then
                     ' Only the first reply raises Authnticated and starts the heartbeat timer.
                     ' Later replies raise only the refresh events.
@@ -98,7 +97,7 @@ Partial Public Class MD
                         RaiseEvent AuthnticatedRefresh(Me, True)
                         RaiseEvent AuthnticatedRefresh2(Me, True)
                     End If
-                Else
+                End If
                     Dim i As Integer
                     For i = 1 To Len(msg)
                         ' Chr(0), CR and LF each end a line and flush the queue to
@@ -114,7 +113,6 @@ Partial Public Class MD
                         End If
                     Next
 
-                End If
                 Try
                     If Not raised2 Then oldTime = DateAndTime.Timer
                 Catch ex As Exception
@@ -252,10 +250,17 @@ Partial Public Class MD
 
     Sub TimerTask(ByVal StateObj As Object)
         If closedFormally = True Then Exit Sub
-        ' This runs on a thread-pool thread, not the control's thread. SendData appends vbCrLf
-        ' again, so each beat is sent as "<HeartBeat></HeartBeat>" followed by two CRLFs, once a
-        ' second.
-        SendData("<HeartBeat></HeartBeat>" + vbCrLf)
+        ' The timer fires on a thread-pool thread, so the write is passed to the control's thread
+        ' when it has one. SendData appends vbCrLf again, so each beat is sent as
+        ' "<HeartBeat></HeartBeat>" followed by two CRLFs, once a second.
+        Try
+            If Me.InvokeRequired Then
+                Me.BeginInvoke(New Action(Sub() SendData("<HeartBeat></HeartBeat>" + vbCrLf)))
+            Else
+                SendData("<HeartBeat></HeartBeat>" + vbCrLf)
+            End If
+        Catch ex As Exception
+        End Try
 
     End Sub
 
@@ -296,6 +301,7 @@ Partial Public Class MD
         server = RemoteHost
         port = RemotePort
         Recived = False
+        WinsockMessageQ = ""
 
         Try
             ' An open link is closed first, then a new one is started to the given endpoint.
