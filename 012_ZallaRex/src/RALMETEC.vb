@@ -153,6 +153,10 @@ Partial Public Class RALMETEC
             Case Dart.Sockets.ConnectionState.Connecting
                 RaiseEvent OnConnect(Me)
                 'send an authntication request
+                If hbTimer IsNot Nothing Then
+                    RemoveHandler hbTimer.Elapsed, AddressOf OnTimedEvent
+                    hbTimer.Dispose()
+                End If
                 hbTimer = New System.Timers.Timer(60000)
                 AddHandler hbTimer.Elapsed, AddressOf OnTimedEvent
                 hbTimer.Enabled = True
@@ -340,7 +344,6 @@ Partial Public Class RALMETEC
                 percent = Nothing
             Else
                 percent = ((cPrice - pClose) / cPrice * 100).ToString
-                percent = Nothing
             End If
             ' The value is volume times last price. For example, 1000 x 12.5 gives 12500. The
             ' strings are converted to numbers implicitly.
@@ -349,7 +352,7 @@ Partial Public Class RALMETEC
             Else
                 mValue = Nothing
             End If
-            If pClose Is Nothing Or cPrice Is Nothing Then
+            If open Is Nothing Or cPrice Is Nothing Then
                 AvgPrice = Nothing
             Else
                 ' This average is the midpoint of last and open. For example, last 10.2 and open
@@ -359,7 +362,7 @@ Partial Public Class RALMETEC
             ' CInt rounds to the nearest even integer at .5, and FormatNumber adds thousands
             ' separators with no decimals. A value above 2,147,483,647 throws OverflowException,
             ' and the catch drops the whole update.
-            RaiseEvent RALMETECWatchlistData(Me.Symbol, cPrice, bid, Offer, desc, pClose, High, Low, open, percent, FormatNumber(CInt(mVolume), 0), FormatNumber(CInt(mValue), 0), vChange, AvgPrice, MKT, FormatNumber(CInt(BidVol), 0), FormatNumber(CInt(OfferVol), 0), FormatNumber(CInt(Trades), 0))
+            RaiseEvent RALMETECWatchlistData(Me.Symbol, cPrice, bid, Offer, desc, pClose, High, Low, open, percent, FormatNumber(CInt(mVolume), 0), FormatNumber(CLng(mValue), 0), vChange, AvgPrice, MKT, FormatNumber(CInt(BidVol), 0), FormatNumber(CInt(OfferVol), 0), FormatNumber(CInt(Trades), 0))
         Catch ex As Exception
 
         End Try
@@ -377,6 +380,8 @@ Partial Public Class RALMETEC
                 "msg").item("symbols").item(1).item("code") = 201 Then
                 msg = Split(objLogs.item("msg").item("symbols").item(1).item( _
                      "symbol"), "-")
+                Me.Symbol = Trim(objLogs.item("msg").item("symbols").item(1).item("symbol"))
+                IsNew = True
                 If IsNew Then
                     If LCase(objLogs.item("msg").item("symbols").item(1).item("fields").item("OPEN")) <> "null" Then
                         Me.open = objLogs.item("msg").item("symbols").item(1).item( _
@@ -411,13 +416,13 @@ Partial Public Class RALMETEC
                             httrades.Add(Me.Symbol, 0)
                         End If
                         If Val(strVolume) > Val(htvol.Item(Me.Symbol)) Then
-                            httrades(symbols) = httrades(symbols) + 1
+                            httrades(Me.Symbol) = httrades(Me.Symbol) + 1
                         End If
                         If strVolume = "0" Then
-                            httrades(symbols) = (0)
+                            httrades(Me.Symbol) = (0)
                         End If
                         If Val(strVolume) > 0 And Val(strVolume) < Val(htvol.Item(Me.Symbol)) Then
-                            httrades(symbols) = 1
+                            httrades(Me.Symbol) = 1
                             Trades = httrades.Item(Me.Symbol)
                         End If
                         Trades = httrades.Item(Me.Symbol)
@@ -442,7 +447,7 @@ Partial Public Class RALMETEC
                     End If
                     AvgPrice = Format(((Val(High) + Val(Low)) / 2), "")
                     mValue = Format(Val(mVolume) * Val(AvgPrice), "")
-                    RaiseEvent RALMETECWatchlistData(Me.Symbol, cPrice, bid, Offer, desc, pClose, High, Low, open, percent, FormatNumber(CInt(mVolume), 0), FormatNumber(CInt(mValue), 0), vChange, AvgPrice, MKT, FormatNumber(CInt(BidVol), 0), FormatNumber(CInt(OfferVol), 0), FormatNumber(CInt(Trades), 0))
+                    RaiseEvent RALMETECWatchlistData(Me.Symbol, cPrice, bid, Offer, desc, pClose, High, Low, open, percent, FormatNumber(CInt(mVolume), 0), FormatNumber(CLng(mValue), 0), vChange, AvgPrice, MKT, FormatNumber(CInt(BidVol), 0), FormatNumber(CInt(OfferVol), 0), FormatNumber(CInt(Trades), 0))
                 End If
             End If
         End If
@@ -468,9 +473,9 @@ Partial Public Class RALMETEC
                     Exit While
                 Else
                     startPos = 0
-                    endPos = snapData.Length - 1
+                    endPos = snapData.Length - If(snapData.EndsWith(vbLf), 1, 0)
                     lastLine = True
-                    ' Takes every character except the last one. For example, "abc" followed by LF
+                    ' Drops a trailing LF if there is one. For example, "abc" followed by LF
                     ' gives "abc".
                     msg = snapData.Substring(startPos, endPos)
                     arrMessages.Add(msg)
