@@ -91,6 +91,8 @@ Public Class RALMETEC2
 
     Dim inCallSubscribe As Boolean = False
     Dim counter As Integer = 0
+    Private subscribeTimer As Threading.Timer
+    Private readLoops As Integer = 0
 
     Private JsonParserobj As New DynamicJsonParser.Test
 
@@ -133,12 +135,13 @@ Public Class RALMETEC2
                     RaiseEvent PlayIcone(False)
 
                 Else
-                    ' Chunks shorter than 22 characters throw here and are dropped by the outer
-                    ' Catch.
-                    If s.Substring(12, 10) = "DISCONNECT" Then
+                    ' Chunks shorter than 22 characters cannot hold the disconnect marker and go
+                    ' on to line splitting.
+                    If s.Length >= 22 AndAlso s.Substring(12, 10) = "DISCONNECT" Then
                         RaiseEvent PlayIcone(False)
                         Tcp1.Close()
-                        RaiseEvent Disc(Me)
+                        ' The Closed state change raises Disc unless the close was formal.
+                        If closedFormally Then RaiseEvent Disc(Me)
 
                     ElseIf InStr(s, "SOLVOVIA") > 0 Then
                         RaiseEvent DoRequestAuthintication(Me)
@@ -202,6 +205,7 @@ Public Class RALMETEC2
                 isConnectedToRALMETEC = True
                 ' System.Timers.Timer with no SynchronizingObject raises Elapsed on a thread-pool
                 ' thread, so sendBeat runs off the UI thread.
+                If hbTimer IsNot Nothing Then hbTimer.Dispose()
                 hbTimer = New System.Timers.Timer(60000)
                 AddHandler hbTimer.Elapsed, New System.Timers.ElapsedEventHandler(AddressOf OnTimedEvent)
                 hbTimer.Enabled = True
@@ -217,6 +221,7 @@ Public Class RALMETEC2
                     RaiseEvent Disc(Me)
 
                 Else
+                    isConnectedToRALMETEC = False
                     RaiseEvent PlayIcone(False)
                 End If
 
@@ -249,8 +254,13 @@ Public Class RALMETEC2
         End If
     End Sub
     Sub StopTimer()
-        ' This only clears the flag that StartTimer and RunTimer check before creating a timer.
+        ' This clears the flag that StartTimer and RunTimer check before creating a timer and
+        ' releases the running subscribe timer.
         IsTimerEnabled = False
+        If subscribeTimer IsNot Nothing Then
+            subscribeTimer.Dispose()
+            subscribeTimer = Nothing
+        End If
     End Sub
 
 
@@ -274,6 +284,8 @@ Public Class RALMETEC2
             End While
         Catch ex As Exception
 
+        Finally
+            Threading.Interlocked.Decrement(readLoops)
         End Try
     End Sub
     Public Sub Initializelog1(logDirectory As String)
@@ -292,11 +304,12 @@ Public Class RALMETEC2
         End Try
 
         Try
-            ' When the socket is not Closed, no new session is opened; only another read loop is
-            ' started.
+            ' When the socket is not Closed, no new session is opened; a read loop is started
+            ' only if none is running.
             If socketModel.State = Dart.Sockets.ConnectionState.Closed Then
                 Tcp1.SocketOption.ReceiveBufferSize = 1000000000
                 Tcp1.Connect(New TcpSession(New IPEndPoint(RemoteHost, RemotePort)))
+                Threading.Interlocked.Increment(readLoops)
 
                 Task.Run(Sub()
 
@@ -304,8 +317,9 @@ Public Class RALMETEC2
                              connectWriteRead(Nothing)
 
                          End Sub)
-            Else
+            ElseIf readLoops = 0 Then
                 Tcp1.SocketOption.ReceiveBufferSize = 1000000000
+                Threading.Interlocked.Increment(readLoops)
                 Task.Run(Sub()
 
                              'Start write and read, blocking call until disconnect.
@@ -458,7 +472,6 @@ Public Class RALMETEC2
                 percent = Nothing
             Else
                 percent = ((CDbl(cPrice) - CDbl(pClose)) / CDbl(cPrice) * 100).ToString
-                percent = Nothing
             End If
             ' Value is volume times last price, e.g. 1000 × 2.5 = 2500.
             If mVolume <> "" And cPrice > 0 Then
@@ -466,14 +479,14 @@ Public Class RALMETEC2
             Else
                 mValue = Nothing
             End If
-            If pClose Is Nothing Or cPrice Is Nothing Then
+            If pClose Is Nothing Or cPrice Is Nothing Or open Is Nothing Then
                 AvgPrice = Nothing
             Else
                 AvgPrice = ((CDbl(cPrice) + CDbl(open)) / 2).ToString
 
             End If
 
-            RaiseEvent RALMETECWatchlistData(Symbol, cPrice, bid, Offer, desc, pClose, High, Low, open, percent, FormatNumber(CInt(mVolume), 0), FormatNumber(CInt(mValue), 0), vChange, AvgPrice, MKT, FormatNumber(CInt(BidVol), 0), FormatNumber(CInt(OfferVol), 0), FormatNumber(CInt(Trades), 0))
+            RaiseEvent RALMETECWatchlistData(Symbol, cPrice, bid, Offer, desc, pClose, High, Low, open, percent, FormatNumber(CInt(mVolume), 0), FormatNumber(CLng(mValue), 0), vChange, AvgPrice, MKT, FormatNumber(CInt(BidVol), 0), FormatNumber(CInt(OfferVol), 0), FormatNumber(CInt(Trades), 0))
 
         Catch ex As Exception
 
@@ -500,10 +513,9 @@ Public Class RALMETEC2
                     Exit While
                 Else
                     startindex = 0
-                    endindex = snapData.Length - 1
+                    endindex = snapData.Length - If(snapData.EndsWith(vbLf), 1, 0)
                     lastRecord = True
-                    ' When no searchField is left, the remainder is added without its final
-                    ' character.
+                    ' When no searchField is left, the remainder is added without a trailing LF.
                     singleMessage = snapData.Substring(startindex, endindex)
                     arrMessages.Add(singleMessage)
                     Exit While
@@ -601,7 +613,7 @@ Public Class RALMETEC2
                 End If
                 If IsNothing(RALMETECSymbols.Item(i).Symbol) And IsNothing(RALMETECSymbols.Item(i).SymbolAlias) Then Continue For
                 ' Tickers containing "^" are never requested.
-                If Not RALMETECSymbols.Item(i).Symbol.Contains("^") Then
+                If IsNothing(RALMETECSymbols.Item(i).Symbol) OrElse Not RALMETECSymbols.Item(i).Symbol.Contains("^") Then
 
 
                     ' RALMETECSymbol defaults to the alias, and when non-empty it overwrites Symbol.
@@ -683,6 +695,7 @@ Public Class RALMETEC2
         Dim autoEvent As New Threading.Timer(TimerCB, my, 3000, 3000)
         ' Save a reference to Timer object in StateObjClass
         my.TimerReference = autoEvent
+        subscribeTimer = autoEvent
     End Sub
     Public Sub TimerTask(ByVal StateObj As Object)
 
@@ -703,12 +716,11 @@ Public Class RALMETEC2
                 ' 201; any other update is ignored.
                 If sRALMETECResponse.msg.symbols(0).code = 201 Or sRALMETECResponse.msg.symbols(0).code = 200 Then
                     ' Symbols are requested as SYMBOL-MKT (see CallSubscribe), so the part after
-                    ' the first "-" becomes MKT. A symbol without "-" makes ss(1) throw, and the
-                    ' outer Catch drops that update.
+                    ' the first "-" becomes MKT. A symbol without "-" leaves MKT empty.
                     Dim ss As String() = Split(sRALMETECResponse.msg.symbols(0).symbol, "-")
                     Dim Sym As String
                     Sym = sRALMETECResponse.msg.symbols(0).symbol
-                    MKT = ss(1)
+                    If ss.Length > 1 Then MKT = ss(1) Else MKT = ""
 
                     Static k As Boolean
                     Dim bid1 As String
