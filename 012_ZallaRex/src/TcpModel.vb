@@ -78,14 +78,16 @@ Partial Public Class TcpModel
 			End If
 
 			' An already open link is reused as it is.
+			Dim connectedNow As Boolean = False
 			If _Tcp.State = Dart.Sockets.ConnectionState.Closed Then
 
 				_Tcp.Connect(_Session)
+				connectedNow = True
 
 			End If
 
-			' Secure negotiation runs only when at least one protocol is set.
-			If _security.Protocols <> System.Security.Authentication.SslProtocols.None Then
+			' Secure negotiation runs only on a new connection and when at least one protocol is set.
+			If connectedNow AndAlso _security.Protocols <> System.Security.Authentication.SslProtocols.None Then
 				_Tcp.AuthenticateAsClient(_security)
 			End If
 		Catch ex As Exception
@@ -109,7 +111,8 @@ Partial Public Class TcpModel
                 result = _Tcp.Read(data)
             Loop
 		Catch ex As Exception
-
+			_Tcp.Close()
+			_Tcp.Marshal(ex)
 		End Try
 
 
