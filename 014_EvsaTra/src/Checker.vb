@@ -50,7 +50,10 @@ Public Class Checker
                     lines = contents.Split(";")
                     fileName = Trim(lines(1))
                     contents = Trim(lines(0))
-                    If Val(ProcessCheckId.Replace(".", "")) < Val(contents.Replace(".", "")) Then
+                    If CompareVersions(ProcessCheckId, contents) < 0 Then
+                        While Not CheckForPreviligesFinished
+                            Await Task.Delay(100)
+                        End While
                         If HasPrevilige Then
                             If MsgBox("A newer version is available. If you wish to update it, click OK to download it.", MsgBoxStyle.OkCancel, "Update application") = MsgBoxResult.Ok Then
                                 NeedsUpdate = True
@@ -107,7 +110,10 @@ Public Class Checker
                     lines = contents.Split(";")
                     fileName = Trim(lines(1))
                     contents = Trim(lines(0))
-                    If Val(ProcessCheckId.Replace(".", "")) < Val(contents.Replace(".", "")) Then
+                    If CompareVersions(ProcessCheckId, contents) < 0 Then
+                        While Not CheckForPreviligesFinished
+                            Await Task.Delay(100)
+                        End While
                         If HasPrevilige Then
                             If MsgBox("A newer version is available if you wish to downloaded it, press OK.", MsgBoxStyle.OkCancel, "Update application") = MsgBoxResult.Ok Then
                                 NeedsUpdate = True
@@ -147,8 +153,20 @@ Public Class Checker
                 upgradeForm.Show()
             End If
         Catch ex As Exception
+            Application.Exit()
 
         End Try
 
     End Sub
+
+    Public Shared Function CompareVersions(a As String, b As String) As Integer
+        Dim pa As String() = a.Split("."c)
+        Dim pb As String() = b.Split("."c)
+        For i As Integer = 0 To Math.Max(pa.Length, pb.Length) - 1
+            Dim va As Double = If(i < pa.Length, Val(pa(i)), 0)
+            Dim vb As Double = If(i < pb.Length, Val(pb(i)), 0)
+            If va <> vb Then Return va.CompareTo(vb)
+        Next
+        Return 0
+    End Function
 End Class
