@@ -15,8 +15,12 @@ Public Class frmUpgrade
         Try
             'kill the downloader first if necessary, so it isn't holding
             'open the file
-            _Downloader.KilDownload()
-            For Each frmItem As Form In Application.OpenForms
+            If _Downloader IsNot Nothing Then _Downloader.KilDownload()
+            Dim formsToClose As New List(Of Form)
+            For Each openForm As Form In Application.OpenForms
+                formsToClose.Add(openForm)
+            Next
+            For Each frmItem As Form In formsToClose
                 frmItem.Close()
 
 
