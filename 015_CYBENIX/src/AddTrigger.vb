@@ -77,7 +77,11 @@ Public Class AddTrigger
             If Me.IsDisposed = True Then Exit Sub
 
             Try
-                lblname1.Text = ""
+                If Me.InvokeRequired Then
+                    Me.Invoke(New MethodInvoker(Sub() lblname1.Text = ""))
+                Else
+                    lblname1.Text = ""
+                End If
 
                 Dim trimmedId As String = Trim(uid)
 
@@ -931,12 +935,17 @@ Public Class AddTrigger
             End If
         End If
 
-        userId = Trim(txtUName.Text)
+        userId = Uri.EscapeDataString(Trim(txtUName.Text))
 
         If RBOrder.Checked = True Then
             triggerType = "ORDR"
         Else
             triggerType = "ALRT"
+        End If
+        If cbSymbols.SelectedRow Is Nothing Then
+            MessageBox.Show("You must select a symbol.", "Attention!", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            cbSymbols.Focus()
+            Exit Sub
         End If
         tickerId = cbSymbols.SelectedRow.Cells(0).Value
         ' The combo is DropDownList, so this index is the only input. Its resource items must stay
@@ -989,7 +998,7 @@ Public Class AddTrigger
         quantity = CDec(Val(ModAll.StripCommas(txtQty.Text))).ToString
         ' A market order sends a limit of "0".
         If RBMktVal.Checked = False Then
-            limitAmount = txtprice.Text
+            limitAmount = Uri.EscapeDataString(txtprice.Text)
         Else
             limitAmount = "0"
         End If
@@ -1001,7 +1010,7 @@ Public Class AddTrigger
             expiration = "1"
         End If
 
-        UserEmail = txtEmail.Text
+        UserEmail = Uri.EscapeDataString(txtEmail.Text)
         ' Column 1 of the custodian rows is the ID (captioned "ID" in FillCustodian). A disabled
         ' or empty combo sends an empty custodianId.
         If CboCustodian.Enabled = True Then
