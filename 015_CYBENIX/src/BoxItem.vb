@@ -122,15 +122,14 @@ Public Class BoxItem
                     Me.lbllow.Text = "L: " & Low
                     Me.lblhigh.Text = "H: " & High
                     ' Splits into whole and fraction, e.g. "3.25" gives "3." and "25". Without a
-                    ' "." the index 1 lookup throws, the first label is already set, and the
-                    ' second keeps its old text.
+                    ' "." the second label is left empty.
                     Dim obj() As String = Offer.Split(".")
                     Dim bb() As String = Bid.Split(".")
                     Try
                         Me.lbloffer1.Text = obj(0) & "."
-                        Me.lbloffer2.Text = obj(1)
+                        Me.lbloffer2.Text = If(obj.Length > 1, obj(1), "")
                         Me.lblBid1.Text = bb(0) & "."
-                        Me.lblbid2.Text = bb(1)
+                        Me.lblbid2.Text = If(bb.Length > 1, bb(1), "")
 
                     Catch ex As Exception
 
