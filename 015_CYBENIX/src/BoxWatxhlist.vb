@@ -155,5 +155,9 @@ Public Class BoxWatxhlist
         ' tile leaves FlowLayoutPanel1.
         RemoveHandler Master.objfrmConnectionManager.WatchlistData, AddressOf WatchlistData
     End Sub
+
+    Private Sub BoxWatxhlist_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler Master.objfrmConnectionManager.WatchlistData, AddressOf WatchlistData
+    End Sub
 End Class
 End Namespace
