@@ -139,7 +139,7 @@ Public Class ChTemplate
 
     Public Property TextColor() As SolidColorBrush
         Get
-            Return _Foreground
+            Return _TextColor
         End Get
         Set(ByVal value As SolidColorBrush)
             _TextColor = value
