@@ -90,7 +90,7 @@ Public Class CtlTickerBar
             Dim Empty_Control As New TickerCtl
             Dim Sample_Control As New TickerCtl
 
-            If Me.PnlTickers.Controls.Count <> 0 Then
+            If Me.PnlTickers.Controls.Count <> 0 AndAlso TypeOf PnlTickers.Controls.Item(0) Is TickerCtl Then
                 CtrlWidth = PnlTickers.Controls.Item(PnlTickers.Controls.Count - 1).Width
                 Sample_Control = CType(PnlTickers.Controls.Item(0), TickerCtl)
 
@@ -99,8 +99,6 @@ Public Class CtlTickerBar
                 Empty_Control.lblchange.Font = Sample_Control.lblchange.Font
                 Empty_Control.lblQty.Font = Sample_Control.lblQty.Font
             End If
-
-            Change = 4
 
             ' Val reads non-numeric text as 0, which shows in black.
             If Val(Change) > 0 Then
@@ -301,10 +299,14 @@ Public Class CtlTickerBar
                 PnlTickers.Left = 0
                 PnlTickers.Width = Panel2.Width
                 Last_Location = 0
+                For Each c As Control In PnlTickers.Controls
+                    c.Left = Last_Location
+                    Last_Location += c.Width + TickerSpace
+                Next
                 Timer1.Enabled = True
             Else
                 Timer1.Enabled = False
-                Available_Places = (Me.PnlTickers.Width - Math.Abs(PnlTickers.Left)) / CtrlWidth
+                If CtrlWidth > 0 Then Available_Places = (Me.PnlTickers.Width - Math.Abs(PnlTickers.Left)) / CtrlWidth
 
                 PnlTickers.Controls.Clear()
                 PnlTickers.Left = 0
@@ -361,7 +363,7 @@ Public Class CtlTickerBar
                 Available_Places = (Me.PnlTickers.Width - Math.Abs(PnlTickers.Left)) / CtrlWidth
 
                 While PnlTickers.Controls.Count > Available_Places
-                    PnlTickers.Controls.RemoveAt(0)
+                    PnlTickers.Controls(0).Dispose()
                 End While
 
                 PnlTickers.Left = 0
