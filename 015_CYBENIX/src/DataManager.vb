@@ -42,7 +42,7 @@ Module DataManager
             Try
                 ' An exception from any call in this lambda faults the task and is swallowed at
                 ' the outer Catch. Every later step in the lambda, flag images included, is then
-                ' skipped. getMarkets and GetAllgroups can both throw out of their own Trys.
+                ' skipped. getMarkets can throw out of its own Try.
                 Await Task.Factory.StartNew(Sub()
                                                 getMarkets()
                                                 GetAllCurrencies()
@@ -62,6 +62,7 @@ Module DataManager
                                                     ' does nothing when the folder already exists.
                                                     System.IO.Directory.CreateDirectory(IO.Path.Combine(SetFolder, "img\"))
                                                     Dim cimage As Image
+                                                    Dim cstream As IO.Stream
                                                     For Each r As ZalriVio.Markets In MyMarkets
                                                         Try
                                                             Try
@@ -72,11 +73,13 @@ Module DataManager
                                                                 Else
                                                                     If r.ImageURL <> "1" Then ''donot contian icons download the real icon
                                                                         cimage = Nothing
+                                                                        cstream = Nothing
                                                                         Try
                                                                             ' The download is decoded first. If that fails, the
                                                                             ' raw bytes are written straight to the .png path
                                                                             ' below, whatever their real format.
-                                                                            cimage = Image.FromStream(DownloadImage(ServerPath.ToString & r.ImageURL))
+                                                                            cstream = DownloadImage(ServerPath.ToString & r.ImageURL)
+                                                                            cimage = Image.FromStream(cstream)
                                                                         Catch ex As Exception
                                                                         End Try
 
@@ -100,13 +103,18 @@ Module DataManager
                                                                             If cimage IsNot Nothing Then cimage.Save(SetFolder & "img\" & r.MarketSymbol & IO.Path.GetExtension(r.ImageURL))
                                                                         Catch ex As Exception
                                                                         End Try
+                                                                        If cimage IsNot Nothing Then cimage.Dispose()
+                                                                        If cstream IsNot Nothing Then cstream.Dispose()
                                                                     Else
                                                                         ' ImageURL "1" means no flag of the market's own:
                                                                         ' the shared gold coin image from the server is
                                                                         ' stored under the market symbol.
                                                                         Try
-                                                                            Dim goldImage As Image = Image.FromStream(DownloadImage(ServerPath.ToString & "/Images/flags/goldcoin.gif"))
-                                                                            If goldImage IsNot Nothing Then goldImage.Save(SetFolder & "img\" & r.MarketSymbol & ".png")
+                                                                            Using goldStream As IO.Stream = DownloadImage(ServerPath.ToString & "/Images/flags/goldcoin.gif")
+                                                                                Using goldImage As Image = Image.FromStream(goldStream)
+                                                                                    If goldImage IsNot Nothing Then goldImage.Save(SetFolder & "img\" & r.MarketSymbol & ".png")
+                                                                                End Using
+                                                                            End Using
                                                                         Catch ex As Exception
                                                                         End Try
                                                                         If Not IO.File.Exists(SetFolder & "img\" & r.MarketSymbol & ".png") Then
@@ -114,15 +122,17 @@ Module DataManager
                                                                             ' Last fallback. The application icon is read from a
                                                                             ' path relative to the current directory. GDI+ has
                                                                             ' no ICO encoder, so Save writes it as PNG.
-                                                                            Dim c As Image = Image.FromFile("CybenixTrader.16.ico")
-                                                                            c.Save(SetFolder & "img\" & r.MarketSymbol & ".png")
+                                                                            Using c As Image = Image.FromFile("CybenixTrader.16.ico")
+                                                                                c.Save(SetFolder & "img\" & r.MarketSymbol & ".png")
+                                                                            End Using
                                                                         End If
                                                                     End If
                                                                     ' Covers a flag URL where both the decode and the
                                                                     ' raw download failed.
                                                                     If Not IO.File.Exists(SetFolder & "img\" & r.MarketSymbol & ".png") Then
-                                                                        Dim c As Image = Image.FromFile("CybenixTrader.16.ico")
-                                                                        c.Save(SetFolder & "img\" & r.MarketSymbol & ".png")
+                                                                        Using c As Image = Image.FromFile("CybenixTrader.16.ico")
+                                                                            c.Save(SetFolder & "img\" & r.MarketSymbol & ".png")
+                                                                        End Using
                                                                     End If
 
                                                                     ' The stored name uses the URL's extension. For
@@ -544,17 +554,16 @@ Module DataManager
     End Sub
 
     ''' <summary>
-    ''' The request and ReadXml are outside the Try. A failed request or invalid XML throws out of
-    ''' this method into the caller.
+    ''' The request and ReadXml are inside the Try. A failed request or invalid XML is swallowed
+    ''' here and adds no groups.
     ''' </summary>
     Public Sub GetAllgroups()
-        Dim link As String = ServerPath & "/api/groupsapi.php?outputType=xml"
-        Dim tmpstr As Object = Master.GetSKPage(link)
-        Dim stream = New StringReader(tmpstr)
-        Dim ds = New DataSet()
-        ds.ReadXml(stream)
-
         Try
+            Dim link As String = ServerPath & "/api/groupsapi.php?outputType=xml"
+            Dim tmpstr As Object = Master.GetSKPage(link)
+            Dim stream = New StringReader(tmpstr)
+            Dim ds = New DataSet()
+            ds.ReadXml(stream)
 
             If ds.Tables.Contains("Groups") Then
 
@@ -1131,6 +1140,7 @@ Module DataManager
 
                 ExeService.OpenFullQ("reload")
             Else
+                ExeService.Abort()
                 ExeService = New CYBENIX.FullQService.OrdersService2Client
                 Dim tries As Integer = 0
                 ExeService.Open()
@@ -1176,13 +1186,13 @@ Module DataManager
         End Try
     End Sub
     ''' <summary>
-    ''' Every ampersand becomes "and" before parsing, so "A&amp;B" arrives as "AandB". The method
-    ''' returns to its caller at the Await.
+    ''' Every ampersand that starts no entity becomes "and" before parsing. The method returns to
+    ''' its caller at the Await.
     ''' </summary>
     Public Async Sub GetTickerWatchlistXML(marketID As String)
         Try
             Dim result As String = Await Master.GetSKPageAsync(ServerPath & "/api/MarketActiveTickerInformationAPI.php?marketId=" & marketID & "&type=xml", False, "", 0, "", "", "", 5000)
-            result = result.Replace("&", "and")
+            result = System.Text.RegularExpressions.Regex.Replace(If(result, "-1"), "&(?!(amp|lt|gt|quot|apos|#[0-9]+|#x[0-9a-fA-F]+);)", "and")
             Dim tmpstr As Object = result
             If tmpstr Is Nothing Then tmpstr = "-1"
             LoadTickersFromWatchlistData(tmpstr)
@@ -1925,7 +1935,6 @@ Module DataManager
                                          Select item
                         Dim Updated As Boolean = False
                         For Each ex In exitTicker
-                            ex = t
                             Try
 
                                 ex.Sector = t.Sector
