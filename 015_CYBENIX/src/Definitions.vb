@@ -64,15 +64,16 @@ Module Definitions
     Public LangImage As New Bitmap(My.Resources.Arabiccopy)
 
     Public Sub AddToWatchlist(ByVal strTickerID As String, ByVal symb As String)
-        ' Any error from here on is skipped silently. The symbol is appended before the request,
-        ' so it stays in MyWebSymbols even if the server call fails.
-        On Error Resume Next
-        ' Each call adds a comma and then the symbol, so "AAA" becomes "AAA,BBB" after adding
-        ' "BBB".
-        MyWebSymbols = MyWebSymbols & "," & symb
+        ' Errors reach the caller. The symbol is appended only after the server accepts the
+        ' request.
         Dim strResponse As String
         strResponse = GetHTMLPage(ServerPath & "/ebrokerage_lib/api/api_watchlist_action.php?mode=1&showstatus=2&ticker_id=" & strTickerID, False, "", 0, "", "", "")
         If InStr(strResponse, "1", vbTextCompare) Then
+            ' Each call adds a comma and then the symbol, so "AAA" becomes "AAA,BBB" after adding
+            ' "BBB".
+            MyWebSymbols = MyWebSymbols & "," & symb
+        Else
+            Throw New InvalidOperationException("The watchlist request was not accepted.")
         End If
     End Sub
     Public Rows_Created As Boolean = False
