@@ -20,7 +20,7 @@ Public NotInheritable Class Extenders
         Dim pis As PropertyInfo() = itemType.GetProperties()
         For Each pi As PropertyInfo In pis
             'Add the columns
-            tbl.Columns.Add(pi.Name, pi.PropertyType)
+            tbl.Columns.Add(pi.Name, If(Nullable.GetUnderlyingType(pi.PropertyType), pi.PropertyType))
         Next
         ' An empty collection still yields a table with every column and no rows.
         For Each item As T In collection
@@ -28,7 +28,7 @@ Public NotInheritable Class Extenders
             row.BeginEdit()
             For Each pi As PropertyInfo In pis
                 'Set the values
-                row(pi.Name) = pi.GetValue(item, Nothing)
+                row(pi.Name) = If(pi.GetValue(item, Nothing), DBNull.Value)
             Next
             row.EndEdit()
             tbl.Rows.Add(row)
