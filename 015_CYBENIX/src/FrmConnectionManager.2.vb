@@ -3,6 +3,7 @@ Option Compare Text
 Imports System.Runtime.Serialization.Formatters
 Imports System.Runtime.InteropServices
 Imports System.Net.Sockets
+Imports System.Text.RegularExpressions
 Imports CookComputing.XmlRpc
 Imports Microsoft.Office.Interop
 Imports ZallaRex
@@ -149,7 +150,7 @@ Partial Public Class FrmConnectionManager
                 Else
                     Master.PricesURLhash.Add(theURL, 1)
                 End If
-                If tickerList = ",0" And mkList = "" Then
+                If (tickerList = "" OrElse tickerList = "0") And mkList = "" Then
                     FromWebTracker("Tickers Empty! going out!", theURL, Now.ToString("hh:mm:ss"), NORVARELExtream.PHPSK, "No Call")
                     ' The key was added just above and has to come out again, or every later poll
                     ' with the same lists would be skipped as a duplicate.
@@ -226,12 +227,13 @@ Partial Public Class FrmConnectionManager
             '' api / MarketActiveTickerInformationAPI.php ? marketId = @marketId@ & type = xml
 
             Dim xmlString As String = Master.GetSKPage(Master.ServerPath.ToString() + "/api/MarketActiveTickerInformationAPI.php?marketId=" + marketID + "&type=xml", False, "", 0, "", "", "", 5000, False, False)
-            ' Every "&" is replaced before loading so the loader never sees an unescaped
-            ' ampersand.
-            xmlString = xmlString.Replace("&", "and")
+            ' Every "&" that does not start an entity is replaced before loading so the loader
+            ' never sees an unescaped ampersand.
+            xmlString = Regex.Replace(If(xmlString, "-1"), "&(?!(amp|lt|gt|quot|apos|#[0-9]+|#x[0-9a-fA-F]+);)", "and")
             DataManager.LoadTickersFromWatchlistData(If(xmlString, "-1"))
         Catch ex As Exception
         End Try
+        Return Task.FromResult(0)
     End Function
     Public Sub GetWatchlist(ByVal tickers As String)
         Try
@@ -272,7 +274,9 @@ Partial Public Class FrmConnectionManager
                     Dim result = Master.PostSKPage(theURL2, postData)
 
                     ProcessHttpData(result)
+                    tcs.SetResult(result)
                 Catch ex As Exception
+                    tcs.SetException(ex)
                 End Try
             End Sub, TaskCreationOptions.LongRunning)
 
