@@ -8,6 +8,8 @@ Namespace CYBENIX
 Partial Public Class FrmConnectionManager
     Inherits Form
 
+    Private TimerItemStream As Threading.Timer
+
 
     Public Sub RemoveFlySymbol(ByVal str As String)
         str = str.ToUpper
@@ -272,22 +274,33 @@ Partial Public Class FrmConnectionManager
         Try
             ' RALMETEC reconnects run only while no chart is reading from RALMETEC and more than 5 seconds
             ' have passed since the last RALMETEC connect attempt.
-            If quDisRALMETEC.Count = 0 Then hashinQIDC.Clear()
+            SyncLock quDisRALMETEC
+                If quDisRALMETEC.Count = 0 Then hashinQIDC.Clear()
+            End SyncLock
             For i = 0 To quDisRALMETEC.Count - 1
                 If quDisRALMETEC.Count = 0 Then Exit Sub
                 If ralmetecReadingFromChart = False Then
                     If DateDiff(DateInterval.Second, lasttimeRALMETEC, Now, FirstDayOfWeek.System, FirstWeekOfYear.System) > 5 Then
-                        Dim sk As RALMETEC2 = quDisRALMETEC.Dequeue
-                        ' A socket that disconnected less than 5 seconds ago is taken off the
-                        ' queue without being reconnected.
+                        Dim sk As RALMETEC2
+                        SyncLock quDisRALMETEC
+                            If quDisRALMETEC.Count = 0 Then Exit Sub
+                            sk = quDisRALMETEC.Dequeue
+                        End SyncLock
+                        ' A socket that disconnected less than 5 seconds ago is put back on the
+                        ' queue without being reconnected on this pass.
                         If Math.Abs(DateDiff(DateInterval.Second, sk.LastTimeDisconnect, Now)) < 5 Then
+                            SyncLock quDisRALMETEC
+                                quDisRALMETEC.Enqueue(sk)
+                            End SyncLock
                             Continue For
                         End If
 
                         Try
                             ' The whole set is cleared, so any RALMETEC market can be queued again
                             ' after this connect.
-                            hashinQIDC.Clear()
+                            SyncLock quDisRALMETEC
+                                hashinQIDC.Clear()
+                            End SyncLock
                         Catch ex As Exception
                         End Try
 
@@ -308,10 +321,12 @@ Partial Public Class FrmConnectionManager
             sender.LastTimeDisconnect = Now
             ' hashinQIDC keeps at most one queued entry per market. LastTimeDisconnect feeds the
             ' 5-second check in TimerTask.
-            If hashinQIDC.ContainsKey(sender.MKT) = False Then
-                hashinQIDC.Add(sender.MKT, 1)
-                quDisRALMETEC.Enqueue(sender)
-            End If
+            SyncLock quDisRALMETEC
+                If hashinQIDC.ContainsKey(sender.MKT) = False Then
+                    hashinQIDC.Add(sender.MKT, 1)
+                    quDisRALMETEC.Enqueue(sender)
+                End If
+            End SyncLock
             RaiseEvent IDConnStatus(False)
         Catch ex As Exception
         End Try
@@ -343,6 +358,7 @@ Partial Public Class FrmConnectionManager
         ' queued socket can overlap the next run.
         Dim TimerItem As New Threading.Timer(TimerDelegate, stateInfo, 5000, 5000)
         stateInfo.TimerReference = TimerItem
+        TimerItemStream = TimerItem
     End Sub
 
     Public Sub RunTimerRALMETEC()
