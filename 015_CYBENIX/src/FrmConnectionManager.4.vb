@@ -34,7 +34,7 @@ Partial Public Class FrmConnectionManager
                 ' "AAPL" release the same ticker.
                 symArr(i) = symArr(i).Replace(" ", "")
 
-                For Each itemx As Tickers In From t As Tickers In YahooSymbols Where t.SymbolAlias = symArr(i)
+                For Each itemx As Tickers In (From t As Tickers In YahooSymbols Where t.SymbolAlias = symArr(i)).ToList()
                     ' The table counts watchers per TickerID. The last watcher removes both the
                     ' count and the ticker, and any other watcher only lowers the count.
                     If YahooTable(itemx.TickerID) = 1 Then
@@ -56,7 +56,7 @@ Partial Public Class FrmConnectionManager
             Try
                 symArr(i) = symArr(i).Replace(" ", "")
 
-                For Each itemx As Tickers In From t As Tickers In RALMETECSymbols Where t.SymbolAlias = symArr(i)
+                For Each itemx As Tickers In (From t As Tickers In RALMETECSymbols Where t.SymbolAlias = symArr(i)).ToList()
 
                     If RALMETECTable(itemx.TickerID) = 1 Then
 
@@ -115,7 +115,7 @@ Partial Public Class FrmConnectionManager
 
                 symArr(i) = symArr(i).Replace(" ", "")
 
-                For Each itemx As Tickers In From t As Tickers In YahooSymbols Where t.SymbolAlias = symArr(i)
+                For Each itemx As Tickers In (From t As Tickers In YahooSymbols Where t.SymbolAlias = symArr(i)).ToList()
                     If YahooTable(itemx.TickerID) = 1 Then
 
 
