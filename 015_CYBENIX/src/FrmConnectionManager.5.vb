@@ -107,7 +107,7 @@ Namespace CYBENIX
                                     Dim objClientSock2 As ZallaRex.SocketTCP
                                     objClientSock2 = ctl2
                                     Try
-                                        Call Authnticated(objClientSock2, True)
+                                        Call AuthnticatedRefresh(objClientSock2, True)
                                     Catch ex As Exception
 
                                     End Try
@@ -232,8 +232,8 @@ Namespace CYBENIX
             For Each ky In Master.HtPlayingSymbol.Keys
                 If IsMktConected(ky.ToString) = False Then
                     Dim check1 As Integer
-                    ' Case-insensitive substring test against the text built so far.
-                    check1 = InStr(flySym, ky, CompareMethod.Text)
+                    ' Case-insensitive test for the whole entry in the text built so far.
+                    check1 = InStr(" " & flySym, " " & ky.ToString & " , ", CompareMethod.Text)
                     If check1 <= 0 Then
                         flySym += ky.ToString & " , "
                     Else
