@@ -79,7 +79,7 @@ Partial Public Class FrmConnectionManager
                 For Each myControl As SocketTCP In arr.Controls
                     If CType(myControl, SocketTCP).Name = objsocket Then
                         CType(myControl, SocketTCP).SendData(str + vbCr)
-                        MsgBox(CType(myControl, SocketTCP).Name, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, objsocket)
+                        System.Diagnostics.Debug.WriteLine(CType(myControl, SocketTCP).Name, objsocket)
                     End If
                 Next
             Else
@@ -412,7 +412,7 @@ Partial Public Class FrmConnectionManager
             Next
         Catch ex As Exception
         End Try
-        before = start - Microsoft.VisualBasic.DateAndTime.Timer
+        before = Microsoft.VisualBasic.DateAndTime.Timer - start
         Text = before
     End Sub
 
