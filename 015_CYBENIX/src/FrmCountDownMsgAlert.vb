@@ -96,7 +96,11 @@ Public Class FrmCountDownMsgAlert
                 Master.Logger("FrmCountDownMsgAlert Call X-SecondTimer", Now, ex.ToString)
             End Try
         End If
-        OneSecondTimer.Change(1000, System.Threading.Timeout.Infinite)
+        Try
+            OneSecondTimer.Change(1000, System.Threading.Timeout.Infinite)
+        Catch ex As System.ObjectDisposedException
+            ' The form closed and disposed the timer during this tick; nothing left to rearm.
+        End Try
     End Sub
 End Class
 End Namespace
