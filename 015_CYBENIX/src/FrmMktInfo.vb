@@ -34,17 +34,23 @@ Public Class FrmMktInfo
     End Property
     Private Res As String
     Private Sub ChangeMarketStatusData()
-        ' The timer thread lands here and re-enters through Invoke, so the HTTP fetch and the XML
-        ' parse below both run on the UI thread.
+        ' The timer thread fetches the reply into the Res field and re-enters through Invoke, so
+        ' only the XML parse below runs on the UI thread.
         If Me.InvokeRequired = True Then
-            Me.Invoke(New Definitions.GeneralDelegate(AddressOf ChangeMarketStatusData))
+            Try
+                Res = Master.GetHTMLPage(TriggersShared.MyServerPath & "api_market_detail.php?type=xml", False, "", 0, "", "", "")
+                Me.Invoke(New Definitions.GeneralDelegate(AddressOf ChangeMarketStatusData))
+            Catch ex As Exception
+                TriggersShared.MarketDataFilledFlag = 0
+                Exit Sub
+            End Try
         Else
             Try
-                ' This local hides the Res field, so the field is never set here.
-                Dim Res As String = Master.GetHTMLPage(TriggersShared.MyServerPath & "api_market_detail.php?type=xml", False, "", 0, "", "", "")
                 ' The response is written to disk and read back with ReadXml. A failure anywhere
                 ' in this block sets the flag to 0 and leaves the grid bound to the previous data.
                 System.IO.File.WriteAllText("NewMarketData.xml", Res)
+                Dim CheckDs As New DataSet
+                CheckDs.ReadXml("NewMarketData.xml")
                 TriggersShared.MarketStatusDs.Clear()
                 TriggersShared.MarketStatusDs.ReadXml("NewMarketData.xml")
                 TriggersShared.MarketDataFilledFlag = 1
@@ -53,8 +59,8 @@ Public Class FrmMktInfo
                 Exit Sub
             End Try
 
-            ' A data set with no tables is left unbound.
-            If TriggersShared.MarketStatusDs.Tables.Count < 1 Then Exit Sub
+            ' A data set without a second table is left unbound.
+            If TriggersShared.MarketStatusDs.Tables.Count < 2 Then Exit Sub
 
             MarketsStatusGrid.DataSource = TriggersShared.MarketStatusDs
             MarketsStatusGrid.DataMember = TriggersShared.MarketStatusDs.Tables(1).TableName
@@ -97,6 +103,7 @@ Public Class FrmMktInfo
         CashDG.DataSource = Dt
         If CashLoaded = False Then
             FormatCashGrid()
+            If Master.Lang = 1 Then ChaangeLanguage(1)
             CashLoaded = True
         End If
 
@@ -111,6 +118,7 @@ Public Class FrmMktInfo
         PortfolioDG.DataSource = dt
         If PortfolioLoaded = False Then
             FormatPortfolioGrid()
+            If Master.Lang = 1 Then ChaangeLanguage(1)
             PortfolioLoaded = True
         End If
     End Sub
@@ -229,12 +237,12 @@ Public Class FrmMktInfo
             TriggersShared.MarketDataFilledFlag = 0
             Exit Sub
         End Try
-        If TriggersShared.MarketStatusDs.Tables.Count < 1 Then Exit Sub
+        If TriggersShared.MarketStatusDs.Tables.Count < 2 Then Exit Sub
         MarketsStatusGrid.DataSource = TriggersShared.MarketStatusDs.Tables(1)
 
-        ' CreateChart clears cell 9 before ResetFields reads it.
-        CreateChart()
+        ' ResetFields reads cell 9 before CreateChart clears it.
         ResetFields()
+        CreateChart()
         ' Swap exchanges the two columns' places in the layout. It runs after ResetFields, which
         ' addresses the columns by index.
         MarketsStatusGrid.DisplayLayout.Bands(0).Columns(3).Swap(MarketsStatusGrid.DisplayLayout.Bands(0).Columns(0))
@@ -312,11 +320,15 @@ Public Class FrmMktInfo
         Try
             For i = 0 To MarketsStatusGrid.Rows.Count - 1
                 ' Cell 3 arrives as a path relative to the server. It is prefixed, downloaded as
-                ' the cell image, then cleared so only the flag shows. Any exception ends the loop
-                ' for the remaining rows, but FormatGrid still runs.
-                MarketsStatusGrid.Rows(i).Cells(3).Value = Master.ServerPath & MarketsStatusGrid.Rows(i).Cells(3).Value
-                MarketsStatusGrid.Rows(i).Cells(3).Appearance.Image = Image.FromStream(Master.DownloadImage(MarketsStatusGrid.Rows(i).Cells(3).Value.ToString))
-                MarketsStatusGrid.Rows(i).Cells(3).Value = ""
+                ' the cell image, then cleared so only the flag shows. A failed flag is logged and
+                ' the loop goes on with the arrow and the remaining rows.
+                Try
+                    MarketsStatusGrid.Rows(i).Cells(3).Value = Master.ServerPath & MarketsStatusGrid.Rows(i).Cells(3).Value
+                    MarketsStatusGrid.Rows(i).Cells(3).Appearance.Image = Image.FromStream(Master.DownloadImage(MarketsStatusGrid.Rows(i).Cells(3).Value.ToString))
+                    MarketsStatusGrid.Rows(i).Cells(3).Value = ""
+                Catch ex As Exception
+                    Master.Logger("FrmMktInfo ResetFields", Now, ex.ToString)
+                End Try
 
                 ' Cell 9 holds the direction. Negative shows the down image, positive shows up,
                 ' and zero or empty shows equal.
@@ -402,9 +414,9 @@ Public Class FrmMktInfo
     End Sub
 
     ''' <summary>
-    ''' Starts a new thread on every tick, at the 60000 ms interval set on the timer. Each thread's
-    ''' work is marshalled back onto the UI thread, so overlapping ticks run one after another
-    ''' rather than at the same time.
+    ''' Starts a new thread on every tick, at the 60000 ms interval set on the timer. Each thread
+    ''' fetches the reply itself and marshals the parse back onto the UI thread, so overlapping
+    ''' ticks apply their data one after another rather than at the same time.
     ''' </summary>
     Private Sub MarketsTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarketsTimer.Tick
         Dim T As New Threading.Thread(AddressOf ChangeMarketStatusData)
