@@ -8,10 +8,10 @@ Public Class FrmSecCode
     End Sub
 
     Private Sub CmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdCancel.Click
-        ' Escape also triggers this, ending the whole application rather than just closing the
+        ' Escape also triggers this, closing the
         ' dialog.
         Me.Close_Type = True
-        End
+        Me.Close()
     End Sub
 End Class
 End Namespace
