@@ -306,7 +306,7 @@ Public Class GTickBar1
                     ' Once the table passes 200 rows, one row is removed per update, so the count
                     ' stays near 201.
                     If ds.MkP.Rows.Count > 200 Then
-                        Igrid1.Rows(2).Delete(False)
+                        Igrid1.Rows(0).Delete(False)
                     End If
 
                     Igrid1.DisplayLayout.Bands(0).Columns.Item("seq").SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.Ascending
@@ -318,6 +318,7 @@ Public Class GTickBar1
 
                     Try
                         Dim intPercent As Double = Val(Rw.Percent)
+                        If IsAlertOnly Then Exit Try
                         ' Select Case takes the first matching branch, so the bounds must stay
                         ' ascending. For example, -1.5 is LightCyan, 0.5 shares the pink of small
                         ' falls, 2.5 is Green and anything above 3 is DarkGreen.
