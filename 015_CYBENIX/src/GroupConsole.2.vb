@@ -270,9 +270,9 @@ Partial Public Class GroupConsole
 
         ' Off the UI thread, the call is marshalled back through Invoke.
         If InvokeRequired Then
-            Dim data As Object = Master.DtSymbols.Rows.Cast(Of DataRow)().Where(Function(q) q.Item(1).ToString = cbSymbolsold.Text)
+            Dim data As System.Collections.Generic.IEnumerable(Of DataRow) = Master.DtSymbols.Rows.Cast(Of DataRow)().Where(Function(q) q.Item(1).ToString = cbSymbolsold.Text)
             Dim getThem As New LoadDelegate(AddressOf LoadItems)
-            Invoke(getThem, CType(data, Object).ToList)
+            Invoke(getThem, data.ToList)
         Else
             Dim inputText As String = cbSymbolsold.Text
             Dim objTextHolder As String
@@ -289,7 +289,7 @@ Partial Public Class GroupConsole
 
             End Try
             ' The list is capped at 100 rows.
-            Dim MyTickers As Object = (From dr In Master.DtSymbols Where dr.Field(Of String)("Tid") Like objTextHolder & "%" Or dr.Field(Of String)("symbol") Like "%" & objTextHolder & "%" Or dr.Field(Of String)("Market") Like "%" & objTextHolder & "%" Select Id = dr.Field(Of String)("Tid"), Symbol = dr.Field(Of String)("symbol"), Market = dr.Field(Of String)("Market")).Take(100)
+            Dim MyTickers As Object = (From dr In Master.DtSymbols Where dr.Field(Of String)("Tid") Like objTextHolder & "*" Or dr.Field(Of String)("symbol") Like "*" & objTextHolder & "*" Or dr.Field(Of String)("Market") Like "*" & objTextHolder & "*" Select Id = dr.Field(Of String)("Tid"), Symbol = dr.Field(Of String)("symbol"), Market = dr.Field(Of String)("Market")).Take(100)
             Dim ext As New Extenders
             Dim db As New Tools.ToDb
 
