@@ -302,6 +302,7 @@ Partial Public Class GroupConsole
         Catch ex As Exception
             cmdSubmit.Enabled = True
             Submitting = False
+            BroadCastFrontRequiest()
         End Try
 
     End Sub
@@ -312,9 +313,10 @@ Partial Public Class GroupConsole
 
             xtrafields = ""
             ' A market order sends marketValue=1 and no price parameter. A limit order sends the
-            ' price text as typed.
+            ' price text without thousands separators.
+            Me.Invoke(New MethodInvoker(Sub()
             If chkMarketValue.Checked = False Then
-                xtrafields = xtrafields + "&price=" + txtPrice2.Text ' check price
+                xtrafields = xtrafields + "&price=" + StripCommas(txtPrice2.Text) ' check price
             Else
                 xtrafields = xtrafields + "&marketValue=1"
             End If
@@ -355,7 +357,9 @@ Partial Public Class GroupConsole
             End Try
 
 
+            End Sub))
             Response = GetSKPage(ServerPath.ToString & "/API/placeordergroupapi.php?groupId=" & CustomerNumber & "&tickerId=" & TickerId & "&expiryDays=" + ExpireDay + "&expiryId=" & Expiry & "&instructionId=" & Instruction & "&MaxFloor=&orderSource=" & OrderSource & "&buySell=" & BuySell + xtrafields, False, "", 0, "", "", "", 10000, False, False)
+            Me.Invoke(New MethodInvoker(Sub()
             OrderPlaced = True
             TimerLength = 5
 
@@ -397,11 +401,11 @@ Partial Public Class GroupConsole
                 Dim i As Integer
                 i = DR.Index
 
-                ' Each row's look and text come from Master.msg split on "|". A first field of "0"
+                ' Each row's look and text come from the response line split on "|". A first field of "0"
                 ' marks a failed row, shown red; any other value marks a success, shown green. For
                 ' example, "0|text" gives a red row showing "text". Rows with no "|" are added but
                 ' stay blank.
-                spaceit = Master.msg.Split("|")
+                spaceit = msg.Split("|")
                 If spaceit.Length > 1 Then
                     If spaceit(0) = "0" Then
                         Me.UltraGrid1.Rows(i).Appearance.ForeColor = Color.Red
@@ -442,7 +446,7 @@ Partial Public Class GroupConsole
                 txtTPValue.Text = ""
 
 
-                cboDays.Text = Format(Today.AddDays(1), "DD-MM-YYYY")
+                cboDays.Text = Format(Today.AddDays(1), "dd-MM-yyyy")
                 Call BroadCastFrontRequiest()
 
 
@@ -450,15 +454,20 @@ Partial Public Class GroupConsole
                 Catch ex As Exception
 
                 End Try
+            Else
+                Call BroadCastFrontRequiest()
             End If
             cmdSubmit.Enabled = True
 
             Application.DoEvents()
             Submitting = False
 
+            End Sub))
 
         Catch ex As Exception
             Master.Logger("Consol: cmd Sumbit  Function   ", Now(), ex.ToString)
+            Try
+            Me.Invoke(New MethodInvoker(Sub()
             If chkclear.Checked Then
                 txtQty2.Text = "0"
 
@@ -468,6 +477,11 @@ Partial Public Class GroupConsole
             txtQty2.Focus()
             txtQty2.SelectAll()
             cmdSubmit.Enabled = True
+            Submitting = False
+            BroadCastFrontRequiest()
+            End Sub))
+            Catch
+            End Try
         End Try
     End Sub
 
