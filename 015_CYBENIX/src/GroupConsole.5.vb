@@ -33,13 +33,13 @@ Partial Public Class GroupConsole
         If MeIsClosed Then Exit Sub
         If Me.IsDisposed Then Exit Sub
 
+        ' Only one load runs at a time. The flag is set before the Try, and the Finally block
+        ' clears it on every exit from the Try.
+        If isGettingGroupMembers Then Exit Sub
+        isGettingGroupMembers = True
         Try
 
 
-            ' Only one load runs at a time. The Finally block clears the flag on every exit from
-            ' this Try.
-            If isGettingGroupMembers Then Exit Sub
-            isGettingGroupMembers = True
             Dim options = Master.AllGroups(cboUsers.SelectedIndex)
             If options IsNot Nothing Then
 
@@ -66,6 +66,7 @@ Partial Public Class GroupConsole
 
                             Me.GMembersGrid.SuspendLayout()
                             Me.GMembersGrid.BeginUpdate()
+                            Try
 
                             GroupMembers.Clear()
 
@@ -88,8 +89,10 @@ Partial Public Class GroupConsole
                                 Next
                                 Me.GMembersGrid.DataBind()
                             End If
+                            Finally
                             Me.GMembersGrid.ResumeLayout()
                             Me.GMembersGrid.EndUpdate()
+                            End Try
                         End SyncLock
                     End SyncLock
                 Else
@@ -102,7 +105,14 @@ Partial Public Class GroupConsole
                 End If
             End If
         Catch ex As Exception
-
+            If Not MeIsClosed AndAlso Not Me.IsDisposed Then
+                SyncLock GroupMembers
+                    SyncLock Me.GMembersGrid
+                        GroupMembers.Clear()
+                        Me.GMembersGrid.DataBind()
+                    End SyncLock
+                End SyncLock
+            End If
         Finally
             isGettingGroupMembers = False
         End Try
@@ -341,6 +351,7 @@ Partial Public Class GroupConsole
                         SyncLock Me.GTickersHoldingsGrid
                             Me.GTickersHoldingsGrid.SuspendLayout()
                             Me.GTickersHoldingsGrid.BeginUpdate()
+                            Try
                             GTickerHoldings.Clear()
 
 
@@ -366,8 +377,10 @@ Partial Public Class GroupConsole
                                 Next
                                 Me.GTickersHoldingsGrid.DataBind()
                             End If
+                            Finally
                             Me.GTickersHoldingsGrid.ResumeLayout()
                             Me.GTickersHoldingsGrid.EndUpdate()
+                            End Try
                         End SyncLock
                     End SyncLock
                 Else
@@ -382,7 +395,14 @@ Partial Public Class GroupConsole
                 End If
             End If
         Catch ex As Exception
-
+            If Not MeIsClosed AndAlso Not Me.IsDisposed Then
+                SyncLock GTickerHoldings
+                    SyncLock Me.GTickersHoldingsGrid
+                        GTickerHoldings.Clear()
+                        Me.GTickersHoldingsGrid.DataBind()
+                    End SyncLock
+                End SyncLock
+            End If
         Finally
 
             isGettingGroupTickerHoldingsMembers = False
