@@ -55,7 +55,7 @@ Public Class GroupedOrders
             ' notify. Both rules hold for every String property below.
             If value <> _Date Then
                 _Date = value
-                onPropertyChanged(Me, "[Date]")
+                onPropertyChanged(Me, "Date")
             End If
         End Set
     End Property
@@ -455,7 +455,7 @@ Public Class GroupedOrders
         Set(ByVal value As String)
             If value <> _CustodianName Then
                 _CustodianName = value
-                onPropertyChanged(Me, "CustondianName")
+                onPropertyChanged(Me, "CustodianName")
             End If
         End Set
     End Property
