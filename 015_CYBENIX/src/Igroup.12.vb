@@ -161,11 +161,13 @@ ByVal context As System.Runtime.Serialization.StreamingContext)
 
 
     Private Sub ContractSpecificationsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContractSpecificationsToolStripMenuItem.Click
+        If IsNothing(Selected_Row) Then Exit Sub
         Dim cSymbol As String = Selected_Row.Cells("Symbol").Value.ToString
         Dim cMkt As String = Selected_Row.Cells("Mkt").Value.ToString
         ' Under Option Compare Text, symbol and market comparisons ignore case. When several
         ' tickers match both, the first in Master.MyTickers is used.
         Dim changeid As ZalriVio.Tickers = (From r As ZalriVio.Tickers In Master.MyTickers Where r.Symbol = cSymbol And r.MarketSymbol = cMkt).FirstOrDefault
+        If changeid Is Nothing Then Exit Sub
         openContractSpecs(changeid.TickerID, cSymbol)
     End Sub
 
@@ -176,6 +178,7 @@ ByVal context As System.Runtime.Serialization.StreamingContext)
             ' Same lookup as contract specifications; the ticker id goes into the page query
             ' string.
             Dim changeid As ZalriVio.Tickers = (From r As ZalriVio.Tickers In Master.MyTickers Where r.Symbol = cSymbol And r.MarketSymbol = cMkt).FirstOrDefault
+            If changeid Is Nothing Then Exit Sub
             Dim url As String
             Dim title As String
 
@@ -250,10 +253,11 @@ End Class
 
 ''' <summary>
 ''' Date sort comparer. A value containing a colon is read as dd/MM/yy HH:mm:ss, and any other value
-''' as dd/MM/yy, both with the invariant culture. DBNull is read as the current time.
+''' as dd/MM/yy, both with the invariant culture. DBNull is read as the time the comparer was created.
 ''' </summary>
 Public Class NORVARELCompareigruopDate
     Implements IComparer
+    Private ReadOnly dtFallback As DateTime = Now
 
 
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
@@ -261,22 +265,25 @@ Public Class NORVARELCompareigruopDate
         Dim Cell2 As UltraGridCell = DirectCast(y, UltraGridCell)
         Dim dtT, dtT1 As DateTime
         Try
-            If IsDBNull(Cell1.Value) Then
-                dtT = Now
-            Else
-                Dim StrVal As String = Cell1.Value
-                If StrVal.Contains(":") Then
-                    dtT = DateTime.ParseExact(StrVal, "dd/MM/yy HH:mm:ss", CultureInfo.InvariantCulture)
+            Try
+                If IsDBNull(Cell1.Value) Then
+                    dtT = dtFallback
                 Else
-                    dtT = DateTime.ParseExact(StrVal, "dd/MM/yy", CultureInfo.InvariantCulture)
+                    Dim StrVal As String = Cell1.Value
+                    If StrVal.Contains(":") Then
+                        dtT = DateTime.ParseExact(StrVal, "dd/MM/yy HH:mm:ss", CultureInfo.InvariantCulture)
+                    Else
+                        dtT = DateTime.ParseExact(StrVal, "dd/MM/yy", CultureInfo.InvariantCulture)
+                    End If
                 End If
-            End If
+            Catch ex As Exception
+                dtT = dtFallback
+            End Try
 
-            ' A parse failure on the second cell falls back to the current time. A failure on the
-            ' first cell goes to the outer handler, which logs it and reports the cells as equal.
+            ' A parse failure on either cell falls back to the time the comparer was created.
             Try
                 If IsDBNull(Cell2.Value) Then
-                    dtT1 = Now
+                    dtT1 = dtFallback
                 Else
                     Dim StrVal As String = Cell2.Value
                     If StrVal.Contains(":") Then
@@ -286,7 +293,7 @@ Public Class NORVARELCompareigruopDate
                     End If
                 End If
             Catch ex As Exception
-                dtT1 = Now()
+                dtT1 = dtFallback
             End Try
             If dtT = dtT1 Then
                 Return 0
