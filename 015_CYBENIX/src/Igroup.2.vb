@@ -136,7 +136,7 @@ Partial Public Class Igroup
             appearance8p9.BackColor2 = Color.Transparent
             appearance8p9.BackGradientStyle = 37
             appearance8p9.FontData.Bold = 1
-            appearance1p2.BackColor = Color.Orange
+            appearance1p2.BackColor = Color.Red
             appearance1p2.BackColor2 = Color.Transparent
             appearance1p2.BackGradientStyle = 37
             appearance1p2.FontData.Bold = 1
@@ -144,7 +144,7 @@ Partial Public Class Igroup
             appearance2p3.BackColor2 = Color.Transparent
             appearance2p3.BackGradientStyle = 37
             appearance2p3.FontData.Bold = 1
-            appearance3p4.BackColor = Color.Red
+            appearance3p4.BackColor = Color.Orange
             appearance3p4.BackColor2 = Color.Transparent
             appearance3p4.BackGradientStyle = 37
             appearance3p4.FontData.Bold = 1
@@ -168,7 +168,7 @@ Partial Public Class Igroup
             appearance5p6.BackGradientStyle = 37
             appearance5p6.FontData.Bold = 1
 
-            appearance6p7.BackColor = Color.Red
+            appearance6p7.BackColor = Color.Purple
             appearance6p7.BackColor2 = Color.Transparent
             appearance6p7.BackGradientStyle = 37
             appearance6p7.FontData.Bold = 1
