@@ -50,7 +50,7 @@ Partial Public Class Igroup
                         band.ColumnFilters(2).FilterConditions.Add(FilterComparisionOperator.Like, Trim(mappedUserId))
                     End If
                 Catch ex As Exception
-
+                    Master.Logger(Me.Name, Now, ex.ToString)
                 End Try
                     ' Resume runs after the Try block, so a failure while building the filter does
                     ' not leave the grid suspended.
@@ -100,6 +100,7 @@ Partial Public Class Igroup
                                 band.ColumnFilters("Inv#").FilterConditions.Add(FilterComparisionOperator.Like, Trim(mappedUserId))
                             End If
                         Catch ex As Exception
+                            Throw
                         End Try
 
                     End SyncLock
