@@ -215,7 +215,7 @@ Partial Public Class Igroup
                                                 NeedToDingCanceled = True
                                             End If
                                         Else
-                                            If foundChildRow.Item("Status") <> "ملغي" And (strCustomerID = Master.mappedUserId Or strBrokerUser = Master.UserName) Then
+                                            If foundChildRow.Item("Status") <> "ملغى" And (strCustomerID = Master.mappedUserId Or strBrokerUser = Master.UserName) Then
                                                 NeedToDingCanceled = True
                                             End If
                                         End If
@@ -1134,7 +1134,10 @@ Partial Public Class Igroup
             ' (maintext -1), or an index past the grid's row count, from throwing here and
             ' skipping EndUpdate.
             If maintext >= 0 AndAlso maintext < iGridgrouped.Rows.Count Then
-                iGridgrouped.Rows(maintext).ParentCollection.Move(iGridgrouped.Rows(maintext), 0)
+                Dim gridRow As UltraGridRow = iGridgrouped.Rows.GetRowWithListIndex(maintext)
+                If gridRow IsNot Nothing Then
+                    gridRow.ParentCollection.Move(gridRow, 0)
+                End If
             End If
 
 

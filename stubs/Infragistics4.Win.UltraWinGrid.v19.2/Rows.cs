@@ -362,6 +362,13 @@ namespace Infragistics.Win.UltraWinGrid
         internal SummaryValuesCollection SummaryValues { get { return new SummaryValuesCollection(Band?.Summaries.Select(s => new SummaryValue(s, this))); } }
         public UltraGridBand Band { get { var b = host.DisplayLayout.Bands; return b.Count > 0 ? b[0] : null; } }
         public int IndexOf(UltraGridRow row) { return row.Index; }
+        /// <summary>The row of these rows that stands for the item at listIndex of the bound list, or null where there is none.</summary>
+        public UltraGridRow GetRowWithListIndex(int listIndex)
+        {
+            if (group != null) return group.FirstOrDefault(r => r.Index == listIndex);
+            var list = host.List;
+            return list == null || listIndex < 0 || listIndex >= list.Count ? null : For(list[listIndex]);
+        }
         public UltraGridRow[] All
         {
             get { var a = new UltraGridRow[Count]; for (int i = 0; i < a.Length; i++) a[i] = this[i]; return a; }
