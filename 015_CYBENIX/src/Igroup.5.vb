@@ -300,14 +300,16 @@ Partial Public Class Igroup
             Me.mdp2.ForeColor = Color.Black
             Me.mdp2.Text = "Market Depth (Compressed)"
             ' For client users, both columns are hidden and also removed from the column chooser,
-            ' so they cannot be shown again from the grid. Both columns share one Try, so if
-            ' BasketName is missing, BrokerFullName stays visible.
+            ' so they cannot be shown again from the grid. Each column has its own Try, so if
+            ' BasketName is missing, BrokerFullName is still hidden.
             If Master.UserType = "client" Then
                 Try
 
                     Me.iGridgrouped.DisplayLayout.Bands(0).Columns("BasketName").Hidden = True
                     Me.iGridgrouped.DisplayLayout.Bands(0).Columns("BasketName").ExcludeFromColumnChooser = Infragistics.Win.UltraWinGrid.ExcludeFromColumnChooser.True
-
+                Catch ex As Exception
+                End Try
+                Try
                     Me.iGridgrouped.DisplayLayout.Bands(0).Columns("BrokerFullName").Hidden = True
                     Me.iGridgrouped.DisplayLayout.Bands(0).Columns("BrokerFullName").ExcludeFromColumnChooser = Infragistics.Win.UltraWinGrid.ExcludeFromColumnChooser.True
 
