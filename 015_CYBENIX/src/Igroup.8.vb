@@ -32,8 +32,12 @@ Partial Public Class Igroup
 
         Dim BranchValue As String
         Dim OrderId As String
-        ' Selected_Row_child and Selected_Row_parent are set only by the Up/Down branch of
-        ' iGridgrouped_KeyUp, so this handler works on the rows cached by the last arrow-key move.
+        ' Selected_Row_child and Selected_Row_parent, as a click or arrow key cached them, are kept
+        ' when the selected row is one of them; otherwise they are taken from the selected row, with
+        ' the same child-selection rule as the Up/Down branch of iGridgrouped_KeyUp.
+        If iGridgrouped.Selected.Rows(0) IsNot Selected_Row_parent AndAlso iGridgrouped.Selected.Rows(0) IsNot Selected_Row_child AndAlso Not SetRowsFromSelection(iGridgrouped.Selected.Rows(0)) Then
+            Exit Sub
+        End If
         BranchValue = Trim(Selected_Row_child.ParentRow.Cells(6).Value.ToString)
 
         ' An expandable row is the order itself. A child row takes its OrderId from its parent.
@@ -144,10 +148,10 @@ Partial Public Class Igroup
 
                     cc.txtUName_Leave(Nothing, Nothing)
 
-                    BrNumber = Trim(IIf(Selected_Row_parent.Cells(15).Value Is Nothing, "0", Selected_Row_parent.Cells(15).Value.ToString).ToString())
+                    BrNumber = Trim(If(Selected_Row_parent.Cells(15).Value Is Nothing, "0", Selected_Row_parent.Cells(15).Value.ToString).ToString())
 
                     cc.cbosub.Value = BrNumber
-                    cc.OriginalOrderQty = Trim(IIf(Selected_Row_parent.Cells("FullQty").Value Is Nothing, "0", Selected_Row_parent.Cells("FullQty").Value.ToString.Replace(",", "")))
+                    cc.OriginalOrderQty = Trim(If(Selected_Row_parent.Cells("FullQty").Value Is Nothing, "0", Selected_Row_parent.Cells("FullQty").Value.ToString.Replace(",", "")))
                     cc.OrigonalRemaining = Trim(Selected_Row_parent.Cells("Remaining").Value.ToString.Replace(",", "")).ToString
                     cc.OriginalOrderPrice = Val(Selected_Row_child.Cells(2).Value.ToString.Replace(",", "")).ToString
                     Dim FV As Decimal
@@ -196,6 +200,20 @@ Partial Public Class Igroup
         End If
 
     End Sub
+    Private Function SetRowsFromSelection(ByVal row As UltraGridRow) As Boolean
+        If Not row.IsExpandable Then row = row.ParentRow
+        If row Is Nothing OrElse row.ChildBands(0).Rows.Count = 0 Then Return False
+        Dim rowcoll As RowsCollection = row.ChildBands(0).Rows
+        Selected_Row_child = rowcoll(0)
+        For i As Integer = 0 To rowcoll.Count - 1
+            If Convert.ToString(rowcoll(i).Cells(0).Value) = "0" Then
+                Selected_Row_child = rowcoll(i)
+                Exit For
+            End If
+        Next
+        Selected_Row_parent = Selected_Row_child.ParentRow
+        Return True
+    End Function
     ''' <summary>
     ''' Any failure, including a non-integer id, returns the default Date. A missing key also
     ''' converts to the default Date.
@@ -215,6 +233,9 @@ Partial Public Class Igroup
     Private Sub OrderRejectionResonToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OrderRejectionResonToolStripMenuItem.Click
         Dim orderId As String
 
+        If iGridgrouped.Selected.Rows.Count = 0 Then
+            Exit Sub
+        End If
         If iGridgrouped.Selected.Rows(0).IsExpandable Then
             orderId = iGridgrouped.Selected.Rows(0).Cells("OrderId").Value.ToString
         Else
