@@ -231,6 +231,8 @@ Partial Public Class Igroup
                 operationsBand.ColumnFilters(7).FilterConditions.Add(FilterComparisionOperator.Like, Master.UserName)
 
             Catch ex As Exception
+                Master.Logger("GoSetFilterForBroker()", Now, ex.ToString)
+                SettingFilterForBrokerIsDone = False
             End Try
             iGridgrouped.ResumeLayout()
             iGridgrouped.ResumeRowSynchronization()
