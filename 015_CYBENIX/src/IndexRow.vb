@@ -176,7 +176,7 @@ Public Class IndexRow
                 If Val(Rw.mVolume.Replace(",", "")) > 1000 Then
                     ' Example: "12,345,678" loses its commas, 12345678 / 1000 = 12345.678, which
                     ' is shown as "12,346K". Exactly 1000 is shown without the K.
-                    lblvol.Text = FormatNumber(CInt(Rw.mVolume.Replace(",", "")) / 1000, 0) & "K"
+                    lblvol.Text = FormatNumber(Val(Rw.mVolume.Replace(",", "")) / 1000, 0) & "K"
                 Else
                     lblvol.Text = FormatNumber(Rw.mVolume.Replace(",", ""), 0)
                 End If
@@ -294,7 +294,7 @@ Public Class IndexRow
         End If
         Dim DefaultSelection As Object = GetSetting("CybenixTrader" & Master.UserType, "IndexBar", Me.Name, DefaultSelectionStr)
 
-        If UltraComboEditor1.Items.Contains(DefaultSelection) = False Then
+        If UltraComboEditor1.Items.Count <= Val(DefaultSelection) Then
 
             ' Await waits 5 s without blocking the UI thread, then continues with whatever the
             ' list holds.
@@ -333,7 +333,11 @@ Public Class IndexRow
         ' A tick that was already queued can still run after Dispose, so a disposed row returns
         ' here.
         If Me.IsDisposed Then Exit Sub
-        Me.RestBk()
+        Try
+            Me.BeginInvoke(New Action(AddressOf Me.RestBk))
+        Catch ex As Exception
+
+        End Try
         Try
             If Me.RunEverySecTimer IsNot Nothing Then
                 Me.RunEverySecTimer.Change(CInt(2000.0F), Threading.Timeout.Infinite)
@@ -346,7 +350,9 @@ Public Class IndexRow
         ConnectDumpCheckCount += 1
         If ConnectDumpCheckCount = 20 Then
             Try
-                If Connected = False Then connect()
+                Me.BeginInvoke(New Action(Sub()
+                                              If Connected = False Then connect()
+                                          End Sub))
                 ConnectDumpCheckCount = 1
             Catch ex As Exception
 
