@@ -29,7 +29,7 @@ Partial Public Class LineWatchlist
         End If
         ' The selected-row appearance is taken from the header hot-track appearance, and then the
         ' colours below are set on it.
-        sender.DisplayLayout.Override.SelectedRowAppearance = sender.DisplayLayout.Override.HotTrackHeaderAppearance
+        sender.DisplayLayout.Override.SelectedRowAppearance = sender.DisplayLayout.Override.HotTrackHeaderAppearance.Clone()
         sender.DisplayLayout.Override.SelectedRowAppearance.ForeColor = Color.Black
         sender.DisplayLayout.Override.SelectedRowAppearance.BackColor = CellColor
         ' Both gradient colours are set to the same value, so the selected row shows a flat
@@ -148,7 +148,7 @@ Partial Public Class LineWatchlist
                         End If
                         ' The current value is parsed by the same rules. The two results are
                         ' compared below to tell whether the quote rose or fell.
-                        If Not IsDBNull(e.Cell.Value.Replace(",", "")) Then
+                        If Not IsDBNull(e.Cell.Value) Then
                             If e.Cell.Value = "" Or e.Cell.Value = " " Then
                                 ask = 0
                             Else
@@ -298,6 +298,7 @@ Partial Public Class LineWatchlist
         Dim ccder As New dlgColumnCh
         ccder.colCh.SourceGrid = WlGrid
         ccder.ShowDialog()
+        ccder.Dispose()
         Master.BroadCastFrontRequiest()
     End Sub
     Public Function getname() As String
