@@ -21,10 +21,9 @@ Partial Public Class LineWatchlist
         For x As Integer = 0 To 18
 
 
-            ' MarketName is compared as literal text, so only the exact string "*FX*" matches, not
-            ' any name containing FX. That case, and "FOREX", use SetClassMkt; every other market
-            ' uses SetClass.
-            If Not MarketName = "FOREX" And Not MarketName = "*FX*" Then
+            ' MarketName is matched with Like, so any name containing FX, and "FOREX", use
+            ' SetClassMkt; every other market uses SetClass.
+            If Not MarketName = "FOREX" And Not MarketName Like "*FX*" Then
 
                 If SetClass.Gethidden(x) Then
 
@@ -115,13 +114,13 @@ Partial Public Class LineWatchlist
                     Case "Low"
                         CboHide.Items(i) = "الأقل"
                     Case "Bid"
-                        CboHide.Items(i) = "العرض"
-                    Case "Bid Vol"
-                        CboHide.Items(i) = "حجم العرض"
-                    Case "Ask"
                         CboHide.Items(i) = "الطلب"
-                    Case "Ask Vol"
+                    Case "Bid Vol"
                         CboHide.Items(i) = "حجم الطلب"
+                    Case "Ask"
+                        CboHide.Items(i) = "العرض"
+                    Case "Ask Vol"
+                        CboHide.Items(i) = "حجم العرض"
                     Case "Last"
                         CboHide.Items(i) = "السعر"
                     Case "Trades"
@@ -228,8 +227,8 @@ Partial Public Class LineWatchlist
 
     Public Sub RestWatchlistLayout()
 
-        ' Any failing delete, copy or refresh ends the reset silently, and the steps after it are
-        ' skipped.
+        ' Any failing delete, copy or refresh ends the reset with a message, and the steps after
+        ' it are skipped.
         Try
             If Not IsIndicesWL Then
                 ' This flag is set before the dialog opens, so it stays True even when the user
@@ -293,7 +292,7 @@ Partial Public Class LineWatchlist
             End If
 
         Catch theException As Exception
-
+            MsgBox(theException.Message, MsgBoxStyle.Exclamation, "Reset watchlist")
         End Try
 
     End Sub
@@ -365,7 +364,7 @@ Partial Public Class LineWatchlist
                     'If value is not found the column is hideable
                     If Not VariableFoundInColumn Then
 
-                        If Not MarketName = "FOREX" And Not MarketName = "*FX*" Then
+                        If Not MarketName = "FOREX" And Not MarketName Like "*FX*" Then
                             SetClass.SetEmpty(CellCounter, True)
                         Else
                             SetClassMkt.SetEmpty(CellCounter, True)
@@ -518,7 +517,7 @@ Partial Public Class LineWatchlist
 
         For colum As Integer = 0 To 18
 
-            If Not MarketName = "FOREX" And Not MarketName = "*FX*" Then
+            If Not MarketName = "FOREX" And Not MarketName Like "*FX*" Then
                 If SetClass.GetEmpty(colum) Then
                     WlGrid.DisplayLayout.Bands(0).Columns(colum).Hidden = False
                     SetClass.SetEmpty(colum, False)
@@ -555,6 +554,8 @@ Partial Public Class LineWatchlist
 
             CboShow.Items.Clear()
             CboHide.Items.Clear()
+
+            FillHide_Show()
 
             Fill_arabic_Hide()
             Fill_Arabic_Show()
