@@ -9,6 +9,7 @@ Imports Infragistics.Win.UltraWinGrid.ExcelExport
 Imports Infragistics.Documents.Excel
 Imports winHorzantalTogle
 Imports System.ServiceModel
+Imports System.Collections.Generic
 
 Namespace CYBENIX
 Partial Public Class LineWatchlist
@@ -67,9 +68,12 @@ Partial Public Class LineWatchlist
                 For IconIndex = 0 To Master.objAllTicker.Tables("Indices").Rows.Count - 1
 
                     Dim TickerID As String = Master.objAllTicker.Tables("Indices").Rows(IconIndex)("MktSym")
-                    ' Image.FromFile throws for a missing file, and nothing in this branch catches
-                    ' it.
-                    WlGrid.Rows(IconIndex).Cells(39).Appearance.Image = Image.FromFile(Application.StartupPath & "\img\" & TickerID & ".png")
+                    ' Image.FromFile throws for a missing file; such a row is left without an
+                    ' icon.
+                    Try
+                        WlGrid.Rows(IconIndex).Cells(39).Appearance.Image = LoadIcon(Application.StartupPath & "\img\" & TickerID & ".png")
+                    Catch ex As Exception
+                    End Try
                 Next
                 FormatIndicesWatchlist()
                 Return
@@ -225,17 +229,32 @@ Partial Public Class LineWatchlist
 
                 Try
                     Dim TickerID As String = Master.objAllTicker.Tables("Indices").Rows(IconIndex)("MktSym")
-                    WlGrid.Rows(IconIndex).Cells(39).Appearance.Image = Image.FromFile(Application.StartupPath & "\img\" & TickerID & ".png")
+                    WlGrid.Rows(IconIndex).Cells(39).Appearance.Image = LoadIcon(Application.StartupPath & "\img\" & TickerID & ".png")
                 Catch ex As Exception
                 End Try
 
             Next
         Catch ex As Exception
+            WlGrid.DataSource = WLDT
+            MessageBox.Show(ex.Message)
         Finally
             ' Runs even when building the table fails, so the grid is formatted in every case.
             FormatIndicesWatchlist()
         End Try
     End Sub
+
+    Private Shared ReadOnly IconCache As New Dictionary(Of String, Image)
+
+    Friend Shared Function LoadIcon(ByVal path As String) As Image
+        Dim img As Image = Nothing
+        If Not IconCache.TryGetValue(path, img) Then
+            Using src As Image = Image.FromFile(path)
+                img = New Bitmap(src)
+            End Using
+            IconCache(path) = img
+        End If
+        Return img
+    End Function
 
     ''' <summary>
     ''' Re-runs itself on the UI thread through Invoke, which blocks the caller until loading
@@ -269,6 +288,7 @@ Partial Public Class LineWatchlist
             i = 0
             Dim row As UltraGridRow
             For Each row In WlGrid.Rows
+                Try
                 If WatchlistDocked Then
                     row.ToolTipText = row.Cells(3).Value
 
@@ -326,6 +346,8 @@ Partial Public Class LineWatchlist
                     WlGrid.Rows(i).Cells(13).Appearance.FontData.Bold = True
                 End If
 
+                Catch ex As Exception
+                End Try
                 i = i + 1
             Next
             ' TickerID is column 17, below the index-18 cut-off, so it has to be hidden
