@@ -22,7 +22,7 @@ Namespace CYBENIX
                 For I = 0 To 18
                     CType(WlGrid.DisplayLayout.Bands(0).Columns(I), Infragistics.Win.UltraWinGrid.UltraGridColumn).Tag = True
                 Next
-                WlGrid.DisplayLayout.Bands(0).Columns(24).Hidden = True
+                CType(WlGrid.DisplayLayout.Bands(0).Columns(24), Infragistics.Win.UltraWinGrid.UltraGridColumn).Tag = True
                 For I = 34 To WlGrid.DisplayLayout.Bands(0).Columns.Count - 1
                     CType(WlGrid.DisplayLayout.Bands(0).Columns(I), Infragistics.Win.UltraWinGrid.UltraGridColumn).Tag = True
                 Next
@@ -53,9 +53,9 @@ Namespace CYBENIX
                     ' before.
                     If WlGrid.Rows(I).Cells(16).Value = " " Or IsNothing(WlGrid.Rows(I).Cells(16).Value) Or WlGrid.Rows(I).Cells(16).Value = "0" Then
                         WlGrid.Rows(I).Cells(2).Appearance.Image = ImageEqual
-                    ElseIf Val(WlGrid.Rows(I).Cells(16).Value < 0) <> 0 Then
+                    ElseIf Val(WlGrid.Rows(I).Cells(16).Value) < 0 Then
                         WlGrid.Rows(I).Cells(2).Appearance.Image = ImageDown
-                    ElseIf Val(WlGrid.Rows(I).Cells(16).Value > 0) <> 0 Then
+                    ElseIf Val(WlGrid.Rows(I).Cells(16).Value) > 0 Then
                         WlGrid.Rows(I).Cells(2).Appearance.Image = ImageUp
                     End If
 
@@ -65,9 +65,11 @@ Namespace CYBENIX
                     ' set cells 13 and 16 in every branch, so only cell 11's colour from this
                     ' comparison remains.
                     If Val(WlGrid.Rows(I).Cells(11).Value) < Val(WlGrid.Rows(I).Cells(4).Value) Then
+                        WlGrid.Rows(I).Cells(11).Appearance.ForeColor = Master.WLtemplateDefault.PBlinkingDownForeColor
                         WlGrid.Rows(I).Cells(13).Appearance.ForeColor = Master.WLtemplateDefault.PBlinkingDownForeColor
                         WlGrid.Rows(I).Cells(16).Appearance.ForeColor = Master.WLtemplateDefault.PBlinkingDownForeColor
                     ElseIf Val(WlGrid.Rows(I).Cells(11).Value) > Val(WlGrid.Rows(I).Cells(4).Value) Then
+                        WlGrid.Rows(I).Cells(11).Appearance.ForeColor = Master.WLtemplateDefault.PBlinkingUpForeColor
                         WlGrid.Rows(I).Cells(13).Appearance.ForeColor = Master.WLtemplateDefault.PBlinkingUpForeColor
                         WlGrid.Rows(I).Cells(16).Appearance.ForeColor = Master.WLtemplateDefault.PBlinkingUpForeColor
                     Else
