@@ -149,6 +149,7 @@ Partial Public Class LineWatchlist
                 ' Source fields are read by position (0, 1, 19, 20, 21), with ISIN and
                 ' BloombergSymbol read by name, so the XML field order must not change.
                 For j = 0 To ds.Tables(0).Rows.Count - 1
+                    Dim rowsBefore As Integer = WLDT.Rows.Count
 
                     Try
                         ' The first row per trimmed symbol wins. A row with a null ID is skipped
@@ -204,7 +205,9 @@ Partial Public Class LineWatchlist
                     Catch ex As Exception
                         ' If a step after Rows.Add fails, such as a duplicate TickerID from field
                         ' 20, the half-filled row is removed.
-                        WLDT.Rows.RemoveAt(WLDT.Rows.Count - 1)
+                        If WLDT.Rows.Count > rowsBefore Then
+                            WLDT.Rows.RemoveAt(WLDT.Rows.Count - 1)
+                        End If
                     End Try
                 Next
             Else
@@ -216,6 +219,7 @@ Partial Public Class LineWatchlist
             FormatAfterPop()
 
         Catch do_ As Exception
+            Master.Logger("WL MAin Loader  : ", Now, do_.ToString)
 
         End Try
     End Sub
@@ -248,8 +252,8 @@ Partial Public Class LineWatchlist
                     Exit Sub
                 End If
             End If
-            ' A bare & is not legal XML text and would make ReadXml throw.
-            tickersxml = tickersxml.Replace("&", "and")
+            ' A bare & (one that starts no entity) is not legal XML text and would make ReadXml throw.
+            tickersxml = System.Text.RegularExpressions.Regex.Replace(tickersxml, "&(?!(amp|lt|gt|quot|apos|#[0-9]+|#x[0-9a-fA-F]+);)", "and")
             Dim objectV As Object
 
             objectV = tickersxml
