@@ -67,10 +67,10 @@ Partial Public Class LineWatchlist
 
                     WlGrid.Rows(cnt).Cells(2).Appearance.Image = ImageEqual
 
-                ElseIf Val(WlGrid.Rows(cnt).Cells(16).Value < 0) <> 0 Then
+                ElseIf Val(WlGrid.Rows(cnt).Cells(16).Value) < 0 Then
 
                     WlGrid.Rows(cnt).Cells(2).Appearance.Image = ImageDown
-                ElseIf Val(WlGrid.Rows(cnt).Cells(16).Value > 0) <> 0 Then
+                ElseIf Val(WlGrid.Rows(cnt).Cells(16).Value) > 0 Then
 
                     WlGrid.Rows(cnt).Cells(2).Appearance.Image = ImageUp
                 End If
@@ -121,9 +121,9 @@ Partial Public Class LineWatchlist
                     WlGrid.Rows(cnt).Cells(13).Appearance.ForeColor = Master.WLtemplateDefault.PRowNoChangeForeColor
                     WlGrid.Rows(cnt).Cells(13).Appearance.FontData.Bold = DefaultableBoolean.True
                 End If
-                cnt = cnt + 1
             Catch ex As Exception
             End Try
+            cnt = cnt + 1
         Next
         ' Each listed row is hidden on its own, so a bad index skips only that row.
         If WatchlistDocked = True Then
@@ -160,11 +160,12 @@ Partial Public Class LineWatchlist
 
     Private Sub CmdAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmdAdd.Click
         Try
-            ' The check is a case-insensitive substring search of the comma-joined list, so "AB"
-            ' counts as present when ",ABC" is listed. The symbol is then appended to that list
+            ' The check is a case-insensitive search of the comma-joined list for the whole symbol,
+            ' bare or as SYMBOL@MARKET, so "AB" does not count as present when ",ABC" is listed. The
+            ' symbol is then appended to that list
             ' before any watchlist or server call runs, so it stays recorded even if a later step
             ' fails.
-            If InStr(MyWebSymbols, Trim(CboTickers.Text), CompareMethod.Text) > 0 Then
+            If InStr("," & MyWebSymbols & ",", "," & Trim(CboTickers.Text) & ",", CompareMethod.Text) > 0 Or InStr("," & MyWebSymbols, "," & Trim(CboTickers.Text) & "@", CompareMethod.Text) > 0 Then
                 Exit Sub
             End If
 
@@ -176,14 +177,7 @@ Partial Public Class LineWatchlist
 
             'Add the symbol also to webwatch
             MyWebSymbols = MyWebSymbols & "," & CboTickers.Text
-            Dim frm2show As FrmNewWatchlist
-            ' This cast throws when the active MDI child is not a FrmNewWatchlist. The Catch then
-            ' ends the sub before the main watchlist and the server are updated.
-            frm2show = frm.ActiveMdiChild
-
-            frm2show.WatchList1.AddSymbols(items, i2ems)
-
-
+            ' AddSymbols forwards to the main watchlist and to every watchlist child.
             frm.WatchList1.AddSymbols(items, i2ems)
             frm.AddToWeb(items)
 
