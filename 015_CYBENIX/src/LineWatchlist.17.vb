@@ -42,11 +42,13 @@ Partial Public Class LineWatchlist
                 ' this control on both events. Removing a handler that is not attached has no
                 ' effect.
                 RemoveHandler Master.objfrmConnectionManager.watchlistMsg, AddressOf WatchlistMsgHnadler
+                RemoveHandler Master.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
                 AddHandler Master.objfrmConnectionManager.WatchlistData, New FrmConnectionManager.WatchlistDataEventHandler(AddressOf ExtraWL)
 
             Else
 
                 RemoveHandler Master.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
+                RemoveHandler Master.objfrmConnectionManager.watchlistMsg, AddressOf WatchlistMsgHnadler
                 AddHandler Master.objfrmConnectionManager.watchlistMsg, AddressOf WatchlistMsgHnadler
 
             End If
@@ -116,7 +118,7 @@ Partial Public Class LineWatchlist
                 ' Only the head is read. An entry older than 0.75 seconds is removed and restored.
                 ' The first younger entry ends the scan, and it and everything behind it wait for
                 ' a later tick.
-                If Microsoft.VisualBasic.Timer() - tim > 0.75 Then
+                If (Microsoft.VisualBasic.Timer() - tim + 86400) Mod 86400 > 0.75 Then
 
                     Q.Dequeue()
 
@@ -224,7 +226,7 @@ Partial Public Class LineWatchlist
 
             Dim Row As Integer = (Microsoft.VisualBasic.Left(Info, Commas - 1))
             Dim Colmn As Integer = (Mid(Info, Commas + 1))
-            If Microsoft.VisualBasic.Timer() - tim > 0.75 Then
+            If (Microsoft.VisualBasic.Timer() - tim + 86400) Mod 86400 > 0.75 Then
 
                 Q.Dequeue()
 
@@ -350,14 +352,14 @@ Partial Public Class LineWatchlist
         Form.Sym = Cticker.SymbolAlias
         Form.Tid = Cticker.TickerID
 
-        ' The form is shown before the market, title, position and size are set. If the market
-        ' lookup throws, the form stays open with its base title.
+        ' The position and size are set before the form is shown, the market and title after.
+        ' If the market lookup throws, the form stays open with its base title.
+        Form.StartPosition = FormStartPosition.CenterScreen
+        Form.Size = New System.Drawing.Size(1071, 555)
         Form.Show()
         Try
             Form.MKT = Master.TidVsMKT(Cticker.TickerID)
             Form.Text += " " & Form.Sym & "@" & Form.MKT
-            Form.StartPosition = FormStartPosition.CenterScreen
-            Form.Size = New System.Drawing.Size(1071, 555)
 
         Catch ex As Exception
 
@@ -396,9 +398,9 @@ Partial Public Class LineWatchlist
             Dim L2 As New Collections.ArrayList
 
             ' CompareMethod.Binary overrides Option Compare Text, so the lookup is case-sensitive.
-            ' It is a substring search, so "AB" counts as present when "ABC" is already in the
-            ' list. L2 is always passed empty.
-            If InStr(Master.MyWebSymbols, Trim(Cticker.SymbolName), CompareMethod.Binary) = 0 Then
+            ' The whole name is searched, bare or as NAME@MARKET, so "AB" is not taken as present
+            ' when only "ABC" is in the list. L2 is always passed empty.
+            If InStr("," & Master.MyWebSymbols & ",", "," & Trim(Cticker.SymbolName) & ",", CompareMethod.Binary) = 0 And InStr("," & Master.MyWebSymbols, "," & Trim(Cticker.SymbolName) & "@", CompareMethod.Binary) = 0 Then
                 L1.Add(Cticker.SymbolName)
                 AddSymbols(L1, L2)
             End If
