@@ -130,8 +130,8 @@ Partial Public Class LineWatchlist
                 Next
 
                 If GetTickerID Then
-                    ' This call is not awaited, unlike the by-symbol call below, so rows may be
-                    ' matched before its results arrive.
+                    ' This call is a Sub that reads the tickers before it returns, so rows are
+                    ' matched after its results arrive.
                     DataManager.GetTickersInfoFromServerBYIDS(TickersList)
                 End If
                 Dim Updatexml As String
@@ -267,7 +267,7 @@ Partial Public Class LineWatchlist
                     watchlist2.Dirction = " "
 
                     If Lang = 1 Then
-                        watchlist2.Description = ticker.Description
+                        watchlist2.Description = ticker.ArabicDescription
                     Else
                         watchlist2.Description = ticker.Description
                     End If
@@ -346,6 +346,7 @@ Partial Public Class LineWatchlist
             If UpdateXMLfile Then objTbl.WriteXml(SetFolder + "WLCustome\" + MyName + ".xml")
             FormatMyWatchlist()
         Catch ex As Exception
+            Master.Logger(" Watchlist ", Now, ex.ToString)
         End Try
 
         ' These calls sit outside the Try, so they run even when building the table failed.
