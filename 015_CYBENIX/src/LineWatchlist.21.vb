@@ -132,16 +132,7 @@ ByVal Bid As String, ByVal BidVol As String, _
             WLDT.TableName = "WL"
             Me.objTbl.Clear()
 
-            Dim mycollection = From item In MyTickers Where item.TickerID = TickerID Select item
-
-            For Each myi In mycollection
-
-                ' Rows.Add fills columns by position, so this argument order must match the column
-                ' order of objTbl.
-                objTbl.Rows.Add(myi.TickerID, myi.MarketSymbol, myi.Symbol, myi.Description, myi.Price, myi.Volume, myi.Dirction, myi.Bid, myi.Ask, myi.Change, myi.Close, myi.Open, myi.High, _
-                     myi.Low, myi.BidVolume, myi.AskVolume, myi.Trades, myi.Value, myi.Percent, myi.SymbolAlias, myi.ArabicDescription, myi.High52, myi.Low52, myi.ISIN, myi.Bloomberg)
-
-            Next
+            Me.objTbl.ReadXml(Master.SetFolder & "WLCustome\" & MyName & ".xml")
 
             Dim ISIN_key As Boolean = False
 
@@ -206,7 +197,7 @@ ByVal Bid As String, ByVal BidVol As String, _
                                 MarketIDsCalledForTickers.Add(marketid, marketid)
                             End If
 
-                            Dim ms = From item In MyTickers Where item.MarketID = marketid
+                            Dim ms = From item In MyTickers Where item.TickerID = objTbl.Rows(index).Item("TickerId")
                             For Each itt In ms
                                 MyNewTicker2 = itt
                                 OpBool = True
@@ -258,11 +249,11 @@ ByVal Bid As String, ByVal BidVol As String, _
                         ' Or does not short-circuit, so both tests always run. A saved row is
                         ' refreshed when its MktSym equals the alias (Option Compare Text makes
                         ' that case-insensitive) or its contract size is 0. Its codes and size are
-                        ' then replaced from the MyTickers entry with the same MarketSymbol and
+                        ' then replaced from the MyTickers entry with the same TickerID and
                         ' written back into the row.
                         If objTbl.Rows(index).Item("MktSym").ToString = MyNewTicker2.SymbolAlias Or MyNewTicker2.ContractSize = 0 Then
 
-                            Dim myres2 = From item In MyTickers Where item.MarketSymbol = MyNewTicker2.MarketSymbol
+                            Dim myres2 = From item In MyTickers Where item.TickerID = MyNewTicker2.TickerID
                             For Each itt In myres2
                                 MyNewTicker2 = itt
                             Next
@@ -298,7 +289,7 @@ ByVal Bid As String, ByVal BidVol As String, _
                         .Dirction = " "
 
                         If Lang = 1 Then
-                            .Description = MyNewTicker2.Description
+                            .Description = MyNewTicker2.ArabicDescription
                         Else
                             .Description = MyNewTicker2.Description
                         End If
