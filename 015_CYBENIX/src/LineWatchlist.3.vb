@@ -81,6 +81,9 @@ Partial Public Class LineWatchlist
         dropIndex = row.Index
 
         selectedRows = CType(e.Data.GetData(GetType(SelectedRowsCollection)), SelectedRowsCollection)
+        If selectedRows Is Nothing Then
+            Exit Sub
+        End If
 
         ' Move the item to its new location.
         Dim enumerator As RowEnumerator = selectedRows.GetEnumerator()
@@ -154,6 +157,7 @@ Partial Public Class LineWatchlist
     Public Sub CloseWatchlistFrom()
         RemoveHandler objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
         RemoveHandler objfrmConnectionManager.watchlistMsg, AddressOf WatchlistMsgHnadler
+        RemoveHandler objfrmConnectionManager.connectionStatus, AddressOf Checkstat
         RemoveHandler RefilctTemplateToAllWL, AddressOf ReflictTemplate
         RemoveHandler GetNewSavedTemplates, AddressOf GetNewlySaved
 
@@ -257,9 +261,8 @@ Partial Public Class LineWatchlist
 
                     For Each jjj As ZalriVio.Tickers In it
                         Dim ftid As Integer = jjj.TickerID
-                        ' A duplicate ticker id throws here, and the outer Catch abandons the
-                        ' remaining rows without notice.
-                        WLTickers.Add(ftid, 1)
+                        ' A duplicate ticker id keeps a single entry.
+                        WLTickers(ftid) = 1
                         WlGrid.Rows(i).Cells("TickerID").Value = ftid.ToString()
                     Next
                 Next
@@ -268,13 +271,17 @@ Partial Public Class LineWatchlist
             Else
                 For i As Integer = 0 To WlGrid.Rows.Count - 1
 
-                    ' Every row's TickerID cell must convert with CInt, or the remaining rows are
+                    ' A row whose TickerID cell does not convert with CInt is logged and
                     ' skipped.
-                    WLTickers.Add(CInt(WlGrid.Rows(i).Cells("TickerID").Value), 1)
+                    Try
+                        WLTickers.Add(CInt(WlGrid.Rows(i).Cells("TickerID").Value), 1)
+                    Catch ex As Exception
+                        Master.Logger(" Watchlist ", Now, ex.ToString)
+                    End Try
                 Next
             End If
         Catch ex As Exception
-
+            Master.Logger(" Watchlist ", Now, ex.ToString)
         End Try
     End Sub
 
@@ -507,6 +514,7 @@ Partial Public Class LineWatchlist
 #End Region 'CTRT Click
 
     Private Sub WatchList_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        RemoveHandler objfrmConnectionManager.connectionStatus, AddressOf Checkstat
         Master.objfrmConnectionManager.RemoveMkt(MarketName, False)
         ' Timers are stopped before disposal so no further callbacks are queued.
         OneMinuteTimer.Change(Timeout.Infinite, Timeout.Infinite)
