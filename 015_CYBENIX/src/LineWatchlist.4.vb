@@ -41,6 +41,7 @@ Partial Public Class LineWatchlist
             ' The file is read after WLDecompress.
             Dim srTemplate As New System.IO.StreamReader(WLTmp.FullName.Remove(WLTmp.FullName.Length - 4, 4) + ".WLT")
             Dim strToTemplate As String = srTemplate.ReadToEnd()
+            srTemplate.Close()
             WLT = XMLtoHashTable(strToTemplate)
             WLtemplateDefault = HashToWLTemplate(WLT)
 
@@ -136,6 +137,7 @@ Partial Public Class LineWatchlist
                 With Me.WlGrid.DisplayLayout.Appearance
 
                     Dim sImageName As String = SetFolder & WLtemplateDefault.ImageName
+                    Dim oldImage As Image = .ImageBackground
                     ' Names in WLImageNames are matched without ".jpg". The "No Image" entry
                     ' clears the background.
                     If WLImageNames.Contains(WLtemplateDefault.ImageName.Replace(".jpg", "")) And WLtemplateDefault.ImageName.Replace(".jpg", "") <> "No Image" Then
@@ -145,6 +147,9 @@ Partial Public Class LineWatchlist
 
                     Else
                         .ImageBackground = Nothing
+                    End If
+                    If oldImage IsNot Nothing AndAlso oldImage IsNot .ImageBackground Then
+                        oldImage.Dispose()
                     End If
 
                 End With
@@ -190,8 +195,12 @@ Partial Public Class LineWatchlist
                         A.Cells(8).Appearance.Reset()
                         A.Cells(10).Appearance.Reset()
 
-                        A.Cells(14).Appearance.Reset()
-                        A.Cells(15).Appearance.Reset()
+                        Try
+                            A.Cells(14).Appearance.Reset()
+                            A.Cells(15).Appearance.Reset()
+                        Catch ex As Exception
+
+                        End Try
                     Next
 
                 End If
@@ -232,8 +241,12 @@ Partial Public Class LineWatchlist
                         WlGrid.Rows(i).Cells(8).Appearance.Reset()
                         WlGrid.Rows(i).Cells(10).Appearance.Reset()
 
-                        WlGrid.Rows(i).Cells(14).Appearance.Reset()
-                        WlGrid.Rows(i).Cells(15).Appearance.Reset()
+                        Try
+                            WlGrid.Rows(i).Cells(14).Appearance.Reset()
+                            WlGrid.Rows(i).Cells(15).Appearance.Reset()
+                        Catch ex As Exception
+
+                        End Try
                     Next
 
                 End If
