@@ -35,9 +35,9 @@ Partial Public Class LineWatchlist
                     ' all three parts rather than stopping early.
                     If Me.WlGrid.Rows(Index).Cells(16).Value = " " Or IsNothing(Me.WlGrid.Rows(Index).Cells(16).Value) Or Me.WlGrid.Rows(Index).Cells(16).Value = "0" Then
                         Me.WlGrid.Rows(Index).Cells(2).Appearance.Image = Me.ImageEqual
-                    ElseIf Val(Me.WlGrid.Rows(Index).Cells(16).Value < 0) <> 0 Then
+                    ElseIf Val(Me.WlGrid.Rows(Index).Cells(16).Value) < 0 Then
                         Me.WlGrid.Rows(Index).Cells(2).Appearance.Image = Me.ImageDown
-                    ElseIf Val(Me.WlGrid.Rows(Index).Cells(16).Value > 0) <> 0 Then
+                    ElseIf Val(Me.WlGrid.Rows(Index).Cells(16).Value) > 0 Then
                         Me.WlGrid.Rows(Index).Cells(2).Appearance.Image = Me.ImageUp
                     End If
                     Me.WlGrid.Rows(Index).Cells(0).Appearance.FontData.Bold = DefaultableBoolean.True
@@ -99,9 +99,9 @@ Partial Public Class LineWatchlist
                         Me.WlGrid.Rows(Index).Cells(13).Appearance.FontData.Bold = DefaultableBoolean.True
 
                     End If
-                    Index += 1
                 Catch ex As Exception
                 End Try
+                Index += 1
             Next
             'Color Table
         Catch ex As Exception
@@ -316,9 +316,8 @@ Reload:
             Me.ProcessDataForFirstTime(strSymbol, strSymbolAlias, strDesc, pClose, High, Low, Bid, BidVol, Offer, OfferVol, cPrice, Trades, Percent, mVolume, mValue, vChange, TickerID, AvgPrice, l52, h52, open)
         End If
 
-        ' Each incoming update starts a new thread running ColorAndAllign.
-        Allign_Thread = New Thread(AddressOf Me.ColorAndAllign)
-        Allign_Thread.Start()
+        ' Each incoming update queues ColorAndAllign to run on the UI thread.
+        Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(AddressOf Me.ColorAndAllign))
 
     End Sub
 
