@@ -30,9 +30,10 @@ Partial Public Class LineWatchlist
     Public Sub AddSymbolToWatchlist(ByVal Symbol As ArrayList)
         Dim i As Integer
         For i = 0 To Symbol.Count - 1
-            ' The Binary comparison makes this test case-sensitive despite Option Compare Text. It
-            ' is a substring test, so a symbol contained in one already listed is not appended.
-            If InStr(MyWebSymbols, Symbol(i).ToString(), CompareMethod.Binary) = 0 Then
+            ' This test is case-sensitive despite Option Compare Text. It matches whole
+            ' comma-separated entries (the symbol alone or with its market), so only a symbol
+            ' already listed is skipped.
+            If Not System.Text.RegularExpressions.Regex.IsMatch("," & MyWebSymbols & ",", "," & System.Text.RegularExpressions.Regex.Escape(Symbol(i).ToString()) & "(@[^,]*)?,") Then
                 MyWebSymbols = MyWebSymbols + "," + Symbol(i).ToString()
             End If
         Next
@@ -43,9 +44,9 @@ Partial Public Class LineWatchlist
         End Try
 
         RecolorGrid_Threaded()
-        For i = 0 To Symbol.Count - 1
+        If Symbol.Count > 0 Then
             RaiseEvent AddToWatchList(Symbol)
-        Next
+        End If
     End Sub
 
 
@@ -65,7 +66,8 @@ Partial Public Class LineWatchlist
                         If Trim(WlGrid.Rows(i).Cells(1).Value) = TS Then
                             ' False suppresses the grid's delete confirmation prompt.
                             WlGrid.Rows(i).Delete(False)
-                            MyWebSymbols = MyWebSymbols.Replace(TS, " ")
+                            Dim padded As String = System.Text.RegularExpressions.Regex.Replace("," & MyWebSymbols & ",", "(?<=,)" & System.Text.RegularExpressions.Regex.Escape(TS) & "(@[^,]*)?(?=,)", " ")
+                            MyWebSymbols = padded.Substring(1, padded.Length - 2)
 
                             ' MyWebSymbolsHash counts how many times a symbol is held. The ticker
                             ' leaves WLTickers only when that count would drop to zero.
@@ -122,13 +124,13 @@ Partial Public Class LineWatchlist
             Dim obj As UpdateValues
             obj = New UpdateValues
             Dim i As Integer
-            Try
-                For i = 0 To WLDT.Rows.Count - 1
+            For i = 0 To WLDT.Rows.Count - 1
+                Try
                     If Row.TickerID = WLDT.Rows(i).Item(17) Then Exit For
-                Next
-            Catch ex As InvalidCastException
+                Catch ex As InvalidCastException
 
-            End Try
+                End Try
+            Next
             ' When no row matches, the loop leaves i equal to Rows.Count and the quote is dropped.
             If i <> WLDT.Rows.Count Then
                 Try
