@@ -26,7 +26,7 @@ Partial Public Class LineWatchlist
                 ' Master.Lang = 1 uses the AR2 layout files; any other value uses the WL2 files.
                 If Master.Lang = 1 Then
                     If File.Exists(Master.SetFolder + "WLSettings2\ConsoleWLAR2.SET") Then
-                        WlGrid.DisplayLayout.Load(Master.SetFolder + "WLSettings2\" & Me.MKTName & "WLAR2.SET")
+                        WlGrid.DisplayLayout.Load(Master.SetFolder + "WLSettings2\ConsoleWLAR2.SET")
                         ' A saved layout was found, so the hide flag is cleared.
                         If indicateToHideSec = True Then
                             indicateToHideSec = False
