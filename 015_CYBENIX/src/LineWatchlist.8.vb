@@ -42,9 +42,10 @@ Partial Public Class LineWatchlist
             End If
             If uCell.Column.Index = 7 Then
 
-                ' This toggles selection. A double-click on a row that is already the only
-                ' selected row deselects it, the Count check then fails, and no form opens.
-                uCell.Row.Selected = Not uCell.Row.Selected
+                ' The selection is cleared first, so the double-clicked row is the only selected
+                ' row and Selected.Rows(0) is that row.
+                WlGrid.Selected.Rows.Clear()
+                uCell.Row.Selected = True
                 Selected_Row = CType(elem.GetContext(GetType(UltraGridRow)), UltraGridRow)
                 ' Activation raises AfterRowActivate while Cticker still holds the previous
                 ' ticker. The lines below then overwrite LastSelectedSymbol and LastSelectedTicker
@@ -88,7 +89,8 @@ Partial Public Class LineWatchlist
                     End Try
                 End If
             ElseIf uCell.Column.Index = 9 Then
-                uCell.Row.Selected = Not uCell.Row.Selected
+                WlGrid.Selected.Rows.Clear()
+                uCell.Row.Selected = True
                 Selected_Row = CType(elem.GetContext(GetType(UltraGridRow)), UltraGridRow)
                 Selected_Row.Activated = True
                 If WlGrid.Selected.Rows.Count > 0 Then
