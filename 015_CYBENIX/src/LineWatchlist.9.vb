@@ -56,18 +56,18 @@ Partial Public Class LineWatchlist
             Dim cell As UltraGridCell = DirectCast(element.GetContext(GetType(UltraGridCell)), UltraGridCell)
             Selected_Row = DirectCast(element.GetContext(GetType(UltraGridRow)), UltraGridRow)
             Selected_Row.Activated = True
-            ' Values come from the first selected row, which need not be the row just clicked.
-            If WlGrid.Selected.Rows.Count > 0 Then
-                Cticker.SymbolName = WlGrid.Selected.Rows(0).Cells(1).Value
-                Cticker.SymbolAlias = WlGrid.Selected.Rows(0).Cells(0).Value
-                Cticker.TickerID = WlGrid.Selected.Rows(0).Cells(17).Value
-                Cticker.ask = WlGrid.Selected.Rows(0).Cells(9).Value
-                Cticker.bid = WlGrid.Selected.Rows(0).Cells(7).Value
-                Cticker.trades = WlGrid.Selected.Rows(0).Cells(12).Value
-                Cticker.vol = WlGrid.Selected.Rows(0).Cells(14).Value
-                Cticker.last = WlGrid.Selected.Rows(0).Cells(11).Value
-                Cticker.ch = WlGrid.Selected.Rows(0).Cells(16).Value
-                Cticker.per = WlGrid.Selected.Rows(0).Cells(13).Value
+            ' Values come from the row just clicked.
+            If Selected_Row IsNot Nothing Then
+                Cticker.SymbolName = Selected_Row.Cells(1).Value
+                Cticker.SymbolAlias = Selected_Row.Cells(0).Value
+                Cticker.TickerID = Selected_Row.Cells(17).Value
+                Cticker.ask = Selected_Row.Cells(9).Value
+                Cticker.bid = Selected_Row.Cells(7).Value
+                Cticker.trades = Selected_Row.Cells(12).Value
+                Cticker.vol = Selected_Row.Cells(14).Value
+                Cticker.last = Selected_Row.Cells(11).Value
+                Cticker.ch = Selected_Row.Cells(16).Value
+                Cticker.per = Selected_Row.Cells(13).Value
                 PublicDiff.LastSelectedSymbol = Cticker.SymbolName
                 PublicDiff.LastSelectedTicker = Cticker.TickerID
             End If
@@ -153,9 +153,9 @@ Partial Public Class LineWatchlist
                 ' complementary.
                 Dim y = CboHide.Items.Add(CboShow.Text)
                 ' Under Option Compare Text this test is case-insensitive, and "*FX*" is matched
-                ' literally, not as a pattern. FOREX markets save hidden state through SetClassMkt
+                ' with Like, so any name containing FX counts. FOREX markets save hidden state through SetClassMkt
                 ' and all others through SetClass.
-                If MarketName <> "FOREX" And MarketName <> "*FX*" Then
+                If MarketName <> "FOREX" And Not MarketName Like "*FX*" Then
                     SetClass.SetHidden(GetItemIndex(CboShow.Text), False)
                 Else
                     SetClassMkt.SetHidden(GetItemIndex(CboShow.Text), False)
@@ -186,7 +186,7 @@ Partial Public Class LineWatchlist
             ElseIf WlLang = 1 Then 'for arabic
 
                 Dim x = CboHide.Items.Add(CboShow.Text)
-                If MarketName <> "FOREX" And MarketName <> "*FX*" Then
+                If MarketName <> "FOREX" And Not MarketName Like "*FX*" Then
                     SetClass.SetHidden(GetItemIndexArabic(CboShow.Text), False)
                 Else
                     SetClassMkt.SetHidden(GetItemIndexArabic(CboShow.Text), False)
@@ -296,6 +296,7 @@ Partial Public Class LineWatchlist
             Catch ex As Exception
                 If WLDT.Rows.Count > RowCountBefore Then
                     WLDT.Rows.RemoveAt(WLDT.Rows.Count - 1)
+                    WLHash.Remove(Trim(AllTickers(J)(19)))
                 End If
             End Try
         Next
@@ -313,7 +314,7 @@ Partial Public Class LineWatchlist
                 ' The name moves from the hide list to the show list, the reverse of
                 ' CmdOkShow_Click.
                 CboShow.Items.Add(CboHide.Text)
-                If MarketName <> "FOREX" And MarketName <> "*FX*" Then
+                If MarketName <> "FOREX" And Not MarketName Like "*FX*" Then
                     SetClass.SetHidden(GetItemIndex(CboHide.Text), True)
                 Else
                     SetClassMkt.SetHidden(GetItemIndex(CboHide.Text), True)
@@ -328,7 +329,7 @@ Partial Public Class LineWatchlist
                 End If
             ElseIf WlLang = 1 Then 'for arabic
                 CboShow.Items.Add(CboHide.Text)
-                If MarketName <> "FOREX" And MarketName <> "*FX*" Then
+                If MarketName <> "FOREX" And Not MarketName Like "*FX*" Then
                     SetClass.SetHidden(GetItemIndexArabic(CboHide.Text), False)
                 Else
                     SetClassMkt.SetHidden(GetItemIndexArabic(CboHide.Text), False)
