@@ -80,10 +80,10 @@ Partial Module Master
     ''' WebView2RuntimeExists is only ever set to True here, never back to False.
     ''' </summary>
     Public Async Sub WebView2Ready()
+        ' Stops overlapping runs. The flag is cleared in Finally, so a later call can run the
+        ' check again.
+        If WebView2CheckIsRunning Then Exit Sub
         Try
-            ' Stops overlapping runs. The flag is cleared in Finally, so a later call can run the
-            ' check again.
-            If WebView2CheckIsRunning Then Exit Sub
             WebView2CheckIsRunning = True
             Dim val1 As String = ""
 
@@ -183,7 +183,7 @@ Partial Module Master
     Public Async Sub Open_WEB_ContentPage(Url As String, Title As String, x As Integer, y As Integer, width As Integer, height As Integer, Optional FQ As Integer = 0)
         Try
             ' The install prompt is shown at most once per session.
-            If Not WebView2RuntimeExists Then
+            If WebView2RuntimeCheckDone And Not WebView2RuntimeExists Then
                 If Not WebView2MsgShownOnce Then
                     WebView2MsgShownOnce = True
                     AskToGetWebView2()
@@ -262,6 +262,7 @@ Partial Module Master
             ExternalBrowserToken = Await GetSessionToken()
             Await Task.Factory.StartNew(
                 Sub()
+                    Dim PageUrl As String = Url
                     If Url.Contains(ServerPath.ToString) Then Url = Url.Substring(ServerPath.ToString.Length, Url.Length - ServerPath.ToString.Length)
                     If width = -1 Or height = -1 Then
                         width = My.Computer.Screen.WorkingArea.Width - 30
@@ -332,20 +333,20 @@ Partial Module Master
                             End If
                             NF.Text = Title
                             NF.Show()
-                            If Url.Contains(ServerPath.ToString) Then
-                                NF.webBrowser1.Navigate(Url)
+                            If PageUrl.Contains(ServerPath.ToString) Then
+                                NF.webBrowser1.Navigate(PageUrl)
                             Else
-                                NF.webBrowser1.Navigate(ServerPath.ToString + Url)
+                                NF.webBrowser1.Navigate(ServerPath.ToString + PageUrl)
                             End If
                         Else
-                            If Url.Contains(ServerPath.ToString) Then
-                                OpenSimpleWebPageInFullQ(Url, Title, height, width)
+                            If PageUrl.Contains(ServerPath.ToString) Then
+                                OpenSimpleWebPageInFullQ(PageUrl, Title, height, width)
                             Else
-                                OpenSimpleWebPageInFullQ(ServerPath.ToString + Url, Title, height, width)
+                                OpenSimpleWebPageInFullQ(ServerPath.ToString + PageUrl, Title, height, width)
                             End If
                         End If
                     End If
-                End Sub)
+                End Sub, System.Threading.CancellationToken.None, TaskCreationOptions.None, If(System.Threading.SynchronizationContext.Current IsNot Nothing, TaskScheduler.FromCurrentSynchronizationContext(), TaskScheduler.Default))
         Catch ex As Exception
             Logger("OpenInExternalBrowser()", Now(), ex.ToString)
         End Try
