@@ -74,8 +74,8 @@ Namespace CYBENIX
         Public Property Shares As String
 
             Set(ByVal value As String)
-                onPropertyChanged(Me, "Shares")
                 _Shares = value
+                onPropertyChanged(Me, "Shares")
 
             End Set
             Get
