@@ -273,6 +273,9 @@ Partial Public Class frmMarketMakingAlgo
         ' The grid's own template handler is swapped for FixIgroupTemplate, so a template change
         ' from Master lays out this form's grid with the settings below instead.
         RemoveHandler Master.ReflictTemplateToMO, AddressOf IgroupMM.ReflictTemplateView
+        RemoveHandler Master.ReflictTemplateToMO, AddressOf FixIgroupTemplate
+        RemoveHandler Master.StartUpdateManageOrder, AddressOf IgroupMM.Startupdate
+        RemoveHandler Master.StopUpdateManageOrder, AddressOf IgroupMM.StopUpdate
         AddHandler Master.ReflictTemplateToMO, AddressOf FixIgroupTemplate
         AddHandler Master.StartUpdateManageOrder, AddressOf IgroupMM.Startupdate
         AddHandler Master.StopUpdateManageOrder, AddressOf IgroupMM.StopUpdate
@@ -281,10 +284,11 @@ Partial Public Class frmMarketMakingAlgo
     End Sub
 
     ''' <summary>
-    ''' Only the start and stop handlers are detached here; FixIgroupTemplate stays subscribed, and
-    ''' each ControlAdded adds one more subscription of every handler it registers.
+    ''' Detaches the template, start and stop handlers; ControlAdded keeps a single subscription of
+    ''' each handler it registers.
     ''' </summary>
     Private Sub IgroupMM_ControlRemoved(sender As Object, e As ControlEventArgs)
+        RemoveHandler Master.ReflictTemplateToMO, AddressOf FixIgroupTemplate
         RemoveHandler Master.StartUpdateManageOrder, AddressOf IgroupMM.Startupdate
         RemoveHandler Master.StopUpdateManageOrder, AddressOf IgroupMM.StopUpdate
     End Sub
