@@ -22,6 +22,7 @@ Public Class MDP
     Dim First_Time As Boolean = True
     Dim working As Boolean = False
     Private WinsockMessageQ As String
+    Private DepthMessageQ As String
     Public Event DrawCols(ByVal symbol As String, ByVal DT As DSFullQ.BarColDataTable)
 
     Private mysym As String, myid As String
@@ -326,16 +327,16 @@ Public Class MDP
                     SendData("<MarketDepthRequest Type=""MBP"" TickerID="""" Symbol=""" & UCase(requestSymbol) & """ Market="""" />")
                     Exit For
                 End If
-                If InStr(1, strLine, "<MarketDepthMessage") > 0 Then Definitions.DepthMessage = strLine & vbCrLf
-                If InStr(1, strLine, "<Buy>") > 0 Then Definitions.DepthMessage = Definitions.DepthMessage & strLine & vbCrLf
-                If InStr(1, strLine, "</Buy>") > 0 Then Definitions.DepthMessage = Definitions.DepthMessage & strLine & vbCrLf
-                If InStr(1, strLine, "<Sell>") > 0 Then Definitions.DepthMessage = Definitions.DepthMessage & strLine & vbCrLf
-                If InStr(1, strLine, "</Sell>") > 0 Then Definitions.DepthMessage = Definitions.DepthMessage & strLine & vbCrLf
-                If InStr(1, strLine, "<DepthData") > 0 Then Definitions.DepthMessage = Definitions.DepthMessage & strLine & vbCrLf
+                If InStr(1, strLine, "<MarketDepthMessage") > 0 Then DepthMessageQ = strLine & vbCrLf
+                If InStr(1, strLine, "<Buy>") > 0 Then DepthMessageQ = DepthMessageQ & strLine & vbCrLf
+                If InStr(1, strLine, "</Buy>") > 0 Then DepthMessageQ = DepthMessageQ & strLine & vbCrLf
+                If InStr(1, strLine, "<Sell>") > 0 Then DepthMessageQ = DepthMessageQ & strLine & vbCrLf
+                If InStr(1, strLine, "</Sell>") > 0 Then DepthMessageQ = DepthMessageQ & strLine & vbCrLf
+                If InStr(1, strLine, "<DepthData") > 0 Then DepthMessageQ = DepthMessageQ & strLine & vbCrLf
                 If InStr(1, strLine, "</MarketDepthMessage>") > 0 Then
-                    Definitions.DepthMessage = Definitions.DepthMessage & strLine & vbCrLf
-                    strLine = Definitions.DepthMessage
-                    Definitions.DepthMessage = ""
+                    DepthMessageQ = DepthMessageQ & strLine & vbCrLf
+                    strLine = DepthMessageQ
+                    DepthMessageQ = ""
                     ProcessMessage(strLine)
                 End If
             End If
@@ -355,7 +356,7 @@ Public Class MDP
             working = False
             Exit Sub
         End If
-        UltraLabel1.Appearance.BackColor = Color.Orange
+        UltraLabel1.BeginInvoke(New Action(Sub() UltraLabel1.Appearance.BackColor = Color.Orange))
         Dim url As String = Master.ServerPath & "/api/marketdepthapi.php?tickerId=" & tickerId & "&type=csv&byOrder=" & GrpByOpt
         Dim response As String = Master.GetSKPage(url, False, "", 0, "", "", "", 10000, False, False)
         If response = "-2" Then
@@ -380,6 +381,7 @@ Public Class MDP
                         End If
                         strMsg = strMsg & "<DepthData col1=""" & fields(1) & """ col2=""" & fields(2) & """ col3=""" & fields(3) & """/>" & vbCrLf
                     Next
+                    If Not sellStarted Then strMsg &= "</Buy>" & vbCrLf & "<Sell>" & vbCrLf
                 End If
                 strMsg &= "</Sell>" & vbCrLf
                 strMsg &= "</MarketDepthMessage>"
@@ -400,6 +402,7 @@ Public Class MDP
                         End If
                         strMsg = strMsg & "<DepthData col1=""" & fields(1) & """ col2=""" & fields(2) & """ col3=""" & """/>" & vbCrLf
                     Next
+                    If Not sellStarted Then strMsg &= "</Buy>" & vbCrLf & "<Sell>" & vbCrLf
                 End If
                 strMsg &= "</Sell>" & vbCrLf
                 strMsg &= "</MarketDepthMessage>"
@@ -788,17 +791,17 @@ Public Class MDP
             Console.WriteLine(BidDT.Rows.Count & " Vs " & BidDT2.Rows.Count)
             Try
                 If BidDT2.Rows.Count > BidDT.Rows.Count Then
-                    Dim startRow As Integer = BidDT.Rows.Count - 1
+                    Dim startRow As Integer = BidDT.Rows.Count
                     If startRow < 0 Then startRow = 0
                     For n = startRow To BidDT2.Rows.Count - 1
                         BidDT.Rows.Add(BidDT2.Rows(n).ItemArray)
                     Next
                 ElseIf BidDT2.Rows.Count < BidDT.Rows.Count Then
-                    Dim fromRow As Integer = BidDT2.Rows.Count - 1
+                    Dim fromRow As Integer = BidDT2.Rows.Count
                     Dim toRow As Integer = BidDT.Rows.Count - 1
                     If fromRow < 0 Then fromRow = 0
                     If toRow < 0 Then toRow = 0
-                    For n = fromRow To toRow
+                    For n = toRow To fromRow Step -1
                         BidDT.Rows.RemoveAt(n)
                     Next
                 End If
@@ -809,18 +812,18 @@ Public Class MDP
         Try
             For n = 0 To BidDT2.Rows.Count - 1
                 If IsDBNull(BidDT.Rows(n)(0)) Then BidDT.Rows(n)(0) = 0
-                If BidDT.Rows(n)(0) < BidDT2.Rows(n)(0) Then
+                If NumOf(BidDT.Rows(n)(0)) < NumOf(BidDT2.Rows(n)(0)) Then
                     BidDT.Rows(n)(0) = BidDT2.Rows(n)(0)
                     UltraGrid1.Rows(n).Cells(0).Appearance.FontData.Bold = DefaultableBoolean.True
                     UltraGrid1.Rows(n).Cells(0).Appearance.BackColor = Color.FromArgb(255, 192, 192)
                     UltraGrid1.Rows(n).Cells(0).Appearance.FontData.Bold = DefaultableBoolean.True
-                ElseIf BidDT.Rows(n)(0) > BidDT2.Rows(n)(0) Then
+                ElseIf NumOf(BidDT.Rows(n)(0)) > NumOf(BidDT2.Rows(n)(0)) Then
                     BidDT.Rows(n)(0) = BidDT2.Rows(n)(0)
                     UltraGrid1.Rows(n).Cells(0).Appearance.FontData.Bold = DefaultableBoolean.True
                     UltraGrid1.Rows(n).Cells(0).Appearance.BackColor = Color.LightGreen
                     UltraGrid1.Rows(n).Cells(0).Appearance.FontData.Bold = DefaultableBoolean.True
                 End If
-                If BidDT.Rows(n)(1) < BidDT2.Rows(n)(1) Then
+                If NumOf(BidDT.Rows(n)(1)) < NumOf(BidDT2.Rows(n)(1)) Then
                     BidDT.Rows(n)(1) = BidDT2.Rows(n)(1)
                     UltraGrid1.Rows(n).Cells(1).Appearance.FontData.Bold = DefaultableBoolean.True
                     UltraGrid1.Rows(n).Cells(1).Appearance.BackColor = Color.FromArgb(255, 192, 192)
@@ -829,7 +832,7 @@ Public Class MDP
                     UltraGrid1.Rows(n).Cells(3).Appearance.BackColor = Color.FromArgb(255, 192, 192)
                     UltraGrid1.Rows(n).Cells(3).Appearance.FontData.Bold = DefaultableBoolean.True
                     UltraGrid1.Rows(n).Cells(3).Appearance.BorderColor = Color.Black
-                ElseIf BidDT.Rows(n)(1) > BidDT2.Rows(n)(1) Then
+                ElseIf NumOf(BidDT.Rows(n)(1)) > NumOf(BidDT2.Rows(n)(1)) Then
                     BidDT.Rows(n)(1) = BidDT2.Rows(n)(1)
                     UltraGrid1.Rows(n).Cells(1).Appearance.FontData.Bold = DefaultableBoolean.True
                     UltraGrid1.Rows(n).Cells(1).Appearance.BackColor = Color.LightGreen
@@ -847,17 +850,17 @@ Public Class MDP
                     Console.WriteLine(OfferDT.Rows.Count & " Vs " & OfferDT2.Rows.Count)
                     Try
                         If OfferDT2.Rows.Count > OfferDT.Rows.Count Then
-                            Dim startRow As Integer = OfferDT.Rows.Count - 1
+                            Dim startRow As Integer = OfferDT.Rows.Count
                             If startRow < 0 Then startRow = 0
                             For n = startRow To OfferDT2.Rows.Count - 1
                                 OfferDT.Rows.Add(OfferDT2.Rows(n).ItemArray)
                             Next
                         ElseIf OfferDT2.Rows.Count < OfferDT.Rows.Count Then
-                            Dim fromRow As Integer = OfferDT2.Rows.Count - 1
+                            Dim fromRow As Integer = OfferDT2.Rows.Count
                             Dim toRow As Integer = OfferDT.Rows.Count - 1
                             If fromRow < 0 Then fromRow = 0
                             If toRow < 0 Then toRow = 0
-                            For n = fromRow To toRow
+                            For n = toRow To fromRow Step -1
                                 OfferDT.Rows.RemoveAt(n)
                             Next
                         End If
@@ -871,18 +874,18 @@ Public Class MDP
 
             For n = 0 To OfferDT2.Rows.Count - 1
                 If IsDBNull(OfferDT.Rows(n)(0)) Then OfferDT.Rows(n)(0) = 0
-                If OfferDT.Rows(n)(0) < OfferDT2.Rows(n)(0) Then
+                If NumOf(OfferDT.Rows(n)(0)) < NumOf(OfferDT2.Rows(n)(0)) Then
                     OfferDT.Rows(n)(0) = OfferDT2.Rows(n)(0)
                     UltraGrid2.Rows(n).Cells(0).Appearance.FontData.Bold = DefaultableBoolean.True
                     UltraGrid2.Rows(n).Cells(0).Appearance.BackColor = Color.FromArgb(255, 192, 192)
                     UltraGrid2.Rows(n).Cells(0).Appearance.FontData.Bold = DefaultableBoolean.True
-                ElseIf OfferDT.Rows(n)(0) > OfferDT2.Rows(n)(0) Then
+                ElseIf NumOf(OfferDT.Rows(n)(0)) > NumOf(OfferDT2.Rows(n)(0)) Then
                     OfferDT.Rows(n)(0) = OfferDT2.Rows(n)(0)
                     UltraGrid2.Rows(n).Cells(0).Appearance.FontData.Bold = DefaultableBoolean.True
                     UltraGrid2.Rows(n).Cells(0).Appearance.BackColor = Color.LightGreen
                     UltraGrid2.Rows(n).Cells(0).Appearance.FontData.Bold = DefaultableBoolean.True
                 End If
-                If OfferDT.Rows(n)(1) < OfferDT2.Rows(n)(1) Then
+                If NumOf(OfferDT.Rows(n)(1)) < NumOf(OfferDT2.Rows(n)(1)) Then
                     OfferDT.Rows(n)(1) = OfferDT2.Rows(n)(1)
                     UltraGrid2.Rows(n).Cells(1).Appearance.FontData.Bold = DefaultableBoolean.True
                     UltraGrid2.Rows(n).Cells(1).Appearance.BackColor = Color.FromArgb(255, 192, 192)
@@ -891,7 +894,7 @@ Public Class MDP
                     UltraGrid2.Rows(n).Cells(3).Appearance.BackColor = Color.FromArgb(255, 192, 192)
                     UltraGrid2.Rows(n).Cells(3).Appearance.FontData.Bold = DefaultableBoolean.True
                     UltraGrid2.Rows(n).Cells(3).Appearance.BorderColor = Color.Black
-                ElseIf OfferDT.Rows(n)(1) > OfferDT2.Rows(n)(1) Then
+                ElseIf NumOf(OfferDT.Rows(n)(1)) > NumOf(OfferDT2.Rows(n)(1)) Then
                     OfferDT.Rows(n)(1) = OfferDT2.Rows(n)(1)
                     UltraGrid2.Rows(n).Cells(1).Appearance.FontData.Bold = DefaultableBoolean.True
                     UltraGrid2.Rows(n).Cells(1).Appearance.BackColor = Color.LightGreen
@@ -909,6 +912,10 @@ Public Class MDP
             Calculate()
         End Try
     End Sub
+
+    Private Function NumOf(ByVal v As Object) As Double
+        Return Val(v.ToString().Replace(",", ""))
+    End Function
 
     Public Function StripCommas(ByVal str As String) As Object
         Return str
