@@ -145,10 +145,10 @@ strDesc As String, ByVal pClose As String, ByVal High As String, ByVal Low As St
                     seqNo += 2
                     HTbl(Trim(Rw.symbol)) = Val(StripCommas(Rw.mVolume))
                     seqNo += 2
-                    ' Once the bound table holds more than 200 rows, the row at index 100 is
-                    ' removed for every new trade, so the count stays near that limit.
+                    ' Once the bound table holds more than 200 rows, the oldest row at the
+                    ' bottom is removed for every new trade, so the count stays near that limit.
                     If ds.MkP.Rows.Count > 200 Then
-                        Igrid1.Rows(100).Delete(False)
+                        Igrid1.Rows(Igrid1.Rows.Count - 1).Delete(False)
                     End If
                     If Not Igrid1.ActiveRow Is Nothing Then
                         Igrid1.ActiveRow.Activated = False
