@@ -25,7 +25,6 @@ Partial Module Master
         Dim tmpID As String
         Dim ShouldMakeSound As Boolean
         Dim ShouldMakeNewOrderSound As Boolean
-        Try
             ''IF WE ARE ALREADY UPDATING THEN DO NOTHING
             If MultiOrdersIsUpdating Then
                 ' CountOfFailers is not reset after a successful pass, so skips accumulate across
@@ -37,6 +36,7 @@ Partial Module Master
                 End If
                 Exit Sub
             End If
+        Try
             ''WE ARE UPDATING MULTI ORDERS GRID
             MultiOrdersIsUpdating = True
             ' Cleared on every pass that gets past the busy check, so after an empty, failed or
@@ -69,14 +69,13 @@ Partial Module Master
                     Exit Sub
                 ''THIS IS A TIMEOUT
                 ElseIf tmp = "Timeout" Then
-                    ' Misses are counted and alerted, and the waiting indicator stopped, only
-                    ' while ShowSystemAdminMessages is on; otherwise a timeout exits without
-                    ' raising StopWaitingIndicatorForMultiOrders.
+                    ' Misses are counted and alerted only while ShowSystemAdminMessages is on;
+                    ' the waiting indicator is stopped on every timeout.
                     If ShowSystemAdminMessages Then
                         NumberOfMissesInMultiOrdersCall = NumberOfMissesInMultiOrdersCall + 1
                         ShowDesktopAlert("No updates for a long time ( " & NumberOfMissesInMultiOrdersCall & " )", "The Multi Orders Call is taking very long time, this can be due to a very long list or a DB issue", "Error")
-                        RaiseEvent StopWaitingIndicatorForMultiOrders()
                     End If
+                    RaiseEvent StopWaitingIndicatorForMultiOrders()
                     Exit Sub
                 Else
                     ' Any reply other than a timeout resets the count, so the alert shows
@@ -94,11 +93,17 @@ Partial Module Master
                     ''FIRST WE WILL ADD THE NEW PARENTS AND UPDATE THE EXISTING ONES
                     ''AFTER THAT WE WILL REMOVE THOSE PARENT ORDERS THAT WERE REMOVED FROM THE LIST
                     Dim AllLinesInDs As String() = tmp.Split(ControlChars.Lf)
-                    ' Exactly three pieces is read as an empty order list. The method exits
-                    ' without touching MultiOrdersListDS, so orders from the previous pass stay in
-                    ' it.
+                    ' Exactly three pieces is read as an empty order list. The parents this
+                    ' method added are removed from MultiOrdersListDS before the method exits.
                     If AllLinesInDs.Length = 3 Then
                         'no order means header row and one empty row
+                        RaiseEvent StartMultiOrderGridUpdate()
+                        For Each tmpPID As String In MultiOrdersIDsNow.Keys.ToList()
+                            Dim TmpPObj As MultiOrders = MultiOrdersListDS.Where(Function(x) (x.ID = tmpPID)).FirstOrDefault
+                            If Not IsNothing(TmpPObj) Then MultiOrdersListDS.Remove(TmpPObj)
+                            MultiOrdersIDsNow.Remove(tmpPID)
+                        Next
+                        RaiseEvent EndMultiOrderGridUpdate()
                         RaiseEvent StopWaitingIndicatorForMultiOrders()
                         RaiseEvent DoFilterMultiOrderChilds("")
                         Exit Sub
@@ -112,6 +117,13 @@ Partial Module Master
                         Dim DsLine As String() = AllLinesInDs(2).Split(","c)
                         If DsLine(7) = 0 Then
                             ''THERE ARE 0 PARENT ORDR, MULTI CUSTOMER TICKET
+                            RaiseEvent StartMultiOrderGridUpdate()
+                            For Each tmpPID As String In MultiOrdersIDsNow.Keys.ToList()
+                                Dim TmpPObj As MultiOrders = MultiOrdersListDS.Where(Function(x) (x.ID = tmpPID)).FirstOrDefault
+                                If Not IsNothing(TmpPObj) Then MultiOrdersListDS.Remove(TmpPObj)
+                                MultiOrdersIDsNow.Remove(tmpPID)
+                            Next
+                            RaiseEvent EndMultiOrderGridUpdate()
                             RaiseEvent StopWaitingIndicatorForMultiOrders()
                             RaiseEvent DoFilterMultiOrderChilds("")
                             Exit Sub
@@ -241,7 +253,7 @@ Partial Module Master
                             ' A cancel request wins over a modify request: the row shows "CXL Req"
                             ' and its entry in MultiOrdersIDsOfModifyReq is neither added nor
                             ' removed.
-                            If DsLine(24).ToString.Replace(" ", ",") = "1" Then
+                            If DsLine(24).ToString.Replace(" ", "") = "1" Then
                                 ''IF THERE IS A CANCEL REQUEST FOR THE CHILD ORDER
                                 Child.CXLReq = "CXL Req"
                                 Try
@@ -390,7 +402,7 @@ Partial Module Master
                             Try
                                 If DsLine(41) = "1" Then
                                     Child.ConcealedExpired = DsLine(41)
-                                    If Child.NewStatus = "Open" Then
+                                    If Child.Status = "Open" Then
                                         Child.Status = "Expired"
                                         Child.NewStatus = "Expired"
                                     End If
@@ -426,7 +438,7 @@ Partial Module Master
                                     Dim Myticker As ZalriVio.Tickers = (From ti In MyTickers Where ti.TickerID = Child.TickerID).FirstOrDefault
                                     If Not IsNothing(Myticker) Then
                                         If Not IsNothing(Myticker.SecurityCode) Then
-                                            If Myticker.SecurityCode <> "" Or Myticker.SecurityCode <> " " Then
+                                            If Myticker.SecurityCode <> "" And Myticker.SecurityCode <> " " Then
                                                 TickerIDvsSecurityCode.Add(Myticker.TickerID, Myticker.SecurityCode)
                                                 Child.SecurityCode = Myticker.SecurityCode
                                             End If
@@ -452,6 +464,7 @@ Partial Module Master
                             Catch ex As Exception
 
                             End Try
+                            If Child.Status = "Expired" Then Child.NewStatus = "Expired"
                         Next
                         ' No existing entry had this ID, so a new parent is built from every
                         ' field.
@@ -531,7 +544,7 @@ Partial Module Master
                             Catch ex As Exception
                             End Try
 
-                            If DsLine(24).ToString.Replace(" ", ",") = "1" Then
+                            If DsLine(24).ToString.Replace(" ", "") = "1" Then
                                 TMPmultiOrd.CXLReq = "CXL Req"
                                 Try
                                     If Not MultiOrdersIDsOfCancelReq.Contains(DsLine(0)) Then
@@ -675,7 +688,7 @@ Partial Module Master
                             Try
                                 If DsLine(41) = "1" Then
                                     TMPmultiOrd.ConcealedExpired = DsLine(41)
-                                    If TMPmultiOrd.NewStatus = "Open" Then
+                                    If TMPmultiOrd.Status = "Open" Then
                                         TMPmultiOrd.Status = "Expired"
                                         TMPmultiOrd.NewStatus = "Expired"
                                     End If
@@ -709,7 +722,7 @@ Partial Module Master
                                     Dim Myticker As ZalriVio.Tickers = (From ti In MyTickers Where ti.TickerID = TMPmultiOrd.TickerID).FirstOrDefault
                                     If Not IsNothing(Myticker) Then
                                         If Not IsNothing(Myticker.SecurityCode) Then
-                                            If Myticker.SecurityCode <> "" Or Myticker.SecurityCode <> " " Then
+                                            If Myticker.SecurityCode <> "" And Myticker.SecurityCode <> " " Then
                                                 TickerIDvsSecurityCode.Add(Myticker.TickerID, Myticker.SecurityCode)
                                                 TMPmultiOrd.SecurityCode = Myticker.SecurityCode
                                             End If
@@ -733,6 +746,7 @@ Partial Module Master
                             Catch ex As Exception
 
                             End Try
+                            If TMPmultiOrd.Status = "Expired" Then TMPmultiOrd.NewStatus = "Expired"
                             Try
                                 ' Set to empty first so rows without field 48 get "" rather than
                                 ' the default.
