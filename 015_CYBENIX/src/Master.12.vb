@@ -117,6 +117,8 @@ Partial Module Master
 
                 End Try
             Next
+            MultiOrdersHasNewCancelRequest = HasNewCancelRequest
+            MakeSoundIfNeeded(HasNewParentOrder)
             MultiOrdersWithCXLReq.Clear()
             OldMultiOrders.Clear()
         Catch ex As Exception
@@ -192,17 +194,20 @@ Partial Module Master
                     ' that name. The catch below then ends the whole loop, so the remaining
                     ' symbols are not written on that pass.
                     If FileOrders.ContainsKey(ord(0).Symbol) Then
+                        Dim OldFileOrder As MemoryMappedFile = FileOrders(ord(0).Symbol)
                         FileOrders(ord(0).Symbol) = MemoryMappedFile.CreateOrOpen("Local\" & ord(0).Symbol, 2036288, MemoryMappedFileAccess.ReadWriteExecute, MemoryMappedFileOptions.None, mmfs, HandleInheritability.Inheritable)
+                        OldFileOrder.Dispose()
                     Else
                         FileOrders.Add(ord(0).Symbol, MemoryMappedFile.CreateNew("Local\" & ord(0).Symbol, 2036288, MemoryMappedFileAccess.ReadWriteExecute, MemoryMappedFileOptions.None, mmfs, HandleInheritability.Inheritable))
                     End If
 
                     Dim mmfs0 As MemoryMappedFileSecurity = FileOrders(ord(0).Symbol).GetAccessControl()
-                    Dim ma As MemoryMappedViewAccessor = FileOrders(ord(0).Symbol).CreateViewAccessor()
-                    ' The serialized list must fit in the 2036288 bytes given at creation, or
-                    ' WriteArray throws. Bytes left over from a longer earlier write are not
-                    ' cleared.
-                    ma.WriteArray(0, t2, 0, t2.Length)
+                    Using ma As MemoryMappedViewAccessor = FileOrders(ord(0).Symbol).CreateViewAccessor()
+                        ' The serialized list must fit in the 2036288 bytes given at creation, or
+                        ' WriteArray throws. Bytes left over from a longer earlier write are not
+                        ' cleared.
+                        ma.WriteArray(0, t2, 0, t2.Length)
+                    End Using
 
                 End If
             Next
