@@ -343,14 +343,14 @@ Partial Module Master
                             ' Group values above 10 take the scale word right after the count
                             ' words. Values up to 10 take the branches below.
                             If Mid(BreakAmount, 1, 3) > 10 Then
-                                Million = MyStr & " مليون"
+                                Million = MyStr & " مليار"
                             Else
-                                Million = MyStr & " مليون"
-                                If Mid(BreakAmount, 1, 3) = 2 Then
-                                    Million = " مليون"
+                                Million = MyStr & " مليارات"
+                                If Mid(BreakAmount, 1, 3) = 1 Then
+                                    Million = " مليار"
                                 End If
                                 If Mid(BreakAmount, 1, 3) = 2 Then
-                                    Million = " ملايين"
+                                    Million = " مليارات"
                                 End If
                             End If
                         End If
