@@ -245,6 +245,7 @@ Partial Module Master
                                                                               Color.Yellow, 90.0F)
                     ' The fill uses item-relative coordinates starting at 0,0, sized to the item.
                     e.Graphics.FillRectangle(lBrush, 0, 0, e.Item.Width, e.Item.Height)
+                    lBrush.Dispose()
                     tlsButton.ForeColor = Color.Black
                 End If
 
@@ -256,6 +257,7 @@ Partial Module Master
                                                                               Color.White, _
                                                                               Color.Transparent, 90.0F)
                     e.Graphics.FillRectangle(lBrush, 0, 0, e.Item.Width, e.Item.Height)
+                    lBrush.Dispose()
                 End If
             End If
         End Sub
@@ -293,7 +295,7 @@ Partial Module Master
         ''' </summary>
         Private Sub BeginCustomSummary(ByVal summarySettings As Infragistics.Win.UltraWinGrid.SummarySettings, ByVal rows As Infragistics.Win.UltraWinGrid.RowsCollection) Implements Infragistics.Win.UltraWinGrid.ICustomSummaryCalculator.BeginCustomSummary
             decTotal = 0
-            _sum = 15
+            _sum = 0
         End Sub
         Private _sum As Double = 0
         Private Sub AggregateCustomSummary(ByVal summarySettings As Infragistics.Win.UltraWinGrid.SummarySettings, ByVal row As Infragistics.Win.UltraWinGrid.UltraGridRow) Implements Infragistics.Win.UltraWinGrid.ICustomSummaryCalculator.AggregateCustomSummary
@@ -334,7 +336,7 @@ Partial Module Master
         ' HEAD asks only for headers, so reachability is checked without downloading the body.
         request.Method = "HEAD"
         Try
-            request.GetResponse()
+            request.GetResponse().Close()
         Catch ex As Exception
             result = "404"
         End Try
