@@ -83,7 +83,8 @@ Partial Module Master
                         pageContent = pageStream.ReadToEnd()
                         pageStream.Close()
                     Catch ex As Exception
-
+                        Response.Close()
+                        Throw
                     End Try
                 ElseIf Response.Headers("Content-Encoding") = "deflate" Then ' UseingComperssions
                     Dim pageStr As New System.IO.Compression.DeflateStream(Response.GetResponseStream(), CompressionMode.Decompress)
@@ -116,7 +117,8 @@ Partial Module Master
                 Return pageContent
             Catch webEx As System.Net.WebException
                 If webEx.Status = WebExceptionStatus.Timeout Then Return "Timeout"
-                If webEx.Message = "The remote server returned an error: (403) Forbidden." Then
+                Dim webRes As HttpWebResponse = TryCast(webEx.Response, HttpWebResponse)
+                If webRes IsNot Nothing AndAlso webRes.StatusCode = HttpStatusCode.Forbidden Then
                     Dim ErrorResponce As Object
 
                     If webEx.Response.Headers("Content-Encoding") = "gzip" Then
@@ -140,6 +142,7 @@ Partial Module Master
                     If ErrorResponce = "Error:Invalid Session" Then Relogin()
                     Return ErrorResponce
                 End If
+                Logger("Master.GetSKPage()", Now, webEx.ToString)
             Catch ex As Exception
                 Logger("Master.GetSKPage()", Now, ex.ToString)
             End Try
@@ -209,7 +212,7 @@ Partial Module Master
                 End If
             Catch webEx As System.Net.WebException
 
-                If webEx.Message = "The remote server returned an error: (403) Forbidden." Then
+                If TryCast(webEx.Response, HttpWebResponse)?.StatusCode = HttpStatusCode.Forbidden Then
 
                     If webEx.Response.Headers("Content-Encoding") = "gzip" Then
                         Try
@@ -226,6 +229,8 @@ Partial Module Master
                         Dim pageStream As New StreamReader(webEx.Response.GetResponseStream(), System.Text.Encoding.GetEncoding(1256))
                         pageStream.Close()
                     End If
+                Else
+                    Logger("Master.GetSKPageOnlyForCach()", Now, webEx.ToString)
                 End If
             Catch ex As Exception
                 Logger("Master.GetSKPageOnlyForCach()", Now, ex.ToString)
@@ -286,7 +291,7 @@ Partial Module Master
 
             Catch webEx As System.Net.WebException
 
-                If webEx.Message = "The remote server returned an error: (403) Forbidden." Then
+                If TryCast(webEx.Response, HttpWebResponse)?.StatusCode = HttpStatusCode.Forbidden Then
                     Dim ErrorResponce As Object
 
                     If webEx.Response.Headers("Content-Encoding") = "gzip" Then
@@ -309,7 +314,11 @@ Partial Module Master
                     End If
                     If ErrorResponce = "Error:Invalid Session" Then Relogin()
                     PageTask.SetResult(ErrorResponce)
+                Else
+                    PageTask.TrySetException(webEx)
                 End If
+            Catch ex As Exception
+                PageTask.TrySetException(ex)
             End Try
 
         End Function
