@@ -217,7 +217,7 @@ Partial Friend Module Master
             ' at this Await and lands in the Catch.
             Await Task.Factory.StartNew(Sub() UpdateMultiOrders())
         Catch ex As Exception
-
+            Logger("Master.MultiOrdersOnTimedEvent()", Now, ex.ToString)
         End Try
         ' Reset outside the Try, so it is cleared even when the update throws. If it stayed True,
         ' every later tick would exit and updates would stop for good.
@@ -334,9 +334,13 @@ End Module
             Dim r As New Rectangle(Point.Empty, e.Item.Size)
             ' The outline below is inset, and DrawRectangle covers width+1 pixels. For a 100x22
             ' item it spans (1,0) to (99,21), inside the item.
-            e.Graphics.FillRectangle(New SolidBrush(bc), r)
+            Using fillBrush As New SolidBrush(bc)
+                e.Graphics.FillRectangle(fillBrush, r)
+            End Using
             'Item border color
-            e.Graphics.DrawRectangle(New Pen(fc), 1, 0, r.Width - 2, r.Height - 1)
+            Using borderPen As New Pen(fc)
+                e.Graphics.DrawRectangle(borderPen, 1, 0, r.Width - 2, r.Height - 1)
+            End Using
 
         End Sub
         ' Form border color.
