@@ -195,11 +195,13 @@ Partial Module Master
         Return memoryStream.ToArray()
     End Function
     Public Sub ReadMemoryMappedFile()
-        Dim mmf As MemoryMappedFile = MemoryMappedFile.OpenExisting("Tickers")
+        Using mmf As MemoryMappedFile = MemoryMappedFile.OpenExisting("Tickers")
         Dim TickersToLoad As New List(Of ZalriVio.Tickers)
         Dim binaryFromatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-        Dim memStream As MemoryMappedViewStream = mmf.CreateViewStream()
+        Using memStream As MemoryMappedViewStream = mmf.CreateViewStream()
         TickersToLoad = CType(binaryFromatter.Deserialize(memStream), List(Of ZalriVio.Tickers))
+        End Using
+        End Using
     End Sub
 
     Public Function GetView(PartialString As String) As DataView
