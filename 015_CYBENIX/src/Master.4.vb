@@ -58,7 +58,7 @@ Partial Module Master
     End Sub
     Public Sub ToggelGridToEN(ByVal ig As Infragistics.Win.UltraWinGrid.UltraGrid)
         For index As Integer = 0 To ig.DisplayLayout.Bands(0).Columns.Count - 1
-            ig.DisplayLayout.Bands(0).Columns(index).Header.VisiblePosition = ig.DisplayLayout.Bands(0).Columns.Count - index
+            ig.DisplayLayout.Bands(0).Columns(index).Header.VisiblePosition = index
         Next
     End Sub
 
@@ -95,7 +95,7 @@ Partial Module Master
                     End Using
 
                     IgroupControl.iGridgrouped.DisplayLayout.Load(vFMem)
-                ElseIf System.IO.File.Exists(SetFolder & LayoutIgrouoed_Def_FileName & IgroupControl.Name & langSuffix) Then
+                ElseIf System.IO.File.Exists(SetFolder & LayoutIgrouoed_Def_FileName & langSuffix) Then
                     Using fileLoaded As FileStream = File.OpenRead(SetFolder & LayoutIgrouoed_Def_FileName & langSuffix)
                         vFMem.SetLength(fileLoaded.Length)
 
