@@ -47,6 +47,7 @@ Public Class UncompressedGzipResponse
             End If
             Application.DoEvents()
         End While
+        responseStream.Close()
         ' Rewinds so the caller reads from the first decompressed byte.
         decompressedResponse.Seek(0, IO.SeekOrigin.Begin)
 
@@ -80,5 +81,9 @@ Public Class UncompressedGzipResponse
             Headers = cCompressedGzipResponse.Headers
         End Get
     End Property
+
+    Public Overrides Sub Close()
+        cCompressedGzipResponse.Close()
+    End Sub
 
 End Class
