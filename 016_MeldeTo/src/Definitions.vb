@@ -706,12 +706,13 @@ Module Definitions
                 stringreader.Close()
             End If
 
+            pageResponse.Close()
             Return ResultSourcePage
         Catch ex As System.Net.WebException
-            ' The 403 case is recognised by the exact English message text. Any other WebException
+            ' A 403 status returns "-2". Any other WebException
             ' returns "-1". Failures that are not WebExceptions, such as a bad URL in Create,
             ' reach the caller.
-            If ex.Message = "The remote server returned an error: (403) Forbidden." Then
+            If TypeOf ex.Response Is Net.HttpWebResponse AndAlso CType(ex.Response, Net.HttpWebResponse).StatusCode = Net.HttpStatusCode.Forbidden Then
                 Return "-2"
             End If
             Return "-1"
@@ -797,12 +798,13 @@ Module Definitions
                     stringreader.Close()
                 End If
             End If
+            pageResponse.Close()
             Return ResultSourcePage
         Catch ex As System.Net.WebException
             ' On 403 the error page body is returned, decoded as code page 1256. Every other
             ' WebException returns Nothing, unlike the "-1" or "-2" from GetSKPageUzip. Non-web
             ' exceptions propagate.
-            If ex.Message = "The remote server returned an error: (403) Forbidden." Then
+            If TypeOf ex.Response Is Net.HttpWebResponse AndAlso CType(ex.Response, Net.HttpWebResponse).StatusCode = Net.HttpStatusCode.Forbidden Then
                 Dim ResultSourcePage As String = ""
                 If ex.Response.Headers("Content-Encoding") = "gzip" Then
                     Try
