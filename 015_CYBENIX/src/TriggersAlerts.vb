@@ -68,7 +68,11 @@ Public Class TriggersAlerts
             If IsClosed Then Exit Sub
             If Me.IsDisposed Then Exit Sub
             Try
-                lblname1.Text = ""
+                If Me.InvokeRequired Then
+                    Me.Invoke(New MethodInvoker(Sub() lblname1.Text = ""))
+                Else
+                    lblname1.Text = ""
+                End If
                 Dim uidd = Trim(uid)
                 If Master.UserActive.ContainsKey(Trim(uidd)) Then
                     Master.UserActive(uidd) += 1
@@ -734,7 +738,7 @@ Public Class TriggersAlerts
     Private Sub BtnSubmit_Click(sender As Object, e As EventArgs) Handles BtnSubmit.Click
 
         ' Format URL for Trigger
-        userId = Trim(txtUName.Text)
+        userId = Uri.EscapeDataString(Trim(txtUName.Text))
         If RBOrder.Checked Then
             triggerType = "ORDR"
 
@@ -788,7 +792,7 @@ Public Class TriggersAlerts
         quantity = ModAll.StripCommas(txtQty.Text)
 
         If Not RBMktVal.Checked Then
-            limitAmount = txtprice.Text
+            limitAmount = Uri.EscapeDataString(txtprice.Text)
         Else
             ' A market-value order sends a limit of "0".
             limitAmount = "0"
@@ -801,7 +805,7 @@ Public Class TriggersAlerts
             expiration = "1"
         End If
 
-        UserEmail = txtEmail.Text
+        UserEmail = Uri.EscapeDataString(txtEmail.Text)
 
         ' The custodian ID comes from column 1 of the selected row. It is empty when the combo is
         ' disabled or has no rows.
