@@ -62,7 +62,7 @@ Partial Public Class WatchList2
             ' cleared, so the grid stays empty.
             If resp.Length < 120 Then Exit Sub
             ' A bare ampersand is not valid XML and would make ReadXml throw.
-            resp = resp.Replace("&", "and")
+            resp = System.Text.RegularExpressions.Regex.Replace(resp, "&(?!(amp|lt|gt|quot|apos|#[0-9]+|#x[0-9a-fA-F]+);)", "and")
 
             read = resp
             If IsNothing(read) Then
