@@ -1787,9 +1787,11 @@ Module Master
         Dim myTimer As New Threading.Timer(myTimerCallback, myTimerState, 5000, 7000)
 
         myTimerState.TimerReference = myTimer
+        MasterTimer = myTimer
 
 
     End Sub
+    Private MasterTimer As Threading.Timer
     Sub TimerTask(ByVal StateObj As Object)
 
         Dim thrd As Thread
