@@ -47,6 +47,7 @@ Public Class frmConnectionManager
     Private hashinQIDC As New Hashtable
     Private TimerDelegateRALMETEC As New System.Threading.TimerCallback(AddressOf TimerTaskRALMETEC)
     Private TimerItemidc As System.Threading.Timer
+    Private TimerItemStream As System.Threading.Timer
     Private ralmetecInitiated As Boolean = False
     Public RALMETECConnected1 As Boolean = False
     Public NeedRALMETECToConnect As Boolean = False
@@ -815,10 +816,16 @@ Public Class frmConnectionManager
             For i As Integer = 0 To quDisRALMETEC.Count - 1
                 If quDisRALMETEC.Count = 0 Then Exit Sub
                 If DateDiff(DateInterval.Second, lasttimeRALMETEC, Now) > 20 Then
-                    Dim obj As RALMETEC2 = quDisRALMETEC.Dequeue
+                    Dim obj As RALMETEC2
+                    SyncLock quDisRALMETEC
+                        If quDisRALMETEC.Count = 0 Then Exit Sub
+                        obj = quDisRALMETEC.Dequeue
+                    End SyncLock
                     Try
                         obj.CloseWinsock()
-                        hashinQIDC.Remove(obj.MKT)
+                        SyncLock quDisRALMETEC
+                            hashinQIDC.Remove(obj.MKT)
+                        End SyncLock
 
                     Catch ex As Exception
 
@@ -857,11 +864,13 @@ Public Class frmConnectionManager
         Try
             Console.WriteLine("Q : " & sender.MKT)
 
-            If Not hashinQIDC.ContainsKey(sender.MKT) Then
-                hashinQIDC.Add(sender.MKT, 1)
+            SyncLock quDisRALMETEC
+                If Not hashinQIDC.ContainsKey(sender.MKT) Then
+                    hashinQIDC.Add(sender.MKT, 1)
 
-                quDisRALMETEC.Enqueue(sender)
-            End If
+                    quDisRALMETEC.Enqueue(sender)
+                End If
+            End SyncLock
 
             RaiseEvent IDConnStatus(False)
 
@@ -899,6 +908,7 @@ Public Class frmConnectionManager
         Dim TimerDelegate As New System.Threading.TimerCallback(AddressOf TimerTask)
         Dim TimerItem As New System.Threading.Timer(TimerDelegate, StateObj, 5000, 5000)
         StateObj.TimerReference = TimerItem
+        TimerItemStream = TimerItem
     End Sub
     Public Sub RunTimerRALMETEC()
         If ralmetecInitiated Then Exit Sub
@@ -1460,7 +1470,7 @@ Public Class frmConnectionManager
                                 Dim sc As SocketTCP = objsoket2
                                 Try
 
-                                    Authnticated(sc, True)
+                                    AuthnticatedRefresh(sc, True)
                                 Catch ex As Exception
 
                                 End Try
@@ -1580,7 +1590,7 @@ Public Class frmConnectionManager
 
             If Not IsMktConected(sym1.ToString) Then
 
-                Dim gh = InStr(flySym, CStr(sym1), CompareMethod.Text)
+                Dim gh = InStr(" " & flySym, " " & CStr(sym1) & " , ", CompareMethod.Text)
 
                 If gh <= 0 Then
                     flySym += (sym1.ToString & " , ")
