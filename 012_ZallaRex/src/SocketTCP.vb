@@ -137,6 +137,7 @@ Public Class SocketTCP
                                 Exit Sub
                             End If
                         End If
+                    End If
                         Dim intLength As Integer
                         Dim intPosition As Integer
                         Dim strOne As String
@@ -152,7 +153,6 @@ Public Class SocketTCP
                                 ProcessMessage2(strMessage, MKT)
                             End If
                         Next
-                    End If
                     Try
                         Static oldTimeSet As Boolean
                         If Not oldTimeSet Then
@@ -309,7 +309,13 @@ Public Class SocketTCP
     End Sub
     Async Function TimerTask(ByVal StateObj As Object) As Task
         If closedFormally Then Exit Function
-        SendData("<HeartBeat></HeartBeat>" & vbCrLf)
+        ' The timer fires on a thread-pool thread, so the write is passed to the control's thread
+        ' when it has one.
+        If InvokeRequired Then
+            BeginInvoke(New Action(Sub() SendData("<HeartBeat></HeartBeat>" & vbCrLf)))
+        Else
+            SendData("<HeartBeat></HeartBeat>" & vbCrLf)
+        End If
         Try
             If quDis2.Count > 0 Then
                 Dim Tcps As Tcp = quDis2.Dequeue
@@ -363,6 +369,7 @@ Public Class SocketTCP
         Recived = False
         Try
             If socketModel.State = ConnectionState.Closed Then
+                WinsockMessageQ = ""
                 Tcp1.Connect(New TcpSession(New Dart.Sockets.IPEndPoint(RemoteHost, RemotePort)))
                 Task.Run(Sub()
                              connectWriteRead(Nothing)
