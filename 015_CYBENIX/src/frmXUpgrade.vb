@@ -18,10 +18,8 @@ Public Class frmXUpgrade
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         Try
-            ' Before the first tick, _Downloader is Nothing and this throws. The Catch then skips
-            ' closing the other forms, and only this form closes.
-            _Downloader.KilDownload()
-            For Each Form As Form In Application.OpenForms
+            If _Downloader IsNot Nothing Then _Downloader.KilDownload()
+            For Each Form As Form In Application.OpenForms.Cast(Of Form).ToArray
                 Form.Close()
             Next
 
