@@ -43,7 +43,7 @@ Namespace CYBENIX
                                                             parts = serverVersion.Split(";"c)
                                                             setupFile = Trim(parts(1))
                                                             serverVersion = Trim(parts(0))
-                                                            If Val(currentVersion.Replace(".", "")) < Val(serverVersion.Replace(".", "")) Then
+                                                            If EvsaTra.Checker.CompareVersions(currentVersion, serverVersion) < 0 Then
                                                                 isNewVersion = True
                                                                 UpgradeFileURL = My.Settings.UpdateServer & Trim(setupFile)
                                                             End If
@@ -64,7 +64,7 @@ Namespace CYBENIX
                                                             parts = serverVersion.Split(";"c)
                                                             setupFile = Trim(parts(1))
                                                             serverVersion = Trim(parts(0))
-                                                            If Val(currentVersion.Replace(".", "")) < Val(serverVersion.Replace(".", "")) Then
+                                                            If EvsaTra.Checker.CompareVersions(currentVersion, serverVersion) < 0 Then
                                                                 isNewVersion = True
                                                                 UpgradeFileURL = My.Settings.UpdateServer & Trim(setupFile)
                                                             End If
@@ -72,7 +72,7 @@ Namespace CYBENIX
                                                         End Try
                                                     End If
                                                     If isNewVersion Then
-                                                        If Val(Application.ProductVersion.Replace(".", "")) < Val(serverVersion.Replace(".", "").Trim()) Then
+                                                        If EvsaTra.Checker.CompareVersions(Application.ProductVersion, serverVersion.Trim()) < 0 Then
                                                             Master.LatestAppVersionLink = My.Settings.UpdateServer & Trim(setupFile).Replace(vbCrLf, "")
                                                             Master.ShowDesktopAlert("New Update Available!", "A new version of the application is available " & Trim(setupFile).Replace(vbCrLf, "") & " click here to start downloading", "UpdateAvailable")
                                                             ShowUpdateNotification("A new version of the application is available click here to start downloading!", My.Settings.UpdateServer & Trim(setupFile).Replace(vbCrLf, ""))
