@@ -130,8 +130,8 @@ Partial Public Class WatchList2
                 ' settings are stored before the grid column is changed.
                 CboHide.Items.Add(CboShow.Text)
                 ' FOREX and *FX* markets keep their column settings in SetClassMkt, and the others
-                ' in SetClass. The asterisks are compared literally, not as a pattern.
-                If MarketName <> "FOREX" And MarketName <> "*FX*" Then
+                ' in SetClass. *FX* is a Like pattern: any name containing FX.
+                If MarketName <> "FOREX" And Not MarketName Like "*FX*" Then
                     SetClass.SetHidden(GetItemIndex(CboShow.Text), False)
                 Else
                     SetClassMkt.SetHidden(GetItemIndex(CboShow.Text), False)
@@ -154,7 +154,7 @@ Partial Public Class WatchList2
 
             ElseIf WlLang = 1 Then 'Arabic watchlist hide/show columns
                 CboHide.Items.Add(CboShow.Text)
-                If MarketName <> "FOREX" And MarketName <> "*FX*" Then
+                If MarketName <> "FOREX" And Not MarketName Like "*FX*" Then
                     SetClass.SetHidden(GetItemIndexArabic(CboShow.Text), False)
                 Else
                     SetClassMkt.SetHidden(GetItemIndexArabic(CboShow.Text), False)
@@ -299,7 +299,7 @@ Partial Public Class WatchList2
             If CboHide.Text = "" Then Exit Sub
             If WlLang = 0 Then
                 CboShow.Items.Add(CboHide.Text)
-                If MarketName <> "FOREX" And MarketName <> "*FX*" Then
+                If MarketName <> "FOREX" And Not MarketName Like "*FX*" Then
                     SetClass.SetHidden(GetItemIndex(CboHide.Text), True)
                 Else
                     SetClassMkt.SetHidden(GetItemIndex(CboHide.Text), True)
@@ -311,7 +311,7 @@ Partial Public Class WatchList2
                 If CboShow.Items.Count <> 0 Then CboShow.Text = CboShow.Items(0).ToString
             ElseIf WlLang = 1 Then 'Arabic watchlist hide/show columns
                 CboShow.Items.Add(CboHide.Text)
-                If MarketName <> "FOREX" And MarketName <> "*FX*" Then
+                If MarketName <> "FOREX" And Not MarketName Like "*FX*" Then
                     SetClass.SetHidden(GetItemIndexArabic(CboHide.Text), False)
                 Else
                     SetClassMkt.SetHidden(GetItemIndexArabic(CboHide.Text), False)
