@@ -407,10 +407,9 @@ Partial Public Class WatchList2
         ' hidden are forced hidden and listed in CboShow. Visible ones are listed in CboHide.
         ' Columns captioned "TickerID" or "رمز" are never offered in either list.
         For i As Integer = 0 To 18
-            ' The comparison uses <> and not Like, so "*FX*" matches only that exact market name,
-            ' asterisks included. Option Compare Text makes both names match regardless of letter
-            ' case.
-            If MarketName <> "FOREX" And MarketName <> "*FX*" Then
+            ' "*FX*" is matched with Like, so any market name containing FX counts. Option Compare
+            ' Text makes both names match regardless of letter case.
+            If MarketName <> "FOREX" And Not MarketName Like "*FX*" Then
                 If Me.SetClass.Gethidden(i) = True Then
                     'Checking that ID is not insered in Show box
                     If Me.WlGrid.DisplayLayout.Bands(0).Columns(i).Header.Caption <> "TickerID" And Me.WlGrid.DisplayLayout.Bands(0).Columns(i).Header.Caption <> "رمز" Then
