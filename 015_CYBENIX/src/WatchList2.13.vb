@@ -48,13 +48,13 @@ Partial Public Class WatchList2
                     Case "Low"
                         CboHide.Items(ctr) = "الأقل"
                     Case "Bid"
-                        CboHide.Items(ctr) = "العرض"
-                    Case "Bid Vol"
-                        CboHide.Items(ctr) = "حجم العرض"
-                    Case "Ask"
                         CboHide.Items(ctr) = "الطلب"
-                    Case "Ask Vol"
+                    Case "Bid Vol"
                         CboHide.Items(ctr) = "حجم الطلب"
+                    Case "Ask"
+                        CboHide.Items(ctr) = "العرض"
+                    Case "Ask Vol"
+                        CboHide.Items(ctr) = "حجم العرض"
                     Case "Last"
                         CboHide.Items(ctr) = "السعر"
                     Case "Trades"
@@ -276,7 +276,7 @@ Partial Public Class WatchList2
                     Next
                     If Not VariableFoundInColumn Then
                         ' changes Set class Mkt
-                        If MarketName <> "FOREX" And MarketName <> "*FX*" Then
+                        If MarketName <> "FOREX" And Not MarketName Like "*FX*" Then
                             SetClass.SetEmpty(col_ctr, True)
                         Else
                             SetClassMkt.SetEmpty(col_ctr, True)
@@ -356,7 +356,7 @@ Partial Public Class WatchList2
         ' Only columns whose empty flag is set are unhidden, and the flag is cleared so a later
         ' hide pass starts fresh.
         For col_ctr = 0 To 18
-            If MarketName <> "FOREX" And MarketName <> "*FX*" Then
+            If MarketName <> "FOREX" And Not MarketName Like "*FX*" Then
                 ' changes Set class Mkt
 
                 If SetClass.GetEmpty(col_ctr) = True Then
