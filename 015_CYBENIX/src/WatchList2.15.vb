@@ -59,7 +59,10 @@ Partial Public Class WatchList2
                 ' StartupPath\img\<MktSym>.png.
                 For ix = 0 To Master.objAllTicker.Tables("Indices").Rows.Count - 1
                     Dim iii As String = Master.objAllTicker.Tables("Indices").Rows(ix).Item("MktSym").ToString
-                    WlGrid.Rows(ix).Cells(39).Appearance.Image = (System.Drawing.Bitmap.FromFile(Application.StartupPath & "\img\" & iii & ".png"))
+                    Try
+                        WlGrid.Rows(ix).Cells(39).Appearance.Image = LineWatchlist.LoadIcon(Application.StartupPath & "\img\" & iii & ".png")
+                    Catch ex As Exception
+                    End Try
                 Next
                 FormatIndicesWatchlist()
                 Exit Sub
@@ -189,13 +192,14 @@ Partial Public Class WatchList2
             For ix = 0 To Master.objAllTicker.Tables("Indices").Rows.Count - 1
                 Try
                     Dim iii As String = Master.objAllTicker.Tables("Indices").Rows(ix).Item("MktSym").ToString
-                    WlGrid.Rows(ix).Cells(39).Appearance.Image = (System.Drawing.Bitmap.FromFile(Application.StartupPath & "\img\" & iii & ".png"))
+                    WlGrid.Rows(ix).Cells(39).Appearance.Image = LineWatchlist.LoadIcon(Application.StartupPath & "\img\" & iii & ".png")
                 Catch ex As Exception
 
                 End Try
             Next
         Catch ex As Exception
-
+            WlGrid.DataSource = WLDT
+            MessageBox.Show(ex.Message)
         Finally
             ' Formatting runs even when building the table fails partway through.
             FormatIndicesWatchlist()
@@ -232,6 +236,7 @@ Partial Public Class WatchList2
             Next
             iRow = 0
             For Each Row As UltraGridRow In WlGrid.Rows
+                Try
                 ' When docked, the row tooltip shows the description column.
                 If WatchlistDocked Then Row.ToolTipText = Row.Cells(3).Value
                 WlGrid.Rows(iRow).Cells(2).Appearance.ImageHAlign = HAlign.Right
@@ -239,9 +244,9 @@ Partial Public Class WatchList2
                 ' way, such as "0.00", matches no branch and keeps the previous image.
                 If (WlGrid.Rows(iRow).Cells(16).Value = " ") Or IsNothing(WlGrid.Rows(iRow).Cells(16).Value) Or WlGrid.Rows(iRow).Cells(16).Value = "0" Then
                     WlGrid.Rows(iRow).Cells(2).Appearance.Image = ImageEqual
-                ElseIf Val(WlGrid.Rows(iRow).Cells(16).Value < 0) <> 0 Then
+                ElseIf Val(WlGrid.Rows(iRow).Cells(16).Value) < 0 Then
                     WlGrid.Rows(iRow).Cells(2).Appearance.Image = ImageDown
-                ElseIf Val(WlGrid.Rows(iRow).Cells(16).Value > 0) <> 0 Then
+                ElseIf Val(WlGrid.Rows(iRow).Cells(16).Value) > 0 Then
                     WlGrid.Rows(iRow).Cells(2).Appearance.Image = ImageUp
                 End If
                 WlGrid.Rows(iRow).Cells(0).Appearance.FontData.Bold = DefaultableBoolean.True
@@ -277,6 +282,8 @@ Partial Public Class WatchList2
                     WlGrid.Rows(iRow).Cells(13).Appearance.ForeColor = Color.Blue
                     WlGrid.Rows(iRow).Cells(13).Appearance.FontData.Bold = 1
                 End If
+                Catch ex As Exception
+                End Try
                 iRow += 1
             Next
             ' TickerID sits within the visible range, so it is hidden separately.
