@@ -40,9 +40,9 @@ Partial Public Class WatchList2
                 ' All three tests run because Or does not short-circuit.
                 If WlGrid.Rows(iLoop).Cells(16).Value = " " Or IsNothing(WlGrid.Rows(iLoop).Cells(16).Value) Or WlGrid.Rows(iLoop).Cells(16).Value = "0" Then
                     WlGrid.Rows(iLoop).Cells(2).Appearance.Image = ImageEqual
-                ElseIf Val(WlGrid.Rows(iLoop).Cells(16).Value < 0) <> 0 Then
+                ElseIf Val(WlGrid.Rows(iLoop).Cells(16).Value) < 0 Then
                     WlGrid.Rows(iLoop).Cells(2).Appearance.Image = ImageDown
-                ElseIf Val(WlGrid.Rows(iLoop).Cells(16).Value > 0) <> 0 Then
+                ElseIf Val(WlGrid.Rows(iLoop).Cells(16).Value) > 0 Then
                     WlGrid.Rows(iLoop).Cells(2).Appearance.Image = ImageUp
                 End If
 
@@ -50,12 +50,13 @@ Partial Public Class WatchList2
 
 
                 ' The sign checks below run after this block and set the final colour of cells 13
-                ' and 16. The lasting effect of this comparison is the no-change colour on cell 11
-                ' in the Else branch.
+                ' and 16. The lasting effect of this comparison is the colour of cell 11.
                 If Val(WlGrid.Rows(iLoop).Cells(11).Value) < Val(WlGrid.Rows(iLoop).Cells(4).Value) Then
+                    WlGrid.Rows(iLoop).Cells(11).Appearance.ForeColor = Master.WLtemplateDefault.PBlinkingDownForeColor
                     WlGrid.Rows(iLoop).Cells(13).Appearance.ForeColor = Master.WLtemplateDefault.PBlinkingDownForeColor
                     WlGrid.Rows(iLoop).Cells(16).Appearance.ForeColor = Master.WLtemplateDefault.PBlinkingDownForeColor
                 ElseIf Val(WlGrid.Rows(iLoop).Cells(11).Value) > Val(WlGrid.Rows(iLoop).Cells(4).Value) Then
+                    WlGrid.Rows(iLoop).Cells(11).Appearance.ForeColor = Master.WLtemplateDefault.PBlinkingUpForeColor
                     WlGrid.Rows(iLoop).Cells(13).Appearance.ForeColor = Master.WLtemplateDefault.PBlinkingUpForeColor
                     WlGrid.Rows(iLoop).Cells(16).Appearance.ForeColor = Master.WLtemplateDefault.PBlinkingUpForeColor
                 Else
