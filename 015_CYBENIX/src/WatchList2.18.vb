@@ -333,9 +333,9 @@ Partial Public Class WatchList2
             Dim b As New ArrayList
             Dim c As New ArrayList
             ' The Binary compare makes this test case-sensitive, overriding Option Compare Text.
-            ' It is a substring search, so a name that appears anywhere in MyWebSymbols counts as
-            ' already present and is not added.
-            If InStr(Master.MyWebSymbols, Trim(Cticker.SymbolName), CompareMethod.Binary) = 0 Then
+            ' The whole name is searched, bare or as NAME@MARKET, so only a name listed in
+            ' MyWebSymbols counts as already present and is not added.
+            If InStr("," & Master.MyWebSymbols & ",", "," & Trim(Cticker.SymbolName) & ",", CompareMethod.Binary) = 0 And InStr("," & Master.MyWebSymbols, "," & Trim(Cticker.SymbolName) & "@", CompareMethod.Binary) = 0 Then
                 b.Add(Cticker.SymbolName)
                 ' The second list is passed empty.
                 AddSymbols(b, c)
