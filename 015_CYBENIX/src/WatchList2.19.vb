@@ -22,7 +22,7 @@ Partial Public Class WatchList2
         Else
             clr = Color.White
         End If
-        sender.DisplayLayout.Override.SelectedRowAppearance = sender.DisplayLayout.Override.HotTrackHeaderAppearance
+        sender.DisplayLayout.Override.SelectedRowAppearance = sender.DisplayLayout.Override.HotTrackHeaderAppearance.Clone()
         sender.DisplayLayout.Override.SelectedRowAppearance.ForeColor = Color.Black
         sender.DisplayLayout.Override.SelectedRowAppearance.BackColor = clr
         sender.DisplayLayout.Override.SelectedRowAppearance.BackColor2 = clr
@@ -266,6 +266,7 @@ Partial Public Class WatchList2
         Dim frm As New dlgColumnCh
         frm.colCh.SourceGrid = WlGrid
         frm.ShowDialog()
+        frm.Dispose()
         BroadCastFrontRequiest()
     End Sub
 
