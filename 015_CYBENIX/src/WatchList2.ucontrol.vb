@@ -84,9 +84,9 @@ Partial Public Class WatchList2
                     ' its sign picks the down or up arrow.
                     If WlGrid.Rows(cnt).Cells(16).Value = " " Or IsNothing(WlGrid.Rows(cnt).Cells(16).Value) Or WlGrid.Rows(cnt).Cells(16).Value = "0" Then
                         WlGrid.Rows(cnt).Cells(2).Appearance.Image = ImageEqual
-                    ElseIf Val(WlGrid.Rows(cnt).Cells(16).Value < 0) <> 0 Then
+                    ElseIf Val(WlGrid.Rows(cnt).Cells(16).Value) < 0 Then
                         WlGrid.Rows(cnt).Cells(2).Appearance.Image = ImageDown
-                    ElseIf Val(WlGrid.Rows(cnt).Cells(16).Value > 0) <> 0 Then
+                    ElseIf Val(WlGrid.Rows(cnt).Cells(16).Value) > 0 Then
                         WlGrid.Rows(cnt).Cells(2).Appearance.Image = ImageUp
                     End If
 
@@ -134,10 +134,10 @@ Partial Public Class WatchList2
                         WlGrid.Rows(cnt).Cells(13).Appearance.ForeColor = WLtemplateDefault.PRowNoChangeForeColor
                         WlGrid.Rows(cnt).Cells(13).Appearance.FontData.Bold = Infragistics.Win.DefaultableBoolean.True
                     End If
-                    cnt += 1
 
                 Catch ex As Exception
                 End Try
+                cnt += 1
             Next
 
             ' This method never unhides a row, so rows hidden while docked stay hidden after
@@ -176,17 +176,13 @@ Partial Public Class WatchList2
         Private Sub CmdAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmdAdd.Click
             Try
 
-                If InStr(MyWebSymbols, Trim(CboTickers.Text), CompareMethod.Text) > 0 Then Exit Sub
+                If InStr("," & MyWebSymbols & ",", "," & Trim(CboTickers.Text) & ",", CompareMethod.Text) > 0 Or InStr("," & MyWebSymbols, "," & Trim(CboTickers.Text) & "@", CompareMethod.Text) > 0 Then Exit Sub
                 Dim C1 As New ArrayList
                 Dim C2 As New ArrayList
                 ' C2 stays empty, so this call only adds and never removes.
                 C1.Add(CboTickers.Text)
                 MyWebSymbols &= "," & CboTickers.Text
-                Dim EditedForm As FrmNewWatchlist = frm.ActiveMdiChild
-
-                ' Both the active child window and the main window's list are given the symbol.
-                ' Each call also fans out to every "WL" window through AddSymbols2.
-                EditedForm.WatchList1.AddSymbols(C1, C2)
+                ' AddSymbols gives the symbol to the main window's list and to every "WL" window.
                 frm.WatchList1.AddSymbols(C1, C2)
                 frm.AddToWeb(C1)
 
