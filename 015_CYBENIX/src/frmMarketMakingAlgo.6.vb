@@ -122,6 +122,7 @@ Partial Public Class frmMarketMakingAlgo
         RemoveHandler IgroupMM.MarketDepthEvent, AddressOf Master.frm.WatchList1_MarketDepthEvent
         RemoveHandler IgroupMM.PreTradesEvent, AddressOf Master.frm.WatchList1_PreTradesEvent
         RemoveHandler Master.ReflictTemplateToTabs, AddressOf IgroupMM.ReflictTemplateView
+        RemoveHandler Master.ReflictTemplateToTabs, AddressOf Me.FixIgroupTemplate
         IgroupMM.StopTimerObject()
 
         RemoveHandler Master.StartUpdateManageOrder, AddressOf IgroupMM.StartUpdate
