@@ -139,10 +139,10 @@ Public Class frmMarketTrades2
                     HTbl(Trim(Rw.symbol)) = Val(StripCommas(Rw.mVolume))
 
                     rowSeq += 2
-                    ' Past 200 rows, one row at grid index 100 is deleted per added trade, keeping
+                    ' Past 200 rows, the oldest row at the bottom is deleted per added trade, keeping
                     ' the list near 200; False stops the grid asking for confirmation.
                     If ds.MkP.Rows.Count > 200 Then
-                        iGrid1.Rows(100).Delete(False)
+                        iGrid1.Rows(iGrid1.Rows.Count - 1).Delete(False)
                     End If
                     iGrid1.DisplayLayout.Bands(0).Columns("seq").SortIndicator = SortIndicator.Descending
                     ds.MkP.DefaultView.Sort = "seq"
