@@ -200,7 +200,7 @@ Partial Public Class frmMarketTrades
                             ' Past 200 rows, one row is removed for each row added, so the grid
                             ' stays near 200 rows.
                             If ds.MkP.Rows.Count > 200 Then
-                                Igrid1.Rows(100).Delete(False)
+                                Igrid1.Rows(Igrid1.Rows.Count - 1).Delete(False)
                             End If
                             If Igrid1.ActiveRow IsNot Nothing Then
                                 Igrid1.ActiveRow.Activated = False
