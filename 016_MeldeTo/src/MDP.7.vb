@@ -19,7 +19,7 @@ Partial Public Class MDP
             working = False
             Exit Sub
         End If
-        UltraLabel1.Appearance.BackColor = Color.Orange
+        UltraLabel1.BeginInvoke(New Action(Sub() UltraLabel1.Appearance.BackColor = Color.Orange))
         Dim url As String = Definitions.ServerPath & "/api/marketdepthapi.php?tickerId=" & tickerId & "&type=csv&byOrder=" & GrpByOpt
         Dim response As String = Definitions.GetSKPage(url, False, "", 0, "", "", "", 10000)
         If response = "-2" Then
@@ -44,6 +44,7 @@ Partial Public Class MDP
                         End If
                         strMsg = strMsg & "<DepthData col1=""" & fields(1) & """ col2=""" & fields(2) & """ col3=""" & fields(3) & """/>" & vbCrLf
                     Next
+                    If Not sellStarted Then strMsg &= "</Buy>" & vbCrLf & "<Sell>" & vbCrLf
                 End If
                 strMsg &= "</Sell>" & vbCrLf
                 strMsg &= "</MarketDepthMessage>"
@@ -64,6 +65,7 @@ Partial Public Class MDP
                         End If
                         strMsg = strMsg & "<DepthData col1=""" & fields(1) & """ col2=""" & fields(2) & """ col3=""" & """/>" & vbCrLf
                     Next
+                    If Not sellStarted Then strMsg &= "</Buy>" & vbCrLf & "<Sell>" & vbCrLf
                 End If
                 strMsg &= "</Sell>" & vbCrLf
                 strMsg &= "</MarketDepthMessage>"
