@@ -297,9 +297,9 @@ Partial Module Master
             End If
             Return lsResponse
         Catch ex As WebException
-            ' The 403 case is recognised only by this exact English message text. A framework that
-            ' words the message differently falls through to "-1".
-            If ex.Message = "The remote server returned an error: (403) Forbidden." Then
+            ' The 403 case is recognised by the response's status code; other errors fall through
+            ' to "-1".
+            If TryCast(ex.Response, HttpWebResponse)?.StatusCode = HttpStatusCode.Forbidden Then
                 Return "-2"
             End If
             Return "-1"
@@ -367,7 +367,7 @@ Partial Module Master
             End If
             Return lsResponse
         Catch ex As WebException
-            If ex.Message = "The remote server returned an error: (403) Forbidden." Then
+            If TryCast(ex.Response, HttpWebResponse)?.StatusCode = HttpStatusCode.Forbidden Then
                 Return "-2"
             End If
             Return "-1"
@@ -431,7 +431,7 @@ Partial Module Master
             End If
             Return lsResponse
         Catch ex As Exception
-            If ex.Message = "The remote server returned an error: (403) Forbidden." Then
+            If TryCast(TryCast(ex, WebException)?.Response, HttpWebResponse)?.StatusCode = HttpStatusCode.Forbidden Then
                 If lsError = "Error:Invalid Session" Then Relogin()
                 Return lsError
             End If
