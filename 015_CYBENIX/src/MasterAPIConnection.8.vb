@@ -379,9 +379,9 @@ Partial Public Class MasterAPIConnection
             Logger("MasterAPIConn. GetSKPageforOrders ,  TimeStamp=" & Master.TimeStamp, Now, "Error In Manage Order Caller  :" & ex.ToString)
             CallingForManageOrder = False
             Console.WriteLine(ex.ToString)
-            ' Only an exact match on this message text returns "-2". Every other error, including
-            ' other HTTP statuses, returns "-1".
-            If ex.Message = "The remote server returned an error: (403) Forbidden." Then
+            ' Only a 403 status returns "-2". Every other error, including other HTTP statuses,
+            ' returns "-1".
+            If TryCast(TryCast(ex, WebException)?.Response, HttpWebResponse)?.StatusCode = HttpStatusCode.Forbidden Then
 
                 Return "-2"
             Else
