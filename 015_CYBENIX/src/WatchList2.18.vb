@@ -41,16 +41,18 @@ Partial Public Class WatchList2
 
     ''' <summary>
     ''' True routes WatchlistData events to ExtraWL and stops watchlistMsg; False does the reverse.
-    ''' Each handler is removed before the other is added. A second call with the same flag adds the
-    ''' same handler again, so it would then run once per call.
+    ''' Both handlers are removed before one is added, so a second call with the same flag leaves it
+    ''' attached once.
     ''' </summary>
     Public Sub watchlistMode(ByVal flage As Boolean)
         Try
             If flage = True Then
                 RemoveHandler Master.objfrmConnectionManager.watchlistMsg, AddressOf WatchlistMsgHnadler
+                RemoveHandler Master.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
                 AddHandler Master.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
             Else
                 RemoveHandler Master.objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
+                RemoveHandler Master.objfrmConnectionManager.watchlistMsg, AddressOf WatchlistMsgHnadler
                 AddHandler Master.objfrmConnectionManager.watchlistMsg, AddressOf WatchlistMsgHnadler
             End If
         Catch ex As Exception
@@ -104,7 +106,7 @@ Partial Public Class WatchList2
                 ' An entry is undone once it is older than 0.75 seconds. For example, an entry
                 ' stamped 100.20 is undone on the first tick at or after 100.96. The first entry
                 ' that is still too young ends the pass, because every later entry is younger.
-                If DateAndTime.Timer - b > 0.75 Then
+                If (DateAndTime.Timer - b + 86400) Mod 86400 > 0.75 Then
                     Q.Dequeue()
 
                     If Col = WatchList2.Columns.change Then
@@ -182,7 +184,7 @@ Partial Public Class WatchList2
             a = InStr(1, st, ",")
             Dim RowIndex As Integer = Strings.Left(st, a - 1)
             Dim ColIndex As Integer = Mid(st, a + 1)
-            If DateAndTime.Timer - b > 0.75 Then
+            If (DateAndTime.Timer - b + 86400) Mod 86400 > 0.75 Then
                 Q.Dequeue()
                 If ColIndex = WatchList2.Columns.change Then
                     If WlGrid.Rows(RowIndex).Cells(WatchList2.Columns.change).Value.ToString.Replace(",", "") > (WlGrid.Rows(RowIndex).Cells(WatchList2.Columns.high).Value).ToString.Replace(",", "") Then
@@ -271,17 +273,17 @@ Partial Public Class WatchList2
     End Sub
 
     Private Sub CompanyProfileToolStripMenuItem_Click(sender As System.Object, e As EventArgs) Handles CompanyProfileToolStripMenuItem.Click
-        ' The form is shown before MKT and the title suffix are set. If looking up the market
-        ' fails, the form stays open with its base title.
+        ' The position and size are set before the form is shown, MKT and the title suffix after.
+        ' If looking up the market fails, the form stays open with its base title.
         Dim frmCompanyProfile1 = New frmCompanyProfile
         frmCompanyProfile1.Sym = Cticker.SymbolAlias
         frmCompanyProfile1.Tid = Cticker.TickerID
+        frmCompanyProfile1.StartPosition = FormStartPosition.CenterScreen
+        frmCompanyProfile1.Size = New Size(1071, 555)
         frmCompanyProfile1.Show()
         Try
             frmCompanyProfile1.MKT = Master.TidVsMKT(CInt(Cticker.TickerID))
             frmCompanyProfile1.Text &= " " & frmCompanyProfile1.Sym & "@" & frmCompanyProfile1.MKT
-            frmCompanyProfile1.StartPosition = FormStartPosition.CenterScreen
-            frmCompanyProfile1.Size = New Size(1071, 555)
         Catch ex As Exception
 
         End Try
