@@ -87,6 +87,7 @@ Partial Public Class WatchList2
             ' This reads back the SelectedRowsCollection that SelectionDrag passed to DoDragDrop,
             ' so both handlers must use the same data type.
             Dim sourceRows As Infragistics.Win.UltraWinGrid.SelectedRowsCollection = DirectCast(e.Data.GetData(GetType(Infragistics.Win.UltraWinGrid.SelectedRowsCollection)), Infragistics.Win.UltraWinGrid.SelectedRowsCollection)
+            If sourceRows Is Nothing Then Exit Sub
             Dim qr As Infragistics.Win.UltraWinGrid.RowEnumerator = sourceRows.GetEnumerator()
 
             While (qr.MoveNext)
