@@ -192,6 +192,7 @@ Partial Public Class WatchList2
                 With WlGrid.DisplayLayout.Appearance
 
                     Dim imagePath As String = Master.SetFolder & Master.WLtemplateDefault.ImageName
+                    Dim oldImage As System.Drawing.Image = .ImageBackground
                     ' A background is used only when the name without ".jpg" is a known image and
                     ' is not "No Image". If FromFile fails, the previous background stays in
                     ' place.
@@ -200,6 +201,9 @@ Partial Public Class WatchList2
                         .ImageBackgroundStyle = Infragistics.Win.ImageBackgroundStyle.Stretched
                     Else
                         .ImageBackground = Nothing
+                    End If
+                    If oldImage IsNot Nothing AndAlso oldImage IsNot .ImageBackground Then
+                        oldImage.Dispose()
                     End If
 
                 End With
@@ -241,8 +245,11 @@ Partial Public Class WatchList2
                         row.Cells(9).Appearance.Reset()
                         row.Cells(8).Appearance.Reset()
                         row.Cells(10).Appearance.Reset()
-                        row.Cells(14).Appearance.Reset()
-                        row.Cells(15).Appearance.Reset()
+                        Try
+                            row.Cells(14).Appearance.Reset()
+                            row.Cells(15).Appearance.Reset()
+                        Catch ex As Exception
+                        End Try
 
                     Next
 
@@ -283,8 +290,11 @@ Partial Public Class WatchList2
                         Me.WlGrid.Rows(i).Cells(8).Appearance.Reset()
                         Me.WlGrid.Rows(i).Cells(10).Appearance.Reset()
 
-                        Me.WlGrid.Rows(i).Cells(14).Appearance.Reset()
-                        Me.WlGrid.Rows(i).Cells(15).Appearance.Reset()
+                        Try
+                            Me.WlGrid.Rows(i).Cells(14).Appearance.Reset()
+                            Me.WlGrid.Rows(i).Cells(15).Appearance.Reset()
+                        Catch ex As Exception
+                        End Try
                     Next
                 End If
                 Me.WlGrid.DisplayLayout.Bands(0).Columns(1).CellAppearance.FontData.SizeInPoints = Master.WLtemplateDefault.PWLFontSize
