@@ -103,9 +103,9 @@ Partial Public Class WatchList2
                         WlGrid.Rows(I).Cells(13).Appearance.FontData.Bold = DefaultableBoolean.True
                     End If
 
-                    I = I + 1
                 Catch ex As Exception
                 End Try
+                I = I + 1
             Next
         Catch ex As Exception
 
