@@ -571,9 +571,10 @@ Partial Public Class WatchList2
     End Sub
     Public Sub AddSymbolToWatchlist(ByVal Symbol As ArrayList)
         For ind As Integer = 0 To Symbol.Count - 1
-            ' The check is case-sensitive even though the file uses Option Compare Text. Symbols
-            ' already in MyWebSymbols are not appended again.
-            If InStr(MyWebSymbols, Symbol(ind).ToString, CompareMethod.Binary) = 0 Then
+            ' The check is case-sensitive even though the file uses Option Compare Text. It matches
+            ' whole comma-separated entries (the symbol alone or with its market), so only a symbol
+            ' already listed is not appended again.
+            If Not System.Text.RegularExpressions.Regex.IsMatch("," & MyWebSymbols & ",", "," & System.Text.RegularExpressions.Regex.Escape(Symbol(ind).ToString) & "(@[^,]*)?,") Then
                 MyWebSymbols &= "," & Symbol(ind).ToString
             End If
         Next
@@ -586,9 +587,9 @@ Partial Public Class WatchList2
 
         ' The grid is recoloured only after RefreshWl has returned.
         RecolorGrid_Threaded()
-        For ind As Integer = 0 To Symbol.Count - 1
+        If Symbol.Count > 0 Then
             RaiseEvent AddToWatchList(Symbol)
-        Next
+        End If
     End Sub
     Public Sub RemoveSymbolFromWatchlist(ByVal symbol1 As ArrayList)
 
@@ -606,9 +607,10 @@ Partial Public Class WatchList2
                             ' False deletes the row without asking the user.
                             WlGrid.Rows(si).Delete(False)
 
-                            ' The symbol's text in MyWebSymbols is replaced by a space, so the
-                            ' list keeps its other entries and commas.
-                            MyWebSymbols = MyWebSymbols.Replace(symbol, " ")
+                            ' The symbol's entry in MyWebSymbols (alone or with its market) is
+                            ' replaced by a space, so the list keeps its other entries and commas.
+                            Dim padded As String = System.Text.RegularExpressions.Regex.Replace("," & MyWebSymbols & ",", "(?<=,)" & System.Text.RegularExpressions.Regex.Escape(symbol) & "(@[^,]*)?(?=,)", " ")
+                            MyWebSymbols = padded.Substring(1, padded.Length - 2)
 
                             ' MyWebSymbolsHash counts how many lists hold a symbol. Only when the
                             ' last one lets go is the ticker removed from WLTickers, and from then
