@@ -18,14 +18,14 @@ Partial Public Class WatchList2
             Dim ind As Integer
 
             With UpdateVals
-                Try
-                    For ind = 0 To WLDT.Rows.Count - 1
+                For ind = 0 To WLDT.Rows.Count - 1
+                    Try
                         If MyRowObj.TickerID = WLDT.Rows(ind)(17) Then
                             Exit For
                         End If
-                    Next
-                Catch ex As InvalidCastException
-                End Try
+                    Catch ex As InvalidCastException
+                    End Try
+                Next
 
                 ' The loop ends with ind equal to Rows.Count only when no row matched, so updates
                 ' for unknown tickers are dropped.
