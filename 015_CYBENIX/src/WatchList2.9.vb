@@ -221,10 +221,10 @@ Partial Public Class WatchList2
             Select Case cell.Column.Index
 
                 Case 7
-                    ' Selection is toggled, so a second double-click on a selected row deselects
-                    ' it. The window opens only while some row is still selected, and it is filled
-                    ' from the first selected row.
-                    cell.Row.Selected = Not cell.Row.Selected
+                    ' The selection is cleared first, so the double-clicked row is the only selected
+                    ' row and the window is filled from it.
+                    WlGrid.Selected.Rows.Clear()
+                    cell.Row.Selected = True
                     Selected_Row = DirectCast(Element.GetContext(GetType(Infragistics.Win.UltraWinGrid.UltraGridRow)), Infragistics.Win.UltraWinGrid.UltraGridRow)
                     ' Activating the row raises AfterRowActivate while Cticker still holds the
                     ' previous row, so LastSelectedSymbol and LastSelectedTicker are set again
@@ -268,7 +268,8 @@ Partial Public Class WatchList2
                 Case 9
 
 
-                    cell.Row.Selected = Not cell.Row.Selected
+                    WlGrid.Selected.Rows.Clear()
+                    cell.Row.Selected = True
                     Selected_Row = DirectCast(Element.GetContext(GetType(Infragistics.Win.UltraWinGrid.UltraGridRow)), Infragistics.Win.UltraWinGrid.UltraGridRow)
                     Selected_Row.Activated = True
                     If WlGrid.Selected.Rows.Count > 0 Then
