@@ -28,21 +28,20 @@ Partial Public Class WatchList2
             Selected_Row = CType(MyUIElement.GetContext(GetType(UltraGridRow)), UltraGridRow)
             Selected_Row.Activated = True
             'Fix Delete Symbol
-            If WlGrid.Selected.Rows.Count > 0 Then
+            If Selected_Row IsNot Nothing Then
                 ' These fixed cell indexes assume the WLDT column layout built in NewLoading: 0
                 ' alias, 1 full symbol, 7 bid, 9 ask, 11 last, 12 trades, 13 percent, 14 volume,
-                ' 16 change, 17 TickerID. Values come from the first selected row, which may
-                ' differ from the row just clicked.
-                Cticker.SymbolName = WlGrid.Selected.Rows(0).Cells(1).Value
-                Cticker.SymbolAlias = WlGrid.Selected.Rows(0).Cells(0).Value
-                Cticker.TickerID = WlGrid.Selected.Rows(0).Cells(17).Value
-                Cticker.ask = WlGrid.Selected.Rows(0).Cells(9).Value
-                Cticker.bid = WlGrid.Selected.Rows(0).Cells(7).Value
-                Cticker.trades = WlGrid.Selected.Rows(0).Cells(12).Value
-                Cticker.vol = WlGrid.Selected.Rows(0).Cells(14).Value
-                Cticker.last = WlGrid.Selected.Rows(0).Cells(11).Value
-                Cticker.ch = WlGrid.Selected.Rows(0).Cells(16).Value
-                Cticker.per = WlGrid.Selected.Rows(0).Cells(13).Value
+                ' 16 change, 17 TickerID. Values come from the row just clicked.
+                Cticker.SymbolName = Selected_Row.Cells(1).Value
+                Cticker.SymbolAlias = Selected_Row.Cells(0).Value
+                Cticker.TickerID = Selected_Row.Cells(17).Value
+                Cticker.ask = Selected_Row.Cells(9).Value
+                Cticker.bid = Selected_Row.Cells(7).Value
+                Cticker.trades = Selected_Row.Cells(12).Value
+                Cticker.vol = Selected_Row.Cells(14).Value
+                Cticker.last = Selected_Row.Cells(11).Value
+                Cticker.ch = Selected_Row.Cells(16).Value
+                Cticker.per = Selected_Row.Cells(13).Value
                 PublicDiff.LastSelectedSymbol = Cticker.SymbolAlias
                 PublicDiff.LastSelectedTicker = Cticker.TickerID
             End If
@@ -288,6 +287,7 @@ Partial Public Class WatchList2
             Catch ex As Exception
                 'remove last item from table
                 WLDT.Rows.RemoveAt(WLDT.Rows.Count - 1)
+                WLHash.Remove(Trim(loRows(intI)(19).ToString))
 
             End Try
         Next
