@@ -217,7 +217,9 @@ Public Class FrmNewWatchlist
             Dim u() As String = URL3.Split("=")
             Dim SymbolNme As String = SymbolName(i)
 
-            MyWebSymbols = MyWebSymbols.Replace(SymbolNme, "")
+            ' Only the symbol's own entry (alone or with its market) is taken out.
+            Dim padded As String = System.Text.RegularExpressions.Regex.Replace("," & MyWebSymbols & ",", "(?<=,)" & System.Text.RegularExpressions.Regex.Escape(SymbolNme) & "(@[^,]*)?(?=,)", "")
+            MyWebSymbols = padded.Substring(1, padded.Length - 2)
 
             Dim result As Object = GetSKPage(URL3, False, "", 0, "", "", "", 10000, False, False)
         Next
