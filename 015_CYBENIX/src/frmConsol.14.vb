@@ -252,7 +252,7 @@ Partial Public Class frmConsol
             cbSymbols.Enabled = True
 
 
-            cboDays.Text = Format(Today.AddDays(1), "DD-MM-YYYY")
+            cboDays.Text = Format(Today.AddDays(1), "dd-MM-yyyy")
             cmdSubmit.Enabled = True
 
             SwitchToBuy.Enabled = True
