@@ -134,7 +134,7 @@ Public Class sniperConsole
             Catch ex As Exception
                 Dim e1 = ex
             End Try
-            cboDays.Text = Format(Today.AddDays(1), "DD-MM-YYYY")
+            cboDays.Text = Format(Today.AddDays(1), "dd-MM-yyyy")
             SyncLock cbSymbols
                 cbSymbols.DataSource = DtSymbols
                 cbSymbols.DisplayLayout.Bands(0).Columns(0).Hidden = True
@@ -734,7 +734,7 @@ Public Class sniperConsole
                 End If
 
 
-                cboDays.Text = Format(Today.AddDays(1), "DD-MM-YYYY")
+                cboDays.Text = Format(Today.AddDays(1), "dd-MM-yyyy")
                 cbSymbols.Focus()
             End If
             cmdSubmit.Enabled = True
