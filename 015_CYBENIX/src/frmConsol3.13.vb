@@ -198,7 +198,7 @@ Partial Public Class frmConsol3
                 Me.txtmin.Text = ""
                 Me.cbValidity.Text = "Day"
                 Me.cboDays.Visible = False
-                Me.cboDays.Text = Format(Today.AddDays(1), "DD-MM-YYYY")
+                Me.cboDays.Text = Format(Today.AddDays(1), "dd-MM-yyyy")
                 cbSymbols.Enabled = True
                 cmdSubmit.Enabled = True
                 SwitchToBuy.Enabled = True
