@@ -359,7 +359,7 @@ Partial Public Class frmConsol5
             cboDays.Visible = False
             lblTime.Visible = False
             cbSymbols.Enabled = True
-            cboDays.Text = Format(Today.AddDays(1), "DD-MM-YYYY")
+            cboDays.Text = Format(Today.AddDays(1), "dd-MM-yyyy")
 
             cmdSubmit.Enabled = True
 
