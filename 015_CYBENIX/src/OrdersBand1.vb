@@ -168,7 +168,7 @@ Public Class OrdersBand1
         Set(ByVal value As String)
             If value <> _Date Then
                 _Date = value
-                onPropertyChanged(Me, "[Date]")
+                onPropertyChanged(Me, "Date")
             End If
         End Set
     End Property
