@@ -853,7 +853,7 @@ Partial Class Igroup
         Appearance50.BackColor2 = System.Drawing.Color.Transparent
         Appearance50.BackGradientStyle = Infragistics.Win.GradientStyle.BackwardDiagonal
         Appearance50.FontData.BoldAsString = resources.GetString("resource.BoldAsString30")
-        Appearance51.BackColor = System.Drawing.Color.Orange
+        Appearance51.BackColor = System.Drawing.Color.Red
         Appearance51.BackColor2 = System.Drawing.Color.Transparent
         Appearance51.BackGradientStyle = Infragistics.Win.GradientStyle.BackwardDiagonal
         Appearance51.FontData.BoldAsString = resources.GetString("resource.BoldAsString31")
@@ -861,7 +861,7 @@ Partial Class Igroup
         Appearance52.BackColor2 = System.Drawing.Color.Transparent
         Appearance52.BackGradientStyle = Infragistics.Win.GradientStyle.BackwardDiagonal
         Appearance52.FontData.BoldAsString = resources.GetString("resource.BoldAsString32")
-        Appearance53.BackColor = System.Drawing.Color.Red
+        Appearance53.BackColor = System.Drawing.Color.Orange
         Appearance53.BackColor2 = System.Drawing.Color.Transparent
         Appearance53.BackGradientStyle = Infragistics.Win.GradientStyle.BackwardDiagonal
         Appearance53.FontData.BoldAsString = resources.GetString("resource.BoldAsString33")
@@ -877,7 +877,7 @@ Partial Class Igroup
         Appearance56.BackColor2 = System.Drawing.Color.Transparent
         Appearance56.BackGradientStyle = Infragistics.Win.GradientStyle.BackwardDiagonal
         Appearance56.FontData.BoldAsString = resources.GetString("resource.BoldAsString36")
-        Appearance57.BackColor = System.Drawing.Color.Red
+        Appearance57.BackColor = System.Drawing.Color.Purple
         Appearance57.BackColor2 = System.Drawing.Color.Transparent
         Appearance57.BackGradientStyle = Infragistics.Win.GradientStyle.BackwardDiagonal
         Appearance57.FontData.BoldAsString = resources.GetString("resource.BoldAsString37")
@@ -1480,7 +1480,7 @@ Partial Class Igroup
         Appearance140.BackColor2 = System.Drawing.Color.Transparent
         Appearance140.BackGradientStyle = Infragistics.Win.GradientStyle.BackwardDiagonal
         Appearance140.FontData.BoldAsString = resources.GetString("resource.BoldAsString83")
-        Appearance141.BackColor = System.Drawing.Color.Orange
+        Appearance141.BackColor = System.Drawing.Color.Red
         Appearance141.BackColor2 = System.Drawing.Color.Transparent
         Appearance141.BackGradientStyle = Infragistics.Win.GradientStyle.BackwardDiagonal
         Appearance141.FontData.BoldAsString = resources.GetString("resource.BoldAsString84")
@@ -1488,7 +1488,7 @@ Partial Class Igroup
         Appearance142.BackColor2 = System.Drawing.Color.Transparent
         Appearance142.BackGradientStyle = Infragistics.Win.GradientStyle.BackwardDiagonal
         Appearance142.FontData.BoldAsString = resources.GetString("resource.BoldAsString85")
-        Appearance143.BackColor = System.Drawing.Color.Red
+        Appearance143.BackColor = System.Drawing.Color.Orange
         Appearance143.BackColor2 = System.Drawing.Color.Transparent
         Appearance143.BackGradientStyle = Infragistics.Win.GradientStyle.BackwardDiagonal
         Appearance143.FontData.BoldAsString = resources.GetString("resource.BoldAsString86")
@@ -1504,7 +1504,7 @@ Partial Class Igroup
         Appearance146.BackColor2 = System.Drawing.Color.Transparent
         Appearance146.BackGradientStyle = Infragistics.Win.GradientStyle.BackwardDiagonal
         Appearance146.FontData.BoldAsString = resources.GetString("resource.BoldAsString89")
-        Appearance147.BackColor = System.Drawing.Color.Red
+        Appearance147.BackColor = System.Drawing.Color.Purple
         Appearance147.BackColor2 = System.Drawing.Color.Transparent
         Appearance147.BackGradientStyle = Infragistics.Win.GradientStyle.BackwardDiagonal
         Appearance147.FontData.BoldAsString = resources.GetString("resource.BoldAsString90")
