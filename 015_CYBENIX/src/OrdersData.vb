@@ -700,7 +700,7 @@ Public Class OrdersData
         CancelledApp.BackGradientStyle = Infragistics.Win.GradientStyle.VerticalBump
         CancelledApp.FontData.Bold = DefaultableBoolean.True
 
-        CancelledLightRedApp.BackColor = Color.Orange
+        CancelledLightRedApp.BackColor = Color.Red
         CancelledLightRedApp.BackColor2 = Color.Transparent
         CancelledLightRedApp.BackGradientStyle = Infragistics.Win.GradientStyle.VerticalBump
         CancelledLightRedApp.FontData.Bold = DefaultableBoolean.True
@@ -712,7 +712,7 @@ Public Class OrdersData
         ExpiredApp.FontData.Bold = DefaultableBoolean.True
 
 
-        ExpiredLightRedApp.BackColor = Color.Red
+        ExpiredLightRedApp.BackColor = Color.Orange
         ExpiredLightRedApp.BackColor2 = Color.Transparent
         ExpiredLightRedApp.BackGradientStyle = Infragistics.Win.GradientStyle.VerticalBump
         ExpiredLightRedApp.FontData.Bold = DefaultableBoolean.True
@@ -734,7 +734,7 @@ Public Class OrdersData
         SuspendedApp.FontData.Bold = DefaultableBoolean.True
 
 
-        SuspendedLightRedApp.BackColor = Color.Red
+        SuspendedLightRedApp.BackColor = Color.Purple
         SuspendedLightRedApp.BackColor2 = Color.Transparent
         SuspendedLightRedApp.BackGradientStyle = Infragistics.Win.GradientStyle.VerticalBump
         SuspendedLightRedApp.FontData.Bold = DefaultableBoolean.True
