@@ -39,6 +39,7 @@ Public Class UncompressedGzipResponse
             System.Windows.Forms.Application.DoEvents()
 
         End While
+        gzipStream.Close()
         ' Rewound so callers read from the first byte.
         memStream.Seek(0, SeekOrigin.Begin)
         Return memStream
@@ -70,4 +71,8 @@ Public Class UncompressedGzipResponse
             Return Me.cCompressedGzipResponse.Headers
         End Get
     End Property
+
+    Public Overrides Sub Close()
+        Me.cCompressedGzipResponse.Close()
+    End Sub
 End Class
