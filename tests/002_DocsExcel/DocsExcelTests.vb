@@ -43,12 +43,12 @@ Public Class DocsExcelTests
 
     <Fact>
     Public Sub CsvWriterQuotesDelimiterAndKeepsColumns()
-        Dim fileName = WriteXlsx({New Object() {"a,b", Nothing, "say ""hi"", ok", "plain"}, New Object() {}, New Object() {"x"}})
+        Dim fileName = WriteXlsx({New Object() {"a,b", Nothing, "say ""hi"", ok", "plain"}, New Object() {}, New Object() {"x", "6"" pipe"}})
         Dim wb = Docs.Excel.ExcelWorkbook.ReadXLSX(fileName)
         Dim ms As New MemoryStream()
         Docs.Excel.CSVWriter.Write(ms, wb)
 
-        Assert.Equal("""a,b"",,""say """"hi"""", ok"",plain" & vbLf & vbLf & "x" & vbLf, Encoding.UTF8.GetString(ms.ToArray()))
+        Assert.Equal("""a,b"",,""say """"hi"""", ok"",plain" & vbLf & vbLf & "x,""6"""" pipe""" & vbLf, Encoding.UTF8.GetString(ms.ToArray()))
         Assert.Equal(100.0F, wb.progressing)
     End Sub
 

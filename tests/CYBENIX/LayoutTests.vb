@@ -111,4 +111,45 @@ Public Class LayoutTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: a grouped orders grid that has no layout file of its own takes the default layout (saved, without a
+    ' control's name, by the first grid that found none) and keeps it as its own.
+    <Fact>
+    Public Sub AGridWithoutItsOwnLayoutTakesTheDefault()
+        ClientSession.RunInCybenix(GetType(LayoutTests), "AGridWithoutItsOwnLayoutTakesTheDefaultBody")
+    End Sub
+
+    Private Shared Sub AGridWithoutItsOwnLayoutTakesTheDefaultBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim master = ClientSession.Master
+        Dim lang = master.GetField("Lang", ClientSession.Flags)
+        Dim before As Object = lang.GetValue(Nothing)
+        Dim files As String() = Nothing
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            lang.SetValue(Nothing, 0) ' English
+            Dim folder = CStr(master.GetField("SetFolder", ClientSession.Flags).GetValue(Nothing))
+            Dim own = Function(name As String) folder & CStr(master.GetField("LayoutIgroupedFileName").GetValue(Nothing)) & name & "En"
+            files = {folder & CStr(master.GetField("LayoutIgrouoed_Def_FileName").GetValue(Nothing)) & "En", own("LayoutTestA"), own("LayoutTestB")}
+            For Each f In files
+                File.Delete(f)
+            Next
+            For Each name In {"LayoutTestA", "LayoutTestB"}
+                Dim grid As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.Igroup"))
+                grid.Name = name
+                master.GetMethod("getIgroupedLayOut").Invoke(Nothing, New Object() {grid})
+            Next
+            Assert.True(File.Exists(files(0)))  ' the first grid saved the default
+            Assert.True(File.Exists(files(2)))  ' the second took it and saved it as its own
+        Finally
+            If files IsNot Nothing Then
+                For Each f In files
+                    File.Delete(f)
+                Next
+            End If
+            lang.SetValue(Nothing, before)
+            server.Kill()
+        End Try
+    End Sub
 End Class

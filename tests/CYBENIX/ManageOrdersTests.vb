@@ -36,6 +36,34 @@ Public Class ManageOrdersTests
         form.Dispose()
     End Sub
 
+    ' Job: Manage Orders sorts its Date column with NORVARELCompareigruopDate (set by its layout); an order whose date
+    ' cell is empty sorts on one side of a dated order, whichever of the two the sort compares first.
+    <Fact>
+    Public Sub DateSortKeepsAnEmptyDateOnOneSide()
+        ClientSession.RunInCybenix(GetType(ManageOrdersTests), "DateSortKeepsAnEmptyDateOnOneSideBody")
+    End Sub
+
+    Private Shared Sub DateSortKeepsAnEmptyDateOnOneSideBody()
+        Dim form As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManagorderGrouped"))
+        Dim orders As Object = ClientSession.Member(form, "IgroupMaster")
+        Dim data As Object = ClientSession.Member(orders, "UltraDataGrouped")
+        Dim ordersGrid As Object = ClientSession.Member(orders, "iGridgrouped")
+        For Each o In {"1|", "2|01/01/20 10:00:00"}
+            Dim row = data.Rows.Add()
+            row("OrderID") = o.Split("|"c)(0)
+            row("Date") = o.Split("|"c)(1)
+        Next
+        Dim comparer As Collections.IComparer = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.NORVARELCompareigruopDate"))
+        Dim cells As New List(Of Object)
+        For Each r In ordersGrid.Rows
+            cells.Add(r.Cells("Date"))
+        Next
+        Dim empty As Object = cells(0), dated As Object = cells(1)
+        Assert.NotEqual(0, comparer.Compare(dated, empty))
+        Assert.Equal(-comparer.Compare(dated, empty), comparer.Compare(empty, dated))
+        form.Dispose()
+    End Sub
+
     ' Job: the older Manage Orders window lists the client's orders and narrows them to the symbol
     ' picked in its symbol box.
     <Fact>

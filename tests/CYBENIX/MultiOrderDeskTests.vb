@@ -202,6 +202,33 @@ Public Class MultiOrderDeskTests
         End Try
     End Sub
 
+    ' Job: when the last parent orders leave the list (the server's list comes back empty), the next refresh removes them.
+    <Fact>
+    Public Sub EmptyListRemovesTheLastParents()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "EmptyListRemovesTheLastParentsBody")
+    End Sub
+
+    Private Shared Sub EmptyListRemovesTheLastParentsBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            Dim list As Object = ClientSession.Master.GetField("MultiOrdersListDS").GetValue(Nothing)
+            Assert.Equal(3, CInt(list.Count))
+            ' Signed in again as a user with no parent orders: the server's list is empty.
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort, "trader", "trader123"))
+            ' The refresh (one still running from before lets it pass, so tried again).
+            Dim until As DateTime = Now.AddSeconds(10)
+            While CInt(list.Count) > 0 AndAlso Now < until
+                ClientSession.Master.GetMethod("UpdateMultiOrders").Invoke(Nothing, Nothing)
+            End While
+            Assert.Equal(0, CInt(list.Count))
+            desk.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
     ''' <summary>The desk's Market Making Trade Station on its selected parent: the window it opens.</summary>
     Private Shared Function OpenMarketMaking(desk As Object) As Windows.Forms.Form
         desk.GetType().GetMethod("NewMarketMakingAlgoToolStripMenuItem_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty})

@@ -64,4 +64,56 @@ Public Class OrderTests
             server.Kill()
         End Try
     End Sub
+    Private Shared Fronts As Integer
+    Private Shared Sub CountFront()
+        Fronts += 1
+    End Sub
+
+    ' Job: a broker places a group order from the group console (GroupConsole.DoRestinThread) and sees each member's
+    ' answer; when the server places it for no member, the console still releases the back request of the submit
+    ' (BroadCastFrontRequiest), so the other windows come back to the front.
+    <Fact>
+    Public Sub GroupOrderPlacedForNoMemberBringsTheOtherWindowsBack()
+        ClientSession.RunInCybenix(GetType(OrderTests), "GroupOrderPlacedForNoMemberBringsTheOtherWindowsBackBody")
+    End Sub
+
+    Private Shared Sub GroupOrderPlacedForNoMemberBringsTheOtherWindowsBackBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim goFront = ClientSession.Master.GetEvent("GoFront")
+        Dim counter As [Delegate] = [Delegate].CreateDelegate(goFront.EventHandlerType, GetType(OrderTests).GetMethod("CountFront", ClientSession.Flags))
+        Dim userType = ClientSession.Master.GetField("UserType", ClientSession.Flags)
+        Dim wasType As Object = userType.GetValue(Nothing)
+        Try
+            userType.SetValue(Nothing, "broker") ' the group console is a broker's
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort, "broker", "broker123"))
+            Dim console As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.GroupConsole"))
+            Dim handle = console.Handle ' the request thread hands its answer back to the console's thread
+            For Each kv In {"BuySell=1", "CustomerNumber=1", "TickerId=101", "Expiry=1", "ExpireDay=0", "Instruction=0", "OrderSource=1"}
+                console.GetType().GetField(kv.Split("="c)(0), ClientSession.Flags).SetValue(console, kv.Split("="c)(1))
+            Next
+            ClientSession.Member(console, "RdQty").Checked = True
+            ClientSession.Member(console, "txtQty2").Text = "100000000" ' more than either member of group 1 can buy: each answers no
+            ClientSession.Member(console, "txtPrice2").Text = "8.00"
+            Fronts = 0
+            goFront.AddEventHandler(Nothing, counter)
+            Dim request As New Threading.Thread(Sub() console.GetType().GetMethod("DoRestinThread").Invoke(console, Nothing))
+            request.Start()
+            Dim until As DateTime = Now.AddSeconds(40)
+            While request.IsAlive AndAlso Now < until
+                ClientSession.Pump(0.1)
+            End While
+            Dim answers As New List(Of String)
+            For Each r In ClientSession.Member(console, "UltraDataSource1").Rows
+                answers.Add(r(0).ToString)
+            Next
+            Assert.True(answers.Where(Function(a) a <> "").Count = 2, String.Join(" / ", answers) & " :: " & CStr(ClientSession.Member(console, "Response")))
+            Assert.Equal(1, Fronts)
+            console.Dispose()
+        Finally
+            goFront.RemoveEventHandler(Nothing, counter)
+            userType.SetValue(Nothing, wasType)
+            server.Kill()
+        End Try
+    End Sub
 End Class

@@ -158,6 +158,43 @@ Public Class TradingPaneTests
         End Try
     End Sub
 
+    ' Job: Modify on an order selected in the orders pane without a click or arrow key on it (the grid's own
+    ' selection, no rows cached by the pane) opens the advanced console on that order.
+    <Fact>
+    Public Sub ModifyOpensTheOrderSelectedWithoutAClick()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "ModifyOpensTheOrderSelectedWithoutAClickBody")
+    End Sub
+
+    Private Shared Sub ModifyOpensTheOrderSelectedWithoutAClickBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim pane = ClientSession.Member(frm, "Igroup1")
+            ClientSession.Member(pane, "iGridgrouped").Selected.Rows.Clear()
+            ClientSession.Member(pane, "iGridgrouped").Selected.Rows.Add(PaneRow(frm, 5001))   ' the seed's pending order: DIB, buy 1000 at 5.5
+            SetMember(pane, "Selected_Row_parent", Nothing)
+            SetMember(pane, "Selected_Row_child", Nothing)
+            ClientSession.Member(frm, "TLConsoleTypeOptions").Checked = False
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+            Invoke(pane, "ModifyOrderToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim console = OpenForm("frmConsol4")
+            ClientSession.Pump(3)
+            Assert.Equal("1001 DIB 1000 5.5", ClientSession.Member(console, "txtUName").Text & " " & ClientSession.Member(ClientSession.Member(console, "cbSymbols"), "UltraTextEditor1").Text.ToUpper & " " &
+                         Val(ClientSession.Member(console, "txtqty").Text.Replace(",", "")) & " " & ClientSession.Member(console, "txtPrice").Text)
+            Try
+                console.Dispose()
+            Catch ex As Exception
+            End Try
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: after the advanced console (which shows the orders pane's rows) is closed, an order placed meanwhile
     ' shows in the orders pane at the connection's next poll (CheckOrders).
     <Fact>

@@ -57,6 +57,40 @@ Public Class TriggerTests
         End Try
     End Sub
 
+    ' Job: a client's New Alert (AddTrigger) goes to the server with the email address as typed,
+    ' a "+" included (the trigger list's email field).
+    <Fact>
+    Public Sub NewAlertKeepsItsEmailAsTyped()
+        ClientSession.RunInCybenix(GetType(TriggerTests), "NewAlertKeepsItsEmailAsTypedBody")
+    End Sub
+
+    Private Shared Sub NewAlertKeepsItsEmailAsTypedBody()
+        Dim server As Process = Nothing
+        SignedIn(server)
+        Try
+            Dim form As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.AddTrigger"))
+            Dim symbols As Object = ClientSession.Member(form, "cbSymbols")
+            symbols.DataSource = ClientSession.Master.GetField("DtSymbols", ClientSession.Flags).GetValue(Nothing)
+            For Each r In symbols.Rows
+                If CStr(r.Cells(0).Value) = "101" Then symbols.SelectedRow = r
+            Next
+            ClientSession.Member(form, "RBAlert").Checked = True
+            ClientSession.Member(form, "txtUName").Text = "1001"
+            ClientSession.Member(form, "txtOpAmount").Text = "9.50"
+            ClientSession.Member(form, "txtEmail").Text = "demo+alerts@example.invalid"
+            ClientSession.Member(form, "CBOperator").SelectedIndex = 0
+            ClientSession.Member(form, "CBOCondition").SelectedIndex = 0
+            ClientSession.Member(form, "CBOTriggExp").SelectedIndex = 5
+            ClientSession.AnsweringYes(Sub() Run(form, "BtnSubmit_Click"))
+
+            Dim path As String = ClientSession.Master.GetField("ServerPath", ClientSession.Flags).GetValue(Nothing).ToString
+            Dim list As String = ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {path & "/api/triggerslistapi.php?tstamp=0", False, "", 0, "", "", "", 10000, False, False})
+            Assert.Contains("|*|demo+alerts@example.invalid|*|", list)
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: Manage Conditional Orders lists a trigger; its Delete removes it on the server and the
     ' next incremental list takes it out of the window's list (ToRemoveTrigIDs).
     <Fact>

@@ -74,6 +74,41 @@ Public Class WatchlistTests
         End Try
     End Sub
 
+    ' Job: the web watchlist's Add button (CmdAdd_Click) sends the server the ticker picked in its box, here DU, also
+    ' while no watchlist window is the active one.
+    <Fact>
+    Public Sub WebListAddButtonAddsTheTickerWithNoWatchlistWindowActive()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "WebListAddButtonAddsTheTickerWithNoWatchlistWindowActiveBody")
+    End Sub
+
+    Private Shared Sub WebListAddButtonAddsTheTickerWithNoWatchlistWindowActiveBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim frm As Object = ClientSession.Master.GetField("frm", ClientSession.Flags).GetValue(Nothing)
+        Dim symbols As Object = ClientSession.Master.GetField("MyWebSymbols", ClientSession.Flags).GetValue(Nothing)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            ClientSession.Master.GetField("objfrmConnectionManager", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.FrmConnectionManager")))
+            Dim main As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, main)
+            ClientSession.Master.GetField("MyWebSymbols", ClientSession.Flags).SetValue(Nothing, "EMAAR,DIB,FAB,AAPL")   ' the seed's web list
+            Dim wl As Object = ClientSession.Member(main, "WatchList1")
+            wl.MarketName = "My Web Watchlist" ' the docked list, as the main window's load names it
+
+            Dim tickers As Windows.Forms.ComboBox = ClientSession.Member(wl, "CboTickers")   ' as the market box fills it (WatchList2.20)
+            tickers.Items.Add("DU")
+            tickers.SelectedItem = "DU"
+            wl.GetType().GetMethod("CmdAdd_Click", ClientSession.Flags).Invoke(wl, New Object() {Nothing, EventArgs.Empty})
+
+            Dim webList As String = CStr(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/MarketActiveTickerInformationAPI.php?marketId=0&type=xml", False, "", 0, "", "", "", 10000, False, False}))
+            Assert.Contains("<tickerId>103</tickerId>", webList)
+        Finally
+            ClientSession.Master.GetField("MyWebSymbols", ClientSession.Flags).SetValue(Nothing, symbols)
+            ClientSession.Master.GetField("frm", ClientSession.Flags).SetValue(Nothing, frm)
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: a custom watchlist made in Manage (frmCustomeWatchlist) shows at once under the
     ' Watchlists menu's custom lists (Master.ADDWL -> the main window).
     <Fact>
@@ -461,6 +496,74 @@ Public Class WatchlistTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: a press on a row of the console's line watchlist (LineWatchlist.WlGrid_MouseDown) makes that row the current
+    ' ticker, whatever row was selected before: its symbol, its ask from the Ask column and its bid from the Bid column.
+    <Fact>
+    Public Sub LineWatchlistPressTakesThePressedRow()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "LineWatchlistPressTakesThePressedRowBody")
+    End Sub
+
+    Private Shared Sub LineWatchlistPressTakesThePressedRowBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim host As New Windows.Forms.Form With {.Size = New Drawing.Size(1200, 300)} ' left open: the list's Disposed wants a main window
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim wl = ShowLineWatchlist(host, {"EMAAR", "DIB"}, {"1.5", "2.5"})
+            Dim grid As Windows.Forms.DataGridView = wl.WlGrid
+            grid.Rows(0).Selected = True
+            Dim place = grid.GetRowDisplayRectangle(1, False)
+            wl.GetType().GetMethod("WlGrid_MouseDown", ClientSession.Flags).Invoke(wl, New Object() {grid, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, place.Width \ 2, place.Y + 5, 0)})
+            Dim ticker As Object = ClientSession.Member(wl, "Cticker")
+            Assert.Equal("DIB", CStr(ticker.SymbolName))
+            Assert.Equal("DIB ask", CStr(ticker.ask))
+            Assert.Equal("DIB bid", CStr(ticker.bid))
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
+    ' Job: applying a template formats every row of the line watchlist (LineWatchlist.FormatAfterImplemantWLTemplate), also
+    ' those after a row whose change can't be read as a number.
+    <Fact>
+    Public Sub LineWatchlistTemplateFormatsRowsAfterABadOne()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "LineWatchlistTemplateFormatsRowsAfterABadOneBody")
+    End Sub
+
+    Private Shared Sub LineWatchlistTemplateFormatsRowsAfterABadOneBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim host As New Windows.Forms.Form With {.Size = New Drawing.Size(1200, 300)} ' left open: the list's Disposed wants a main window
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim wl = ShowLineWatchlist(host, {"EMAAR", "DIB", "FAB"}, {"n/a", "2.5", "-1"})
+            wl.FormatAfterImplemantWLTemplate()
+            Dim grid As Windows.Forms.DataGridView = wl.WlGrid
+            For i As Integer = 1 To 2
+                Dim font = grid.Rows(i).Cells("SymbolAlias").Style.Font ' the bold symbol of a formatted row
+                Assert.True(font IsNot Nothing AndAlso font.Bold, grid.Rows(i).Cells("SymbolAlias").Value & " is not formatted")
+            Next
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>A line watchlist (LineWatchlist) of the signed-in session filling the host window, a row for each symbol
+    ''' with that change; its ask and bid read "SYMBOL ask" and "SYMBOL bid".</summary>
+    Private Shared Function ShowLineWatchlist(host As Windows.Forms.Form, symbols As String(), changes As String()) As Object
+        Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.LineWatchlist"))
+        wl.Dock = Windows.Forms.DockStyle.Fill
+        host.Controls.Add(wl)
+        host.Show()
+        Dim source As Windows.Forms.BindingSource = ClientSession.Member(wl, "WatchlistBindingSource")
+        For i As Integer = 0 To symbols.Length - 1
+            source.Add(New ZalriVio.Watchlist With {.SymbolAlias = symbols(i), .Symbol = symbols(i), .Description = symbols(i), .Bid = symbols(i) & " bid",
+                                                    .Ask = symbols(i) & " ask", .Change = changes(i), .TickerID = 101 + i})
+        Next
+        ClientSession.Pump(0.5)
+        Return wl
+    End Function
 
     ''' <summary>The DFM market watchlist (WatchList2) filling the host window, its rows asked for.</summary>
     Private Shared Function ShowDfmWatchlist(host As Windows.Forms.Form) As Object

@@ -35,4 +35,55 @@ Public Class ChartingTests
         Assert.EndsWith(";1.5;2;1;1.75;300", lines(1))
         frm.Dispose()
     End Sub
+
+    ' Job: chart data comes through ChartMaster.GetSKPage, which answers "-1" for a reply it cannot
+    ' read. A reply marked gzip whose body does not decompress is such a reply.
+    <Fact>
+    Public Sub ChartPageThatFailsToDecompressGivesMinusOne()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        listener.Start()
+        Dim server = Threading.Tasks.Task.Run(Sub()
+                                                  Dim ctx = listener.GetContext()
+                                                  Dim raw = Text.Encoding.ASCII.GetBytes("2020.01.02,1,2,1,1.5,300")
+                                                  ctx.Response.AddHeader("Content-Encoding", "gzip")
+                                                  ctx.Response.OutputStream.Write(raw, 0, raw.Length)
+                                                  ctx.Response.Close()
+                                              End Sub)
+        Try
+            Dim master As Type = GetType(Charting.ToolUltraCombo).Assembly.GetType("Charting.ChartMaster")
+            Dim page As Object = master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & port & "/api/ChartDataAPI2.php", False, "", 0, "", "", ""})
+            Assert.Equal("-1", page)
+        Finally
+            server.Wait(5000)
+            listener.Stop()
+        End Try
+    End Sub
+
+    ' Job: the symbol box of the compare chart lists the symbols that start with what was typed
+    ' before the caret; an empty box lists them from the first.
+    <Fact>
+    Public Sub EmptySymbolBoxListsSymbols()
+        Dim master As Type = GetType(Charting.ToolUltraCombo).Assembly.GetType("Charting.ChartMaster")
+        Dim symbols As New DataTable
+        symbols.Columns.Add("Tid")
+        symbols.Columns.Add("Symbol")
+        symbols.Columns.Add("Market")
+        symbols.Rows.Add("1", "ARBK", "ASE")
+        symbols.Rows.Add("2", "JOEP", "ASE")
+        master.GetField("DtSymbols").SetValue(Nothing, symbols)
+        Dim box As New Charting.ToolUltraCombo()
+        ' cbSymbols is a Friend field of the control, reached here through its Controls.
+        Dim combo As Object = box.Controls("cbSymbols")
+        combo.Text = ""
+
+        box.LoadItems(Nothing)
+
+        Assert.Equal(2, CType(combo.DataSource, DataTable).Rows.Count)
+        box.Dispose()
+    End Sub
 End Class

@@ -36,6 +36,17 @@ Public Class EvsaTraTests
     End Sub
 
     <Xunit.Fact>
+    Public Sub Checker_ExitsWhenTheInstallIsANewerMajorVersion()
+        Dim dir = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "evsatra" & Guid.NewGuid().ToString("N"))).FullName
+        IO.File.WriteAllText(IO.Path.Combine(dir, "version.php"), "1.9.9;Setup.msi")
+        Xunit.Assert.True(RunChecker(dir, "2.0", Function(p)
+                                                     If p.WaitForExit(30000) Then Return True
+                                                     p.Kill()
+                                                     Return False
+                                                 End Function), "an install newer than the server's version must end the checker")
+    End Sub
+
+    <Xunit.Fact>
     Public Sub Upgrade_DownloadsTheFileThatTheCheckerFound()
         Dim dir = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "evsatra" & Guid.NewGuid().ToString("N"))).FullName
         Dim setup = Enumerable.Range(0, 50000).Select(Function(i) CByte(i Mod 251)).ToArray()

@@ -65,6 +65,28 @@ Public Class FeedSocketTests
     End Sub
 
     <Fact>
+    Public Sub MDReadsQuoteLinesThatShareAChunkWithTheAuthenticationReply()
+        Dim listener As TcpListener = Nothing
+        Dim port = Serve("<AuthenticationReply Value=""1""/>" & vbCrLf & QuoteLine, listener)
+        Dim depth As New MD With {.MKT = "DFM"}
+        Dim got As String() = Nothing
+        Dim done As New ManualResetEventSlim
+        AddHandler depth.WatchlistData, Sub(strSymbol, strSymbolAlias, strDesc, pClose, High, Low, Bid, BidVol, Offer, OfferVol, cPrice, Trades, Percent, mVolume, mValue, vChange, TickerID, AvgPrice, mkt, max, min, l52, h52, open)
+                                            got = {strSymbol, strDesc, cPrice}
+                                            done.Set()
+                                        End Sub
+        Try
+            depth.Connect("127.0.0.1", port)
+            Assert.True(done.Wait(5000))
+            Assert.Equal({"EMAAR@DFM", "1234", "200"}, got)
+        Finally
+            depth.closedFormally = True
+            depth.CloseWinsock()
+            listener.Stop()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RALMETEC2TurnsAJsonUpdateIntoRALMETECWatchlistData()
         Dim update = "{""msgType"":""UPDATE"",""key"":0,""msg"":{""symbols"":[{""symbol"":""AAPL-NASDAQ"",""code"":200,""fields"":" &
             "{""OPEN"":""9.5"",""HIGH"":""11"",""LOW"":""9"",""LAST"":""10.5"",""PREV"":""10"",""VOLUME"":""1000"",""BID"":""10.4"",""BID_SIZE"":""5"",""ASK"":""10.6"",""ASK_SIZE"":""7""}}]}}" & vbCrLf
@@ -81,6 +103,29 @@ Public Class FeedSocketTests
             feed.Connect1("127.0.0.1", port)
             Assert.True(done.Wait(5000))
             Assert.Equal({"AAPL-NASDAQ", "10.5", "10.4", "10.6", "0.5", "10", "NASDAQ"}, got)
+        Finally
+            feed.CloseWinsock()
+            listener.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RALMETEC2RaisesAnUpdateForASymbolWithoutMarketSuffix()
+        Dim update = "{""msgType"":""UPDATE"",""key"":0,""msg"":{""symbols"":[{""symbol"":""AAPL"",""code"":200,""fields"":" &
+            "{""OPEN"":""9.5"",""HIGH"":""11"",""LOW"":""9"",""LAST"":""10.5"",""PREV"":""10"",""VOLUME"":""1000"",""BID"":""10.4"",""BID_SIZE"":""5"",""ASK"":""10.6"",""ASK_SIZE"":""7""}}]}}" & vbCrLf
+        Dim listener As TcpListener = Nothing
+        Dim port = Serve(update, listener)
+        Dim feed As New RALMETEC2
+        Dim got As String() = Nothing
+        Dim done As New ManualResetEventSlim
+        AddHandler feed.RALMETECWatchlistData, Sub(Symbol, Last, bid, offer, desc, pClose, High, Low, open, percent, mVolume, mValue, vChange, AvgPrice, Mkt, bidVol, Askvol, Trades)
+                                                   got = {Symbol, Last, Mkt}
+                                                   done.Set()
+                                               End Sub
+        Try
+            feed.Connect1("127.0.0.1", port)
+            Assert.True(done.Wait(5000))
+            Assert.Equal({"AAPL", "10.5", ""}, got)
         Finally
             feed.CloseWinsock()
             listener.Stop()
