@@ -97,13 +97,7 @@ Partial Module Master
                     ' method added are removed from MultiOrdersListDS before the method exits.
                     If AllLinesInDs.Length = 3 Then
                         'no order means header row and one empty row
-                        RaiseEvent StartMultiOrderGridUpdate()
-                        For Each tmpPID As String In MultiOrdersIDsNow.Keys.ToList()
-                            Dim TmpPObj As MultiOrders = MultiOrdersListDS.Where(Function(x) (x.ID = tmpPID)).FirstOrDefault
-                            If Not IsNothing(TmpPObj) Then MultiOrdersListDS.Remove(TmpPObj)
-                            MultiOrdersIDsNow.Remove(tmpPID)
-                        Next
-                        RaiseEvent EndMultiOrderGridUpdate()
+                        RemoveAllMultiOrderParents()
                         RaiseEvent StopWaitingIndicatorForMultiOrders()
                         RaiseEvent DoFilterMultiOrderChilds("")
                         Exit Sub
@@ -117,13 +111,7 @@ Partial Module Master
                         Dim DsLine As String() = AllLinesInDs(2).Split(","c)
                         If DsLine(7) = 0 Then
                             ''THERE ARE 0 PARENT ORDR, MULTI CUSTOMER TICKET
-                            RaiseEvent StartMultiOrderGridUpdate()
-                            For Each tmpPID As String In MultiOrdersIDsNow.Keys.ToList()
-                                Dim TmpPObj As MultiOrders = MultiOrdersListDS.Where(Function(x) (x.ID = tmpPID)).FirstOrDefault
-                                If Not IsNothing(TmpPObj) Then MultiOrdersListDS.Remove(TmpPObj)
-                                MultiOrdersIDsNow.Remove(tmpPID)
-                            Next
-                            RaiseEvent EndMultiOrderGridUpdate()
+                            RemoveAllMultiOrderParents()
                             RaiseEvent StopWaitingIndicatorForMultiOrders()
                             RaiseEvent DoFilterMultiOrderChilds("")
                             Exit Sub
@@ -824,6 +812,19 @@ Partial Module Master
             MultiOrdersIsUpdating = False
         End Try
 
+    End Sub
+    ''' <summary>
+    ''' An empty order list: every parent this module added is taken out of MultiOrdersListDS and
+    ''' MultiOrdersIDsNow, between StartMultiOrderGridUpdate and EndMultiOrderGridUpdate.
+    ''' </summary>
+    Private Sub RemoveAllMultiOrderParents()
+        RaiseEvent StartMultiOrderGridUpdate()
+        For Each tmpPID As String In MultiOrdersIDsNow.Keys.ToList()
+            Dim TmpPObj As MultiOrders = MultiOrdersListDS.Where(Function(x) (x.ID = tmpPID)).FirstOrDefault
+            If Not IsNothing(TmpPObj) Then MultiOrdersListDS.Remove(TmpPObj)
+            MultiOrdersIDsNow.Remove(tmpPID)
+        Next
+        RaiseEvent EndMultiOrderGridUpdate()
     End Sub
 
 End Module
