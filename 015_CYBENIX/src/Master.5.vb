@@ -177,6 +177,7 @@ Partial Module Master
                     oProcess = AllProcesses(n)
                     If InStr(LCase(oProcess.ProcessName).ToLower, "evsatra", CompareMethod.Binary) > 0 Then
                         oProcess.Kill()
+                        oProcess.WaitForExit()
                     End If
                 Next
             Catch ex As Exception
@@ -189,6 +190,7 @@ Partial Module Master
                     oProcess = AllProcesses(n)
                     If InStr(LCase(oProcess.ProcessName).ToLower, "winrunafterinstall", CompareMethod.Binary) > 0 Then
                         oProcess.Kill()
+                        oProcess.WaitForExit()
                     End If
                 Next
             Catch ex As Exception
@@ -199,10 +201,12 @@ Partial Module Master
                 ' separator, because none is added here.
                 System.IO.File.Copy("evsatra.exe", MyDataPath & "evsatra.exe", True)
             Catch ex As Exception
+                Logger("Master.Start_Upgrade() ", Now, ex.ToString)
             End Try
             Try
                 System.IO.File.Copy("winrunafterinstall.exe", MyDataPath & "winrunafterinstall.exe", True)
             Catch ex As Exception
+                Logger("Master.Start_Upgrade() ", Now, ex.ToString)
             End Try
             ' The upgrader runs from the copy (named as built: Mono finds a program only by its exact name),
             ' with the installed version, this program's folder and the user type.
@@ -372,6 +376,7 @@ Partial Module Master
         End If
         ' If neither StartMenuInternet key exists, Key is Nothing and this throws to the caller.
         Dim appNames As String() = Key.GetSubKeyNames()
+        Key.Close()
 
         If appNames.Contains("Google Chrome") Then
             Try
@@ -379,6 +384,7 @@ Partial Module Master
                 ' value can be used as a FileName.
                 Dim t As Object = Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\Clients\StartMenuInternet\Google Chrome\shell\open\command")
                 Dim v As Object = t.GetValue("").ToString()
+                t.Close()
                 ChromePath = (CType(v.ToString.Replace("""", ""), String))
             Catch ex As Exception
                 Return False
@@ -416,11 +422,13 @@ Partial Module Master
         End If
         ' If neither StartMenuInternet key exists, Key is Nothing and this throws to the caller.
         Dim appNames As String() = Key.GetSubKeyNames()
+        Key.Close()
 
         If appNames.Contains("Google Chrome") Then
             Try
                 Dim t As Object = Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\Clients\StartMenuInternet\Google Chrome\shell\open\command")
                 Dim v As Object = t.GetValue("").ToString()
+                t.Close()
                 ChromePath = (CType(v.ToString.Replace("""", ""), String))
 
             Catch ex As Exception
