@@ -51,16 +51,16 @@ Partial Module Master
     End Function
     Public Function IsIEAutoDetectProxy(ByVal SetIt As Boolean) As Boolean
         Try
-            Dim IeSettings As Microsoft.Win32.RegistryKey
-            IeSettings = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\\Microsoft" & "\\Windows\\CurrentVersion" & "\\Internet Settings\\Connections", True)
+            Using IeSettings As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\\Microsoft" & "\\Windows\\CurrentVersion" & "\\Internet Settings\\Connections", True)
             ' Any failure, such as a missing key or value, is caught and the function returns
             ' False.
-            Dim TheResult As Byte() = System.Text.Encoding.Unicode.GetBytes(IeSettings.GetValue("DefaultConnectionSettings").ToString)
+            Dim TheResult As Byte() = CType(IeSettings.GetValue("DefaultConnectionSettings"), Byte())
             If TheResult(8) = Convert.ToByte(9) Then
                 IsIEAutoDetectProxy = True
             Else
                 IsIEAutoDetectProxy = False
             End If
+            End Using
         Catch e As Exception
         End Try
     End Function
@@ -520,7 +520,7 @@ Partial Module Master
                 DownloadImage = imageStream
             Else
                 Dim securePrefix As String = "https://"
-                If Not sI2D_URL2Download.ToLower.StartsWith("http://") Then sI2D_URL2Download = securePrefix & sI2D_URL2Download
+                If Not (sI2D_URL2Download.ToLower.StartsWith("http://") OrElse sI2D_URL2Download.ToLower.StartsWith("https://")) Then sI2D_URL2Download = securePrefix & sI2D_URL2Download
                 imageStream = New MemoryStream(client.DownloadData(sI2D_URL2Download))
                 DownloadImage = imageStream
             End If
