@@ -31,7 +31,7 @@ Partial Module Master
             sw.Close()
             ds.WriteXml(SetFolder + "Templates\" + FileName)
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
@@ -49,10 +49,12 @@ Partial Module Master
         sr.Close()
         sr.Dispose()
         ' For each Item found in the XML.. 
+        If ds.Tables.Contains("Item") Then
         For Each r As DataRow In ds.Tables("Item").Rows
             ' Add the Key and Value to the hashtable.
             ht.Add(r("Key"), r("Value"))
         Next
+        End If
         sr.Close()
         ds.Dispose()
 
@@ -82,10 +84,12 @@ Partial Module Master
         sr.Close()
         sr.Dispose()
         ' For each Item found in the XML.. 
+        If ds.Tables.Contains("Item") Then
         For Each r As DataRow In ds.Tables("Item").Rows
             ' Add the Key and Value to the hashtable.
             ht.Add(CInt(r("Key")), r("Value"))
         Next
+        End If
         sr.Close()
         ds.Dispose()
 
@@ -94,17 +98,18 @@ Partial Module Master
     End Function
 
     Private Sub web1_DocumentCompleted(sender As Object, e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles web1.DocumentCompleted
-        MsgBox(web1.Document.Images(0).OuterHtml)
+        If web1.Document.Images.Count = 0 Then Exit Sub
 
         Dim p() As String = web1.Document.Images(0).OuterHtml.Split(Chr(34))
         If p.Length > 1 Then
-            MsgBox(p(1))
 
 
-            Dim img As Image = Image.FromStream(DownloadImage(ServerPath.ToString + p(1)))
-            img.Save("x.jpg")
+            Using s As Stream = DownloadImage(ServerPath.ToString + p(1))
+                Using img As Image = Image.FromStream(s)
+                    img.Save("x.jpg")
+                End Using
+            End Using
         Else
-            MsgBox(p(0))
 
         End If
 
@@ -139,7 +144,7 @@ Partial Module Master
                 OrderID = OR1.OrderID.ToString
                 buysell = OR1.Buysell
                 TickerID = GetTickerID(OR1.Symbol, "0", OR1.MKT)
-                If IsNothing(TickerID) Then Exit Sub
+                If IsNothing(TickerID) Then IsSendingOrders = False : Exit Sub
                 Price = OR1.Price
                 Status = OR1.Status
                 cancellable = OR1.Cancellable
@@ -232,7 +237,7 @@ Partial Module Master
                                 RaiseEvent FireOrderToChart(TickerID, OrderID, Price, Qty, TradeType, UserID, 3)
                             Else
                                 OrdersOnChart.Add(OrderID, OrderLine)
-                                RaiseEvent FireOrderToChart(TickerID, OrderID, Price, Qty, TradeType, UserID, 3)
+                                RaiseEvent FireOrderToChart(TickerID, OrderID, Price, Qty, TradeType, UserID, 1)
                             End If
                         Else
                             If OrdersOnChart.ContainsKey(OrderID) Then
@@ -251,7 +256,7 @@ Partial Module Master
             End If
 
         Catch ex As Exception
-
+            Logger("UpdateOrdersOnChart :", Now, ex.Message + " | " + ex.StackTrace)
         End Try
     End Sub
 
@@ -329,11 +334,11 @@ Partial Module Master
             Case 15
                 FORMATSTR = "#,#0.0##############"
             Case 16
-                FORMATSTR = "#,#0.0################"
+                FORMATSTR = "#,#0.0###############"
             Case 17
-                FORMATSTR = "#,#0.0#################"
+                FORMATSTR = "#,#0.0################"
             Case 18
-                FORMATSTR = "#,#0.0##################"
+                FORMATSTR = "#,#0.0#################"
         End Select
 
         Return Format(Val(NoCommas(aString)), FORMATSTR)
@@ -376,11 +381,11 @@ Partial Module Master
             Case 15
                 FORMATSTR = "#,#0.###############"
             Case 16
-                FORMATSTR = "#,#0.#################"
+                FORMATSTR = "#,#0.################"
             Case 17
-                FORMATSTR = "#,#0.##################"
+                FORMATSTR = "#,#0.#################"
             Case 18
-                FORMATSTR = "#,#0.###################"
+                FORMATSTR = "#,#0.##################"
         End Select
 
         Return Format(Val(NoCommas(aString)), FORMATSTR)
