@@ -285,9 +285,7 @@ Partial Module Master
         Dim directorys As New DirectoryInfo(SetFolder & "WLTemplatesFixed")
         Dim files As FileInfo() = directorys.GetFiles("*.WLX")
         For Each file In files
-            ' Option Compare Text makes this test case-insensitive, but String.Replace is
-            ' case-sensitive, so a file ending ".wlx" keeps its extension and never matches.
-            If file.Name.Replace(".WLX", "") = "Bloomberg" Then
+            If Path.GetFileNameWithoutExtension(file.Name) = "Bloomberg" Then
                 If WLFixedTemplateFiles.Contains("Gold") = False Then
                     Try
                         ' File.Copy does not overwrite. If Gold.WLX is already on disk, it throws,
@@ -305,9 +303,9 @@ Partial Module Master
                 ' A Hashtable throws on a duplicate key. This check skips files whose stripped
                 ' name is already indexed, such as a Gold.WLX found after a renamed Bloomberg
                 ' file.
-                If WLFixedTemplateFiles.Contains(file.Name.Replace(".WLX", "")) = False Then
+                If WLFixedTemplateFiles.Contains(Path.GetFileNameWithoutExtension(file.Name)) = False Then
                     Try
-                        WLFixedTemplateFiles.Add(file.Name.Replace(".WLX", ""), file.FullName)
+                        WLFixedTemplateFiles.Add(Path.GetFileNameWithoutExtension(file.Name), file.FullName)
                     Catch ex As Exception
                     End Try
                 End If
@@ -316,9 +314,9 @@ Partial Module Master
         Dim directoryu As New DirectoryInfo(SetFolder & "WLTemplates")
         Dim filesu As FileInfo() = directoryu.GetFiles("*.WLX")
         For Each file In filesu
-            If WLUserTemplateFiles.Contains(file.Name.Replace(".WLX", "")) = False Then
+            If WLUserTemplateFiles.Contains(Path.GetFileNameWithoutExtension(file.Name)) = False Then
                 Try
-                    WLUserTemplateFiles.Add(file.Name.Replace(".WLX", ""), file.FullName)
+                    WLUserTemplateFiles.Add(Path.GetFileNameWithoutExtension(file.Name), file.FullName)
                 Catch ex As Exception
                 End Try
             End If

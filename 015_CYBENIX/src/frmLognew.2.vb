@@ -196,11 +196,11 @@ Partial Public Class frmLognew
                      Dim FixFiles() As System.IO.FileInfo = FixDir.GetFiles("*.WLX")
 
                      For Each FiXFile As FileInfo In FixFiles
-                         ' The key is the file name with ".WLX" removed. A name already indexed is
+                         ' The key is the file name without its extension. A name already indexed is
                          ' skipped, and any Add failure is ignored.
-                         If Not Master.WLFixedTemplateFiles.Contains(FiXFile.Name.Replace(".WLX", "")) Then
+                         If Not Master.WLFixedTemplateFiles.Contains(Path.GetFileNameWithoutExtension(FiXFile.Name)) Then
                              Try
-                                 Master.WLFixedTemplateFiles.Add(FiXFile.Name.Replace(".WLX", ""), FiXFile.FullName)
+                                 Master.WLFixedTemplateFiles.Add(Path.GetFileNameWithoutExtension(FiXFile.Name), FiXFile.FullName)
                              Catch ex As Exception
 
                              End Try
@@ -212,9 +212,9 @@ Partial Public Class frmLognew
                      Dim UserFiles() As System.IO.FileInfo = UserDir.GetFiles("*.WLX")
 
                      For Each UserFile As FileInfo In UserFiles
-                         If Not Master.WLUserTemplateFiles.Contains(UserFile.Name.Replace(".WLX", "")) Then
+                         If Not Master.WLUserTemplateFiles.Contains(Path.GetFileNameWithoutExtension(UserFile.Name)) Then
                              Try
-                                 Master.WLUserTemplateFiles.Add(UserFile.Name.Replace(".WLX", ""), UserFile.FullName)
+                                 Master.WLUserTemplateFiles.Add(Path.GetFileNameWithoutExtension(UserFile.Name), UserFile.FullName)
                              Catch ex As Exception
 
                              End Try
