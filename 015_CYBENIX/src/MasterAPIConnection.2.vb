@@ -52,7 +52,7 @@ Partial Public Class MasterAPIConnection
                 End With
             Next
         End If
-        Dim ss() As String = st.Split(",")
+        Dim ss() As String = {newDS.Tables("user").Rows(0).Item(0).ToString(), newDS.Tables("user").Rows(0).Item(1).ToString()}
         If Lang = "0" Then
             Return ss(0)
         Else
