@@ -158,7 +158,7 @@ Partial Public Class MasterAPIConnection
                 ' clearing it.
                 SyncLock Master.ListOfMultiOrdersCustomers
                     Dim temp As String
-                    If ShowMyOrdersAndCustomersCSV.Length > 1 Then
+                    If ShowMyOrdersAndCustomersCSV.Length > 0 Then
                         temp = ","
                     Else
                         temp = ""
@@ -215,11 +215,11 @@ Partial Public Class MasterAPIConnection
     End Sub
 
     Public Sub ForceRefreshingOrdersOnFilterForCustomer()
+        ' A call made while a refresh is running returns at once. The Finally block clears the
+        ' flag only for the call that set it.
+        If IsRefreshing Then Exit Sub
         Try
 
-            ' A call made while a refresh is running returns at once. The Finally block always
-            ' clears the flag.
-            If IsRefreshing Then Exit Sub
 
 
             IsRefreshing = True
