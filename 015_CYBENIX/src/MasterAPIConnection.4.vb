@@ -177,10 +177,12 @@ Partial Public Class MasterAPIConnection
                                                 its = found
                                             Next
 
+                                            If its IsNot Nothing Then
                                             Dim mytitle As String = its.Symbol
                                             Dim mymsg As String = mss(3)
 
                                             ShowDesktopAlert("OrderID " + mymsg + " - " + mytitle, mss(4), "Error")
+                                            End If
                                         End If
 
 
@@ -362,10 +364,9 @@ Partial Public Class MasterAPIConnection
                                 If UBound(ls) < 32 Then
                                     Call UpdateOrderListSettings(ls(3), ls(24), ls(25), ls(26), ls(27), ls(28), ls(29), 0, 0, 0)
                                 Else
-                                    ' Needs at least 49 fields. Otherwise this call throws after
-                                    ' both status updates have already run, and the line is
-                                    ' logged.
-                                    Call UpdateOrderListSettings(ls(3), ls(24), ls(25), ls(26), ls(27), ls(28), ls(29), ls(30), ls(31), ls(48))
+                                    ' Uses the extension computed above, so lines without
+                                    ' field 48 pass the field 1 fallback.
+                                    Call UpdateOrderListSettings(ls(3), ls(24), ls(25), ls(26), ls(27), ls(28), ls(29), ls(30), ls(31), ext)
                                 End If
 
 
@@ -566,11 +567,12 @@ Partial Public Class MasterAPIConnection
                     Next
                 End If
             End SyncLock
+        Catch ex As Exception
+
+        Finally
             UltraDataGrouped.ResumeBindingNotifications()
 
             Master.StopUpdateManageOrderEvent1()
-        Catch ex As Exception
-
         End Try
 
 
