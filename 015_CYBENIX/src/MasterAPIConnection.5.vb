@@ -23,12 +23,12 @@ Partial Public Class MasterAPIConnection
             ByVal strCancelled As String, ByVal strEditHistory As String, ByVal strCancellable As String,
             ByVal strResubmitable As String, ByVal strAutoManual As String, ByVal strFullName As String, ByVal subUserId As String)
 
+        Dim NewRowFlag As Boolean
         Try
             ' This Static local hides the class field of the same name and keeps its value across
             ' calls. It becomes True after the first row write, and from then on an existing row
             ' is found by scanning rather than assumed to be row 0.
             Static changed As Boolean
-            Dim NewRowFlag As Boolean
             Dim NewRowIndex As Integer
             Dim CheckNotActiveOrder As Boolean
             ' An order counts as open only when none of the four terminal flags is "1".
@@ -82,11 +82,11 @@ Partial Public Class MasterAPIConnection
             End If
 
 
-            If NewRowIndex = 0 And changed = True Then
+            If NewRowFlag = False And changed = True Then
                 For Each irr As DataRow In ObjDsAll.DtManageOrders.Rows
-                    ' InStr matches substrings without regard to case. The index ends at the first
-                    ' row whose id contains strOrderID, or at Rows.Count if none does.
-                    If (InStr(irr(2).ToString, strOrderID, CompareMethod.Text) > 0) Then
+                    ' The comparison ignores case. The index ends at the first row whose id
+                    ' equals strOrderID, or at Rows.Count if none does.
+                    If irr(2).ToString = strOrderID Then
                         Exit For
                     End If
 
@@ -94,9 +94,9 @@ Partial Public Class MasterAPIConnection
                 Next
             End If
 
-            ' Once a row has been written, an index of 0 at this point ends the call without
-            ' writing anything.
-            If (NewRowIndex = 0) And (changed = True) Then
+            ' Once a row has been written, an index at Rows.Count with no row added ends the
+            ' call without writing anything.
+            If (NewRowFlag = False) And (NewRowIndex = ObjDsAll.DtManageOrders.Rows.Count) And (changed = True) Then
                 Exit Sub
             End If
             changed = True
@@ -186,9 +186,9 @@ Partial Public Class MasterAPIConnection
             ObjDsAll.DtManageOrders.Rows.Item(NewRowIndex).Item(21) = Trim(subUserId)
 
         Catch ex As Exception
-            ' This removes the last row only when its first column is empty, which undoes a blank
-            ' row appended above when a later step threw.
-            If ObjDsAll.DtManageOrders.Rows(ObjDsAll.DtManageOrders.Rows.Count - 1).Item(0) = "" Then ObjDsAll.DtManageOrders.Rows(ObjDsAll.DtManageOrders.Rows.Count - 1).Delete()
+            ' This removes the last row only when it was appended above in this call, which undoes
+            ' that row when a later step threw.
+            If NewRowFlag = True Then ObjDsAll.DtManageOrders.Rows(ObjDsAll.DtManageOrders.Rows.Count - 1).Delete()
         End Try
 
     End Sub
@@ -246,7 +246,7 @@ Partial Public Class MasterAPIConnection
                             ' The message is skipped only when both the mapped user id in field 4
                             ' and the user name in field 3 differ. A match on either one is
                             ' enough.
-                            If sp(4).Trim <> mappedUserId And sp(3).Trim <> UserName Then
+                            If reem.Trim <> mappedUserId And sp(3).Trim <> UserName Then
                                 Exit Sub
                             End If
 
@@ -302,7 +302,7 @@ Partial Public Class MasterAPIConnection
             SyncLock UltraDataGrouped
                 Dim rows As Infragistics.Win.UltraWinDataSource.UltraDataRow() =
                     UltraDataGrouped.Rows.Cast(Of Object).[Select](Function(p) CType(p, Infragistics.Win.UltraWinDataSource.UltraDataRow)) _
-                     .Where(Function(row) (row("OrderId").ToString.Contains(dlt))) _
+                     .Where(Function(row) (row("OrderId").ToString = dlt OrElse row("OrderId").ToString.StartsWith(dlt & "-"))) _
                      .ToArray()
 
                 For Each rrow In rows
