@@ -69,7 +69,10 @@ Namespace CYBENIX
                             result = Master.GetSKPage(URLb, False, "", 0, "", "", "", 15000, startUNKNOWNType, False)
                         End If
 
-                        If result Is Nothing Then Return
+                        If result Is Nothing Then
+                            BalancesURLHash.Clear()
+                            Return
+                        End If
 
                         ' A numeric-only reply is taken as an error code, not data. hsCache keeps
                         ' its last good reply.
