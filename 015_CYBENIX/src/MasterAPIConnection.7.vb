@@ -230,8 +230,8 @@ Partial Public Class MasterAPIConnection
     End Sub
 
     ''' <summary>
-    ''' Sub-user text is cached in hshDs per trimmed id, so only the first call for an id goes to
-    ''' the server, with a 5000 ms timeout.
+    ''' Sub-user text is cached in hshDs per trimmed id, so only the first call for an id, or a call
+    ''' with force set, goes to the server, with a 5000 ms timeout.
     ''' </summary>
     Public Sub ReadSubUser(id As String, Optional force As Boolean = False)
         Master.LastSubCheckTime = Now
@@ -239,7 +239,7 @@ Partial Public Class MasterAPIConnection
 
         Dim uas As String
 
-        If hshDs.ContainsKey(Trim(id)) = False Then
+        If force OrElse hshDs.ContainsKey(Trim(id)) = False Then
             uas = Master.GetSKPage(Master.ServerPath & "/api/SubUsersAPI.php?userId=" & Trim(id), False, "", 0, "", "", "", 5000, True, True)
         Else
             uas = hshDs.Item(Trim(id))
@@ -396,6 +396,7 @@ Partial Public Class MasterAPIConnection
                 RaiseEvent ForceOUTofSession()
             End If
             strin = strin.Replace("<br />" & vbLf & "<b>Notice</b>:  Undefined variable: userId in <b>C:\inetpub\brokerage_app\wwwroot\API\UserBalancesPortfolioAPI3.php</b> on line <b>88</b><br />", "")
+            spe = strin.Split("|")
 
             UseThis(BulidBalance(spe(2), spe(1)), forec)
         Catch ex As Exception
