@@ -254,16 +254,20 @@ Partial Public Class MasterAPIConnection
                     frm.Igroup1.UltraCalcManagerGrouped.ReCalc()
                     StopUpdateManageOrderEvent1()
                     Console.WriteLine(ex.ToString)
+                    Logger("GetSKPageObjForOrders(2) ", Now, ex.ToString)
+                    Return "-1"
                 End Try
             Else
-                ' This path has no local catch. A failure falls to the outer handler, which clears
-                ' the whole URL hash and returns "-1".
+                ' This path's local catch only resumes the grids and rethrows. The outer handler
+                ' then clears the whole URL hash and returns "-1".
                 If objwebresponse.Headers("Content-Encoding") = "deflate" Then
 
                     Dim zStream As System.IO.Compression.DeflateStream
                     zStream = New System.IO.Compression.DeflateStream(objwebresponse.GetResponseStream, System.IO.Compression.CompressionMode.Decompress)
                     Using myzStreamReader As New System.IO.StreamReader(zStream, myencod)
                         StartUpdateManagerOrderEvent()
+                        changed = False
+                        Try
                         ' Peek < 0 marks end of stream. ReadLine drops the CR/LF itself, so no
                         ' manual stripping is needed on this path.
                         While Not myzStreamReader.Peek < 0
@@ -306,6 +310,15 @@ Partial Public Class MasterAPIConnection
                         StopUpdateManageOrderEvent1()
                         Master.OrdersURLHash.Remove(URL)
                         myzStreamReader.Close()
+                        Catch ex As Exception
+                            frm.Igroup2.iGridgrouped.ResumeLayout()
+                            frm.Igroup2.iGridgrouped.ResumeRowSynchronization()
+                            frm.Igroup1.iGridgrouped.ResumeRowSynchronization()
+                            frm.Igroup1.iGridgrouped.ResumeLayout()
+                            frm.Igroup1.UltraCalcManagerGrouped.ReCalc()
+                            StopUpdateManageOrderEvent1()
+                            Throw
+                        End Try
 
                     End Using
                 Else
@@ -357,6 +370,7 @@ Partial Public Class MasterAPIConnection
                         Master.OrdersURLHash.Remove(URL)
 
                     Catch ex As Exception
+                        Logger("GetSKPageObjForOrders(3) ", Now, ex.ToString)
                         Master.TimeStamp = "0"
                         Master.OrdersURLHash.Remove(URL)
                         FirstCallOfManagerOrder = True
@@ -366,6 +380,7 @@ Partial Public Class MasterAPIConnection
                         frm.Igroup1.iGridgrouped.ResumeLayout()
                         frm.Igroup1.UltraCalcManagerGrouped.ReCalc()
                         StopUpdateManageOrderEvent1()
+                        Return "-1"
 
                     End Try
                 End If
