@@ -141,7 +141,7 @@ Partial Public Class MasterAPIConnection
             ' Only replies longer than 20 characters are parsed. A shorter reply leaves the
             ' announcement list and both ID lists as they were, and they are still passed on at
             ' the end.
-            If Not IsNothing(RETURNS) And RETURNS.Length > 20 Then
+            If Not IsNothing(RETURNS) AndAlso RETURNS.Length > 20 Then
                 Master.AnnounceUpdating = True
                 Links.Clear()
                 Master.NewIDsList.Clear()
@@ -149,7 +149,7 @@ Partial Public Class MasterAPIConnection
 
                 ' Each line is expected as text|id|date…, with at least four pipe-separated
                 ' fields.
-                Dim Lines() As String = RETURNS.Split(Environment.NewLine)
+                Dim Lines() As String = RETURNS.Split({Environment.NewLine}, StringSplitOptions.None)
                 For i = 0 To Lines.Count - 1 Step 1
                     Dim Announce As New Master.Annoumcement
                     Dim parts() = Lines(i).Split("|")
