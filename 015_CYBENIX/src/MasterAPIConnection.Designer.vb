@@ -356,6 +356,7 @@ Partial Class MasterAPIConnection
     Public WithEvents UltraDataSource1 As Infragistics.Win.UltraWinDataSource.UltraDataSource
     Friend WithEvents UltraDataSource2 As Infragistics.Win.UltraWinDataSource.UltraDataSource
     Public Sub Dispose() Implements System.IDisposable.Dispose
+        If components IsNot Nothing Then components.Dispose()
     End Sub
     Friend WithEvents UltraCalcManagerGrouped As Infragistics.Win.UltraWinCalcManager.UltraCalcManager
     Public WithEvents objConsol As Infragistics.Win.UltraWinDataSource.UltraDataSource
