@@ -57,8 +57,8 @@ Public Class ModifySelected
     Private Sub ShowWaiting()
         Try
 
-            ' BeforeTheCall runs this through Task.Run, so it normally arrives on a pool thread
-            ' and re-posts itself to the UI thread.
+            ' BeforeTheCall runs this on the UI thread; from any other thread it re-posts itself
+            ' to the UI thread.
             If loadingCircle1.InvokeRequired Then
                 loadingCircle1.BeginInvoke(New Action(AddressOf ShowWaiting))
             Else
@@ -452,6 +452,11 @@ Public Class ModifySelected
 
             End If
         Catch ex As Exception
+            Logger("Modify Multi Orders :Submit ", Now, ex.ToString)
+            For i As Integer = 0 To iGridOrders.Rows.Count - 1
+                If Convert.ToString(iGridOrders.Rows(i).Cells(4).Value) = "Waiting..." Then iGridOrders.Rows(i).Cells(4).SetValue("Failed", False)
+            Next
+            MessageBox.Show(Me, "Could not modify the orders: " & ex.Message, "CybenixTrader", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             ' Runs on every path, including "No" at the prompt and a rejected price.
@@ -463,7 +468,7 @@ Public Class ModifySelected
     Private Sub BeforeTheCall()
         Try
 
-            Task.Run(New Action(AddressOf ShowWaiting))
+            ShowWaiting()
 
             Me.BtnSubmit.Enabled = False
 
