@@ -13,7 +13,7 @@ Public Class MsgFrm
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Only a Yes answer ends the application, and End stops it at once, so other forms get no
         ' closing events.
-        Dim s As Object = MsgBox("Are you sure you want to exit?", vbCritical + vbYesNo + vbQuestion, "Exit?")
+        Dim s As Object = MsgBox("Are you sure you want to exit?", vbYesNo + vbQuestion, "Exit?")
         If s = vbYes Then
             End
         End If
