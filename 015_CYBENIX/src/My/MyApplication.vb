@@ -64,7 +64,7 @@ Namespace My
 
                 Try
                     Dim foundit As Boolean = False
-                    Dim theprocess As String = "MeldeTo.exe"
+                    Dim theprocess As String = "MeldeTo"
 
                     Dim thisprocess As New Process
 
