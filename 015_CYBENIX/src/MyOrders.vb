@@ -111,10 +111,10 @@ Public Class MyOrders
                             ' values for the parameters their lines do not carry.
                             If (UBound(Field) = 21) Then
                                 UpdateOrderStatusGrouped3(Field(1), Field(2), Field(3), Field(4), Field(5), Field(6), _
-                                Field(7), Field(8), Field(9), Field(10), Field(11), Field(12), Field(13), Field(14), Field(15), Field(16), Field(17), Field(18), Field(19), Field(20), Field(21), "0", "-1", Field(32), Field(30), currentTimeStamp, "", "", aryLine(cnt))
+                                Field(7), Field(8), Field(9), Field(10), Field(11), Field(12), Field(13), Field(14), Field(15), Field(16), Field(17), Field(18), Field(19), Field(20), Field(21), "0", "-1", "0", "", currentTimeStamp, "", "", aryLine(cnt))
                             ElseIf (UBound(Field) = 22) Then
                                 UpdateOrderStatusGrouped3(Field(1), Field(2), Field(3), Field(4), Field(5), Field(6), _
-                                Field(7), Field(8), Field(9), Field(10), Field(11), Field(12), Field(13), Field(14), Field(15), Field(16), Field(17), Field(18), Field(19), Field(20), Field(21), Field(22), "-1", Field(30), Field(32), currentTimeStamp, "", "", aryLine(cnt))
+                                Field(7), Field(8), Field(9), Field(10), Field(11), Field(12), Field(13), Field(14), Field(15), Field(16), Field(17), Field(18), Field(19), Field(20), Field(21), Field(22), "-1", "0", "", currentTimeStamp, "", "", aryLine(cnt))
 
 
                             ElseIf (Field.Length = 32) Then
@@ -836,7 +836,7 @@ Public Class MyOrders
                         End If
                         If strExpired = "1" Then
                             item.Status = "انتهت مدته"
-                            ParentOrder.Status = 2
+                            ParentOrder.wait = 2
                         End If
                         If strCancelled = "1" Then
 
