@@ -89,7 +89,7 @@ Public Class NewsForm
             HTMLPage &= ("<body style=""font-family: Arial; font-size: 12px; font-weight: bold"">")
             ' Relative paths here and in the writes below resolve against the current directory,
             ' while navigation uses Application.StartupPath, so the two must match.
-            Dim MyIniFile As New StreamReader("NewsFeed.ini", System.Text.Encoding.UTF8)
+            Using MyIniFile As New StreamReader("NewsFeed.ini", System.Text.Encoding.UTF8)
             Do While Not MyIniFile.EndOfStream
                 Dim NewInput As String = MyIniFile.ReadLine
                 If NewInput <> "" Then
@@ -164,6 +164,7 @@ Public Class NewsForm
                 HTMLPage &= ("<br><hr color='white' align='center' style='border:thin' size='5'>")
             Loop
             MyIniFile.Close()
+            End Using
             HTMLPage &= ("</body></html>")
 
             File.WriteAllText("News.html", HTMLPage, System.Text.Encoding.UTF8)
