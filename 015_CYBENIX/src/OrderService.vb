@@ -185,6 +185,7 @@ Public Class OrderService
         If Master.frm.InvokeRequired Then Master.frm.Invoke(Sub() TradeExt(Symbol, TickerID, UserID, BuySell, Price, Volume)) : Return
         If Master.frm.TLConsoleTypeOptions.Checked = True Then
             If Master.IsStreamEdtion = True Then Return
+            If Master.IsTradingDisabled = True Then Return
             Dim frmConsol As New frmConsol3
             frmConsol.Tag = "Called"
             frmConsol.CalledSymid = TickerID
