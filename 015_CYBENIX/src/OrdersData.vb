@@ -231,7 +231,7 @@ Public Class OrdersData
 
                                 ' 20200527 
                                 If Val(Owners.OrderExtention) <> 0 Then
-                                    parentToUpdate.Remaining = Val(Master.NoCommas(fillRow.Quantity)) - Val(Master.NoCommas(parentToUpdate.Remaining))
+                                    parentToUpdate.Remaining = Val(Master.NoCommas(parentToUpdate.Remaining)) - Val(Master.NoCommas(fillRow.Quantity))
                                     ' Filled grows by the fill's quantity, so 200 already filled
                                     ' plus a fill of 300 gives 500.
                                     parentToUpdate.Filled = Val(Master.NoCommas(parentToUpdate.Filled)) + Val(Master.NoCommas(fillRow.Quantity))
@@ -435,8 +435,8 @@ Public Class OrdersData
                 row.Date = IIf(IsDBNull(rows(i).Item(10)), "", rows(i).Item(10))
                 row.MktTicket = IIf(IsDBNull(rows(i).Item(11)), "", rows(i).Item(11))
                 row.Limit = IIf(IsDBNull(rows(i).Item(12)), "", rows(i).Item(12))
+                Dest.OrderExtentions.Add(row)
             Next
-            Dest.OrderExtentions.Add(row)
             Return True
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -538,8 +538,6 @@ Public Class OrdersData
                 Exit Sub
             End If
             SyncLock Me
-                zOrdersGrid.SuspendLayout()
-                zOrdersGrid.SuspendRowSynchronization()
                 zOrdersGrid.ResumeRowSynchronization()
                 zOrdersGrid.ResumeLayout()
                 zOrdersGrid.SyncWithCurrencyManager = False
