@@ -9,6 +9,7 @@ Namespace CYBENIX
 <Serializable()> _
 Public Class ParentOrder
     Implements System.ComponentModel.INotifyPropertyChanged
+    <NonSerialized()> _
     Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler _
     Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
 
