@@ -31,11 +31,11 @@ Public Class PostionsCtl
             Dim tkrId As Integer = CInt(port.id)
             Dim i As Integer
 
-            ' A failing row ends the merge silently and later rows are skipped, but the watchlist
+            ' A failing row is logged and skipped, later rows are still merged, and the watchlist
             ' step below still runs.
-            Try
+            For i = 0 To port.dt.Rows.Count - 1
 
-                For i = 0 To port.dt.Rows.Count - 1
+                Try
 
                     ' Option Compare Text makes the symbol, market and custodian matches
                     ' case-insensitive. A server row updates every matching position, and
@@ -69,10 +69,10 @@ Public Class PostionsCtl
                         Master.CurrentPostions.Add(p)
                     End If
 
-                Next
-            Catch ex As Exception
-
-            End Try
+                Catch ex As Exception
+                    Master.Logger("Portfolio merge row " & i, Now(), ex.Message)
+                End Try
+            Next
         Catch ex As Exception
         End Try
         searchForSymbolInMyWatchlist()
