@@ -35,11 +35,11 @@ Module Reg_Mod
 
     'B. API calls
     Private Declare Function RegCloseKey Lib "advapi32.dll" (ByVal hKey As Long) As Long
-    Private Declare Function RegCreateKeyEx Lib "advapi32.dll" Alias "RegCreateKeyExA" (ByVal hKey As Long, ByVal lpSubKey As String, ByVal Reserved As Long, ByVal lpClass As String, ByVal dwOptions As Long, ByVal samDesired As Long, ByVal lpSecurityAttributes As Long, ByVal phkResult As Long, ByVal lpdwDisposition As Long) As Long
-    Private Declare Function RegOpenKeyEx Lib "advapi32.dll" Alias "RegOpenKeyExA" (ByVal hKey As Long, ByVal lpSubKey As String, ByVal ulOptions As Long, ByVal samDesired As Long, ByVal phkResult As Long) As Long
-    Private Declare Function RegQueryValueExString Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByVal lpType As Long, ByVal lpData As String, ByVal lpcbData As Long) As Long
-    Private Declare Function RegQueryValueExLong Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByVal lpType As Long, ByVal lpData As Long, ByVal lpcbData As Long) As Long
-    Private Declare Function RegQueryValueExNULL Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByVal lpType As Long, ByVal lpData As Long, ByVal lpcbData As Long) As Long
+    Private Declare Function RegCreateKeyEx Lib "advapi32.dll" Alias "RegCreateKeyExA" (ByVal hKey As Long, ByVal lpSubKey As String, ByVal Reserved As Integer, ByVal lpClass As String, ByVal dwOptions As Integer, ByVal samDesired As Integer, ByVal lpSecurityAttributes As Long, ByRef phkResult As Long, ByRef lpdwDisposition As Integer) As Integer
+    Private Declare Function RegOpenKeyEx Lib "advapi32.dll" Alias "RegOpenKeyExA" (ByVal hKey As Long, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As Long) As Integer
+    Private Declare Function RegQueryValueExString Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByRef lpType As Integer, ByVal lpData As String, ByRef lpcbData As Integer) As Integer
+    Private Declare Function RegQueryValueExLong Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByRef lpType As Integer, ByRef lpData As Integer, ByRef lpcbData As Integer) As Integer
+    Private Declare Function RegQueryValueExNULL Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByRef lpType As Integer, ByVal lpData As Long, ByRef lpcbData As Integer) As Integer
     Private Declare Function RegSetValueExString Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal Reserved As Long, ByVal dwType As Long, ByVal lpValue As String, ByVal cbData As Long) As Long
     Private Declare Function RegSetValueExLong Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal Reserved As Long, ByVal dwType As Long, ByVal lpValue As Long, ByVal cbData As Long) As Long
     Private Declare Function RegDeleteKey Lib "advapi32.dll" Alias "RegDeleteKeyA" (ByVal hKey As Long, ByVal lpSubKey As String) As Long
@@ -112,7 +112,7 @@ Module Reg_Mod
             SetValueEx = RegSetValueExLong(hKey, ValueName, 0, lType, lValue, 4)
         End Select
     End Function
-    Private Function QueryValueEx(ByVal lhKey As Long, ByVal szValueName As String, ByVal vValue As Object) As Long
+    Private Function QueryValueEx(ByVal lhKey As Long, ByVal szValueName As String, ByRef vValue As Object) As Long
         'Query value of key
         On Error GoTo QueryValueExError
         ' Determine the size and type of data to be read
@@ -128,7 +128,7 @@ Module Reg_Mod
         End If
         Select Case lValueType
         Case 1 ' String registry key data type
-            sBuffer = lBuffer
+            sBuffer = Space(CInt(lBuffer))
             lResult = RegQueryValueExString(lhKey, szValueName, 0&, lValueType, sBuffer, lBuffer)
             If lResult = 0 Then
                 ' The length reported by the API includes the trailing Chr(0), which cleanProperty
@@ -302,16 +302,16 @@ Public Class REGCLASS
         End Try
     End Function
     Public Function SetVisibleTrue(ByVal No As Integer) As Double
-        For i As Integer = 0 To RowHeightDT.Rows.Count - 1
+        For i As Integer = 0 To ItemsDT.Rows.Count - 1
             If No = i Then
-                RowHeightDT.Rows(i)(1) = "T"
+                ItemsDT.Rows(i)(1) = "T"
             End If
         Next
     End Function
     Public Function SetVisibleFalse(ByVal No As Integer) As Double
-        For i As Integer = 0 To RowHeightDT.Rows.Count - 1
+        For i As Integer = 0 To ItemsDT.Rows.Count - 1
             If No = i Then
-                RowHeightDT.Rows(i)(1) = "F"
+                ItemsDT.Rows(i)(1) = "F"
             End If
         Next
     End Function
