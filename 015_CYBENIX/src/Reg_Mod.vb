@@ -22,7 +22,7 @@ Module Reg_Mod
         ERROR_CANTWRITE = 5
         ERROR_OUTOFMEMORY = 6
         ERROR_INVALID_PARAMETER = 7
-        ERROR_ACCESS_DENIED = 8
+        ERROR_ACCESS_DENIED = 5
         ERROR_INVALID_PARAMETERS = 87
         ERROR_NO_MORE_ITEMS = 259
     End Enum
@@ -41,7 +41,7 @@ Module Reg_Mod
     Private Declare Function RegQueryValueExLong Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByRef lpType As Integer, ByRef lpData As Integer, ByRef lpcbData As Integer) As Integer
     Private Declare Function RegQueryValueExNULL Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByRef lpType As Integer, ByVal lpData As Long, ByRef lpcbData As Integer) As Integer
     Private Declare Function RegSetValueExString Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal Reserved As Long, ByVal dwType As Long, ByVal lpValue As String, ByVal cbData As Long) As Long
-    Private Declare Function RegSetValueExLong Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal Reserved As Long, ByVal dwType As Long, ByVal lpValue As Long, ByVal cbData As Long) As Long
+    Private Declare Function RegSetValueExLong Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal Reserved As Long, ByVal dwType As Long, ByRef lpValue As Long, ByVal cbData As Long) As Long
     Private Declare Function RegDeleteKey Lib "advapi32.dll" Alias "RegDeleteKeyA" (ByVal hKey As Long, ByVal lpSubKey As String) As Long
     Private Declare Function RegDeleteValue Lib "advapi32.dll" Alias "RegDeleteValueA" (ByVal hKey As Long, ByVal lpValueName As String) As Long
 
@@ -106,7 +106,7 @@ Module Reg_Mod
         Select Case lType
         Case 1
             sValue = vValue
-            SetValueEx = RegSetValueExString(hKey, ValueName, 0, lType, sValue, Len(sValue))
+            SetValueEx = RegSetValueExString(hKey, ValueName, 0, lType, sValue, Len(sValue) + 1)
         Case 4
             lValue = vValue
             SetValueEx = RegSetValueExLong(hKey, ValueName, 0, lType, lValue, 4)

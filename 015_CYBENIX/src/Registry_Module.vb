@@ -25,7 +25,7 @@ Module Registry_Module
         ERROR_CANTWRITE = 5
         ERROR_OUTOFMEMORY = 6
         ERROR_INVALID_PARAMETER = 7
-        ERROR_ACCESS_DENIED = 8
+        ERROR_ACCESS_DENIED = 5
         ERROR_INVALID_PARAMETERS = 87
         ERROR_NO_MORE_ITEMS = 259
     End Enum
@@ -39,17 +39,17 @@ Module Registry_Module
     'B. API calls
     '10------------------
     Private Declare Function RegCloseKey Lib "advapi32.dll" (ByVal hKey As Long) As Long
-    Private Declare Function RegCreateKeyEx Lib "advapi32.dll" Alias "RegCreateKeyExA" (ByVal hKey As Long, ByVal lpSubKey As String, ByVal Reserved As Long, ByVal lpClass As String, ByVal dwOptions As Long, ByVal samDesired As Long, ByVal lpSecurityAttributes As Long, ByVal phkResult As Long, ByVal lpdwDisposition As Long) As Long
-    Private Declare Function RegOpenKeyEx Lib "advapi32.dll" Alias "RegOpenKeyExA" (ByVal hKey As Long, ByVal lpSubKey As String, ByVal ulOptions As Long, ByVal samDesired As Long, ByVal phkResult As Long) As Long
+    Private Declare Function RegCreateKeyEx Lib "advapi32.dll" Alias "RegCreateKeyExA" (ByVal hKey As Long, ByVal lpSubKey As String, ByVal Reserved As Long, ByVal lpClass As String, ByVal dwOptions As Long, ByVal samDesired As Long, ByVal lpSecurityAttributes As Long, ByRef phkResult As Long, ByVal lpdwDisposition As Long) As Long
+    Private Declare Function RegOpenKeyEx Lib "advapi32.dll" Alias "RegOpenKeyExA" (ByVal hKey As Long, ByVal lpSubKey As String, ByVal ulOptions As Long, ByVal samDesired As Long, ByRef phkResult As Long) As Long
     ''' <summary>
     ''' These three declarations all alias RegQueryValueExA and differ only in lpData. That lets the
     ''' same call take a string buffer, a number, or no buffer at all.
     ''' </summary>
-    Private Declare Function RegQueryValueExString Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByVal lpType As Long, ByVal lpData As String, ByVal lpcbData As Long) As Long
-    Private Declare Function RegQueryValueExLong Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByVal lpType As Long, ByVal lpData As Long, ByVal lpcbData As Long) As Long
-    Private Declare Function RegQueryValueExNULL Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByVal lpType As Long, ByVal lpData As Long, ByVal lpcbData As Long) As Long
+    Private Declare Function RegQueryValueExString Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByRef lpType As Long, ByVal lpData As String, ByRef lpcbData As Long) As Long
+    Private Declare Function RegQueryValueExLong Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByRef lpType As Long, ByRef lpData As Long, ByRef lpcbData As Long) As Long
+    Private Declare Function RegQueryValueExNULL Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal lpReserved As Long, ByRef lpType As Long, ByVal lpData As Long, ByRef lpcbData As Long) As Long
     Private Declare Function RegSetValueExString Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal Reserved As Long, ByVal dwType As Long, ByVal lpValue As String, ByVal cbData As Long) As Long
-    Private Declare Function RegSetValueExLong Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal Reserved As Long, ByVal dwType As Long, ByVal lpValue As Long, ByVal cbData As Long) As Long
+    Private Declare Function RegSetValueExLong Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Long, ByVal lpValueName As String, ByVal Reserved As Long, ByVal dwType As Long, ByRef lpValue As Long, ByVal cbData As Long) As Long
     Private Declare Function RegDeleteKey Lib "advapi32.dll" Alias "RegDeleteKeyA" (ByVal hKey As Long, ByVal lpSubKey As String) As Long
     Private Declare Function RegDeleteValue Lib "advapi32.dll" Alias "RegDeleteValueA" (ByVal hKey As Long, ByVal lpValueName As String) As Long
 
@@ -131,14 +131,14 @@ Module Registry_Module
         Select Case lType
         Case 1
             sValue = vValue
-            SetValueEx = RegSetValueExString(hKey, ValueName, 0, lType, sValue, Len(sValue))
+            SetValueEx = RegSetValueExString(hKey, ValueName, 0, lType, sValue, Len(sValue) + 1)
         Case 4
             lValue = vValue
             ' A DWORD is always 4 bytes, which is why the size is fixed here.
             SetValueEx = RegSetValueExLong(hKey, ValueName, 0, lType, lValue, 4)
         End Select
     End Function
-    Private Function QueryValueEx(ByVal lhKey As Long, ByVal szValueName As String, ByVal vValue As Object) As Long
+    Private Function QueryValueEx(ByVal lhKey As Long, ByVal szValueName As String, ByRef vValue As Object) As Long
         'Query value of key
         On Error GoTo QueryValueExError
         ' Determine the size and type of data to be read
@@ -155,7 +155,7 @@ Module Registry_Module
         End If
         Select Case lValueType
         Case 1 ' String registry key data type
-            sBuffer = lBuffer
+            sBuffer = Space(CInt(lBuffer))
             lResult = RegQueryValueExString(lhKey, szValueName, 0&, lValueType, sBuffer, lBuffer)
             If lResult = 0 Then
                 ' lBuffer is the size the API reported, and for strings it includes the
