@@ -46,10 +46,11 @@ Public Class SolvoviaServerMasterCOnnection
         config.ReceiveBufferSize = 1024
         config.LogCommand = True
         If Server.Setup(config) = False Then
+            Master.Logger("Client Session Server :", Now, "Server setup failed")
             Return
         End If
         If Server.Start = False Then
-
+            Master.Logger("Client Session Server :", Now, "Server start failed")
         End If
 
     End Sub
@@ -61,7 +62,11 @@ Public Class SolvoviaServerMasterCOnnection
 
             For Each session As MDPSession In SessionsList
 
-                session.Send("Bye")
+                Try
+                    session.Send("Bye")
+                Catch sendEx As Exception
+                    Master.Logger("Client Session Server :", Now, sendEx.Message)
+                End Try
 
 
             Next
@@ -76,16 +81,24 @@ Public Class SolvoviaServerMasterCOnnection
 
         Master.Logger("Client Session Server :", Now, requestInfo.Body)
         ' A session is added on its first request; later requests only set its value to 1 again.
-        If Not SessionsHT.ContainsKey(session) Then
-            SessionsHT.Add(session, 0)
-        End If
-        SessionsHT(session) = 1
+        SyncLock SessionsHT
+            If Not SessionsHT.ContainsKey(session) Then
+                SessionsHT.Add(session, 0)
+            End If
+            SessionsHT(session) = 1
+        End SyncLock
     End Sub
 
 
     Private Sub Server_NewSessionConnected(session As MDPSession) Handles Server.NewSessionConnected
     End Sub
     Private Sub Server_SessionClosed(session As MDPSession, value As CloseReason) Handles Server.SessionClosed
+
+        Dim hadRequest As Boolean
+        SyncLock SessionsHT
+            hadRequest = SessionsHT.ContainsKey(session)
+            SessionsHT.Remove(session)
+        End SyncLock
 
         ' Closures during application shutdown must not restart the feed.
         If Master.appinclose = True Then
@@ -94,7 +107,7 @@ Public Class SolvoviaServerMasterCOnnection
 
             ' A session that closes without ever sending a request restarts the cached feed; one
             ' that has sent a request does not.
-            If SessionsHT.ContainsKey(session) Then
+            If hadRequest Then
                 Return
                 Else
                 Master.start_MDP_Cached()
