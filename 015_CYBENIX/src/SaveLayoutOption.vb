@@ -49,7 +49,7 @@ Public Class SaveLayoutOption
         ' Only the form's direct children are visited; controls inside GroupBox1 are not
         ' reapplied.
         For Each ctl As Control In Me.Controls
-            Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmAbout))
+            Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SaveLayoutOption))
             resources.ApplyResources(ctl, ctl.Name, New System.Globalization.CultureInfo(lang))
         Next
     End Sub
