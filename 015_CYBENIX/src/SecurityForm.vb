@@ -29,7 +29,7 @@ Public Class SecurityForm
             lblQes.Text = qes
 
         Catch ex As Exception
-
+            Master.Logger("SecurityForm", Now, ex.ToString)
         End Try
 
     End Sub
@@ -60,8 +60,9 @@ Public Class SecurityForm
         Dim url As String = Master.ServerPath & "/API/CheckSecurityQuestionAnswerAPI.php?questionId=" & System.Net.WebUtility.UrlEncode(id) & "&answer=" & System.Net.WebUtility.UrlEncode(txtAnswer.Text.Trim)
         Dim b = Master.GetSKPage(url, False, "", 0, "", "", "", 10000, False, False)
         ' A reply above zero is taken as the user id and accepts the dialog; zero or below
-        ' cancels. A non-numeric reply makes CInt throw here.
-        If CInt(b) > 0 Then
+        ' cancels. A non-numeric reply also cancels.
+        Dim uid As Integer
+        If Integer.TryParse(b, uid) AndAlso uid > 0 Then
 
             Master.qUid = b
             Me.DialogResult = Windows.Forms.DialogResult.OK
