@@ -78,7 +78,7 @@ Public Class SetAvgPrecision
 
         If KeyAscii = System.Windows.Forms.Keys.Back Then Exit Sub
         If UCase(Chr(KeyAscii)) > "9" Or UCase(Chr(KeyAscii)) < "0" Then
-            If eventArgs.KeyChar = System.Windows.Forms.Keys.Decimal.ToString Then Exit Sub
+            If eventArgs.KeyChar = "."c Then Exit Sub
             eventArgs.Handled = True
         End If
     End Sub
