@@ -87,6 +87,7 @@ Public Class SoundManager
         Dim assembly As Assembly = Assembly.GetExecutingAssembly()
 
         ' Load the sound from the resource into the corresponding stream.
+        If Me.streams(index) IsNot Nothing Then Me.streams(index).Dispose()
         Me.streams(index) = assembly.GetManifestResourceStream(resourceName)
 
         ' Return the newly loaded stream.
