@@ -72,7 +72,13 @@ Public NotInheritable Class SplashScreen1
                             If InStr(LCase(pa.ProcessName).ToLower, "cybenix", CompareMethod.Binary) > 0 Then
                                 ' Processes are listed again, so copies started after the first
                                 ' scan are ended too.
-                                If pa.Id <> proc.Id Then pa.Kill()
+                                If pa.Id <> proc.Id Then
+                                    Try
+                                        pa.Kill()
+                                    Catch ex As Exception
+                                        MessageBox.Show(Me, "Could not close the open instance of CybenixTrader: " & ex.Message, "Close Already Open CybenixTrader?", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                                    End Try
+                                End If
                             End If
                         Next
                     Case Else
