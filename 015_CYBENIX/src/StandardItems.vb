@@ -15,13 +15,13 @@ Public Class StandardItems
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim obj As FrmNewWatchlist
-        ' The active MDI child must be a FrmNewWatchlist. With no child open, obj is Nothing and
-        ' the layout reset below fails.
-        obj = Master.frm.ActiveMdiChild()
+        ' The active MDI child must be a FrmNewWatchlist. With no such child open, obj is Nothing and
+        ' the layout reset below is skipped.
+        obj = TryCast(Master.frm.ActiveMdiChild(), FrmNewWatchlist)
         Master.frm.ttfilter.Text = ""
 
         Master.frm.ClearSymbolsFilter()
-        obj.WatchList1.RestWatchlistLayout()
+        If obj IsNot Nothing Then obj.WatchList1.RestWatchlistLayout()
     End Sub
 
     Private Sub cmdSHC_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSHC.Click
