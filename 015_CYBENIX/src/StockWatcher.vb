@@ -134,7 +134,7 @@ Public Class StockWatcher
         ' If the timer has not been instantiated, do so now.
         If Me.timer Is Nothing Then
             Me.timer = New Timer()
-            Me.timer.Interval = 100
+            Me.timer.Interval = Me.pollingFrequency
             AddHandler Me.timer.Tick, New System.EventHandler(AddressOf OnTimerTick)
         End If
 
@@ -385,7 +385,7 @@ Public Class StockWatcher
                 Exit Select
 
             Case DesktopAlertCloseReason.Manual
-                Dim message As String = String.Format("Test", "Approve Orders")
+                Dim message As String = String.Format("Keep receiving {0} alerts? Choose No to stop them and close the window, or Cancel to keep this alert open.", "Approve Orders")
                 Dim result As DialogResult =
                     MessageBox.Show(message, "Approve Orders",
                         MessageBoxButtons.YesNoCancel,
@@ -420,6 +420,12 @@ Public Class StockWatcher
     Public Sub Dispose() Implements System.IDisposable.Dispose
         ' Unhook the events of the desktop alert.
         Me.HookEvents(False)
+
+        ' Dispose of the desktop alert if it is available.
+        If Me.desktopAlert IsNot Nothing Then
+            Me.desktopAlert.Dispose()
+            Me.desktopAlert = Nothing
+        End If
 
 
         ' Dispose of the timer if it is available.
