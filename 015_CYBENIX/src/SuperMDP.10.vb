@@ -81,11 +81,11 @@ Partial Public Class SuperMDP
                 sortBid()
             Catch ex As Exception
                 Console.WriteLine(ex.ToString)
+            Finally
+                UltraGrid1.ResumeLayout()
+                UltraGrid1.ResumeRowSynchronization()
+                UltraGrid1.Update()
             End Try
-
-            UltraGrid1.ResumeLayout()
-            UltraGrid1.ResumeRowSynchronization()
-            UltraGrid1.Update()
         End SyncLock
     End Sub
     ''' <summary>
@@ -122,7 +122,7 @@ Partial Public Class SuperMDP
                         ' OfferDT.
                         For j As Integer = 0 To UltraGrid2.Rows.Count - 1
                             With UltraGrid2.Rows(j)
-                                If .Cells(0).Value = rows.key0 Then
+                                If Not IsDBNull(.Cells(0).Value) AndAlso .Cells(0).Value = rows.key0 Then
                                     fSample = True
                                 End If
                             End With
@@ -143,11 +143,11 @@ Partial Public Class SuperMDP
                 sortAsk()
             Catch ex As Exception
 
+            Finally
+                UltraGrid2.ResumeLayout()
+                UltraGrid2.ResumeRowSynchronization()
+                UltraGrid2.Update()
             End Try
-
-            UltraGrid2.ResumeLayout()
-            UltraGrid2.ResumeRowSynchronization()
-            UltraGrid2.Update()
         End SyncLock
     End Sub
 #End Region

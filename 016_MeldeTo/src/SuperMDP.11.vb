@@ -81,13 +81,14 @@ Partial Public Class SuperMDP
 
                 Catch ex As Exception
 
+                Finally
+                    ' These calls run even when the query throws or the grid has no rows.
+                    Me.UltraGrid1.ResumeLayout()
+
+                    Me.UltraGrid1.ResumeRowSynchronization()
+
+                    Me.UltraGrid1.Update()
                 End Try
-                ' These calls follow the Try, so they run even when the query throws.
-                Me.UltraGrid1.ResumeLayout()
-
-                Me.UltraGrid1.ResumeRowSynchronization()
-
-                Me.UltraGrid1.Update()
             End SyncLock
         End If
     End Sub
@@ -124,7 +125,7 @@ Partial Public Class SuperMDP
                             ' Existing prices are read from the first grid column, not from
                             ' OfferDT, so that column must hold the ask price.
                             For i = 0 To Me.UltraGrid2.Rows.Count - 1
-                                If Me.UltraGrid2.Rows(i).Cells(0).Value = item.key0 Then
+                                If Not IsDBNull(Me.UltraGrid2.Rows(i).Cells(0).Value) AndAlso Me.UltraGrid2.Rows(i).Cells(0).Value = item.key0 Then
                                     found = True
                                 End If
                             Next
@@ -144,12 +145,13 @@ Partial Public Class SuperMDP
 
                 Catch ex As Exception
 
+                Finally
+                    Me.UltraGrid2.ResumeLayout()
+
+                    Me.UltraGrid2.ResumeRowSynchronization()
+
+                    Me.UltraGrid2.Update()
                 End Try
-                Me.UltraGrid2.ResumeLayout()
-
-                Me.UltraGrid2.ResumeRowSynchronization()
-
-                Me.UltraGrid2.Update()
             End SyncLock
         End If
     End Sub
