@@ -135,7 +135,7 @@ Partial Public Class SuperMDP
 
 
                                       End Try
-                                  End Sub)
+                                  End Sub, System.Threading.CancellationToken.None, System.Threading.Tasks.TaskCreationOptions.None, System.Threading.Tasks.TaskScheduler.FromCurrentSynchronizationContext())
 
             ' GrpByOpt 0 takes this layout. Any other value, not only 1, takes the Broker layout
             ' below, while the request type further down checks for 1 specifically.
