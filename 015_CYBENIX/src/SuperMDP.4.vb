@@ -95,6 +95,8 @@ Partial Public Class SuperMDP
                 RemoveHandler UltraGrid2.InitializeRow, AddressOf UltraGrid2_InitializeRow
                 AddHandler UltraGrid2.InitializeRow, AddressOf UltraGrid2_InitializeRow
             Catch ex As Exception
+                Console.WriteLine(ex.ToString)
+                Exit Sub
             End Try
             Try
                 RunTimerex()
