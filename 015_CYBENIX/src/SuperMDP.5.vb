@@ -189,12 +189,14 @@ Partial Public Class SuperMDP
                             Console.WriteLine(ex.ToString)
                         End Try
                     End SyncLock
+                Catch ex As Exception
+                    Console.WriteLine(ex.ToString)
+                Finally
                     ' Layout and row sync stay suspended until all editor changes and removals are
                     ' done, so the grid redraws once.
                     UltraGrid1.ResumeLayout()
                     UltraGrid1.ResumeRowSynchronization()
                     UltraGrid1.Update()
-                Catch ex As Exception
                 End Try
             End SyncLock
         End If

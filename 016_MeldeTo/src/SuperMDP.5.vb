@@ -191,11 +191,12 @@ Partial Public Class SuperMDP
                     Catch ex As Exception
                     End Try
                 End SyncLock
+            Catch ex As Exception
+                Console.WriteLine(ex.ToString)
+            Finally
                 UltraGrid1.ResumeLayout()
                 UltraGrid1.ResumeRowSynchronization()
                 UltraGrid1.Update()
-            Catch ex As Exception
-
             End Try
 
         End SyncLock
