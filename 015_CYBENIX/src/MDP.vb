@@ -428,6 +428,8 @@ Public Class MDP
                     SyncLock UltraGrid2
                         Dim rowIdx As Integer
                         If First_Time Then
+                            BidDT.Clear()
+                            OfferDT.Clear()
                             Try
                                 If strProcess = "" Then Exit Sub
                                 i = InStr(1, strProcess, "Symbol=")
@@ -694,6 +696,7 @@ Public Class MDP
         Dim maxOffer As Double = 0
         Try
             If BidDT.Rows.Count = 0 Then
+                EmptyBidFlag = True
             Else
                 EmptyBidFlag = False
                 For n = 0 To BidDT.Rows.Count - 1

@@ -30,6 +30,8 @@ Partial Public Class SuperMDP
                         ' BidDT2 and OfferDT2, which are then reconciled by the gap-fill and
                         ' compare steps.
                         If (First_Time = True) Then
+                            BidDT.Clear()
+                            OfferDT.Clear()
 
                             Try
 
@@ -125,7 +127,7 @@ Partial Public Class SuperMDP
                                         ' Resuming from the col3 position makes the next search
                                         ' find the following DepthData rather than this one.
                                         j = k
-                                    Else
+                                    ElseIf RowIndexB = 0 Then
                                         noOrderinBid = True
                                     End If
                                 Loop Until j = 0 Or j > i
@@ -174,7 +176,7 @@ Partial Public Class SuperMDP
                                         OfferDT.Add(mdrowask)
 
                                         j = k
-                                    Else
+                                    ElseIf RowIndexS = 0 Then
                                         noOrdersinAsk = True
                                     End If
                                 Loop Until j = 0 Or j > i
@@ -250,7 +252,7 @@ Partial Public Class SuperMDP
                                     muf.Broker = IIf(Val(Col3) = 0.0, Col3, Val(Col3))
                                     BidDT2.Add(muf)
                                     j = k
-                                Else
+                                ElseIf RowIndexB = 0 Then
                                     noOrderinBid = True
                                 End If
                             Loop Until j = 0 Or j > i
@@ -289,7 +291,7 @@ Partial Public Class SuperMDP
 
                                     OfferDT2.Add(moff)
                                     j = k
-                                Else
+                                ElseIf RowIndexS = 0 Then
                                     noOrdersinAsk = True
                                 End If
                             Loop Until j = 0 Or j > i
@@ -325,6 +327,8 @@ Partial Public Class SuperMDP
                 Me.UltraCalcManager1.DirtyAllFormulas()
             End If
         Catch ex As Exception
+            System.Console.WriteLine("Exception in Depth : " + ex.ToString())
+            inprocess = False
         End Try
     End Sub
 
@@ -473,6 +477,7 @@ Partial Public Class SuperMDP
             Dim i As Integer
 
             If BidDT.Count = 0 Then
+                EmptyBidFlag = True
             Else
                 EmptyBidFlag = False
 

@@ -93,6 +93,7 @@ Partial Public Class MDP
         Dim maxOffer As Double = 0
         Try
             If BidDT.Rows.Count = 0 Then
+                EmptyBidFlag = True
             Else
                 EmptyBidFlag = False
                 For n = 0 To BidDT.Rows.Count - 1

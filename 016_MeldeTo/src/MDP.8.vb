@@ -16,6 +16,8 @@ Partial Public Class MDP
                     SyncLock UltraGrid2
                         Dim rowIdx As Integer
                         If First_Time Then
+                            BidDT.Clear()
+                            OfferDT.Clear()
                             Try
                                 If strProcess = "" Then Exit Sub
                                 i = InStr(1, strProcess, "Symbol=")

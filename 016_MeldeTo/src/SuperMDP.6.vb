@@ -30,6 +30,8 @@ Partial Public Class SuperMDP
                         noOrdersinAsk = False
 
                         If First_Time = True Then
+                            BidDT.Clear()
+                            OfferDT.Clear()
 
                             Try
 
@@ -137,7 +139,7 @@ Partial Public Class SuperMDP
                                         md.Broker = IIf(Val(Col3) = 0, Col3, Val(Col3))
                                         BidDT.Add(md)
                                         j = k
-                                    Else
+                                    ElseIf RowIndexB = 0 Then
                                         noOrderinBid = True
                                     End If
                                 Loop Until j = 0 Or j > i
@@ -191,7 +193,7 @@ Partial Public Class SuperMDP
                                         mo.Broker = IIf(Val(Col3) = 0, Col3, Val(Col3))
                                         OfferDT.Add(mo)
                                         j = k
-                                    Else
+                                    ElseIf RowIndexS = 0 Then
                                         noOrdersinAsk = True
                                     End If
                                 Loop Until j = 0 Or j > i
@@ -282,7 +284,7 @@ Partial Public Class SuperMDP
                                     md.Broker = IIf(Val(Col3) = 0, Col3, Val(Col3))
                                     BidDT2.Add(md)
                                     j = k
-                                Else
+                                ElseIf RowIndexB = 0 Then
                                     noOrderinBid = True
                                 End If
                             Loop Until j = 0 Or j > i
@@ -326,7 +328,7 @@ Partial Public Class SuperMDP
                                     mo.Broker = IIf(Val(Col3) = 0, Col3, Val(Col3))
                                     OfferDT2.Add(mo)
                                     j = k
-                                Else
+                                ElseIf RowIndexS = 0 Then
                                     noOrdersinAsk = True
                                 End If
                             Loop Until j = 0 Or j > i
@@ -368,7 +370,8 @@ Partial Public Class SuperMDP
                 UltraCalcManager1.DirtyAllFormulas()
             End If
         Catch exm As Exception
-
+            System.Console.WriteLine("Exception in Depth : " + exm.ToString())
+            inprocess = False
         End Try
     End Sub
 

@@ -33,6 +33,7 @@ Partial Public Class SuperMDP
         Try
 
             If BidDT.Count = 0 Then
+                EmptyBidFlag = True
             Else
 
 
