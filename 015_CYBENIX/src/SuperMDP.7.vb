@@ -34,7 +34,7 @@ Partial Public Class SuperMDP
                 Else
                     If (BidDT.Count > 1 Or BidDT2.Count > 1) Then
                         StreamPort = oldStreamPort
-                        Winsock1.Connect(StreamPort, StreamServer)
+                        Winsock1.Connect(StreamServer, StreamPort)
                     End If
 
                 End If
@@ -375,6 +375,7 @@ Partial Public Class SuperMDP
                             UltraGrid2.Rows(i).Cells(3).Appearance.BorderColor = Color.Black
                         ElseIf OfferDT(i).QTY > OfferDT2(i).QTY Then
                             OfferDT(i).QTY = OfferDT2(i).QTY
+                            OfferDT(i).Shares = OfferDT2(i).Shares
                             UltraGrid2.Rows(i).Cells(3).Appearance.FontData.Bold = 1
                             UltraGrid2.Rows(i).Cells(3).Appearance.BackColor = Color.LightGreen
                             UltraGrid2.Rows(i).Cells(3).Appearance.FontData.Bold = 1
