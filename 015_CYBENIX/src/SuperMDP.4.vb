@@ -205,7 +205,9 @@ Partial Public Class SuperMDP
 
             Console.WriteLine(" MDP Close , Restablish")
 
-            quDis2.Enqueue(Winsock1)
+            SyncLock quDis2
+                quDis2.Enqueue(Winsock1)
+            End SyncLock
         End Try
     End Sub
     Private Sub Winsock1_DataArrival(sender As Object, e As AxMSWinsockLib.DMSWinsockControlEvents_DataArrivalEvent) Handles Winsock1.DataArrival

@@ -197,15 +197,18 @@ Partial Public Class SuperMDP
         UltraLabel1.Appearance.BackColor = Drawing.Color.Red
         RaiseEvent CnnectionIndicator(-1)
         Console.WriteLine(" MDP Close , Restablish")
-        quDis2.Enqueue(sender)
+        SyncLock quDis2
+            quDis2.Enqueue(sender)
+        End SyncLock
 
     End Sub
 
 
     Public TimerOn As Boolean = False
+    Private TimerItemH As System.Threading.Timer
 
     Public Sub TimerTaskH(ByVal StateObj As Object)
-        If Winsock1.CtlState = Windows.Forms.VisualStyles.PushButtonState.Hot Then
+        If Winsock1.CtlState = MSWinsockLib.StateConstants.sckConnected Then
             ' The message ends with vbCrLf, so each heartbeat goes out as one line.
             SendData("<HeartBeat></HeartBeat>" & vbCrLf)
 
@@ -227,6 +230,7 @@ Partial Public Class SuperMDP
            (timerDelegate, stateObj, 1000, 1000)
 
         stateObj.TimerReference = timerItem
+        TimerItemH = timerItem
 
     End Sub
     Private Sub Winsock1_onDisconnect(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Winsock1.CloseEvent
@@ -235,8 +239,10 @@ Partial Public Class SuperMDP
         RaiseEvent CnnectionIndicator(-1)
         Console.WriteLine(" MDP Close , Restablish")
         ' The handler does not reconnect the socket itself. It queues the socket for TimerTask,
-        ' which closes it and reconnects it on a separate thread.
-        quDis2.Enqueue(sender)
+        ' which closes it and reconnects it on the UI thread.
+        SyncLock quDis2
+            quDis2.Enqueue(sender)
+        End SyncLock
 
     End Sub
 
@@ -288,11 +294,12 @@ Partial Public Class SuperMDP
     End Sub
 
     Dim quDis2 As New Queue(Of AxMSWinsockLib.AxWinsock)
+    Private TimerItemR1, TimerItemR2, TimerItemR3 As System.Threading.Timer
 
     ''' <summary>
     ''' Reconnects the sockets that the Error and Close handlers queued. myCount is taken once at
-    ''' entry, so sockets queued during the loop wait for the next tick. Each reconnect runs on its
-    ''' own thread, followed by a 2 second sleep, so n queued sockets hold this callback for about
+    ''' entry, so sockets queued during the loop wait for the next tick. Each reconnect is posted to
+    ''' the UI thread, followed by a 2 second sleep, so n queued sockets hold this callback for about
     ''' 2n seconds.
     ''' </summary>
     Public Sub TimerTask(ByVal StateObj As Object)
@@ -301,19 +308,24 @@ Partial Public Class SuperMDP
 
             ' With GrpByOpt set to 1, queued sockets are never reconnected and stay in quDis2.
             If GrpByOpt = 1 Then Exit Sub
-            Dim myCount As Integer = quDis2.Count - 1
+            Dim myCount As Integer
+            SyncLock quDis2
+                myCount = quDis2.Count - 1
+            End SyncLock
             For t As Integer = 0 To myCount
 
-                If quDis2.Count > 0 Then
-                    Dim s As AxMSWinsockLib.AxWinsock = quDis2.Dequeue
+                Dim s As AxMSWinsockLib.AxWinsock = Nothing
+                SyncLock quDis2
+                    If quDis2.Count > 0 Then s = quDis2.Dequeue
+                End SyncLock
+                If s IsNot Nothing Then
                     Try
-                        s.Close()
+                        Me.Invoke(New MethodInvoker(AddressOf s.Close))
 
                     Catch ex As Exception
                     End Try
                     Console.WriteLine(" Reconnecting  market depth  ")
-                    Dim t1 As New Threading.Thread(AddressOf s.Connect)
-                    t1.Start()
+                    Me.BeginInvoke(New MethodInvoker(AddressOf s.Connect))
                     Threading.Thread.Sleep(2000)
 
                 End If
@@ -358,6 +370,9 @@ Partial Public Class SuperMDP
         Dim timerItem3 As New System.Threading.Timer _
          (timerDelegate3, stateObj3, 2000, 2000)
         stateObj3.TimerReference = timerItem3
+        TimerItemR1 = timerItem
+        TimerItemR2 = timerItem2
+        TimerItemR3 = timerItem3
     End Sub
 
     Private Sub Winsock1_ConnectEvent(ByVal sender As Object, ByVal e As System.EventArgs) Handles Winsock1.ConnectEvent
@@ -370,6 +385,10 @@ Partial Public Class SuperMDP
     Public Sub TimerTaskEx(ByVal StateObj As Object)
 
         Try
+            If Me.InvokeRequired Then
+                Me.BeginInvoke(New System.Threading.TimerCallback(AddressOf TimerTaskEx), StateObj)
+                Exit Sub
+            End If
 
 
             Try

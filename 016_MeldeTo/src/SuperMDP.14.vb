@@ -49,13 +49,17 @@ Partial Public Class SuperMDP
                 ImConnected = True
                 isStream = True
                 SendData("<Authentication UserName=""" & Definitions.UserName & "*MarketDepth*MBO*:" & DepthSymbol & """ Password=""" & Definitions.Pass & """ UserType=""" & Definitions.usertype & """ UseCompression=""1"" GlobalSymbology=1 />")
-                quDis2.Clear()
+                SyncLock quDis2
+                    quDis2.Clear()
+                End SyncLock
                 UltraLabel1.Appearance.BackColor = Color.Green
             Case Dart.Sockets.ConnectionState.Disconnected
                 ImConnected = False
                 If isCLosed Then Exit Sub
                 Winsock1_onDisconnect()
-                If quDis2.Count = 0 Then quDis2.Enqueue(Tcp1)
+                SyncLock quDis2
+                    If quDis2.Count = 0 Then quDis2.Enqueue(Tcp1)
+                End SyncLock
         End Select
     End Sub
 

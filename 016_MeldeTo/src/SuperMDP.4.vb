@@ -238,12 +238,16 @@ Partial Public Class SuperMDP
                 ' Tcp1 repeatedly.
                 isStream = False
                 UltraLabel1.Appearance.BackColor = Color.Red
-                quDis2.Enqueue(Tcp1)
+                SyncLock quDis2
+                    quDis2.Enqueue(Tcp1)
+                End SyncLock
             End If
         Catch ex As Exception
             isStream = False
             UltraLabel1.Appearance.BackColor = Color.Red
-            quDis2.Enqueue(Tcp1)
+            SyncLock quDis2
+                quDis2.Enqueue(Tcp1)
+            End SyncLock
         End Try
 
     End Sub

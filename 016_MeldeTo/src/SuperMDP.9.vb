@@ -249,7 +249,9 @@ Partial Public Class SuperMDP
         ' The failed socket is only queued here. TimerTask dequeues it and calls Connect on its
         ' next run. With Option Strict off, a sender that is not a Tcp throws on this implicit
         ' conversion.
-        quDis2.Enqueue(sender)
+        SyncLock quDis2
+            quDis2.Enqueue(sender)
+        End SyncLock
     End Sub
     Public closedFormally As Boolean = False
     Private pairForForConnect As New ConcurrentExclusiveSchedulerPair()
@@ -376,8 +378,11 @@ Partial Public Class SuperMDP
                     tickis = 0
                 End If
             End If
-            If quDis2.Count > 0 Then
-                Dim Obj As Tcp = quDis2.Dequeue()
+            Dim Obj As Tcp = Nothing
+            SyncLock quDis2
+                If quDis2.Count > 0 Then Obj = quDis2.Dequeue()
+            End SyncLock
+            If Obj IsNot Nothing Then
 
                 Try
 
@@ -451,6 +456,10 @@ Partial Public Class SuperMDP
 
 
         Try
+            If Me.InvokeRequired Then
+                Me.BeginInvoke(New TimerCallback(AddressOf TimerTaskEx), StateObj)
+                Exit Sub
+            End If
             Try
 
 
