@@ -268,9 +268,12 @@ Public Class SymbolTextBox
 
     End Sub
     Public Sub StopTimer()
-        timerAutoRun.Stop()
         Try
-
+            If Panel1.InvokeRequired Then
+                Panel1.Invoke(New GeneralDelegate(AddressOf StopTimer))
+            Else
+                timerAutoRun.Stop()
+            End If
         Catch ex As Exception
 
         End Try
@@ -439,8 +442,6 @@ Public Class SymbolTextBox
 
     Private Sub UltraTextEditor1_AfterEnterEditMode(sender As Object, e As EventArgs) Handles UltraTextEditor1.GotFocus
 
-        RaiseEvent GotFocued(sender, e)
-
     End Sub
 
     Private Sub UltraTextEditor1_GotFocus(sender As Object, e As EventArgs) Handles UltraTextEditor1.GotFocus
@@ -463,6 +464,7 @@ Public Class SymbolTextBox
                     If Not IsNothing(Me.UltraGrid1.ActiveRow) Then
 
                         Dim NewVal As String = CType(Me.UltraGrid1.ActiveRow.Cells("SymbolAlias").Value, String)
+                        Dim wasShown As Boolean = UltraPopupControlContainer1.IsDisplayed
                         ' TextChanged is detached while the text is set, so the commit neither
                         ' refilters nor queues a search.
                         RemoveHandler Me.UltraTextEditor1.TextChanged, AddressOf UltraTextEditor1_ValueChanged
@@ -474,7 +476,7 @@ Public Class SymbolTextBox
                         Me.UltraTextEditor1.SelectionStart = NewVal.Length
 
                         AddHandler Me.UltraTextEditor1.TextChanged, AddressOf UltraTextEditor1_ValueChanged
-                        SymbolTextBox_Leave(Nothing, Nothing)
+                        If Not wasShown Then SymbolTextBox_Leave(Nothing, Nothing)
                         ' Returning True consumes the key, so Tab does not move focus.
                         Return True
 
@@ -645,7 +647,7 @@ Public Class SymbolTextBox
     ''' </summary>
     Private Sub UltraGrid1_KeyDown(sender As Object, e As KeyEventArgs) Handles UltraGrid1.KeyDown
 
-        If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Tab Or e.KeyCode = Keys.Escape Then
+        If (e.KeyCode = Keys.Return Or e.KeyCode = Keys.Tab Or e.KeyCode = Keys.Escape) AndAlso Me.UltraGrid1.Selected.Rows.Count > 0 Then
             Dim NewVal As String
             NewVal = CType(Me.UltraGrid1.Selected.Rows(0).Cells("SymbolAlias").Value, String)
             RemoveHandler Me.UltraTextEditor1.TextChanged, AddressOf UltraTextEditor1_ValueChanged
@@ -770,7 +772,7 @@ Public Class SymbolTextBox
 
     ''' <summary>
     ''' Async Sub, so a caller such as loadExtra2 resumes at the first Await and runs its DoFilter
-    ''' before any server rows are merged. New tickers only show on a later filter. Exceptions end
+    ''' before any server rows are merged. Once new tickers are merged, it refilters itself. Exceptions end
     ''' here, swallowed by the Catch.
     ''' </summary>
     Public Async Sub Search(ByVal txt As String)
@@ -905,6 +907,10 @@ Public Class SymbolTextBox
                     first = False
                 Next
             End SyncLock
+            If newadded Then
+                DoFilter()
+                StopTimer()
+            End If
 
 EndO:
 
