@@ -26,11 +26,11 @@ Public Class TickerCell1
                     ' A zero baseline means no earlier quote. Seeding it with the incoming value
                     ' keeps the first update from showing as a rise or fall.
                     If Me.oldOffer = 0 Then
-                        oldOffer = Offer
+                        oldOffer = Val(Offer)
                     End If
 
                     If Me.oldBid = 0 Then
-                        oldBid = Bid
+                        oldBid = Val(Bid)
                     End If
 
                     If Me.oldprice = 0 Then
@@ -41,26 +41,26 @@ Public Class TickerCell1
                     ' clears it.
                     If Val(cPrice) < Val(Me.oldprice) Then
                         lblsell2.BackColor = Drawing.Color.FromArgb(255, 192, 192)
-                        lblsell2.Font = New Font(lblsell2.Font, FontStyle.Bold)
+                        SetLabelStyle(lblsell2, FontStyle.Bold)
                     ElseIf Val(cPrice) > Val(Me.oldprice) Then
                         lblsell2.BackColor = Drawing.Color.LightGreen
-                        lblsell2.Font = New Font(lblsell2.Font, FontStyle.Bold)
+                        SetLabelStyle(lblsell2, FontStyle.Bold)
                     End If
                     lblsell2.Text = cPrice
                     Me.oldprice = Val(cPrice)
-                    If CDbl(Offer) > oldOffer Then
+                    If Val(Offer) > oldOffer Then
                         lbloffer.BackColor = Color.LightGreen
-                        lbloffer.Font = New Font(lbloffer.Font, FontStyle.Bold)
-                    ElseIf CDbl(Offer) < oldOffer Then
+                        SetLabelStyle(lbloffer, FontStyle.Bold)
+                    ElseIf Val(Offer) < oldOffer Then
                         lbloffer.BackColor = Drawing.Color.FromArgb(255, 192, 192)
-                        lbloffer.Font = New Font(lbloffer.Font, FontStyle.Bold)
+                        SetLabelStyle(lbloffer, FontStyle.Bold)
                     End If
-                    If CDbl(Bid) > oldBid Then
+                    If Val(Bid) > oldBid Then
                         lblbid.BackColor = Color.LightGreen
-                        lblbid.Font = New Font(lblbid.Font, FontStyle.Bold)
-                    ElseIf CDbl(Bid) < oldBid Then
+                        SetLabelStyle(lblbid, FontStyle.Bold)
+                    ElseIf Val(Bid) < oldBid Then
                         lblbid.BackColor = Drawing.Color.FromArgb(255, 192, 192)
-                        lblbid.Font = New Font(lblbid.Font, FontStyle.Bold)
+                        SetLabelStyle(lblbid, FontStyle.Bold)
                     End If
 
                     ' The arrow compares the last price with the previous close, not with the last
@@ -106,9 +106,9 @@ Partial Class TickerCell1
             ' This colour is captured once, and tmrRest restores it on all three labels.
             col = lblbid.BackColor
             lblTickerName.Text = ticker
+            AddHandler objfrmConnectionManager.WatchlistData, AddressOf WatchlistData
             ' Relative paths resolve against the working directory. If a file is missing, the rest
-            ' of Load is skipped, so the feed handler is never attached and the tile never
-            ' updates.
+            ' of Load is skipped.
             imagedown = Image.FromFile("down.gif")
             imageup = Image.FromFile("up.gif")
             imageeq = Image.FromFile("Equal2.gif")
@@ -117,7 +117,6 @@ Partial Class TickerCell1
             lblsell2.Text = oldprice
             lblbid.Text = oldBid
             lbloffer.Text = oldOffer
-            AddHandler objfrmConnectionManager.WatchlistData, AddressOf WatchlistData
             TableLayoutPanel1.CellBorderStyle = TableLayoutPanelCellBorderStyle.InsetDouble
         Catch ex As Exception
             Logger("Ticker Cell : Load Function  ", Now, ex.Message)
@@ -146,12 +145,29 @@ Partial Class TickerCell1
             lblbid.BackColor = col
             lbloffer.BackColor = col
             lblsell2.BackColor = col
-            lblbid.Font = New Font(lblbid.Font, FontStyle.Regular)
-            lbloffer.Font = New Font(lbloffer.Font, FontStyle.Regular)
-            lblsell2.Font = New Font(lblsell2.Font, FontStyle.Regular)
+            SetLabelStyle(lblbid, FontStyle.Regular)
+            SetLabelStyle(lbloffer, FontStyle.Regular)
+            SetLabelStyle(lblsell2, FontStyle.Regular)
         Catch ex As Exception
             Logger("Ticker Cell : Rest Timer ", Now, ex.Message)
         End Try
+    End Sub
+
+    Private Sub SetLabelStyle(ByVal lbl As Control, ByVal style As FontStyle)
+        Dim oldFont As Font = lbl.Font
+        If oldFont.Style = style Then Return
+        lbl.Font = New Font(oldFont, style)
+        ' A font inherited from the parent or the default font is shared and is kept.
+        If oldFont IsNot Control.DefaultFont AndAlso (lbl.Parent Is Nothing OrElse oldFont IsNot lbl.Parent.Font) Then
+            oldFont.Dispose()
+        End If
+    End Sub
+
+    Private Sub TickerCell1_ParentChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ParentChanged
+        RemoveHandler objfrmConnectionManager.WatchlistData, AddressOf WatchlistData
+        If Me.Parent IsNot Nothing AndAlso Me.Created Then
+            AddHandler objfrmConnectionManager.WatchlistData, AddressOf WatchlistData
+        End If
     End Sub
 
     Private Sub TickerCell1_ControlRemoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ControlEventArgs) Handles MyBase.ControlRemoved
