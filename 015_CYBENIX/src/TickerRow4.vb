@@ -243,9 +243,9 @@ Public Class TickerRow4
             dt = DsWatchlist.DtWatchlistDs
             Try
                 Try
-                    If dt.Rows(0)("cPrice") > Rw.cPrice Then
+                    If Val(dt.Rows(0)("cPrice")) < Val(Rw.cPrice) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(10).CellAppearance.BackColor = Color.LightGreen
-                    ElseIf (dt.Rows(0)("cPrice") < Rw.cPrice) Then
+                    ElseIf (Val(dt.Rows(0)("cPrice")) > Val(Rw.cPrice)) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(10).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                     End If
                 Catch ex As Exception
@@ -253,10 +253,10 @@ Public Class TickerRow4
                 End Try
                 Try
 
-                    If dt.Rows(0)("percent") > Rw.Percent Then
+                    If Val(dt.Rows(0)("percent")) < Val(Rw.Percent) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.BackColor = Color.LightGreen
                         UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.ForeColor = Color.Green
-                    ElseIf (dt.Rows(0)("percent") < Rw.Percent) Then
+                    ElseIf (Val(dt.Rows(0)("percent")) > Val(Rw.Percent)) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                         UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.ForeColor = Color.Red
                     End If
@@ -264,11 +264,11 @@ Public Class TickerRow4
 
                 End Try
                 Try
-                    If dt.Rows(0)("vchange") > Rw.vChange Then
+                    If Val(dt.Rows(0)("vchange")) < Val(Rw.vChange) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.BackColor = Color.LightGreen
                         UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.ForeColor = Color.Green
 
-                    ElseIf (dt.Rows(0)("vchange") < Rw.vChange) Then
+                    ElseIf (Val(dt.Rows(0)("vchange")) > Val(Rw.vChange)) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                         UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.ForeColor = Color.Red
                     End If
@@ -285,18 +285,18 @@ Public Class TickerRow4
                 Catch ex As Exception
                 End Try
                 Try
-                    If dt.Rows(0)("Bid") > Rw.Bid Then
+                    If Val(dt.Rows(0)("Bid")) < Val(Rw.Bid) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(6).CellAppearance.BackColor = Color.LightGreen
-                    ElseIf (dt.Rows(0)("Bid") < Rw.Bid) Then
+                    ElseIf (Val(dt.Rows(0)("Bid")) > Val(Rw.Bid)) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(6).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                     End If
                 Catch ex As Exception
 
                 End Try
                 Try
-                    If dt.Rows(0)("Offer") > Rw.Offer Then
+                    If Val(dt.Rows(0)("Offer")) < Val(Rw.Offer) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(8).CellAppearance.BackColor = Color.LightGreen
-                    ElseIf (dt.Rows(0)("Offer") < Rw.Offer) Then
+                    ElseIf (Val(dt.Rows(0)("Offer")) > Val(Rw.Offer)) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(8).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                     End If
                 Catch ex As Exception
@@ -304,18 +304,18 @@ Public Class TickerRow4
                 End Try
                 Try
                     If dt.Rows(0)("low") > Rw.Low Then
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Color.LightYellow
+                        UltraGrid1.DisplayLayout.Bands(0).Columns("Low").CellAppearance.BackColor = Color.LightYellow
                     ElseIf dt.Rows(0)("low") < Rw.Low Then
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Color.LightYellow
+                        UltraGrid1.DisplayLayout.Bands(0).Columns("Low").CellAppearance.BackColor = Color.LightYellow
                     End If
                 Catch ex As Exception
 
                 End Try
                 Try
                     If dt.Rows(0)("High") > Rw.High Then
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Color.LightYellow
+                        UltraGrid1.DisplayLayout.Bands(0).Columns("High").CellAppearance.BackColor = Color.LightYellow
                     ElseIf dt.Rows(0)("High") < Rw.High Then
-                        UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Color.LightYellow
+                        UltraGrid1.DisplayLayout.Bands(0).Columns("High").CellAppearance.BackColor = Color.LightYellow
                     End If
                 Catch ex As Exception
 
@@ -325,23 +325,23 @@ Public Class TickerRow4
             End Try
 
             Try
-                ' This reads the row before the new values are written.
-                If Val(dt.Rows(0)("vchange")) > 0 Then
+                ' This reads the incoming values, since the row is written further down.
+                If Val(Rw.vChange) > 0 Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.ForeColor = Color.Green
 
 
                 End If
-                If Val(dt.Rows(0)("vchange")) < 0 Then
+                If Val(Rw.vChange) < 0 Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.ForeColor = Color.Red
 
 
                 End If
-                If Val(dt.Rows(0)("percent")) > 0 Then
+                If Val(Rw.Percent) > 0 Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.ForeColor = Color.Green
 
 
                 End If
-                If Val(dt.Rows(0)("percent")) < 0 Then
+                If Val(Rw.Percent) < 0 Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.ForeColor = Color.Red
 
 

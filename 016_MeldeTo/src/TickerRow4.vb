@@ -445,9 +445,9 @@ Public Class TickerRow4
                             ' incoming one. Moving the assignments above this block would make
                             ' every comparison equal and stop the flash colours. Timer1_Tick
                             ' clears the back colours again every 2000 ms.
-                            If Val(.Rows(0)("cPrice")) > Val(Rw.cPrice) Then
+                            If Val(.Rows(0)("cPrice")) < Val(Rw.cPrice) Then
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(10).CellAppearance.BackColor = Color.LightGreen
-                            ElseIf Val(.Rows(0)("cPrice")) < Val(Rw.cPrice) Then
+                            ElseIf Val(.Rows(0)("cPrice")) > Val(Rw.cPrice) Then
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(10).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                             End If
                         Catch ex As Exception
@@ -455,10 +455,10 @@ Public Class TickerRow4
                         End Try
 
                         Try
-                            If Val(.Rows(0)("percent")) > Val(Rw.Percent) Then
+                            If Val(.Rows(0)("percent")) < Val(Rw.Percent) Then
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.BackColor = Color.LightGreen
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.ForeColor = Color.Green
-                            ElseIf Val(.Rows(0)("percent")) < Val(Rw.Percent) Then
+                            ElseIf Val(.Rows(0)("percent")) > Val(Rw.Percent) Then
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.ForeColor = Color.Red
                             End If
@@ -466,10 +466,10 @@ Public Class TickerRow4
 
                         End Try
                         Try
-                            If Val(.Rows(0)("vchange")) > Val(Rw.vChange) Then
+                            If Val(.Rows(0)("vchange")) < Val(Rw.vChange) Then
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.BackColor = Color.LightGreen
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.ForeColor = Color.Green
-                            ElseIf Val(.Rows(0)("vchange")) < Val(Rw.vChange) Then
+                            ElseIf Val(.Rows(0)("vchange")) > Val(Rw.vChange) Then
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.ForeColor = Color.Red
                             End If
@@ -478,7 +478,7 @@ Public Class TickerRow4
                         End Try
 
                         Try
-                            If Val(.Rows(0)("vchange")) = 0 Then
+                            If Val(Rw.vChange) = 0 Then
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.ForeColor = Color.Black
 
                             End If
@@ -487,7 +487,7 @@ Public Class TickerRow4
                         End Try
 
                         Try
-                            If Val(.Rows(0)("percent")) = 0 Then
+                            If Val(Rw.Percent) = 0 Then
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.ForeColor = Color.Black
 
                             End If
@@ -496,9 +496,9 @@ Public Class TickerRow4
                         End Try
 
                         Try
-                            If Val(.Rows(0)("Bid")) > Val(Rw.Bid) Then
+                            If Val(.Rows(0)("Bid")) < Val(Rw.Bid) Then
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(6).CellAppearance.BackColor = Color.LightGreen
-                            ElseIf Val(.Rows(0)("Bid")) < Val(Rw.Bid) Then
+                            ElseIf Val(.Rows(0)("Bid")) > Val(Rw.Bid) Then
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(6).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                             End If
                         Catch ex As Exception
@@ -506,9 +506,9 @@ Public Class TickerRow4
                         End Try
 
                         Try
-                            If Val(.Rows(0)("Offer")) > Val(Rw.Offer) Then
+                            If Val(.Rows(0)("Offer")) < Val(Rw.Offer) Then
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(8).CellAppearance.BackColor = Color.LightGreen
-                            ElseIf Val(.Rows(0)("Offer")) < Val(Rw.Offer) Then
+                            ElseIf Val(.Rows(0)("Offer")) > Val(Rw.Offer) Then
                                 Me.UltraGrid1.DisplayLayout.Bands(0).Columns(8).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                             End If
                         Catch ex As Exception
@@ -517,18 +517,18 @@ Public Class TickerRow4
 
                         Try
                             If Val(.Rows(0)("low")) > Val(Rw.Low) Then
-                                Me.UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Color.LightYellow
+                                Me.UltraGrid1.DisplayLayout.Bands(0).Columns("Low").CellAppearance.BackColor = Color.LightYellow
                             ElseIf Val(.Rows(0)("low")) < Val(Rw.Low) Then
-                                Me.UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Color.LightYellow
+                                Me.UltraGrid1.DisplayLayout.Bands(0).Columns("Low").CellAppearance.BackColor = Color.LightYellow
                             End If
                         Catch ex As Exception
 
                         End Try
                         Try
                             If Val(.Rows(0)("High")) > Val(Rw.High) Then
-                                Me.UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Color.LightYellow
+                                Me.UltraGrid1.DisplayLayout.Bands(0).Columns("High").CellAppearance.BackColor = Color.LightYellow
                             ElseIf Val(.Rows(0)("High")) < Val(Rw.High) Then
-                                Me.UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Color.LightYellow
+                                Me.UltraGrid1.DisplayLayout.Bands(0).Columns("High").CellAppearance.BackColor = Color.LightYellow
                             End If
                         Catch ex As Exception
 
@@ -537,20 +537,18 @@ Public Class TickerRow4
 
                     End Try
 
-                    ' These sign tests also read the row before this update is written, so the
-                    ' fore colours follow the previous vchange and percent. The values from this
-                    ' update are coloured on the next call.
+                    ' These sign tests read this update's vchange and percent.
                     Try
-                        If Val(.Rows(0)("vchange")) > 0 Then
+                        If Val(Rw.vChange) > 0 Then
                             Me.UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.ForeColor = Color.Green
                         End If
-                        If Val(.Rows(0)("vchange")) < 0 Then
+                        If Val(Rw.vChange) < 0 Then
                             Me.UltraGrid1.DisplayLayout.Bands(0).Columns(15).CellAppearance.ForeColor = Color.Red
                         End If
-                        If Val(.Rows(0)("percent")) > 0 Then
+                        If Val(Rw.Percent) > 0 Then
                             Me.UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.ForeColor = Color.Green
                         End If
-                        If Val(.Rows(0)("percent")) < 0 Then
+                        If Val(Rw.Percent) < 0 Then
                             Me.UltraGrid1.DisplayLayout.Bands(0).Columns(12).CellAppearance.ForeColor = Color.Red
                         End If
                     Catch ex As Exception
