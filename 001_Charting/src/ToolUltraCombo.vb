@@ -71,10 +71,9 @@ Public Class ToolUltraCombo
         Dim q3 As String = ""
         Try
             Dim fgh = q2.Split
-            ' Joins the first SelectionStart whitespace-separated words. A word past the end
-            ' throws and is caught, keeping what was built. "AAPL" with the caret at 4 gives
-            ' "AAPL".
-            For i = 0 To cbSymbols.SelectionStart - 1
+            ' The whitespace-separated words are joined back with single spaces.
+            For i = 0 To fgh.Length - 1
+                If i > 0 Then q3 &= " "
                 q3 = q3 & fgh(i)
             Next
             q2 = q3

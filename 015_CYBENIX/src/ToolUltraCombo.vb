@@ -77,9 +77,9 @@ Public Class ToolUltraCombo
         Dim prefix As String
         Try
             Dim mStr() As String = x.Split
-            ' The index runs up to the caret over space-split words. For "ABC" with the caret at
-            ' 3, the prefix is "ABC", then index 1 throws and the Catch keeps it.
-            For i As Integer = 0 To cbSymbols.SelectionStart
+            ' The space-split words are joined back with single spaces to form the prefix.
+            For i As Integer = 0 To mStr.Length - 1
+                If i > 0 Then prefix &= " "
                 prefix &= mStr(i)
             Next
             x = prefix
