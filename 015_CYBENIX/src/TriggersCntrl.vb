@@ -185,6 +185,7 @@ Public Class TriggersCntrl
                         TriggersGrid.BeginUpdate()
                         TriggersGrid.SuspendLayout()
                         TriggersGrid.SuspendRowSynchronization()
+                        Try
                         Dim I As Integer = 0
                         If TriggersGrid.Rows.Count > 0 Then
                             ' Saves each ticker's shown price before rebinding. The new list has
@@ -192,7 +193,7 @@ Public Class TriggersCntrl
                             For I = 0 To TriggersGrid.Rows.Count - 1
                                 Dim tickerid As Integer = CInt(TriggersGrid.Rows.Item(I).Cells("TickerID").Value)
                                 Dim StrLast As String = TriggersGrid.Rows.Item(I).Cells("Last").Value
-                                If StrLast <> "" Or StrLast <> " " Or Not IsNothing(StrLast) Then
+                                If Not IsNothing(StrLast) AndAlso StrLast <> "" AndAlso StrLast <> " " Then
                                     If TOrderLast.ContainsKey(tickerid) Then
                                         TOrderLast.Remove(tickerid)
                                         TOrderLast.Add(tickerid, StrLast)
@@ -204,7 +205,7 @@ Public Class TriggersCntrl
                         End If
                         ' From here on, TriggersGrid.Rows are the new list's rows.
                         TriggersGrid.DataSource = TList
-                        If TriggersGrid.Rows.Count > 0 Then
+                        If TList IsNot Nothing Then
                             I = 0
                             Dim ExistingList As New List(Of Integer)
                             While I <= TriggersGrid.Rows.Count - 1
@@ -293,9 +294,11 @@ Public Class TriggersCntrl
                         If (TriggersGrid.Rows.Count > 0) And (rowscrollIndex <= TriggersGrid.Rows.Count - 1) Then
                             TriggersGrid.ActiveRowScrollRegion.ScrollPosition = rowscrollIndex
                         End If
+                        Finally
                         TriggersGrid.ResumeLayout()
                         TriggersGrid.ResumeRowSynchronization()
                         TriggersGrid.EndUpdate()
+                        End Try
                     End SyncLock
 
                 Catch ex As Exception
@@ -505,7 +508,7 @@ Public Class TriggersCntrl
                         End If
 
                     End If
-                    If (Val(Rw.cPrice) <> 0 Or Rw.cPrice <> "" Or Rw.cPrice <> " ") Then
+                    If (Val(Rw.cPrice) <> 0 Or (Rw.cPrice <> "" And Rw.cPrice <> " ")) Then
                         row.Cells("Last").Value = Rw.cPrice
                     End If
                     row = Nothing
@@ -551,7 +554,12 @@ Public Class TriggersCntrl
         ' Only every second pass clears flashes and trims the working set. Passing -1, -1 to
         ' SetProcessWorkingSetSize asks Windows to trim the process working set.
         If incremantal Mod 2 = 0 Then
-            Reset_All_Tick()
+            ' The grid and the queue belong to the UI thread, so the flash reset runs there.
+            Try
+                Me.BeginInvoke(New MethodInvoker(AddressOf Reset_All_Tick))
+            Catch ex As Exception
+
+            End Try
             Try
                 SetProcessWorkingSetSize(Process.GetCurrentProcess().Handle, -1, -1)
             Catch ex As Exception ' kernel32 is Windows only
@@ -575,7 +583,7 @@ Public Class TriggersCntrl
         Try
 
             If Q.Count() = 0 Then Exit Sub
-            Dim length = Q.Count() - 1
+            Dim length = Q.Count()
             Dim S, d As String
             Dim h As Double
             Dim pBegin As Integer
@@ -767,7 +775,7 @@ Public Class TriggersCntrl
             Dim AddFrm As New AddTrigger
             AddFrm.Called = True
             AddFrm.txtUName.Text = mappedUserId
-            If mappedUserId = "" Or mappedUserId = 0 Then
+            If mappedUserId = "" Or mappedUserId = "0" Then
                 AddFrm.txtUName.Text = ""
             End If
             AddFrm.IsModifying = True
@@ -930,8 +938,8 @@ Public Class TriggersCntrl
 
 
     ''' <summary>
-    ''' The prompt text comes from Selected_Row, but the request deletes Serial, so both must refer
-    ''' to the same trigger.
+    ''' The prompt text comes from the row whose serial equals Serial, so it names the trigger that
+    ''' the request deletes.
     ''' </summary>
     Public Sub DeleteTriggerFromPositions(ByVal Serial As String)
         SyncLock TriggersGrid
@@ -939,13 +947,17 @@ Public Class TriggersCntrl
             BroadCastBackRequest()
             Try
                 Try
-                    Dim cSerial As String = Selected_Row.Cells(0).Value.ToString
-                    Dim cSymbol As String = Selected_Row.Cells(2).Value.ToString
-                    Dim cmkt As String = Selected_Row.Cells(3).Value.ToString
-                    Dim cTradeType As String = Selected_Row.Cells(4).Value.ToString
+                    Dim sRow As UltraGridRow = (From r In TriggersGrid.Rows Where r.Cells(0).Value.ToString.Trim = Serial.Trim).FirstOrDefault
+                    Dim cTrigger As String = Serial
+                    If Not IsNothing(sRow) Then
+                        Dim cSerial As String = sRow.Cells(0).Value.ToString
+                        Dim cSymbol As String = sRow.Cells(2).Value.ToString
+                        Dim cmkt As String = sRow.Cells(3).Value.ToString
+                        Dim cTradeType As String = sRow.Cells(4).Value.ToString
 
-                    Dim cCondition As String = Selected_Row.Cells(7).Value.ToString
-                    Dim cTrigger As String = cSerial & ": " & cTradeType & " " & cSymbol & "@" & cmkt & " where " & cCondition
+                        Dim cCondition As String = sRow.Cells(7).Value.ToString
+                        cTrigger = cSerial & ": " & cTradeType & " " & cSymbol & "@" & cmkt & " where " & cCondition
+                    End If
                     If MessageBox.Show("Are you sure you want to delete trigger number " & cTrigger & " ?", "Delete?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
