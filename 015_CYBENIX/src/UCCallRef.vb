@@ -51,7 +51,7 @@ Public Class UCCallRef
 
     Private Sub ShowTimePicker()
         Try
-            Dim TF As New frmSelectTime
+            Using TF As New frmSelectTime
             ' Screen position is summed from control and form offsets; a total above 32767
             ' overflows Short and ends in the message box below.
             TF.x = CType(TxtTime.Location.X + Location.X + ParentForm.Location.X, Short)
@@ -68,6 +68,7 @@ Public Class UCCallRef
                     TxtTime.Text = TF.OldVal
                 End If
             End If
+            End Using
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
