@@ -53,16 +53,19 @@ Public Class UCTimePicker
     End Sub
 
     Private Sub cboHour_ValueChanged(sender As Object, e As EventArgs) Handles cboHour.ValueChanged
+        If cboHour.SelectedIndex < 0 Then Exit Sub
         hours = cboHour.Items(cboHour.SelectedIndex).ToString
         SetTimeOnLabel()
     End Sub
 
     Private Sub cboMin_ValueChanged(sender As Object, e As EventArgs) Handles cboMin.ValueChanged
+        If cboMin.SelectedIndex < 0 Then Exit Sub
         minutes = cboMin.Items(cboMin.SelectedIndex).ToString
         SetTimeOnLabel()
     End Sub
 
     Private Sub cboSec_ValueChanged(sender As Object, e As EventArgs) Handles cboSec.ValueChanged
+        If cboSec.SelectedIndex < 0 Then Exit Sub
         seconds = cboSec.Items(cboSec.SelectedIndex).ToString
         SetTimeOnLabel()
     End Sub
