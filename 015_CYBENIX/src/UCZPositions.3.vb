@@ -241,10 +241,9 @@ Partial Public Class UCZPositions
                         Dim r1_symbol As String = c.dt.Rows(i).Item(1).ToString
                         Dim r1_mkt As String = c.dt.Rows(i).Item(2).ToString
                         Dim r1_shares As String = FormatNumber(Val(StripCommas(c.dt.Rows(i).Item(4).ToString())), sDecimalQty, TriState.True, TriState.False, TriState.True)
-                        ' Unlike Val, the Decimal conversion throws on empty or non-numeric cost
-                        ' text. The exception leaves this loop and is caught by the outer handler,
-                        ' so later rows are not added and acp stays False.
-                        Dim r1_averagecost As String = FormatNumber(CType(StripCommas(c.dt.Rows(i).Item(5).ToString()), Decimal), dp, TriState.True, TriState.False, TriState.True)
+                        ' Val reads empty or non-numeric cost text as 0, so one such row does not
+                        ' stop the loop.
+                        Dim r1_averagecost As String = FormatNumber(Val(StripCommas(c.dt.Rows(i).Item(5).ToString())), dp, TriState.True, TriState.False, TriState.True)
                         ' Market value is last price times quantity, so a last price of 25.1 on
                         ' 200 gives 5020.
                         Dim r1_mktvalue As Double = Val(StripCommas(c.dt.Rows(i).Item(9).ToString())) * Val(StripCommas(c.dt.Rows(i).Item(4).ToString))
@@ -628,10 +627,9 @@ Partial Public Class UCZPositions
                                 Dim r1_mktvalue1 As Double = Val(StripCommas(c.dt.Rows(i).Item(9).ToString())) * Val(StripCommas(c.dt.Rows(i).Item(4).ToString()))
 
                                 Dim r1_last As String = r1_last2
-                                ' CDbl throws on empty or non-numeric cost text. The exception
-                                ' ends this loop through the handler after the first removal pass,
-                                ' so that pass is also skipped for this update.
-                                Dim r1_TotalCost As Double = CDbl(c.dt.Rows(i).Item(8))
+                                ' Val reads empty or non-numeric cost text as 0, so the remaining
+                                ' rows and the removal pass still run for this update.
+                                Dim r1_TotalCost As Double = Val(StripCommas(c.dt.Rows(i).Item(8).ToString()))
                                 Dim r1_pendingQty As Double = 0
                                 Dim r1_custodianName As String = c.dt.Rows(i).Item(11)
                                 Dim r1_customeridX As String = r1_custodianId
@@ -766,7 +764,7 @@ Partial Public Class UCZPositions
                             Next
 
 
-                            For m = 0 To lst.Count - 1
+                            For m = lst.Count - 1 To 0 Step -1
                                 ' Delete(False) removes the row without showing a confirmation
                                 ' prompt.
                                 UltraGrid2.Rows(lst(m)).Delete(False)
@@ -804,7 +802,7 @@ Partial Public Class UCZPositions
 
                         ' In this second pass, a row whose symbol and market appear nowhere in the
                         ' incoming data is deleted, whatever its contract size or custodian.
-                        For i = 0 To UltraGrid2.Rows.Count - 1
+                        For i = UltraGrid2.Rows.Count - 1 To 0 Step -1
                             bFound = False
                             symbol = UltraGrid2.Rows(i).Cells(1).Value.ToString()
                             mkt = UltraGrid2.Rows(i).Cells(2).Value.ToString()
