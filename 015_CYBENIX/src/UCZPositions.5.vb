@@ -23,6 +23,7 @@ Partial Public Class UCZPositions
                 ' RunAfterLoading and runs whenever that delegate is invoked. Delegate.Combine
                 ' keeps duplicates, so each off-thread call adds another run.
                 RunAfterLoading = [Delegate].Combine(RunAfterLoading, New Definitions.GeneralDelegate(AddressOf ReflictTemplateView))
+                Exit Sub
             Else
 
 
@@ -33,7 +34,11 @@ Partial Public Class UCZPositions
                         ' image is loaded only when its name is in the known list and is not that
                         ' marker.
                         If (Master.WLImageNames.Contains(Master.WLtemplateDefault.ImageName.Replace(".jpg", "")) = True And Master.WLtemplateDefault.ImageName.Replace(".jpg", "") <> "No Image") Then
-                            BackgroundImage = System.Drawing.Image.FromFile(wname)
+                            Dim oldImage As System.Drawing.Image = BackgroundImage
+                            Using loadedImage As System.Drawing.Image = System.Drawing.Image.FromFile(wname)
+                                BackgroundImage = New System.Drawing.Bitmap(loadedImage)
+                            End Using
+                            If oldImage IsNot Nothing Then oldImage.Dispose()
                             BackgroundImageLayout = ImageLayout.Stretch
                         End If
 
@@ -373,7 +378,7 @@ Partial Public Class UCZPositions
                 ' Entries were queued in time order, so the first one younger than 0.75 s means
                 ' all later ones are younger too, and the pass stops there. An entry is removed
                 ' only after its cell is cleared.
-                If DateAndTime.Timer - r_id > 0.75 Then
+                If (DateAndTime.Timer - r_id + 86400) Mod 86400 > 0.75 Then
                     Q.Dequeue()
                     UltraGrid2.Rows(PosRow).Cells(ColIndex).Appearance.Reset()
                     ' After the reset the cell takes the back colour of column 1 in the same row,
