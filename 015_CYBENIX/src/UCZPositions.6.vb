@@ -129,7 +129,7 @@ Partial Public Class UCZPositions
                 UltraGrid2.DisplayLayout.Load(Master.MyDataPath & "Pos.17.xml")
             Else
 
-                System.IO.File.Copy(Master.MyDataPath & "PosDEFNAr.17.xml", Master.MyDataPath & "PosAr.17.xml", True)
+                System.IO.File.Copy(Master.MyDataPath & "posArDEFN.17.xml", Master.MyDataPath & "PosAr.17.xml", True)
                 UltraGrid2.DisplayLayout.Load(Master.MyDataPath & "PosAr.17.xml")
             End If
         Catch ex As Exception
@@ -237,7 +237,7 @@ Partial Public Class UCZPositions
                     CP.CustFromPos = CP.CalledCust
                     CP.Show()
                     CP.Switch.Image = My.Resources.Resources.Buy_Switch2Ex
-                    CP.setSellMode()
+                    CP.setBuyMode()
 
                     CP.txtUName.Text = SelectedUserID
                     CP.txtUName_Leave(Nothing, Nothing)
@@ -480,11 +480,11 @@ Partial Public Class UCZPositions
 
 
             Dim ID As String = CStr(GetTickerID(UltraGrid2.Selected.Rows(0).Cells(1).Value.ToString.Trim, "1", UltraGrid2.Selected.Rows(0).Cells(2).Value.ToString.Trim))
-            ' Errors are swallowed without logging.
+            ' Errors are logged.
             openContractSpecs(ID, UltraGrid2.Selected.Rows(0).Cells(1).Value.ToString.Trim)
 
         Catch ex As Exception
-
+            Logger("Contract Specs  From  portfolio Cntrl", Now, ex.ToString)
         End Try
 
     End Sub
@@ -519,6 +519,7 @@ Partial Public Class UCZPositions
         Dim chdlg As New dlgColumnCh
         chdlg.colCh.SourceGrid = UltraGrid2
         chdlg.ShowDialog()
+        chdlg.Dispose()
 
         ' Console hosts save to the console files. Any other parent saves to the general files, so
         ' each host keeps its own layout.
@@ -548,7 +549,7 @@ Partial Public Class UCZPositions
             frm.webBrowser1.Navigate("http://www.webrss.com/get_mysite.php?mysiteId=YOUR_SITE_ID")
 
         Catch ex As Exception
-
+            Logger("News  From  portfolio Cntrl", Now, ex.ToString)
         End Try
 
 
