@@ -44,7 +44,8 @@ Partial Public Class UCZPositions
     End Sub
     Private Sub CompanyProfileToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CompanyProfileToolStripMenuItem1.Click
         Dim sym, mkt, TickerID As String
-        ' With no selected row this throws, and nothing here catches it.
+        ' With no selected row there is nothing to open.
+        If UltraGrid2.Selected.Rows.Count = 0 Then Exit Sub
         sym = UltraGrid2.Selected.Rows(0).Cells(1).Value.ToString.Trim
         mkt = UltraGrid2.Selected.Rows(0).Cells(2).Value.ToString.Trim
         TickerID = GetTickerID(sym, "1", mkt)
@@ -52,6 +53,7 @@ Partial Public Class UCZPositions
     End Sub
     Private Sub CompanyFinancialsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CompanyFinancialsToolStripMenuItem.Click
         Dim sym, mkt, TickerID As String
+        If UltraGrid2.Selected.Rows.Count = 0 Then Exit Sub
         sym = UltraGrid2.Selected.Rows(0).Cells(1).Value.ToString.Trim
         mkt = UltraGrid2.Selected.Rows(0).Cells(2).Value.ToString.Trim
         TickerID = GetTickerID(sym, "1", mkt)
@@ -60,6 +62,7 @@ Partial Public Class UCZPositions
 
     Private Sub ResearchTechnicalInsightToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResearchTechnicalInsightToolStripMenuItem.Click
         Dim sym, mkt, TickerID As String
+        If UltraGrid2.Selected.Rows.Count = 0 Then Exit Sub
         sym = UltraGrid2.Selected.Rows(0).Cells(1).Value.ToString.Trim
         mkt = UltraGrid2.Selected.Rows(0).Cells(2).Value.ToString.Trim
         TickerID = GetTickerID(sym, "1", mkt)
@@ -69,6 +72,7 @@ Partial Public Class UCZPositions
     Private Sub ResearchValueAnalyzerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ResearchValueAnalyzerToolStripMenuItem.Click
 
         Dim sym, mkt, TickerID As String
+        If UltraGrid2.Selected.Rows.Count = 0 Then Exit Sub
         sym = UltraGrid2.Selected.Rows(0).Cells(1).Value.ToString.Trim
         mkt = UltraGrid2.Selected.Rows(0).Cells(2).Value.ToString.Trim
         TickerID = GetTickerID(sym, "1", mkt)
@@ -78,6 +82,7 @@ Partial Public Class UCZPositions
 
     Private Sub GPRVAnalysisToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GPRVAnalysisToolStripMenuItem.Click
         Dim sym, mkt, TickerID As String
+        If UltraGrid2.Selected.Rows.Count = 0 Then Exit Sub
         sym = UltraGrid2.Selected.Rows(0).Cells(1).Value.ToString.Trim
         mkt = UltraGrid2.Selected.Rows(0).Cells(2).Value.ToString.Trim
         TickerID = GetTickerID(sym, "1", mkt)
@@ -86,6 +91,7 @@ Partial Public Class UCZPositions
 
     Private Sub IndependantResearchToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles IndependantResearchToolStripMenuItem.Click
         Dim sym, mkt, TickerID As String
+        If UltraGrid2.Selected.Rows.Count = 0 Then Exit Sub
         sym = UltraGrid2.Selected.Rows(0).Cells(1).Value.ToString.Trim
         mkt = UltraGrid2.Selected.Rows(0).Cells(2).Value.ToString.Trim
         TickerID = GetTickerID(sym, "1", mkt)
