@@ -162,6 +162,17 @@ Public Class UCZ_ExecutionsTotals
                         QDecFormat = Master.FormatSmartly(10)
 
                         For Each ss As Object In Totals
+                            Try
+                                If ss.key1 = "Buy" Then
+                                    TBuyValue = TBuyValue + CDec(ss.ValueWithContractSize)
+                                    TBuyQ = TBuyQ + CDec(ss.TotalQ)
+                                Else
+                                    TSellValue = TSellValue - CDec(ss.ValueWithContractSize)
+                                    TSellQ = TSellQ - CDec(ss.TotalQ)
+                                End If
+                            Catch ex As Exception
+
+                            End Try
                         Next
                         NetValue = TBuyValue + TSellValue
                         NetValueQ = TBuyQ + TSellQ
@@ -285,9 +296,11 @@ Public Class UCZ_ExecutionsTotals
                         For Each dailyType As Object In DailyTotals
                             Try
                                 If dailyType.key1 = "Buy" Then
-                                    DailyBuyQ = DailyBuyValue + CDec(dailyType.ValueWithContractSize)
+                                    DailyBuyValue = DailyBuyValue + CDec(dailyType.ValueWithContractSize)
+                                    DailyBuyQ = DailyBuyQ + CDec(dailyType.TotalQ)
                                 Else
-                                    DailySellQ = DailySellValue + CDec(dailyType.ValueWithContractSize)
+                                    DailySellValue = DailySellValue - CDec(dailyType.ValueWithContractSize)
+                                    DailySellQ = DailySellQ - CDec(dailyType.TotalQ)
                                 End If
                             Catch ex As Exception
 
