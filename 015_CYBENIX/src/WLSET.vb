@@ -61,11 +61,12 @@ Public Class WLSET
     Public Sub GetSettings()
         Try
             ' Clearing first makes a reload replace the rows instead of appending to them. If the
-            ' read then fails, the error is ignored and the table stays empty.
+            ' read then fails, the table is refilled with the default settings.
             WLDT.Clear()
             WLDT.ReadXml("SysSet.xml")
         Catch ex As Exception
-
+            WLDT.Clear()
+            SetDefaultSettings()
         End Try
     End Sub
     Public Sub SaveSettings()
