@@ -284,17 +284,19 @@ Partial Public Class WatchList2
 
                 End Try
 
-                ' Order matters here: these two blocks run last and set Buy, Sell and Market
-                ' again, so what they decide wins over the broker, trading-disabled, Indices and
-                ' status checks above. A "^" in the name or the alias hides trading.
+                ' Order matters here: these two blocks run last. A "^" in the name or the alias
+                ' hides trading; otherwise Buy, Sell and Market keep what the broker,
+                ' trading-disabled, Indices and status checks above decided.
+                Dim tradeShown As Boolean = BuyOpt.Available AndAlso Not Master.IsTradingDisabled
+                Dim mktShown As Boolean = MktOpt.Available
                 If InStr(Cticker.SymbolName, "^", CompareMethod.Text) > 0 Then
                     MktOpt.Visible = False
                     BuyOpt.Visible = False
                     SellOpt.Visible = False
                 Else
-                    MktOpt.Visible = True
-                    BuyOpt.Visible = True
-                    SellOpt.Visible = True
+                    MktOpt.Visible = mktShown
+                    BuyOpt.Visible = tradeShown
+                    SellOpt.Visible = tradeShown
                 End If
                 If Cticker.SymbolAlias.Contains("^") Then
                     BuyOpt.Visible = False
@@ -308,9 +310,9 @@ Partial Public Class WatchList2
                     ToolStripSeparator4.Visible = False
                     ShowColumnChooserToolStripMenuItem3.Visible = False
                 Else
-                    BuyOpt.Visible = True
-                    SellOpt.Visible = True
-                    MktOpt.Visible = True
+                    BuyOpt.Visible = tradeShown
+                    SellOpt.Visible = tradeShown
+                    MktOpt.Visible = mktShown
                     ToolStripMenuItem7.Visible = True
                     PreviousTradesOpt.Visible = True
                     ToolStripMenuItem2.Visible = True
@@ -432,9 +434,9 @@ Partial Public Class WatchList2
         lastMouseDownPoint = New Point(System.Windows.Forms.Cursor.Position.X, System.Windows.Forms.Cursor.Position.Y)
         Dim selectedElem As UIElement = DirectCast(sender, UltraGrid).DisplayLayout.UIElement.ElementFromPoint(mousePos)
         Dim cell As UltraGridCell = DirectCast(selectedElem.GetContext(GetType(UltraGridCell)), UltraGridCell)
-        ' This toggles rather than sets the selection. Pressing an already selected row deselects
-        ' it before Selected.Rows(0) is read.
-        cell.Row.Selected = Not cell.Row.Selected
+        ' This sets rather than toggles the selection, so the pressed row stays selected before
+        ' Selected.Rows(0) is read.
+        cell.Row.Selected = True
         Selected_Row = DirectCast(selectedElem.GetContext(GetType(UltraGridRow)), UltraGridRow)
         Selected_Row.Activated = True
         Cticker.SymbolName = CType(WlGrid.Selected.Rows(0).Cells(1).Value, String)

@@ -333,7 +333,7 @@
                     "minPrice", N(t.MinPrice), "maxPrice", N(t.MaxPrice), "isIndex", If(t.IsIndex, 1, 0), "GI", If(t.GI, 1, 0), "RALMETECSymbol", t.Symbol,
                     "FeedMarketSymbol", m.Symbol, "MarketSymbol", m.Symbol, "ISIN", t.Isin, "BloombergSymbol", t.Symbol & " " & m.Symbol, "priceDecimals", t.PriceDecimals,
                     "ContractSize", 1, "initialMargin", 0, "SectorNameEN", t.Sector, "SectorNameAR", t.Sector, "securityId", t.SecurityId, "hasFutures", 0,
-                    "SecurityCode", t.Symbol, "CurrencySymbol", c.Symbol, "note", "")
+                    "SecurityCode", t.Symbol, "CurrencySymbol", c.Symbol, "note", "", "TradingSuspended", 0)
             Next
             Return sb.Append("</tickers>").ToString
         End Function
