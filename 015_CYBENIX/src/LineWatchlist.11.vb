@@ -596,25 +596,25 @@ Partial Public Class LineWatchlist
                         MsgBoxStyle.Information, "Dynamic sorting")
                     ' Setting Checked to False here raises CheckedChanged again straight away.
                     ' That nested call runs the Else branch, clearing MSGDisplayed and
-                    ' DynamicSorting, before this call continues to the header image code below.
+                    ' DynamicSorting.
                     ChkDynamic.Checked = False
+                    Exit Sub
                 End If
 
 
                 ' SI picks the arrow direction. It shows ImageUpi when True and ImageDowni when
                 ' False.
                 If SI Then ''Sending SI valeu while sorting
-                    ' Sort_Index is offset by 15 from the grid column index. For example,
-                    ' Sort_Index 20 puts the arrow on column 5.
-                    WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index - 15).Header.Appearance.ImageHAlign =
+                    ' Sort_Index is the grid column index, as in SortWL.
+                    WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index).Header.Appearance.ImageHAlign =
                         Infragistics.Win.HAlign.Right
-                    WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index - 15).Header.Appearance.Image = ImageUpi
+                    WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index).Header.Appearance.Image = ImageUpi
 
                 Else
 
-                    WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index - 15).Header.Appearance.ImageHAlign =
+                    WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index).Header.Appearance.ImageHAlign =
                         Infragistics.Win.HAlign.Right
-                    WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index - 15).Header.Appearance.Image = ImageDowni
+                    WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index).Header.Appearance.Image = ImageDowni
 
 
                 End If

@@ -179,8 +179,8 @@ Partial Public Class WatchList2
                             File.Delete(Master.SetFolder & "WLSettings2\" & MKTName & "WL2" & ".SET")
                         End If
                     Else
-                        ' "My Web Watchlist" gets its own fixed file name. Types 2 and 3 always
-                        ' build the name from MKTName, even for that watchlist.
+                        ' "My Web Watchlist" gets its own fixed file name. Every type uses that
+                        ' same fixed name for that watchlist.
                         If MKTName = "My Web Watchlist" Then
                             File.Delete(Master.SetFolder & "WLSettings2\" & "MyWebWLAR2" & ".SET")
                         Else
@@ -208,16 +208,32 @@ Partial Public Class WatchList2
                     End If
                     If Master.WatchlistType = 2 Then
                         If Master.Lang = 0 Then
-                            File.Copy(Master.SetFolder & "WLSettings2\FXDEFWL2.SET", Master.SetFolder & "WLSettings2\" & MKTName & "WL2.SET", True)
+                            If MKTName = "My Web Watchlist" Then
+                                File.Copy(Master.SetFolder & "WLSettings2\FXDEFWL2.SET", Master.SetFolder & "WLSettings2\MyWebWL2.SET", True)
+                            Else
+                                File.Copy(Master.SetFolder & "WLSettings2\FXDEFWL2.SET", Master.SetFolder & "WLSettings2\" & MKTName & "WL2.SET", True)
+                            End If
                         Else
-                            File.Copy(Master.SetFolder & "WLSettings2\FXDEFWLAR2.SET", Master.SetFolder & "WLSettings2\" & MKTName & "WLAR2.SET", True)
+                            If MKTName = "My Web Watchlist" Then
+                                File.Copy(Master.SetFolder & "WLSettings2\FXDEFWLAR2.SET", Master.SetFolder & "WLSettings2\MyWebWLAR2.SET", True)
+                            Else
+                                File.Copy(Master.SetFolder & "WLSettings2\FXDEFWLAR2.SET", Master.SetFolder & "WLSettings2\" & MKTName & "WLAR2.SET", True)
+                            End If
                         End If
                     End If
                     If Master.WatchlistType = 3 Then
                         If Master.Lang = 0 Then
-                            File.Copy(Master.SetFolder & "WLSettings2\BONDSWL2.SET", Master.SetFolder & "WLSettings2\" & MKTName & "WL2.SET", True)
+                            If MKTName = "My Web Watchlist" Then
+                                File.Copy(Master.SetFolder & "WLSettings2\BONDSWL2.SET", Master.SetFolder & "WLSettings2\MyWebWL2.SET", True)
+                            Else
+                                File.Copy(Master.SetFolder & "WLSettings2\BONDSWL2.SET", Master.SetFolder & "WLSettings2\" & MKTName & "WL2.SET", True)
+                            End If
                         Else
-                            File.Copy(Master.SetFolder & "WLSettings2\BONDSWLAR2.SET", Master.SetFolder & "WLSettings2\" & MKTName & "WLAR2.SET", True)
+                            If MKTName = "My Web Watchlist" Then
+                                File.Copy(Master.SetFolder & "WLSettings2\BONDSWLAR2.SET", Master.SetFolder & "WLSettings2\MyWebWLAR2.SET", True)
+                            Else
+                                File.Copy(Master.SetFolder & "WLSettings2\BONDSWLAR2.SET", Master.SetFolder & "WLSettings2\" & MKTName & "WLAR2.SET", True)
+                            End If
                         End If
                     End If
                     ' Customized is cleared before CustomizeAll runs.
@@ -263,6 +279,7 @@ Partial Public Class WatchList2
                     row_ctr = 0
 
                     For row_ctr = 0 To Me.WlGrid.Rows.Count - 1
+                        If IsNothing(Me.WlGrid.Rows(row_ctr).Cells(col_ctr).Value) OrElse IsDBNull(Me.WlGrid.Rows(row_ctr).Cells(col_ctr).Value) Then Continue For
                         ' A cell counts as data when it is non-numeric or numeric and non-zero,
                         ' and its text is neither "" nor " ". For example, a column holding only
                         ' "0", "0.00" and " " is treated as empty, while "ABC" counts as data
@@ -386,6 +403,7 @@ Partial Public Class WatchList2
         Else
             Me.CboShow.Items.Clear()
             Me.CboHide.Items.Clear()
+            Me.FillHide_Show()
             Me.Fill_arabic_Hide()
             Me.Fill_Arabic_Show()
         End If
@@ -411,17 +429,17 @@ Partial Public Class WatchList2
                 If Sort_Index <= 3 Then
                     MsgBox("Make sure to select a valid column for dynamic sorting and notice that Symbol, Symbol Alias, Direction, and Description fields cannot be dynamically sorted", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Dynamic sorting") ' <-------  User message box 
                     ChkDynamic.Checked = False
+                    Exit Sub
                 End If
 
                 If SI = True Then
-                    ' The header arrow goes on column Sort_Index - 15, so Sort_Index runs 15 above
-                    ' the column index; Sort_Index 20 marks column 5. SI True shows the up arrow,
-                    ' False the down arrow.
-                    Me.WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index - 15).Header.Appearance.ImageHAlign = HAlign.Right
-                    Me.WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index - 15).Header.Appearance.Image = ImageUpi
+                    ' The header arrow goes on column Sort_Index, the column SortWL sorts. SI True
+                    ' shows the up arrow, False the down arrow.
+                    Me.WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index).Header.Appearance.ImageHAlign = HAlign.Right
+                    Me.WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index).Header.Appearance.Image = ImageUpi
                 Else
-                    Me.WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index - 15).Header.Appearance.ImageHAlign = HAlign.Right
-                    Me.WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index - 15).Header.Appearance.Image = ImageDowni
+                    Me.WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index).Header.Appearance.ImageHAlign = HAlign.Right
+                    Me.WlGrid.DisplayLayout.Bands(0).Columns(Sort_Index).Header.Appearance.Image = ImageDowni
                 End If
 
             Else
