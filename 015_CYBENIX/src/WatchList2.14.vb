@@ -123,10 +123,10 @@ Partial Public Class WatchList2
                 Dim columnCH As String = cell1.Cell.column.Key
                 Dim cell As Infragistics.Win.UltraWinGrid.UltraGridCell = cell1.Cell
 
-                ' An entry is due once the seconds part of its age is above zero. The first entry
+                ' An entry is due once its age reaches one second. The first entry
                 ' that is not yet due ends the pass, because entries are queued in time order and
                 ' all later ones are newer.
-                If (Now - cell1.Time).Seconds > 0 Then
+                If (Now - cell1.Time).TotalSeconds >= 1 Then
 
                     Q2.dequeue()
                     Select Case cell.Column.Key.ToLower
