@@ -58,9 +58,11 @@ Partial Public Class WatchList2
 
             End Try
             resp = GetSKPage(ServerPath.ToString() & "/api/MarketActiveTickerInformationAPI.php?marketId=" & MarketID & "&type=xml", False, "", 0, "", "", "", 25000, False, False)
-            ' A response under 120 characters ends the load with the binding source already
-            ' cleared, so the grid stays empty.
-            If resp.Length < 120 Then Exit Sub
+            ' A response under 120 characters loads the symbols from the xml feed instead.
+            If resp.Length < 120 Then
+                PopulateMarketDataSet2(MarketName)
+                Exit Sub
+            End If
             ' A bare ampersand is not valid XML and would make ReadXml throw.
             resp = System.Text.RegularExpressions.Regex.Replace(resp, "&(?!(amp|lt|gt|quot|apos|#[0-9]+|#x[0-9a-fA-F]+);)", "and")
 
@@ -115,10 +117,6 @@ Partial Public Class WatchList2
 
                             Dim DataSetMT As New Watchlist
 
-                            ' The alias is marked before the row is filled, so if a later step
-                            ' throws, this row and every later duplicate of the alias are skipped.
-                            htSym.Add(Trim(mktsSymbols(j).Item("symbolAlias")), "1")
-
 
                             DataSetMT.Symbol = mktsSymbols(j).Item("symbol")
                             DataSetMT.SymbolAlias = mktsSymbols(j).Item("symbolAlias")
@@ -128,11 +126,10 @@ Partial Public Class WatchList2
                                 DataSetMT.Description = mktsSymbols(j).Item("description").ToString.Replace(",", "")
                             End If
                             Dim secId As String = mktsSymbols(j).Item("securityId").ToString
-                            If Not IsNothing(secId) Then
-                                ' If no security type matches, dr(0) throws and the outer catch
-                                ' drops the whole row.
+                            If secId <> "" Then
+                                ' If no security type matches, the type is left blank.
                                 Dim dr() = ObjDsAll.DtSecurity_Types.Select("Sec_Type_id = '" & secId & "'")
-                                DataSetMT.SecurityType = dr(0).Item("Sec_Type_Desc").ToString
+                                DataSetMT.SecurityType = If(dr.Length > 0, dr(0).Item("Sec_Type_Desc").ToString, "")
                             Else
                                 DataSetMT.SecurityType = ""
                             End If
@@ -290,6 +287,8 @@ Partial Public Class WatchList2
                             SyncLock WatchlistBindingSource
                                 WatchlistBindingSource.Add(DataSetMT)
                             End SyncLock
+                            ' The alias is marked only once its row has been added.
+                            htSym.Add(Trim(mktsSymbols(j).Item("symbolAlias")), "1")
 
 
                         End If
@@ -401,6 +400,8 @@ Partial Public Class WatchList2
             Me.WlGrid.DisplayLayout.UseFixedHeaders = False
         Catch ex As Exception
 
+        Finally
+            resultHolder.TrySetResult(String.Empty)
         End Try
         Return resultHolder.Task
     End Function
@@ -414,10 +415,10 @@ Partial Public Class WatchList2
                 dv5.Table = WLDT
                 dv5.Sort = "Trades"
                 X.count = 4
-                X.a = dv5.Table.Rows(0)(0)
-                X.b = dv5.Table.Rows(1)(0)
-                X.c = dv5.Table.Rows(2)(0)
-                X.d = dv5.Table.Rows(3)(0)
+                X.a = dv5(0)(0)
+                X.b = dv5(1)(0)
+                X.c = dv5(2)(0)
+                X.d = dv5(3)(0)
             Catch ex As Exception
             End Try
         Else
