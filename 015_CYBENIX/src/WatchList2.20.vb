@@ -277,7 +277,7 @@ Partial Public Class WatchList2
             frm.Show()
             ' With no user name, focus goes to the user field. Otherwise it goes to the amount
             ' field.
-            If frm.txtUName.Text = "" OrElse frm.txtUName.Text = 0 Then
+            If frm.txtUName.Text = "" OrElse frm.txtUName.Text = "0" Then
                 frm.txtUName.Focus()
             Else
                 frm.txtOpAmount.Focus()
