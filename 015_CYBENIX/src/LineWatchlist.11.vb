@@ -643,7 +643,7 @@ Partial Public Class LineWatchlist
             ' "SVV.txt" is a relative path, so it resolves against the process's current
             ' directory. OpenOrCreate does not truncate, so the single digit written below
             ' overwrites only the first character of any existing content.
-            Dim CCF As FileStream = New FileStream("SVV.txt", FileMode.OpenOrCreate)
+            Using CCF As FileStream = New FileStream("SVV.txt", FileMode.OpenOrCreate)
             Dim CCFW As StreamWriter = New StreamWriter(CCF)
 
             If ShowVolumeValueToolStripMenuItem.Checked Then
@@ -667,6 +667,7 @@ Partial Public Class LineWatchlist
                 CCFW.Flush()
                 CCFW.Close()
             End If
+            End Using
         Catch ex As FileNotFoundException
         Catch ex As Exception
         End Try

@@ -461,7 +461,7 @@ Partial Public Class WatchList2
         Try
             ' The path is relative, so SVV.txt lands in the process's current directory. The file
             ' holds 0 when Volume and Value are hidden and 1 when they are shown.
-            Dim file As New System.IO.FileStream("SVV.txt", System.IO.FileMode.OpenOrCreate)
+            Using file As New System.IO.FileStream("SVV.txt", System.IO.FileMode.OpenOrCreate)
             Dim sw As StreamWriter = New StreamWriter(file)
             ' The menu check is flipped by hand, and the column visibility follows the new state.
             If ShowVolumeValueToolStripMenuItem.Checked = True Then
@@ -480,6 +480,7 @@ Partial Public Class WatchList2
                 sw.Flush()
                 sw.Close()
             End If
+            End Using
         Catch ex As System.IO.FileNotFoundException
         Catch ex As Exception
         End Try

@@ -178,7 +178,7 @@ Partial Public Class WatchList2
             ' OpenOrCreate does not truncate, so each write replaces only the first character. The
             ' file holds "0" for hidden or "1" for shown. The path is relative to the current
             ' working directory.
-            Dim S1 As FileStream = New FileStream("SHL.txt", FileMode.OpenOrCreate)
+            Using S1 As FileStream = New FileStream("SHL.txt", FileMode.OpenOrCreate)
             Dim Ssr As StreamWriter = New StreamWriter(S1)
 
             ' The check mark is flipped here by hand, so its state before the click decides
@@ -204,10 +204,12 @@ Partial Public Class WatchList2
                 ' Re-shown columns get a fixed width of 50 before auto-fit spreads the rest.
                 WlGrid.DisplayLayout.Bands(0).Columns(5).Width = 50
                 WlGrid.DisplayLayout.Bands(0).Columns(6).Width = 50
+                Me.Width = Me.Width + 100
                 Ssr.Write(1)
                 Ssr.Flush()
                 Ssr.Close()
             End If
+            End Using
             ' Refits all columns to the grid width after the set of visible columns changes.
             WlGrid.DisplayLayout.AutoFitStyle = AutoFitStyle.ResizeAllColumns
         Catch FF As FileNotFoundException
@@ -222,7 +224,7 @@ Partial Public Class WatchList2
         Try
             ' Volume and Value are found by key, not position, so column order does not matter
             ' here.
-            Dim S2 As New FileStream("SVV.txt", FileMode.OpenOrCreate)
+            Using S2 As New FileStream("SVV.txt", FileMode.OpenOrCreate)
             Dim Ssr2 As New StreamWriter(S2)
             Me.SuspendLayout()
             If ShowVolumeValueToolStripMenuItem1.Checked Then
@@ -242,6 +244,7 @@ Partial Public Class WatchList2
                 Ssr2.Flush()
                 Ssr2.Close()
             End If
+            End Using
             WlGrid.DisplayLayout.AutoFitStyle = AutoFitStyle.ResizeAllColumns
         Catch FF As FileNotFoundException
         Catch ex As Exception
