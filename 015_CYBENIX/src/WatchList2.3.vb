@@ -144,6 +144,8 @@ Partial Public Class WatchList2
         SaveWlSettings()
 
         RemoveHandler objfrmConnectionManager.WatchlistData, AddressOf ExtraWL
+        RemoveHandler objfrmConnectionManager.connectionStatus, AddressOf Checkstat
+        RemoveHandler UpdateTickerSuspenedStatus, AddressOf UpdateTickerSuspenedStatusHandler
         RemoveHandler objfrmConnectionManager.watchlistMsg, AddressOf WatchlistMsgHnadler
         RemoveHandler Master.RefilctTemplateToAllWL, AddressOf ReflictTemplate
         RemoveHandler Master.GetNewSavedTemplates, AddressOf GetNewlySaved
@@ -291,8 +293,10 @@ Partial Public Class WatchList2
             WLSymbolAtMkt.Clear()
             For i As Integer = 0 To WlGrid.Rows.Count - 1
 
-                WLTickers.Add(CInt(WlGrid.Rows(i).Cells("TickerID").Value), 1)
-                WLSymbolAtMkt.Add(WlGrid.Rows(i).Cells("SymbolAlias").Value.ToString & "@" & WlGrid.Rows(i).Cells("Market").Value.ToString)
+                If Not WLTickers.ContainsKey(CInt(WlGrid.Rows(i).Cells("TickerID").Value)) Then
+                    WLTickers.Add(CInt(WlGrid.Rows(i).Cells("TickerID").Value), 1)
+                    WLSymbolAtMkt.Add(WlGrid.Rows(i).Cells("SymbolAlias").Value.ToString & "@" & WlGrid.Rows(i).Cells("Market").Value.ToString)
+                End If
             Next
         Catch ex As Exception
 
