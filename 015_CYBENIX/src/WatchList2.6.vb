@@ -243,6 +243,8 @@ Partial Public Class WatchList2
                 Next
             End If
 
+            If rowFound Is Nothing Then Return
+
             ' The status cell is written only when the text changes. SetValue is called with False
             ' so the change is not stored in the grid's undo history.
             If Not IsNothing(rowFound.Cells("status").Value) Then
