@@ -36,11 +36,12 @@ Public Class WebBrowser
         Timer1.Enabled = True
         Label1.Visible = True
         ProgressBar1.Visible = True
+        Dim prevIntendedURL As String = LastIntendedURL
         LastIntendedURL = e.Url.ToString
         Me.Left = 0
         Me.Visible = True
 
-        If LCase(Strings.Right(e.Url.ToString, 10)) = "logout" Then
+        If LCase(Strings.Right(e.Url.ToString, 6)) = "logout" Then
             e.Cancel = True
             Application.Exit()
         Else
@@ -50,7 +51,7 @@ Public Class WebBrowser
                 Me.Top = 0
             End If
             If InStr(1, e.Url.ToString, "javascript", CompareMethod.Text) > 0 Then
-                Dim mydata As String = Mid(e.Url.ToString, InStr(e.Url.ToString, "(", CompareMethod.Text) + 1, InStr(e.Url.ToString, ")", CompareMethod.Text) - InStr(e.Url.ToString, "(", CompareMethod.Text) - 1)
+                Dim mydata As String = Mid(e.Url.ToString, InStr(e.Url.ToString, "(", CompareMethod.Text) + 1, Math.Max(0, InStr(e.Url.ToString, ")", CompareMethod.Text) - InStr(e.Url.ToString, "(", CompareMethod.Text) - 1))
                 Dim FrmChart As New Charting.frmMainChartWpf
                 Dim rowsresult As Data.DataRow() = Nothing
                 rowsresult = Master.ObjDsAll.DtSymbols.Select("TickerId = '" & Replace(mydata, "'", "''") & "'")
@@ -65,7 +66,7 @@ Public Class WebBrowser
                 If InStr(1, e.Url.ToString, "index", CompareMethod.Text) > 0 Then
                     Dim frmR As New frmRef
                     frmR.ShowDialog()
-                    ExWebBrowser.Navigate(LastIntendedURL)
+                    If InStr(1, prevIntendedURL, "index", CompareMethod.Text) = 0 Then ExWebBrowser.Navigate(prevIntendedURL)
                     e.Cancel = True
                 End If
 
@@ -240,7 +241,6 @@ Public Class WebBrowser
     Private Sub ExWebBrowser_NewWindowExtended(sender As Object, e As exBrowser.WebBrowserNewWindowExtendedEventArgs) Handles ExWebBrowser.NewWindowExtended
 
         ExBrowser1.ScriptErrorsSuppressed = True
-        Dim web As New FrmOutofMDI
         If InStr(1, e.Url.ToString, "profilepreferences.php", CompareMethod.Text) > 0 Then
             If Me.Text = "FX Workspace" Then
                 e.Cancel = True
@@ -270,9 +270,7 @@ Public Class WebBrowser
                     End If
                 End If
                 If InStr(1, e.Url.ToString, "pdf", CompareMethod.Text) > 0 Then
-                    Dim web1 As New exBrowser
-                    web1.Navigate2(e.Url)
-                    e.Cancel = True
+                    e.Cancel = False
                 Else
                     If InStr(1, e.Url.ToString, "funding_history.php", CompareMethod.Text) > 0 Then
                         If Me.Text = "FX Workspace" Then
@@ -291,6 +289,7 @@ Public Class WebBrowser
                             TransWrong.Location = New Point(0, 30)
                             TransWrong.Size = New Size(450, 75)
                             TransWrong.ShowDialog()
+                            TransWrong.Dispose()
                             Dim _hashToCheck As String
                             If FindTab("FX Workspace") Then
                             Else
@@ -305,6 +304,7 @@ Public Class WebBrowser
                                 Try
                                     If FindTab("News") Then
                                     Else
+                                        If c.IsDisposed Then c = New NewsForm
                                         c.Text = "News"
                                         c.MdiParent = Me.MdiParent
                                         c.Show()
@@ -318,10 +318,12 @@ Public Class WebBrowser
                                 e.Cancel = True
 
                             Else
+                                Dim web As New FrmOutofMDI
                                 web.Size = New System.Drawing.Size(Me.MdiParent.Width * 0.4, Me.MdiParent.Height * 0.4)
                                 web.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
                                 web.webBrowser1.Navigate(e.Url)
                                 web.ShowDialog()
+                                web.Dispose()
                                 e.Cancel = True
                                 sender.Navigate(sender.Url.ToString)
                                 e.Cancel = True
