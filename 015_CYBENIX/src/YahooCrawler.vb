@@ -60,10 +60,12 @@ Public Class YahooCrawler
                     If (InStr(1, AllItems(vv), ":", CompareMethod.Text) = 0) Then
                         Dim MyStr() As String = Split(AllItems(vv), ",", , CompareMethod.Text)
                         If UBound(MyStr) < 0 Then Continue For
+                        tick = Nothing
                         Dim matches = From item As ZalriVio.Tickers In YahooSymbols Where item.Symbol.ToUpper = (MyStr(0)).ToUpper Select item
                         For Each match As ZalriVio.Tickers In matches
                             tick = match
                         Next
+                        If tick Is Nothing Then Continue For
                         mul = 1
                         ' LSE quotes arrive in pence, so 1234 becomes 12.34; volume is not
                         ' divided.
