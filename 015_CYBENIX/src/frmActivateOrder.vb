@@ -27,7 +27,7 @@ Public Class frmActivateOrder
                 MessageBox.Show(Me, resArr(1), "CybenixTrader", MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(Me, ex.Message, "CybenixTrader", MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -58,7 +58,7 @@ Public Class frmActivateOrder
             ' Only this path closes the dialog after the reply; Activate Order leaves it open.
             Me.Close()
         Catch ex As Exception
-
+            MessageBox.Show(Me, ex.Message, "CybenixTrader", MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
