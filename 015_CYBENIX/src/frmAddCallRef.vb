@@ -166,48 +166,53 @@ Public Class frmAddCallRef
                     Select Case ucCallRef.CBAction.SelectedIndex
                         Case 0 'add
                             Try
-                                Dim memberCode = Master.ServerPath & "/API/SetCallRecordingDetailAPI.php?orderId=" & OrderNo & "&mode=1&recordingFile=" & ucCallRef.txtCallRefNo.Text.Trim & "&DateTime=" & CallDateTime & "&CallerID=" & callerId
+                                Dim memberCode = Master.ServerPath & "/API/SetCallRecordingDetailAPI.php?orderId=" & Uri.EscapeDataString(OrderNo) & "&mode=1&recordingFile=" & Uri.EscapeDataString(ucCallRef.txtCallRefNo.Text.Trim) & "&DateTime=" & Uri.EscapeDataString(CallDateTime) & "&CallerID=" & Uri.EscapeDataString(callerId)
                                 Dim str As String = Await Master.GetSKPageAsync(memberCode, False, "", 0, "", "", "", 10000)
                                 ' The reply is split on "|". A first field of "1" means success;
                                 ' otherwise the second field is shown. A reply without "|" throws
-                                ' on str1(1), and the Try swallows it, so that row leaves Msg and
-                                ' OkMessage unchanged.
+                                ' on str1(1), and the Catch records that row as failed.
                                 Dim str1() As String = str.Split("|")
                                 If str1(0) <> "1" Then
-                                    ' Msg holds only the most recent row's text. OkMessage stays
+                                    ' Msg holds the most recent failing row's text. OkMessage stays
                                     ' False once any row has failed.
                                     Msg = str1(1)
                                     OkMessage = False
-                                Else
+                                ElseIf OkMessage Then
                                     Msg = "Successfully added call recording for order id #" & OrderNo
                                 End If
                             Catch ex As Exception
+                                Msg = ex.Message
+                                OkMessage = False
                             End Try
                         Case 1 'confirm
                             Try
-                                Dim memberCode = Master.ServerPath & "/API/SetCallRecordingDetailAPI.php?orderId=" & OrderNo & "&mode=2&recordingFile=" & ucCallRef.txtCallRefNo.Text.Trim & "&DateTime=" & CallDateTime & "&CallerID=" & callerId
+                                Dim memberCode = Master.ServerPath & "/API/SetCallRecordingDetailAPI.php?orderId=" & Uri.EscapeDataString(OrderNo) & "&mode=2&recordingFile=" & Uri.EscapeDataString(ucCallRef.txtCallRefNo.Text.Trim) & "&DateTime=" & Uri.EscapeDataString(CallDateTime) & "&CallerID=" & Uri.EscapeDataString(callerId)
                                 Dim str As String = Await Master.GetSKPageAsync(memberCode, False, "", 0, "", "", "", 10000)
                                 Dim str1() As String = str.Split("|")
                                 If str1(0) <> "1" Then
                                     Msg = str1(1)
                                     OkMessage = False
-                                Else
+                                ElseIf OkMessage Then
                                     Msg = "Successfully added call recording for order id #" & OrderNo
                                 End If
                             Catch ex As Exception
+                                Msg = ex.Message
+                                OkMessage = False
                             End Try
                         Case 2 'delete
                             Try
-                                Dim memberCode = Master.ServerPath & "/API/SetCallRecordingDetailAPI.php?orderId=" & OrderNo & "&mode=-1&recordingFile=" & ucCallRef.txtCallRefNo.Text.Trim & "&DateTime=" & CallDateTime & "&CallerID=" & callerId
+                                Dim memberCode = Master.ServerPath & "/API/SetCallRecordingDetailAPI.php?orderId=" & Uri.EscapeDataString(OrderNo) & "&mode=-1&recordingFile=" & Uri.EscapeDataString(ucCallRef.txtCallRefNo.Text.Trim) & "&DateTime=" & Uri.EscapeDataString(CallDateTime) & "&CallerID=" & Uri.EscapeDataString(callerId)
                                 Dim str As String = Await Master.GetSKPageAsync(memberCode, False, "", 0, "", "", "", 10000)
                                 Dim str1() As String = str.Split("|")
                                 If str1(0) <> "1" Then
                                     Msg = str1(1)
                                     OkMessage = False
-                                Else
+                                ElseIf OkMessage Then
                                     Msg = "Successfully added call recording for order id #" & OrderNo
                                 End If
                             Catch ex As Exception
+                                Msg = ex.Message
+                                OkMessage = False
                             End Try
                     End Select
 
@@ -215,7 +220,7 @@ Public Class frmAddCallRef
                 End If
             Next
 
-            ' If every call threw, Msg is still empty and no result is shown.
+            ' If no row produced a result, Msg is still empty and no result is shown.
             If Msg <> "" Then
                 If OkMessage = False Then
                     MessageBox.Show(Me, Msg, "Result", MessageBoxButtons.OK, MessageBoxIcon.Information)
