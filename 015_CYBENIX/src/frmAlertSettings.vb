@@ -90,7 +90,7 @@ Public Class frmAlertSettings
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Invalid Value", MessageBoxButtons.OK)
         End Try
     End Sub
 
@@ -249,7 +249,7 @@ Public Class frmAlertSettings
             txtSecAlertComplete.Enabled = False
         Else
             ChkAlertComplete.Enabled = True
-            txtSecAlertComplete.Enabled = True
+            txtSecAlertComplete.Enabled = ChkAlertComplete.Checked
         End If
     End Sub
 
