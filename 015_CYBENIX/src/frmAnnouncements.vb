@@ -139,7 +139,12 @@ Public Class frmAnnouncements
                         ' A removal rebuilds the whole panel, so the remaining notices are
                         ' renumbered from 01 with no gaps.
                         Announces.Clear()
+                        Dim oldHosts(FlowLayoutPanel1.Controls.Count - 1) As Control
+                        FlowLayoutPanel1.Controls.CopyTo(oldHosts, 0)
                         FlowLayoutPanel1.Controls.Clear()
+                        For Each oldHost As Control In oldHosts
+                            oldHost.Dispose()
+                        Next
                         Dim countx As Integer = 1
                         For Each id As String In AnnounceListX.Keys
                             If Not Announces.ContainsKey(id) Then

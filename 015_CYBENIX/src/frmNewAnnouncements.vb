@@ -117,7 +117,12 @@ Public Class frmNewAnnouncements
                             ' Clearing Announces first makes every key missing, so the whole list
                             ' is redrawn and numbered from 01.
                             Me.Announces.Clear()
+                            Dim oldHosts(Me.FlowLayoutPanel1.Controls.Count - 1) As Control
+                            Me.FlowLayoutPanel1.Controls.CopyTo(oldHosts, 0)
                             Me.FlowLayoutPanel1.Controls.Clear()
+                            For Each oldHost As Control In oldHosts
+                                oldHost.Dispose()
+                            Next
                             Dim An As Integer = 1
                             For Each ID As String In AnnounceListX.Keys
                                 If Not Announces.ContainsKey(ID) Then
