@@ -23,9 +23,9 @@ Public Class frmChart5
 
     Private Sub BKGetChart_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BKGetChart.DoWork
         Try
-            WebBrowser1.Navigate(ChartUrl)
+            Me.Invoke(New MethodInvoker(Sub() WebBrowser1.Navigate(ChartUrl)))
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -108,7 +108,9 @@ Public Class NonClientAreaRenderer2
     Protected Overrides Sub OnRenderItemText(ByVal e As System.Windows.Forms.ToolStripItemTextRenderEventArgs)
         If Not e.ToolStrip.IsDropDown Then
             Dim path As New System.Drawing.Drawing2D.GraphicsPath()
-            path.AddString(e.Text, e.TextFont.FontFamily, CType(e.TextFont.Style, Integer), e.TextFont.Size + 2, e.TextRectangle.Location, New StringFormat())
+            Dim sf As New StringFormat()
+            path.AddString(e.Text, e.TextFont.FontFamily, CType(e.TextFont.Style, Integer), e.TextFont.Size + 2, e.TextRectangle.Location, sf)
+            sf.Dispose()
             e.Graphics.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality
 
             e.Graphics.FillPath(System.Drawing.Brushes.Black, path)
