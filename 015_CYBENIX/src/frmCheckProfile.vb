@@ -45,6 +45,14 @@ Public Class frmCheckProfile
 
     End Sub
 
+    Private Sub frmCheckProfile_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+
+        RemoveHandler Master.GoBack, AddressOf Me.setback
+
+        RemoveHandler Master.GoFront, AddressOf Me.setfront
+
+    End Sub
+
 
     Sub setback()
         Me.TopMost = False
