@@ -72,6 +72,7 @@ Partial Public Class frmConsol
                                 Dim tmp As Double = Val(Val(DT(i)(4).ToString.Replace(",", "")))
                                 DtNew.AddDtNewPortfRow(DT.Rows(i)(0), DT.Rows(i)(1), DT.Rows(i)(2), DT.Rows(i)(3), Format(tmp, df), DT.Rows(i)(5), DT.Rows(i)(6), DT.Rows(i)(7), DT.Rows(i)(8), DT.Rows(i)(9), cost, DT.Rows(i)(11), DT.Rows(i)("contractSize"), DT.Rows(i)("reserved"), DT.Rows(i)("available"), DT.Rows(i)("custodianName"), DT.Rows(i)("tickerId"), "", "", "", "", DT.Rows(i)("BEP").ToString, "", "", "", "", "", "", "", "", Orders, AvgCostComm, PendingQuantityBuy, PendingQuantitySell, AverageCostComm)
                             Catch ex As Exception
+                                Logger("Consol: Portfolio Handler row skipped   ", Now, ex.Message & " | " & ex.StackTrace)
                             End Try
                         Next
                         SyncLock Holding
@@ -100,6 +101,7 @@ Partial Public Class frmConsol
                                         uchanged = False
                                     End If
                                 Catch ex As Exception
+                                    uchanged = False
                                 End Try
                             Catch ex As Exception
                             End Try
@@ -180,8 +182,8 @@ Partial Public Class frmConsol
             Exit Sub
         End If
         If DoingComme Then Exit Sub
-        DoingComme = True
         If isLoading Then Exit Sub
+        DoingComme = True
         Try
             Dim mm As String
             Dim cost As String
@@ -196,7 +198,10 @@ Partial Public Class frmConsol
                 Exit Sub
             End If
 
-            If DsWatchlist.DtWatchlistDs.Rows.Count = 0 Then Exit Sub
+            If DsWatchlist.DtWatchlistDs.Rows.Count = 0 Then
+                DoingComme = False
+                Exit Sub
+            End If
             Dim tickerid As String = DsWatchlist.DtWatchlistDs.Rows(0)(16)
 
             Dim url As String = ServerPath & "/api/CalculateCommissionAPI.php"
@@ -226,7 +231,7 @@ Partial Public Class frmConsol
 
                 If Val(cv) > 0 Or Val(cost) > 0 Then
                     url = url & "?tickerId=" & tickerid & "&quantity=" & ff & "&orderValue=" & cost & "&price=" & cv & "&marketValue=" & mm _
-                & "&userId=" & Format(Val(txtUName.Text), "") & "&custodianId=" & custodian
+                & "&userId=" & Format(Val(txtUName.Text), "") & "&custodianId=" & Uri.EscapeDataString(custodian)
                 End If
             Else
                 If chkMarketValue.Checked = True Then
@@ -253,7 +258,7 @@ Partial Public Class frmConsol
                 End If
 
                 url = url & "?tickerId=" & tickerid & "&quantity=" & ff & "&orderValue=" & cost & "&price=" & cv & "&marketValue=" & mm _
-                        & "&userId=" & Format(Val(txtUName.Text), "") & "&custodianId=" & custodian
+                        & "&userId=" & Format(Val(txtUName.Text), "") & "&custodianId=" & Uri.EscapeDataString(custodian)
 
             End If
             Dim s As Object = GetSKPage(url, False, "", 0, "", "", "", 10000, False, False)
