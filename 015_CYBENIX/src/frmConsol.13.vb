@@ -382,9 +382,9 @@ Partial Public Class frmConsol
         Dim txt = cbSymbols.Text
         Dim ch = txt
 
-        ' Text is never empty here because it starts with "ESA". Setting it one character shorter
-        ' and then back forces the combo to filter again, and the caret returns to the end.
-        txt = txt.Substring(0, txt.Length - 1)
+        ' Text may have been cleared or edited before this ran, so it can be empty. Setting it one
+        ' character shorter and then back forces the combo to filter again, and the caret returns to the end.
+        If txt.Length > 0 Then txt = txt.Substring(0, txt.Length - 1)
 
         cbSymbols.Text = txt
         cbSymbols.Text = ch
