@@ -17,7 +17,7 @@ Partial Public Class frmConsol
 
     ''' <summary>
     ''' Two paths share this button: a new order when isModifying is False, otherwise a change to
-    ''' the order ordID. Both end at the final BroadCastFrontRequiest unless they exit early.
+    ''' the order ordID. The new-order path ends at its final BroadCastFrontRequiest unless it exits early.
     ''' </summary>
     Private Async Sub cmdSubmit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSubmit.Click
         If isclosed = True Then Exit Sub
@@ -288,8 +288,15 @@ Partial Public Class frmConsol
                     cbSymbols.Focus()
                 End If
             Catch ex As Exception
+                cmdSubmit.Enabled = True
+                SwitchToBuy.Enabled = True
+                SwitchToSell.Enabled = True
+                cbSymbols.Enabled = True
+                Submitting = False
 
             End Try
+            ' This runs after the new-order path, including when it ends in the Catch.
+            Master.BroadCastFrontRequiest()
         Else
             If Master.Lang = 0 Then
                 ' Cancel exits before any state or label changes.
@@ -411,8 +418,6 @@ Partial Public Class frmConsol
             End If
         End If
 
-        ' This runs after both paths, including when the new-order path ends in the empty Catch.
-        Master.BroadCastFrontRequiest()
 
     End Sub
 
