@@ -72,10 +72,12 @@ Partial Public Class frmConsol
 
     Public Sub New()
         InitializeComponent()
-        ' Close does not end the constructor: the handlers, grid filters and language switch below
-        ' still run.
+        ' Close does nothing before the window exists, so the form closes itself once it loads and
+        ' the rest of the constructor is skipped.
         If Master.IsTradingDisabled Then
             Me.Close()
+            AddHandler Me.Load, Sub(s As Object, e As EventArgs) Me.Close()
+            Exit Sub
         End If
 
         ' Master holds a reference to this form through each handler attached to its events.

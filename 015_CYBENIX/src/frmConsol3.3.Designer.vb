@@ -77,7 +77,11 @@ Partial Class frmConsol3
             SuperMDP1.SetData(CStr(Master.StreamServer), Master.StreamPort, CStr(Master.ServerPath), NORVARELExtream.PHPSK, Master.UserName, PublicDiff.pass, Master.UserType, Enumerable.ToList(Of ZalriVio.Tickers)(CType(Master.MyTickers, IEnumerable(Of ZalriVio.Tickers))), Master.MyMarkets)
         Catch ex As Exception
         End Try
-        If Master.IsTradingDisabled Then Close()
+        If Master.IsTradingDisabled Then
+            Close()
+            AddHandler Load, Sub(s As Object, e As EventArgs) Close()
+            Exit Sub
+        End If
         RemoveHandler Master.ActiveUserChanged, AddressOf UserChangedFromMaster
         AddHandler Master.ActiveUserChanged, AddressOf UserChangedFromMaster
         UltraGrid2.CreationFilter = TheSortIndicatorRemover
