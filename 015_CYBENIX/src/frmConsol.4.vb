@@ -23,6 +23,7 @@ Partial Public Class frmConsol
     Public Sub ModifyOrder(ByVal OrderId As String, ByVal buysello As String, ByVal symbol As String, ByVal qty As String, ByVal price As String, ByVal isMKtprice As Boolean, ByVal username As String, ByVal subusername As String, ByVal TheMkt As String, ByVal DaysToExpiry As String, ByVal orderDate As Date, Optional ByVal xCustodian As String = "")
         If isclosed Then Exit Sub
         Dim DayX As String
+        Dim MonthX As String
 
         Dim uaa As String
         Try
@@ -239,6 +240,7 @@ Partial Public Class frmConsol
                     ' ".
                     If DTX.AddDays(DayCnt + 1).Day < DTX.AddDays(DayCnt).Day And MFound = False Then
                         cboDays.Items.Add("M " & Format(DTX.AddDays(DayCnt), "dd-MM-yyyy"))
+                        MonthX = "M " & Format(DTX.AddDays(DayCnt), "dd-MM-yyyy")
                         MFound = True
                         Continue For
 
@@ -274,7 +276,7 @@ Partial Public Class frmConsol
                 Exit Try
             End If
 
-            If orderDate.AddDays(DaysToExpiry + 1).Day < orderDate.AddDays(DaysToExpiry).Day Then
+            If orderDate.AddDays(DaysToExpiry + 1).Day < orderDate.AddDays(DaysToExpiry).Day And "M " & Format(orderDate.AddDays(DaysToExpiry), "dd-MM-yyyy") = MonthX Then
                 cboDays.Text = "M " & Format(orderDate.AddDays(DaysToExpiry), "dd-MM-yyyy")
                 Exit Try
             End If
