@@ -583,7 +583,7 @@ Public Class AddTrigger
         ' Invoke.
         If Me.InvokeRequired Then
 
-            Dim bb As Object = From q In Master.DtSymbols.Rows.Cast(Of DataRow)() Where q(1).ToString() = cbSymbols.Text
+            Dim bb As System.Collections.Generic.IEnumerable(Of DataRow) = From q In Master.DtSymbols.Rows.Cast(Of DataRow)() Where q(1).ToString() = cbSymbols.Text
             Dim del As New LoadDelegate(AddressOf LoadItems)
             Me.Invoke(del, New Object() {bb.ToList})
 
@@ -596,8 +596,8 @@ Public Class AddTrigger
 
                 Dim share() As String = tx.Split()
 
-                For i As Integer = 0 To cbSymbols.SelectionStart
-                    txt &= share(i)
+                For i As Integer = 0 To share.Length - 1
+                    txt &= If(i > 0, " ", "") & share(i)
                 Next
                 tx = txt
 

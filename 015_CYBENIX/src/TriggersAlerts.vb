@@ -461,7 +461,7 @@ Public Class TriggersAlerts
     Public Sub LoadItems(ByVal gr As Object)
         If IsClosed Then Exit Sub
         If Me.InvokeRequired Then
-            Dim items As Object = From q As DataRow In Master.DtSymbols.Rows Where q(1).ToString = cbSymbols.Text Select q
+            Dim items As System.Collections.Generic.IEnumerable(Of DataRow) = From q As DataRow In Master.DtSymbols.Rows Where q(1).ToString = cbSymbols.Text Select q
             Dim d As New LoadDelegate(AddressOf LoadItems)
             Me.Invoke(d, New Object() {items.ToList})
         Else
@@ -471,12 +471,11 @@ Public Class TriggersAlerts
             Dim dbTools As Tools.ToDb
             Dim filterText As String
             Try
-                ' Split breaks on whitespace, and pieces 0 to SelectionStart are joined. The index
-                ' past the last piece throws and is swallowed. With "ABC" and the caret at 3,
-                ' piece 0 gives "ABC", index 1 throws, and the filter is "ABC".
+                ' Split breaks on whitespace, and every piece is joined back with a single space
+                ' between them.
                 Dim arra() As String = preText.Split()
-                For i As Integer = 0 To cbSymbols.SelectionStart
-                    filterText &= arra(i)
+                For i As Integer = 0 To arra.Length - 1
+                    filterText &= If(i > 0, " ", "") & arra(i)
                 Next
                 preText = filterText
             Catch ex As Exception

@@ -108,7 +108,7 @@ Namespace CYBENIX
 
 #Region "Form Events"
         Private Sub frmConsol_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-            If isclosed Then
+            If Me.IsDisposed Then
                 Return
             End If
             Dim UserN As String = Trim(txtUName.Text)
@@ -129,8 +129,8 @@ Namespace CYBENIX
         End Sub
 
         Private Sub frmConsol_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-            ' isclosed is set before anything else so every handler still queued or raised during
-            ' shutdown returns at its first line.
+            ' isclosed is set before anything else so every other handler still queued or raised
+            ' during shutdown returns at its first line; FormClosed still runs its cleanup.
             isclosed = True
             ' Master outlives this window, so its events must be unhooked or they keep calling
             ' into a closed form.
@@ -550,7 +550,7 @@ Namespace CYBENIX
             ' rebuilds the list from cbSymbols.Text itself rather than from gr.
             If Me.InvokeRequired Then
 
-                Dim filter As Object = From q As DataRow In Master.DtSymbols.Rows Where q(1).ToString = cbSymbols.Text
+                Dim filter As System.Collections.Generic.IEnumerable(Of DataRow) = From q As DataRow In Master.DtSymbols.Rows Where q(1).ToString = cbSymbols.Text
 
                 Dim d As New LoadDelegate(AddressOf LoadItems)
                 Me.Invoke(d, New Object() {filter.ToList()})
@@ -564,13 +564,10 @@ Namespace CYBENIX
 
                 Try
                     mySplit = str.Split()
-                    ' Split() with no arguments splits on whitespace, and this loop joins words 0
-                    ' through SelectionStart with no spaces between them. SelectionStart is a
-                    ' character index, not a word index, so it often runs past the last word. The
-                    ' IndexOutOfRange is then caught and strSearch keeps the words gathered so
-                    ' far. Example: "AL RAJHI" with the caret at 5 gives "ALRAJHI".
-                    For i = 0 To cbSymbols.SelectionStart
-                        strSearch = strSearch & mySplit(i)
+                    ' Split() with no arguments splits on whitespace, and this loop joins every
+                    ' word back together with a single space between them.
+                    For i = 0 To mySplit.Length - 1
+                        strSearch = strSearch & If(i > 0, " ", "") & mySplit(i)
                     Next
                     str = strSearch
                 Catch ex As Exception

@@ -503,7 +503,7 @@ Partial Public Class frmConsol3
         End Try
     End Sub
     Private Sub frmConsol_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        If isclosed Then Exit Sub
+        If Me.IsDisposed Then Exit Sub
         Dim user As String = Trim(txtUName.Text)
 
 

@@ -215,7 +215,7 @@ Public Class sniperConsole
     Public Delegate Sub LoadDelegate(ByVal dd)
     Public Sub LoadItems(ByVal gr)
         If Me.InvokeRequired Then
-            Dim d As Object = From q As DataRow In DtSymbols.Rows
+            Dim d As System.Collections.Generic.IEnumerable(Of DataRow) = From q As DataRow In DtSymbols.Rows
                               Where q(1).ToString = cbSymbols.Text
             Dim del As New LoadDelegate(AddressOf LoadItems)
             Me.Invoke(del, d.ToList)
@@ -225,15 +225,13 @@ Public Class sniperConsole
         Dim bun As String
         Dim pre As String = cbSymbols.Text
         Try
-            ' The loop runs up to the caret index, which is usually past the last word. The
-            ' out-of-range error is caught, leaving bun as the words joined without spaces. For
-            ' example, "AB" with the caret at 2 gives "AB".
+            ' Every word is joined back with a single space between them.
             Dim temArr As String() = pre.Split()
 
-            For ivz = 0 To cbSymbols.SelectionStart
+            For ivz = 0 To temArr.Length - 1
 
 
-                bun &= temArr(ivz)
+                bun &= If(ivz > 0, " ", "") & temArr(ivz)
             Next
 
 
