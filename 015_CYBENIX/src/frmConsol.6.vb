@@ -126,7 +126,7 @@ notFound:
                             End Try
                             Try
                                 Dim dtx As DataRow()
-                                dtx = Master.ObjDsAll.DtMarketInstruction.Select("MarketID = " & "'" & OrderSettings(3) & "'")
+                                dtx = Master.ObjDsAll.DtMarketInstruction.Select("[" & Master.ObjDsAll.DtMarketInstruction.Columns(1).ColumnName & "] = " & "'" & OrderSettings(3) & "'")
                                 ' If no instruction row matches, the box shows "None".
                                 If dtx.Length > 0 Then
                                     Me.cboInst.Text = dtx(0)(2)

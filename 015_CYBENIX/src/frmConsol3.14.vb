@@ -177,7 +177,7 @@ Partial Public Class frmConsol3
                             End Try
 
                             ''CHECK IF THE MARKET INSTRUCTION EXISTS FOR THIS TICKER for the selected instruction in EDIT MODE
-                            Dim selectedMKTInst As DataRow() = Master.ObjDsAll.DtMarketInstruction.Select("MarketID = '" & OrderSettings(3) & "'")
+                            Dim selectedMKTInst As DataRow() = Master.ObjDsAll.DtMarketInstruction.Select("InstructionID = '" & OrderSettings(3) & "'")
                             ' Only the first row for OrderSettings(3) is matched. If its id is not
                             ' in the list, indexnumber stays 0 and the first item is selected.
                             If selectedMKTInst.Length > 0 Then

@@ -387,7 +387,7 @@ Partial Public Class frmConsol3
             Dim mystring As String
             Dim arms() As String
             Try
-                ' Settings indices used here are 1 custodian, 2 expiry id, 3 market id, 4 expiry
+                ' Settings indices used here are 1 custodian, 2 expiry id, 3 instruction id, 4 expiry
                 ' days, 5 max, 6 min and 8 stop price.
                 mystring = GetOrderListSettings(Selected_Row_parent.Cells(3).Value)
                 If mystring <> "-1" Then
@@ -437,7 +437,7 @@ Partial Public Class frmConsol3
                     End Try
                     Try
                         Dim urgElements() As System.Data.DataRow
-                        urgElements = Master.ObjDsAll.DtMarketInstruction.Select("MarketID = '" & arms(3) & "'")
+                        urgElements = Master.ObjDsAll.DtMarketInstruction.Select("InstructionID = '" & arms(3) & "'")
                         If urgElements.Length > 0 Then
                             Dim myitemp As Integer = 0
                             ' If the instruction of the first matching market row is not among the

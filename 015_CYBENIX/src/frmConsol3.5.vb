@@ -134,9 +134,9 @@ Partial Public Class frmConsol3
                         End Try
                         Try
                             Dim rowsMarketInst() As DataRow
-                            ' Only the first instruction row for that market is used. If its code
+                            ' Only the first row with that instruction id is used. If its code
                             ' is not in the list, index 0 stays selected.
-                            rowsMarketInst = Master.ObjDsAll.DtMarketInstruction.Select("MarketID = '" & OrderSettings(3) & "'")
+                            rowsMarketInst = Master.ObjDsAll.DtMarketInstruction.Select("InstructionID = '" & OrderSettings(3) & "'")
                             If rowsMarketInst.Length > 0 Then
 
                                 Dim i As Integer = 0

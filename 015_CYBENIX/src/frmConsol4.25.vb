@@ -142,7 +142,7 @@ Partial Public Class frmConsol4
 
                             End Try
 
-                            Dim r1() As DataRow = Master.ObjDsAll.DtMarketInstruction.Select("MarketID = '" & OrderSettings(3) & "'")
+                            Dim r1() As DataRow = Master.ObjDsAll.DtMarketInstruction.Select("InstructionID = '" & OrderSettings(3) & "'")
 
                             If r1.Length > 0 Then
                                 ' If no item matches the first found row, index 0 stays selected.

@@ -540,7 +540,7 @@ Partial Public Class frmConsol5
                         End Try
 
                         Try
-                            Dim tmpexpArrayRow() As DataRow = Master.ObjDsAll.DtMarketInstruction.Select("MarketID = '" & OrderSettings(3) & "'")
+                            Dim tmpexpArrayRow() As DataRow = Master.ObjDsAll.DtMarketInstruction.Select("InstructionID = '" & OrderSettings(3) & "'")
                             If tmpexpArrayRow.Length > 0 Then
                                 cboInst.Text = tmpexpArrayRow(0)(2)
 
