@@ -343,6 +343,11 @@ Partial Public Class frmConsol
             End If
         Catch ce As Exception
         End Try
+        ' Down arrow switches to value entry.
+        If e.KeyCode = Keys.Down Then
+            Me.RDsh.Checked = True
+            Me.txtValue.Focus()
+        End If
         ' isshiftas is only set to True here; none of these handlers clears it.
         If e.Shift = True Then
             isshiftas = True

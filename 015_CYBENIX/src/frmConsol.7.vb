@@ -46,8 +46,8 @@ Partial Public Class frmConsol
                 Try
                     ' These are read before the rows are rebuilt below, so they come from whatever
                     ' row was already in the table.
-                    max = Me.DsWatchlist.DtWatchlistDs.Rows(0).Item(19)
-                    min = Me.DsWatchlist.DtWatchlistDs.Rows(0).Item(18)
+                    max = Me.DsWatchlist.DtWatchlistDs.Rows(0).Item(18)
+                    min = Me.DsWatchlist.DtWatchlistDs.Rows(0).Item(19)
 
                 Catch ex As Exception
                 End Try
@@ -442,38 +442,38 @@ Partial Public Class frmConsol
 
 
                 ' These comparisons must run before the new values are written below. A value
-                ' below the stored one colours green and a higher one colours pink. Equal values
+                ' above the stored one colours green and a lower one colours pink. Equal values
                 ' keep the current colour.
-                If .Rows(0).Item("cPrice") > cprice Then
+                If Val(StripCommas(.Rows(0).Item("cPrice"))) < Val(StripCommas(cprice)) Then
                     ' CellAppearance is set on the column, so the colour applies to every row in
                     ' the band.
                     UltraGrid1.DisplayLayout.Bands(0).Columns(10).CellAppearance.BackColor = Drawing.Color.LightGreen
-                ElseIf .Rows(0).Item("cPrice") < cprice Then
+                ElseIf Val(StripCommas(.Rows(0).Item("cPrice"))) > Val(StripCommas(cprice)) Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(10).CellAppearance.BackColor = Drawing.Color.FromArgb(255, 192, 192)
                 End If
 
-                If .Rows(0).Item("BidVol") > bidvol Then
+                If Val(StripCommas(.Rows(0).Item("BidVol"))) < Val(StripCommas(bidvol)) Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(7).CellAppearance.BackColor = Drawing.Color.LightGreen
 
-                ElseIf .Rows(0).Item("BidVol") < bidvol Then
+                ElseIf Val(StripCommas(.Rows(0).Item("BidVol"))) > Val(StripCommas(bidvol)) Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(7).CellAppearance.BackColor = Drawing.Color.FromArgb(255, 192, 192)
                 End If
 
-                If .Rows(0).Item("Bid") > bid Then
+                If Val(StripCommas(.Rows(0).Item("Bid"))) < Val(StripCommas(bid)) Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(6).CellAppearance.BackColor = Drawing.Color.LightGreen
-                ElseIf .Rows(0).Item("Bid") < bid Then
+                ElseIf Val(StripCommas(.Rows(0).Item("Bid"))) > Val(StripCommas(bid)) Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(6).CellAppearance.BackColor = Drawing.Color.FromArgb(255, 192, 192)
                 End If
 
-                If .Rows(0).Item("Offer") > offer Then
+                If Val(StripCommas(.Rows(0).Item("Offer"))) < Val(StripCommas(offer)) Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(8).CellAppearance.BackColor = Drawing.Color.LightGreen
-                ElseIf .Rows(0).Item("Offer") < offer Then
+                ElseIf Val(StripCommas(.Rows(0).Item("Offer"))) > Val(StripCommas(offer)) Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(8).CellAppearance.BackColor = Drawing.Color.FromArgb(255, 192, 192)
                 End If
 
-                If .Rows(0).Item("OfferVol") > offervol Then
+                If Val(StripCommas(.Rows(0).Item("OfferVol"))) < Val(StripCommas(offervol)) Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Drawing.Color.LightGreen
-                ElseIf .Rows(0).Item("OfferVol") < offervol Then
+                ElseIf Val(StripCommas(.Rows(0).Item("OfferVol"))) > Val(StripCommas(offervol)) Then
                     UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Drawing.Color.FromArgb(255, 192, 192)
                 End If
 
@@ -515,6 +515,10 @@ Partial Public Class frmConsol
         If isclosed = True Then Exit Sub
 
         Try
+            If Me.InvokeRequired Then
+                Me.Invoke(New System.ComponentModel.DoWorkEventHandler(AddressOf BKUserFill_DoWork), sender, e)
+                Exit Sub
+            End If
             Timer1.Enabled = False
             ' Nothing reloads when the same user is entered again or the entry is not numeric.
             If lastUser = txtUName.Text Then Exit Sub

@@ -288,6 +288,11 @@ Partial Public Class frmConsol3
         Catch ex As Exception
 
         End Try
+        ' Down arrow switches to value entry.
+        If e.KeyCode = Keys.Down Then
+            RDsh.Checked = True
+            txtValue.Focus()
+        End If
 
         ' Shift+Tab jumps straight to the symbol editor inside cbSymbols. Handled stops the
         ' default tab order from moving focus elsewhere.

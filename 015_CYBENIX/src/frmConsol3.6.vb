@@ -64,8 +64,8 @@ Partial Public Class frmConsol3
 
             Try
 
-                MaxPriceText = DsWatchlist.DtWatchlistDs.Rows.Item(0).Item(19)
-                LowPriceText = DsWatchlist.DtWatchlistDs.Rows.Item(0).Item(18)
+                MaxPriceText = DsWatchlist.DtWatchlistDs.Rows.Item(0).Item(18)
+                LowPriceText = DsWatchlist.DtWatchlistDs.Rows.Item(0).Item(19)
 
             Catch ex As Exception
 

@@ -199,33 +199,32 @@ Partial Public Class frmConsol3
             If Me.DsWatchlist.DtWatchlistDs.Rows.Count = 0 Then Exit Sub
             With Me.DsWatchlist.DtWatchlistDs
                 ' The row still holds the previous tick here, so each test compares old with new,
-                ' and all writes come after. A falling value colours the whole column light green,
-                ' a rising one pink, and an equal one leaves the colour as it was. If the stored
-                ' value is a string, the late-bound comparison is textual, so "9" ranks above
-                ' "10".
-                If .Rows(0).Item("cPrice") > cprice Then
+                ' and all writes come after. A rising value colours the whole column light green,
+                ' a falling one pink, and an equal one leaves the colour as it was. Values are
+                ' compared as numbers.
+                If Val(StripCommas(.Rows(0).Item("cPrice"))) < Val(StripCommas(cprice)) Then
                     Me.UltraGrid1.DisplayLayout.Bands(0).Columns(10).CellAppearance.BackColor = Color.LightGreen
-                ElseIf .Rows(0).Item("cPrice") < cprice Then
+                ElseIf Val(StripCommas(.Rows(0).Item("cPrice"))) > Val(StripCommas(cprice)) Then
                     Me.UltraGrid1.DisplayLayout.Bands(0).Columns(10).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                 End If
-                If .Rows(0).Item("BidVol") > bidvol Then
+                If Val(StripCommas(.Rows(0).Item("BidVol"))) < Val(StripCommas(bidvol)) Then
                     Me.UltraGrid1.DisplayLayout.Bands(0).Columns(7).CellAppearance.BackColor = Color.LightGreen
-                ElseIf .Rows(0).Item("BidVol") < bidvol Then
+                ElseIf Val(StripCommas(.Rows(0).Item("BidVol"))) > Val(StripCommas(bidvol)) Then
                     Me.UltraGrid1.DisplayLayout.Bands(0).Columns(7).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                 End If
-                If .Rows(0).Item("Bid") > bid Then
+                If Val(StripCommas(.Rows(0).Item("Bid"))) < Val(StripCommas(bid)) Then
                     Me.UltraGrid1.DisplayLayout.Bands(0).Columns(6).CellAppearance.BackColor = Color.LightGreen
-                ElseIf .Rows(0).Item("Bid") < bid Then
+                ElseIf Val(StripCommas(.Rows(0).Item("Bid"))) > Val(StripCommas(bid)) Then
                     Me.UltraGrid1.DisplayLayout.Bands(0).Columns(6).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                 End If
-                If .Rows(0).Item("Offer") > offer Then
+                If Val(StripCommas(.Rows(0).Item("Offer"))) < Val(StripCommas(offer)) Then
                     Me.UltraGrid1.DisplayLayout.Bands(0).Columns(8).CellAppearance.BackColor = Color.LightGreen
-                ElseIf .Rows(0).Item("Offer") < offer Then
+                ElseIf Val(StripCommas(.Rows(0).Item("Offer"))) > Val(StripCommas(offer)) Then
                     Me.UltraGrid1.DisplayLayout.Bands(0).Columns(8).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                 End If
-                If .Rows(0).Item("OfferVol") > offervol Then
+                If Val(StripCommas(.Rows(0).Item("OfferVol"))) < Val(StripCommas(offervol)) Then
                     Me.UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Color.LightGreen
-                ElseIf .Rows(0).Item("OfferVol") < offervol Then
+                ElseIf Val(StripCommas(.Rows(0).Item("OfferVol"))) > Val(StripCommas(offervol)) Then
                     Me.UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                 End If
 

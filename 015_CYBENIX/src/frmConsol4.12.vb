@@ -37,36 +37,36 @@ Namespace CYBENIX
                 End If
                 With DsWatchlist.DtWatchlistDs
                     ' All comparisons read row 0's old values, so they must stay ahead of the
-                    ' assignments below. Both sides are text with commas removed, compared under
-                    ' Option Compare Text. An old value greater than the incoming one turns the
-                    ' column light green, a smaller one light pink, and an equal one leaves the
+                    ' assignments below. Both sides are read as numbers with commas removed. An
+                    ' incoming value greater than the old one turns the column light green, a
+                    ' smaller one light pink, and an equal one leaves the
                     ' last colour in place.
-                    If CStr(.Rows(0).Item("cPrice").ToString.Replace(",", "")) > CStr(cprice.Replace(",", "")) Then
+                    If Val(.Rows(0).Item("cPrice").ToString.Replace(",", "")) < Val(cprice.Replace(",", "")) Then
                         ' Columns are addressed by position, so band 0 must keep Bid at 6, BidVol
                         ' at 7, Offer at 8, OfferVol at 9 and cPrice at 10.
                         UltraGrid1.DisplayLayout.Bands(0).Columns(10).CellAppearance.BackColor = Color.LightGreen
-                    ElseIf CStr(.Rows(0).Item("cPrice").ToString.Replace(",", "")) < CStr(cprice.Replace(",", "")) Then
+                    ElseIf Val(.Rows(0).Item("cPrice").ToString.Replace(",", "")) > Val(cprice.Replace(",", "")) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(10).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                     End If
-                    If CStr(.Rows(0).Item("BidVol").ToString.Replace(",", "")) > CStr(bidvol.Replace(",", "")) Then
+                    If Val(.Rows(0).Item("BidVol").ToString.Replace(",", "")) < Val(bidvol.Replace(",", "")) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(7).CellAppearance.BackColor = Color.LightGreen
-                    ElseIf CStr(.Rows(0).Item("BidVol").ToString.Replace(",", "")) < CStr(bidvol.Replace(",", "")) Then
+                    ElseIf Val(.Rows(0).Item("BidVol").ToString.Replace(",", "")) > Val(bidvol.Replace(",", "")) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(7).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                     End If
-                    If CStr(.Rows(0).Item("Bid").ToString.Replace(",", "")) > CStr(bid.Replace(",", "")) Then
+                    If Val(.Rows(0).Item("Bid").ToString.Replace(",", "")) < Val(bid.Replace(",", "")) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(6).CellAppearance.BackColor = Color.LightGreen
-                    ElseIf CStr(.Rows(0).Item("Bid").ToString.Replace(",", "")) < CStr(bid.Replace(",", "")) Then
+                    ElseIf Val(.Rows(0).Item("Bid").ToString.Replace(",", "")) > Val(bid.Replace(",", "")) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(6).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                     End If
-                    If CStr(.Rows(0).Item("Offer").ToString.Replace(",", "")) > CStr(offer.Replace(",", "")) Then
+                    If Val(.Rows(0).Item("Offer").ToString.Replace(",", "")) < Val(offer.Replace(",", "")) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(8).CellAppearance.BackColor = Color.LightGreen
-                    ElseIf CStr(.Rows(0).Item("Offer").ToString.Replace(",", "")) < CStr(offer.Replace(",", "")) Then
+                    ElseIf Val(.Rows(0).Item("Offer").ToString.Replace(",", "")) > Val(offer.Replace(",", "")) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(8).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                     End If
 
-                    If CStr(.Rows(0).Item("OfferVol").ToString.Replace(",", "")) > CStr(offervol.Replace(",", "")) Then
+                    If Val(.Rows(0).Item("OfferVol").ToString.Replace(",", "")) < Val(offervol.Replace(",", "")) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Color.LightGreen
-                    ElseIf CStr(.Rows(0).Item("OfferVol").ToString.Replace(",", "")) < CStr(offervol.Replace(",", "")) Then
+                    ElseIf Val(.Rows(0).Item("OfferVol").ToString.Replace(",", "")) > Val(offervol.Replace(",", "")) Then
                         UltraGrid1.DisplayLayout.Bands(0).Columns(9).CellAppearance.BackColor = Color.FromArgb(255, 192, 192)
                     End If
 
