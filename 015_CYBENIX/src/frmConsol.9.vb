@@ -53,6 +53,8 @@ Namespace CYBENIX
 
 
                             If user.subUsers Is Nothing Then
+                                lblSub.Visible = False
+                                cbosub.Visible = False
                                 Exit Sub
                             End If
                             If (user.subUsers.Length > 0) Then
@@ -257,6 +259,7 @@ Namespace CYBENIX
                                 ' order. The empty strings fill columns this screen does not use.
                                 dtPort.AddDtNewPortfRow(dt.Rows(i).Item(0), dt.Rows(i).Item(1), dt.Rows(i).Item(2), dt.Rows(i).Item(3), Format(price, pendingQtyFormat), dt.Rows(i).Item(5), dt.Rows(i).Item(6), dt.Rows(i).Item(7), dt.Rows(i).Item(8), dt.Rows(i).Item(9), lastprice, dt.Rows(i).Item(11), dt.Rows(i).Item("contractSize"), dt.Rows(i).Item("reserved"), dt.Rows(i).Item("available"), dt.Rows(i).Item("custodianName"), dt.Rows(i).Item("tickerId"), "", "", "", "", dt.Rows(i).Item("BEP"), LastBid, LastAsk, LastVolume, MarginPaid, "", "", "", "", quantity, actualcost, PendingBuyQty, PendingSellQty, avgcostF)
                             Catch ex As Exception
+                                Master.Logger("Consol: Protfolio Handler Row   Function   ", Now, ex.Message & " | " & ex.StackTrace)
                             End Try
 
                         Next
