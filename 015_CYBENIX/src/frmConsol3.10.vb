@@ -92,7 +92,7 @@ Partial Public Class frmConsol3
 
 
                     Catch ex As Exception
-
+                        Master.Logger("Show Console 0  ", Now, ex.ToString)
                     End Try
                     ' In VB, Nothing = "" is True, so a null symbol counts as empty.
                     If Not Master.CurrentSelectedSymbol = "" Then
@@ -229,16 +229,15 @@ Partial Public Class frmConsol3
                     isLoading = False
                 End SyncLock
 
+                LinkAddNotes.Visible = True
             End If
 
-            LinkAddNotes.Visible = True
-
         Catch ex As Exception
-
+            Master.Logger("Show Console 3  ", Now, ex.ToString)
         Finally
             ' Runs on every exit from the Try, so isLoading never stays True after an exception.
             isLoading = False
-            If isMKTOrder Then
+            If isMKTOrder AndAlso Not Me.InvokeRequired Then
                 chkMarketValue.Checked = True
             End If
 
