@@ -56,13 +56,11 @@ Partial Public Class frmConsol
 
             UltraGrid1.DisplayLayout.Bands(0).Columns(2).Header.Caption = "Description"
             UltraGrid1.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Symbol"
-            ' Captions are mapped by column key: "offer" is shown as Bid and "bid" as Ask, while
-            ' the Arabic branch maps them the other way. Keep the keys unchanged when editing
-            ' captions.
-            UltraGrid1.DisplayLayout.Bands(0).Columns("offer").Header.Caption = "Bid"
-            UltraGrid1.DisplayLayout.Bands(0).Columns("offervol").Header.Caption = "Bid Vol"
-            UltraGrid1.DisplayLayout.Bands(0).Columns("bid").Header.Caption = "Ask"
-            UltraGrid1.DisplayLayout.Bands(0).Columns("bidvol").Header.Caption = "Ask Vol"
+            ' Captions are mapped by column key. Keep the keys unchanged when editing captions.
+            UltraGrid1.DisplayLayout.Bands(0).Columns("offer").Header.Caption = "Ask"
+            UltraGrid1.DisplayLayout.Bands(0).Columns("offervol").Header.Caption = "Ask Vol"
+            UltraGrid1.DisplayLayout.Bands(0).Columns("bid").Header.Caption = "Bid"
+            UltraGrid1.DisplayLayout.Bands(0).Columns("bidvol").Header.Caption = "Bid Vol"
             UltraGrid1.DisplayLayout.Bands(0).Columns("cprice").Header.Caption = "Last"
 
             UltraGrid1.DisplayLayout.Bands(0).Columns("limitup").Header.Caption = "Limit Up"
@@ -193,10 +191,9 @@ Partial Public Class frmConsol
 
         Try
 
-            ' Grids are mirrored only when lang converts to the number 1. Text that does not
-            ' convert throws here and is swallowed by the empty Catch, so the grids are left
-            ' unchanged.
-            If lang = 1.0 Then
+            ' The grids are mirrored for the Arabic layout, chosen by Master.Lang like the layout
+            ' above.
+            If Master.Lang <> 0 Then
                 Master.ToggelGridToAr(UltraGrid2)
                 Master.ToggelGridToAr(UltraGrid1)
                 Master.ToggelGridToAr(Holding)

@@ -48,10 +48,10 @@ Partial Public Class frmConsol3
             UltraGrid1.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Symbol"
             ' The keys "offer", "bid" and the others are the bound field names and must match the
             ' data source. Only the captions are localised.
-            UltraGrid1.DisplayLayout.Bands(0).Columns("offer").Header.Caption = "Bid"
-            UltraGrid1.DisplayLayout.Bands(0).Columns("offervol").Header.Caption = "Bid Vol"
-            UltraGrid1.DisplayLayout.Bands(0).Columns("bid").Header.Caption = "Ask"
-            UltraGrid1.DisplayLayout.Bands(0).Columns("bidvol").Header.Caption = "Ask Vol"
+            UltraGrid1.DisplayLayout.Bands(0).Columns("offer").Header.Caption = "Ask"
+            UltraGrid1.DisplayLayout.Bands(0).Columns("offervol").Header.Caption = "Ask Vol"
+            UltraGrid1.DisplayLayout.Bands(0).Columns("bid").Header.Caption = "Bid"
+            UltraGrid1.DisplayLayout.Bands(0).Columns("bidvol").Header.Caption = "Bid Vol"
             UltraGrid1.DisplayLayout.Bands(0).Columns("cprice").Header.Caption = "Last"
             UltraGrid1.DisplayLayout.Bands(0).Columns("limitup").Header.Caption = "Limit Up"
             UltraGrid1.DisplayLayout.Bands(0).Columns("limitdown").Header.Caption = "Limit Down"
@@ -181,10 +181,9 @@ Partial Public Class frmConsol3
 
         Try
 
-            ' lang goes to CultureInfo above but is compared with the number 1 here, so the grid
-            ' mirroring depends on lang converting to a number. A conversion error is swallowed by
-            ' the empty Catch.
-            If lang = 1 Then
+            ' The grids are mirrored for the Arabic layout, chosen by Master.Lang like the layout
+            ' above. An error here is swallowed by the empty Catch.
+            If Master.Lang <> 0 Then
                 Master.ToggelGridToAr(UltraGrid2)
                 Master.ToggelGridToAr(UltraGrid1)
                 Master.ToggelGridToAr(Holding)
