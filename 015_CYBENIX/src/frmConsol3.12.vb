@@ -384,6 +384,7 @@ Partial Public Class frmConsol3
                 MyBasketOption = Master.BasketOption
             End If
             Master.BroadCastFrontRequiest()
+            DLG.Dispose()
 
         End If
     End Sub
