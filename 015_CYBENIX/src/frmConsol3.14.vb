@@ -301,6 +301,8 @@ Partial Public Class frmConsol3
                 If Me.ConfirmationText.Key <> tickerID Then
                     Me.ConfirmationText = Nothing
                     Dim watchlistString As String = Nothing
+                    ' Confirmation is required while the lookup runs and if it does not complete.
+                    Me.NeedsConfirmation = True
                     ' The lookup runs on a pool thread. Await resumes on the UI thread, so the
                     ' fields below are set there.
                     Await Task.Factory.StartNew(
@@ -319,6 +321,8 @@ Partial Public Class frmConsol3
                             Me.NeedsConfirmation = False
                             Me.ConfirmationText = New KeyValuePair(Of String, String)(tickerID, watchlistString)
                         End If
+                    Else
+                        Me.NeedsConfirmation = False
                     End If
                 Else
                     If Me.ConfirmationText.Value.Contains("1|") Then
@@ -331,7 +335,7 @@ Partial Public Class frmConsol3
             End If
 
         Catch ex As Exception
-
+            Master.Logger("TradeStation: cbSymbols Leave Function   ", Now, ex.ToString)
         End Try
 
     End Sub
