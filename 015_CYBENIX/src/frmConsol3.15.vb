@@ -299,11 +299,13 @@ Partial Public Class frmConsol3
                         End If
                         If Not objExistOrder1 Is Nothing Then
 
-                            ' This cancel path, like the confirmation one below, re-enables only
-                            ' cmdSubmit and cbSymbols.
+                            ' This cancel path, like the confirmation one below, re-enables
+                            ' cmdSubmit, cbSymbols and the side buttons.
                             If MessageBox.Show(Me, "CROSS ORDER: There is an order on the opposite direction for this Symbol that may get filled instantly, Are you sure you want to continue?", "CROSS ORDER", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
                                 Me.cmdSubmit.Enabled = True
                                 Me.cbSymbols.Enabled = True
+                                Me.SwitchToBuy.Enabled = True
+                                Me.SwitchToSell.Enabled = True
                                 Application.DoEvents()
                                 Master.BroadCastFrontRequiest()
                                 Me.Submitting = False
@@ -326,6 +328,8 @@ Partial Public Class frmConsol3
                         If MessageBox.Show(Me, ConfirmationText.Value.Replace("1|", ""), "CybenixTrader", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
                             Me.cmdSubmit.Enabled = True
                             Me.cbSymbols.Enabled = True
+                            Me.SwitchToBuy.Enabled = True
+                            Me.SwitchToSell.Enabled = True
                             Application.DoEvents()
                             Master.BroadCastFrontRequiest()
                             Me.Submitting = False
@@ -468,7 +472,11 @@ Partial Public Class frmConsol3
 
 
             Catch ex As Exception
-
+                cmdSubmit.Enabled = True
+                cbSymbols.Enabled = True
+                SwitchToBuy.Enabled = True
+                SwitchToSell.Enabled = True
+                Submitting = False
             End Try
 
         Else ' ------------------------------------ for modify only
@@ -481,6 +489,7 @@ Partial Public Class frmConsol3
                 If MessageBox.Show("Are you sure that you want to modify Order Id =  " & ordID, "Modify Order",
                                    MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1,
                                    MessageBoxOptions.DefaultDesktopOnly, False) = Windows.Forms.DialogResult.Cancel Then
+                    Master.BroadCastFrontRequiest()
                     Exit Sub
                 End If
 
@@ -489,6 +498,7 @@ Partial Public Class frmConsol3
                 If MessageBox.Show("هل أنت متأكد من رغبتك بتعديل الطلب رقم =  " & ordID, "تعديل طلب",
                                    MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1,
                                    MessageBoxOptions.DefaultDesktopOnly, False) = Windows.Forms.DialogResult.Cancel Then
+                    Master.BroadCastFrontRequiest()
                     Exit Sub
 
                 End If
@@ -646,20 +656,20 @@ Partial Public Class frmConsol3
             Application.DoEvents()
 
             Dim mycustomFields As String = ""
-            mycustomFields = mycustomFields & "&apiTextTag58=" & apiTextTag58
+            mycustomFields = mycustomFields & "&apiTextTag58=" & System.Uri.EscapeDataString(If(apiTextTag58, ""))
 
             Dim ordURL As String
             ' With isNotModifyEnabled set, instruction, expiry, days, min and max quantity, stop
             ' price and expiry time are sent. Otherwise only quantity, price and the market flag
             ' are sent.
             If Master.isNotModifyEnabled Then
-                ordURL = Master.ServerPath & "/API/ModifyOrderAPI.php?orderId=" & ordID & "&newQuantity=" & qty &
-                         "&newPrice=" & Price & "&marketValue=" & marketvalue & "&newInstruction=" & Instruction &
-                         "&newExpiry=" & Expiry & "&newGtd=" & ExpireDay1 & "&newMinQty=" & txtmin.Text & "&newMaxFloor=" &
-                         txtmax.Text & "&newStopPrice=" & txtStopPrice.Text & "&apiExpiryTime=" & Me.ExpTime & mycustomFields
+                ordURL = Master.ServerPath & "/API/ModifyOrderAPI.php?orderId=" & ordID & "&newQuantity=" & System.Uri.EscapeDataString(qty) &
+                         "&newPrice=" & System.Uri.EscapeDataString(Price) & "&marketValue=" & marketvalue & "&newInstruction=" & Instruction &
+                         "&newExpiry=" & Expiry & "&newGtd=" & ExpireDay1 & "&newMinQty=" & System.Uri.EscapeDataString(txtmin.Text) & "&newMaxFloor=" &
+                         System.Uri.EscapeDataString(txtmax.Text) & "&newStopPrice=" & System.Uri.EscapeDataString(txtStopPrice.Text) & "&apiExpiryTime=" & Me.ExpTime & mycustomFields
             Else
-                ordURL = Master.ServerPath & "/API/ModifyOrderAPI.php?orderId=" & ordID & "&newQuantity=" & qty &
-                             "&newPrice=" & Price & "&marketValue=" & marketvalue & mycustomFields
+                ordURL = Master.ServerPath & "/API/ModifyOrderAPI.php?orderId=" & ordID & "&newQuantity=" & System.Uri.EscapeDataString(qty) &
+                             "&newPrice=" & System.Uri.EscapeDataString(Price) & "&marketValue=" & marketvalue & mycustomFields
             End If
             Dim rslt As String
             rslt = Master.GetSKPage(ordURL, False, "", 0, "", "", "", 10000, False, False)
