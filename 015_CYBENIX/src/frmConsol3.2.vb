@@ -398,9 +398,8 @@ Partial Public Class frmConsol3
             Catch ex As Exception
 
             End Try
-            ' When the lookup returns "-1", arms stays Nothing and this access throws. The outer
-            ' Catch then ends the load with nothing more filled in.
-            If arms(1) <> "" Then
+            ' When the lookup returns "-1", arms stays Nothing and the custodian is left as it is.
+            If arms IsNot Nothing AndAlso arms(1) <> "" Then
                 If CboCustodian.Rows.Count > 0 Then
                     For i As Integer = 0 To CboCustodian.Rows.Count - 1
                         If CboCustodian.Rows(i).Cells(1).Value = arms(1) Then
