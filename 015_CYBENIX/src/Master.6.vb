@@ -122,9 +122,9 @@ Partial Module Master
             title = "Technical Insight "
         End If
         If UserType = "client" Then
-            link = "/clients/research_holder.php?researchPage=event_lookup&displayHeader=0&framed=1&displayMenu=0&displayBreadCrumbs=0&displaySpace=0&tickerSymbol=" + symbol
+            link = "/clients/research_holder.php?researchPage=event_lookup&displayHeader=0&framed=1&displayMenu=0&displayBreadCrumbs=0&displaySpace=0&tickerSymbol=" + Uri.EscapeDataString(symbol)
         Else
-            link = "/brokers/research_holder.php?researchPage=event_lookup&displayHeader=0&framed=1&displayMenu=0&displayBreadCrumbs=0&displaySpace=0&tickerSymbol=" + symbol
+            link = "/brokers/research_holder.php?researchPage=event_lookup&displayHeader=0&framed=1&displayMenu=0&displayBreadCrumbs=0&displaySpace=0&tickerSymbol=" + Uri.EscapeDataString(symbol)
         End If
         Open_WEB_ContentPage(link, title, -1, -1, 1030, 600, 0)
     End Sub
@@ -278,8 +278,7 @@ Partial Module Master
                 myencod = System.Text.Encoding.GetEncoding(1256)
             End If
             If myWebResponse.Headers("Content-Encoding") = "gzip" Then
-                ' If decompression throws, lsResponse stays unassigned, so the function returns
-                ' Nothing, not "-1".
+                ' If decompression throws, the response is closed and the function returns "-1".
                 Try
 
                     Dim sr As New System.IO.StreamReader(New UncompressedGzipResponse(myWebResponse).GetResponseStream(), myencod)
@@ -287,7 +286,8 @@ Partial Module Master
                     sr.Close()
 
                 Catch ex As Exception
-
+                    myWebResponse.Close()
+                    Return "-1"
                 End Try
             Else
                 Dim myStreamReader As System.IO.StreamReader = New StreamReader(myWebResponse.GetResponseStream(), myencod)
@@ -326,7 +326,7 @@ Partial Module Master
                 myHttpWebRequest.Headers.Add(HttpRequestHeader.Cookie, "PHPSESSID=" & PHPSK)
                 myHttpWebRequest.Headers.Add(HttpRequestHeader.AcceptEncoding, "gzip")
                 myHttpWebRequest.Headers.Add("AcceptLanguage", "en-gb")
-                myHttpWebRequest.Headers.Add("Accept", "image/jpeg, application/x-ms-application, image/gif, application/xaml+xml, image/pjpeg, application/x-ms-xbap, application/vnd.ms-excel, application/vnd.ms-powerpoint, application/msword, application/x-shockwave-flash, */*")
+                CType(myHttpWebRequest, HttpWebRequest).Accept = "image/jpeg, application/x-ms-application, image/gif, application/xaml+xml, image/pjpeg, application/x-ms-xbap, application/vnd.ms-excel, application/vnd.ms-powerpoint, application/msword, application/x-shockwave-flash, */*"
 
             Catch e As Exception
 
@@ -347,7 +347,7 @@ Partial Module Master
                     sr.Close()
 
                 Catch ex As Exception
-
+                    Return "-1"
                 End Try
             Else
                 If myWebResponse.Headers("Content-Encoding") = "deflate" Then
@@ -377,8 +377,8 @@ Partial Module Master
     Public WithEvents myweb As New exBrowser()
 
     ''' <summary>
-    ''' This sends no session cookie. The timeout is in milliseconds. An exception whose message is
-    ''' not the 403 text leaves the function with no Return, so the caller gets Nothing.
+    ''' This sends no session cookie. The timeout is in milliseconds. Any exception returns an
+    ''' "Error:" marker; a 403 gives "Error:Invalid Session" after a relogin.
     ''' </summary>
     Public Function GetSKPagewithoutSession(URL As String, _
                                 Optional UseProxy As Boolean = False, _
@@ -414,7 +414,7 @@ Partial Module Master
                     lsResponse = sr.ReadToEnd()
                     sr.Close()
                 Catch ex As Exception
-
+                    Throw
                 End Try
             Else
                 If myWebResponse.Headers("Content-Encoding") = "deflate" Then
@@ -431,10 +431,12 @@ Partial Module Master
             End If
             Return lsResponse
         Catch ex As Exception
+            lsError = "Error:" & ex.Message
             If TryCast(TryCast(ex, WebException)?.Response, HttpWebResponse)?.StatusCode = HttpStatusCode.Forbidden Then
-                If lsError = "Error:Invalid Session" Then Relogin()
-                Return lsError
+                lsError = "Error:Invalid Session"
+                Relogin()
             End If
+            Return lsError
         End Try
     End Function
 
@@ -667,7 +669,7 @@ Partial Module Master
 
         ' The window is centred on the monitor showing frm, not the one showing TheWindow. This
         ' call is outside the Try, so frm being Nothing throws here. For a screen at Left 1920,
-        ' 1920x1080, and an 800x600 window: LeftPos = 1920 + 960 - 400 = 2480 and TopPos = 540 -
+        ' 1920x1080, and an 800x600 window: LeftPos = 1920 + 960 - 400 = 2480 and TopPos = 0 + 540 -
         ' 300 = 240.
         Dim myCurrentScreen As Screen = Screen.FromControl(frm)
 
@@ -676,7 +678,7 @@ Partial Module Master
             ' / is floating-point division, and CInt rounds half to even. A 0.5 remainder can
             ' therefore shift the result by one pixel.
             Dim LeftPos As Integer = CInt(myCurrentScreen.Bounds.Left + ((myCurrentScreen.Bounds.Width / 2) - (TheWindow.Width / 2)))
-            Dim TopPos As Integer = CInt(myCurrentScreen.Bounds.Height / 2 - TheWindow.Height / 2)
+            Dim TopPos As Integer = CInt(myCurrentScreen.Bounds.Top + (myCurrentScreen.Bounds.Height / 2 - TheWindow.Height / 2))
             TheWindow.StartPosition = FormStartPosition.Manual
             TheWindow.Location = New System.Drawing.Point(LeftPos, TopPos)
         Catch ex As Exception
