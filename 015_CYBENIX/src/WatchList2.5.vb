@@ -35,8 +35,7 @@ Partial Public Class WatchList2
                     WlGrid.Rows(I).Cells(11).Appearance.Reset()
 
                     ' A value such as "0.00" is not caught here, because it is not " " or "0". Val
-                    ' then gives 0, so neither branch below sets an image and the cell keeps the
-                    ' image it already had.
+                    ' then gives 0, so the last branch below sets the equal image.
                     If WlGrid.Rows(I).Cells(16).Value = " " Or IsNothing(WlGrid.Rows(I).Cells(16).Value) Or WlGrid.Rows(I).Cells(16).Value = "0" Then
                         WlGrid.Rows(I).Cells(2).Appearance.Image = ImageEqual
                     Else
@@ -45,6 +44,8 @@ Partial Public Class WatchList2
                             WlGrid.Rows(I).Cells(2).Appearance.Image = ImageDown
                         ElseIf Val(WlGrid.Rows(I).Cells(16).Value) > 0 Then
                             WlGrid.Rows(I).Cells(2).Appearance.Image = ImageUp
+                        Else
+                            WlGrid.Rows(I).Cells(2).Appearance.Image = ImageEqual
                         End If
                     End If
 
