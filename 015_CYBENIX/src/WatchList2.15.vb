@@ -240,14 +240,16 @@ Partial Public Class WatchList2
                 ' When docked, the row tooltip shows the description column.
                 If WatchlistDocked Then Row.ToolTipText = Row.Cells(3).Value
                 WlGrid.Rows(iRow).Cells(2).Appearance.ImageHAlign = HAlign.Right
-                ' A blank, Nothing or "0" change shows the equal image. A zero written another
-                ' way, such as "0.00", matches no branch and keeps the previous image.
+                ' A blank, Nothing or "0" change shows the equal image, and so does a zero
+                ' written another way, such as "0.00".
                 If (WlGrid.Rows(iRow).Cells(16).Value = " ") Or IsNothing(WlGrid.Rows(iRow).Cells(16).Value) Or WlGrid.Rows(iRow).Cells(16).Value = "0" Then
                     WlGrid.Rows(iRow).Cells(2).Appearance.Image = ImageEqual
                 ElseIf Val(WlGrid.Rows(iRow).Cells(16).Value) < 0 Then
                     WlGrid.Rows(iRow).Cells(2).Appearance.Image = ImageDown
                 ElseIf Val(WlGrid.Rows(iRow).Cells(16).Value) > 0 Then
                     WlGrid.Rows(iRow).Cells(2).Appearance.Image = ImageUp
+                Else
+                    WlGrid.Rows(iRow).Cells(2).Appearance.Image = ImageEqual
                 End If
                 WlGrid.Rows(iRow).Cells(0).Appearance.FontData.Bold = DefaultableBoolean.True
                 ' The sign checks below overwrite these colours, so the final colour of cells 13
