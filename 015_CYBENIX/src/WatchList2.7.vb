@@ -170,7 +170,7 @@ Partial Public Class WatchList2
                                 RW2.Cells("BidVolume").Value = " "
                             Else
                                 If RW2.Cells("BidVolume").Value IsNot Nothing Then
-                                    If Val(Master.NoCommas(RW2.Cells("BidVolume").Value.ToString())) <> CDbl(Rw.BidVol.Replace(",", "")) And Val(Rw.BidVol.Replace(",", "")) > 0 Then
+                                    If Val(Master.NoCommas(RW2.Cells("BidVolume").Value.ToString())) <> Val(Rw.BidVol.Replace(",", "")) And Val(Rw.BidVol.Replace(",", "")) > 0 Then
                                         ' The volume is stored with group separators and up to
                                         ' eight decimals. For example, 1234567.5 is shown as
                                         ' "1,234,567.5".
@@ -283,27 +283,11 @@ Partial Public Class WatchList2
                             End If
                         Catch ex As Exception
                         End Try
-                        Try
-                            ' The direction icon follows the Percent cell as it stands after this
-                            ' update. A blank space counts as zero because Val(" ") is 0, so it
-                            ' shows the equal icon.
-                            If RW2.Cells("Percent").Value.ToString() = " " Or IsNothing(RW2.Cells("Percent").Value) = True Or RW2.Cells("Percent").Value.ToString() = "0" Or Val(RW2.Cells("Percent").Value) = 0 Then
-                                RW2.Cells("Dirction").Appearance.Image = ImageEqual
-                                RW2.Cells("Dirction").Appearance.ImageHAlign = Infragistics.Win.HAlign.Center
-                            ElseIf Val(RW2.Cells("Percent").Value) < 0 Then
-                                RW2.Cells("Dirction").Appearance.Image = ImageDown
-                                RW2.Cells("Dirction").Appearance.ImageHAlign = Infragistics.Win.HAlign.Center
-                            ElseIf Val(RW2.Cells("Percent").Value) > 0 Then
-                                RW2.Cells("Dirction").Appearance.Image = ImageUp
-                                RW2.Cells("Dirction").Appearance.ImageHAlign = Infragistics.Win.HAlign.Center
-                            End If
-                        Catch ex As Exception
-                        End Try
                         ''''''''''''''''''''''
                         Try
                             ' For RALMETEC, Change and Percent are recomputed from Last and PClose and
-                            ' override the feed values just written. The direction icon above was
-                            ' chosen before this step. Example: Last 105 and PClose 100 give
+                            ' override the feed values just written. The direction icon below is
+                            ' chosen after this step. Example: Last 105 and PClose 100 give
                             ' Change "5.000" and Percent "5.000".
                             If isRALMETEC = True Then
                                 Dim dsp As Double = Val(RW2.Cells("Last").Value) - Val(Master.NoCommas(RW2.Cells("PClose").Value.ToString))
@@ -330,6 +314,22 @@ Partial Public Class WatchList2
                             End If
                         Catch ex As Exception
 
+                        End Try
+                        Try
+                            ' The direction icon follows the Percent cell as it stands after this
+                            ' update. A blank space counts as zero because Val(" ") is 0, so it
+                            ' shows the equal icon.
+                            If RW2.Cells("Percent").Value.ToString() = " " Or IsNothing(RW2.Cells("Percent").Value) = True Or RW2.Cells("Percent").Value.ToString() = "0" Or Val(RW2.Cells("Percent").Value) = 0 Then
+                                RW2.Cells("Dirction").Appearance.Image = ImageEqual
+                                RW2.Cells("Dirction").Appearance.ImageHAlign = Infragistics.Win.HAlign.Center
+                            ElseIf Val(RW2.Cells("Percent").Value) < 0 Then
+                                RW2.Cells("Dirction").Appearance.Image = ImageDown
+                                RW2.Cells("Dirction").Appearance.ImageHAlign = Infragistics.Win.HAlign.Center
+                            ElseIf Val(RW2.Cells("Percent").Value) > 0 Then
+                                RW2.Cells("Dirction").Appearance.Image = ImageUp
+                                RW2.Cells("Dirction").Appearance.ImageHAlign = Infragistics.Win.HAlign.Center
+                            End If
+                        Catch ex As Exception
                         End Try
                         ''''''''''''''''''''''''''''''
                         Try
@@ -404,7 +404,8 @@ Partial Public Class WatchList2
                                 End If
                             End If
                         End If
-                        ' Low52 is checked for zero even when the update carries no 52-week low.
+                        ' Low52 is checked only when the update carries a 52-week low.
+                        If Not Rw.l52 Is Nothing Then
                         If ChkZeroValues.Checked = True And Val(Master.NoCommas(Rw.l52)) = 0 Then
                             RW2.Cells("Low52").SetValue(" ", False)
                         Else
@@ -416,6 +417,7 @@ Partial Public Class WatchList2
                                     End If
                                 End If
                             End If
+                        End If
                         End If
                         If Not Rw.open Is Nothing Then
                             'Open
