@@ -207,12 +207,11 @@ Partial Public Class LineWatchlist
         SortWL()
     End Sub
     Private Sub SortWL()
-        ' If no column is sorted, SortedColumns(0) throws and the whole method is skipped without
-        ' a message.
         Try
-            Dim ind As Infragistics.Win.UltraWinGrid.SortIndicator
-            ind = WlGrid.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator
-            WlGrid.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.None
+            ' With no sorted column there is no indicator to reset.
+            If WlGrid.DisplayLayout.Bands(0).SortedColumns.Count > 0 Then
+                WlGrid.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.None
+            End If
             If WlGrid.DisplayLayout.Bands(0).SortedColumns.Count = 2 Then
                 WlGrid.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.None
             End If

@@ -406,10 +406,10 @@ Partial Public Class WatchList2
     Private Sub SortWL()
         Try
 
-            ' With no sorted column this throws, and the catch skips the whole sort.
-            Dim k As SortIndicator = CType(Me.WlGrid.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator, SortIndicator)
-
-            Me.WlGrid.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator = SortIndicator.None
+            ' With no sorted column there is no indicator to reset.
+            If Me.WlGrid.DisplayLayout.Bands(0).SortedColumns.Count > 0 Then
+                Me.WlGrid.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator = SortIndicator.None
+            End If
             If Me.WlGrid.DisplayLayout.Bands(0).SortedColumns.Count = 2 Then
 
                 Me.WlGrid.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator = SortIndicator.None
