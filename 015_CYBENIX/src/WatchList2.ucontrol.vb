@@ -311,6 +311,7 @@ Partial Public Class WatchList2
             Dim EnabledSymbols As New ArrayList
             AddSymbolToWatchlist(itemsAdd)
             working = True
+            Try
             If itemsAdd.Count > 0 Then
                 Dim i As Integer
                 For i = 0 To itemsAdd.Count - 1
@@ -357,7 +358,9 @@ Partial Public Class WatchList2
 
             End If
 
-            working = False
+            Finally
+                working = False
+            End Try
             EditingWL = False
 
 
@@ -367,7 +370,7 @@ Partial Public Class WatchList2
             ' One request is sent per symbol, and the reply is not used.
             For i = 0 To symb.Count - 1
                 Dim tickerid As Integer = ModAll.GetTickerID(symb(i), "0", "")
-                Dim Url As String = ServerPath.ToString & "/api/MarketWatchActionAPI.php.php?mode=1&tickerId=" & tickerid
+                Dim Url As String = ServerPath.ToString & "/api/MarketWatchActionAPI.php?mode=1&tickerId=" & tickerid
                 Dim sk As String = GetSKPage(Url, False, "", 0, "", "", "", 10000, False, False)
             Next
         End Sub
