@@ -85,8 +85,12 @@ Partial Public Class frmConsol
             Catch ex As Exception
                 Master.Logger("Console : Error ", Now, ex.ToString)
                 lblmsg.Text = "Unkown Error "
-                ' This leaves through Exit Sub, skipping the colour, sound and button reset below
-                ' and the final Submitting reset.
+                ' This leaves through Exit Sub, skipping the red colour below.
+                Submitting = False
+                cmdSubmit.Enabled = True
+                SwitchToBuy.Enabled = True
+                SwitchToSell.Enabled = True
+                cbSymbols.Enabled = True
                 allDone = True
 
                 Exit Sub

@@ -50,14 +50,19 @@ Partial Public Class frmConsol3
         If i <= 0 Then
 
             Response = Mid(Response, 3)
-            ' If showing the message throws, the method exits here with allDone set, before the
-            ' red styling and the control unlock below.
+            ' If showing the message throws, the method exits here with allDone set and the controls
+            ' unlocked, before the red styling below.
             Try
                 lblmsg.Text = res.Message
                 PlaySound2("Soft_Attention.wav")
             Catch ex As Exception
                 Logger("Console : Error ", Now, ex.ToString)
                 lblmsg.Text = "Unkown Error "
+                Submitting = False
+                cmdSubmit.Enabled = True
+                SwitchToBuy.Enabled = True
+                SwitchToSell.Enabled = True
+                cbSymbols.Enabled = True
                 allDone = True
                 Exit Sub
             End Try

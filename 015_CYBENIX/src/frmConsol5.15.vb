@@ -181,8 +181,10 @@ Partial Public Class frmConsol5
             Catch ex As Exception
                 Master.Logger("TradeStation : Error ", Now(), ex.ToString)
                 lblmsg.Text = "Unkown Error "
-                ' With fewer than 3 parts this exits early. Submitting and cmdSubmit are then left
-                ' as they are, but allDone is set.
+                ' With fewer than 3 parts this exits early, with the controls unlocked.
+                Submitting = False
+                cmdSubmit.Enabled = True
+                cbSymbols.Enabled = True
                 allDone = True
                 Exit Sub
             End Try
