@@ -74,6 +74,7 @@ Public Class TriggersAlerts
                     lblname1.Text = ""
                 End If
                 Dim uidd = Trim(uid)
+                SyncLock Master.UserActive
                 If Master.UserActive.ContainsKey(Trim(uidd)) Then
                     Master.UserActive(uidd) += 1
                     Master.objMasterAPIConnection.ForcRaiseConsolData()
@@ -82,6 +83,7 @@ Public Class TriggersAlerts
                     Dim o As New Thread(AddressOf Master.userIDChanged)
                     o.Start(uidd)
                 End If
+                End SyncLock
                 Master.OrderPlaced = True
                 ' Each of the three check times is moved one minute later.
                 Master.LastBalanceCheckTime = Master.LastBalanceCheckTime.AddMinutes(1)
@@ -268,6 +270,7 @@ Public Class TriggersAlerts
                         q = True
                     End If
                     If q = True Then
+                        CboCustodian.DataSource = Nothing
                         CboCustodian.Text = ""
                         CboCustodian.Enabled = False
                     Else
@@ -385,7 +388,7 @@ Public Class TriggersAlerts
         CBOCondition.SelectedIndex = 0
         CBOperator.SelectedIndex = 0
         CBOExpiration.SelectedIndex = 0
-        If Not (Master.mappedUserId = 0) Or Master.mappedUserId <> "" Then
+        If Master.mappedUserId <> "" AndAlso Master.mappedUserId <> "0" Then
             txtUName.Text = Master.mappedUserId
             txtUName_Leave(Nothing, Nothing)
         End If
@@ -787,8 +790,8 @@ Public Class TriggersAlerts
             tradeMode = "-1"
         End If
 
-        opamount = txtOpAmount.Text
-        quantity = ModAll.StripCommas(txtQty.Text)
+        opamount = Uri.EscapeDataString(txtOpAmount.Text)
+        quantity = Uri.EscapeDataString(ModAll.StripCommas(txtQty.Text))
 
         If Not RBMktVal.Checked Then
             limitAmount = Uri.EscapeDataString(txtprice.Text)
@@ -820,7 +823,7 @@ Public Class TriggersAlerts
         End If
 
         triggerAction = "add"
-        expire = txtTriggExp.Text
+        expire = Uri.EscapeDataString(txtTriggExp.Text)
         outputType = "xml"
 
         Dim apiUrl As String
