@@ -85,4 +85,23 @@ Public Class MainWindowItemsTests
             ClientSession.StopServerAndForgetMainWindow(server)
         End Try
     End Sub
+    ' Job: the toolbar's reset button (StandardItems) clears the symbol filter, also while no watchlist window is active.
+    <Fact>
+    Public Sub ResetButtonClearsTheFilterWithNoWatchlistWindow()
+        ClientSession.RunInCybenix(GetType(MainWindowItemsTests), "ResetButtonClearsTheFilterWithNoWatchlistWindowBody")
+    End Sub
+
+    Private Shared Sub ResetButtonClearsTheFilterWithNoWatchlistWindowBody()
+        Dim frm = ClientSession.Master.GetField("frm", ClientSession.Flags)
+        Dim before As Object = frm.GetValue(Nothing)
+        Try
+            Dim main As Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+            frm.SetValue(Nothing, main)
+            ClientSession.Member(main, "ttfilter").Text = "ARB"
+            Click(ClientSession.Member(main, "StandardItems1"), "Button3_Click", "Button3")
+            Assert.Equal("", CStr(ClientSession.Member(main, "ttfilter").Text))
+        Finally
+            frm.SetValue(Nothing, before)
+        End Try
+    End Sub
 End Class

@@ -13,7 +13,8 @@ Partial Public Class TradingPaneTests
     End Function
 
     ' Job: the one-order window's right click offers Modify on a pending order (its edit flag "E" in the window's
-    ' EditHistory column); the console it opens sends the new price (ModifyOrderAPI) and the next poll shows it.
+    ' EditHistory column); the console it opens sends the new price (ModifyOrderAPI) and the next poll shows it;
+    ' closing the console takes its client off the active count (Master.UserActive) that opening it raised.
     <Fact>
     Public Sub PendingOrderIsModifiedFromTheOneOrderWindow()
         ClientSession.RunInCybenix(GetType(TradingPaneTests), "PendingOrderIsModifiedFromTheOneOrderWindowBody")
@@ -33,9 +34,15 @@ Partial Public Class TradingPaneTests
             ClientSession.Member(popup, "ContextMenuStrip1").Close()
             Invoke(popup, "ModifyOrderToolStripMenuItem_Click", Nothing, EventArgs.Empty)
             Dim console = OpenForm("frmConsol")
+            ClientSession.Pump(1)
+            Dim active As Hashtable = ClientSession.Master.GetField("UserActive", ClientSession.Flags).GetValue(Nothing)
+            Dim user As String = Trim(ClientSession.Member(console, "txtUName").Text)
+            Dim opened As Integer = CInt(active(user))
             ClientSession.Member(console, "txtPrice").Text = "5.6"
             ClientSession.AnsweringYes(Sub() Invoke(console, "cmdSubmit_Click", Nothing, EventArgs.Empty))
-            console.Dispose()
+            console.Close()
+            ClientSession.Pump(1)
+            Assert.Equal(opened - 1, CInt(active(user)))
             popup.Dispose()
 
             PollOrders()

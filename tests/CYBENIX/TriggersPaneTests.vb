@@ -59,4 +59,37 @@ Partial Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: Edit on a conditional order while no user is mapped (mappedUserId empty) opens the edit form on that trigger.
+    <Fact>
+    Public Sub ConditionalOrderOpensForEditWithNoMappedUser()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "ConditionalOrderOpensForEditWithNoMappedUserBody")
+    End Sub
+
+    Private Shared Sub ConditionalOrderOpensForEditWithNoMappedUserBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim mapped = ClientSession.Master.GetField("mappedUserId")
+        Dim was = mapped.GetValue(Nothing)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            Dim conn As Object = ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing)
+            Dim pane = ClientSession.Member(frm, "TriggersCntrl1")
+            Invoke(conn, "GetTriggers")
+            Invoke(pane, "CatchTriggersData", ClientSession.Member(conn, "TriggersOfOrdrsList"))
+            Dim row = CType(ClientSession.Member(pane, "TriggersGrid").Rows, IEnumerable).Cast(Of Object).First(Function(r) r.Cells("SerialNumber").Value.ToString = "9001")
+            row.Cells(10).Value = Now.AddDays(10).ToString("dd MMM yyyy", Globalization.CultureInfo.InvariantCulture)   ' the expiry as the server shows it
+            SetMember(pane, "Selected_Row", row)
+            mapped.SetValue(Nothing, "")
+            Invoke(pane, "EditTriggerToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim editor As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).LastOrDefault(Function(f) f.GetType().Name = "AddTrigger")
+            Assert.NotNull(editor)
+            Assert.Equal("9001", ClientSession.Member(editor, "Serial").ToString)
+            editor.Close()
+        Finally
+            mapped.SetValue(Nothing, was)
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
 End Class

@@ -497,6 +497,37 @@ Public Class WatchlistTests
         End Try
     End Sub
 
+    ' Job: with trading disabled (the trade options' TradeDisabled), a market list's right click (WatchList2.WlGrid_MouseClick)
+    ' offers no Buy or Sell.
+    <Fact>
+    Public Sub RightClickOffersNoTradeWhileTradingIsDisabled()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "RightClickOffersNoTradeWhileTradingIsDisabledBody")
+    End Sub
+
+    Private Shared Sub RightClickOffersNoTradeWhileTradingIsDisabledBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim host As New Windows.Forms.Form With {.Size = New Drawing.Size(1200, 500)} ' left open: the list's Disposed wants a main window
+        Dim disabled = ClientSession.Master.GetField("IsTradingDisabled", ClientSession.Flags)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            disabled.SetValue(Nothing, True)
+            Dim wl = ShowDfmWatchlist(host)
+            ClientSession.Pump(2)
+            Dim grid As Windows.Forms.DataGridView = wl.WlGrid
+            Dim place = grid.GetRowDisplayRectangle(0, False)
+            wl.GetType().GetMethod("WlGrid_MouseClick", ClientSession.Flags).Invoke(wl, New Object() {grid, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Right, 1, place.Width \ 2, place.Y + 5, 0)})
+            Dim menu = CType(ClientSession.Member(wl, "MenStrp"), Windows.Forms.ContextMenuStrip)
+            Assert.True(menu.Visible, "no menu")
+            Assert.False(CType(ClientSession.Member(wl, "BuyOpt"), Windows.Forms.ToolStripItem).Visible, "Buy is offered")
+            Assert.False(CType(ClientSession.Member(wl, "SellOpt"), Windows.Forms.ToolStripItem).Visible, "Sell is offered")
+            menu.Close()
+        Finally
+            disabled.SetValue(Nothing, False)
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: a press on a row of the console's line watchlist (LineWatchlist.WlGrid_MouseDown) makes that row the current
     ' ticker, whatever row was selected before: its symbol, its ask from the Ask column and its bid from the Bid column.
     <Fact>

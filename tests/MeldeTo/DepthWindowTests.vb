@@ -60,6 +60,28 @@ Public Class DepthWindowTests
         Assert.Equal("1,000", CStr(bids(1).MyQTY))
     End Sub
 
+    ' Job: the first book of a symbol fills the depth window; a first message cut short (no sell side) is
+    ' replaced by the next one, not added to it.
+    <Fact>
+    Public Sub CutFirstBookIsReplacedByTheNext()
+        TestDomain.Run(Meldeto, GetType(DepthWindowTests), "CutFirstBookIsReplacedByTheNextBody")
+    End Sub
+
+    Private Shared Sub CutFirstBookIsReplacedByTheNextBody()
+        Prepare()
+        Dim window As New MeldeTo.frmSuperMarketDepth With {.SelectedSymbol = "DIB", .SelectedTicker = "102"}
+        Dim depth As MeldeTo.SuperMDP = window.GetType().GetProperty("SuperMDP1", Flags).GetValue(window)
+        depth.Initlize("DIB", "102")
+        Dim buy = "<Buy>" & vbCrLf & "<DepthData col1=""3.10"" col2=""5000"" col3=""2""/>" & vbCrLf & "<DepthData col1=""3.09"" col2=""7000"" col3=""1""/>" & vbCrLf & "</Buy>" & vbCrLf
+        depth.DoProcessinThread("<MarketDepthMessage Type=""MBP"" Symbol=""DIB@DFM"" Market=""DFM"">" & vbCrLf & buy)
+        depth.DoProcessinThread("<MarketDepthMessage Type=""MBP"" Symbol=""DIB@DFM"" Market=""DFM"">" & vbCrLf & buy &
+            "<Sell>" & vbCrLf & "<DepthData col1=""3.12"" col2=""4000"" col3=""1""/>" & vbCrLf & "</Sell>" & vbCrLf & "</MarketDepthMessage>")
+
+        Dim bids = CType(depth.GetType().GetProperty("UltraGrid1", Flags).GetValue(depth).DataSource, IList)
+        Assert.Equal(2, bids.Count)
+        window.Dispose()
+    End Sub
+
     ' Job: a symbol typed in the window's box (in any case) and Enter switch the window to its ticker.
     <Fact>
     Public Sub TypedSymbolSwitchesTheWindow()

@@ -110,6 +110,27 @@ Public Class MeldeToWindowTests
         Assert.Equal("1,450", table.Rows(0)("trades"))
     End Sub
 
+    ' Job: a rise of the quote row's last price flashes its cell green, and the percent's colour follows this update's sign.
+    <Fact>
+    Public Sub QuoteRowShowsARiseInGreen()
+        RunInMeldeTo("QuoteRowShowsARiseInGreenBody")
+    End Sub
+
+    Private Shared Sub QuoteRowShowsARiseInGreenBody()
+        Prepare()
+        Dim row As New MeldeTo.TickerRow4()
+        row.Initilize("EMAAR", "101")
+        Dim until = Now.AddSeconds(10)
+        While row.GetType().GetField("TimerItem", Flags).GetValue(row) Is Nothing AndAlso Now < until
+            Threading.Thread.Sleep(50)
+        End While
+        row.ActionProcessRow(New MeldeTo.TickerRow4.RowData With {.TickerId = "101", .cPrice = "8.20", .Bid = "8.19", .Offer = "8.21", .Trades = "1450", .Percent = "-0.500", .vChange = "-0.04"})
+        row.ActionProcessRow(New MeldeTo.TickerRow4.RowData With {.TickerId = "101", .cPrice = "8.30", .Bid = "8.29", .Offer = "8.31", .Trades = "1451", .Percent = "0.700", .vChange = "0.06"})
+        Dim band = Member(row, "UltraGrid1").DisplayLayout.Bands(0)
+        Assert.Equal(Drawing.Color.LightGreen, band.Columns("cprice").CellAppearance.BackColor)
+        Assert.Equal(Drawing.Color.Green, band.Columns("percent").CellAppearance.ForeColor)
+    End Sub
+
     ' Job: a depth window saved to a file (the keys of saveMyForm, written as HashToXML writes them) opens
     ' again from "LoadFile@path" ("$" for a space) at the saved place and size, for the same symbol, and
     ' the file is used once.
