@@ -21,7 +21,8 @@ Public Class TriggerTests
     End Sub
 
     ' Job: a client fills in New Alert (AddTrigger) and submits it; the triggers list then raises the
-    ' alerts pane's event (TriggersAlrtsData) with the new alert.
+    ' alerts pane's event (TriggersAlrtsData) with the new alert, and holds its email address as typed,
+    ' a "+" included (the trigger list's email field).
     <Fact>
     Public Sub NewAlertIsSentAndFillsTheAlertsPane()
         ClientSession.RunInCybenix(GetType(TriggerTests), "NewAlertIsSentAndFillsTheAlertsPaneBody")
@@ -40,7 +41,7 @@ Public Class TriggerTests
             ClientSession.Member(form, "RBAlert").Checked = True
             ClientSession.Member(form, "txtUName").Text = "1001"
             ClientSession.Member(form, "txtOpAmount").Text = "9.50"
-            ClientSession.Member(form, "txtEmail").Text = "demo@example.invalid"
+            ClientSession.Member(form, "txtEmail").Text = "demo+alerts@example.invalid"
             ClientSession.Member(form, "CBOperator").SelectedIndex = 0
             ClientSession.Member(form, "CBOCondition").SelectedIndex = 0
             ClientSession.Member(form, "CBOTriggExp").SelectedIndex = 5
@@ -52,37 +53,6 @@ Public Class TriggerTests
 
             Assert.NotNull(Alerts)
             Assert.Contains(Alerts, Function(t) t.TickerId = "101" AndAlso t.TriggerType = "ALRT" AndAlso Val(t.OpAmount) = 9.5)
-        Finally
-            server.Kill()
-        End Try
-    End Sub
-
-    ' Job: a client's New Alert (AddTrigger) goes to the server with the email address as typed,
-    ' a "+" included (the trigger list's email field).
-    <Fact>
-    Public Sub NewAlertKeepsItsEmailAsTyped()
-        ClientSession.RunInCybenix(GetType(TriggerTests), "NewAlertKeepsItsEmailAsTypedBody")
-    End Sub
-
-    Private Shared Sub NewAlertKeepsItsEmailAsTypedBody()
-        Dim server As Process = Nothing
-        SignedIn(server)
-        Try
-            Dim form As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.AddTrigger"))
-            Dim symbols As Object = ClientSession.Member(form, "cbSymbols")
-            symbols.DataSource = ClientSession.Master.GetField("DtSymbols", ClientSession.Flags).GetValue(Nothing)
-            For Each r In symbols.Rows
-                If CStr(r.Cells(0).Value) = "101" Then symbols.SelectedRow = r
-            Next
-            ClientSession.Member(form, "RBAlert").Checked = True
-            ClientSession.Member(form, "txtUName").Text = "1001"
-            ClientSession.Member(form, "txtOpAmount").Text = "9.50"
-            ClientSession.Member(form, "txtEmail").Text = "demo+alerts@example.invalid"
-            ClientSession.Member(form, "CBOperator").SelectedIndex = 0
-            ClientSession.Member(form, "CBOCondition").SelectedIndex = 0
-            ClientSession.Member(form, "CBOTriggExp").SelectedIndex = 5
-            ClientSession.AnsweringYes(Sub() Run(form, "BtnSubmit_Click"))
-
             Dim path As String = ClientSession.Master.GetField("ServerPath", ClientSession.Flags).GetValue(Nothing).ToString
             Dim list As String = ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {path & "/api/triggerslistapi.php?tstamp=0", False, "", 0, "", "", "", 10000, False, False})
             Assert.Contains("|*|demo+alerts@example.invalid|*|", list)
