@@ -14,6 +14,9 @@ Namespace CYBENIX
 Partial Public Class frmConsol3
     Inherits System.Windows.Forms.Form
 
+    ' Symbol text for which custodians were last loaded from the symbol box.
+    Private lastSymbolLoadedForCustodians As String = ""
+
     ''' <summary>
     ''' Reacts to leaving the symbol box. When an existing order is being edited, it reloads
     ''' validity, instruction and max/min limits from OrderSettings. It then refreshes the
@@ -207,7 +210,8 @@ Partial Public Class frmConsol3
         End If
         ' Custodians are reloaded only when the symbol differs from the one they were last loaded
         ' for.
-        If lastSymbolSelectedForCus <> cbSymbols.UltraTextEditor1.Text Then
+        If lastSymbolLoadedForCustodians <> cbSymbols.UltraTextEditor1.Text Then
+            lastSymbolLoadedForCustodians = cbSymbols.UltraTextEditor1.Text
             lastSymbolSelectedForCus = ""
             FillCustodian()
         End If
@@ -660,6 +664,9 @@ Partial Public Class frmConsol3
                 If cboInst.Items(0).ToString.ToUpper = "NONE" Then
                     cboInst.Visible = False
                     lblSP.Visible = False
+                Else
+                    cboInst.Visible = True
+                    lblSP.Visible = True
                 End If
             Else
                 cboInst.Visible = True
