@@ -207,12 +207,15 @@ Partial Public Class frmConsol3
         ' Only the primary sorted column gets the arrow image.
         SortIndex = Holding.DisplayLayout.Bands(0).SortedColumns(0).Index
 
-        ' Headers 0 to 4 lose any earlier arrow before the new one is set.
+        ' Every header loses any earlier arrow before the new one is set.
         Holding.DisplayLayout.Bands(0).Columns(0).Header.Appearance.Reset()
         Holding.DisplayLayout.Bands(0).Columns(1).Header.Appearance.Reset()
         Holding.DisplayLayout.Bands(0).Columns(2).Header.Appearance.Reset()
         Holding.DisplayLayout.Bands(0).Columns(3).Header.Appearance.Reset()
         Holding.DisplayLayout.Bands(0).Columns(4).Header.Appearance.Reset()
+        For Each col As UltraGridColumn In Holding.DisplayLayout.Bands(0).Columns
+            col.Header.Appearance.Image = Nothing
+        Next
 
 
         If Holding.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator = SortIndicator.Ascending Then
@@ -473,6 +476,8 @@ Partial Public Class frmConsol3
                 txtUName.Enabled = Not isModifying
 
                 If IsNothing(DataReceived.ds) = True Then
+                    UltraGrid2.ResumeLayout()
+                    UltraGrid2.ResumeRowSynchronization()
                     Exit Sub
                 End If
                 Try
@@ -504,6 +509,9 @@ Partial Public Class frmConsol3
                 UltraGrid2.ResumeLayout()
                 UltraGrid2.ResumeRowSynchronization()
 
+            Else
+                UltraGrid2.ResumeLayout()
+                UltraGrid2.ResumeRowSynchronization()
             End If
         End SyncLock
 
