@@ -124,7 +124,7 @@ Partial Public Class frmConsol3
 
                             Try
                                 If uchanged Then
-                                    If File.Exists(MyDataPath + "cons5.xml") Then
+                                    If File.Exists(MyDataPath + If(Lang = 1, "consAR5.xml", "cons5.xml")) Then
                                         If Lang = 1 Then
                                             Holding.DisplayLayout.Load(MyDataPath + "consAR5.xml", Infragistics.Win.UltraWinGrid.PropertyCategories.All)
                                         Else
@@ -412,12 +412,13 @@ Partial Public Class frmConsol3
         TopMost = False
 
 
-        Dim frm As New frmSearch
-        frm.StartPosition = FormStartPosition.CenterScreen
-        If frm.ShowDialog() = DialogResult.OK Then
-            txtUName.Text = Master.lastselectedUserID
-            txtUName_Leave(Nothing, Nothing)
-        End If
+        Using frm As New frmSearch
+            frm.StartPosition = FormStartPosition.CenterScreen
+            If frm.ShowDialog() = DialogResult.OK Then
+                txtUName.Text = Master.lastselectedUserID
+                txtUName_Leave(Nothing, Nothing)
+            End If
+        End Using
         TopMost = True
     End Sub
 
