@@ -207,7 +207,7 @@ Skipp3:
         t.mVolume = mVolume
         t.Offer = Offer
         t.OfferVol = OfferVol
-        t.pClose = cPrice
+        t.pClose = pClose
         t.Percent = Percent
         t.Shares = shares
         t.symbol = Symbol
@@ -237,7 +237,7 @@ Skipp3:
     End Sub
     Sub ActionProcessRow(Rw As RowData)
         If IsClosed Then Return
-        UpdateList(Rw.pClose, Rw.BidVol, Rw.Bid, Rw.Offer, Rw.OfferVol, Rw.desc, Rw.mVolume, Rw.mValue, Rw.h52, Rw.Low, Rw.open, Rw.AvgPrice, Rw.pClose)
+        UpdateList(Rw.cPrice, Rw.BidVol, Rw.Bid, Rw.Offer, Rw.OfferVol, Rw.desc, Rw.mVolume, Rw.mValue, Rw.h52, Rw.Low, Rw.open, Rw.AvgPrice, Rw.pClose)
 
         UpdateDs(Rw.symbol, Rw.cPrice, Rw.Offer, Rw.Bid)
 
