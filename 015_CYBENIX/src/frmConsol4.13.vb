@@ -593,6 +593,9 @@ Partial Public Class frmConsol4
                 End If
             Catch ex As Exception
                 Master.Logger(Me.Name, VB.Now, ex.ToString)
+                cmdSubmit.Enabled = True
+                cbSymbols.Enabled = True
+                Submitting = False
             End Try
 
         Else
@@ -620,11 +623,39 @@ Partial Public Class frmConsol4
                 ' unit.
                 If ConfirmOrder("Buy", txtqty.Text, cbSymbols.UltraTextEditor1.Text, ModifyPrice, txtUName.Text, lblname1.Text, ordID) = System.Windows.Forms.DialogResult.No Then
                     cmdSubmit.Enabled = True
+                    cbSymbols.Enabled = True
+                    Submitting = False
+                    Master.BroadCastFrontRequiest()
+                    If CallerFormRef <> IntPtr.Zero Then
+                        Try
+                            Dim ff As Form = Master.GetFormByHandle(CallerFormRef)
+                            ff.Activate()
+                        Catch ex As Exception
+                            Master.frm.Activate()
+                        End Try
+                    Else
+                        Master.frm.Activate()
+                    End If
+                    Activate()
                     Exit Sub
                 End If
             Else
                 If ConfirmOrder("Sell", txtqty.Text, cbSymbols.UltraTextEditor1.Text, ModifyPrice, txtUName.Text, lblname1.Text, ordID) = System.Windows.Forms.DialogResult.No Then
                     cmdSubmit.Enabled = True
+                    cbSymbols.Enabled = True
+                    Submitting = False
+                    Master.BroadCastFrontRequiest()
+                    If CallerFormRef <> IntPtr.Zero Then
+                        Try
+                            Dim ff As Form = Master.GetFormByHandle(CallerFormRef)
+                            ff.Activate()
+                        Catch ex As Exception
+                            Master.frm.Activate()
+                        End Try
+                    Else
+                        Master.frm.Activate()
+                    End If
+                    Activate()
                     Exit Sub
                 End If
             End If
@@ -825,6 +856,7 @@ Partial Public Class frmConsol4
             If RemoveTriggers Then
                 newSLLimit = "-1"
                 newTPLimit = "-1"
+                newMargin = "&apiSLLimit=" & newSLLimit & "&apiTPLimit=" & newTPLimit
 
             End If
 
