@@ -219,14 +219,12 @@ Partial Public Class frmConsol4
         If IsClosed = True Then
             Exit Sub
         End If
-        ' The first sorted column drives the arrow; headers 0 to 4 are reset so only that column
+        ' The first sorted column drives the arrow; every header is reset so only that column
         ' shows one.
         SortIndex = Holding.DisplayLayout.Bands(0).SortedColumns(0).Index
-        Holding.DisplayLayout.Bands(0).Columns(0).Header.Appearance.Reset()
-        Holding.DisplayLayout.Bands(0).Columns(1).Header.Appearance.Reset()
-        Holding.DisplayLayout.Bands(0).Columns(2).Header.Appearance.Reset()
-        Holding.DisplayLayout.Bands(0).Columns(3).Header.Appearance.Reset()
-        Holding.DisplayLayout.Bands(0).Columns(4).Header.Appearance.Reset()
+        For Each col As UltraGridColumn In Holding.DisplayLayout.Bands(0).Columns
+            col.Header.Appearance.Reset()
+        Next
         If Holding.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.Ascending Then
             Holding.DisplayLayout.Bands(0).Columns(SortIndex).Header.Appearance.ImageHAlign = Infragistics.Win.HAlign.Left
             Holding.DisplayLayout.Bands(0).Columns(SortIndex).Header.Appearance.Image = Definitions.ImageUp
