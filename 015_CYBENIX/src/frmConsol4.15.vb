@@ -140,12 +140,12 @@ Partial Public Class frmConsol4
                                 End If
                             Next
 
-                            UltraGrid2.DataSource = CashDataList
-                            ' The band and its columns exist only after DataSource is set.
-                            UltraGrid2.DisplayLayout.Bands(0).Columns("UserID").Hidden = True
-                            UltraGrid2.DataBind()
-
                         End If
+
+                        UltraGrid2.DataSource = CashDataList
+                        ' The band and its columns exist only after DataSource is set.
+                        UltraGrid2.DisplayLayout.Bands(0).Columns("UserID").Hidden = True
+                        UltraGrid2.DataBind()
 
                     Else
 
@@ -201,10 +201,10 @@ Partial Public Class frmConsol4
                                 _cashdata.CurrencyDecimals = decim
                                 _cashdata.Amount = FormatNumber(Val(portfdata.ds.Rows(i).Item(3).ToString.Replace(",", "")), decim, TriState.True, TriState.False, TriState.True)
 
-                                ' An existing row is dropped when its balance is zero or below,
-                                ' while a new row is added for any non-zero amount, including a
+                                ' An existing row is dropped when its balance is zero, just as a
+                                ' new row is added for any non-zero amount, including a
                                 ' negative one.
-                                If (Master.ShowZeroBalanceInConsole = False And Val(portfdata.ds.Rows(i).Item(3).ToString.Replace(",", "")) <= 0) Then
+                                If (Master.ShowZeroBalanceInConsole = False And Val(portfdata.ds.Rows(i).Item(3).ToString.Replace(",", "")) = 0) Then
 
                                     ' 0 marks this currency for removal in the loop below.
                                     ExistingCurrencies.Item(_cashdata.CurrencySymbol) = 0
