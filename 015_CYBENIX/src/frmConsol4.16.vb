@@ -69,15 +69,19 @@ Partial Public Class frmConsol4
 
                                 Dim PD As New ConsolePositionsData
                                 Dim custumerId As String = mynew.Rows(row).Item(10).ToString
-                                ' Three decimals is the default. On this path the precision comes
-                                ' from the selected ticker (SelectedTID), so every row gets the
-                                ' same value whatever its own ticker.
+                                ' Three decimals is the default. The precision of the row's own
+                                ' ticker is preferred, falling back to the selected ticker
+                                ' (SelectedTID) only when it is not listed.
                                 Dim MaxPRes As Integer = 3
 
-                                Dim currTick As ZalriVio.Tickers = (From r In MyTickers Where (r.TickerID = CInt(SelectedTID))).FirstOrDefault
-                                If Not currTick Is Nothing Then
-                                    MaxPRes = currTick.Prescion
+                                If TickerIdVsPrecision.ContainsKey(CInt(mynew.Rows(row).Item("TickerID"))) Then
+                                    MaxPRes = TickerIdVsPrecision(CInt(mynew.Rows(row).Item("TickerID")))
+                                Else
+                                    Dim currTick As ZalriVio.Tickers = (From r In MyTickers Where (r.TickerID = CInt(SelectedTID))).FirstOrDefault
+                                    If Not currTick Is Nothing Then
+                                        MaxPRes = currTick.Prescion
 
+                                    End If
                                 End If
                                 ' A failure anywhere in this block skips the row: it is not added
                                 ' to the list and its key is not marked.
@@ -430,10 +434,11 @@ Partial Public Class frmConsol4
                         Try
                             ' The saved layout is applied only after a layout change was flagged,
                             ' and the flag is then cleared. Lang 1 loads consAR.xml. When
-                            ' consw.xml does not exist, the layout is reset instead.
+                            ' the file for the current language does not exist, the layout is
+                            ' reset instead.
                             If (uchanged = True) Then
 
-                                If File.Exists(MyDataPath & "consw.xml") Then
+                                If File.Exists(MyDataPath & If(Lang <> 1, "consw.xml", "consAR.xml")) Then
                                     If Lang <> 1 Then
                                         Me.Holding.DisplayLayout.Load(MyDataPath & "consw.xml", Infragistics.Win.UltraWinGrid.PropertyCategories.All)
                                     Else
