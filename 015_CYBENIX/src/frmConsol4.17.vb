@@ -169,8 +169,8 @@ Partial Public Class frmConsol4
                 If Val(Price) > 0 Or Val(OrderValue) > 0 Then
                     ' userId is the numeric value of txtUName, custodianId is the custodian combo
                     ' text, and tradeType is BuySell ("1" or "-1").
-                    _URLAdd = _URLAdd & "?tickerId=" & tid & "&quantity=" & qty & "&orderValue=" & OrderValue & "&price=" & Price & "&marketValue=" & MarketValue & "&userId=" &
-                        Format(Val(txtUName.Text), "") & "&custodianId=" & custodian & "&tradeType=" & BuySell
+                    _URLAdd = _URLAdd & "?tickerId=" & tid & "&quantity=" & qty & "&orderValue=" & System.Uri.EscapeDataString(OrderValue & "") & "&price=" & System.Uri.EscapeDataString(Price & "") & "&marketValue=" & MarketValue & "&userId=" &
+                        Format(Val(txtUName.Text), "") & "&custodianId=" & System.Uri.EscapeDataString(custodian & "") & "&tradeType=" & BuySell
                 End If
 
 
@@ -206,8 +206,8 @@ Partial Public Class frmConsol4
                     DoingComme = False
                     Exit Sub
                 End If
-                _URLAdd = _URLAdd & "?tickerId=" & tid & "&quantity=" & qty & "&orderValue=" & OrderValue & "&price=" & Price & "&marketValue=" & MarketValue & "&userId=" &
-                    Format(Val(txtUName.Text), "") & "&custodianId=" & custodian & "&tradeType=" & BuySell
+                _URLAdd = _URLAdd & "?tickerId=" & tid & "&quantity=" & qty & "&orderValue=" & System.Uri.EscapeDataString(OrderValue & "") & "&price=" & System.Uri.EscapeDataString(Price & "") & "&marketValue=" & MarketValue & "&userId=" &
+                    Format(Val(txtUName.Text), "") & "&custodianId=" & System.Uri.EscapeDataString(custodian & "") & "&tradeType=" & BuySell
             End If
             Dim bcc As Object
             bcc = GetSKPage(_URLAdd, False, "", 0, "", "", "", 10000, False, False)
