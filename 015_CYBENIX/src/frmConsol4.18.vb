@@ -73,14 +73,14 @@ Partial Public Class frmConsol4
     End Sub
     Private Sub HideInfoToolTip(ByVal sender As Object, ByVal e As Infragistics.Win.UIElementEventArgs) Handles SuperMDP1.TTipGrid_MouseLeaveElement, Mdp1.TTipGrid_MouseLeaveElement
         Try
-            ' Or does not short-circuit, so both tooltips are read. Any exception from either read
+            ' The sub exits only when neither tooltip carries a tag. Any exception from either read
             ' falls into the empty Catch.
-            If UltraToolTipManager1.GetUltraToolTip(SuperMDP1).Tag Is Nothing Or UltraToolTipManager1.GetUltraToolTip(Mdp1).Tag Is Nothing Then
+            If UltraToolTipManager1.GetUltraToolTip(SuperMDP1).Tag Is Nothing AndAlso UltraToolTipManager1.GetUltraToolTip(Mdp1).Tag Is Nothing Then
                 Exit Sub
             End If
             ' Only the help tip tagged "InfoImage" is hidden on mouse leave. The "Calc" selection
             ' summary stays until HideSelectionSummary.
-            If UltraToolTipManager1.GetUltraToolTip(SuperMDP1).Tag.ToString = "InfoImage" Or UltraToolTipManager1.GetUltraToolTip(Mdp1).Tag.ToString = "InfoImage" Then
+            If Object.Equals(UltraToolTipManager1.GetUltraToolTip(SuperMDP1).Tag, "InfoImage") Or Object.Equals(UltraToolTipManager1.GetUltraToolTip(Mdp1).Tag, "InfoImage") Then
                 UltraToolTipManager1.HideToolTip()
             End If
         Catch ex As Exception
