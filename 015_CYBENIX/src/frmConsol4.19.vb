@@ -52,9 +52,9 @@ Partial Public Class frmConsol4
                     ' stripped first. Example: 10.250 + an IncDec of 0.005 at x = 3 gives
                     ' "10.255".
                     txtPrice.Text = FormatNumber(Val(txtPrice.Text.Replace(",", "")) + IncDec, x)
-                    ' Column 18 caps the upward step, but only while column 19 holds a positive
+                    ' Column 18 caps the upward step, but only while column 18 holds a positive
                     ' value.
-                    If Val(txtPrice.Text.Replace(",", "")) >= Val(Me.DsWatchlist.DtWatchlistDs.Rows(0).Item(18).ToString.Replace(",", "")) And Val(Me.DsWatchlist.DtWatchlistDs.Rows(0).Item(19).ToString.Replace(",", "")) > 0 Then
+                    If Val(txtPrice.Text.Replace(",", "")) >= Val(Me.DsWatchlist.DtWatchlistDs.Rows(0).Item(18).ToString.Replace(",", "")) And Val(Me.DsWatchlist.DtWatchlistDs.Rows(0).Item(18).ToString.Replace(",", "")) > 0 Then
                         txtPrice.Text = Me.DsWatchlist.DtWatchlistDs.Rows(0).Item(18)
                         e.Handled = 1
                     End If
@@ -387,7 +387,7 @@ Partial Public Class frmConsol4
             Dim udp As String = FormatSmartly2(prec)
             UnderlyingPriceFormat = udp
             ' Counts the digits after the point. Example: "12.3456" gives ".3456", so 5 - 1 = 4.
-            Dim la As Integer = Mid(txtPrice.Text.Replace(",", ""), InStr(txtPrice.Text.Replace(",", ""), ".")).Length - 1
+            Dim la As Integer = If(InStr(txtPrice.Text.Replace(",", ""), ".") > 0, Mid(txtPrice.Text.Replace(",", ""), InStr(txtPrice.Text.Replace(",", ""), ".")).Length - 1, 0)
 
             ' Extra decimals are kept only if the user confirms. On No, focus returns to the price
             ' without reformatting.
