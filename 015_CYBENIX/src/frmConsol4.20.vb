@@ -156,11 +156,11 @@ Partial Public Class frmConsol4
         If rr = 13 Then
             Button2_Click(Nothing, Nothing)
         Else
-            ' Only digits pass. Other characters are swallowed, apart from backspace, which
-            ' returns above.
+            ' Only digits and the decimal point pass. Other characters are swallowed, apart from
+            ' backspace, which returns above.
             If UCase(Chr(rr)) > "9" Or UCase(Chr(rr)) < "0" Then
 
-                If e.KeyChar = Keys.Decimal.ToString Then Exit Sub
+                If e.KeyChar = "."c Then Exit Sub
 
                 e.Handled = True
             End If
@@ -259,7 +259,7 @@ Partial Public Class frmConsol4
         ' Releases this customer's cached ID so it can be claimed again. The whitespace check
         ' avoids a lookup on an empty key.
         If Not String.IsNullOrWhiteSpace(oldUserId) Then
-            If MyCachedIDs.ContainsKey(oldUserId) Then MyCachedIDs.Remove(oldUserId)
+            If MyCachedIDs.ContainsKey(oldUserId) AndAlso MyCachedIDs(oldUserId) = Me.Handle Then MyCachedIDs.Remove(oldUserId)
         End If
 
         ' Tears down the positions control and stops the group timer so neither keeps running
