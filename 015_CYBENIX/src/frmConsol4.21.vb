@@ -358,7 +358,10 @@ Partial Public Class frmConsol4
         frmWebBrowser.WebBrowser1.ScriptErrorsSuppressed = True
 
 
-        If (txtUName.Text = "" Or txtUName.Text = " " Or txtUName.Text = "0") Then Exit Sub
+        If (txtUName.Text = "" Or txtUName.Text = " " Or txtUName.Text = "0") Then
+            frmWebBrowser.Dispose()
+            Exit Sub
+        End If
         frmWebBrowser.Text = "User Profile Information"
 
         frmWebBrowser.Show()
@@ -419,7 +422,7 @@ Partial Public Class frmConsol4
     ''' Client users get no action from either tab. The historical view loads only for a user id
     ''' that is not empty, " " or "0".
     ''' </summary>
-    Private Sub UltraTabControl2_SelectedTabChanged(sender As Object, e As Infragistics.Win.UltraWinTabControl.SelectedTabChangedEventArgs) Handles UltraTabControl2.SelectedTabChanged
+    Private Async Sub UltraTabControl2_SelectedTabChanged(sender As Object, e As Infragistics.Win.UltraWinTabControl.SelectedTabChangedEventArgs) Handles UltraTabControl2.SelectedTabChanged
         If IsClosed Then Return
         If UserType = "client" Then Return
         If e.Tab.Key = "Historical" Then
@@ -432,6 +435,7 @@ Partial Public Class frmConsol4
                 End If
                 IsUpdatingHistoricalOrders = True
                 Dim docTAsk As Task = DoNavigationAsync(ServerPath & "/Component/order_status.php?customer_id=" & txtUName.Text)
+                Await docTAsk
             Catch ex As Exception
 
             End Try
@@ -510,7 +514,11 @@ Partial Public Class frmConsol4
             Holding.DisplayLayout.Bands(0).Columns("Symbol").Hidden = False
             Holding.DisplayLayout.Bands(0).Columns("Qty").Hidden = False
             FixHoldingColumns()
-            Holding.DisplayLayout.Save("consw.xml")
+            If Lang <> 1 Then
+                Holding.DisplayLayout.Save(MyDataPath & "consw.xml")
+            Else
+                Holding.DisplayLayout.Save(MyDataPath & "consAR.xml")
+            End If
             Holding.DisplayLayout.AutoFitStyle = AutoFitStyle.ResizeAllColumns
 
 
