@@ -60,7 +60,8 @@ Partial Public Class frmConsol4
         If MyNins.DsGroups.Rows.Count > 0 And (txtUName.Text <> "0" And txtUName.Text <> "") Then
             PrepareLinkedUsersDS()
         Else
-            MessageBox.Show("No User Selected or No Linked Users defined for this user.")
+            ' ShowLinkedUsers reports the empty list, so no rows from an earlier user remain.
+            LinkedUsersData1.Rows.Clear()
         End If
     End Sub
 
@@ -249,8 +250,8 @@ Partial Public Class frmConsol4
                 Dim SLValue As String
                 ' Val reads the leading number after commas are removed, so "1,250.50" becomes
                 ' "1250.5" and text with no leading digits becomes "0".
-                TPValue = Val(txtTPValue.Text.ToString.Replace(",", "")).ToString
-                SLValue = Val(txtSLValue.Text.ToString.Replace(",", "")).ToString
+                TPValue = Val(txtTPValue.Text.ToString.Replace(",", "")).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                SLValue = Val(txtSLValue.Text.ToString.Replace(",", "")).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 TPSLString = "&apiTriggerStopLossPx=" & SLValue & "&apiTriggerTakeProfitPx=" & TPValue
                 ' A ticked market box leaves the limit empty, so the parameter is still sent, with
                 ' no value.
