@@ -32,12 +32,12 @@ Partial Public Class frmConsol4
         End If
         Dim jsonstring As String = Response
         Dim success As Master.PlaceOrderResponse = GetPlaceOrderResponse(Response)
-        ' When success is Nothing the read throws and is ignored, so orderid keeps the position
-        ' InStr found above.
+        ' When success is Nothing the read throws, and orderid is set to 0 so the reply counts
+        ' as rejected.
         Try
             orderid = success.OrderId
         Catch ex As Exception
-
+            If success Is Nothing Then orderid = 0
         End Try
         ' The token refresh starts on every result, before the success and failure branches split.
         TokenTasksForCalling.StartNew(Sub()
@@ -49,8 +49,10 @@ Partial Public Class frmConsol4
             Try
                 If success Is Nothing Then
                     lblmsg.Text = "Unknown Error."
-                    ' allDone is set on every way out of this method. These two early returns skip
-                    ' the Submitting and button reset below.
+                    ' allDone is set on every way out of this method. These two early returns do
+                    ' the Submitting and button reset themselves.
+                    Submitting = False
+                    cmdSubmit.Enabled = True
                     allDone = True
                     Return
                 Else
@@ -60,6 +62,8 @@ Partial Public Class frmConsol4
             Catch ex As Exception
                 Logger("TradeStation : Error ", Now, ex.ToString)
                 lblmsg.Text = "Unknown Error.."
+                Submitting = False
+                cmdSubmit.Enabled = True
                 allDone = True
                 Return
             End Try
@@ -210,9 +214,9 @@ Partial Public Class frmConsol4
         ' This blocks the calling thread for 1.2 seconds before the layout is applied.
         Thread.CurrentThread.Sleep(1200)
         Try
-            ' Whether consw.xml exists decides between loading a saved layout and resetting to the
-            ' default. Load errors are swallowed and the current layout stays.
-            If File.Exists(Master.MyDataPath & "consw.xml") = True Then
+            ' Whether the current language's layout file exists decides between loading a saved
+            ' layout and resetting to the default. Load errors are swallowed and the current layout stays.
+            If File.Exists(Master.MyDataPath & If(Master.Lang <> 1, "consw.xml", "consAR.xml")) = True Then
                 If Master.Lang <> 1 Then
                     Holding.DisplayLayout.Load(Master.MyDataPath & "consw.xml", PropertyCategories.All)
                 Else
