@@ -43,12 +43,12 @@ Partial Public Class frmConsol4
 
     Public Async Sub GoToOrdersTab_ModifyMode(orderId As String)
         Try
-            If isModifying AndAlso Me.IgroupConsol2 IsNot Nothing Then
+            If isModifying AndAlso Me.IgroupConsol2 IsNot Nothing AndAlso orderId IsNot Nothing Then
 
-                'wait until the grid has rows and an order id is given
-                Do While Me.IgroupConsol2.iGridgrouped.Rows.FilteredInNonGroupByRowCount = 0 Or orderId Is Nothing
+                'wait until the grid has rows
+                Do While Me.IgroupConsol2.iGridgrouped.Rows.FilteredInNonGroupByRowCount = 0
                     ' The wait runs on the thread pool, so the UI stays responsive while this
-                    ' polls every 555 ms until rows are shown and an order id is given.
+                    ' polls every 555 ms until rows are shown.
                     Dim emptySub As New Action(Sub() System.Threading.Thread.Sleep(555))
                     Await Task.Run(emptySub)
                 Loop
@@ -81,7 +81,7 @@ Partial Public Class frmConsol4
                                SuperMDP1.SetData(StreamServer, StreamPort, Master.ServerPath, NORVARELExtream.PHPSK, Master.UserName, PublicDiff.pass, Master.UserType, MyTickers.ToList, Master.MyMarkets)
                            End Sub)
         Catch ex As Exception
-
+            Logger("Consol: SuperMDP1 SetData   ", Now, ex.Message)
         End Try
 
         Try
@@ -89,11 +89,12 @@ Partial Public Class frmConsol4
                                Mdp1.SetData(StreamServer, StreamPort, Master.ServerPath, NORVARELExtream.PHPSK, Master.UserName, PublicDiff.pass, Master.UserType, MyTickers.ToList, Master.MyMarkets)
                            End Sub)
         Catch ex As Exception
-
+            Logger("Consol: Mdp1 SetData   ", Now, ex.Message)
         End Try
 
         If IsTradingDisabled Then
             Me.Close()
+            Return
         End If
 
 
