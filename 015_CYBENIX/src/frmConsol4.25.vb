@@ -55,9 +55,9 @@ Partial Public Class frmConsol4
             Dim isSucess As Boolean = False
             Try
                 ' Uses OrderSettings(2) expiry id, (3) market id, (4) days, (5) max and (6) min.
-                ' An empty array refills nothing. A non-empty array needs at least seven entries,
-                ' or the outer Catch disables the modify fields.
-                If OrderSettings.Length = 0 Then
+                ' No settings or an empty array refills nothing. A non-empty array needs at least
+                ' seven entries, or the outer Catch disables the modify fields.
+                If OrderSettings Is Nothing OrElse OrderSettings.Length = 0 Then
 
                 Else
                     Try
@@ -321,12 +321,23 @@ Partial Public Class frmConsol4
 
                     ' The lookup runs on a worker thread, and after the Await the code continues
                     ' on the UI thread.
+                    Dim lookupError As Exception = Nothing
                     Await Task.Factory.StartNew(Sub()
-                                                    Dim r = GetToConfirmation(id)
-                                                    confirmation = r
+                                                    Try
+                                                        Dim r = GetToConfirmation(id)
+                                                        confirmation = r
+                                                    Catch ex As Exception
+                                                        lookupError = ex
+                                                    End Try
 
 
                                                 End Sub)
+                    ' A result for a ticker that is no longer selected is ignored.
+                    If IsNothing(cbSymbols.Selected_Row) OrElse cbSymbols.Selected_Row.Cells("TickerID").Value.ToString <> id Then Exit Try
+                    If lookupError IsNot Nothing Then
+                        NeedsConfirmation = True
+                        Logger("TradeStation: cbSymbols Leave Function   ", Now, lookupError.ToString)
+                    End If
                     ' A Nothing result is not cached, so the next leave tries the lookup again.
                     If confirmation IsNot Nothing Then
                         If confirmation.Contains("1|") Then
