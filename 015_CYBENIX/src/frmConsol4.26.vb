@@ -67,7 +67,7 @@ Partial Public Class frmConsol4
                             Dim aryy() = line.Split(",")
                             ' Rows with too few fields, such as blank or partial lines, are
                             ' skipped.
-                            If aryy.Length < 16 Then
+                            If aryy.Length < 17 Then
                                 Continue For
                             Else
                                 ' Any status other than "1" is kept.
@@ -111,7 +111,7 @@ Partial Public Class frmConsol4
 
                                         ' A zero limit of any form, such as "0" or "0.00", is
                                         ' shown as a market order.
-                                        If CDbl(aryy(10).Trim) = 0 Then
+                                        If IsNumeric(aryy(10).Trim) AndAlso CDbl(aryy(10).Trim) = 0 Then
                                             ThisTrigger.LimitAmount = "MKT"
                                         Else
                                             Dim tmp As Double = 0
