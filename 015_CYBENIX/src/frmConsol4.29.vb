@@ -307,29 +307,36 @@ Partial Public Class frmConsol4
         ' The handlers are attached before Navigate so an early event is not missed. The lambdas
         ' capture the variables rather than their values, so they see the sources assigned just
         ' below.
-        AddHandler WebBrowser1.Navigated, Function(s, e)
+        Dim onNavigated As WebBrowserNavigatedEventHandler = Sub(s, e)
                                               If Not navigatedSource.Task.IsCompleted Then
                                                   navigatedSource.SetResult(True)
                                               End If
-                                          End Function
-        AddHandler WebBrowser1.DocumentCompleted, Function(s, e)
+                                          End Sub
+        Dim onCompleted As WebBrowserDocumentCompletedEventHandler = Sub(s, e)
                                                       ' DocumentCompleted can fire once per frame. Only
                                                       ' the event that finds the browser fully complete
                                                       ' finishes the wait.
                                                       If WebBrowser1.ReadyState = WebBrowserReadyState.Complete Then
-                                                          ' These handlers stay attached after the call and
-                                                          ' events repeat, so SetResult is guarded to avoid
-                                                          ' completing the same source twice.
+                                                          ' Events can repeat while the handlers are attached,
+                                                          ' so SetResult is guarded to avoid completing the
+                                                          ' same source twice.
                                                           If Not completedSource.Task.IsCompleted Then
                                                               completedSource.SetResult(True)
                                                           End If
                                                       End If
-                                                  End Function
+                                                  End Sub
+        AddHandler WebBrowser1.Navigated, onNavigated
+        AddHandler WebBrowser1.DocumentCompleted, onCompleted
         navigatedSource = New TaskCompletionSource(Of Boolean)
         completedSource = New TaskCompletionSource(Of Boolean)
-        WebBrowser1.Navigate(url)
-        Await navigatedSource.Task
-        Await completedSource.Task
+        Try
+            WebBrowser1.Navigate(url)
+            Await navigatedSource.Task
+            Await completedSource.Task
+        Finally
+            RemoveHandler WebBrowser1.Navigated, onNavigated
+            RemoveHandler WebBrowser1.DocumentCompleted, onCompleted
+        End Try
     End Function
 
     Public Delegate Sub CSubUserEventHandler(ByVal Dv As DataView)
