@@ -86,14 +86,16 @@ Partial Public Class frmConsol4
 
             Try
 
-                ' "-1" means no stored settings. OrderSettings then keeps its earlier value, which
-                ' may be Nothing. Fields used below: 1 custodian, 2 expiry id, 3 cboInst text, 8
+                ' "-1" means no stored settings. OrderSettings is then cleared to Nothing. Fields
+                ' used below: 1 custodian, 2 expiry id, 3 cboInst text, 8
                 ' stop price, 9 order date.
                 Dim mysetting As String = Master.GetOrderListSettings(OrderId)
 
                 If mysetting <> "-1" Then
 
                     OrderSettings = mysetting.Split("|")
+                Else
+                    OrderSettings = Nothing
                 End If
                 Try
                     myorderDate = CDate(OrderSettings(9))
@@ -258,9 +260,9 @@ Partial Public Class frmConsol4
 
                 Dim uname As String = ""
 
-                ' Only SubID values that begin with a line feed match. Quotes are doubled for the
+                ' Only SubID values equal to the sub-user name match. Quotes are doubled for the
                 ' DataTable filter syntax.
-                Dim myrows() As DataRow = MyObjSubUsers.DtSubUser.Select("SubID='" & vbLf & Replace(subusername, "'", "''") & "'")
+                Dim myrows() As DataRow = MyObjSubUsers.DtSubUser.Select("SubID='" & Replace(subusername, "'", "''") & "'")
 
                 If Not myrows Is Nothing Then
                     If myrows.Count > 0 Then
@@ -319,7 +321,7 @@ Partial Public Class frmConsol4
                             cboDays.MaxDate = New Date(Now.AddYears(1).Year, 12, 31)
 
 
-                            cboDays.Value = Format(orderDate.AddDays(DaysToExpiry), "dd-MM-yyyy")
+                            cboDays.Value = orderDate.AddDays(DaysToExpiry).Date
 
                         Catch ex As Exception
 
@@ -348,9 +350,11 @@ Partial Public Class frmConsol4
 
             End Try
 
-            ' This sits outside the inner Try blocks. Fewer than four settings fields, or none at
-            ' all, sends control to the outer Catch.
-            cboInst.Text = OrderSettings(3)
+            ' This sits outside the inner Try blocks. Fewer than four settings fields sends control
+            ' to the outer Catch; with no settings the instrument is left as it is.
+            If OrderSettings IsNot Nothing Then
+                cboInst.Text = OrderSettings(3)
+            End If
         Catch ex As Exception
 
             ' On any failure the editable fields are locked and isNotModifyEnabled is cleared. A
