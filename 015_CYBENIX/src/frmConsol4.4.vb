@@ -343,7 +343,7 @@ Partial Public Class frmConsol4
                 asd.TopMost = True
                 asd.StartPosition = FormStartPosition.CenterScreen
                 If asd.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                    If Not String.IsNullOrWhiteSpace(txtUName.Text) Then
+                    If Not String.IsNullOrWhiteSpace(Master.lastselectedUserID) Then
                         txtNINID.Text = ""
                         txtUName.Text = Master.lastselectedUserID
                         txtUName_Leave(Nothing, Nothing)
@@ -412,6 +412,7 @@ Partial Public Class frmConsol4
                 Console.WriteLine("In invokation for  user id :" & uid)
                 ' Invoke waits until the UI-thread call finishes before this thread goes on.
                 Me.Invoke(New Definitions.GeneralDelegate2(AddressOf userchanged), uid)
+                Exit Sub
             Else
 
                 Try
