@@ -45,7 +45,7 @@ Partial Public Class frmConsol4
                 ' console can claim it.
                 If oldUserId <> id Then
                     If Not String.IsNullOrWhiteSpace(oldUserId) Then
-                        If (MyCachedIDs.ContainsKey(oldUserId)) Then
+                        If (MyCachedIDs.ContainsKey(oldUserId)) AndAlso MyCachedIDs(oldUserId) = Me.Handle Then
                             MyCachedIDs.Remove(oldUserId)
                         End If
 
@@ -163,7 +163,7 @@ Partial Public Class frmConsol4
 
             '' User Comments 
             ArbNme = ds1.Tables("user").Rows(0).Item("arabicName").ToString
-            If MyUserIdVsInvestorName.ContainsKey(id) Then
+            If MyUserIdVsInvestorName.ContainsKey(Trim(id)) Then
                 MyUserIdVsInvestorName.Item(Trim(id)) = UserName
             Else
                 MyUserIdVsInvestorName.Add(Trim(id), UserName)
@@ -363,7 +363,7 @@ Partial Public Class frmConsol4
                     If ds1.Tables.Contains("accounts") Then
                         For i = 0 To ds1.Tables("accounts").Rows.Count - 1
                             With ds1.Tables("accounts")
-                                If Not Master.UserName.Contains(.Rows(i).Item("userId").ToString) Then
+                                If Not UserIDName.ContainsKey(.Rows(i).Item("userId").ToString) Then
                                     UserIDName.Add(.Rows(i).Item("userId").ToString, .Rows(i).Item("fullName").ToString)
                                 Else
                                     UserIDName(.Rows(i).Item("userId").ToString) = .Rows(i).Item("fullName").ToString
@@ -432,7 +432,8 @@ Partial Public Class frmConsol4
             If isModifying = False Then
                 ' Linked users are filled on a thread-pool thread, and errors there are swallowed.
                 ' While modifying, the linked list is cleared instead.
-                Task.Run(Sub() FillLinkedUsers())
+                Dim linkedIds As New List(Of String)(UserIDName.Keys)
+                Task.Run(Sub() FillLinkedUsers(linkedIds))
 
             Else
                 UserIDName.Clear()
@@ -451,10 +452,10 @@ Partial Public Class frmConsol4
     ''' <summary>
     ''' Builds a new LinkedUser each time rather than adding to the previous one.
     ''' </summary>
-    Private Sub FillLinkedUsers()
+    Private Sub FillLinkedUsers(ids As List(Of String))
         Try
             myLinkedUser = New LinkedUser
-            For Each s In UserIDName.Keys
+            For Each s In ids
                 myLinkedUser.AddNew(s)
             Next
         Catch ex As Exception
