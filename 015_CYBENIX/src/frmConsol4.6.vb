@@ -229,13 +229,14 @@ Partial Public Class frmConsol4
                 URL = ServerPath & "/ebrokerage_lib/api/api_user_name.php?user_id=" & txtUName.Text
                 Dim user As String
                 Try
+                    lblname1.Text = ""
                     user = GetHTMLPage(URL, False, "", 0, "", "", "")
                     Dim I() As String
                     I = user.Split(",")
                     ' The holder's name is the first comma-separated field of the reply.
                     lblname1.Text = I(0)
                 Catch ex As Exception
-
+                    Logger("TradeStation: Get User Name  Function   ", Now, ex.ToString)
                 End Try
 
                 cbosub.Items.Clear()
@@ -420,9 +421,9 @@ Partial Public Class frmConsol4
             ' The account load runs on a background task so the form stays responsive while the
             ' server is queried.
             Dim Act As Action = Sub()
-                                    userchanged(txtUName.Text, True)
+                                    userchanged(UserTemp, True)
                                     If IsClosed Then Return
-                                    Me.AcceptButton = cmdSubmit
+                                    Me.Invoke(New Action(Sub() Me.AcceptButton = cmdSubmit))
                                     ' The timer fires once after StartingAt milliseconds, because
                                     ' its period is Infinite. StartingAt is then set to 0, so
                                     ' later account changes start it at once.
