@@ -272,12 +272,12 @@ Partial Public Class frmConsol4
 
     End Sub
     ''' <summary>
-    ''' This looks up a public method, not a property, by the given name. Reflection throws when the
-    ''' name matches more than one overload.
+    ''' This looks up a public property by the given name. Reflection throws when the name matches
+    ''' more than one property.
     ''' </summary>
     Function checkProperty(objectt As Object, propertyy As String) As Boolean
         Dim type = objectt.[GetType]()
-        Return If(type.GetMethod(propertyy) IsNot Nothing, True, False)
+        Return If(type.GetProperty(propertyy) IsNot Nothing, True, False)
     End Function
     Private Sub frmConsol2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -485,13 +485,11 @@ Partial Public Class frmConsol4
     Private Sub UpdateUnderlyingBidAskPrice(ByVal Bid As Double, ByVal Ask As Double)
         ' Only the labels' Tag values change here, and nothing is displayed. Exceptions are
         ' swallowed.
-        Task.Run(Sub()
-                     Try
-                         lblbidUnderLine.Tag = Bid
-                         lblaskUnderLine.Tag = Ask
-                     Catch ex As Exception
-                     End Try
-                 End Sub)
+        Try
+            lblbidUnderLine.Tag = Bid
+            lblaskUnderLine.Tag = Ask
+        Catch ex As Exception
+        End Try
     End Sub
     Private Sub Escaping()
         Me.Close()
