@@ -601,11 +601,11 @@ lop:
                 ' Clear empties the whole table, not just this URL, so pending keys for other
                 ' users are dropped too.
                 MyBalancesURLHash.Clear()
-                Exit Sub
+                Exit Try
             End If
             If MyResult.Length < 10 Then
                 MyBalancesURLHash.Clear()
-                Exit Sub
+                Exit Try
             End If
             doBL("OL|" & userid & "|" & MyResult, force, MyURLBalance)
 
@@ -620,9 +620,10 @@ lop:
             MyBalancesURLHash.Clear()
         Catch ex As Exception
             MyBalancesURLHash.Clear()
+            Master.Logger("TradeStation , doCheckBalances ", Now(), ex.ToString())
         End Try
-        ' The early exits at the URL check and the short-result checks return before these three
-        ' assignments, so they run only when the request completed or threw.
+        ' The early exit at the URL check returns before these three assignments; the
+        ' short-result checks leave the Try and reach them.
         excutingBalancecs = False ' used as locker so can run only once
         Master.BalanceCheckIsExecuting = False
         Master.LastBalanceCheckTime = Now()
