@@ -25,6 +25,7 @@ Partial Public Class frmConsol4
 
 
         Try
+            strin = strin.Replace("<br />" & vbLf & "<b>Notice</b>:  Undefined variable: userId in <b>C:\inetpub\brokerage_app\wwwroot\API\UserBalancesPortfolioAPI3.php</b> on line <b>88</b><br />", "")
             ' Field 1 is the user id and field 2 the portfolio. A message with fewer than three
             ' fields throws here, and the empty Catch drops it without passing anything on.
             Dim myArr() As String = strin.Split("|"c)
@@ -32,7 +33,6 @@ Partial Public Class frmConsol4
             If InStr(strin, "LOGOUT") > 0 Then
                 Master.objMasterAPIConnection.logout()
             End If
-            strin = strin.Replace("<br />" & vbLf & "<b>Notice</b>:  Undefined variable: userId in <b>C:\inetpub\brokerage_app\wwwroot\API\UserBalancesPortfolioAPI3.php</b> on line <b>88</b><br />", "")
 
             UseThis(BulidBalance(myArr(2), myArr(1)), forec, url)
 
@@ -74,7 +74,7 @@ Partial Public Class frmConsol4
             objUserdata = fss
             Return objUserdata
         Catch ex As Exception
-            GoTo dontproceedfurther
+            Throw
         End Try
 
 dontproceedfurther:
