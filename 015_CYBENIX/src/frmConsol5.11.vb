@@ -42,7 +42,7 @@ Partial Public Class frmConsol5
             sock.SendData(strMessage.Replace("_", ".") + vbCr)
 
         Catch ex As Exception
-
+            Master.Logger("TradeStation : send data  ", Now, ex.ToString)
         End Try
 
 
@@ -462,7 +462,7 @@ Partial Public Class frmConsol5
         If isclosed Then Exit Sub
 
         Dim frmC4 As New frmConsol4
-        frmC4.setSellMode()
+        frmC4.setBuyMode()
         frmC4.Show()
 
     End Sub
@@ -562,8 +562,8 @@ Partial Public Class frmConsol5
         resources2.ApplyResources(Me, "$this", myCulture)
 
         Try
-            ' Grid mirroring is applied only for "1". Switching back does not undo it here.
-            If lang = 1 Then
+            ' Grid mirroring is applied only for a right-to-left culture. Switching back does not undo it here.
+            If myCulture.TextInfo.IsRightToLeft Then
                 Master.ToggelGridToAr(Me.UltraGrid2)
                 Master.ToggelGridToAr(Me.Holding)
             End If
