@@ -21,11 +21,12 @@ Partial Public Class frmConsol5
     Private Sub UltraGrid2_AfterSortChange(sender As Object, e As Infragistics.Win.UltraWinGrid.BandEventArgs) Handles UltraGrid2.AfterSortChange
         If isclosed Then Exit Sub
 
-        ' Only the first sorted column gets an arrow. Header images on columns 0 and 4 are reset
+        ' Only the first sorted column gets an arrow. Header images on all columns are reset
         ' first so the old arrow is removed.
         SortIndex = UltraGrid2.DisplayLayout.Bands(0).SortedColumns(0).Index
-        UltraGrid2.DisplayLayout.Bands(0).Columns(0).Header.Appearance.Reset()
-        UltraGrid2.DisplayLayout.Bands(0).Columns(4).Header.Appearance.Reset()
+        For Each col As Infragistics.Win.UltraWinGrid.UltraGridColumn In UltraGrid2.DisplayLayout.Bands(0).Columns
+            col.Header.Appearance.Reset()
+        Next
 
         If UltraGrid2.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator = SortIndicator.Ascending Then
             UltraGrid2.DisplayLayout.Bands(0).Columns(SortIndex).Header.Appearance.ImageHAlign = Infragistics.Win.HAlign.Right
@@ -384,6 +385,7 @@ Partial Public Class frmConsol5
         ' The chooser edits the Holding grid, not UltraGrid2.
         form.colCh.SourceGrid = Holding
         form.ShowDialog()
+        form.Dispose()
         BroadCastFrontRequiest()
     End Sub
     Private Sub UltraGrid2_BeforeColumnChooserDisplayed(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeColumnChooserDisplayedEventArgs) Handles UltraGrid2.BeforeColumnChooserDisplayed
@@ -521,6 +523,7 @@ Partial Public Class frmConsol5
                 MyBasketOption = BasketOption
 
             End If
+            f.Dispose()
             BroadCastFrontRequiest()
 
         End If
