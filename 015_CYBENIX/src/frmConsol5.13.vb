@@ -45,7 +45,7 @@ Partial Public Class frmConsol5
 
     ''' <summary>
     ''' Esc closes the variance popup and Enter applies the computed price. Backspace is let
-    ''' through, and other keys outside 0-9 are swallowed.
+    ''' through, and other keys outside 0-9 and the decimal point are swallowed.
     ''' </summary>
     Private Sub txtVarince_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtVarince.KeyPress
         Dim ascii As Integer
@@ -64,7 +64,7 @@ Partial Public Class frmConsol5
             Button2_Click(Nothing, Nothing)
         Else
             If UCase(Chr(ascii)) > "9" Or UCase(Chr(ascii)) < "0" Then
-                If e.KeyChar = Keys.Decimal.ToString Then
+                If e.KeyChar = "."c Then
 
                 Else
                     e.Handled = True
@@ -165,12 +165,12 @@ Partial Public Class frmConsol5
             Dim ListOrders As List(Of ZalriVio.Orders) = New List(Of ZalriVio.Orders)()
             ListOrders.AddRange(Master.objMasterAPIConnection.OrderList)
             ' Sums completed orders per Type for the selected user and symbol. Status may be
-            ' English or Arabic. Contains is a substring test, so an empty user or symbol matches
-            ' every order.
+            ' English or Arabic. User and symbol must match exactly, and an empty user or symbol
+            ' matches every order.
             Dim GbuyCustomers As Object = From items In ListOrders
-                                          Where items.InvNum.Contains(selectedUser) _
+                                          Where (selectedUser.Length = 0 Or items.InvNum = selectedUser) _
                                           And (items.Status = "Completed" Or items.Status = "منجز") _
-                                          And items.Symbol.Contains(cbSymbols.UltraTextEditor1.Text)
+                                          And (cbSymbols.UltraTextEditor1.Text.Length = 0 Or items.Symbol = cbSymbols.UltraTextEditor1.Text)
                                           Group By key1 = items.Type Into Group
                                           Order By key1
                                           Select key1,
