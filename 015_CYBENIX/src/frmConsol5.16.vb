@@ -113,9 +113,12 @@ Partial Public Class frmConsol5
 
 
                                         ' This is also a numeric comparison, so "0" and "0.00"
-                                        ' both mean a market order. A non-numeric limit throws,
-                                        ' and the whole fetch ends in the Catch with empty lists.
-                                        If item(10).Trim() = 0 Then
+                                        ' both mean a market order. A non-numeric limit is shown
+                                        ' as it is.
+                                        Dim LimitValue As Double
+                                        If Not Double.TryParse(item(10).Trim.Replace(",", ""), LimitValue) Then
+                                            TriggerRec.LimitAmount = item(10).Trim
+                                        ElseIf LimitValue = 0 Then
                                             TriggerRec.LimitAmount = "MKT"
                                         Else
                                             Dim LimitAmount As Double
@@ -204,7 +207,10 @@ Partial Public Class frmConsol5
                                         End If
 
 
-                                        If item(10).Trim() = 0 Then
+                                        Dim LimitValue As Double
+                                        If Not Double.TryParse(item(10).Trim.Replace(",", ""), LimitValue) Then
+                                            TriggerRec.LimitAmount = item(10).Trim
+                                        ElseIf LimitValue = 0 Then
                                             TriggerRec.LimitAmount = "MKT"
                                         Else
                                             Dim LimitAmount As Double
