@@ -197,6 +197,8 @@ Partial Public Class frmConsol5
                 ' directly.
                 If ok Then Me.cbSymbols.UltraTextEditor1.SelectAll() : Me.cbSymbols.Focus()
             Catch ex As Exception
+                cmdSubmit.Enabled = True : cbSymbols.Enabled = True : Application.DoEvents() : Submitting = False
+                Me.lblmsg.Text = ex.Message
             End Try
         Else
             If Lang = 0 Then
