@@ -221,7 +221,7 @@ Partial Public Class frmConsol5
                     ' this range throws and is swallowed, leaving cboDays unchanged.
                     cboDays.MinDate = Now.AddMinutes(-10)
                     cboDays.MaxDate = New Date(Now.Year, 12, 31)
-                    cboDays.Value = Format(CDate(orderDate.AddDays(DaysToExpiry)), "dd-MM-yyyy")
+                    cboDays.Value = orderDate.AddDays(DaysToExpiry).Date
                 Catch ex As Exception
 
                 End Try
