@@ -20,6 +20,9 @@ Namespace CYBENIX
 Partial Public Class frmConsol5
     Inherits System.Windows.Forms.Form
 
+    ' Symbol text for which custodians were last loaded from the symbol box.
+    Private lastSymbolLoadedForCustodians As String = ""
+
     ''' <summary>
     ''' Starts the worker only when it is idle, so a call made while it is still running is dropped,
     ''' not queued.
@@ -405,9 +408,9 @@ Partial Public Class frmConsol5
 
         ' Off the UI thread, the call marshals itself back through Invoke.
         If Me.InvokeRequired Then
-            Dim sq As Object = (From q As DataRow In Master.DtSymbols.Rows Where q(1).ToString = cbSymbols.UltraTextEditor1.Text)
+            Dim sq As Object = (From q As DataRow In Master.DtSymbols.Rows Where q(1).ToString = cbSymbols.UltraTextEditor1.Text).ToList
             Dim loader As New LoadDelegate(AddressOf LoadItems)
-            Me.Invoke(loader, New Object() {sq.ToList})
+            Me.Invoke(loader, New Object() {sq})
 
         Else
             Dim symbolFilter As New SymbolMatcher
@@ -602,9 +605,10 @@ Partial Public Class frmConsol5
         End If
 
         GetAvilableShares(SelectedTID, txtUName.Text, cbosub.Value, CboCustodian.Value)
-        ' The custodians are refilled only when the symbol differs from lastSymbolSelectedForCus,
-        ' which is blanked first.
-        If lastSymbolSelectedForCus <> cbSymbols.UltraTextEditor1.Text Then
+        ' The custodians are refilled only when the symbol differs from the one they were last
+        ' loaded for.
+        If lastSymbolLoadedForCustodians <> cbSymbols.UltraTextEditor1.Text Then
+            lastSymbolLoadedForCustodians = cbSymbols.UltraTextEditor1.Text
             lastSymbolSelectedForCus = ""
             FillCustodian()
 
