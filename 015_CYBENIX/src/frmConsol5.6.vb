@@ -90,7 +90,9 @@ Partial Public Class frmConsol5
                     Next
 
                 Catch ex As Exception
-
+                    Master.Logger("TradeStation", Now, " Error in FillCustodian in Console :: " & ex.ToString)
+                    CboCustodian.EndUpdate()
+                    Exit Sub
                 End Try
 
                 If (tmpDtcus.Rows.Count = 0) Then
@@ -282,9 +284,11 @@ Partial Public Class frmConsol5
             ' A numeric reply or one shorter than 10 characters counts as no balance data and is
             ' neither shown nor cached.
             If IsNumeric(balanceStr) Then
-                Exit Sub
+                MyBalancesURLHash.Remove(SndBalanceCheckURL)
+                Exit Try
             ElseIf balanceStr.Length < 10 Then
-                Exit Sub
+                MyBalancesURLHash.Remove(SndBalanceCheckURL)
+                Exit Try
             Else
                 ' doBL expects "OL|userid|payload". For "OL|1001|<xml…>", field 1 is "1001" and
                 ' field 2 is the XML.
@@ -319,12 +323,14 @@ Partial Public Class frmConsol5
                 Master.objMasterAPIConnection.logout()
             End If
             strin = strin.Replace("<br />" & vbLf & "<b>Notice</b>:  Undefined variable: userId in <b>C:\inetpub\brokerage_app\wwwroot\API\UserBalancesPortfolioAPI3.php</b> on line <b>88</b><br />", "")
+            tmparr = strin.Split("|")
 
 
             UseThis(BulidBalance(tmparr(2), tmparr(1)), forec)
 
         Catch ex As Exception
-
+            Master.Logger("TradeStation", Now, " Error in doBL in Console :: " & ex.ToString)
+            Throw
         End Try
     End Sub
     ''' <summary>
