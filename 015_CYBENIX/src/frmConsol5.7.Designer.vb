@@ -116,12 +116,18 @@ Partial Class frmConsol5
         Try
             SuperMDP1.SetData(CStr(Master.StreamServer), Master.StreamPort, CStr(Master.ServerPath), NORVARELExtream.PHPSK, Master.UserName, PublicDiff.pass, Master.UserType, Master.MyTickers.ToList(), Master.MyMarkets)
         Catch ex As Exception
+            Master.Logger("Consol: SuperMDP1 SetData   ", Now, ex.Message)
         End Try
         Try
             Mdp1.SetData(CStr(Master.StreamServer), Master.StreamPort, CStr(Master.ServerPath), NORVARELExtream.PHPSK, Master.UserName, PublicDiff.pass, Master.UserType, Master.MyTickers.ToList(), Master.MyMarkets)
         Catch ex As Exception
+            Master.Logger("Consol: Mdp1 SetData   ", Now, ex.Message)
         End Try
-        If Master.IsTradingDisabled Then Close()
+        If Master.IsTradingDisabled Then
+            Close()
+            AddHandler Load, Sub(s As Object, e As EventArgs) Close()
+            Exit Sub
+        End If
         UltraGrid2.CreationFilter = TheSortIndicatorRemover
         Holding.CreationFilter = TheSortIndicatorRemover
         sock.MKT = "Chart"
