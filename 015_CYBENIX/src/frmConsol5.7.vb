@@ -314,8 +314,8 @@ Partial Public Class frmConsol5
 
                 End Try
                 Try
-                    maxprice = DsWatchlist.DtWatchlistDs.Rows(0)(19)
-                    minprice = DsWatchlist.DtWatchlistDs.Rows(0)(18)
+                    maxprice = DsWatchlist.DtWatchlistDs.Rows(0)(18)
+                    minprice = DsWatchlist.DtWatchlistDs.Rows(0)(19)
                 Catch ex As Exception
 
                 End Try
