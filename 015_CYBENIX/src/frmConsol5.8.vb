@@ -21,9 +21,9 @@ Partial Public Class frmConsol5
 
         End Try
         Try
-            ' UpdateList runs on a thread-pool task, so the quote handler returns without waiting
+            ' UpdateList is posted to the form's thread, so the quote handler returns without waiting
             ' for it.
-            Task.Factory.StartNew(Sub() UpdateList(cPrice, BidVol, Bid, Offer, OfferVol, strDesc, mVolume, mValue, High, Low, open, AvgPrice, pClose))
+            Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(Sub() UpdateList(cPrice, BidVol, Bid, Offer, OfferVol, strDesc, mVolume, mValue, High, Low, open, AvgPrice, pClose)))
 
         Catch ex As Exception
 
@@ -48,7 +48,7 @@ Partial Public Class frmConsol5
             End If
             ' The loop does not stop at a match, so the last matching row sets the label. The
             ' label is only set on a sell.
-            If row.Cells("subuserid").Value.ToString = SubId And row.Cells("TickerID").Value.ToString = Tid And row.Cells("custodianName").Value.ToString = Custodian Then
+            If row.Cells("subuserid").Value.ToString = SubId And row.Cells("TickerID").Value.ToString = Tid And row.Cells("CustodianID").Value.ToString = Custodian Then
                 isfound = True
 
                 Dim shars As String = row.Cells("Qty").Value.ToString.Replace(",", "")
@@ -318,14 +318,16 @@ Partial Public Class frmConsol5
 
             ' The cash and portfolio tables are emptied and Holding is rebound while the name
             ' lookup runs on its own thread.
-            CashDT.Clear()
-            PortfolioDT.Clear()
+            Me.Invoke(New System.Windows.Forms.MethodInvoker(Sub()
+                                                                 CashDT.Clear()
+                                                                 PortfolioDT.Clear()
 
-            SyncLock Holding
-                Holding.DataSource = PortfolioDT
-                Holding.DataBind()
+                                                                 SyncLock Holding
+                                                                     Holding.DataSource = PortfolioDT
+                                                                     Holding.DataBind()
 
-            End SyncLock
+                                                                 End SyncLock
+                                                             End Sub))
             lastUser = Me.txtUName.Text
         Catch ex As Exception
             Master.Logger("TradeStation: User fill  Function   ", Now, ex.ToString)
@@ -528,18 +530,19 @@ Partial Public Class frmConsol5
         ' returns.
         If isclosed = True Then Return Nothing
         Try
-            Dim cn As New ConfirmOrder
+            Using cn As New ConfirmOrder
 
-            cn.buysell.Text = buysellx
-            ' The quantity is shown grouped and rounded to whole shares: "1500" shows as "1,500".
-            cn.shares.Text = Format(Val(qtyx.Replace(",", "")), "###,###,###")
-            cn.symbol.Text = symbolx
-            cn.Price.Text = pricex
-            cn.TopMost = True
+                cn.buysell.Text = buysellx
+                ' The quantity is shown grouped and rounded to whole shares: "1500" shows as "1,500".
+                cn.shares.Text = Format(Val(qtyx.Replace(",", "")), "###,###,###")
+                cn.symbol.Text = symbolx
+                cn.Price.Text = pricex
+                cn.TopMost = True
 
-            If Master.Lang = 0 Then cn.lblname.Text = uname & " - " & id & " ? ".Replace(vbLf, "") Else cn.lblname.Text = uname & " - " & id & " ؟ ".Replace(vbLf, "")
+                If Master.Lang = 0 Then cn.lblname.Text = uname & " - " & id & " ? ".Replace(vbLf, "") Else cn.lblname.Text = uname & " - " & id & " ؟ ".Replace(vbLf, "")
 
-            Return cn.ShowDialog()
+                Return cn.ShowDialog()
+            End Using
 
 
         Catch ex As Exception
