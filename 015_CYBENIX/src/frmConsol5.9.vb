@@ -163,6 +163,7 @@ Partial Public Class frmConsol5
                             Dim f As New frmWarning()
                             f.Label1.Text = "Warning! You are attempting to place an order that is greater than or equal to USD " & Format(Master.WarnOrderOverUSD, "###,###,###.00") & ". Are you sure you wish to continue?"
                             Dim dr As DialogResult = f.ShowDialog()
+                            f.Dispose()
                             ' Cancel blocks the order; any other result lets validation continue.
                             If dr = Windows.Forms.DialogResult.Cancel Then
                                 temp = True
@@ -250,7 +251,7 @@ Partial Public Class frmConsol5
     End Sub
     Private Sub Holding_AfterSortChange(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BandEventArgs) Handles Holding.AfterSortChange
         If isclosed Then Return
-        ' Only the primary sort column gets an arrow; the header images of columns 0 to 4 are
+        ' Only the primary sort column gets an arrow; the header images of all columns are
         ' cleared first so the old arrow disappears.
         SortIndex = CType(Holding.DisplayLayout.Bands(0).SortedColumns(0).Index, Integer)
         Holding.DisplayLayout.Bands(0).Columns(0).Header.Appearance.Reset()
@@ -258,6 +259,9 @@ Partial Public Class frmConsol5
         Holding.DisplayLayout.Bands(0).Columns(2).Header.Appearance.Reset()
         Holding.DisplayLayout.Bands(0).Columns(3).Header.Appearance.Reset()
         Holding.DisplayLayout.Bands(0).Columns(4).Header.Appearance.Reset()
+        For Each col As Infragistics.Win.UltraWinGrid.UltraGridColumn In Holding.DisplayLayout.Bands(0).Columns
+            col.Header.Appearance.Reset()
+        Next
         If Holding.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.Ascending Then
             Holding.DisplayLayout.Bands(0).Columns(SortIndex).Header.Appearance.ImageHAlign = Infragistics.Win.HAlign.Right
             Holding.DisplayLayout.Bands(0).Columns(SortIndex).Header.Appearance.Image = Definitions.ImageUp
@@ -554,7 +558,7 @@ Partial Public Class frmConsol5
 
             If Val(id) = Val(txtUName.Text) Then
                 txtUName.Enabled = Not isModifying
-                If IsNothing(data.ds) Then Exit Sub
+                If IsNothing(data.ds) Then UltraGrid2.ResumeLayout() : UltraGrid2.ResumeRowSynchronization() : Exit Sub
                 Try
                     UczCashCntrl1.doPortFromConsole(obj)
 
@@ -582,10 +586,9 @@ Partial Public Class frmConsol5
                 End Try
 
 
-                UltraGrid2.ResumeLayout()
-                UltraGrid2.ResumeRowSynchronization()
-
             End If
+            UltraGrid2.ResumeLayout()
+            UltraGrid2.ResumeRowSynchronization()
         End SyncLock
 
     End Sub
