@@ -29,6 +29,7 @@ Public Class frmDownloadSample
             MessageBox.Show(Me, "Your sample is copied to your desktop successfully", "CybenixTrader")
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, "CybenixTrader")
 
         End Try
 
