@@ -27,6 +27,7 @@ Public Class FrmFullQInForm
         ' Notepad is reparented after WaitForInputIdle so its main window handle is set.
         SetParent(p.MainWindowHandle, Panel1.Handle)
         SendMessage(p.MainWindowHandle, WM_SYSCOMMAND, SC_MAXIMIZE, 0)
+        p.Dispose()
         Me.ResumeLayout()
     End Sub
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
@@ -67,8 +68,10 @@ Public Class FrmFullQInForm
             ' The maximize comes after reparenting, so the window fills Panel1 rather than the
             ' screen.
             SendMessage(p.MainWindowHandle, WM_SYSCOMMAND, SC_MAXIMIZE, 0)
+            p.Dispose()
             Me.ResumeLayout()
         Catch ex As Exception
+            Me.ResumeLayout()
             MsgBox(ex.ToString)
         End Try
     End Sub
