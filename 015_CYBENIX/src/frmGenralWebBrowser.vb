@@ -119,7 +119,7 @@ Public Class frmGenralWebBrowser
             Else
                 e.Cancel = True
                 Dim mm As String = e.Url
-                mm = mm & "&displayHeader=0&displayMenu=0&displayBreadCrumbs=0&displaySpace=0"
+                mm = mm & If(InStr(mm, "?") > 0, "&", "?") & "displayHeader=0&displayMenu=0&displayBreadCrumbs=0&displaySpace=0"
                 Me.WebBrowser1.ScriptErrorsSuppressed = False
                 WebBrowser1.Navigate(mm)
 
