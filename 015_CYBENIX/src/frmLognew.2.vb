@@ -181,6 +181,7 @@ Partial Public Class frmLognew
         Dim tcs As New TaskCompletionSource(Of String)
 
         Task.Run(Function()
+                     Try
                      ' Both indexes are emptied first, so each call rebuilds them from disk.
                      WLFixedTemplateFiles.Clear()
                      WLUserTemplateFiles.Clear()
@@ -223,6 +224,9 @@ Partial Public Class frmLognew
                      Next
 
                      tcs.SetResult("Done.")
+                     Catch ex As Exception
+                         tcs.SetException(ex)
+                     End Try
                  End Function)
 
         Return tcs.Task
