@@ -259,6 +259,7 @@ Partial Public Class frmLognew
                     Next
                     myFiles = Directory.GetFiles(Application.StartupPath, "*.png")
                     For Each fileName As String In myFiles
+                        Try
                         Dim z = fileName.Substring(Application.StartupPath.Length + 1)
                         Dim z2 = Path.Combine(Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType, z)
                         Dim info As New IO.FileInfo(Path.Combine(Application.StartupPath, z))
@@ -266,9 +267,13 @@ Partial Public Class frmLognew
                         If info.LastWriteTime > info2.LastWriteTime Then
                             System.IO.File.Copy(System.IO.Path.Combine(Application.StartupPath, z), System.IO.Path.Combine(Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType, z), True)
                         End If
+                        Catch ex As Exception
+                            log.Error(ex.ToString)
+                        End Try
                     Next
                     myFiles = Directory.GetFiles(Application.StartupPath, "*.xls")
                     For Each fileName As String In myFiles
+                        Try
                         Dim z = fileName.Substring(Application.StartupPath.Length + 1)
                         Dim z2 = Path.Combine(Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType, z)
                         Dim info As New IO.FileInfo(Path.Combine(Application.StartupPath, z))
@@ -276,9 +281,13 @@ Partial Public Class frmLognew
                         If info.LastWriteTime > info2.LastWriteTime Then
                             System.IO.File.Copy(System.IO.Path.Combine(Application.StartupPath, z), System.IO.Path.Combine(Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType, z), True)
                         End If
+                        Catch ex As Exception
+                            log.Error(ex.ToString)
+                        End Try
                     Next
                     myFiles = Directory.GetFiles(Application.StartupPath, "*.wav")
                     For Each fileName As String In myFiles
+                        Try
                         Dim z = fileName.Substring(Application.StartupPath.Length + 1)
 
                         Dim z2 As String = Path.Combine(Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType, z)
@@ -287,9 +296,13 @@ Partial Public Class frmLognew
                         If info.LastWriteTime > info2.LastWriteTime Then
                             System.IO.File.Copy(System.IO.Path.Combine(Application.StartupPath, z), System.IO.Path.Combine(Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType, z), True)
                         End If
+                        Catch ex As Exception
+                            log.Error(ex.ToString)
+                        End Try
                     Next
                     myFiles = Directory.GetFiles(Application.StartupPath, "*.jpg")
                     For Each fileName As String In myFiles
+                        Try
                         Dim z = fileName.Substring(Application.StartupPath.Length + 1)
                         Dim z2 As String = Path.Combine(Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType, z)
                         Dim info As New IO.FileInfo(Path.Combine(Application.StartupPath, z))
@@ -297,9 +310,13 @@ Partial Public Class frmLognew
                         If info.LastWriteTime > info2.LastWriteTime Then
                             System.IO.File.Copy(System.IO.Path.Combine(Application.StartupPath, z), System.IO.Path.Combine(Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType, z), True)
                         End If
+                        Catch ex As Exception
+                            log.Error(ex.ToString)
+                        End Try
                     Next
                     myFiles = Directory.GetFiles(Application.StartupPath, "*.config")
                     For Each fileName As String In myFiles
+                        Try
                         Dim z = fileName.Substring(Application.StartupPath.Length + 1)
                         Dim z2 As String = Path.Combine(Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType, z)
                         Dim info As New IO.FileInfo(Path.Combine(Application.StartupPath, z))
@@ -307,6 +324,9 @@ Partial Public Class frmLognew
                         If info.LastWriteTime > info2.LastWriteTime Then
                             System.IO.File.Copy(System.IO.Path.Combine(Application.StartupPath, z), System.IO.Path.Combine(Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType, z), True)
                         End If
+                        Catch ex As Exception
+                            log.Error(ex.ToString)
+                        End Try
                     Next
                     MyDataPath = Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-2-" & UserType & "\"
                     MyOldDataPath = Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\CybenixTrader-" & UserType & "\"
