@@ -425,6 +425,7 @@ Partial Public Class frmLognew
             ' read before the new one is saved over it.
             Dim FChart As New Charting.frmMainChartWpf
             Dim CurChVer As String = FChart.curver
+            FChart.Dispose()
             Dim LastChVer As String = GetSetting("NORVAREL" & Master.UserType & Master.IsOCLVersion, "Settings", "OLDCHVer", "-1")
 
             If Master.UserType = "broker" Then
