@@ -18,12 +18,12 @@ Partial Public Class frmManageOrdr2009
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Sets each row's side and status colours and shows the cancel cell only for live orders. The
-    ''' empty Catch means a failure on any row stops the loop, and later rows keep their earlier
-    ''' state.
+    ''' Sets each row's side and status colours and shows the cancel cell only for live orders. A
+    ''' failure on one row is reported after the loop, and the remaining rows are still updated.
     ''' </summary>
     Private Sub ColorGrid()
         Dim i As Integer
+        Dim rowError As Exception = Nothing
         Try
 
             ' Only the Lang 0 branch fetches quantities per order, so each row costs API calls
@@ -31,6 +31,7 @@ Partial Public Class frmManageOrdr2009
             If Master.Lang = 0 Then
                 ' Option Compare Text makes these label checks case-insensitive.
                 For i = 0 To iGrid1.Rows.Count - 1
+                    Try
                     If (iGrid1.Rows(i).Cells(5).Value = "Buy") = True Then
                         iGrid1.Rows(i).Cells(5).Appearance.ForeColor = WLtemplateDefault.PRowForeColor
                     Else
@@ -79,11 +80,15 @@ Partial Public Class frmManageOrdr2009
                         iGrid1.Rows(i).Cells(27).Value = Math.Abs(iGrid1.Rows(i).Cells(7).Value)
                     End If
 
+                    Catch rowEx As Exception
+                        rowError = rowEx
+                    End Try
                 Next
 
             Else
 
                 For i = 0 To iGrid1.Rows.Count - 1
+                    Try
                     If (iGrid1.Rows(i).Cells(5).Value = "شراء") = True Then
                         iGrid1.Rows(i).Cells(5).Appearance.ForeColor = WLtemplateDefault.PRowForeColor
                     Else
@@ -124,12 +129,17 @@ Partial Public Class frmManageOrdr2009
                         iGrid1.DisplayLayout.Bands(0).Columns("SubUserID").Hidden = False
                     End If
 
+                    Catch rowEx As Exception
+                        rowError = rowEx
+                    End Try
                 Next
 
             End If
 
-        Catch ex As Exception
+            If rowError IsNot Nothing Then System.Windows.Forms.MessageBox.Show(rowError.Message)
 
+        Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
     End Sub
