@@ -71,11 +71,10 @@ Partial Public Class frmManageOrdr2009
             Dim addNewRow As Boolean = False
 
             If intFoundRowIndex = -1 Then
-                ' A new row needs a positive quantity and must pass the filters. Each filter
-                ' compares a checkbox as 1/0 with Val of its flag. An unchecked box and a "0" flag
-                ' give 0 = 0, which also passes.
-                If Val(strQty) > 0 And (chkAllPending.Checked Or
-                    blnUnfilledOrder Or (intCM = Val(strCompleted)) Or (intCL = Val(strCancelled)) Or (intEX = Val(strExpired)) Or (intRJ = Val(strRejected))) Then
+                ' A new row needs a positive quantity and must pass the filters. A filter passes
+                ' only when its checkbox is checked and the order is in that state.
+                If Val(strQty) > 0 And ((chkAllPending.Checked And
+                    blnUnfilledOrder) Or (intCM = 1 And Val(strCompleted) = 1) Or (intCL = 1 And Val(strCancelled) = 1) Or (intEX = 1 And Val(strExpired) = 1) Or (intRJ = 1 And Val(strRejected) = 1)) Then
                     UltraDataSource1.Rows.Add()
                     addNewRow = True
                     ' The row just added to UltraDataSource1 is taken as the last grid row.
