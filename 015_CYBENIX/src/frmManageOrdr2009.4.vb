@@ -14,7 +14,7 @@ Partial Public Class frmManageOrdr2009
                 ' the only selected row. Every menu handler reads Selected.Rows(0) as the order to
                 ' act on.
                 Me.iGrid1.Selected.Rows.Clear()
-                Me.iGrid1.ActiveRow.Activated = False
+                If Me.iGrid1.ActiveRow IsNot Nothing Then Me.iGrid1.ActiveRow.Activated = False
 
                 Dim iPoint As New Point(e.X, e.Y)
 
@@ -54,6 +54,7 @@ Partial Public Class frmManageOrdr2009
                 End If
                 Me.OrderHToolStripMenuItem.Enabled = False
                 Me.Mnususpend.Enabled = False
+                IsSuspendedEnable = False
                 Me.OrderRejectionResonToolStripMenuItem.Enabled = False
                 Me.ModifyOrderToolStripMenuItem.Enabled = False
 
@@ -109,12 +110,12 @@ Partial Public Class frmManageOrdr2009
                             ModifyOrderToolStripMenuItem.Text = MModifyMode
                             ModifyOrderToolStripMenuItem.Enabled = EnableModify
                             OrderHToolStripMenuItem.Enabled = True
-                            CancelOrderToolStripMenuItem.Enabled = True
+                            CancelOrderToolStripMenuItem.Enabled = CYBENIX.Master.AllowCancel And AllowCancel
                             Mnususpend.Enabled = IsSuspendedEnable
                             ' A suspended order gets the same item relabelled, which
                             ' Mnususpend_Click reads to send mode=resume instead of mode=suspend.
                             If status = "Suspended" Then
-                                CancelOrderToolStripMenuItem.Enabled = True
+                                CancelOrderToolStripMenuItem.Enabled = CYBENIX.Master.AllowCancel And AllowCancel
                                 Mnususpend.Text = "Resume"
                                 Mnususpend.Enabled = IsSuspendedEnable
                             End If
@@ -150,10 +151,10 @@ Partial Public Class frmManageOrdr2009
                             ModifyOrderToolStripMenuItem.Text = MModifyMode
                             ModifyOrderToolStripMenuItem.Enabled = EnableModify
                             OrderHToolStripMenuItem.Enabled = True
-                            CancelOrderToolStripMenuItem.Enabled = True
+                            CancelOrderToolStripMenuItem.Enabled = CYBENIX.Master.AllowCancel And AllowCancel
                             Mnususpend.Enabled = IsSuspendedEnable
                             If status = "موقوف" Then
-                                CancelOrderToolStripMenuItem.Enabled = True
+                                CancelOrderToolStripMenuItem.Enabled = CYBENIX.Master.AllowCancel And AllowCancel
                                 Mnususpend.Text = "متابعة التنفيذ"
                                 Mnususpend.Enabled = IsSuspendedEnable
                             End If
@@ -223,7 +224,7 @@ Partial Public Class frmManageOrdr2009
                     Dim url = CYBENIX.Master.ServerPath & "/api/ChangeOrderStatusAPI.php?orderId=" & OrderID & "&mode=cancel"
                     re = CYBENIX.Master.GetSKPage(url, False, "", 0, "", "", "", 10000, False, False)
                 Catch ex As Exception
-
+                    re = ex.Message
                 End Try
                 MsgBox(re, MsgBoxStyle.Information, "CybenixTrader")
             End If
@@ -237,7 +238,7 @@ Partial Public Class frmManageOrdr2009
                     Dim url = CYBENIX.Master.ServerPath & "/api/ChangeOrderStatusAPI.php?orderId=" & OrderID & "&mode=cancel"
                     re = CYBENIX.Master.GetSKPage(url, False, "", 0, "", "", "", 10000, False, False)
                 Catch ex As Exception
-
+                    re = ex.Message
                 End Try
                 MsgBox(re, MsgBoxStyle.Information, "CybenixTrader")
             End If
