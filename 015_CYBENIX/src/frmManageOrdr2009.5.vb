@@ -96,8 +96,8 @@ Partial Public Class frmManageOrdr2009
 
     Private Sub cmdCancelAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelAll.Click
         Dim orders As String
-        Try
-            For i = 0 To iGrid1.Rows.Count - 1
+        For i = 0 To iGrid1.Rows.Count - 1
+            Try
                 ' A row is collected only if its check cell is visible, checked and not hidden by
                 ' the current filters. Rows removed by the status, market, symbol or investor
                 ' filters are therefore never sent for cancellation, even if checked.
@@ -107,10 +107,10 @@ Partial Public Class frmManageOrdr2009
                     ' qualifies, orders stays Nothing.
                     orders = iGrid1.Rows(i).Cells("orderId").Value & "," & orders
                 End If
-            Next
-        Catch ex As Exception
+            Catch ex As Exception
 
-        End Try
+            End Try
+        Next
 
         ' The form is opened even when nothing was collected.
         Dim frm As New frmDeletePendingOrders
