@@ -258,14 +258,14 @@ Partial Public Class frmManageOrdr2009
         Dim n As Integer = 0
         ' Column 13 holds the status text and column 7 the quantity. Both are read by index, so
         ' reordering the grid columns changes what is compared.
-        For i = 0 To iGrid1.Rows.Count - 1
+        For i = iGrid1.Rows.Count - 1 To 0 Step -1
             If iGrid1.Rows(i).Cells(13).Value = "Active" Then
                 ' n restarts for each Active row, so totals from one order never carry into the
                 ' next.
                 n = 0
                 For k As Integer = 0 To iGrid1.Rows.Count - 1
                     If iGrid1.Rows(i).Cells("orderId").Value = iGrid1.Rows(k).Cells("orderId").Value And iGrid1.Rows(k).Cells(13).Value = "Completed" Then
-                        n = n + iGrid1.Rows(i).Cells(7).Value
+                        n = n + iGrid1.Rows(k).Cells(7).Value
                     End If
                 Next
                 If n = iGrid1.Rows(i).Cells(7).Value Then
