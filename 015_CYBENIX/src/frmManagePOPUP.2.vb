@@ -250,25 +250,26 @@ Partial Public Class frmManagePOPUP
     End Sub
 
     ''' <summary>
-    ''' For each Active row, myqty adds that row's quantity (cell 7) once for every Completed row
-    ''' with the same orderId. When the total equals the row's quantity, the row is deleted.
+    ''' For each Active row, myqty adds the quantity (cell 7) of every Completed row with the same
+    ''' orderId. When the total equals the row's quantity, the row is deleted.
     ''' </summary>
     Sub checkactiveIfCompleted()
         Dim i As Integer
         Dim myqty As Int32 = 0
 
 
-        For i = 0 To iGrid1.Rows.Count - 1
+        For i = iGrid1.Rows.Count - 1 To 0 Step -1
             ' Cell 13 is read by index and holds the status text; a column reorder would change
             ' what is compared.
             If iGrid1.Rows(i).Cells(13).Value = "Active" Then
                 Dim j As Integer
+                myqty = 0
 
 
                 For j = 0 To iGrid1.Rows.Count - 1
                     If iGrid1.Rows(i).Cells("orderId").Value = iGrid1.Rows(j).Cells("orderId").Value And iGrid1.Rows(j).Cells(13).Value = "Completed" Then
 
-                        myqty = myqty + iGrid1.Rows(i).Cells(7).Value
+                        myqty = myqty + iGrid1.Rows(j).Cells(7).Value
 
                     End If
 
