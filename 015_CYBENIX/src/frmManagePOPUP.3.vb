@@ -26,7 +26,7 @@ Partial Public Class frmManagePOPUP
 
     ''' <summary>
     ''' Walks every row, choosing English or Arabic cell texts by Master.Lang (0 selects English).
-    ''' An exception in any row ends the pass for all later rows and shows no message.
+    ''' An exception in a row skips the rest of that row only; later rows are still processed and no message is shown.
     ''' </summary>
     Private Sub ColorGrid()
         Try
@@ -34,6 +34,7 @@ Partial Public Class frmManagePOPUP
 
             If Master.Lang = 0 Then
                 For j = 0 To iGrid1.Rows.Count - 1
+                    Try
 
                     If iGrid1.Rows(j).Cells(5).Value = "Buy" Then
                         iGrid1.Rows(j).Cells(5).Appearance.ForeColor = Master.WLtemplateDefault.PRowForeColor
@@ -86,11 +87,14 @@ Partial Public Class frmManagePOPUP
                     If CInt(iGrid1.Rows(j).Cells(4).Value) = 0 Then
                         iGrid1.Rows(j).Cells(27).Value = Math.Abs(iGrid1.Rows(j).Cells(7).Value)
                     End If
+                    Catch rowEx As Exception
+                    End Try
                 Next
 
             Else
 
                 For j = 0 To iGrid1.Rows.Count - 1
+                    Try
 
                     If iGrid1.Rows(j).Cells(5).Value = "شراء" Then
                         iGrid1.Rows(j).Cells(5).Appearance.ForeColor = Master.WLtemplateDefault.PRowForeColor
@@ -134,6 +138,8 @@ Partial Public Class frmManagePOPUP
                         iGrid1.DisplayLayout.Bands(0).Columns("SubUserID").Hidden = False
                     End If
 
+                    Catch rowEx As Exception
+                    End Try
 
                 Next
             End If
