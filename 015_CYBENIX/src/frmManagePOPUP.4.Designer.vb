@@ -78,15 +78,15 @@ Partial Class frmManagePOPUP
         Dim OrderArr As String
 
 
-        Try
-            For i = 0 To iGrid1.Rows.Count - 1
+        For i = 0 To iGrid1.Rows.Count - 1
+            Try
                 If iGrid1.Rows(i).Cells(0).Hidden = False And iGrid1.Rows(i).Cells(0).Value = True And iGrid1.Rows(i).IsFilteredOut = False Then
                     OrderArr = iGrid1.Rows(i).Cells("orderId").Value & "," & OrderArr
                 End If
-            Next
-        Catch ex As Exception
+            Catch ex As Exception
 
-        End Try
+            End Try
+        Next
 
 
         Dim ff As New frmDeletePendingOrders()
