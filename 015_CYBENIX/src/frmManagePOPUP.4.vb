@@ -92,10 +92,9 @@ Partial Public Class frmManagePOPUP
 
             If intIndex = -1 Then
 
-                ' New rows need a positive quantity and one passing filter test. An unchecked box
-                ' leaves its flag 0, which equals an incoming "0". For example, chkCompleted off
-                ' with strCompleted "0" gives 0 = 0, so the test passes.
-                If Val(strQty) > 0 And (chkAllPending.Checked = True Or boolPending Or intTempcompleted = Val(strCompleted) Or intTempCancelled = Val(strCancelled) Or intTempExpired = Val(strExpired) Or intTempRejected = Val(strRejected)) Then
+                ' New rows need a positive quantity and one passing filter test. A status test
+                ' passes only when its box is checked and the incoming flag is 1.
+                If Val(strQty) > 0 And (chkAllPending.Checked = True Or boolPending Or (intTempcompleted = 1 And Val(strCompleted) = 1) Or (intTempCancelled = 1 And Val(strCancelled) = 1) Or (intTempExpired = 1 And Val(strExpired) = 1) Or (intTempRejected = 1 And Val(strRejected) = 1)) Then
 
 
                     UltraDataSource1.Rows.Add()
