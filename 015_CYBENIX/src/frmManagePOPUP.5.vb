@@ -76,10 +76,10 @@ Partial Public Class frmManagePOPUP
                 ' -1 and the first row access below throws into the outer Catch, so the grid is
                 ' left unchanged.
                 If Val(strQty) > 0 And (chkAllPending.Checked = True Or nOpen = True Or
-                   chkdCmpleted = Val(strCompleted) Or
-                   chkdCancelled = Val(strCancelled) Or
-                   chkdExpired = Val(strExpired) Or
-                   chkdRejected = Val(strRejected)) Then
+                   (chkdCmpleted = 1 And Val(strCompleted) = 1) Or
+                   (chkdCancelled = 1 And Val(strCancelled) = 1) Or
+                   (chkdExpired = 1 And Val(strExpired) = 1) Or
+                   (chkdRejected = 1 And Val(strRejected) = 1)) Then
                     UltraDataSource1.Rows.Add()
                     LOrd = True
                     ' Relies on the row just added to the data source appearing as the last grid
