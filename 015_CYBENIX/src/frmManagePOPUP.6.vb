@@ -38,7 +38,7 @@ Partial Public Class frmManagePOPUP
                 ' Clearing the selection first means the toggle below always selects the clicked
                 ' row. Every later Selected.Rows(0) read then refers to that row.
                 Me.iGrid1.Selected.Rows.Clear()
-                Me.iGrid1.ActiveRow.Activated = False
+                If Me.iGrid1.ActiveRow IsNot Nothing Then Me.iGrid1.ActiveRow.Activated = False
                 Dim pointer = New Point(e.X, e.Y)
                 Dim element = CType(sender, Infragistics.Win.UltraWinGrid.UltraGrid).DisplayLayout.UIElement.ElementFromPoint(pointer)
                 Dim cell As UltraGridCell = element.GetContext(GetType(UltraGridCell))
@@ -128,10 +128,10 @@ Partial Public Class frmManagePOPUP
                             Me.ModifyOrderToolStripMenuItem.Text = ModifyOrderStr
                             Me.ModifyOrderToolStripMenuItem.Enabled = ModifyIsEnabled
                             Me.OrderHToolStripMenuItem.Enabled = True
-                            Me.CancelOrderToolStripMenuItem.Enabled = True
+                            Me.CancelOrderToolStripMenuItem.Enabled = Master.AllowCancel And CancelOrderIsEnalbed
                             Me.Mnususpend.Enabled = Me.IsSuspendedEnable
                             If OrderStatus = "Suspended" Then
-                                Me.CancelOrderToolStripMenuItem.Enabled = True
+                                Me.CancelOrderToolStripMenuItem.Enabled = Master.AllowCancel And CancelOrderIsEnalbed
                                 ' Mnususpend_Click picks resume or suspend by this caption. Any
                                 ' change to the text must also be made there.
                                 Me.Mnususpend.Text = "Resume"
@@ -175,10 +175,10 @@ Partial Public Class frmManagePOPUP
                             Me.ModifyOrderToolStripMenuItem.Text = ModifyOrderStr
                             Me.ModifyOrderToolStripMenuItem.Enabled = ModifyIsEnabled
                             Me.OrderHToolStripMenuItem.Enabled = True
-                            Me.CancelOrderToolStripMenuItem.Enabled = True
+                            Me.CancelOrderToolStripMenuItem.Enabled = Master.AllowCancel And CancelOrderIsEnalbed
                             Me.Mnususpend.Enabled = Me.IsSuspendedEnable
                             If OrderStatus = "موقوف" Then
-                                Me.CancelOrderToolStripMenuItem.Enabled = True
+                                Me.CancelOrderToolStripMenuItem.Enabled = Master.AllowCancel And CancelOrderIsEnalbed
                                 ' Must stay identical to the Arabic resume caption tested in
                                 ' Mnususpend_Click.
                                 Me.Mnususpend.Text = "متابعة التنفيذ"
@@ -259,9 +259,10 @@ Partial Public Class frmManagePOPUP
                         result = Master.GetSKPage(U_DB, False, "", 0, "", "", "", 10000, False, False)
 
                     Catch ex As Exception
+                        result = ex.Message
                     End Try
-                    ' If the request throws, result keeps its default Nothing and an empty message
-                    ' box is shown.
+                    ' If the request throws, the exception message is shown in place of the server
+                    ' reply.
                     MsgBox(result, vbInformation, "CybenixTrader")
 
             End Select
@@ -282,8 +283,9 @@ Partial Public Class frmManagePOPUP
                         result = Master.GetSKPage(U_DB, False, "", 0, "", "", "", 10000, False, False)
 
                     Catch ex As Exception
+                        result = ex.Message
                     End Try
-                    ' Same as the English branch: an empty box appears when the request throws.
+                    ' Same as the English branch: the exception message appears when the request throws.
                     MsgBox(result, vbInformation, "CybenixTrader")
 
             End Select
