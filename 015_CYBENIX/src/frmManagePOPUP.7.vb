@@ -40,7 +40,11 @@ Partial Public Class frmManagePOPUP
                 Else
                     NeedSpSymbol = True
                     MSymbol = cbSymbols.Text
-                    LBLMKT.Text = cbSymbols.SelectedRow.GetCellValue("MarketName").ToString
+                    If cbSymbols.SelectedRow IsNot Nothing Then
+                        LBLMKT.Text = cbSymbols.SelectedRow.GetCellValue("MarketName").ToString
+                    Else
+                        LBLMKT.Text = ""
+                    End If
                 End If
                 doFilter()
             End If
@@ -68,7 +72,11 @@ Partial Public Class frmManagePOPUP
         Else
             NeedSpSymbol = True
             MSymbol = cbSymbols.Text
-            LBLMKT.Text = cbSymbols.SelectedRow.GetCellValue("MarketName").ToString
+            If cbSymbols.SelectedRow IsNot Nothing Then
+                LBLMKT.Text = cbSymbols.SelectedRow.GetCellValue("MarketName").ToString
+            Else
+                LBLMKT.Text = ""
+            End If
         End If
         doFilter()
     End Sub
