@@ -158,6 +158,11 @@ Public Class frmManageTriggers
                               End Sub,
                               Nothing, 500, System.Threading.Timeout.Infinite)
 
+        ' MktCol and ColFilter drive the symbol-dropdown market filter. They must be set before
+        ' FilterCbSymbolsWithMarket runs, because it uses them without a check.
+        MktCol = Me.cbSymbols.DisplayLayout.Bands(0).Columns("Market")
+        ColFilter = MktCol.Band.ColumnFilters(MktCol)
+
         Try
             combMarket.DataSource = Master.MyMarketsForManageOrder
             combMarket.DisplayMember = "MarketSymbol"
@@ -171,10 +176,6 @@ Public Class frmManageTriggers
         For Each ctrl As Control In Panel1.Controls
             ctrl.Enabled = True
         Next
-        ' MktCol and ColFilter drive the symbol-dropdown market filter. They must be set before
-        ' FilterCbSymbolsWithMarket runs, because it uses them without a check.
-        MktCol = Me.cbSymbols.DisplayLayout.Bands(0).Columns("Market")
-        ColFilter = MktCol.Band.ColumnFilters(MktCol)
 
         igridTriggersManage.DisplayLayout.Bands(0).ColumnFilters.ClearAllFilters()
 
@@ -221,6 +222,7 @@ Public Class frmManageTriggers
         ' never leaves later polls skipped.
         IsBusyGettingTriggers = True
         Dim TriggersString As String = String.Empty
+        Dim NeedsBind As Boolean = False
 
         ' Tstamp starts at "0". Each poll sends back the stamp taken from the previous response's
         ' header.
@@ -259,6 +261,7 @@ Public Class frmManageTriggers
                 ' poll.
                 If GetTriggersFirstCall Then
                     GetTriggersFirstCall = False
+                    NeedsBind = True
                     'first time populate all triggers in binding list
                     For o As Integer = 1 To LOrders.Length - 1
                         Dim x As New Triggers
@@ -511,11 +514,14 @@ Public Class frmManageTriggers
                             End Select
                             x.TriggerDetails = x.Condition + d + x.OpAmount
 
-                            SyncLock TriggersList
-                                TriggersList.Add(x)
-                            End SyncLock
+                            OnGridThread(Sub()
+                                             SyncLock TriggersList
+                                                 TriggersList.Add(x)
+                                             End SyncLock
+                                         End Sub)
                             ExistingTriggersSerials.Add(arrayO(1).Trim)
                         Else
+                            OnGridThread(Sub()
                             SyncLock TriggersList
                                 ' Linear search for each response line. PopulateData takes the
                                 ' same lock while it binds.
@@ -567,16 +573,19 @@ Public Class frmManageTriggers
 
                                 End If
                             End SyncLock
+                                         End Sub)
                         End If
                     Next
+                    OnGridThread(Sub()
                     SyncLock TriggersList
                         For Each serial As String In ToRemoveTrigIDs
                             TriggersList.Remove((From r As Triggers In TriggersList Where r.SerialNumber.Trim = serial).First)
                         Next
                     End SyncLock
+                                 End Sub)
 
                     Try
-                        igridTriggersManage.Refresh()
+                        OnGridThread(AddressOf igridTriggersManage.Refresh)
                     Catch ex As Exception
                         Master.Logger("GetTriggersData()  1 ", Now, ex.ToString)
                     End Try
@@ -587,6 +596,10 @@ Public Class frmManageTriggers
 
         Catch ex As Exception
             Master.Logger("GetTriggersData() 2 ", Now, ex.ToString)
+            If NeedsBind Then
+                StartUpdate()
+                PopulateData()
+            End If
         Finally
             ' Runs on every exit, including the early Exit Sub when no response arrived.
             DoCountGrid()
@@ -616,6 +629,14 @@ Public Class frmManageTriggers
         Catch ex As Exception
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Runs a change of the bound TriggersList (or a grid call) on the grid's thread, so the list's
+    ''' change events reach the grid there.
+    ''' </summary>
+    Private Sub OnGridThread(a As Action)
+        If igridTriggersManage.InvokeRequired Then igridTriggersManage.Invoke(a) Else a()
     End Sub
 
     Private Sub StartUpdate()
@@ -818,6 +839,7 @@ Public Class frmManageTriggers
         ' callback already running still reaches the guarded Change call.
         FiveSecondTimer.Change(Timeout.Infinite, Timeout.Infinite)
         FiveSecondTimer.Dispose()
+        RemoveHandler Master.ReflictTemplateToTabs, AddressOf ReflictTemplateView
     End Sub
 
     Private Sub ShowHideColumnsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ShowHideColumnsToolStripMenuItem.Click
@@ -1023,6 +1045,7 @@ Public Class frmManageTriggers
             ' This runs on every exit, including "nothing selected" and a "No" answer, so all
             ' check boxes are cleared after any attempt.
             igridTriggersManage.DisplayLayout.Bands(0).Columns("Chk").SetHeaderCheckedState(igridTriggersManage.Rows, False)
+            Master.BroadCastFrontRequiest()
         End Try
 
     End Sub
@@ -1533,9 +1556,9 @@ Public Class frmManageTriggers
                 .ColumnFilters("Market").FilterConditions.Clear()
                 ColFilter.ClearFilterConditions()
 
-                ' The condition uses the selected list item's MarketSymbol, so it needs an item to
-                ' be selected. The callers' Try blocks absorb the error when none is.
-                ColFilter.FilterConditions.Add(CType(6, FilterComparisionOperator), combMarket.SelectedItem.MarketSymbol.ToString)
+                ' The condition uses the selected list item's MarketSymbol, or the typed text when
+                ' no item is selected.
+                ColFilter.FilterConditions.Add(CType(6, FilterComparisionOperator), If(combMarket.SelectedItem Is Nothing, combMarket.Text, combMarket.SelectedItem.MarketSymbol.ToString))
 
             End With
         End If
