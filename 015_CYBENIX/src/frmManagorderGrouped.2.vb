@@ -28,7 +28,7 @@ Partial Public Class frmManagorderGrouped
                 ' Option Compare Text makes this comparison case-insensitive. An exception ends
                 ' the loop and leaves the remaining rows as they are.
                 If IgroupMaster.iGridgrouped.Rows(i).Cells(17).Value = "Completed" Then
-                    IgroupMaster.iGridgrouped.Rows(i).Cells(0).Hidden = True
+                    IgroupMaster.iGridgrouped.Rows(i).Hidden = True
 
                 End If
 
@@ -43,7 +43,7 @@ Partial Public Class frmManagorderGrouped
         ' window is re-docked.
         Master.objMasterAPIConnection.HandlerAddedToManageOrder = False
         Try
-            Call SaveLayOut()
+            If Me.IsMdiChild Then Call SaveLayOut()
 
 
         Catch : End Try
