@@ -106,7 +106,7 @@ Partial Public Class frmManagorderGrouped
       Next
 
     Catch ex As Exception
-
+      Exit Sub
 
     End Try
     ' No selected rows means no modify window.
@@ -204,14 +204,13 @@ Partial Public Class frmManagorderGrouped
 
     Catch ex As Exception
       Logger(Name, Now(), ex.ToString)
-
+      Exit Sub
     End Try
 
 
 
-    Try
-
-      For ic = 0 To Me.IgroupMaster.iGridgrouped.Rows.Count - 1
+    For ic = 0 To Me.IgroupMaster.iGridgrouped.Rows.Count - 1
+      Try
         If (Me.IgroupMaster.iGridgrouped.Rows(ic).Cells(0).Style = CType(27, ColumnStyle)) Then Continue For
 
         ' The check cell value is compared as text, so it has to read "TRUE" in any case.
@@ -222,11 +221,10 @@ Partial Public Class frmManagorderGrouped
           LiOrders = Me.IgroupMaster.iGridgrouped.Rows(ic).Cells("orderId").Value.ToString + "," + LiOrders
 
         End If
-
-      Next
-
-    Catch exc As Exception
-    End Try
+      Catch exc As Exception
+        ' A row whose check or order id cell cannot be read is left out; the other rows are kept.
+      End Try
+    Next
     Dim frm As New frmDeletePendingOrders
     frm.Orders = LiOrders
     frm.Show()
@@ -252,6 +250,7 @@ Partial Public Class frmManagorderGrouped
 
     End Try
     ' The last character is the trailing comma, so "7,5," becomes "7,5" in the query string.
+    If String.IsNullOrEmpty(myorders) Then Exit Sub
     Dim url As String = ServerPath & "/brokers/order_history_pdf.php?orderId=" & myorders.Remove(myorders.Length - 1, 1)
     Dim frm As New FrmOutofMDI
     frm.StartPosition = FormStartPosition.CenterScreen
@@ -410,6 +409,7 @@ Partial Public Class frmManagorderGrouped
     ' resumed at the end on every path.
     cbSymbols.SuspendLayout()
     cbSymbols.SuspendRowSynchronization()
+    Try
     ' Empty market text is normalized to "All Markets" and handled like it, clearing the market
     ' filter.
     If combMarket.Text.Length = 0 Then
@@ -429,8 +429,8 @@ Partial Public Class frmManagorderGrouped
       ColFilter.ClearFilterConditions()
 
     Else
-      ' The market text is upper-cased, but the filter value comes from the selected item's
-      ' MarketSymbol, not from the typed text.
+      ' The market text is upper-cased; the filter value comes from the selected item's
+      ' MarketSymbol, or from the typed text when no item is selected.
       combMarket.Text = combMarket.Text.ToUpper
       NeedSPMkt = True
       ' APPLY NEW FILTER
@@ -439,13 +439,15 @@ Partial Public Class frmManagorderGrouped
         .Override.RowFilterMode = RowFilterMode.AllRowsInBand
         .ColumnFilters("Market").FilterConditions.Clear()
         ColFilter.ClearFilterConditions()
-        ColFilter.FilterConditions.Add(FilterComparisionOperator.Like, combMarket.SelectedItem.MarketSymbol)
+        ColFilter.FilterConditions.Add(FilterComparisionOperator.Like, If(combMarket.SelectedItem Is Nothing, combMarket.Text, combMarket.SelectedItem.MarketSymbol))
       End With
 
     End If
 
-    cbSymbols.ResumeRowSynchronization()
-    cbSymbols.ResumeLayout()
+    Finally
+      cbSymbols.ResumeRowSynchronization()
+      cbSymbols.ResumeLayout()
+    End Try
   End Sub
 
   Private Sub combMarket_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combMarket.Leave
