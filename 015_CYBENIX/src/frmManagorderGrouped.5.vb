@@ -406,7 +406,7 @@ Partial Public Class frmManagorderGrouped
             Else
                 NeedPlacBy = True
                 NeedPlacedByBroker = False
-                MPlaceBy = combPlacedBy.SelectedValue.ToString()
+                MPlaceBy = Convert.ToString(combPlacedBy.SelectedValue)
             End If
 
         Catch ex As Exception
