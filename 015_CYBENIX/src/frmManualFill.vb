@@ -417,8 +417,8 @@ Public Class frmManualFill
 
                 ' The reply is split on every colon and the third piece is shown with quotes and
                 ' braces removed. For {"a":"b","c":"Done"} that piece is "Done"}, shown as Done. A
-                ' reply with fewer than two colons throws here, and the inner Catch only
-                ' re-enables the button.
+                ' reply with fewer than two colons throws here, and the inner Catch reports it
+                ' and re-enables the button.
                 MessageBox.Show(Me, myvalues(2).Replace("""", "").Replace("}", ""), "CybenixTrader")
                 ' This is a case-sensitive substring test, because CompareMethod.Binary overrides
                 ' Option Compare Text. On success the form stays open and the market order ID is
@@ -429,11 +429,15 @@ Public Class frmManualFill
                 End If
 
             Catch ex As Exception
+                Master.Logger(Me.Name, Now, ex.ToString)
+                MessageBox.Show(Me, "The fill could not be confirmed: " & ex.Message, "Submit", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 btnSubmit.Enabled = True
             End Try
             btnSubmit.Enabled = True
         Catch ex As Exception
-
+            Master.Logger(Me.Name, Now, ex.ToString)
+            MessageBox.Show(Me, ex.Message, "Submit", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            btnSubmit.Enabled = True
         End Try
     End Sub
 
@@ -557,12 +561,16 @@ Public Class frmManualFill
                 End If
 
             Catch ex As Exception
+                Master.Logger(Me.Name, Now, ex.ToString)
+                MessageBox.Show(Me, "The fill could not be confirmed: " & ex.Message, "Submit", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 btnSubmit.Enabled = True
             End Try
             btnSubmit.Enabled = True
 
         Catch ex As Exception
-
+            Master.Logger(Me.Name, Now, ex.ToString)
+            MessageBox.Show(Me, ex.Message, "Submit", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            btnSubmit.Enabled = True
         End Try
     End Sub
 End Class
