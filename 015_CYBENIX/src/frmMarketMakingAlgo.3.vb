@@ -186,7 +186,7 @@ Partial Public Class frmMarketMakingAlgo
                         ExceedsMaxLong = False
                     End If
                 Else
-                    msg &= Environment.NewLine & Environment.NewLine & " You can not proceed because you've already exceeded the allowed to hold in position of " & FormatSmartly2(myNewShortallowance.ToString, BalancePriceDecimal)
+                    msg &= Environment.NewLine & Environment.NewLine & " You can not proceed because you've already exceeded the allowed to hold in position of " & FormatSmartly2(myRealLongSpace.ToString, BalancePriceDecimal)
                     ExceedsMaxLong = True
                 End If
             Else
@@ -215,7 +215,7 @@ Partial Public Class frmMarketMakingAlgo
                         ExceedsMaxLong = False
                     End If
                 Else
-                    msg &= Environment.NewLine & Environment.NewLine & " You can not proceed because you've already exceeded the allowed to add to your position of " & FormatSmartly2(myNewShortallowance.ToString, BalancePriceDecimal)
+                    msg &= Environment.NewLine & Environment.NewLine & " You can not proceed because you've already exceeded the allowed to add to your position of " & FormatSmartly2(myRealLongSpace.ToString, BalancePriceDecimal)
                     ExceedsMaxLong = True
                 End If
             End If
@@ -356,6 +356,8 @@ Partial Public Class frmMarketMakingAlgo
 
             ' The count is checked before each removal, so trimming stops once a side is down to
             ' NoOfPairs.
+            BidToRemove.Reverse()
+            AskToRemove.Reverse()
             For Each rmv In BidToRemove
                 If BidSide.Count > NoOfPairs Then
                     BidSide.RemoveAt(rmv)
