@@ -310,7 +310,7 @@ Partial Public Class frmMarketMakingAlgo
                 Return False
             ElseIf row.Cells(25).Value Is Nothing Then
                 Return False
-            ElseIf row.Cells(17).Value.ToString.Contains("Completed") Or row.Cells(17).Value.ToString.Contains("منجز") Or row.Cells(17).Value.ToString.Contains("Active") And row.Cells(25).Value.ToString.Contains("PF") Or row.Cells(25).Value.ToString.Contains("PF") Then
+            ElseIf row.Cells(17).Value.ToString.Contains("Completed") Or row.Cells(17).Value.ToString.Contains("منجز") Or ((row.Cells(17).Value.ToString.Contains("Active") Or row.Cells(17).Value.ToString.Contains("فعّال")) And row.Cells(25).Value.ToString.Contains("PF")) Then
                 Return True
             Else
                 Return False
