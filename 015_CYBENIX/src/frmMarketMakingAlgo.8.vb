@@ -5,7 +5,7 @@ Partial Public Class frmMarketMakingAlgo
 
     ''' <summary>
     ''' Validates the ticket, asks for confirmation, then sends all five bid and five ask levels as
-    ''' one request. Any exception ends the handler with no message and nothing sent. The Finally
+    ''' one request. Any exception ends the handler with its message shown and nothing sent. The Finally
     ''' block re-enables the button on every path, including each early Exit Sub.
     ''' </summary>
     Private Async Sub BtnSubmit_Click(sender As Object, e As EventArgs) Handles BtnSubmit.Click
@@ -51,8 +51,8 @@ Partial Public Class frmMarketMakingAlgo
                 Dim G As Infragistics.Win.UltraWinGrid.UltraGridRow = Gd.Rows(0)
                 ' The action code defaults to "0", meaning the level is sent but not acted on.
                 B = "0"
-                lst.Add("data[1][1][BidPrice]", IIf(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
-                lst.Add("data[1][1][BidVolume]", IIf(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
+                lst.Add("data[1][1][BidPrice]", If(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
+                lst.Add("data[1][1][BidVolume]", If(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
 
                 ' A level counts as a live order only when OrderID reads above zero and Status is
                 ' non-empty. VB's And does not short-circuit, so Status is read even when OrderID
@@ -90,7 +90,7 @@ Partial Public Class frmMarketMakingAlgo
                     ' With no live order, the row becomes a new order only when both Price and
                     ' Volume read above zero. A zero, blank or unparsable value on either side
                     ' gives action "0".
-                    If Val(NoCommas(G.Cells("Price").Value.ToString)) > 0 And Val(NoCommas(G.Cells("Volume").Value.ToString)) > 0 Then
+                    If Val(NoCommas(Convert.ToString(G.Cells("Price").Value))) > 0 And Val(NoCommas(Convert.ToString(G.Cells("Volume").Value))) > 0 Then
                         ' Action "1" means a new order. Its price and volume come from BidPrice
                         ' and BidVolume, which were already added above.
                         B = "1"
@@ -124,8 +124,8 @@ Partial Public Class frmMarketMakingAlgo
             If Gd.Rows.Count - 1 >= 1 Then
                 Dim G As Infragistics.Win.UltraWinGrid.UltraGridRow = Gd.Rows(1)
                 B = "0"
-                lst.Add("data[2][1][BidPrice]", IIf(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
-                lst.Add("data[2][1][BidVolume]", IIf(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
+                lst.Add("data[2][1][BidPrice]", If(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
+                lst.Add("data[2][1][BidVolume]", If(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
 
                 If Val(G.Cells("OrderID").Value) > 0 And G.Cells("Status").Value.ToString.Length > 0 Then
                     If G.Cells("Cancel").Value Then
@@ -147,7 +147,7 @@ Partial Public Class frmMarketMakingAlgo
                         lst.Add("data[2][1][NewBidVolume]", "0")
                     End If
                 Else
-                    If Val(NoCommas(G.Cells("Price").Value.ToString)) > 0 And Val(NoCommas(G.Cells("Volume").Value.ToString)) > 0 Then
+                    If Val(NoCommas(Convert.ToString(G.Cells("Price").Value))) > 0 And Val(NoCommas(Convert.ToString(G.Cells("Volume").Value))) > 0 Then
                         B = "1"
                         lst.Add("data[2][1][BidOrderID]", "0")
                     Else
@@ -173,8 +173,8 @@ Partial Public Class frmMarketMakingAlgo
             If Gd.Rows.Count - 1 >= 2 Then
                 Dim G As Infragistics.Win.UltraWinGrid.UltraGridRow = Gd.Rows(2)
                 B = "0"
-                lst.Add("data[3][1][BidPrice]", IIf(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
-                lst.Add("data[3][1][BidVolume]", IIf(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
+                lst.Add("data[3][1][BidPrice]", If(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
+                lst.Add("data[3][1][BidVolume]", If(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
 
                 If Val(G.Cells("OrderID").Value) > 0 And G.Cells("Status").Value.ToString.Length > 0 Then
                     If G.Cells("Cancel").Value Then
@@ -196,7 +196,7 @@ Partial Public Class frmMarketMakingAlgo
                         lst.Add("data[3][1][NewBidVolume]", "0")
                     End If
                 Else
-                    If Val(NoCommas(G.Cells("Price").Value.ToString)) > 0 And Val(NoCommas(G.Cells("Volume").Value.ToString)) > 0 Then
+                    If Val(NoCommas(Convert.ToString(G.Cells("Price").Value))) > 0 And Val(NoCommas(Convert.ToString(G.Cells("Volume").Value))) > 0 Then
                         B = "1"
                         lst.Add("data[3][1][BidOrderID]", "0")
                     Else
@@ -223,8 +223,8 @@ Partial Public Class frmMarketMakingAlgo
             If Gd.Rows.Count - 1 >= 3 Then
                 Dim G As Infragistics.Win.UltraWinGrid.UltraGridRow = Gd.Rows(3)
                 B = "0"
-                lst.Add("data[4][1][BidPrice]", IIf(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
-                lst.Add("data[4][1][BidVolume]", IIf(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
+                lst.Add("data[4][1][BidPrice]", If(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
+                lst.Add("data[4][1][BidVolume]", If(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
 
                 If Val(G.Cells("OrderID").Value) > 0 And G.Cells("Status").Value.ToString.Length > 0 Then
                     If G.Cells("Cancel").Value Then
@@ -246,7 +246,7 @@ Partial Public Class frmMarketMakingAlgo
                         lst.Add("data[4][1][NewBidVolume]", "0")
                     End If
                 Else
-                    If Val(NoCommas(G.Cells("Price").Value.ToString)) > 0 And Val(NoCommas(G.Cells("Volume").Value.ToString)) > 0 Then
+                    If Val(NoCommas(Convert.ToString(G.Cells("Price").Value))) > 0 And Val(NoCommas(Convert.ToString(G.Cells("Volume").Value))) > 0 Then
                         B = "1"
                         lst.Add("data[4][1][BidOrderID]", "0")
                     Else
@@ -273,8 +273,8 @@ Partial Public Class frmMarketMakingAlgo
             If Gd.Rows.Count - 1 >= 4 Then
                 Dim G As Infragistics.Win.UltraWinGrid.UltraGridRow = Gd.Rows(4)
                 B = "0"
-                lst.Add("data[5][1][BidPrice]", IIf(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
-                lst.Add("data[5][1][BidVolume]", IIf(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
+                lst.Add("data[5][1][BidPrice]", If(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
+                lst.Add("data[5][1][BidVolume]", If(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
 
                 If Val(G.Cells("OrderID").Value) > 0 And G.Cells("Status").Value.ToString.Length > 0 Then
                     If G.Cells("Cancel").Value Then
@@ -296,7 +296,7 @@ Partial Public Class frmMarketMakingAlgo
                         lst.Add("data[5][1][NewBidVolume]", "0")
                     End If
                 Else
-                    If Val(NoCommas(G.Cells("Price").Value.ToString)) > 0 And Val(NoCommas(G.Cells("Volume").Value.ToString)) > 0 Then
+                    If Val(NoCommas(Convert.ToString(G.Cells("Price").Value))) > 0 And Val(NoCommas(Convert.ToString(G.Cells("Volume").Value))) > 0 Then
                         B = "1"
                         lst.Add("data[5][1][BidOrderID]", "0")
                     Else
@@ -328,8 +328,8 @@ Partial Public Class frmMarketMakingAlgo
             If Gd.Rows.Count - 1 >= 0 Then
                 Dim G As Infragistics.Win.UltraWinGrid.UltraGridRow = Gd.Rows(0)
                 A = "0"
-                lst.Add("data[1][2][AskPrice]", IIf(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
-                lst.Add("data[1][2][AskVolume]", IIf(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
+                lst.Add("data[1][2][AskPrice]", If(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
+                lst.Add("data[1][2][AskVolume]", If(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
 
                 If Val(G.Cells("OrderID").Value) > 0 And G.Cells("Status").Value.ToString.Length > 0 Then
                     If G.Cells("Cancel").Value Then
@@ -351,7 +351,7 @@ Partial Public Class frmMarketMakingAlgo
                         lst.Add("data[1][2][NewAskVolume]", "0")
                     End If
                 Else
-                    If Val(NoCommas(G.Cells("Price").Value.ToString)) > 0 And Val(NoCommas(G.Cells("Volume").Value.ToString)) > 0 Then
+                    If Val(NoCommas(Convert.ToString(G.Cells("Price").Value))) > 0 And Val(NoCommas(Convert.ToString(G.Cells("Volume").Value))) > 0 Then
                         A = "1"
                         lst.Add("data[1][2][AskOrderID]", "0")
                     Else
@@ -378,8 +378,8 @@ Partial Public Class frmMarketMakingAlgo
             If Gd.Rows.Count - 1 >= 1 Then
                 Dim G As Infragistics.Win.UltraWinGrid.UltraGridRow = Gd.Rows(1)
                 A = "0"
-                lst.Add("data[2][2][AskPrice]", IIf(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
-                lst.Add("data[2][2][AskVolume]", IIf(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
+                lst.Add("data[2][2][AskPrice]", If(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
+                lst.Add("data[2][2][AskVolume]", If(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
 
                 If Val(G.Cells("OrderID").Value) > 0 And G.Cells("Status").Value.ToString.Length > 0 Then
                     If G.Cells("Cancel").Value Then
@@ -401,7 +401,7 @@ Partial Public Class frmMarketMakingAlgo
                         lst.Add("data[2][2][NewAskVolume]", "0")
                     End If
                 Else
-                    If Val(NoCommas(G.Cells("Price").Value.ToString)) > 0 And Val(NoCommas(G.Cells("Volume").Value.ToString)) > 0 Then
+                    If Val(NoCommas(Convert.ToString(G.Cells("Price").Value))) > 0 And Val(NoCommas(Convert.ToString(G.Cells("Volume").Value))) > 0 Then
                         A = "1"
                         lst.Add("data[2][2][AskOrderID]", "0")
                     Else
@@ -427,8 +427,8 @@ Partial Public Class frmMarketMakingAlgo
             If Gd.Rows.Count - 1 >= 2 Then
                 Dim G As Infragistics.Win.UltraWinGrid.UltraGridRow = Gd.Rows(2)
                 A = "0"
-                lst.Add("data[3][2][AskPrice]", IIf(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
-                lst.Add("data[3][2][AskVolume]", IIf(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
+                lst.Add("data[3][2][AskPrice]", If(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
+                lst.Add("data[3][2][AskVolume]", If(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
 
                 If Val(G.Cells("OrderID").Value) > 0 And G.Cells("Status").Value.ToString.Length > 0 Then
                     If G.Cells("Cancel").Value Then
@@ -450,7 +450,7 @@ Partial Public Class frmMarketMakingAlgo
                         lst.Add("data[3][2][NewAskVolume]", "0")
                     End If
                 Else
-                    If Val(NoCommas(G.Cells("Price").Value.ToString)) > 0 And Val(NoCommas(G.Cells("Volume").Value.ToString)) > 0 Then
+                    If Val(NoCommas(Convert.ToString(G.Cells("Price").Value))) > 0 And Val(NoCommas(Convert.ToString(G.Cells("Volume").Value))) > 0 Then
                         A = "1"
                         lst.Add("data[3][2][AskOrderID]", "0")
                     Else
@@ -476,8 +476,8 @@ Partial Public Class frmMarketMakingAlgo
             If Gd.Rows.Count - 1 >= 3 Then
                 Dim G As Infragistics.Win.UltraWinGrid.UltraGridRow = Gd.Rows(3)
                 A = "0"
-                lst.Add("data[4][2][AskPrice]", IIf(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
-                lst.Add("data[4][2][AskVolume]", IIf(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
+                lst.Add("data[4][2][AskPrice]", If(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
+                lst.Add("data[4][2][AskVolume]", If(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
 
                 If Val(G.Cells("OrderID").Value) > 0 And G.Cells("Status").Value.ToString.Length > 0 Then
                     If G.Cells("Cancel").Value Then
@@ -499,7 +499,7 @@ Partial Public Class frmMarketMakingAlgo
                         lst.Add("data[4][2][NewAskVolume]", "0")
                     End If
                 Else
-                    If Val(NoCommas(G.Cells("Price").Value.ToString)) > 0 And Val(NoCommas(G.Cells("Volume").Value.ToString)) > 0 Then
+                    If Val(NoCommas(Convert.ToString(G.Cells("Price").Value))) > 0 And Val(NoCommas(Convert.ToString(G.Cells("Volume").Value))) > 0 Then
                         A = "1"
                         lst.Add("data[4][2][AskOrderID]", "0")
                     Else
@@ -526,8 +526,8 @@ Partial Public Class frmMarketMakingAlgo
             If Gd.Rows.Count - 1 >= 4 Then
                 Dim G As Infragistics.Win.UltraWinGrid.UltraGridRow = Gd.Rows(4)
                 A = "0"
-                lst.Add("data[5][2][AskPrice]", IIf(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
-                lst.Add("data[5][2][AskVolume]", IIf(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
+                lst.Add("data[5][2][AskPrice]", If(IsNothing(G.Cells("Price").Value), "0", NoCommas(G.Cells("Price").Value.ToString)))
+                lst.Add("data[5][2][AskVolume]", If(IsNothing(G.Cells("Volume").Value), "0", NoCommas(G.Cells("Volume").Value.ToString)))
 
                 If Val(G.Cells("OrderID").Value) > 0 And G.Cells("Status").Value.ToString.Length > 0 Then
                     If G.Cells("Cancel").Value Then
@@ -549,7 +549,7 @@ Partial Public Class frmMarketMakingAlgo
                         lst.Add("data[5][2][NewAskVolume]", "0")
                     End If
                 Else
-                    If Val(NoCommas(G.Cells("Price").Value.ToString)) > 0 And Val(NoCommas(G.Cells("Volume").Value.ToString)) > 0 Then
+                    If Val(NoCommas(Convert.ToString(G.Cells("Price").Value))) > 0 And Val(NoCommas(Convert.ToString(G.Cells("Volume").Value))) > 0 Then
                         A = "1"
                         lst.Add("data[5][2][AskOrderID]", "0")
                     Else
@@ -601,8 +601,9 @@ Partial Public Class frmMarketMakingAlgo
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error!", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            ' This runs after success, an early exit or a swallowed exception alike, so the button
+            ' This runs after success, an early exit or a caught exception alike, so the button
             ' always comes back.
             Me.BtnSubmit.Enabled = True
         End Try
