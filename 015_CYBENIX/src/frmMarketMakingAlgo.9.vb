@@ -85,6 +85,7 @@ Partial Public Class frmMarketMakingAlgo
                     ' This ends up holding the price of the last counted row; it is used only when
                     ' no row reaches the minimum value.
                     TopBidPriceNoMktVal = Val(NoCommas(iGridBid.Rows(Bidcounter).Cells("NewPrice").Value.ToString))
+                    TopBidRowIndexNoMktVal = Bidcounter
                     BidTotalVolume = BidTotalVolume + Val(NoCommas(iGridBid.Rows(Bidcounter).Cells("NewVolume").Value.ToString))
                     If Val(NoCommas(iGridBid.Rows(Bidcounter).Cells("OrderID").Value.ToString)) > 0 Then
                         BidTotalVolumeInMKT = BidTotalVolumeInMKT + Val(NoCommas(iGridBid.Rows(Bidcounter).Cells("NewVolume").Value.ToString))
@@ -130,6 +131,7 @@ Partial Public Class frmMarketMakingAlgo
                     AskSideTotalValueOfNewPriceNewVolume += Val(NoCommas(iGridAsk.Rows(AskCounter).Cells("NewPrice").Value.ToString)) * Val(NoCommas(iGridAsk.Rows(AskCounter).Cells("NewVolume").Value.ToString))
 
                     TopAskPriceNoMktVal = Val(NoCommas(iGridAsk.Rows(AskCounter).Cells("NewPrice").Value.ToString))
+                    TopAskRowIndexNoMktVal = AskCounter
 
                     AskTotalVolume = AskTotalVolume + Val(NoCommas(iGridAsk.Rows(AskCounter).Cells("NewVolume").Value.ToString))
                     OrdersCountOnAsk = OrdersCountOnAsk + 1
@@ -189,7 +191,7 @@ Partial Public Class frmMarketMakingAlgo
                 Dim RiskCheck As String
                 ' The server gets the quantity and weighted price both for what will be sent and
                 ' for what is pending cancellation, on each side.
-                Dim PathUrl As String = "/API/VerifyMarketMakingOrder.php?tickerId=" & myTickerID & "&BidToSendQty=" & CDbl(BidTotalVolumeInMKT) & "&BidToSendWAP=" & CDbl(BIDVWAPtoSend) & "&AskToSendQty=" & CDbl(AskTotalVolumeInMKT) & "&AskToSendWAP=" & CDbl(ASKVWAPtoSend) & "&PendingBIDCancelQty=" & CDbl(BidTotalVolumeToCancel) & "&PendingBIDCancelWAP=" & CDbl(BIDVWAPtoCancel) & "&PendingASKCancelQty=" & CDbl(AskTotalVolumeToCancel) & "&PendingASKCancelWAP=" & CDbl(ASKVWAPtoCancel)
+                Dim PathUrl As String = "/API/VerifyMarketMakingOrder.php?tickerId=" & myTickerID & "&BidToSendQty=" & CDbl(BidTotalVolumeInMKT).ToString(System.Globalization.CultureInfo.InvariantCulture) & "&BidToSendWAP=" & CDbl(BIDVWAPtoSend).ToString(System.Globalization.CultureInfo.InvariantCulture) & "&AskToSendQty=" & CDbl(AskTotalVolumeInMKT).ToString(System.Globalization.CultureInfo.InvariantCulture) & "&AskToSendWAP=" & CDbl(ASKVWAPtoSend).ToString(System.Globalization.CultureInfo.InvariantCulture) & "&PendingBIDCancelQty=" & CDbl(BidTotalVolumeToCancel).ToString(System.Globalization.CultureInfo.InvariantCulture) & "&PendingBIDCancelWAP=" & CDbl(BIDVWAPtoCancel).ToString(System.Globalization.CultureInfo.InvariantCulture) & "&PendingASKCancelQty=" & CDbl(AskTotalVolumeToCancel).ToString(System.Globalization.CultureInfo.InvariantCulture) & "&PendingASKCancelWAP=" & CDbl(ASKVWAPtoCancel).ToString(System.Globalization.CultureInfo.InvariantCulture)
 
                 RiskCheck = GetSKPage(ServerPath.ToString & PathUrl, False, "", 0, "", "", "", 10000, False, False)
 
@@ -220,10 +222,12 @@ Partial Public Class frmMarketMakingAlgo
             If TopBidPrice = 0 Then
                 TopBidPrice = TopBidPriceNoMktVal
                 TopBidRowIndex = TopBidRowIndexNoMktVal
+                IsTopBidNewPrice = TopBidRowIndex >= 0 AndAlso CBool(iGridBid.Rows(TopBidRowIndex).Cells("Cancel").Value)
             End If
             If TopAskPrice = 0 Then
                 TopAskPrice = TopAskPriceNoMktVal
                 TopAskRowIndex = TopAskRowIndexNoMktVal
+                IsTopAskNewPrice = TopAskRowIndex >= 0 AndAlso CBool(iGridAsk.Rows(TopAskRowIndex).Cells("Cancel").Value)
             End If
 
             ' The spread is a percentage of the midpoint; a bid of 99 and an ask of 101 give 2 /
@@ -240,22 +244,22 @@ Partial Public Class frmMarketMakingAlgo
 
             ' Only a strictly positive spread within the limit passes; a zero or crossed spread is
             ' warned about.
-            If CalculatedSpread <= MaxOrderSpread And CalculatedSpread > 0 Then
+            If CalculatedSpread <= MaxOrderSpread And CalculatedSpread > 0 And OrdersCountOnBid > 0 Then
                 txtOrderSpread.BackColor = Color.LightGreen
                 If IsTopAskNewPrice Then
                     iGridAsk.Rows(TopAskRowIndex).Cells("NewPrice").Appearance.BackColor = Color.LightGreen
-                Else
+                ElseIf iGridAsk.Rows.Count > 0 Then
                     iGridAsk.Rows(TopAskRowIndex).Cells("Price").Appearance.BackColor = Color.LightGreen
                 End If
 
                 If IsTopBidNewPrice Then
                     iGridBid.Rows(TopBidRowIndex).Cells("NewPrice").Appearance.BackColor = Color.LightGreen
-                Else
+                ElseIf iGridBid.Rows.Count > 0 Then
                     iGridBid.Rows(TopBidRowIndex).Cells("Price").Appearance.BackColor = Color.LightGreen
                 End If
 
 
-            ElseIf CalculatedSpread < 0 And (OrdersCountOnBid = 0 Or OrdersCountOnAsk = 0) Then
+            ElseIf Not Double.IsNaN(CalculatedSpread) And (OrdersCountOnBid = 0 Or OrdersCountOnAsk = 0) Then
                 txtOrderSpread.Text = ""
                 txtOrderSpread.BackColor = Color.White
             Else
@@ -263,13 +267,13 @@ Partial Public Class frmMarketMakingAlgo
 
                 If IsTopAskNewPrice Then
                     iGridAsk.Rows(TopAskRowIndex).Cells("NewPrice").Appearance.BackColor = Color.LightSalmon
-                Else
+                ElseIf iGridAsk.Rows.Count > 0 Then
                     iGridAsk.Rows(TopAskRowIndex).Cells("Price").Appearance.BackColor = Color.LightSalmon
                 End If
 
                 If IsTopBidNewPrice Then
                     iGridBid.Rows(TopBidRowIndex).Cells("NewPrice").Appearance.BackColor = Color.LightSalmon
-                Else
+                ElseIf iGridBid.Rows.Count > 0 Then
                     iGridBid.Rows(TopBidRowIndex).Cells("Price").Appearance.BackColor = Color.LightSalmon
                 End If
 
@@ -328,6 +332,7 @@ Partial Public Class frmMarketMakingAlgo
             End If
 
         Catch ex As Exception
+            MsgBox(ex.ToString)
         End Try
 
     End Sub
