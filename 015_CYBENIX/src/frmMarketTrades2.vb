@@ -49,7 +49,7 @@ Public Class frmMarketTrades2
     Public Sub ExtraWL(ByVal strSymbol As String, ByVal strSymbolAlias As String, ByVal strDesc As String, ByVal pClose As String, ByVal High As String, ByVal Low As String, ByVal Bid As String, ByVal BidVol As String, ByVal Offer As String, ByVal OfferVol As String, ByVal cPrice As String, ByVal Trades As String, ByVal Percent As String, ByVal mVolume As String, ByVal mValue As String, ByVal vChange As Double, ByVal TickerID As Integer, ByVal AvgPrice As String, ByVal mkt As String, ByVal shares As String, ByVal avgcost As String, ByVal max As String, ByVal min As String, ByVal l52 As String, ByVal h52 As String, ByVal open As String, ByVal DCH As String, ByVal DCL As String, ByVal IndicativeOpenPrice As String, ByVal IndicativeOpenVolume As String, ByVal IndicativeClosePrice As String, ByVal IndicativeCloseVolume As String)
         ' Binary comparison makes this case-sensitive, unlike the Option Compare Text default of
         ' this file; mymkt only needs to occur somewhere inside mkt.
-        If InStr(mkt, mymkt, CompareMethod.Binary) > 0 Then
+        If mymkt <> "" AndAlso InStr(mkt, mymkt, CompareMethod.Binary) > 0 Then
 
 
             Dim newrowdata As RowData
@@ -111,8 +111,8 @@ Public Class frmMarketTrades2
                     LastOverallQty = CType(HTbl(Trim(Rw.symbol)), Long)
 
                     Dim Rw2(5) As String
-                    ' Time is shifted by DiffTime minutes and shown on a 12-hour clock.
-                    Rw2(0) = Format(Now.AddMinutes(DiffTime), "hh:mm:ss")
+                    ' Time is shifted by DiffTime minutes and shown on a 24-hour clock.
+                    Rw2(0) = Format(Now.AddMinutes(DiffTime), "HH:mm:ss")
 
                     Rw2(1) = Rw.cPrice  'cPrice
                     Rw2(2) = Format(Val(StripCommas(Rw.mVolume)) - LastOverallQty, "#,###") 'mVolume
@@ -652,6 +652,7 @@ Public Class frmMarketTrades2
 
         ' Clearing HTbl makes the first update for each symbol of the new market a baseline again.
         HTbl.Clear()
+        PriceHashTable.Clear()
 
         Dim selectedMarket As String = hsh.Item(txtSymbol.Text)
         cmdSubmit.Enabled = False
