@@ -209,7 +209,7 @@ Public Class frmMassPlacingOrders
                         ' includes text such as "ABC". Val("12abc") is 12, so that row is kept.
                         Dim TMOD As New MassOrders
                         '1- Read Customer
-                        If colw(UserIDInd).ToString().Trim() = "" Or Val(colw(UserIDInd).ToString().Trim()) = 0 Then
+                        If UserIDInd <> -1 AndAlso (colw(UserIDInd).ToString().Trim() = "" Or Val(colw(UserIDInd).ToString().Trim()) = 0) Then
                             Continue For
                         Else
                             If UserIDInd <> -1 Then
@@ -225,11 +225,11 @@ Public Class frmMassPlacingOrders
                             If BuySellInd <> -1 Then
                                 If colw(BuySellInd).ToString().Trim().ToUpper() = "BUY" Or colw(BuySellInd).ToString().Trim().ToUpper() = "SELL" Then
                                 Else
-                                    ' MatRowIndex counts accepted rows, not file lines. Exit Sub
-                                    ' leaves the rows added so far in the grid and skips
-                                    ' FillMoreInfo for them.
+                                    ' MatRowIndex counts accepted rows, not file lines. Exit For
+                                    ' leaves the rows added so far in the grid, and FillMoreInfo
+                                    ' still looks them up.
                                     MsgBox("Wrong Value at row # " & MatRowIndex + 1 & " BuySell Column , Value: " & colw(BuySellInd).ToString().Trim().ToUpper())
-                                    Exit Sub
+                                    Exit For
                                 End If
                                 TMOD.Type = colw(BuySellInd).ToString().Trim().ToUpper()
                             End If
@@ -335,8 +335,7 @@ Public Class frmMassPlacingOrders
                 UltraGrid1.PerformAction(UltraGridAction.AutoSizeColumns)
             Catch ex As Exception
             End Try
-            ' This runs whenever the Try block completes, including after an error it caught. It
-            ' does not run after the Exit Sub above.
+            ' This runs whenever the Try block completes, including after an error it caught.
             FillMoreInfo()
         End If
     End Sub
@@ -426,7 +425,7 @@ Public Class frmMassPlacingOrders
                 For index = 1 To rows.Length - 1
                     Dim values() = rows(index).Split(","c)
                     If values.Length = 2 Then
-                        UserNames.Add(values(0), values(1))
+                        UserNames(values(0)) = values(1)
                     End If
                 Next
             End If
@@ -434,7 +433,7 @@ Public Class frmMassPlacingOrders
 
             tcs.SetResult(UserNames)
         Catch ex As Exception
-
+            tcs.SetException(ex)
         End Try
         Return tcs.Task
 
@@ -514,13 +513,14 @@ Public Class frmMassPlacingOrders
                 RaiseEvent UpdateResult(ValuesWithIndex.Value, OrderID, Msg)
                 tcs.SetResult(OrderID + "|" + Msg)
             End Sub)
+        PushTask.ContinueWith(Sub(t) tcs.TrySetException(t.Exception.InnerExceptions), TaskContinuationOptions.OnlyOnFaulted)
 
         Return tcs.Task
 
     End Function
 
     ''' <summary>
-    ''' Reads only the first worksheet. On any failure the function returns Nothing.
+    ''' Reads only the first worksheet. On any failure the error is passed to the caller.
     ''' </summary>
     Private Function ReadExcelFile(ByVal ExFileName As String) As System.Data.DataSet
         Try
@@ -538,6 +538,7 @@ Public Class frmMassPlacingOrders
             myds.Tables.Add(mydt)
             Return myds
         Catch ex As Exception
+            Throw
         End Try
     End Function
 
@@ -773,8 +774,11 @@ Public Class frmMassPlacingOrders
         Catch ex As Exception
 
         End Try
+        UltraGrid1.DisplayLayout.Bands(0).Columns(0).Hidden = False
         UltraGrid1.DisplayLayout.Bands(0).Columns("Status").CellAppearance.ForeColor = RowsBackColor
-        UltraGrid1.DisplayLayout.Bands(1).Columns("Status").CellAppearance.ForeColor = RowsBackColor
+        If UltraGrid1.DisplayLayout.Bands.Count > 1 Then
+            UltraGrid1.DisplayLayout.Bands(1).Columns("Status").CellAppearance.ForeColor = RowsBackColor
+        End If
     End Sub
     Private Sub UltraGrid1_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles UltraGrid1.InitializeLayout
         ' Extended selection lets Shift and Ctrl select several rows for the tick-by-Shift
@@ -816,7 +820,12 @@ Public Class frmMassPlacingOrders
             del = ","
         Next
 
-        Dim NewUserNames = Await GetUsernames(UserIDs)
+        Dim NewUserNames As New Dictionary(Of String, String)
+        Try
+            NewUserNames = Await GetUsernames(UserIDs)
+        Catch ex As Exception
+            MsgBox("Could not load the account names: " & ex.Message)
+        End Try
 
         UpdateUserNames(NewUserNames)
 
@@ -824,6 +833,7 @@ Public Class frmMassPlacingOrders
     End Sub
 
     Private Sub BtnSendToBasket_Click(sender As Object, e As EventArgs) Handles BtnSendToBasket.Click
+        Dim OrdersDispatched As Boolean = False
         Try
             If MessageBox.Show(Me, "Are you sure you want to start sending orders?", "Start Sending",
                                MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No _
@@ -961,16 +971,22 @@ Public Class frmMassPlacingOrders
 
                 Dim po As New ParallelOptions()
                 po.MaxDegreeOfParallelism = 2
-                Parallel.ForEach(values, po, Async Sub(currentValues As KeyValuePair(Of Dictionary(Of String, String), Integer), state As ParallelLoopState)
-                                                 SendMassOrders(currentValues)
+                OrdersDispatched = CountOFSelectedToPlace > 0
+                Task.Run(Sub()
+                             Parallel.ForEach(values, po, Sub(currentValues As KeyValuePair(Of Dictionary(Of String, String), Integer), state As ParallelLoopState)
+                                                              Try
+                                                                  SendMassOrders(currentValues).Wait()
+                                                              Catch ex As Exception
+                                                              End Try
 
-                                                 Await Task.Factory.StartNew(Sub()
-                                                                                 System.Threading.Thread.Sleep(500)
+                                                              Task.Factory.StartNew(Sub()
+                                                                                        System.Threading.Thread.Sleep(500)
 
-                                                                             End Sub)
+                                                                                    End Sub).Wait()
 
 
-                                             End Sub)
+                                                          End Sub)
+                         End Sub)
 
                 If CountRowsSelected = 0 Then
                     MessageBox.Show("Select at least one order to send.",
@@ -986,6 +1002,7 @@ Public Class frmMassPlacingOrders
             ' when the button is enabled again.
             IsSendingOrders = False
             BtnSendToBasket.Enabled = True
+            If Not OrdersDispatched Then HideWaiting()
         End Try
 
     End Sub
@@ -1015,7 +1032,7 @@ Public Class frmMassPlacingOrders
                     If UltraGrid1.Rows(RowsIndex).Cells("OrderID").Value Is Nothing Then
                         Continue For
                     End If
-                    If UltraGrid1.Rows(RowsIndex).Cells("OrderID").Value <> 0 Then
+                    If Val(UltraGrid1.Rows(RowsIndex).Cells("OrderID").Value.ToString()) <> 0 Then
                         customerSymbol = customerSymbol & delimt &
                                          UltraGrid1.Rows(RowsIndex).Cells("OrderID").Value.ToString()
                         delimt = ","
@@ -1024,7 +1041,7 @@ Public Class frmMassPlacingOrders
             Next
 
             ' A reply of "1|text" is shown as success and any other first field as an error. A
-            ' reply without '|' ends in the Catch and shows nothing.
+            ' reply without '|' ends in the Catch, which shows the error.
             Dim reponseData = Await Master.ReleaseBasketOrders(customerSymbol)
             Dim PostResult = reponseData.Split("|"c)
             If PostResult(0) = "1" Then
@@ -1033,6 +1050,7 @@ Public Class frmMassPlacingOrders
                 MBox.Show(PostResult(1), "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, "Release Orders From Basket", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
     End Sub
