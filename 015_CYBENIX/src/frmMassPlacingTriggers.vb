@@ -300,7 +300,7 @@ Public Class frmMassPlacingTriggers
 
                     ' Val reads only the leading number. So a blank, "0" or non-numeric user id is
                     ' skipped without a message, while "12x" is read as 12 and kept.
-                    If row.Item(UserColumnIndex).ToString.Trim = "" Or Val(row.Item(UserColumnIndex).ToString.Trim) = 0 Then
+                    If UserColumnIndex <> -1 AndAlso (row.Item(UserColumnIndex).ToString.Trim = "" Or Val(row.Item(UserColumnIndex).ToString.Trim) = 0) Then
                         Continue For
                     Else
                         If UserColumnIndex <> -1 Then
@@ -319,10 +319,10 @@ Public Class frmMassPlacingTriggers
                             ' spreadsheet lines. After one skipped blank-user row, a bad first
                             ' order is still reported as row # 1.
                             MsgBox("Wrong Value at row # " & currentRowNumber + 1 & " BuySell Column , Value: " & row.Item(TypeColumnIndex).ToString.Trim.ToUpper)
-                            ' Leaving here keeps the rows already added in the grid. The Finally
-                            ' block still runs, but FillMoreInfo is not reached, so those rows get
-                            ' no customer-name lookup.
-                            Exit Sub
+                            ' Leaving the loop here keeps the rows already added in the grid, and
+                            ' FillMoreInfo is still reached, so those rows get the customer-name
+                            ' lookup.
+                            Exit For
                         End If
                         NewMItem.Type = row.Item(TypeColumnIndex).ToString.Trim.ToUpper
 
@@ -374,7 +374,7 @@ Public Class frmMassPlacingTriggers
                         If row.Item(OperatorIndex).ToString.Trim.ToUpper = "GTE" Or row.Item(OperatorIndex).ToString.Trim.ToUpper = "LTE" Or row.Item(OperatorIndex).ToString.Trim.ToUpper = "GT" Or row.Item(OperatorIndex).ToString.Trim.ToUpper = "LT" Then
                         Else
                             MsgBox("Wrong Value at row # " & currentRowNumber + 1 & " Operator Column , Value: " & row.Item(OperatorIndex).ToString.Trim.ToUpper & vbCrLf & " The Allowed values are (GTE, GT, LTE, LT) ")
-                            Exit Sub
+                            Exit For
                         End If
                         NewMItem.T_Operator = row.Item(OperatorIndex).ToString.Trim.ToUpper
                     Else
@@ -515,11 +515,12 @@ Public Class frmMassPlacingTriggers
             If res.Length > 1 Then
                 For i As Integer = 1 To res.Length - 1
                     Dim row = res(i).Split(",")
-                    If row.Length = 2 Then lst.Add(row(0), row(1))
+                    If row.Length = 2 Then lst(row(0)) = row(1)
                 Next
             End If
             tcs.SetResult(lst)
         Catch ex As Exception
+            tcs.TrySetException(ex)
         End Try
 
         Return tcs.Task
@@ -625,7 +626,7 @@ Public Class frmMassPlacingTriggers
             MessageBox.Show(Me, "Your sample is copied to your desktop successfully", "CybenixTrader")
 
         Catch ex As Exception
-
+            MessageBox.Show(Me, "Your sample could not be copied to your desktop", "CybenixTrader")
         End Try
     End Sub
 
@@ -782,7 +783,8 @@ Public Class frmMassPlacingTriggers
             UpdateUserNames(result)
 
         Catch ex As Exception
-
+            MsgBox("The customer numbers could not be checked")
+            UpdateUserNames(New Dictionary(Of String, String))
         End Try
     End Sub
 
@@ -896,7 +898,7 @@ Public Class frmMassPlacingTriggers
                 MessageBox.Show("Select at least one order to send.", "No rows were selected.")
             End If
         Catch ex As Exception
-
+            MsgBox("Sending stopped because of an error. The remaining orders were not sent.")
         Finally
             ' This runs on every exit path, so the button is re-enabled and the spinner hidden
             ' even after an early Exit Sub or an error.
