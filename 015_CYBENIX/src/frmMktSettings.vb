@@ -11,6 +11,7 @@ Public Class frmMktSettings
 
     Public MyMarkets As New List(Of Markets)
     Private test As New WindowsProgressRingSample.MainWindow
+    Private testReady As New ManualResetEvent(False)
     Private Sub frmMktSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' With no saved grid, every market from allmkts.cybenix is listed unchecked. Otherwise the
         ' grid rows saved by Apply are restored as they were.
@@ -39,13 +40,13 @@ Public Class frmMktSettings
         If Len(mktName) < 2 Then Exit Sub
         Try
             ' The row is added before the image loads. A missing image file leaves a row holding
-            ' only ID and Enabled, with no flag or name.
+            ' ID, Enabled and name, with no flag.
             Dim utr As Infragistics.Win.UltraWinDataSource.UltraDataRow = UltraDataSource1.Rows.Add()
             ' Indices follow the data source column order: MarketID, Enabled, flag, MarketName.
             utr(0) = mktid
             utr(1) = Shown
-            utr(2) = Image.FromFile(mktimagePath)
             utr(3) = mktName
+            utr(2) = Image.FromFile(mktimagePath)
         Catch ex As Exception
         End Try
     End Sub
@@ -59,7 +60,9 @@ Public Class frmMktSettings
         ' the process open.
         thread.SetApartmentState(ApartmentState.STA)
         thread.IsBackground = True
+        testReady.Reset()
         thread.Start()
+        testReady.WaitOne()
     End Sub
     Private Sub ThreadStartingPoint()
         Try
@@ -67,7 +70,9 @@ Public Class frmMktSettings
             test = New WindowsProgressRingSample.MainWindow
             ElementHost.EnableModelessKeyboardInterop(test)
             test.Topmost = True
+            AddHandler test.Closed, Sub(s, ev) Dispatcher.CurrentDispatcher.BeginInvokeShutdown(DispatcherPriority.Background)
             test.Show()
+            testReady.Set()
             ' Let the window process all its messages, preventing the thread to be terminated when executing an exit-statement
             Dispatcher.Run()
         Catch exThread As Threading.ThreadAbortException
@@ -96,6 +101,8 @@ Public Class frmMktSettings
             frm.ReloadAll()
             hideAnmi()
         Catch ex As Exception
+            hideAnmi()
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Public Sub CreateData()
@@ -141,6 +148,7 @@ Public Class frmMktSettings
             Serializer.SerializeSymbols(SetFolder & DataPath & "Symbols.Cybenix", newsymbols)
             Serializer.SerializeMarkets(SetFolder & DataPath & "mkts.cybenix", newmkts)
         Catch ex As Exception
+            Throw
 
         End Try
 
