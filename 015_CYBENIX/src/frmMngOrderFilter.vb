@@ -81,9 +81,9 @@ Public Class frmMngOrderFilter
                 loadingCircle1.Show()
                 loadingCircle1.BackColor = Color.Transparent
                 loadingCircle1.InnerCircleRadius = 10
-                ' Both coordinates use BtnFilter.Left. A button at Left 300 puts the circle at
-                ' (300, 250).
-                loadingCircle1.Location = New Point(BtnFilter.Left, BtnFilter.Left - 50)
+                ' The circle sits at the button's left edge, 50 pixels above its top. A button at
+                ' Left 300, Top 300 puts the circle at (300, 250).
+                loadingCircle1.Location = New Point(BtnFilter.Left, BtnFilter.Top - 50)
                 loadingCircle1.NumberSpoke = 17
                 loadingCircle1.OuterCircleRadius = 25
                 loadingCircle1.RotationSpeed = 95
@@ -576,13 +576,13 @@ Public Class frmMngOrderFilter
 
             ' timeStamp and pageNumber are never reassigned, so they always go as "0" and "1".
             ' rowLimit is a literal 0 here, and isMobileAppOrder a literal -1.
-            strNavigate3 = Master.ServerPath.ToString + "/brokers/manage_orders_main.php?tickerSymbol=" + tickerSymbol + _
+            strNavigate3 = Master.ServerPath.ToString + "/brokers/manage_orders_main.php?tickerSymbol=" + Uri.EscapeDataString(If(tickerSymbol, "")) + _
                          "&timeStamp=" + timeStamp + "&startDate=" + startDate + "&endDate=" + endDate + "&sortType=" + sortType + _
                          "&orderType=" + orderType + "&expiryId=" + expiryId + "&pendingOrder=" + pendingOrder + "&suspendedOrder=" + suspendedOrder + "&cancelledOrder=" + cancelledOrder + _
                          "&rejectedOrder=" + rejectedOrder + "&expiredOrder=" + expiredOrder + "&completedOrder=" + completedOrder + _
                          "&completedQtyOrder=" + completedQtyOrder + "&allPendingOrder=" + allPendingOrder + "&allSuspendedOrder=" + allSuspendedOrder + "&marketId=" + _
-                         marketId + "&subUserIdId=" + subUserIdId + "&customerId=" + customerId + "&selectedBrokerUserId=" + selectedBrokerUserId + _
-                         "&placedBy=" + placedBy + "&orderId=" + orderId + "&pageNumber=" + pageNumber + "&rowLimit=0&marginEnabledOnly=" + _
+                         marketId + "&subUserIdId=" + subUserIdId + "&customerId=" + Uri.EscapeDataString(If(customerId, "")) + "&selectedBrokerUserId=" + selectedBrokerUserId + _
+                         "&placedBy=" + placedBy + "&orderId=" + Uri.EscapeDataString(If(orderId, "")) + "&pageNumber=" + pageNumber + "&rowLimit=0&marginEnabledOnly=" + _
                          marginEnabledOnly + "&instructionId=" + instructionId + "&custodianId=" + custodianId + "&isBasketOrder=" + isBasketOrder + _
                          "&compare=" + Compare + "&qty=" + Qty + "&showPl=" + showPl + "&isModified=" + IsModified + "&fromDesktop=1&isMobileAppOrder=-1&securityTypeId=" + SecurityTypeID
 
@@ -638,6 +638,7 @@ Public Class frmMngOrderFilter
             Dim objNewDialog As FrmOutofMDI = New FrmOutofMDI
             objNewDialog.webBrowser1.ScriptErrorsSuppressed = True
             objNewDialog.StartPosition = FormStartPosition.CenterScreen
+            objNewDialog.Show()
             objNewDialog.webBrowser1.Navigate(e.Url)
             e.Cancel = True
         End If
@@ -697,14 +698,14 @@ Public Class frmMngOrderFilter
     End Sub
 
     ''' <summary>
-    ''' BtnFilter_Click runs on a thread-pool thread here, with Nothing as EventArgs. Any exception
+    ''' BtnFilter_Click runs on the form's UI thread here, with Nothing as EventArgs. Any exception
     ''' it throws is caught and dropped.
     ''' </summary>
     Public Async Sub SubmitFormCalled()
         Try
-            Await Task.Run(Sub()
-                               BtnFilter_Click(BtnFilter, Nothing)
-                           End Sub)
+            Me.Invoke(New Action(Sub()
+                                     BtnFilter_Click(BtnFilter, Nothing)
+                                 End Sub))
         Catch ex As Exception
         End Try
     End Sub
