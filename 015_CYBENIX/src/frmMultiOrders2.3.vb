@@ -90,6 +90,7 @@ Partial Public Class frmMultiOrders2
                 Dim r As UltraGridRow
                 While enums.MoveNext
                     r = enums.Current
+                    Try
                     ' Reset first so bold, font and back colour from an earlier lock state do not
                     ' stay. The Locked cell's image is reassigned in every branch instead.
                     r.Cells("LockedBy").Appearance.Reset()
@@ -219,12 +220,15 @@ Partial Public Class frmMultiOrders2
                     Else
                         r.Cells("SentToOtherSystem").Appearance.Image = Nothing
                     End If
+                    Catch rowEx As Exception
+                        System.Diagnostics.Debug.WriteLine("Row formatting skipped: " & rowEx.Message)
+                    End Try
                 End While
             Catch ex As Exception
 
             Finally
-                ' Runs even if a row throws, so painting and layout always resume. A throw still
-                ' ends formatting of the remaining rows.
+                ' Runs even if formatting throws, so painting and layout always resume. A row that
+                ' throws is skipped and the remaining rows are still formatted.
                 iGridMultiOrders2.ResumeRowSynchronization()
                 iGridMultiOrders2.ResumeLayout()
                 iGridMultiOrders2.EndUpdate()
