@@ -151,6 +151,7 @@ Partial Public Class frmMultiOrders2
 
 
             Dim strandtext As New Dictionary(Of String, String)
+            Dim symbolcounts As New Dictionary(Of String, Integer)
             Dim activeorders As New List(Of Orders)
 
             ' Querying a copied list lets the query run without walking the connection's own list.
@@ -172,7 +173,12 @@ Partial Public Class frmMultiOrders2
                 ' the grid's TickerID: "A_B_XYZ" gives "XYZ". A session ID with fewer than three
                 ' parts throws, and the catch below then drops the whole update, so no counts are
                 ' written to the grid.
-                strandtext.Add(marketsymbol, "Open" & " (" & item.ItemCount.ToString & ")")
+                If symbolcounts.ContainsKey(marketsymbol) Then
+                    symbolcounts(marketsymbol) += item.ItemCount
+                Else
+                    symbolcounts(marketsymbol) = item.ItemCount
+                End If
+                strandtext(marketsymbol) = "Open" & " (" & symbolcounts(marketsymbol).ToString & ")"
 
             Next
             CommitValuesToGrid(strandtext)
