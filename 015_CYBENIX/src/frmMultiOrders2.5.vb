@@ -503,12 +503,14 @@ Partial Public Class frmMultiOrders2
             End If
         Catch ex As Exception
         Finally
-            ' Runs on every exit path, so the context menu is always refitted to the row selected
-            ' after filtering.
-            IsFiltering = False
-            AfterSelectingRow()
-            iGridMultiOrders2.ResumeRowSynchronization()
-            iGridMultiOrders2.ResumeLayout()
+            ' Runs on every exit path on the grid's thread, so the context menu is always refitted
+            ' to the row selected after filtering.
+            If Not iGridMultiOrders2.InvokeRequired Then
+                IsFiltering = False
+                AfterSelectingRow()
+                iGridMultiOrders2.ResumeRowSynchronization()
+                iGridMultiOrders2.ResumeLayout()
+            End If
         End Try
     End Sub
 #End Region
