@@ -93,10 +93,13 @@ Partial Public Class frmMultiOrders2
                     StartUpdate()
                     ' Holds the grid's lock while scrolling, so other code that locks the same
                     ' grid instance cannot run at the same time.
-                    SyncLock iGridMultiOrders2
-                        iGridMultiOrders2.ActiveRowScrollRegion.ScrollRowIntoView(iGridMultiOrders2.Rows(0))
-                    End SyncLock
-                    StopUpdate()
+                    Try
+                        SyncLock iGridMultiOrders2
+                            iGridMultiOrders2.ActiveRowScrollRegion.ScrollRowIntoView(iGridMultiOrders2.Rows(0))
+                        End SyncLock
+                    Finally
+                        StopUpdate()
+                    End Try
                 End If
             End If
         Catch ex As Exception
@@ -109,11 +112,12 @@ Partial Public Class frmMultiOrders2
             ' BroadCastBackRequest runs before the modal dialog opens, and BroadCastFrontRequiest
             ' only after ShowDialog returns.
             Master.BroadCastBackRequest()
-            Dim CH As New dlgColumnCh
-            ' SourceGrid has to be set before ShowDialog, because ShowDialog blocks until the
-            ' dialog closes.
-            CH.colCh.SourceGrid = iGridMultiOrders2
-            CH.ShowDialog()
+            Using CH As New dlgColumnCh
+                ' SourceGrid has to be set before ShowDialog, because ShowDialog blocks until the
+                ' dialog closes.
+                CH.colCh.SourceGrid = iGridMultiOrders2
+                CH.ShowDialog()
+            End Using
             Master.BroadCastFrontRequiest()
         Catch ex As Exception
 
