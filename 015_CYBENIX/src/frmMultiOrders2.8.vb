@@ -92,9 +92,9 @@ Partial Public Class frmMultiOrders2
             ' Opens the saved file with the application associated with its extension.
             Process.Start(excelLocation)
         Catch ex As System.Exception
-
+            MessageBox.Show(Me, ex.Message, "Export to Excel", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        ' Runs after any export failure too, because the Try swallows the exception.
+        ' Runs after any export failure too, because the Try catches the exception.
         iGridMultiOrders2.DisplayLayout.Bands(0).Columns("Status").CellAppearance.ForeColor = originalClr
     End Sub
 
@@ -132,14 +132,16 @@ Partial Public Class frmMultiOrders2
                 Dim pPArams As New Dictionary(Of String, String)
                 pPArams.Add("concealedOrderId", Selected_Row.Cells("id").Value.ToString)
                 Dim response As String = GetSKPage(ServerPath & "/api/MultiOrderForceExpiryAPI.php?ConcealedOrderID=" & Selected_Row.Cells("id").Value.ToString, False, "", 0, "", "", "", 10000, False, False)
-                ' The server reply is expected as "code|message". A reply without "|" throws, is
-                ' swallowed, shows nothing and skips ResetTimer.
+                ' The server reply is expected as "code|message". A reply without "|" throws and is
+                ' reported by the Catch, which also calls ResetTimer.
                 Dim arr As String() = response.Split("|")
                 ' Backslashes are stripped from the message before it is shown.
                 MessageBox.Show(arr(1).Replace("\", ""), "Expire Parent", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
 
                 ResetTimer()
             Catch ex As System.Exception
+                MessageBox.Show(ex.Message, "Expire Parent", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                ResetTimer()
             End Try
         End If
     End Sub
@@ -487,6 +489,8 @@ Partial Public Class frmMultiOrders2
                 End If
             Next
         Catch ex As System.Exception
+            MessageBox.Show(Me, ex.Message, "CybenixTrader", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         ' Must stay before the URL is built, because Remove(-1, 1) on an empty id list would
