@@ -43,7 +43,7 @@ Partial Public Class frmMultiOrders2
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Your query returned the following error: " + vbCrLf + vbCrLf + ex.Message, "Hide", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
@@ -152,6 +152,7 @@ Partial Public Class frmMultiOrders2
                     ' The button is disabled while the request runs so it cannot be sent twice.
                     btnOK.Enabled = False
                     If Selected_Row.Cells("id").Value Is Nothing Then
+                        btnOK.Enabled = True
                         Return
                     End If
                     mutliOrderID = Selected_Row.Cells("id").Value.ToString()
@@ -169,7 +170,7 @@ Partial Public Class frmMultiOrders2
                     UltraPopupControlContainer1.Close()
 
                 Catch ex As Exception
-
+                    MessageBox.Show("Your query returned the following error: " + vbCrLf + vbCrLf + ex.Message, "Approve!", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 btnOK.Enabled = True
 
@@ -209,7 +210,7 @@ Partial Public Class frmMultiOrders2
                 Dim URL As String
 
 
-                URL = Master.ServerPath.ToString + "/API/MultiOrderRejectModifyRequestAPI.php?concealedOrderId=" + Id + "&cancelRequestReason=" + Reason
+                URL = Master.ServerPath.ToString + "/API/MultiOrderRejectModifyRequestAPI.php?concealedOrderId=" + Id + "&cancelRequestReason=" + Uri.EscapeDataString(Reason)
                 response = ""
                 Dim ts As Task = Task.Run(Sub() response = Master.GetSKPage(URL, False, "", 0, "", "", "", 10000, False, False))
                 Await ts
@@ -218,7 +219,7 @@ Partial Public Class frmMultiOrders2
                 UltraPopupControlContainer1.Close()
 
             Catch ex As Exception
-
+                MessageBox.Show("Your query returned the following error: " + vbCrLf + vbCrLf + ex.Message, "Reject!", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             btnOK.Enabled = True
         End If
@@ -237,7 +238,7 @@ Partial Public Class frmMultiOrders2
                 Dim mutliOrderArr As String()
                 Dim URL As String
 
-                URL = Master.ServerPath.ToString + "/API/MultiOrderRejectModifyRequestAPI.php?concealedOrderId=" + Selected_Row.Cells("id").Value.ToString() + "&cancelRequestReason=" + txtOtherRejectionReason.Text
+                URL = Master.ServerPath.ToString + "/API/MultiOrderRejectModifyRequestAPI.php?concealedOrderId=" + Selected_Row.Cells("id").Value.ToString() + "&cancelRequestReason=" + Uri.EscapeDataString(txtOtherRejectionReason.Text)
                 response = ""
                 Dim ts As Task = Task.Run(Sub() response = Master.GetSKPage(URL, False, "", 0, "", "", "", 10000, False, False))
                 Await ts
