@@ -7,7 +7,7 @@ Public Class frmNewMGOTest
             ' Key.InvestorID is set only by btnAttach; before that click the filter uses the value
             ' clsOwners starts with.
             Dim z As List(Of GroupedOrders) = (From r In AllOrdersDataList.zGroupedOrders Where r.InvNo = Key.InvestorID).ToList
-            If z Is Nothing Then
+            If z Is Nothing OrElse z.Count = 0 Then
                 MsgBox("No Data! ")
                 Exit Sub
             End If
