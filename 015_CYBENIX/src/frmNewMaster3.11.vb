@@ -90,13 +90,13 @@ Partial Public Class frmNewMaster3
         ' The tabbed manager is switched off first, so the children become free windows that
         ' LayoutMdi can arrange.
         UltraTabbedMdiManager1.Enabled = False
-        LayoutMdi(MdiLayout.TileHorizontal)
+        LayoutMdi(MdiLayout.TileVertical)
     End Sub
 
     Private Sub TileHorizantallyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TileHorizantallyToolStripMenuItem.Click
 
         UltraTabbedMdiManager1.Enabled = False
-        LayoutMdi(MdiLayout.Cascade)
+        LayoutMdi(MdiLayout.TileHorizontal)
     End Sub
 
 #End Region
@@ -197,7 +197,7 @@ Partial Public Class frmNewMaster3
         ' Only the title update is marshalled, because the form's Text must be set on the thread
         ' that owns the form.
         If Me.InvokeRequired Then
-            Me.BeginInvoke(New GeneralDelegate(AddressOf thrdTimer))
+            Me.BeginInvoke(New MethodInvoker(Sub() Me.Text = myMainTitleText & " ~ " & Now.AddMinutes(DiffTime).ToString(" HH:mm:ss 'GMT' K")))
         Else
 
             Me.Text = myMainTitleText & " ~ " & Now.AddMinutes(DiffTime).ToString(" HH:mm:ss 'GMT' K")
@@ -309,7 +309,7 @@ Partial Public Class frmNewMaster3
                 UltraDockManager1.ControlPanes("Nav").Text = "المتصفح"
                 UltraDockManager1.ControlPanes("Nav").Settings.CaptionAppearance.TextHAlign = Infragistics.Win.HAlign.Right
 
-                UltraDockManager1.ControlPanes("Nav").Settings.CaptionAppearance.TextHAlign = Infragistics.Win.HAlign.Right
+                UltraDockManager1.ControlPanes("Nav").Settings.ActiveCaptionAppearance.TextHAlign = Infragistics.Win.HAlign.Right
 
                 UltraDockManager1.ControlPanes("CNBC").Text = "الأخبار اليومية"
                 UltraDockManager1.ControlPanes("CNBC").Settings.CaptionAppearance.TextHAlign = Infragistics.Win.HAlign.Right
