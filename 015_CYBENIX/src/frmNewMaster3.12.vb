@@ -51,7 +51,9 @@ Partial Public Class frmNewMaster3
                             ' Image.FromFile keeps the file open for as long as the image is in
                             ' use. A missing or unreadable file is swallowed, and the previous
                             ' background stays.
+                            Dim oldImage As Image = Me.BackgroundImage
                             Me.BackgroundImage = Image.FromFile(imagePa)
+                            If oldImage IsNot Nothing Then oldImage.Dispose()
                             Me.BackgroundImageLayout = ImageLayout.Stretch
                         End If
                     Catch ex As Exception
