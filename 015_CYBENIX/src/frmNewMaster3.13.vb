@@ -12,9 +12,10 @@ Partial Public Class frmNewMaster3
     Inherits System.Windows.Forms.Form
 
     Private Sub ToolStripButton32_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' ActiveMdiChild is assigned to a chart-form variable without a check: a non-chart active
-        ' child throws InvalidCastException, and no active child leaves fr as Nothing.
-        Dim fr As Charting.frmMainChartWpf = ActiveMdiChild
+        ' ActiveMdiChild is cast to a chart form; the click does nothing when no chart window is
+        ' active.
+        Dim fr As Charting.frmMainChartWpf = TryCast(ActiveMdiChild, Charting.frmMainChartWpf)
+        If fr Is Nothing Then Exit Sub
         fr._stockChartX.DisableZoomArea = False
     End Sub
 
@@ -155,19 +156,25 @@ Partial Public Class frmNewMaster3
 
 
     ''' <summary>
-    ''' The first failing symbol ends the loop silently; symbols already sent stay added.
+    ''' A failing symbol is taken out of MyWebSymbols again and the remaining symbols are still sent.
     ''' </summary>
     Private Sub WatchList11_AddToWatchList(ByVal SymbolName As System.Collections.ArrayList)
         Try
 
             Dim i As Integer
             For i = 0 To SymbolName.Count - 1
-                ' The symbol joins MyWebSymbols before its server call, so it stays listed even if
-                ' the request fails.
-                MyWebSymbols = MyWebSymbols & "," & SymbolName(i).ToString
-                Dim tid As String = GetTickerID(SymbolName(i).ToString, "0", "").ToString
-                Dim s As String = ServerPath.ToString & "/api/MarketWatchActionAPI.php?mode=1&showstatus=2&tickerId=" & tid
-                Dim t As String = GetSKPage(s, False, "", 0, "", "", "", 10000, False, False)
+                ' The symbol joins MyWebSymbols before its server call; a failed request takes it
+                ' out again and the loop goes on with the next symbol.
+                Dim prevSymbols As String = MyWebSymbols
+                Try
+                    MyWebSymbols = MyWebSymbols & "," & SymbolName(i).ToString
+                    Dim tid As String = GetTickerID(SymbolName(i).ToString, "0", "").ToString
+                    Dim s As String = ServerPath.ToString & "/api/MarketWatchActionAPI.php?mode=1&showstatus=2&tickerId=" & tid
+                    Dim t As String = GetSKPage(s, False, "", 0, "", "", "", 10000, False, False)
+                Catch ex As Exception
+                    MyWebSymbols = prevSymbols
+                    Logger("WatchList11_AddToWatchList()", Now(), ex.ToString)
+                End Try
             Next
         Catch ex As Exception
         End Try
@@ -331,9 +338,8 @@ Partial Public Class frmNewMaster3
         Dim symbarry() As String = MyWebSymbols.Split(","c)
         Dim i As Integer
         For i = 0 To symbarry.Length - 1
-            ' InStr matches substrings, so a symbol counts as kept whenever its text occurs
-            ' anywhere in symb, including inside a longer symbol.
-            If InStr(symb, symbarry(i), CompareMethod.Text) <= 0 Then
+            ' A symbol counts as kept only when it equals one of the entries of symb.
+            If Not ListHasSymbol(symb, symbarry(i)) Then
                 ' A loaded row is held as "SYM@MKT" (the stream's form); the grid rows and
                 ' GetTickerID know the symbol alone.
                 removesymbols.Add(symbarry(i).Split("@"c)(0))
@@ -352,13 +358,14 @@ Partial Public Class frmNewMaster3
                 BigWatchlistAddeedItems.Add(symbarry1(i))
             End If
         Next
-        ' The new list replaces MyWebSymbols before the server calls run, so a failed request does
-        ' not restore the old list.
+        ' The new list replaces MyWebSymbols before the server calls run; a failure restores the
+        ' old list.
+        Dim oldSymbols As String = MyWebSymbols
         MyWebSymbols = symb
         Try
             With Me
-                ' The four lists are shared beyond this method and are cleared only at the end of
-                ' this Try; an exception before then leaves their items for the next edit.
+                ' The four lists are shared beyond this method and are cleared at the end of this
+                ' Try, or in the Catch when an exception occurs.
                 .WatchList1.AddSymbols(DockedWatchlistAddedItems, DockedWatchlistRemovedItems)
 
                 For Each tmpMdi As Form In .MdiChildren
@@ -385,11 +392,33 @@ Partial Public Class frmNewMaster3
                 BigWatchlistARemovedItems.Clear()
             End With
         Catch ex As Exception
+            MyWebSymbols = oldSymbols
+            DockedWatchlistAddedItems.Clear()
+            DockedWatchlistRemovedItems.Clear()
+            BigWatchlistAddeedItems.Clear()
+            BigWatchlistARemovedItems.Clear()
+            Logger("editwatchlist()", Now(), ex.ToString)
         End Try
 
         Exit Sub
 
     End Sub
+
+    Private Function ListHasSymbol(ByVal list As String, ByVal symbol As String) As Boolean
+        If symbol = "" Then Return True
+        For Each item As String In list.Split(","c)
+            If item.Trim() = symbol.Trim() Then Return True
+        Next
+        Return False
+    End Function
+
+    Private Function RemoveSymbolFromList(ByVal list As String, ByVal symbol As String) As String
+        Dim kept As New System.Collections.Generic.List(Of String)
+        For Each item As String In list.Split(","c)
+            If item.Trim() <> symbol.Trim() AndAlso item.Trim().Split("@"c)(0) <> symbol.Trim() Then kept.Add(item)
+        Next
+        Return String.Join(",", kept.ToArray())
+    End Function
     ''' <summary>
     ''' Mode 1 adds a ticker to the server watchlist; the removal handler sends mode -1 to the same
     ''' API.
@@ -631,8 +660,8 @@ Partial Public Class frmNewMaster3
             Dim sq() As String = qstring.Split("="c)
             Dim str As String = SymbolName(i)
 
-            ' Replace removes every occurrence of the symbol text and leaves its comma in place.
-            MyWebSymbols = MyWebSymbols.Replace(str, "")
+            ' Only the symbol's own entries (alone or with its market) are removed, with their commas.
+            MyWebSymbols = RemoveSymbolFromList(MyWebSymbols, str)
 
             Dim sLine As Object = GetSKPage(qstring, False, "", 0, "", "", "", 10000, False, False)
         Next
