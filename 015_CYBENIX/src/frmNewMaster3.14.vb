@@ -247,6 +247,7 @@ Partial Public Class frmNewMaster3
         F.StartPosition = FormStartPosition.CenterScreen
         F.ShowDialog()
         BroadCastFrontRequiest()
+        F.Dispose()
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
@@ -377,15 +378,14 @@ Partial Public Class frmNewMaster3
                                 End If
                             End If
                         End If
-                        ' Show is inside the same Try as the auto-fill. Unlike the other two
-                        ' branches, a failure while reading the active child logs the error and
-                        ' leaves this console unshown.
-                        frm.Show()
-                        frm.cbSymbols.Focus()
-                        frm.setBuyMode()
+                        ' A failure while reading the active child logs the error, and the
+                        ' console still opens, as in the other two branches.
                     Catch ex As Exception
                         Logger("Loading new Console ", Now, ex.ToString)
                     End Try
+                    frm.Show()
+                    frm.cbSymbols.Focus()
+                    frm.setBuyMode()
                 Else
                     Dim f3 As New frmConsol5
                     f3.StartPosition = FormStartPosition.CenterScreen
@@ -531,10 +531,11 @@ Partial Public Class frmNewMaster3
             f3.setSellMode()
         Else
 
-            ' This handler has no outer Try. An error while building frmConsol4 escapes the click
-            ' handler.
+            ' This handler has no outer Try. An error while building frmConsol4 is logged and no
+            ' console opens.
             If Not Me.tlWorkStation.Checked = True Then
                 Dim frm As frmConsol4
+                Try
                 If UserType = "broker" Then
                     If tlSelectCustomerinConsole.Checked Then
                         ' Port4NewConsole must not be Nothing here, or construction throws before
@@ -546,6 +547,10 @@ Partial Public Class frmNewMaster3
                 Else
                     frm = New frmConsol4(UczPositions1.Port4NewConsole.dt, UczCashCntrl1.Cash4NewConsole, True)
                 End If
+                Catch ex As Exception
+                    Logger("Luanching a console : ", Now, ex.ToString)
+                    Exit Sub
+                End Try
                 frm.StartPosition = FormStartPosition.CenterScreen
                 Try
                     If DontAutoFillSymbolInConsole = False Then
