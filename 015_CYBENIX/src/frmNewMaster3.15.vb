@@ -283,7 +283,7 @@ Partial Public Class frmNewMaster3
 
                 Else
 
-                    Dim frmOrder As New frmConsol4
+                    Dim frmOrder As New frmConsol3
                     If Master.Lang = 0 Then
                         frmOrder.Text = "Buy"
                     Else
@@ -416,7 +416,7 @@ Partial Public Class frmNewMaster3
                 Dim dragRect As New Rectangle(lastMouseDownPoint, SystemInformation.DragSize)
                 dragRect.X -= SystemInformation.DragSize.Width / 2
                 dragRect.Y -= SystemInformation.DragSize.Height / 2
-                If dragRect.Contains(currentMousePosition) Then
+                If Not dragRect.Contains(currentMousePosition) Then
 
                     ' With Option Compare Text this is Tag = "1", so only nodes tagged "1" start a
                     ' drag.
