@@ -286,7 +286,7 @@ Partial Public Class frmNewMaster3 : Inherits System.Windows.Forms.Form
         Next 'file
     End Sub
     Private Sub coStyleLibraryFiles_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim file As System.IO.FileInfo
+        Dim file As System.IO.FileInfo = TryCast(DirectCast(sender, System.Windows.Forms.ComboBox).SelectedItem, System.IO.FileInfo)
         Master.StyleLibraryWatcher.UpdateStatus(file)
 
         SetControlsEnabledStatus()
@@ -530,9 +530,9 @@ Partial Public Class frmNewMaster3 : Inherits System.Windows.Forms.Form
     Private Sub UnderstandingFairValueToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UnderstandingFairValueToolStripMenuItem.Click
         Dim txtCaption As String = sender.text, mynewPage As String
         If Master.UserType = "client" Then
-            mynewPage = "/clients/research_holder.php?researchPage= va_education_fair_value&displayHeader=0&displayMenu=0&displayBreadCrumbs=0&displaySpace=0&framed=1"
+            mynewPage = "/clients/research_holder.php?researchPage=va_education_fair_value&displayHeader=0&displayMenu=0&displayBreadCrumbs=0&displaySpace=0&framed=1"
         Else
-            mynewPage = "/brokers/research_holder.php?researchPage= va_education_fair_value&displayHeader=0&displayMenu=0&displayBreadCrumbs=0&displaySpace=0&framed=1"
+            mynewPage = "/brokers/research_holder.php?researchPage=va_education_fair_value&displayHeader=0&displayMenu=0&displayBreadCrumbs=0&displaySpace=0&framed=1"
         End If
 
         'will keep this function to redirect to value investing on first come first serve basis beneath 
