@@ -18,7 +18,7 @@ Partial Public Class frmNewMaster3
     ''' <summary>
     ''' Opens the take-profit dialog for a row passed in from the position control. Unlike
     ''' DoSetTakeProfit it strips commas from quantity and last price, and formats with the ticker's
-    ''' own decimals. Any exception ends the method silently, with no dialog shown.
+    ''' own decimals. Any exception ends the method with an error message, with no dialog shown.
     ''' </summary>
     Private Sub DoSetTakeProfit4PosCntrl(ByVal Pos_Select_Row As UltraGridRow)
         Try
@@ -141,7 +141,7 @@ Partial Public Class frmNewMaster3
             ' Focus only takes effect on a visible control, so this must come after Show.
             TPSL.btnSubmit.Focus()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -250,7 +250,7 @@ Partial Public Class frmNewMaster3
             TPSL.Show()
             TPSL.btnSubmit.Focus()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -369,7 +369,7 @@ Partial Public Class frmNewMaster3
             TPSL.Show()
             TPSL.btnSubmit.Focus()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
