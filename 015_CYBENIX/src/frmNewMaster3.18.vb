@@ -24,8 +24,8 @@ Namespace CYBENIX
         ''' <summary>
         ''' Opens the stop-loss form for the selected position. A long position (quantity above
         ''' zero) gets a sell trigger when the last price falls to or below the stop price. A short
-        ''' or zero position gets a buy trigger when it rises to or above it. Any exception ends the
-        ''' method silently with no form shown.
+        ''' or zero position gets a buy trigger when it rises to or above it. Any exception is logged
+        ''' and ends the method with no form shown.
         ''' </summary>
         Private Sub DoSetStopLoss4PosCntrl(ByVal Pos_Selected_Row As UltraGridRow)
             Try
@@ -170,7 +170,7 @@ Namespace CYBENIX
                 SetStopLoss.btnSubmit.Focus()
 
             Catch ex As Exception
-
+                Logger("Main: DoSetStopLoss4PosCntrl ", Now, ex.ToString)
             End Try
         End Sub
         ''' <summary>
