@@ -23,6 +23,7 @@ Partial Public Class frmNewMaster3
             ' Re-enters on the UI thread. Invoke returns when the marshalled call reaches its
             ' first Await, not when loading finishes.
             Me.Invoke(New Definitions.GeneralDelegate1(AddressOf loadSettings))
+            Exit Sub
         Else
             Try
                 Try
@@ -263,10 +264,9 @@ Partial Public Class frmNewMaster3
 
                                         Dim chcolor As Color
                                         Try
-                                            ' The colour is tried first as the absolute value of
-                                            ' the stored ARGB integer, then as the raw value, then
-                                            ' as black.
-                                            chcolor = Color.FromArgb(Math.Abs(Hs.Item("color")))
+                                            ' The colour is read from the stored ARGB integer,
+                                            ' falling back to black.
+                                            chcolor = Color.FromArgb(Hs.Item("color"))
                                         Catch
                                             Try
                                                 chcolor = Color.FromArgb(Hs.Item("color"))
