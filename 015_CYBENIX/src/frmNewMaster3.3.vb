@@ -51,6 +51,7 @@ Partial Public Class frmNewMaster3
         If c.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             CallChart(chrTid, chrSymbol)
         End If
+        c.Dispose()
         BroadCastFrontRequiest()
     End Sub
 
