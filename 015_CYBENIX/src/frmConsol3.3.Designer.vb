@@ -76,6 +76,7 @@ Partial Class frmConsol3
         Try
             SuperMDP1.SetData(CStr(Master.StreamServer), Master.StreamPort, CStr(Master.ServerPath), NORVARELExtream.PHPSK, Master.UserName, PublicDiff.pass, Master.UserType, Enumerable.ToList(Of ZalriVio.Tickers)(CType(Master.MyTickers, IEnumerable(Of ZalriVio.Tickers))), Master.MyMarkets)
         Catch ex As Exception
+            Master.Logger("Consol: Stream Data Setup   ", Now, ex.Message)
         End Try
         If Master.IsTradingDisabled Then
             Close()
