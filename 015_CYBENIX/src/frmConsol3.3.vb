@@ -248,14 +248,16 @@ Partial Public Class frmConsol3
                 urlusername = Master.ServerPath & "/ebrokerage_lib/api/api_user_name.php?user_id=" & txtUName.Text
 
                 Try
+                    lblname1.Text = ""
                     NameResult = Master.GetHTMLPage(urlusername, False, "", 0, "", "", "")
 
                     ' The reply is comma separated and the name is its first field. On any failure
-                    ' the label keeps whatever text it had.
+                    ' the label stays empty.
                     Dim result() As String = NameResult.Split(",")
                     lblname1.Text = result(0)
 
                 Catch ex As Exception
+                    Master.Logger("Console: Get User Name ", Now, ex.ToString)
 
 
                 End Try
@@ -343,7 +345,7 @@ Partial Public Class frmConsol3
                 End SyncLock
             End If
             ' Runs off the UI thread. userchanged marshals itself back.
-            Task.Factory.StartNew(Sub() userchanged(txtUName.Text))
+            Task.Factory.StartNew(Sub() userchanged(cuser))
         End If
         Me.AcceptButton = cmdSubmit
         Master.DoCleanConsol(cuser, Me.Handle)
