@@ -279,12 +279,13 @@ Partial Public Class frmConsol5
                 Dim arrUserName As String()
 
                 Try
-
+                    lblname1.Text = ""
                     respond = GetHTMLPage(userUrl, False, "", 0, "", "", "")
                     arrUserName = respond.Split(",")
                     lblname1.Text = arrUserName(0)
 
                 Catch ex As Exception
+                    Logger("TradeStation: Get User Name ", Now, ex.ToString)
                 End Try
 
                 cbosub.Items.Clear()
@@ -385,7 +386,7 @@ Partial Public Class frmConsol5
         End If
         ' userchanged runs on a pool thread so the form stays responsive while the account loads.
         Task.Factory.StartNew(Sub()
-                                  userchanged(txtUName.Text, True)
+                                  userchanged(userId, True)
                                   Me.AcceptButton = cmdSubmit
                               End Sub)
         ' A period of -1 makes the timer fire once. StartingAt is reset to 0, so only the first
