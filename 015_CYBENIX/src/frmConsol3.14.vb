@@ -265,7 +265,8 @@ Partial Public Class frmConsol3
 
 
         ' Custodians reload only when the symbol differs from the last one used for them.
-        If lastSymbolSelectedForCus <> cbSymbols.UltraTextEditor1.Text Then
+        If lastSymbolLoadedForCustodians <> cbSymbols.UltraTextEditor1.Text Then
+            lastSymbolLoadedForCustodians = cbSymbols.UltraTextEditor1.Text
             lastSymbolSelectedForCus = ""
             FillCustodian()
         End If
