@@ -483,7 +483,7 @@ notFound:
             End Try
             Try
                 ' The instruction box is hidden when the list is empty or holds only "None", and
-                ' shown for two or more items. With one other item, visibility stays as it was.
+                ' shown otherwise.
                 If Me.cboInst.Items.Count = 0 Then
                     Me.cboInst.Visible = False
                     Me.lblSP.Visible = False
@@ -491,6 +491,9 @@ notFound:
                     If Me.cboInst.Items(0).ToString.ToUpper = "NONE" Then
                         Me.cboInst.Visible = False
                         Me.lblSP.Visible = False
+                    Else
+                        Me.cboInst.Visible = True
+                        Me.lblSP.Visible = True
                     End If
                 Else
                     Me.cboInst.Visible = True
