@@ -145,11 +145,13 @@ Partial Public Class frmConsol4
                         Me.cboInst.Visible = False
                         Me.lblSP.Visible = False
                     ElseIf Me.cboInst.Items.Count = 1 Then
-                        ' A single entry named NONE hides the list. A single entry with any other
-                        ' name leaves the visibility unchanged.
+                        ' A single entry named NONE hides the list; any other single entry shows it.
                         If Me.cboInst.Items(0).ToString.ToUpper = "NONE" Then
                             Me.cboInst.Visible = False
                             Me.lblSP.Visible = False
+                        Else
+                            Me.cboInst.Visible = True
+                            Me.lblSP.Visible = True
                         End If
                     Else
                         Me.cboInst.Visible = True
