@@ -142,8 +142,8 @@ Partial Public Class frmConsol3
 
             Try
                 ' If the table is empty, the previous maxprice and minprice are kept.
-                maxprice = DsWatchlist.DtWatchlistDs.Rows.Item(0).Item(19).ToString()
-                minprice = DsWatchlist.DtWatchlistDs.Rows.Item(0).Item(18).ToString()
+                maxprice = DsWatchlist.DtWatchlistDs.Rows.Item(0).Item(18).ToString()
+                minprice = DsWatchlist.DtWatchlistDs.Rows.Item(0).Item(19).ToString()
             Catch ex As Exception
 
             End Try
