@@ -70,7 +70,7 @@ Partial Public Class frmConsol3
                         Try
                             ' If the ticker is not found or the lookup throws, the margin stays
                             ' Nothing and the size and security ID stay 0. The margin step below
-                            ' then throws into its empty Catch, and lblcost keeps its text.
+                            ' then throws into its Catch, which clears lblcost.
                             Dim ticker As ZalriVio.Tickers = DataManager.GetTickerFromMainList(SelectedTID)
 
                             If Not IsNothing(ticker) Then
@@ -116,7 +116,7 @@ Partial Public Class frmConsol3
                                     End If
                                 End If
                             Catch ex As Exception
-
+                                lblcost.Text = ""
                             End Try
 
                         Else
@@ -150,12 +150,11 @@ Partial Public Class frmConsol3
                                         lblcost.Text = Format(Val((myprice * newx + Val(lblCom.Text.Replace(",", "")))), "###,###,###,##0.0###")
                                     Else
                                         newx = Math.Floor(((Val(StripCommas(txtValue.Text)) - (Val(lblCom.Text.Replace(",", "")))) / myprice) * rdx) / rdx
-                                        lblcost.Text = Format(Val(-1 * (myprice * newx + Val(lblCom.Text.Replace(",", "")))), "#,##0.0###")
+                                        lblcost.Text = Format(Val(-1 * (myprice * newx) + Val(lblCom.Text.Replace(",", ""))), "#,##0.0###")
                                     End If
                                 End If
-                                ' CLng rounds before the test, so only quantities below -0.5 are
-                                ' reset to 0. A value such as -0.3 is kept.
-                                If CLng(newx) < 0 Then newx = 0
+                                ' Any negative quantity, such as -0.3, is reset to 0.
+                                If newx < 0 Then newx = 0
                             End If
 
 
@@ -282,6 +281,10 @@ Partial Public Class frmConsol3
         End If
 
         Try
+            If Me.InvokeRequired Then
+                Me.Invoke(New System.Windows.Forms.MethodInvoker(Sub() BKUserFill_DoWork(sender, e)))
+                Exit Sub
+            End If
             ' Timer1 is switched off before any early exit, so it stays off even when nothing is
             ' reloaded.
             Timer1.Enabled = False
@@ -446,13 +449,13 @@ Partial Public Class frmConsol3
         End If
         ' U and D load watch-list columns 18 and 19 as the price and leave market mode. The letter
         ' itself is then dropped by the filter below.
-        If keyascii = 85 Or keyascii = 117 Then
+        If (keyascii = 85 Or keyascii = 117) And DsWatchlist.DtWatchlistDs.Rows.Count > 0 Then
             chkMarketValue.Checked = False
             txtPrice.Enabled = True
             txtPrice.Text = DsWatchlist.DtWatchlistDs.Rows(0).Item(18)
             txtPrice.SelectAll()
         End If
-        If keyascii = 68 Or keyascii = 100 Then
+        If (keyascii = 68 Or keyascii = 100) And DsWatchlist.DtWatchlistDs.Rows.Count > 0 Then
             chkMarketValue.Checked = False
             txtPrice.Enabled = True
             txtPrice.Text = DsWatchlist.DtWatchlistDs.Rows(0).Item(19)
@@ -520,21 +523,22 @@ Partial Public Class frmConsol3
         ' Returns DialogResult.None when the form is closed or building the dialog throws.
         If isclosed Then Exit Function
         Try
-            Dim obj As New ConfirmOrder
+            Using obj As New ConfirmOrder
 
-            obj.buysell.Text = buysellx
-            ' Shares are shown without grouping commas.
-            obj.shares.Text = Val(qtyx.Replace(",", "")).ToString
-            obj.symbol.Text = symbolx
-            obj.Price.Text = pricex
-            obj.TopMost = True
-            ' Lang 0 ends the prompt with '?'; any other value uses the Arabic question mark.
-            If Lang = 0 Then
-                obj.lblname.Text = uname & " - " & id & " ? ".Replace(vbLf, "")
-            Else
-                obj.lblname.Text = uname & " - " & id & " ؟ ".Replace(vbLf, "")
-            End If
-            Return obj.ShowDialog()
+                obj.buysell.Text = buysellx
+                ' Shares are shown without grouping commas.
+                obj.shares.Text = Val(qtyx.Replace(",", "")).ToString
+                obj.symbol.Text = symbolx
+                obj.Price.Text = pricex
+                obj.TopMost = True
+                ' Lang 0 ends the prompt with '?'; any other value uses the Arabic question mark.
+                If Lang = 0 Then
+                    obj.lblname.Text = uname & " - " & id & " ? ".Replace(vbLf, "")
+                Else
+                    obj.lblname.Text = uname & " - " & id & " ؟ ".Replace(vbLf, "")
+                End If
+                Return obj.ShowDialog()
+            End Using
         Catch ex As Exception
         End Try
     End Function
