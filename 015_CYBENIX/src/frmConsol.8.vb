@@ -91,15 +91,15 @@ Partial Public Class frmConsol
 
         End If
 
-        If t = 85 Or t = 117 Then
+        If (t = 85 Or t = 117) And DsWatchlist.DtWatchlistDs.Rows.Count > 0 Then
             chkMarketValue.Checked = False
             txtPrice.Enabled = True
-            ' U and D read row 0 of the watchlist table, so that table must hold at least one row.
+            ' U and D read row 0 of the watchlist table, so they act only when it holds a row.
             txtPrice.Text = DsWatchlist.DtWatchlistDs.Rows(0).Item(18)
             txtPrice.SelectAll()
 
         End If
-        If t = 68 Or t = 100 Then
+        If (t = 68 Or t = 100) And DsWatchlist.DtWatchlistDs.Rows.Count > 0 Then
             chkMarketValue.Checked = False
             txtPrice.Enabled = True
             txtPrice.Text = DsWatchlist.DtWatchlistDs.Rows(0).Item(19)
@@ -182,21 +182,22 @@ Partial Public Class frmConsol
         ' also end with None.
         If isclosed Then Exit Function
         Try
-            Dim frm As New ConfirmOrder()
-            frm.buysell.Text = buysellx
-            ' Commas are removed before Val for the same reason, so "1,500" shows as 1,500 and not
-            ' as 1.
-            frm.shares.Text = Format(Val(qtyx.Replace(",", "")), "###,###,###")
-            frm.symbol.Text = symbolx
-            frm.Price.Text = pricex
-            frm.TopMost = True
-            If (Lang = 0) Then
-                frm.lblname.Text = uname + " - " + id + " ? ".Replace(Chr(10), "")
-            Else
-                frm.lblname.Text = uname + " - " + id + " ؟ ".Replace(Chr(10), "")
+            Using frm As New ConfirmOrder()
+                frm.buysell.Text = buysellx
+                ' Commas are removed before Val for the same reason, so "1,500" shows as 1,500 and not
+                ' as 1.
+                frm.shares.Text = Format(Val(qtyx.Replace(",", "")), "###,###,###")
+                frm.symbol.Text = symbolx
+                frm.Price.Text = pricex
+                frm.TopMost = True
+                If (Lang = 0) Then
+                    frm.lblname.Text = uname + " - " + id + " ? ".Replace(Chr(10), "")
+                Else
+                    frm.lblname.Text = uname + " - " + id + " ؟ ".Replace(Chr(10), "")
 
-            End If
-            Return frm.ShowDialog()
+                End If
+                Return frm.ShowDialog()
+            End Using
         Catch ex As Exception
 
         End Try
@@ -391,7 +392,7 @@ Partial Public Class frmConsol
     Private Sub Holding_AfterSortChange(sender As Object, e As BandEventArgs) Handles Holding.AfterSortChange
         If isclosed Then Exit Sub
         ' The first sorted column decides the indicator, so at least one sorted column is assumed.
-        ' Only the headers of columns 0 to 4 are reset first.
+        ' Headers 0 to 4 are reset and every header loses its arrow first.
         SortIndex = Holding.DisplayLayout.Bands(0).SortedColumns(0).Index
 
         Holding.DisplayLayout.Bands(0).Columns(0).Header.Appearance.Reset()
@@ -399,6 +400,9 @@ Partial Public Class frmConsol
         Holding.DisplayLayout.Bands(0).Columns(2).Header.Appearance.Reset()
         Holding.DisplayLayout.Bands(0).Columns(3).Header.Appearance.Reset()
         Holding.DisplayLayout.Bands(0).Columns(4).Header.Appearance.Reset()
+        For Each col As Infragistics.Win.UltraWinGrid.UltraGridColumn In Holding.DisplayLayout.Bands(0).Columns
+            col.Header.Appearance.Image = Nothing
+        Next
 
 
         If Holding.DisplayLayout.Bands(0).SortedColumns(0).SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.Ascending Then
