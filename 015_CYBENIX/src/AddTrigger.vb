@@ -1151,22 +1151,23 @@ Public Class AddTrigger
     Private Function ConfirmTriggerOrAlert(buysellx As String, qtyx As String, symbolx As String, pricex As String, id As String, uname As String, Optional mOrderID As String = "") As DialogResult
         If IsClosed = True Then Exit Function
         Try
-            Dim xConfirmOrder As New ConfirmOrder
-            xConfirmOrder.buysell.Text = buysellx
-            xConfirmOrder.shares.Text = Format(Val(qtyx.Replace(",", "")), QtyDecimalsFormatString)
-            xConfirmOrder.symbol.Text = symbolx
-            xConfirmOrder.Price.Text = pricex
-            xConfirmOrder.TopMost = True
-            If IsModifying = True Then
-                xConfirmOrder.IsMofifying = IsModifying
-                xConfirmOrder.Text = "Modifying Order # " & mOrderID
-            End If
-            If Master.Lang = 0 Then
-                xConfirmOrder.lblname.Text = uname & " - " & id & " ? ".Replace(vbLf, "")
-            Else
-                xConfirmOrder.lblname.Text = uname & " - " & id & " ؟ ".Replace(vbLf, "")
-            End If
-            ConfirmTriggerOrAlert = xConfirmOrder.ShowDialog
+            Using xConfirmOrder As New ConfirmOrder
+                xConfirmOrder.buysell.Text = buysellx
+                xConfirmOrder.shares.Text = Format(Val(qtyx.Replace(",", "")), QtyDecimalsFormatString)
+                xConfirmOrder.symbol.Text = symbolx
+                xConfirmOrder.Price.Text = pricex
+                xConfirmOrder.TopMost = True
+                If IsModifying = True Then
+                    xConfirmOrder.IsMofifying = IsModifying
+                    xConfirmOrder.Text = "Modifying Order # " & mOrderID
+                End If
+                If Master.Lang = 0 Then
+                    xConfirmOrder.lblname.Text = uname & " - " & id & " ? ".Replace(vbLf, "")
+                Else
+                    xConfirmOrder.lblname.Text = uname & " - " & id & " ؟ ".Replace(vbLf, "")
+                End If
+                ConfirmTriggerOrAlert = xConfirmOrder.ShowDialog
+            End Using
         Catch ex As Exception
 
         End Try
