@@ -90,7 +90,7 @@ Partial Public Class frmConsol
                             Try
                                 Try
                                     If uchanged = True Then
-                                        If System.IO.File.Exists(MyDataPath & "cons.xml") Then
+                                        If System.IO.File.Exists(MyDataPath & If(Master.Lang = Charting.Language.ar_JO, "consAR.xml", "cons.xml")) Then
                                             If Not (Master.Lang = Charting.Language.ar_JO) Then
                                                 Holding.DisplayLayout.Load(Master.MyDataPath & "cons.xml", CType(-1, Infragistics.Win.UltraWinGrid.PropertyCategories))
                                             Else
