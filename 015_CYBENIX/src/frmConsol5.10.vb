@@ -277,7 +277,7 @@ Partial Public Class frmConsol5
                                     ' overrides them.
                                     If uchanged Then
 
-                                        If IO.File.Exists(Master.MyDataPath & "cons.xml") Then
+                                        If IO.File.Exists(Master.MyDataPath & If(Master.Lang = Charting.Language.ar_JO, "consAR.xml", "cons.xml")) Then
                                             If Master.Lang <> Charting.Language.ar_JO Then
                                                 Holding.DisplayLayout.Load(Master.MyDataPath & "cons.xml", Infragistics.Win.UltraWinGrid.PropertyCategories.All)
                                             Else
@@ -403,7 +403,7 @@ Partial Public Class frmConsol5
                     Exit Sub
                 End If
                 If Val(price) > 0 Or Val(ordervalue) > 0 Then
-                    URI &= "?tickerId=" & tickerId & "&quantity=" & qty1 & "&orderValue=" & ordervalue & "&price=" & price & "&marketValue=" & IsMarketvalue & "&userId=" & Format((Val(txtUName.Text)), "") & "&custodianId=" & custodian
+                    URI &= "?tickerId=" & tickerId & "&quantity=" & qty1 & "&orderValue=" & System.Uri.EscapeDataString(ordervalue) & "&price=" & System.Uri.EscapeDataString(price) & "&marketValue=" & IsMarketvalue & "&userId=" & Format((Val(txtUName.Text)), "") & "&custodianId=" & System.Uri.EscapeDataString(custodian)
                 End If
             Else
                 If chkMarketValue.Checked Then
@@ -429,7 +429,7 @@ Partial Public Class frmConsol5
                     DoingComme = False
                     Exit Sub
                 End If
-                URI &= "?tickerId=" & tickerId & "&quantity=" & qty1 & "&orderValue=" & ordervalue & "&price=" & price & "&marketValue=" & IsMarketvalue & "&userId=" & Format((Val(txtUName.Text)), "") & "&custodianId=" & custodian
+                URI &= "?tickerId=" & tickerId & "&quantity=" & qty1 & "&orderValue=" & System.Uri.EscapeDataString(ordervalue) & "&price=" & System.Uri.EscapeDataString(price) & "&marketValue=" & IsMarketvalue & "&userId=" & Format((Val(txtUName.Text)), "") & "&custodianId=" & System.Uri.EscapeDataString(custodian)
 
             End If
 
