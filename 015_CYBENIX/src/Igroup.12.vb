@@ -35,10 +35,10 @@ ByVal context As System.Runtime.Serialization.StreamingContext)
                 Return False
             End If
 
-            ' And binds tighter than Or. So a row passes when cell 17 contains "Completed" or
-            ' "منجز", or when cell 25 contains "PF"; an "Active" row passes only together with PF.
+            ' A row passes when cell 17 contains "Completed" or "منجز", or when it contains "Active"
+            ' or "فعّال" and cell 25 contains "PF".
             ' Contains is ordinal and case-sensitive even under Option Compare Text.
-            If ((row.Cells(17).Value.ToString.Contains("Completed") Or row.Cells(17).Value.ToString.Contains("منجز") Or row.Cells(17).Value.ToString.Contains("Active") And row.Cells(25).Value.ToString.Contains("PF")) Or row.Cells(25).Value.ToString.Contains("PF")) Then
+            If row.Cells(17).Value.ToString.Contains("Completed") Or row.Cells(17).Value.ToString.Contains("منجز") Or ((row.Cells(17).Value.ToString.Contains("Active") Or row.Cells(17).Value.ToString.Contains("فعّال")) And row.Cells(25).Value.ToString.Contains("PF")) Then
                 Return True
             End If
             Return False
