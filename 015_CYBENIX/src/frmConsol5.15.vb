@@ -64,6 +64,7 @@ Partial Public Class frmConsol5
                             txtUName.Text = lastselectedUserID
                             txtUName_Leave(Nothing, Nothing)
                         End If
+                        fSearch.Dispose()
                     End If
 
                     playSounds.PlaySound2("Sounds\Portfolio_Change.wav", 0, 1)
