@@ -89,7 +89,7 @@ Partial Public Class frmMarketTrades
 
         ' Case-sensitive substring test: only updates whose market string contains the selected
         ' market code get through.
-        If InStr(Mkt, mymkt, Microsoft.VisualBasic.CompareMethod.Binary) > 0 Then
+        If mymkt <> "" AndAlso InStr(Mkt, mymkt, Microsoft.VisualBasic.CompareMethod.Binary) > 0 Then
 
             Dim MyRw As RowData
             MyRw.avgCost = avgcost
@@ -142,9 +142,9 @@ Partial Public Class frmMarketTrades
 
                     LastOverallQty = HTbl.Item(Trim(Rw.symbol))
                     Dim RowS(5) As String
-                    ' Time is shifted by DiffTime minutes. "hh" is the 12-hour clock with no AM/PM
-                    ' marker, so 14:05:00 shows as 02:05:00.
-                    RowS(0) = Format(Now.AddMinutes(DiffTime), "hh:mm:ss")
+                    ' Time is shifted by DiffTime minutes. "HH" is the 24-hour clock, so 14:05:00
+                    ' shows as 14:05:00.
+                    RowS(0) = Format(Now.AddMinutes(DiffTime), "HH:mm:ss")
                     RowS(1) = Rw.cPrice
                     ' Quantity is the rise in cumulative volume since the last update for this
                     ' symbol; for example 12,500 against a stored 12,000 gives "500". "#,###"
@@ -692,6 +692,7 @@ Partial Public Class frmMarketTrades
         ' Clearing the volume baselines makes every symbol of the newly chosen market start over
         ' on its first update.
         HTbl.Clear()
+        PriceHashTable.Clear()
 
         ' Hsh maps the displayed market name to its market code. Spaces are removed because the
         ' code is matched as a substring in ExtraWL.
