@@ -211,7 +211,7 @@ Partial Public Class frmConsol
     Private Sub NewBuyWindowToolStripMenuItem_Click(sender As Object, e As EventArgs)
         If isclosed Then Exit Sub
         Dim form As New frmConsol
-        form.setSellMode()
+        form.setBuyMode()
         form.Show()
 
     End Sub
