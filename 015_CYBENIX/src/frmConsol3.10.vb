@@ -289,7 +289,7 @@ Partial Public Class frmConsol3
 
         Dim objfrmConsol As New frmConsol3
 
-        objfrmConsol.setSellMode()
+        objfrmConsol.setBuyMode()
         objfrmConsol.Show()
 
     End Sub
