@@ -224,10 +224,9 @@ Public Class frmOrderStats
                 Mbnd.Override.RowFilterMode = RowFilterMode.AllRowsInBand
                 Mbnd.ColumnFilters.Item("Market").FilterConditions.Clear()
                 ColFilter.ClearFilterConditions()
-                ' The condition uses the selected item's MarketSymbol, not the typed text. Text
-                ' that matches no list entry leaves SelectedItem as Nothing, and the exception
-                ' reaches the caller's Try.
-                ColFilter.FilterConditions.Add(FilterComparisionOperator.[Like], combMarket.SelectedItem.MarketSymbol)
+                ' The condition uses the selected item's MarketSymbol, or the typed text when no
+                ' list entry is selected.
+                ColFilter.FilterConditions.Add(FilterComparisionOperator.[Like], If(combMarket.SelectedItem Is Nothing, combMarket.Text, combMarket.SelectedItem.MarketSymbol))
 
             End If
             cbSymbols.ResumeRowSynchronization()
