@@ -79,7 +79,7 @@ Namespace CYBENIX
 
                     Dim bidx As String = bid.Replace(",", "")
                     ' When "MKT" is stored instead of the number, the next update compares the
-                    ' incoming bid against the text "MKT".
+                    ' incoming bid against zero, the value Val gives for "MKT".
                     If Val(bidx) = 99999 Then
                         .Rows(0).Item("bid") = "MKT"
                     Else
@@ -127,6 +127,7 @@ Namespace CYBENIX
             Try
 
 
+                Me.Invoke(New MethodInvoker(Sub()
                 Timer1.Enabled = False
 
                 ' A repeat of the same user, or a non-numeric entry, returns with the timer
@@ -150,6 +151,7 @@ Namespace CYBENIX
                     FixHoldingColumns()
                 End SyncLock
                 lastUser = txtUName.Text
+                End Sub))
 
             Catch ex As Exception
                 Master.Logger("TradeStation: User fill  Function   ", Now, ex.ToString)
@@ -287,15 +289,15 @@ Namespace CYBENIX
 
                 End If
             End If
-            ' U and D copy columns 18 and 19 of the quote row into the price. Rows(0) needs the
-            ' watchlist to hold a row.
-            If KeyAscii = 85 Or KeyAscii = Asc("u") Then
+            ' U and D copy columns 18 and 19 of the quote row into the price, once the watchlist
+            ' holds a row.
+            If DsWatchlist.DtWatchlistDs.Rows.Count > 0 AndAlso (KeyAscii = 85 Or KeyAscii = Asc("u")) Then
                 chkMarketValue.Checked = False
                 txtPrice.Enabled = True
                 txtPrice.Text = DsWatchlist.DtWatchlistDs.Rows(0).Item(18)
                 txtPrice.SelectAll()
             End If
-            If KeyAscii = 68 Or KeyAscii = Asc("d") Then
+            If DsWatchlist.DtWatchlistDs.Rows.Count > 0 AndAlso (KeyAscii = 68 Or KeyAscii = Asc("d")) Then
                 chkMarketValue.Checked = False
                 txtPrice.Enabled = True
                 txtPrice.Text = DsWatchlist.DtWatchlistDs.Rows(0).Item(19)
@@ -375,26 +377,27 @@ Namespace CYBENIX
             ' throws, because the exception is swallowed.
             If IsClosed Then Return Nothing
             Try
-                Dim OK As New ConfirmOrder
+                Using OK As New ConfirmOrder
 
-                OK.buysell.Text = buysellx
-                OK.shares.Text = Format$(Val(qtyx.Replace(",", "")), QtyDecimalsFormatString)
-                OK.symbol.Text = symbolx
-                OK.Price.Text = pricex
-                OK.TopMost = True
-                If isModifying Then
-                    OK.IsMofifying = isModifying
-                    OK.Text = "Modifying Order # " & mOrderID
-                End If
-                ' Lang 0 ends the prompt with a Latin question mark, any other value with the
-                ' Arabic one.
-                If Lang = 0 Then
-                    OK.lblname.Text = uname & " - " & id & " ? ".Replace(vbLf, "")
-                Else
-                    OK.lblname.Text = uname & " - " & id & " ؟ ".Replace(vbLf, "")
-                End If
-                ' Blocks until the dialog closes. TopMost keeps it above other windows.
-                Return OK.ShowDialog ' wait for the button pressed 
+                    OK.buysell.Text = buysellx
+                    OK.shares.Text = Format$(Val(qtyx.Replace(",", "")), QtyDecimalsFormatString)
+                    OK.symbol.Text = symbolx
+                    OK.Price.Text = pricex
+                    OK.TopMost = True
+                    If isModifying Then
+                        OK.IsMofifying = isModifying
+                        OK.Text = "Modifying Order # " & mOrderID
+                    End If
+                    ' Lang 0 ends the prompt with a Latin question mark, any other value with the
+                    ' Arabic one.
+                    If Lang = 0 Then
+                        OK.lblname.Text = uname & " - " & id & " ? ".Replace(vbLf, "")
+                    Else
+                        OK.lblname.Text = uname & " - " & id & " ؟ ".Replace(vbLf, "")
+                    End If
+                    ' Blocks until the dialog closes. TopMost keeps it above other windows.
+                    Return OK.ShowDialog ' wait for the button pressed 
+                End Using
             Catch ex As Exception
             End Try
         End Function
