@@ -529,11 +529,13 @@ Partial Public Class frmConsol
 
 
             Try
+                lblname1.Text = ""
                 rValue = Master.GetHTMLPage(lnk)
                 Dim n() As String
                 n = rValue.Split(",")
                 lblname1.Text = n(0)
             Catch ex As Exception
+                Master.Logger("Console: Get User Name ", Now, ex.ToString)
             End Try
 
             cbosub.Items.Clear()
