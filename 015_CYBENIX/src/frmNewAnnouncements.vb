@@ -65,7 +65,7 @@ Public Class frmNewAnnouncements
     Private Delegate Sub GeneDelegate(ByVal AnnounceList As System.Collections.Hashtable, ByVal NewIDsList As List(Of String), ByVal RemoveIDsListX As List(Of String))
     ''' <summary>
     ''' May be raised off the UI thread; it then re-queues itself with BeginInvoke and returns
-    ''' without waiting. Exceptions are discarded by the empty Catch.
+    ''' without waiting. An exception is logged, and the panel's layout resumed.
     ''' </summary>
     Public Sub DisplayAnnaouncements(ByVal AnnounceListX As System.Collections.Hashtable, ByVal NewIDsListX As List(Of String), ByVal RemoveIDsListX As List(Of String))
 
@@ -83,9 +83,9 @@ Public Class frmNewAnnouncements
                     'check if updated or new
                     SyncLock Me.FlowLayoutPanel1
                         StartUpdate()
-                        ' An counts only cards added in this pass, so with 3 cards present two
-                        ' added ones are numbered 01 and 02.
-                        Dim An As Integer = 1
+                        ' An follows the cards already shown, so with 3 cards present two added
+                        ' ones are numbered 04 and 05.
+                        Dim An As Integer = Announces.Count + 1
                         For Each ID As String In AnnounceListX.Keys
                             If Not Announces.ContainsKey(ID) Then
                                 Announces.Add(ID, AnnounceListX.Item(ID))
@@ -179,6 +179,8 @@ Public Class frmNewAnnouncements
                 End If
             End If
         Catch EX As Exception
+            If Not IsClosed AndAlso Not Me.InvokeRequired Then EndUpdate()
+            Master.Logger("frmNewAnnouncements: DisplayAnnaouncements ", Now, EX.ToString)
         End Try
 
     End Sub
