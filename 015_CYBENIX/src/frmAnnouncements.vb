@@ -111,7 +111,7 @@ Public Class frmAnnouncements
                 If AnnounceListX.Count <> FlowLayoutPanel1.Controls.Count And RemoveIDsListX.Count = 0 And NewIDsListX.Count = 0 Then
                     SyncLock FlowLayoutPanel1
                         StartUpdate()
-                        Dim countx As Integer = 1
+                        Dim countx As Integer = Announces.Count + 1
                         ' Hashtable key order is not insertion order, so the numbering here does
                         ' not follow the order notices were added.
                         For Each id As String In AnnounceListX.Keys
@@ -189,6 +189,8 @@ Public Class frmAnnouncements
                 End If
             End If
         Catch ex As Exception
+            If Not IsClosed AndAlso Not Me.InvokeRequired Then EndUpdate()
+            Master.Logger("frmAnnouncements: DisplayAnnaouncements ", Now, ex.ToString)
         End Try
     End Sub
     ''' <summary>
