@@ -311,8 +311,7 @@ Partial Module Master
         Dim mytitle As String
         mytitle = "CybenixTrader"
 
-        ' "&" is appended, so url1 must already contain a query string.
-        _subDomain = url1 & "&displayHeader=0&displayMenu=0&displayBreadCrumbs=0&displaySpace=0"
+        _subDomain = url1 & If(InStr(url1, "?") > 0, "&", "?") & "displayHeader=0&displayMenu=0&displayBreadCrumbs=0&displaySpace=0"
         Open_WEB_ContentPage(_subDomain, mytitle, -1, -1, My.Computer.Screen.WorkingArea.Width - 10, 627, 0)
     End Sub
     Public Sub openWebPage(Url As String, title As String)
