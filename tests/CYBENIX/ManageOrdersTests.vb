@@ -120,6 +120,38 @@ Public Class ManageOrdersTests
         Restore(saved)
     End Sub
 
+    ' Job: right-clicking an active order in the older Manage Orders window offers Cancel Order only where the order
+    ' allows it (its Cancellable flag "C"), as for a pending order.
+    <Fact>
+    Public Sub ActiveOrderOffersCancelOnlyWhereItAllowsIt()
+        ClientSession.RunInCybenix(GetType(ManageOrdersTests), "ActiveOrderOffersCancelOnlyWhereItAllowsItBody")
+    End Sub
+
+    Private Shared Sub ActiveOrderOffersCancelOnlyWhereItAllowsItBody()
+        Dim saved = UseOrders({"Lang"}, {"41|DIB", "42|DIB"})
+        ClientSession.Master.GetField("Lang", ClientSession.Flags).SetValue(Nothing, 0)
+        For Each o In ClientSession.Master.GetField("objMasterAPIConnection", ClientSession.Flags).GetValue(Nothing).OrderList
+            o.Status = "Active"
+            o.Cancellable = If(o.OrderID = 41, "C", "")
+        Next
+        ClientSession.Master.GetMethod("FillConsoleSymbols").Invoke(Nothing, Nothing)
+        Dim form As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmManageOrdr2009"))
+        form.Show()
+        ClientSession.Pump(1)
+        Dim grid As Windows.Forms.DataGridView = ClientSession.Member(form, "iGrid1")
+        Dim offered = Function(id As Integer) As Boolean
+                          Dim row = grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) CInt(r.Cells("OrderID").Value) = id)
+                          Dim place = grid.GetRowDisplayRectangle(row.Index, False)
+                          form.GetType().GetMethod("iGrid1_MouseClick", ClientSession.Flags).Invoke(form, New Object() {grid, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Right, 1, place.Width \ 2, place.Y + 5, 0)})
+                          ClientSession.Member(form, "ContextMenuStrip1").Close()
+                          Return ClientSession.Member(form, "CancelOrderToolStripMenuItem").Enabled
+                      End Function
+        Assert.True(offered(41))
+        Assert.False(offered(42))
+        form.Dispose()
+        Restore(saved)
+    End Sub
+
     ''' <summary>A connection of its own whose order list holds the orders ("id|symbol"); returns what it and the named
     ''' Master fields were, for Restore, so the next tests in this domain find the order state as it was.</summary>
     Friend Shared Function UseOrders(fields As String(), orders As String()) As Dictionary(Of String, Object)

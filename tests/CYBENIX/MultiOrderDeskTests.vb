@@ -341,6 +341,34 @@ Public Class MultiOrderDeskTests
         End Try
     End Sub
 
+    ' Job: the market making window's Verify with ask levels typed and no bid level shows no spread (one side has no orders),
+    ' as with bids and no ask, rather than a 200% spread reported as out of limits.
+    <Fact>
+    Public Sub MarketMakingVerifyWithNoBidShowsNoSpread()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "MarketMakingVerifyWithNoBidShowsNoSpreadBody")
+    End Sub
+
+    Private Shared Sub MarketMakingVerifyWithNoBidShowsNoSpreadBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim desk As Object = OpenDesk(httpPort)
+            SelectParent(desk, "7002")
+            Dim station As Windows.Forms.Form = OpenMarketMaking(desk)
+            ClientSession.Pump(3) ' the ticker's limits come in
+            Dim asks As Object = ClientSession.Member(station, "iGridAsk").Rows
+            asks(0).Cells("Price").Value = "6.03" : asks(0).Cells("Volume").Value = "1000"
+            asks(1).Cells("Price").Value = "6.04" : asks(1).Cells("Volume").Value = "1000"
+            ClientSession.AnsweringYes(Sub() station.GetType().GetMethod("BtnVerify_Click", ClientSession.Flags).Invoke(station, New Object() {Nothing, EventArgs.Empty}))
+            Assert.Equal("", CStr(ClientSession.Member(station, "txtOrderSpread").Text))
+            station.GetType().GetField("isClosed", ClientSession.Flags).SetValue(station, True) ' as its closing does: its order poll (a pool timer) stops invoking on it
+            station.Dispose()
+            desk.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: in the market making window, after a price is typed into a cell of the ask grid, one click into a Price cell of the bid grid
     ' (a press and release through the grid's own messages) gives the bid grid the keys typed next (issue 86).
     <Fact>

@@ -53,6 +53,37 @@ Partial Public Class TradingPaneTests
         End Try
     End Sub
 
+    ' Job: the one-order window's right click on a suspended order offers Cancel only to a user with the cancel right
+    ' (Master.AllowCancel), as on a pending one.
+    <Fact>
+    Public Sub SuspendedOrderOffersNoCancelWithoutTheRight()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "SuspendedOrderOffersNoCancelWithoutTheRightBody")
+    End Sub
+
+    Private Shared Sub SuspendedOrderOffersNoCancelWithoutTheRightBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim right = ClientSession.Master.GetField("AllowCancel")
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/ChangeOrderStatusAPI.php?orderId=5001&mode=suspend", False, "", 0, "", "", "", 10000, False, False})
+            PollOrders()
+            Dim popup = OpenOneOrderWindow(frm)
+            right.SetValue(Nothing, False)
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(popup, "iGrid1")
+            Dim place = grid.GetRowDisplayRectangle(grid.Rows.Cast(Of Windows.Forms.DataGridViewRow).First(Function(r) r.Visible).Index, False)
+            Invoke(popup, "iGrid1_MouseClick", grid, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Right, 1, place.Width \ 2, place.Y + 5, 0))
+            ClientSession.Member(popup, "ContextMenuStrip1").Close()
+            Dim offered As Boolean = ClientSession.Member(popup, "CancelOrderToolStripMenuItem").Enabled
+            popup.Dispose()
+            Assert.False(offered)
+        Finally
+            right.SetValue(Nothing, True)
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: the one-order window's right click offers Resubmit on a cancelled order (its status and resubmit flag "R",
     ' read by position); the console it opens takes the order's symbol (the symbols row of its name and market),
     ' side, quantity and price, and its Submit places a new order with them.

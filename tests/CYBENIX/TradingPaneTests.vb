@@ -158,6 +158,42 @@ Public Class TradingPaneTests
         End Try
     End Sub
 
+    ' Job: Modify of an order whose settings the client holds none of (not yet listed by a poll) opens the advanced
+    ' console with its validity open to change, and sends the full modify (Master.isNotModifyEnabled).
+    <Fact>
+    Public Sub OrderWithoutStoredSettingsIsModifiable()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "OrderWithoutStoredSettingsIsModifiableBody")
+    End Sub
+
+    Private Shared Sub OrderWithoutStoredSettingsIsModifiableBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing).ApplicationGoingOut()   ' no poll stores them again
+            ClientSession.Master.GetField("OrdrListSettings").GetValue(Nothing).OrdrListSettings.Clear()   ' no stored settings
+            Dim pane = ClientSession.Member(frm, "Igroup1")
+            SelectInPane(pane, PaneRow(frm, 5001))   ' the seed's pending order: DIB, buy 1000 at 5.5
+            ClientSession.Member(frm, "TLConsoleTypeOptions").Checked = False
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+            Invoke(pane, "ModifyOrderToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Dim console = OpenForm("frmConsol4")
+            ClientSession.Pump(3)
+            Dim state = ClientSession.Member(console, "cbValidity").Enabled & " " & ClientSession.Master.GetField("isNotModifyEnabled").GetValue(Nothing)
+            Try
+                console.Dispose()
+            Catch ex As Exception
+            End Try
+            Assert.Equal("True True", state)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: Modify on an order selected in the orders pane without a click or arrow key on it (the grid's own
     ' selection, no rows cached by the pane) opens the advanced console on that order.
     <Fact>
@@ -257,6 +293,76 @@ Public Class TradingPaneTests
             console.Close()   ' before the checks: its thread that waits on its window would keep the run from ending
             Assert.Equal("Main, Main Portfolio, Long Term", names)
             Assert.Equal("Main", shown)
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
+    ' Job: the advanced console's quote row shows a quote's last price and previous close each in its own column
+    ' (ProcessComingRows, as the feed hands it the chosen ticker's rows).
+    <Fact>
+    Public Sub AdvancedConsoleQuoteRowShowsPriceAndPreviousClose()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "AdvancedConsoleQuoteRowShowsPriceAndPreviousCloseBody")
+    End Sub
+
+    Private Shared Sub AdvancedConsoleQuoteRowShowsPriceAndPreviousCloseBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            OpenMainWindow(httpPort)
+            Dim console As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol4"))
+            console.Show()
+            ClientSession.Pump(3)
+            ClientSession.Member(ClientSession.Member(console, "cbSymbols"), "UltraTextEditor1").Text = "EMAAR"
+            ClientSession.Pump(1)
+            ClientSession.Member(console, "cbSymbols").SearchForID("101")
+            ClientSession.Pump(2)
+            console.thrdFilling()   ' its quote row
+            console.ProcessComingRows("EMAAR", "EMAAR", "", "7.50", "8.2", "7.4", "7.9", "100", "8.1", "200", "8.00", "5", "6.67", "1000", "8000", "0.5", "101", "7.9", "0", "0", "6", "9", "7.6", "8.8", "7.2")
+            ClientSession.Pump(0.5)
+            Dim row = ClientSession.Member(ClientSession.Member(console, "DsWatchlist"), "DtWatchlistDs").Rows(0)
+            Dim shown = row("cPrice").ToString & " " & row("pclose").ToString
+            console.Close()
+            Assert.Equal("8.00 7.50", shown)
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
+    ' Job: the advanced console's own entry boxes: its variance box (the price popup's %) takes a decimal point, and Reset
+    ' Layout on its holdings grid saves the reset layout in the data folder, where the console reads it.
+    <Fact>
+    Public Sub AdvancedConsoleTakesAFractionalVarianceAndKeepsItsResetLayout()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "AdvancedConsoleTakesAFractionalVarianceAndKeepsItsResetLayoutBody")
+    End Sub
+
+    Private Shared Sub AdvancedConsoleTakesAFractionalVarianceAndKeepsItsResetLayoutBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            OpenMainWindow(httpPort)
+            Dim console As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol4"))
+            console.Show()
+            Dim holding As Object = ClientSession.Member(console, "Holding")
+            Dim until = Now.AddSeconds(20)
+            While holding.Rows.Count = 0 AndAlso Now < until   ' the client's holdings, which give the grid its columns
+                ClientSession.Pump(0.2)
+            End While
+            Dim key As New Windows.Forms.KeyPressEventArgs("."c)   ' typed in the variance box, as for 1.5 %
+            Dim variance As Object = ClientSession.Member(console, "txtVarince")
+            variance.GetType().GetMethod("OnKeyPress", ClientSession.Flags).Invoke(variance, New Object() {key})
+            Dim layout As String = ClientSession.Master.GetField("MyDataPath").GetValue(Nothing) &
+                If(CInt(ClientSession.Master.GetField("Lang").GetValue(Nothing)) = 1, "consAR.xml", "consw.xml")
+            Dim before As Byte() = If(IO.File.Exists(layout), IO.File.ReadAllBytes(layout), Nothing)
+            IO.File.Delete(layout)
+            ClientSession.Member(console, "PositionResetLayoutToolStripItem").PerformClick()
+            Dim saved = IO.File.Exists(layout)
+            console.Close()
+            If before Is Nothing Then IO.File.Delete(layout) Else IO.File.WriteAllBytes(layout, before)   ' as the other tests find it
+            Assert.False(key.Handled)   ' the point stays in the box
+            Assert.True(saved)
         Finally
             CloseMainWindow()
             server.Kill()
@@ -511,6 +617,28 @@ Public Class TradingPaneTests
             console.Dispose()
         Finally
             CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
+    ' Job: in the classic console, U or D in the price box puts the quote's upper or lower limit there; typed before
+    ' the quote row is loaded, the letter is dropped and the program runs on.
+    <Fact>
+    Public Sub LimitKeyBeforeTheQuoteLoadsIsDropped()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "LimitKeyBeforeTheQuoteLoadsIsDroppedBody")
+    End Sub
+
+    Private Shared Sub LimitKeyBeforeTheQuoteLoadsIsDroppedBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim console As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol3"))
+            Dim key As New Windows.Forms.KeyPressEventArgs("U"c)
+            Invoke(console, "txtPrice_KeyPress", Nothing, key)   ' no symbol chosen yet
+            Assert.True(key.Handled)
+            console.Dispose()
+        Finally
             server.Kill()
         End Try
     End Sub
