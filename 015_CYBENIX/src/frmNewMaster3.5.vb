@@ -46,7 +46,9 @@ Partial Public Class frmNewMaster3
             ' This removes entries from the end down to index 2, so the first two fixed entries
             ' stay. Counting down keeps the remaining indexes valid while items are removed.
             For lCounter = ToolStripMenuItem4.DropDownItems.Count - 1 To 2 Step -1
+                Dim oldItem As ToolStripItem = ToolStripMenuItem4.DropDownItems(lCounter)
                 ToolStripMenuItem4.DropDownItems.RemoveAt(lCounter)
+                DisposeMenuItem(oldItem)
             Next
         Catch ex As Exception
         End Try
@@ -262,6 +264,18 @@ Partial Public Class frmNewMaster3
     End Sub
     Private afj As Boolean
     Private afk As Boolean
+    Private Sub DisposeMenuItem(ByVal item As ToolStripItem)
+        Dim mi As ToolStripMenuItem = TryCast(item, ToolStripMenuItem)
+        If mi IsNot Nothing Then
+            For i As Integer = mi.DropDownItems.Count - 1 To 0 Step -1
+                DisposeMenuItem(mi.DropDownItems(i))
+            Next
+        End If
+        Dim img As Image = item.Image
+        item.Image = Nothing
+        item.Dispose()
+        If img IsNot Nothing Then img.Dispose()
+    End Sub
     Sub UpdateMenu2()
 
         Try
@@ -286,7 +300,9 @@ Partial Public Class frmNewMaster3
             End Try
             Try
                 For lCounter = ToolStripMenuItem4.DropDownItems.Count - 1 To 2 Step -1
+                    Dim oldItem As ToolStripItem = ToolStripMenuItem4.DropDownItems(lCounter)
                     ToolStripMenuItem4.DropDownItems.RemoveAt(lCounter)
+                    DisposeMenuItem(oldItem)
                 Next
             Catch ex As Exception
             End Try
