@@ -502,7 +502,6 @@ Partial Public Class frmNewMaster3
 
                 frmc._stockChartX.RealTimeXLabels = False
             End If
-            frmc._stockChartX.RealTimeXLabels = True
             frmc._stockChartX.UpdateLayout()
             frmc.showordersG = showorderinchart
         Catch ex As Exception
@@ -514,7 +513,10 @@ Partial Public Class frmNewMaster3
 #End Region
 
 
+    Private animReady As New ManualResetEvent(True)
+
     Public Sub hideAnmi()
+        animReady.WaitOne()
         CloseWindowSafe(test)
 
 
@@ -529,10 +531,13 @@ Partial Public Class frmNewMaster3
                                              ThreadStartingPoint()
                                          Catch ex As IO.FileNotFoundException
                                          Catch ex As TypeLoadException
+                                         Finally
+                                             animReady.Set()
                                          End Try
                                      End Sub)
         animThread.SetApartmentState(ApartmentState.STA)
         animThread.IsBackground = True
+        animReady.Reset()
         animThread.Start()
 
     End Sub
@@ -540,12 +545,14 @@ Partial Public Class frmNewMaster3
     Private Sub ThreadStartingPoint()
         Try
             test = New WindowsProgressRingSample.MainWindow()
+            AddHandler CType(test, WindowsProgressRingSample.MainWindow).Closed, Sub(sender, args) System.Windows.Threading.Dispatcher.CurrentDispatcher.BeginInvokeShutdown(System.Windows.Threading.DispatcherPriority.Background)
 
             ' Lets keyboard input reach the WPF window while the WinForms message loop runs.
             System.Windows.Forms.Integration.ElementHost.EnableModelessKeyboardInterop(test)
             test.Topmost = True
 
             test.Show()
+            animReady.Set()
             System.Windows.Threading.Dispatcher.Run()
         Catch e As System.Threading.ThreadAbortException
             test.Close()
