@@ -42,6 +42,7 @@ Partial Public Class frmNewMaster3
     Public Sub KillChildFormByHandler(SymbolX As String, TickerIDX As String, ActionX As String, hwnd As IntPtr, CurrentSymbol As String, CurrentTickID As String)
         Dim FRm As CompareOrReplaceChart = New CompareOrReplaceChart
         Dim Result As DialogResult = FRm.ShowDialog
+        FRm.Dispose()
 
         If Result = Windows.Forms.DialogResult.OK Then
             ' With an empty symbol or ticker id, nothing is opened even after OK.
@@ -116,6 +117,7 @@ Partial Public Class frmNewMaster3
             ' The current fore colours are captured before anything is changed so they can be
             ' restored after the export.
             Dim UgOrderStatusColor As Object = IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("Status").CellAppearance.ForeColor
+            Dim UgOrderStatusColor1 As Object = IgroupComp.iGridgrouped.DisplayLayout.Bands(1).Columns("Status").CellAppearance.ForeColor
             Dim UgOrderTypeColor As Object = IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("Type").CellAppearance.ForeColor
             Dim UgOrdercurrencyColor As Object = UltraGrid1.DisplayLayout.Bands(0).Columns("Currncy").CellAppearance.ForeColor
             Dim result As DialogResult = SaveFileDialog1.ShowDialog(Me)
@@ -135,105 +137,108 @@ Partial Public Class frmNewMaster3
             IgroupComp.iGridgrouped.DisplayLayout.Bands(1).Columns("MktTicket").Header.Caption = "MKT Ticket ID"
             IgroupComp.iGridgrouped.DisplayLayout.Bands(1).Columns("MktTicket").Header.Appearance.FontData.Bold = DefaultableBoolean.True
 
-            If result = Windows.Forms.DialogResult.Cancel Then
-                Exit Sub
+            Try
+                If result = Windows.Forms.DialogResult.Cancel Then
+                    Exit Sub
 
-            End If
+                End If
 
-            Dim fileName As String = SaveFileDialog1.FileName
-
-
-            Dim MyWorkSheetName As String
-            MyWorkSheetName = "Executions"
-            Dim WorkBook As New Infragistics.Documents.Excel.Workbook()
-            ' The sheet order matters, because the exports below use Worksheets(0) for executions
-            ' and Worksheets(1) for the summary.
-            Dim WorkSheetGrouped As Infragistics.Documents.Excel.Worksheet = WorkBook.Worksheets.Add(MyWorkSheetName)
-            Dim worksheetSummary As Infragistics.Documents.Excel.Worksheet = WorkBook.Worksheets.Add("Summary")
+                Dim fileName As String = SaveFileDialog1.FileName
 
 
-            WorkSheetGrouped.Rows(0).Cells(0).Value = "Customer Name: "
-            WorkSheetGrouped.Columns(0).Width = 250
+                Dim MyWorkSheetName As String
+                MyWorkSheetName = "Executions"
+                Dim WorkBook As New Infragistics.Documents.Excel.Workbook()
+                ' The sheet order matters, because the exports below use Worksheets(0) for executions
+                ' and Worksheets(1) for the summary.
+                Dim WorkSheetGrouped As Infragistics.Documents.Excel.Worksheet = WorkBook.Worksheets.Add(MyWorkSheetName)
+                Dim worksheetSummary As Infragistics.Documents.Excel.Worksheet = WorkBook.Worksheets.Add("Summary")
 
 
-            WorkSheetGrouped.Rows(0).Cells(0).CellFormat.ShrinkToFit = ExcelDefaultableBoolean.False
-            WorkSheetGrouped.Rows(0).Cells(0).CellFormat.Font.Bold = ExcelDefaultableBoolean.True
-            WorkSheetGrouped.Rows(0).Cells(1).Value = TLlblNAme.Text
-
-            WorkSheetGrouped.Rows(0).Cells(1).CellFormat.Alignment = Infragistics.Documents.Excel.HorizontalCellAlignment.Left
-            WorkSheetGrouped.Rows(0).Cells(1).CellFormat.VerticalAlignment = Infragistics.Documents.Excel.VerticalCellAlignment.Center
-
-            WorkSheetGrouped.Rows(0).Cells(1).CellFormat.Font.Bold = ExcelDefaultableBoolean.True
-            WorkSheetGrouped.Rows(1).Cells(0).Value = "Executions for: "
-            ' The long date format follows the current culture.
-            WorkSheetGrouped.Rows(1).Cells(1).Value = Now.ToLongDateString
-            WorkSheetGrouped.Rows(1).Cells(1).CellFormat.Alignment = Infragistics.Documents.Excel.HorizontalCellAlignment.Left
-            WorkSheetGrouped.Rows(1).Cells(1).CellFormat.VerticalAlignment = Infragistics.Documents.Excel.VerticalCellAlignment.Center
-            WorkSheetGrouped.Rows(1).Cells(0).CellFormat.Font.Bold = ExcelDefaultableBoolean.True
-            WorkSheetGrouped.Rows(1).Cells(1).CellFormat.Font.Bold = ExcelDefaultableBoolean.True
-
-            ' The first band-0 column is hidden so the export leaves it out; it is shown again
-            ' after saving.
-            Me.IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns(0).Hidden = True
-
-            ' White text is applied to these columns only while exporting; the colours saved
-            ' before are put back once the file is saved.
-            IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("Status").CellAppearance.ForeColor = Color.White
-            IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("Type").CellAppearance.ForeColor = Color.White
-            UltraGrid1.DisplayLayout.Bands(0).Columns("Currncy").CellAppearance.ForeColor = Color.White
-
-            IgroupComp.iGridgrouped.DisplayLayout.Bands(1).Columns("Status").CellAppearance.ForeColor = Color.White
-
-            ' The grouped grid is written from row 2, column 0, so the two header rows (0 and 1)
-            ' above it are not overwritten.
-            UltraGridExcelExporter1.Export(Me.IgroupComp.iGridgrouped, WorkBook.Worksheets(0), 2, 0)
-
-            UltraGridExcelExporter1.Export(Me.UltraGrid1, WorkBook.Worksheets(1))
-
-            ' These widths are set after both exports, so they are the final widths written. Units
-            ' are 1/256 of a character, so 6000 is about 23 characters.
-            WorkSheetGrouped.Columns(0).Width = 6000
-            ' Shrink-to-fit stays off while the exporter runs and is turned back on for the saved
-            ' file.
-            WorkSheetGrouped.Rows(0).Cells(0).CellFormat.ShrinkToFit = ExcelDefaultableBoolean.True
-
-            WorkSheetGrouped.Columns(5).Width = 3000
-            WorkSheetGrouped.Columns(7).Width = 3000
-            WorkSheetGrouped.Columns(8).Width = 3000
-            WorkSheetGrouped.Columns(9).Width = 6000
-            WorkSheetGrouped.Columns(10).Width = 4000
-
-            WorkBook.Save(fileName, Nothing)
-            ' Opens the saved workbook with the application associated with its extension.
-            System.Diagnostics.Process.Start(fileName)
-            Me.IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns(0).Hidden = False
+                WorkSheetGrouped.Rows(0).Cells(0).Value = "Customer Name: "
+                WorkSheetGrouped.Columns(0).Width = 250
 
 
-            IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("Status").CellAppearance.ForeColor = CType(UgOrderStatusColor, Color)
-            IgroupComp.iGridgrouped.DisplayLayout.Bands(1).Columns("Status").CellAppearance.ForeColor = CType(UgOrderStatusColor, Color)
+                WorkSheetGrouped.Rows(0).Cells(0).CellFormat.ShrinkToFit = ExcelDefaultableBoolean.False
+                WorkSheetGrouped.Rows(0).Cells(0).CellFormat.Font.Bold = ExcelDefaultableBoolean.True
+                WorkSheetGrouped.Rows(0).Cells(1).Value = TLlblNAme.Text
 
-            IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("Type").CellAppearance.ForeColor = CType(UgOrderTypeColor, Color)
-            UltraGrid1.DisplayLayout.Bands(0).Columns("Currncy").CellAppearance.ForeColor = CType(UgOrdercurrencyColor, Color)
+                WorkSheetGrouped.Rows(0).Cells(1).CellFormat.Alignment = Infragistics.Documents.Excel.HorizontalCellAlignment.Left
+                WorkSheetGrouped.Rows(0).Cells(1).CellFormat.VerticalAlignment = Infragistics.Documents.Excel.VerticalCellAlignment.Center
 
-            For i = 0 To UltraGrid1.DisplayLayout.Bands(0).Columns.Count - 1
-                UltraGrid1.DisplayLayout.Bands(0).Columns(i).Header.Appearance.FontData.Name = "Arial"
-            Next
+                WorkSheetGrouped.Rows(0).Cells(1).CellFormat.Font.Bold = ExcelDefaultableBoolean.True
+                WorkSheetGrouped.Rows(1).Cells(0).Value = "Executions for: "
+                ' The long date format follows the current culture.
+                WorkSheetGrouped.Rows(1).Cells(1).Value = Now.ToLongDateString
+                WorkSheetGrouped.Rows(1).Cells(1).CellFormat.Alignment = Infragistics.Documents.Excel.HorizontalCellAlignment.Left
+                WorkSheetGrouped.Rows(1).Cells(1).CellFormat.VerticalAlignment = Infragistics.Documents.Excel.VerticalCellAlignment.Center
+                WorkSheetGrouped.Rows(1).Cells(0).CellFormat.Font.Bold = ExcelDefaultableBoolean.True
+                WorkSheetGrouped.Rows(1).Cells(1).CellFormat.Font.Bold = ExcelDefaultableBoolean.True
+
+                ' The first band-0 column is hidden so the export leaves it out; it is shown again
+                ' after saving.
+                Me.IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns(0).Hidden = True
+
+                ' White text is applied to these columns only while exporting; the colours saved
+                ' before are put back once the file is saved.
+                IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("Status").CellAppearance.ForeColor = Color.White
+                IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("Type").CellAppearance.ForeColor = Color.White
+                UltraGrid1.DisplayLayout.Bands(0).Columns("Currncy").CellAppearance.ForeColor = Color.White
+
+                IgroupComp.iGridgrouped.DisplayLayout.Bands(1).Columns("Status").CellAppearance.ForeColor = Color.White
+
+                ' The grouped grid is written from row 2, column 0, so the two header rows (0 and 1)
+                ' above it are not overwritten.
+                UltraGridExcelExporter1.Export(Me.IgroupComp.iGridgrouped, WorkBook.Worksheets(0), 2, 0)
+
+                UltraGridExcelExporter1.Export(Me.UltraGrid1, WorkBook.Worksheets(1))
+
+                ' These widths are set after both exports, so they are the final widths written. Units
+                ' are 1/256 of a character, so 6000 is about 23 characters.
+                WorkSheetGrouped.Columns(0).Width = 6000
+                ' Shrink-to-fit stays off while the exporter runs and is turned back on for the saved
+                ' file.
+                WorkSheetGrouped.Rows(0).Cells(0).CellFormat.ShrinkToFit = ExcelDefaultableBoolean.True
+
+                WorkSheetGrouped.Columns(5).Width = 3000
+                WorkSheetGrouped.Columns(7).Width = 3000
+                WorkSheetGrouped.Columns(8).Width = 3000
+                WorkSheetGrouped.Columns(9).Width = 6000
+                WorkSheetGrouped.Columns(10).Width = 4000
+
+                WorkBook.Save(fileName, Nothing)
+                ' Opens the saved workbook with the application associated with its extension.
+                System.Diagnostics.Process.Start(fileName)
+            Finally
+                Me.IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns(0).Hidden = False
 
 
-            For i = 0 To IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns.Count - 1
-                IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns(i).Header.Appearance.FontData.Name = "Arial"
-                IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns(i).Header.Appearance.FontData.Bold = DefaultableBoolean.False
+                IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("Status").CellAppearance.ForeColor = CType(UgOrderStatusColor, Color)
+                IgroupComp.iGridgrouped.DisplayLayout.Bands(1).Columns("Status").CellAppearance.ForeColor = CType(UgOrderStatusColor1, Color)
 
-            Next
+                IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("Type").CellAppearance.ForeColor = CType(UgOrderTypeColor, Color)
+                UltraGrid1.DisplayLayout.Bands(0).Columns("Currncy").CellAppearance.ForeColor = CType(UgOrdercurrencyColor, Color)
 
-            IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("MktOrdID").Header.Caption = MarktOrdCaption
-            IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("MKT").Header.Caption = orderMCaption
-            IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("Custodian").Header.Caption = custodian
+                For i = 0 To UltraGrid1.DisplayLayout.Bands(0).Columns.Count - 1
+                    UltraGrid1.DisplayLayout.Bands(0).Columns(i).Header.Appearance.FontData.Name = "Arial"
+                Next
 
-            IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("OrderID").Header.Caption = OrderIdCaption
 
-            IgroupComp.iGridgrouped.DisplayLayout.Bands(1).Columns("MktTicket").Header.Caption = mktTicketCaption
-            IgroupComp.iGridgrouped.DisplayLayout.Bands(1).Columns("MktTicket").Header.Appearance.FontData.Bold = DefaultableBoolean.False
+                For i = 0 To IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns.Count - 1
+                    IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns(i).Header.Appearance.FontData.Name = "Arial"
+                    IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns(i).Header.Appearance.FontData.Bold = DefaultableBoolean.False
+
+                Next
+
+                IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("MktOrdID").Header.Caption = MarktOrdCaption
+                IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("MKT").Header.Caption = orderMCaption
+                IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("Custodian").Header.Caption = custodian
+
+                IgroupComp.iGridgrouped.DisplayLayout.Bands(0).Columns("OrderID").Header.Caption = OrderIdCaption
+
+                IgroupComp.iGridgrouped.DisplayLayout.Bands(1).Columns("MktTicket").Header.Caption = mktTicketCaption
+                IgroupComp.iGridgrouped.DisplayLayout.Bands(1).Columns("MktTicket").Header.Appearance.FontData.Bold = DefaultableBoolean.False
+            End Try
         Catch ex As Exception
             ' Any failure during the export is shown with its full exception text.
             MsgBox(ex.ToString)
