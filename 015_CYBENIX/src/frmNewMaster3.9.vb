@@ -245,7 +245,7 @@ Partial Public Class frmNewMaster3
                         GroupTradeConsoleToolStripMenuItem.ShortcutKeys = Keys.F1
                         GroupTradeConsoleSellToolStripMenuItem.ShortcutKeys = Keys.F2
                     Else
-                        GroupTradeConsoleToolStripMenuItem.ShortcutKeys = Keys.G
+                        GroupTradeConsoleToolStripMenuItem.ShortcutKeys = CType((Keys.Control Or Keys.G), Keys)
                         GroupTradeConsoleSellToolStripMenuItem.ShortcutKeys = Keys.None
                         NewTradeToolStripMenuItem.ShortcutKeys = Keys.F1
                         NewSellToolStripMenuItem.ShortcutKeys = Keys.F2
@@ -492,6 +492,7 @@ Partial Public Class frmNewMaster3
                     If Not adobe Is Nothing And Not String.IsNullOrWhiteSpace(path) Then
                         val1 = adobe.GetValue(path)
                     End If
+                    If adobe IsNot Nothing Then adobe.Close()
                     ' The stored value must equal one of these strings exactly (case is ignored
                     ' under Option Compare Text). A missing value (Nothing) or any other content,
                     ' including extra layers in the same value, falls through to None.
