@@ -223,7 +223,7 @@ Partial Class frmNewMaster3
     ''' call overwrites it.
     ''' </summary>
     <DllImport("kernel32.dll", EntryPoint:="SetProcessWorkingSetSize", CharSet:=CharSet.Auto, SetLastError:=True)>
-    Private Shared Function SetProcessWorkingSetSize(procHandle As IntPtr, min As Integer, max As Integer) As Boolean
+    Private Shared Function SetProcessWorkingSetSize(procHandle As IntPtr, min As IntPtr, max As IntPtr) As Boolean
     End Function
 
     ''' <summary>
