@@ -395,6 +395,7 @@ Partial Public Class frmNewMaster3
             If _openchart1.ShowDialog = DialogResult.OK Then
                 CallChart(chrTid, chrSymbol)
             End If
+            _openchart1.Dispose()
 
         Catch ex As Exception
 

@@ -42,6 +42,7 @@ Partial Public Class frmNewMaster3
             ' The chart id and symbol are read from Master after the dialog returns OK.
             CallChart(Master.chrTid, Master.chrSymbol)
         End If
+        kobj.Dispose()
 
     End Sub
 
@@ -51,6 +52,7 @@ Partial Public Class frmNewMaster3
         If kobj.ShowDialog = Windows.Forms.DialogResult.OK Then
             CallChart(Master.chrTid, Master.chrSymbol)
         End If
+        kobj.Dispose()
 
     End Sub
     Private Sub ChartToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChartToolStripMenuItem.Click
@@ -60,6 +62,7 @@ Partial Public Class frmNewMaster3
         If kobj.ShowDialog = Windows.Forms.DialogResult.OK Then
             CallChart(Master.chrTid, Master.chrSymbol)
         End If
+        kobj.Dispose()
 
     End Sub
     Private Sub MyWebWatchlistToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyWebWatchlistToolStripMenuItem.Click
