@@ -69,22 +69,24 @@ Public Class frmNewTestOrders
         Dim strFirstChildStatus As String = ""
         Dim childFound As Boolean = False
         Dim boolClose As String = ""
-        ' The indexes below run to 43 and sit outside any Try. A line with fewer than 44 fields,
+        ' Indexes 6 and 9 below sit outside any Try. A line with fewer than 10 fields,
         ' including the default empty alldata, throws back to the caller before the grid is
-        ' touched.
+        ' touched. Ticker fields past index 21 are read only when the line reaches index 42.
         Dim strSplitter() As String = (Split(alldata, "|*|", , CompareMethod.Text))
         Dim tx As ZalriVio.Tickers = New ZalriVio.Tickers
 
         tx.TickerID = strSplitter(6)
-        tx.Symbol = strSplitter(40)
-        tx.SymbolAlias = strSplitter(41)
-        tx.Description = strSplitter(33)
-        tx.ArabicDescription = strSplitter(34)
         tx.MarketSymbol = strSplitter(9)
         tx.MarketID = GetMarketID(tx.MarketSymbol)
-        tx.ISIN = strSplitter(38)
-        tx.Bloomberg = strSplitter(39)
-        tx.ContractSize = Val(strSplitter(42))
+        If UBound(strSplitter) >= 42 Then
+            tx.Symbol = strSplitter(40)
+            tx.SymbolAlias = strSplitter(41)
+            tx.Description = strSplitter(33)
+            tx.ArabicDescription = strSplitter(34)
+            tx.ISIN = strSplitter(38)
+            tx.Bloomberg = strSplitter(39)
+            tx.ContractSize = Val(strSplitter(42))
+        End If
 
         Try
             ' Only the first positive original quantity seen for an order ID is kept; later ones
@@ -1122,9 +1124,9 @@ Public Class frmNewTestOrders
                                         ' quantity, 31 the stop price and 44 the close flag.
                                         If UBound(data1) = 21 Then
 
-                                            UpdateOrderStatusGrouped2(data1(1), data1(2), data1(3), data1(4), data1(5), data1(6), data1(7), data1(8), data1(9), data1(10), data1(11), data1(12), data1(13), data1(14), data1(15), data1(16), data1(17), data1(18), data1(19), data1(20), data1(21), "0", "-1", data1(32), data1(30), currentTimeStamp, "", "", send(i))
+                                            UpdateOrderStatusGrouped2(data1(1), data1(2), data1(3), data1(4), data1(5), data1(6), data1(7), data1(8), data1(9), data1(10), data1(11), data1(12), data1(13), data1(14), data1(15), data1(16), data1(17), data1(18), data1(19), data1(20), data1(21), "0", "-1", "0", "", "", currentTimeStamp, "", send(i))
                                         ElseIf UBound(data1) = 22 Then
-                                            UpdateOrderStatusGrouped2(data1(1), data1(2), data1(3), data1(4), data1(5), data1(6), data1(7), data1(8), data1(9), data1(10), data1(11), data1(12), data1(13), data1(14), data1(15), data1(16), data1(17), data1(18), data1(19), data1(20), data1(21), data1(22), "-1", data1(30), data1(32), currentTimeStamp, "", "", send(i))
+                                            UpdateOrderStatusGrouped2(data1(1), data1(2), data1(3), data1(4), data1(5), data1(6), data1(7), data1(8), data1(9), data1(10), data1(11), data1(12), data1(13), data1(14), data1(15), data1(16), data1(17), data1(18), data1(19), data1(20), data1(21), data1(22), "-1", "0", "", "", currentTimeStamp, "", send(i))
 
                                         Else
                                             'enable in live
