@@ -67,11 +67,11 @@ Public Class frmOpenChart
         Try
             ' Option Compare Text makes this title match case-insensitive.
             If Text = "Open a new char" Then
-                Text = Text & "- " & e.Row.Cells(1).Value & "@" & e.Row.Cells(15).Value
+                Text = Text & "- " & e.Row.Cells(1).Value & "@" & e.Row.Cells(2).Value
             Else
                 ' Later selections keep only the text before the first dash.
                 Dim chid As String() = Text.Split("-")
-                Text = chid(0) & "- " & e.Row.Cells(2).Value & "@" & e.Row.Cells(15).Value
+                Text = chid(0) & "- " & e.Row.Cells(1).Value & "@" & e.Row.Cells(2).Value
             End If
         Catch ex As Exception
 
