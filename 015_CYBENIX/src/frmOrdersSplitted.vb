@@ -21,7 +21,10 @@ Public Class frmOrdersSplitted
                 objOrdersData.NewUltraDataGrouped.Rows(i)("MktTicket") = i.ToString() & "Test"
 
             Next
-            objOrdersData.NewUltraDataGrouped.ResumeBindingNotifications()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        Finally
+            If objOrdersData.NewUltraDataGrouped IsNot Nothing Then objOrdersData.NewUltraDataGrouped.ResumeBindingNotifications()
 
             ' Notifications were off during the loop, so the grid reloads every row once here.
             UltraGrid1.Rows.Refresh(Infragistics.Win.UltraWinGrid.RefreshRow.ReloadData, True, False)
@@ -29,8 +32,6 @@ Public Class frmOrdersSplitted
 
 
             UltraGrid1.ResumeLayout()
-        Catch ex As Exception
-
         End Try
     End Sub
 End Class
