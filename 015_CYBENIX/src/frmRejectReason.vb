@@ -48,6 +48,7 @@ Public Class frmRejectReason
             MsgBox(serverResponseAry(1))
 
         Catch ex As Exception
+            MsgBox("The rejection request could not be completed: " & ex.Message)
         End Try
 
     End Sub
