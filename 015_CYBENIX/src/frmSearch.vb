@@ -180,7 +180,7 @@ Public Class frmSearch
             ' not Nothing: it still goes on and binds a table with no rows.
             If IsNothing(lst) Then
                 HideWaiting()
-                BtnDoSearchAsync.Enabled = True
+                RunOnUiThread(Sub() BtnDoSearchAsync.Enabled = True)
                 Exit Sub
             End If
 
@@ -191,8 +191,10 @@ Public Class frmSearch
                     If lst IsNot Nothing AndAlso lst.Count = 1 Then
                         If lst(0).UserID IsNot Nothing Then
                             lastselectedUserID = lst(0).UserID
-                            Me.DialogResult = Windows.Forms.DialogResult.OK
-                            Me.Close()
+                            RunOnUiThread(Sub()
+                                              Me.DialogResult = Windows.Forms.DialogResult.OK
+                                              Me.Close()
+                                          End Sub)
                         End If
                     End If
                 Catch ex As Exception
@@ -223,23 +225,25 @@ Public Class frmSearch
 
                 FillGridWithResponseData(dt)
                 HideWaiting()
-                BtnDoSearchAsync.Enabled = True
-                UltraGrid1.Focus()
+                RunOnUiThread(Sub()
+                                  BtnDoSearchAsync.Enabled = True
+                                  UltraGrid1.Focus()
 
-                If UltraGrid1.Rows.Count = 1 Then
-                    Try
-                        lastselectedUserID = UltraGrid1.Rows(0).Cells(0).Value
-                        Me.DialogResult = Windows.Forms.DialogResult.OK
-                        Me.Close()
-                    Catch ex As Exception
+                                  If UltraGrid1.Rows.Count = 1 Then
+                                      Try
+                                          lastselectedUserID = UltraGrid1.Rows(0).Cells(0).Value
+                                          Me.DialogResult = Windows.Forms.DialogResult.OK
+                                          Me.Close()
+                                      Catch ex As Exception
 
-                    End Try
+                                      End Try
 
-                End If
+                                  End If
+                              End Sub)
             End SyncLock
             FixGridAppearence()
         Catch ex As Exception
-            BtnDoSearchAsync.Enabled = True
+            RunOnUiThread(Sub() BtnDoSearchAsync.Enabled = True)
             HideWaiting()
         End Try
     End Sub
@@ -356,62 +360,67 @@ Public Class frmSearch
         Dim vcol As NameValueCollection
         Dim vReturn As [Byte]()
         Try
+            SearchResult = Nothing
             ' Only "" and a single space are refused here; two spaces or more are sent to the
             ' server.
-            If txtSearchBox.Text = "" Or txtSearchBox.Text = " " Then
-                MessageBox.Show(Me, "You must fill a string to search for it!", "CybenixTrader", MessageBoxButtons.OK)
+            Dim searchText As String = Nothing
+            RunOnUiThread(Sub() searchText = txtSearchBox.Text)
+            If searchText = "" Or searchText = " " Then
+                RunOnUiThread(Sub() MessageBox.Show(Me, "You must fill a string to search for it!", "CybenixTrader", MessageBoxButtons.OK))
                 Exit Sub
             End If
             Using sa As New WebClient()
                 vcol = New NameValueCollection()
+                RunOnUiThread(Sub()
 
-                ' SearchForNINID overrides the combo box choice and always searches the "nin"
-                ' field.
-                If Me.SearchForNINID = False Then
-                    Select Case SearchFor
-                        Case SearchField.FullName
-                            vcol.Item("field") = "fullname"
-                        Case SearchField.LoginID
-                            vcol.Item("field") = "username"
-                        Case SearchField.ArabicName
-                            vcol.Item("field") = "fullname_ar"
-                        Case SearchField.Email
-                            vcol.Item("field") = "primaryemail"
-                        Case SearchField.Mobile
-                            vcol.Item("field") = "mobile"
-                        Case SearchField.Telephone
-                            vcol.Item("field") = "telephone"
-                        Case SearchField.Nin
-                            vcol.Item("field") = "nin"
-                    End Select
-                Else
+                                  ' SearchForNINID overrides the combo box choice and always searches the "nin"
+                                  ' field.
+                                  If Me.SearchForNINID = False Then
+                                      Select Case SearchFor
+                                          Case SearchField.FullName
+                                              vcol.Item("field") = "fullname"
+                                          Case SearchField.LoginID
+                                              vcol.Item("field") = "username"
+                                          Case SearchField.ArabicName
+                                              vcol.Item("field") = "fullname_ar"
+                                          Case SearchField.Email
+                                              vcol.Item("field") = "primaryemail"
+                                          Case SearchField.Mobile
+                                              vcol.Item("field") = "mobile"
+                                          Case SearchField.Telephone
+                                              vcol.Item("field") = "telephone"
+                                          Case SearchField.Nin
+                                              vcol.Item("field") = "nin"
+                                      End Select
+                                  Else
 
-                    vcol.Item("field") = "nin"
-                End If
-                ' The first checked option wins, in the order Contains, StartsWith, EndsWith,
-                ' Exact. filterType 1 to 4 uses the same numbers as DefaultSearchType. If none is
-                ' checked, neither filterType nor searchString is sent.
-                If RBContains.Checked Then
-                    vcol.Item("filterType") = "1"
-                    vcol.Item("searchString") = txtSearchBox.Text
-                ElseIf RBStartsWith.Checked Then
-                    vcol.Item("filterType") = "2"
-                    vcol.Item("searchString") = txtSearchBox.Text
-                ElseIf RBEndsWith.Checked Then
-                    vcol.Item("filterType") = "3"
-                    vcol.Item("searchString") = txtSearchBox.Text
-                ElseIf RBExactString.Checked Then
-                    vcol.Item("filterType") = "4"
-                    vcol.Item("searchString") = txtSearchBox.Text
+                                      vcol.Item("field") = "nin"
+                                  End If
+                                  ' The first checked option wins, in the order Contains, StartsWith, EndsWith,
+                                  ' Exact. filterType 1 to 4 uses the same numbers as DefaultSearchType. If none is
+                                  ' checked, neither filterType nor searchString is sent.
+                                  If RBContains.Checked Then
+                                      vcol.Item("filterType") = "1"
+                                      vcol.Item("searchString") = txtSearchBox.Text
+                                  ElseIf RBStartsWith.Checked Then
+                                      vcol.Item("filterType") = "2"
+                                      vcol.Item("searchString") = txtSearchBox.Text
+                                  ElseIf RBEndsWith.Checked Then
+                                      vcol.Item("filterType") = "3"
+                                      vcol.Item("searchString") = txtSearchBox.Text
+                                  ElseIf RBExactString.Checked Then
+                                      vcol.Item("filterType") = "4"
+                                      vcol.Item("searchString") = txtSearchBox.Text
 
-                End If
-                vcol("forceFilterType") = "1"
-                ' vcol is new on each call, so Add cannot create a duplicate "hasGroup" entry.
-                If chkShowGroups.Checked Then
-                    vcol.Add("hasGroup", "1")
-                End If
-                ShowWaiting()
-                BtnDoSearchAsync.Enabled = False
+                                  End If
+                                  vcol("forceFilterType") = "1"
+                                  ' vcol is new on each call, so Add cannot create a duplicate "hasGroup" entry.
+                                  If chkShowGroups.Checked Then
+                                      vcol.Add("hasGroup", "1")
+                                  End If
+                                  ShowWaiting()
+                                  BtnDoSearchAsync.Enabled = False
+                              End Sub)
                 vcol.Item("action") = "simpleSearchGeneralFrom"
                 ' The request reuses the session held in NORVARELExtream.PHPSK, and the Referer names
                 ' the lookup page that the action URL is posted from.
@@ -491,7 +500,8 @@ Public Class frmSearch
 
                 End Try
                 ' If decoding threw, Result is still Nothing. The length check below then throws
-                ' into the outer handler, which hides the spinner and re-enables the button.
+                ' into the outer handler, which hides the spinner, re-enables the button and shows
+                ' the error.
                 SearchResult = Result
             End Using
             ' On success the spinner stays shown and the button stays disabled; HandleData clears
@@ -501,7 +511,8 @@ Public Class frmSearch
             End If
         Catch ex As Exception
             HideWaiting()
-            BtnDoSearchAsync.Enabled = True
+            RunOnUiThread(Sub() BtnDoSearchAsync.Enabled = True)
+            RunOnUiThread(Sub() MessageBox.Show(Me, ex.Message, "CybenixTrader", MessageBoxButtons.OK))
         End Try
     End Sub
 
@@ -739,14 +750,15 @@ Public Class frmSearch
         Dim tcsFinished As System.Threading.Tasks.TaskCompletionSource(Of Boolean) = Nothing
         Dim tcsComplete As System.Threading.Tasks.TaskCompletionSource(Of Boolean) = Nothing
 
-        AddHandler Me.WebBrowser1.Navigated, _
+        Dim onNavigated As System.Windows.Forms.WebBrowserNavigatedEventHandler = _
             Function(s As Object, e As System.Windows.Forms.WebBrowserNavigatedEventArgs)
                 If tcsFinished.Task.IsCompleted Then Return Nothing
                 tcsFinished.SetResult(True) ' done with navigation here
 
             End Function
+        AddHandler Me.WebBrowser1.Navigated, onNavigated
 
-        AddHandler Me.WebBrowser1.DocumentCompleted, _
+        Dim onCompleted As System.Windows.Forms.WebBrowserDocumentCompletedEventHandler = _
             Function(s As Object, e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
                 ' DocumentCompleted can fire once per frame. Only the event that finds the whole
                 ' browser Complete finishes the task, and the IsCompleted checks stop a second
@@ -756,12 +768,15 @@ Public Class frmSearch
                 tcsComplete.SetResult(True) ' done with loading here
 
             End Function
+        AddHandler Me.WebBrowser1.DocumentCompleted, onCompleted
 
         tcsFinished = New System.Threading.Tasks.TaskCompletionSource(Of Boolean)
         tcsComplete = New System.Threading.Tasks.TaskCompletionSource(Of Boolean)
         Me.WebBrowser1.Navigate(url)
         Await tcsFinished.Task
         Await tcsComplete.Task
+        RemoveHandler Me.WebBrowser1.Navigated, onNavigated
+        RemoveHandler Me.WebBrowser1.DocumentCompleted, onCompleted
 
     End Function
 
@@ -934,7 +949,7 @@ Public Class frmSearch
                 End If
             Next
             If Me.isCalled Then
-                If Not String.IsNullOrWhiteSpace(Me.SearchedText) Then
+                If Not String.IsNullOrWhiteSpace(Me.SearchedText) AndAlso txtSearchBox.Text <> Me.SearchedText Then
                     txtSearchBox.Text = Me.SearchedText
                     BtnDoSearchAsync_Click(Nothing, Nothing)
                 End If
@@ -1238,6 +1253,13 @@ Public Class frmSearch
         Catch ex As Exception
 
         End Try
+    End Sub
+    Private Sub RunOnUiThread(ByVal work As Action)
+        If Me.InvokeRequired Then
+            Me.Invoke(work)
+        Else
+            work()
+        End If
     End Sub
     ''' <summary>
     ''' Uses Invoke, not BeginInvoke, so the grid is empty before the caller goes on. The table has
