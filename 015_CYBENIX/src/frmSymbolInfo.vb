@@ -329,7 +329,7 @@ Public Class frmSymbolInfo
             End If
 
             frmConsol4.Show()
-            frmConsol4.setSellMode()
+            frmConsol4.setBuyMode()
 
         Else
             Dim frm As New frmConsol3()
@@ -427,13 +427,15 @@ Public Class frmSymbolInfo
 
             End Try
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
     Private Sub frmSymbolInfo_Closing(sender As Object, e As ComponentModel.CancelEventArgs) Handles Me.Closing
         ' e.Cancel is not set, so the form still closes after being hidden.
         Me.Hide()
+        RemoveHandler Master.ReflictTemplateToMO, AddressOf ReflictTemplateView
+        discon()
     End Sub
 
 End Class
