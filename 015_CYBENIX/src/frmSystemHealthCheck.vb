@@ -22,8 +22,7 @@ Public Class frmSystemHealthCheck
     ''' button red or green.
     ''' </summary>
     Private Function hasMinimumDotNetFrameWork() As String
-        Dim registrycatalog As RegistryKey = RegistryKey.OpenRemoteBaseKey(RegistryHive.LocalMachine, "")
-        Using net45or40 As RegistryKey = registrycatalog.OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full")
+        Using registrycatalog As RegistryKey = RegistryKey.OpenRemoteBaseKey(RegistryHive.LocalMachine, ""), net45or40 As RegistryKey = registrycatalog.OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full")
 
             ' A missing v4 Full key is treated as below the minimum.
             If IsNothing(net45or40) Then
@@ -34,7 +33,7 @@ Public Class frmSystemHealthCheck
                    "See the link below for more info"
             End If
 
-            Dim releasekey As String = net45or40.GetValue("Release", "").ToString
+            Dim releasekey As String = net45or40.GetValue("Release", 0).ToString
             Dim releasekeyint As Long = releasekey
 
             ' Release 378389 to 393294 reports 4.5, 393295 and above 4.6, and anything lower gets
