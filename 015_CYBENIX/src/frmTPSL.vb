@@ -157,7 +157,7 @@ Public Class frmTPSL
 
             ' quantity and opamount come from the TextChanged handlers with commas stripped, so
             ' "1,000" on screen is sent as 1000.
-            TriggerUrl = ServerPath.ToString() & "/api/triggeractionapi.php?userId=" & userId & "&triggerType=" & triggerType & "&tickerId=" & tickerId & "&operator=" & Op & "&condition=" & condition & "&tradeMode=" & tradeMode & "&quantity=" & quantity & "&limitAmount=" & limitAmount & "&expiration=" & expiration & "&opamount=" & opamount & "&custodianId=" & custodianId & "&triggerAction=" & triggerAction & "&email=" & UserEmail & "&expire=" & expire & "&outputType=" & outputType
+            TriggerUrl = ServerPath.ToString() & "/api/triggeractionapi.php?userId=" & userId & "&triggerType=" & triggerType & "&tickerId=" & tickerId & "&operator=" & Op & "&condition=" & condition & "&tradeMode=" & tradeMode & "&quantity=" & quantity & "&limitAmount=" & limitAmount & "&expiration=" & expiration & "&opamount=" & opamount & "&custodianId=" & custodianId & "&triggerAction=" & triggerAction & "&email=" & Uri.EscapeDataString(If(UserEmail, "")) & "&expire=" & expire & "&outputType=" & outputType
 
             Dim Result As String = GetSKPage(TriggerUrl, False, "", 0, "", "", "", 10000, False, False)
             ' Success is judged only by the word "successfully" appearing anywhere in the
