@@ -26,9 +26,10 @@ Public Class frmViewChartData
             dt = grid.DataSource
             ExportExcel(dt, dlg.FileName)
             ' This line is reached only when ExportExcel returns without throwing. Any exception
-            ' skips it and is dropped by the empty Catch.
+            ' skips it and is reported to the user by the Catch.
             MsgBox("File Saved Successfully")
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         End Try
 
