@@ -66,14 +66,14 @@ Partial Public Class frmWLFlipRuner
                 ' This strips the LF left over from the split.
                 Me.ListBox1.Items.Add(wl.Replace(vbLf, ""))
             Next
-            ' A value outside the TrackBar range of 20 to 60 throws. The empty Catch then swallows
+            ' A value outside the TrackBar range of 20 to 60 throws. The Catch then reports
             ' it, and no watchlist is opened.
             Me.TrackBar1.Value = MytimerConfig(1)
             ' Converts seconds to milliseconds, so 30 gives 30000.
             Me.Timer1.Interval = Me.TrackBar1.Value * 1000
             Me.RunALL()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
 
@@ -89,6 +89,7 @@ Partial Public Class frmWLFlipRuner
             RemoveHandler frm.FormClosing, AddressOf frm.FrmNewWatchlist_FormClosing
             frm.WindowState = FormWindowState.Maximized
             frm.Show()
+            frm.Visible = False
 
         Next
         Me.ListBox2.SelectedIndex = 0
