@@ -266,7 +266,7 @@ Partial Public Class frmWLOptions
     ''' the caller.
     ''' </summary>
     Public Sub LoadLayoutFormatFromFile()
-        Dim stream As System.IO.FileStream
+        Dim stream As System.IO.FileStream = Nothing
         Try
             ' SetFolder is joined by plain concatenation, so it must already end with a path
             ' separator.
@@ -278,6 +278,7 @@ Partial Public Class frmWLOptions
             'You should always close a stream when you are done using it.
             stream.Close()
         Catch ex As Exception
+            If stream IsNot Nothing Then stream.Close()
 
             ' Only Lang 0 gets the English default. Any other value gets the Arabic one, while the
             ' sample text checks for Lang = 1 specifically.
