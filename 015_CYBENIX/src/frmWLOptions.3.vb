@@ -259,6 +259,9 @@ Partial Public Class frmWLOptions
 
                         Dim ObjStreamReader As New System.IO.StreamReader(DirFileTemplate.FullName)
                         Dim strLine As String = ObjStreamReader.ReadToEnd()
+                        ' The reader must be closed before File.Delete, because Windows will not
+                        ' delete a file that is still open.
+                        ObjStreamReader.Close()
                         ' ******************* Adding If User Template *****************
                         'create hashtable from file
                         tmpHashXML = Master.XMLtoHashTable(strLine)
@@ -272,9 +275,6 @@ Partial Public Class frmWLOptions
                         ' still known.
                         OldMenuTheme = CurrentTemplate.MenuTheme
                         ApplyToForm() 'To Solve Bug
-                        ' The reader must be closed before File.Delete, because Windows will not
-                        ' delete a file that is still open.
-                        ObjStreamReader.Close()
                         If File.Exists(DirFileTemplate.FullName) Then
                             File.Delete(DirFileTemplate.FullName)
                         End If
@@ -417,9 +417,9 @@ Partial Public Class frmWLOptions
     End Sub
 
     Public Function WLTemplateHashToXML(ByVal ht As Hashtable, FileName As String) As Boolean
+        Dim oldCulture As Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         Try
-            ' The culture is assigned to the current thread and is never restored, so it stays in
-            ' effect for the caller after return.
+            ' The culture is assigned to the current thread and is restored before return.
             Dim mCultureInfo1 As New Globalization.CultureInfo("en-US",
                                                                     False)
             ' Clone mCultureInfo1 and assign it to the CurrentCulture 
@@ -462,6 +462,8 @@ Partial Public Class frmWLOptions
             Return True
         Catch ex As Exception
             Return False
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCulture
         End Try
     End Function
 End Class

@@ -14,6 +14,7 @@ Partial Public Class frmWLOptions
     ''' member, is swallowed and leaves the table empty or only partly filled.
     ''' </summary>
     Public Sub WLTemplateToHash()
+        Dim oldCulture As CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         Try
             Dim tCultureInfo As New CultureInfo("en-US", False)
             Dim MyTemp As CultureInfo = CType(tCultureInfo.Clone(), CultureInfo)
@@ -23,8 +24,7 @@ Partial Public Class frmWLOptions
             MyTemp.NumberFormat.CurrencySymbol = "$"
             MyTemp.NumberFormat.NumberDecimalDigits = 4
             ' The colour converter formats with the current culture, so fixing it first keeps the
-            ' colour strings in one format. The culture stays set on this thread after the method
-            ' returns.
+            ' colour strings in one format. The caller's culture is put back on return.
             System.Threading.Thread.CurrentThread.CurrentCulture = MyTemp
             ' Hashtable.Add throws on a duplicate key, so the table is cleared to allow repeated
             ' calls.
@@ -69,6 +69,8 @@ Partial Public Class frmWLOptions
             End With
         Catch ex As Exception
 
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCulture
         End Try
     End Sub
 
