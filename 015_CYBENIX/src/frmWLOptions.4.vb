@@ -167,6 +167,7 @@ Partial Public Class frmWLOptions
             appearance = WlDemoGrid.DisplayLayout.Appearance
             ' The stored name keeps its extension, so it is appended to the folder unchanged.
             ImageName = Master.SetFolder & CurrentTemplate.ImageName
+            Dim oldImage As System.Drawing.Image = appearance.ImageBackground
 
             ' Option Compare Text makes the "No Image" test case-insensitive. String.Replace still
             ' removes only a lower-case ".jpg".
@@ -181,6 +182,7 @@ Partial Public Class frmWLOptions
                 ' Clears the background for "No Image" and for names not in the image list.
                 appearance.ImageBackground = Nothing
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         Catch ex As Exception
 
         End Try
