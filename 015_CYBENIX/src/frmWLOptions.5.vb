@@ -28,9 +28,9 @@ Partial Public Class frmWLOptions
             Try
                 ' Option Compare Text makes this comparison case-insensitive, so a name differing
                 ' only in case does not reload the image. If there is no image or Tag yet,
-                ' ToString throws, the inner Catch swallows it, ApplyImage is not called, and the
+                ' ApplyImage is called. If it throws, the inner Catch swallows it and the
                 ' rest still runs.
-                If WlDemoGrid.DisplayLayout.Appearance.ImageBackground.Tag.ToString() <> CurrentTemplate.ImageName Then
+                If WlDemoGrid.DisplayLayout.Appearance.ImageBackground Is Nothing OrElse WlDemoGrid.DisplayLayout.Appearance.ImageBackground.Tag Is Nothing OrElse WlDemoGrid.DisplayLayout.Appearance.ImageBackground.Tag.ToString() <> CurrentTemplate.ImageName Then
                     ApplyImage()
                 End If
             Catch ex As Exception
