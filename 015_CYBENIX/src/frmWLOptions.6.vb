@@ -34,7 +34,7 @@ Partial Public Class frmWLOptions
 10:
                 If dg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     tmpName = dg.ComboBox1.Text.Trim
-                    If FileNameIsOK(tmpName) = False Then Continue Do
+                    If tmpName.Length < 3 OrElse FileNameIsOK(tmpName) = False Then Continue Do
                     CurrentTemplate.PTemplateName = tmpName
                     ComboBox1.Text = tmpName
                     WLTemplateToHash()
@@ -240,10 +240,16 @@ Partial Public Class frmWLOptions
         If loading Then Exit Sub
         ' Unsaved edits go through the Save button path, which enforces the 3-character minimum,
         ' before another template replaces them.
-        If Changed Then BtnSave_Click(Nothing, Nothing)
+        Dim Selected As String = sender.text
+        If Changed Then
+            loading = True
+            ComboBox1.Text = CurrentTemplate.PTemplateName
+            BtnSave_Click(Nothing, Nothing)
+            ComboBox1.Text = Selected
+            loading = False
+        End If
         Dim DinfoX As New DirectoryInfo(SetFolder & "WLTemplates")
         Dim DinfoXFixed As New DirectoryInfo(SetFolder & "WLTemplatesFixed")
-        Dim Selected As String = sender.text
         If Selected = "" Then Exit Sub
         Dim tmpfi As FileInfo
         Try
@@ -291,10 +297,10 @@ Partial Public Class frmWLOptions
                 Dim myfile As New StreamReader(tmpfi.FullName)
                 Dim tmpstr As String
                 tmpstr = myfile.ReadToEnd
+                myfile.Close()
                 tmpHashXML = XMLtoHashTable(tmpstr)
                 Dim HshString As WLTemplates = HashToWLTemplate(tmpHashXML)
                 CurrentTemplate = HashToWLTemplate(tmpHashXML)
-                myfile.Close()
             Else
                 BtnCybenixTemplate_Click(Nothing, Nothing)
             End If
