@@ -35,6 +35,7 @@ Public Class frmWebConsol
     End Sub
 
     Private Sub Winsock1_CloseEvent(sender As Object, e As EventArgs) Handles Winsock1.CloseEvent
+        Winsock1.Close()
         Winsock1.Connect(Master.StreamServer, Master.StreamPort)
     End Sub
 
