@@ -2,6 +2,7 @@ Imports System.Threading
 
 Namespace CYBENIX
 Public Class lbltimer
+    Private stateTimer As System.Threading.Timer
 
 
     ''' <summary>
@@ -14,8 +15,11 @@ Public Class lbltimer
         Dim dueTime As Integer = 2000
         Dim intervalTime As Integer = 2000
         Dim timerDelegate As New TimerCallback(AddressOf TimerTask)
-        Dim stateTimer = New System.Threading.Timer(timerDelegate, sc, dueTime, intervalTime)
+        stateTimer = New System.Threading.Timer(timerDelegate, sc, dueTime, intervalTime)
         sc.TimerReference = stateTimer
+    End Sub
+    Private Sub lbltimer_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        If stateTimer IsNot Nothing Then stateTimer.Dispose()
     End Sub
     Public Sub TimerTask(StateObj As Object)
         Dim gettime As New Thread(New ThreadStart(AddressOf thrdtimer))
@@ -24,7 +28,9 @@ Public Class lbltimer
     Public Sub thrdtimer()
         ' Local time shifted by Master.DiffTime minutes, e.g. 10:00:00 with DiffTime 60 shows
         ' 11:00:00.
-        UltraLabel1.Text = Now().AddMinutes(Master.DiffTime).ToLongTimeString
+        Dim timeText As String = Now().AddMinutes(Master.DiffTime).ToLongTimeString
+        If Me.IsDisposed OrElse Not Me.IsHandleCreated Then Return
+        Me.BeginInvoke(New Action(Sub() UltraLabel1.Text = timeText))
 
 
     End Sub
