@@ -37,31 +37,31 @@ Public Class mktDropDownList
                 txt = ComboBox1.Items(e.Index)
                 ' Item text is the market name, which leads to the mktid and then the image path.
                 Dim keyofmkt As Integer = hsh2(txt)
-                Dim myimg As Image
-                myimg = Image.FromFile(hsh.Item(keyofmkt))
+                Using myimg As Image = Image.FromFile(hsh.Item(keyofmkt))
 
-                'Below the option of the background image in the combo box
-                If Not myimg Is Nothing Then
-                    e.Graphics.DrawImage(myimg, e.Bounds.X, e.Bounds.Y, myimg.Width, myimg.Height)
-                End If
+                    'Below the option of the background image in the combo box
+                    If Not myimg Is Nothing Then
+                        e.Graphics.DrawImage(myimg, e.Bounds.X, e.Bounds.Y, myimg.Width, myimg.Height)
+                    End If
 
-                ' Text starts two pixels right of the image, which is drawn at its own size.
-                e.Graphics.DrawString(txt, ComboBox1.Font, Brushes.Black, _
-                              New RectangleF(e.Bounds.X + myimg.Width + 2, e.Bounds.Y, _
-                                      e.Bounds.Width, e.Bounds.Height))
-                e.DrawFocusRectangle()
+                    ' Text starts two pixels right of the image, which is drawn at its own size.
+                    e.Graphics.DrawString(txt, ComboBox1.Font, Brushes.Black, _
+                                  New RectangleF(e.Bounds.X + myimg.Width + 2, e.Bounds.Y, _
+                                          e.Bounds.Width, e.Bounds.Height))
+                    e.DrawFocusRectangle()
+                End Using
             End If
         Catch ex As Exception
-
+            If e.Index >= 0 Then e.Graphics.DrawString(ComboBox1.Items(e.Index).ToString(), ComboBox1.Font, Brushes.Black, e.Bounds)
         End Try
 
 
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        If ComboBox1.Text.Length > 0 Then
+        If ComboBox1.Text.Length > 0 AndAlso hsh2.ContainsKey(ComboBox1.Text) Then
             Dim mktName As String = ComboBox1.Text
-            ' Typed text not in the list finds no key, so Nothing becomes id 0.
+            ' Only names present in the list reach the lookup.
             Dim keyofmkt As Integer = hsh2(mktName)
             Master.Start_TickerBar(keyofmkt, mktName, mktName, 10)
         End If
