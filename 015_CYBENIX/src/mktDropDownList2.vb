@@ -29,11 +29,12 @@ Public Class mktDropDownList2
                 Dim CurrentText As String = CStr(ComboBox1.Items.Item(e.Index))
 
                 'Create The Bitmap Image From The Path
-                Dim img As Image
+                Dim img As Image = Nothing
                 ' Looked up by name rather than index because the combo is sorted, so item
                 ' positions don't follow insertion order.
                 Dim mktid As Integer = CInt(hsh2(CurrentText))
-                img = Image.FromFile(CStr(hsh(mktid)))
+                Dim imgPath As String = CStr(hsh(mktid))
+                If System.IO.File.Exists(imgPath) Then img = Image.FromFile(imgPath)
 
                 'Draw The Image
                 If img IsNot Nothing Then
@@ -43,7 +44,8 @@ Public Class mktDropDownList2
                 'Draw The Text
                 e.Graphics.DrawString(CurrentText, _
                     ComboBox1.Font, System.Drawing.Brushes.Black, _
-                    New RectangleF(e.Bounds.X + img.Width + 2, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+                    New RectangleF(e.Bounds.X + If(img IsNot Nothing, img.Width, 0) + 2, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+                If img IsNot Nothing Then img.Dispose()
 
                 'Draw The Focus Rectangle
                 e.DrawFocusRectangle()
