@@ -37,7 +37,7 @@ Private Declare Function SetWindowPos Lib "user32" _
         UserIdVsUserSubNames.Add(CInt(id), str_SubUser)
         Dim strAr_SubUser As String() = str_SubUser.Split(vbCr)
         If strAr_SubUser.Length > 0 Then
-            For ind As Integer = 0 To strAr_SubUser.Length
+            For ind As Integer = 0 To strAr_SubUser.Length - 1
 
                 Try
                     Dim OrderRowLine As String() = strAr_SubUser(ind).Split(",")
@@ -283,7 +283,7 @@ Private Declare Function SetWindowPos Lib "user32" _
         Else
             SetTopMostWindow = SetWindowPos(hwnd, HWND_NOTOPMOST, _
                 0&, 0&, 0&, 0&, FLAGS)
-            Return 0
+            Return SetTopMostWindow
         End If
 
 ErrorHandler:
