@@ -5,6 +5,7 @@ Namespace CYBENIX
 ''' Shows the current time moved by DiffTime minutes, with the long date as the tooltip.
 ''' </summary>
 Public Class myclock
+    Private clockTimer As System.Threading.Timer
     Public Sub RunTimer()
         ' An empty tooltip means it was never set up, so the delays and date are set only once and
         ' the date is not refreshed after that.
@@ -31,9 +32,13 @@ Public Class myclock
         ' first interval = 2000 ms; subsequent intervals = 2000 ms
         Dim tr As Threading.Timer
         ' TimerTask runs on a thread-pool thread, first 2000 ms after this call and then every
-        ' 2000 ms; each call to RunTimer starts one more timer.
+        ' 2000 ms; each call to RunTimer replaces the previous timer.
+        If clockTimer IsNot Nothing Then
+            clockTimer.Dispose()
+        End If
         tr = New System.Threading.Timer(tsc, myState, 2000, 2000)
         myState.TimerReference = tr
+        clockTimer = tr
     End Sub
     Public Sub TimerTask(ByVal StateObj As Object)
         ' A tick that comes while the worker is still busy is skipped, so updates never pile up.
@@ -67,13 +72,19 @@ Public Class myclock
     Private Sub myclock_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
+    Private Sub myclock_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        If clockTimer IsNot Nothing Then
+            clockTimer.Dispose()
+            clockTimer = Nothing
+        End If
+    End Sub
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
             If isClosed = True Then
                 Exit Sub
             End If
-            Me.Label1.Text = Now.AddMinutes(DiffTime).ToLongTimeString
+            Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(Sub() Me.Label1.Text = Now.AddMinutes(DiffTime).ToLongTimeString))
         Catch ex As Exception
         End Try
     End Sub
