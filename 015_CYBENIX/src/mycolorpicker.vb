@@ -28,9 +28,9 @@ Public Class mycolorpicker
     Private Sub UltraComboEditor1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles UltraComboEditor1.ValueChanged
         ' Raised before BackColor and Selected_Color change, so handlers still see the previous
         ' Selected_Color.
-        RaiseEvent colorchanged(UltraComboEditor1.SelectedItem.Appearance.BackColor)
+        RaiseEvent colorchanged(If(Me.UltraComboEditor1.SelectedItem.DisplayText <> "None", UltraComboEditor1.SelectedItem.Appearance.BackColor, Drawing.Color.Transparent))
         ' Option Compare Text makes this comparison case-insensitive.
-        If Me.UltraComboEditor1.SelectedText <> "None" Then
+        If Me.UltraComboEditor1.SelectedItem.DisplayText <> "None" Then
             Me.BackColor = Me.UltraComboEditor1.SelectedItem.Appearance.BackColor
         Else
             Me.BackColor = Drawing.Color.Transparent
