@@ -332,11 +332,11 @@ Partial Public Class UCZPositions
     Private Sub UltraFormattedLinkLabel1_LinkClicked(sender As Object, e As Infragistics.Win.FormattedLinkLabel.LinkClickedEventArgs) Handles UltraFormattedLinkLabel1.LinkClicked
         Try
             Dim strNum As String = e.LinkText
-            ' This passes for any non-empty link text. An empty text gives Val 0, so nothing
-            ' happens.
-            If strNum <> "" Or Val(strNum.Replace(",", "")) <> 0 Then
-                ' Stops the label from opening LinkRef itself. The orders page is opened instead.
-                e.OpenLink = False
+            ' Stops the label from opening LinkRef itself. The orders page is opened instead.
+            e.OpenLink = False
+            ' This passes only for a non-zero quantity: the pending quantity, or either side of the
+            ' "buy / sell" pair (for example "0 / 100"). Otherwise nothing happens.
+            If Val(strNum.Replace(",", "")) <> 0 Or Val(strNum.Substring(strNum.IndexOf("/") + 1).Replace(",", "")) <> 0 Then
                 Dim uid As String = ""
                 ' In the console hosts the orders page is for SelectedUserID. Elsewhere it is for
                 ' the mapped user.
@@ -386,11 +386,11 @@ Partial Public Class UCZPositions
         End Try
     End Sub
     Private Sub UltraGrid2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles UltraGrid2.KeyPress
-        If (IsControlPressed And e.KeyChar = "p"c) Then
+        If (IsControlPressed And e.KeyChar = ChrW(16)) Then
             If (Selected_Row Is Nothing) Then Exit Sub
             BuyOpt_Click(Nothing, Nothing)
         End If
-        If (IsControlPressed And e.KeyChar = "q"c) Then
+        If (IsControlPressed And e.KeyChar = ChrW(17)) Then
             If (Selected_Row Is Nothing) Then Exit Sub
             SellOpt_Click(Nothing, Nothing)
         End If
