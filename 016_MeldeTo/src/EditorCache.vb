@@ -42,8 +42,8 @@ Public Class EditorCache
 
         Dim result As EmbeddableEditorBase = Nothing
 
-        ' Once the dictionary exists, a format of Nothing makes TryGetValue throw.
-        If (Me.editorsDictionary.TryGetValue(format, result)) Then
+        ' A format of Nothing is looked up under the empty string, as both give plain text.
+        If (Me.editorsDictionary.TryGetValue(If(format, String.Empty), result)) Then
             Return result
         End If
 
@@ -65,6 +65,8 @@ Public Class EditorCache
         If (Me.editorsDictionary Is Nothing) Then
             Me.editorsDictionary = New Dictionary(Of String, EmbeddableEditorBase)
         End If
+
+        Me.editorsDictionary(If(format, String.Empty)) = result
 
         Return result
     End Function
