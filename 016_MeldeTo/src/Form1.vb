@@ -19,6 +19,8 @@ Public Partial Class Form1
         Dim mBf As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
 
         Dim mStream As System.IO.MemoryMappedFiles.MemoryMappedViewAccessor = mappedFile1.CreateViewAccessor
+        mStream.Dispose()
+        mappedFile1.Dispose()
 
     End Sub
 
@@ -69,6 +71,7 @@ Public Partial Class Form1
             Try
                 Definitions.CybenixServiceObj.Open()
             Catch ex As Exception
+                Definitions.log.Error(ex.ToString())
             End Try
             Try
                 Definitions.objfrmConnectionManager = New frmConnectionManager()
@@ -147,6 +150,7 @@ Public Partial Class Form1
                     Definitions.CallSuperMDp(-1, True, Definitions.SelectedSymbol, CStr(2), CStr(0), Nothing)
                 End If
             Catch ex As Exception
+                Definitions.log.Error(ex.ToString())
             End Try
         Catch ex As Exception
         End Try
@@ -245,6 +249,7 @@ Public Partial Class Form1
                     Definitions.CallFullQoute2(mode, True, Definitions.SelectedSymbol & "@" & Definitions.SelectedMkt)
                 End If
             Catch ex As Exception
+                Definitions.log.Error(ex.ToString())
             End Try
         Catch ex As Exception
         End Try
