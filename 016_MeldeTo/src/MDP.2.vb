@@ -78,8 +78,8 @@ Partial Public Class MDP
                     Exit Sub
                 End If
 
-                If bodyStr.Contains("</MarketDepthMessage>") Then
-                    tmpstr = tmpstr & bodyStr
+                tmpstr = tmpstr & bodyStr
+                If tmpstr.Contains("</MarketDepthMessage>") Then
                     bodyStr = tmpstr
                     tmpstr = ""
                     ProcessMessage(bodyStr)
@@ -88,7 +88,7 @@ Partial Public Class MDP
             End If
 
         Catch ex As Exception
-
+            Console.WriteLine(ex.ToString)
         End Try
     End Sub
 
@@ -183,6 +183,7 @@ Partial Public Class MDP
             End Try
             Timer1.Enabled = False
             Timer2.Enabled = False
+            If TimerItem IsNot Nothing Then TimerItem.Dispose()
             TimerItem = Nothing
             StateObj.TimerCanceled = True
         Catch ex As Exception
