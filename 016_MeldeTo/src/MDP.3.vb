@@ -57,8 +57,10 @@ Partial Public Class MDP
                 OfferChtDt.Columns.Add("x", GetType(Double))
 
                 ' Each chart table holds exactly one row, with the value 0.
+                BidChtDT.Rows.Clear()
                 BidChtDT.Rows.Add()
                 BidChtDT.Rows(0)(0) = 0
+                OfferChtDt.Rows.Clear()
                 OfferChtDt.Rows.Add()
                 OfferChtDt.Rows(0)(0) = 0
 
@@ -203,7 +205,7 @@ Partial Public Class MDP
                 Connect()
                 Dim TidWithMkt As String
 
-                ' CInt throws on a non-numeric tickerIdx. The empty Catch then skips the request,
+                ' CInt throws on a non-numeric tickerIdx. The Catch then logs it and skips the request,
                 ' but Finally still runs.
                 TidWithMkt = DepthSymbol & "@" & TidVsMKT(CInt(tickerIdx))
 
@@ -223,9 +225,9 @@ Partial Public Class MDP
                        " Symbol=" & Chr(34) & System.Security.SecurityElement.Escape(UCase(TidWithMkt)) & Chr(34) & " Market=" & Chr(34) & Chr(34) & " />")
                 End If
             Catch ex As Exception
-
+                Console.WriteLine("Market depth request not sent : " & ex.Message)
             Finally
-                ' This runs after either early Exit Sub inside the Try and after any swallowed
+                ' This runs after either early Exit Sub inside the Try and after any logged
                 ' exception. It does not run for the myparentmod exit.
                 getMDPFromAPI()
             End Try
