@@ -482,7 +482,7 @@ Partial Public Class MDP
     ''' </summary>
     Dim ConnectTasks As New TaskFactory(pairForForConnect.ExclusiveScheduler)
     Dim pairForForConnect1 As New ConcurrentExclusiveSchedulerPair()
-    Dim ConnectTasks1 As New TaskFactory(pairForForConnect.ExclusiveScheduler)
+    Dim ConnectTasks1 As New TaskFactory(pairForForConnect1.ExclusiveScheduler)
     Public DontTryToConnect As Boolean = False
 
 
