@@ -47,7 +47,7 @@ Partial Public Class MDP
             GMouseDown1 = True
             ' The volume total is cleared only when the active row is the top row. Otherwise the
             ' earlier total is kept.
-            If UltraGrid1.ActiveRow.Index > 0 Then
+            If UltraGrid1.ActiveRow IsNot Nothing AndAlso UltraGrid1.ActiveRow.Index > 0 Then
                 StartingWithRow1 = False
             Else
                 StartingWithRow1 = True
@@ -84,7 +84,7 @@ Partial Public Class MDP
 
         ' Mouse-ups on a scroll arrow or thumb are ignored so that scrolling never sends a
         ' request. In that case GMouseDown1 also stays set.
-        If EB.GetType().ToString = "Infragistics.Win.UltraWinScrollBar.ScrollArrowUIElement" Or EB.GetType().ToString = "Infragistics.Win.UltraWinScrollBar.ScrollThumbUIElement" Then
+        If EB IsNot Nothing AndAlso (EB.GetType().ToString = "Infragistics.Win.UltraWinScrollBar.ScrollArrowUIElement" Or EB.GetType().ToString = "Infragistics.Win.UltraWinScrollBar.ScrollThumbUIElement") Then
             Exit Sub
         End If
         Dim rowCount As Integer
@@ -129,7 +129,7 @@ Partial Public Class MDP
     Private Sub UltraGrid2_MouseDown(sender As Object, e As MouseEventArgs) Handles UltraGrid2.MouseDown
         If e.Button = MouseButtons.Left Then
             GMouseDown2 = True
-            If UltraGrid2.ActiveRow.Index > 0 Then
+            If UltraGrid2.ActiveRow IsNot Nothing AndAlso UltraGrid2.ActiveRow.Index > 0 Then
                 StartingWith1stRow2 = False
             Else
                 StartingWith1stRow2 = True
@@ -144,7 +144,7 @@ Partial Public Class MDP
         Dim MyPoint As New Point(e.X, e.Y)
         EB = CType(sender, UltraGrid).DisplayLayout.UIElement.ElementFromPoint(MyPoint)
 
-        If EB.GetType().ToString = "Infragistics.Win.UltraWinScrollBar.ScrollArrowUIElement" Or EB.GetType().ToString = "Infragistics.Win.UltraWinScrollBar.ScrollThumbUIElement" Then
+        If EB IsNot Nothing AndAlso (EB.GetType().ToString = "Infragistics.Win.UltraWinScrollBar.ScrollArrowUIElement" Or EB.GetType().ToString = "Infragistics.Win.UltraWinScrollBar.ScrollThumbUIElement") Then
             Exit Sub
         End If
         Dim rowCount As Integer
@@ -188,7 +188,7 @@ Partial Public Class MDP
 
             ' For the top row only, its qty is added to whatever Volume1 already holds.
             If UltraGrid1.ActiveRow.Index = 0 Then
-                Volume1 += Val(UltraGrid1.ActiveRow.Cells("qty").Value)
+                Volume1 += CDbl(UltraGrid1.ActiveRow.Cells("qty").Value.ToString.Replace(",", ""))
                 Me.Price4Sell = UltraGrid1.ActiveRow.Cells("Bid").Value.ToString.Replace(",", "")
                 RaiseEvent DepthToSell(Price4Sell, Volume1)
             ElseIf UltraGrid1.ActiveRow.Index > 0 Then
