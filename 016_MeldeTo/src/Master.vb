@@ -140,15 +140,15 @@ Module Master
             Case 15
                 fmt = "#,#0.0##############"
             Case 16
-                fmt = "#,#0.0################"
+                fmt = "#,#0.0###############"
             Case 17
-                fmt = "#,#0.0#################"
+                fmt = "#,#0.0################"
             Case 18
-                fmt = "#,#0.0##################"
+                fmt = "#,#0.0#################"
             Case 19
-                fmt = "#,#0.0###################"
+                fmt = "#,#0.0##################"
             Case 20
-                fmt = "#,#0.0####################"
+                fmt = "#,#0.0###################"
         End Select
         Return fmt
     End Function
@@ -193,15 +193,15 @@ Module Master
             Case 15
                 fmt = "#,#0.###############"
             Case 16
-                fmt = "#,#0.#################"
+                fmt = "#,#0.################"
             Case 17
-                fmt = "#,#0.##################"
+                fmt = "#,#0.#################"
             Case 18
-                fmt = "#,#0.###################"
+                fmt = "#,#0.##################"
             Case 19
-                fmt = "#,#0.####################"
+                fmt = "#,#0.###################"
             Case 20
-                fmt = "#,#0.#####################"
+                fmt = "#,#0.####################"
         End Select
         Return fmt
     End Function
@@ -262,7 +262,7 @@ Module Master
                     MainBidAskFormatString = FixSummaryFormat.BidAskFormat
                 Case 11
                     FixSummaryFormat.BidAskFormat = "#,##0.00000000000"
-                    FixSummaryFormat.SummaryFormatStringFormat = "{0:#,##0.00#########}"
+                    FixSummaryFormat.SummaryFormatStringFormat = "{0:#,##0.00##########}"
                     MainBidAskFormatString = FixSummaryFormat.BidAskFormat
                 Case 12
                     FixSummaryFormat.BidAskFormat = "#,##0.000000000000"
@@ -494,14 +494,15 @@ Module Master
 
         End Try
 
+        Dim iSR As StreamReader = Nothing
         Try
 
 
-            Dim iSR As New StreamReader(mypathfolder & "Sec.txt")
+            iSR = New StreamReader(mypathfolder & "Sec.txt")
 
             Dim str1 As String = iSR.ReadLine()
 
-            Do While iSR.EndOfStream = False
+            Do While Not IsNothing(str1)
                 ' Each line holds three comma-separated fields; GetQtyDecimal reads the second as
                 ' the quantity decimals. A line with fewer than three fields throws and ends the
                 ' read.
@@ -514,6 +515,8 @@ Module Master
             iSR = Nothing
         Catch ex As Exception
 
+        Finally
+            If iSR IsNot Nothing Then iSR.Close()
         End Try
     End Sub
 
@@ -1582,7 +1585,7 @@ Module Master
             End Try
 
             FrmOutofMDI.isDialogMode = True
-            FrmOutofMDI.TopMost = GetSetting("TaltaLor", "Options", "OpenWebPageInTopMostMode", "True")
+            FrmOutofMDI.TopMost = FrmOutofMDI.TopMost OrElse CBool(GetSetting("TaltaLor", "Options", "OpenWebPageInTopMostMode", "True"))
             If FrmOutofMDI.TopMost Then
                 FrmOutofMDI.UltraStatusBar1.Panels(0).Checked = True
                 FrmOutofMDI.UltraStatusBar1.Panels(0).Appearance.Image = My.Resources.pinfinal1
@@ -1635,7 +1638,7 @@ Module Master
 
             quoteForm.mysize = New Drawing.Size(w, h)
             quoteForm.calledfromsetting = True
-            quoteForm.cbSymbols.Text = SelectedSymbol
+            quoteForm.cbSymbols.Text = symbol
             quoteForm.ShowDialog()
         Catch ed As Exception
 
@@ -1918,9 +1921,12 @@ Module Master
         Dim format As New BinaryFormatter()
         ' File1 keeps the map open at module level; a named map without a backing file exists only
         ' while some handle to it is open.
+        Dim oldFile As MemoryMappedFile = File1
         File1 = MemoryMappedFile.CreateOrOpen("Tickers2", objbyte.Length + 1)
-        Dim accessor As MemoryMappedViewAccessor = File1.CreateViewAccessor()
-        accessor.WriteArray(0, objbyte, 0, objbyte.Length)
+        Using accessor As MemoryMappedViewAccessor = File1.CreateViewAccessor()
+            accessor.WriteArray(0, objbyte, 0, objbyte.Length)
+        End Using
+        If oldFile IsNot Nothing Then oldFile.Dispose()
     End Sub
     Public isloading As Boolean = False
 
@@ -2026,10 +2032,10 @@ Module Master
 
             Await Task.Factory.StartNew(Sub()
                                             If Url.Contains(ServerPath.ToString()) Then Url = Url.Substring(ServerPath.ToString().Length, Url.Length - ServerPath.ToString().Length)
-                                            Dim tokenPart As String = WebUtility.UrlEncode("?token=" & myobj & "&path=")
+                                            Dim tokenPart As String = "?token=" & WebUtility.UrlEncode(myobj) & "&path="
                                             ' The path travels inside one query value, so its "&",
                                             ' "?" and "=" are swapped for marker text before
-                                            ' URL-encoding; the query prefix is URL-encoded as
+                                            ' URL-encoding; the token value is URL-encoded as
                                             ' well.
                                             Dim redirectUrl As String = ServerPath.ToString() & "/api/redirecturi.php" & tokenPart & WebUtility.UrlEncode(Url.Replace("&", "_ZTAND_").Replace("?", "_ZTQM_").Replace("=", "_ZTEQ_"))
                                             Dim browserProcess As New Process()
@@ -2102,6 +2108,6 @@ Module Master
 
 
     Public Declare Function AllocConsole Lib "kernel32" () As Integer
-    Public Declare Auto Function SetProcessWorkingSetSize Lib "kernel32.dll" (ByVal procHandle As IntPtr, ByVal min As Integer, ByVal max As Integer) As Boolean
+    Public Declare Auto Function SetProcessWorkingSetSize Lib "kernel32.dll" (ByVal procHandle As IntPtr, ByVal min As IntPtr, ByVal max As IntPtr) As Boolean
 
 End Module
