@@ -53,6 +53,7 @@ Partial Public Class SuperMDP
                     ModifyAllOrder.myorders = orderid
                     ModifyAllOrder.mynprice = ToID
                     ModifyAllOrder.ShowDialog()
+                    ModifyAllOrder.Dispose()
 
                 Case "Right"
                     Dim results = Button.Tag.ToString.Split(New [Char]() {"@"c})
@@ -106,6 +107,7 @@ Partial Public Class SuperMDP
                     ModifyAllOrder.myorders = orderid
                     ModifyAllOrder.mynprice = ToID
                     ModifyAllOrder.ShowDialog()
+                    ModifyAllOrder.Dispose()
 
                 Case "Left"
                     Dim results = Button.Tag.ToString.Split(New [Char]() {"@"c})
@@ -137,6 +139,7 @@ Partial Public Class SuperMDP
             ModifyAllOrder.CurrentAskPriceIndex = OfferDT.Count
             ModifyAllOrder.CurrentBidPriceIndex = BidDT.Count
             ModifyAllOrder.ShowDialog()
+            ModifyAllOrder.Dispose()
 
         Catch ex As Exception
 
