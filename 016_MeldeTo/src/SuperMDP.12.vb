@@ -164,7 +164,7 @@ Partial Public Class SuperMDP
 
         ' A release on a scroll arrow or thumb is ignored, so scrolling does not end the
         ' selection.
-        If uiELe.GetType().ToString <> "Infragistics.Win.UltraWinScrollBar.ScrollArrowUIElement" And uiELe.GetType().ToString <> "Infragistics.Win.UltraWinScrollBar.ScrollThumbUIElement" Then
+        If uiELe Is Nothing OrElse (uiELe.GetType().ToString <> "Infragistics.Win.UltraWinScrollBar.ScrollArrowUIElement" And uiELe.GetType().ToString <> "Infragistics.Win.UltraWinScrollBar.ScrollThumbUIElement") Then
             If e.Button = MouseButtons.Left Then
                 GMouseDown1 = False
                 ' If the selected rows are not a run starting at the top row, the handler stops
@@ -215,7 +215,7 @@ Partial Public Class SuperMDP
         Dim apt As New Point(e.X, e.Y)
         Dim uiELe As Infragistics.Win.UIElement = CType(sender, Infragistics.Win.UltraWinGrid.UltraGrid).DisplayLayout.UIElement.ElementFromPoint(apt)
 
-        If uiELe.GetType().ToString <> "Infragistics.Win.UltraWinScrollBar.ScrollArrowUIElement" And uiELe.GetType().ToString <> "Infragistics.Win.UltraWinScrollBar.ScrollThumbUIElement" Then
+        If uiELe Is Nothing OrElse (uiELe.GetType().ToString <> "Infragistics.Win.UltraWinScrollBar.ScrollArrowUIElement" And uiELe.GetType().ToString <> "Infragistics.Win.UltraWinScrollBar.ScrollThumbUIElement") Then
             If e.Button = MouseButtons.Left Then
                 GMouseDown2 = False
                 ' Same rule as the sell side: only a run of rows from the top row is accepted.
