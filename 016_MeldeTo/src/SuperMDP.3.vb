@@ -71,6 +71,8 @@ Partial Public Class SuperMDP
             ' The tables are reused across calls. Clearing their columns lets the same column
             ' names be added again without a duplicate-name error.
             FakeDT.Columns.Clear()
+            BidChtDT.Rows.Clear()
+            OfferChtDt.Rows.Clear()
             BidChtDT.Columns.Clear()
             OfferChtDt.Columns.Clear()
 
@@ -192,11 +194,15 @@ Partial Public Class SuperMDP
                     UltraGrid1.DisplayLayout.Bands(0).Columns(1).Header.Caption = "الكمية"
                     UltraGrid1.DisplayLayout.Bands(0).Columns(2).Header.Caption = "المضارب"
                     UltraGrid1.DisplayLayout.Bands(0).Columns(3).Header.Caption = "الكمية"
+                    UltraGrid1.DisplayLayout.Bands(0).Columns(4).Header.Caption = "كميتي"
+                    UltraGrid1.DisplayLayout.Bands(0).Columns(5).Header.Caption = "الإجراءات"
 
                     UltraGrid2.DisplayLayout.Bands(0).Columns(0).Header.Caption = "العرض"
                     UltraGrid2.DisplayLayout.Bands(0).Columns(1).Header.Caption = "الكمية"
                     UltraGrid2.DisplayLayout.Bands(0).Columns(2).Header.Caption = "المضارب"
                     UltraGrid2.DisplayLayout.Bands(0).Columns(3).Header.Caption = "الكمية"
+                    UltraGrid2.DisplayLayout.Bands(0).Columns(4).Header.Caption = "كميتي"
+                    UltraGrid2.DisplayLayout.Bands(0).Columns(5).Header.Caption = "الإجراءات"
 
                 End If
 
@@ -277,16 +283,14 @@ Partial Public Class SuperMDP
                 ' For example, symbol "abc" with market "m1" is sent as "ABC@M1".
                 mykey = DepthSymbol & "@" & TidVsMKT(tickerIdx)
 
-                ' Both branches exit, so the header and selection setup and FixALL after this
-                ' block run only when Connect or SendData throws.
+                ' The header and selection setup and FixALL after this block run whether or not
+                ' Connect or SendData throws.
                 If Me.GrpByOpt = 1 Then
                     ' TickerID and Market are sent empty, because the symbol key already carries
                     ' the market.
                     Me.SendData("<MarketDepthRequest Type=""MBO"" TickerID="""" Symbol=""" & UCase(mykey) & """ Market="""" />")
-                    Exit Sub
                 Else
                     Me.SendData("<MarketDepthRequest Type=""MBP"" TickerID="""" Symbol=""" & UCase(mykey) & """ Market="""" />")
-                    Exit Sub
                 End If
 
             Catch ex As Exception
@@ -303,7 +307,7 @@ Partial Public Class SuperMDP
         Finally
 
             ' Runs on every path, including a Nothing symbol, a failed connect and the normal
-            ' early exit after the request.
+            ' path after the request.
             Me.getMDPFromAPI()
 
             ' Balances the suspends at the top of the method.
