@@ -193,7 +193,7 @@ Partial Public Class SuperMDP
 
                             If UltraGrid1.Rows Is Nothing Then Continue For
 
-                            If IsDBNull(BidDT(i).Bid) Then mdDT(i).Bid = 0
+                            If IsDBNull(mdDT(i).Bid) Then mdDT(i).Bid = 0
 
                             If mdDT(i).Bid < BidDT2(i).Bid Then
                                 UltraGrid1.Rows(i).Cells(0).Appearance.FontData.Bold = Infragistics.Win.DefaultableBoolean.True
@@ -289,7 +289,7 @@ Partial Public Class SuperMDP
 
                             If UltraGrid2.Rows Is Nothing Then Continue For
 
-                            If IsDBNull(OfferDT2(i).Ask) Then moDT(i).Ask = 0
+                            If IsDBNull(moDT(i).Ask) Then moDT(i).Ask = 0
 
                             If moDT(i).Ask < OfferDT2(i).Ask Then
                                 UltraGrid2.Rows(i).Cells(0).Appearance.FontData.Bold = Infragistics.Win.DefaultableBoolean.True
