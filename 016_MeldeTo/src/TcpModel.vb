@@ -124,7 +124,8 @@ Public Class TcpModel
                 received = _Tcp.Read(buffer)
             End While
         Catch ex As Exception
-
+            _Tcp.Close()
+            _Tcp.Marshal(ex)
         End Try
 
     End Sub
