@@ -35,8 +35,8 @@ Public Class frmOpenChart
             RemoveHandler UltraButton1.Click, AddressOf UltraButton1_Click
             Dim symbolname As String = cbSymbols.Text
             If Not IsNothing(cbSymbols.SelectedRow) Then
-                ' Cell indexes follow the column order TickerID, Symbol, SymbolAlias, with
-                ' MarketName at 15; reordering the table's columns breaks them.
+                ' Cell indexes follow the column order Tid, Symbol, Market of
+                ' DtSymbols; reordering the table's columns breaks them.
                 Dim TickerID = CStr(cbSymbols.SelectedRow.Cells(0).Value)
                 changedMKT = CStr(cbSymbols.SelectedRow.Cells(2).Value)
                 Me.UltraButton1.Enabled = False
@@ -46,10 +46,13 @@ Public Class frmOpenChart
                 Me.Close()
             Else
                 MsgBox("You must select a valid ticker name from list")
+                AddHandler UltraButton1.Click, AddressOf UltraButton1_Click
                 DialogResult = DialogResult.Cancel
                 Me.Close()
             End If
         Catch ex As Exception
+            RemoveHandler UltraButton1.Click, AddressOf UltraButton1_Click
+            AddHandler UltraButton1.Click, AddressOf UltraButton1_Click
             UltraButton1.Enabled = True
         End Try
     End Sub
@@ -61,12 +64,12 @@ Public Class frmOpenChart
     Private Sub cbSymbols_RowSelected(sender As Object, e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs) Handles cbSymbols.RowSelected
         Try
             If Me.Text = "Open a new char" Then
-                Me.Text = Me.Text & "- " & e.Row.Cells(1).Value & "@" & e.Row.Cells(15).Value
+                Me.Text = Me.Text & "- " & e.Row.Cells(1).Value & "@" & e.Row.Cells(2).Value
             Else
                 Dim HeaderA = Me.Text.Split("-"c)
                 ' Keeps only the text before the first "-", so a second pick replaces the old
                 ' suffix, e.g. "Open a new char- X@M" becomes "Open a new char- Y@M".
-                Me.Text = HeaderA(0) & "- " & e.Row.Cells(2).Value & "@" & e.Row.Cells(15).Value
+                Me.Text = HeaderA(0) & "- " & e.Row.Cells(1).Value & "@" & e.Row.Cells(2).Value
 
             End If
         Catch ex As Exception
