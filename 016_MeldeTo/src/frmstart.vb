@@ -53,7 +53,7 @@ Public Class frmstart
                 frm.userid = mappeduserid1
                 frm.txtuserid.Text = mappeduserid1
                 frm.subuserid = mappedsubid1
-                Master.mappeduserid = Master.mappeduserid
+                Master.mappeduserid = mappeduserid1
                 Master.mappedsubid = mappedsubid1
 
                 If Not IsNothing(MyLocation) Then
@@ -77,7 +77,7 @@ Public Class frmstart
                 frm2.userid = mappeduserid1
                 frm2.txtuserid.Text = mappeduserid1
                 frm2.subuserid = mappedsubid1
-                Master.mappeduserid = Master.mappeduserid
+                Master.mappeduserid = mappeduserid1
                 Master.mappedsubid = mappedsubid1
 
 
@@ -94,7 +94,7 @@ Public Class frmstart
                 frm2.ShowDialog()
             End If
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -257,6 +257,7 @@ Public Class frmstart
 
         If data = "Bye" Then
             Application.Exit()
+            Return
 
         End If
 
