@@ -487,7 +487,7 @@ Public Class frmOrderStats
         Try
             ' The name has minute resolution, so two exports in the same minute propose the same
             ' file. Process.Start opens the file with its associated program, and any failure is
-            ' swallowed.
+            ' reported in a message box.
             SaveFileDialog1.FileName = "OrderStatistics-" & Now.ToString("yyyy-MM-dd-HH-mm")
             Dim result As DialogResult = Me.SaveFileDialog1.ShowDialog(Me)
             If result = Windows.Forms.DialogResult.Cancel Then
@@ -497,6 +497,7 @@ Public Class frmOrderStats
             Me.UltraGridExcelExporter1.Export(Me.UltraGrid1, FileName)
             Process.Start(FileName)
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
