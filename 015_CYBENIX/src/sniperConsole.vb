@@ -43,6 +43,9 @@ Public Class sniperConsole
     Public LookupTickerID As String
     Dim gf As Boolean = False
     Dim selectedUser As String
+    Dim SubmitQuantity As String
+    Dim SubmitPrice As String
+    Dim SubmitAtMarket As Boolean
 
     Private Sub txtqty_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtqty.Enter
         ' Grouping commas are stripped so the user edits a plain number. For example, "1,250"
@@ -568,6 +571,9 @@ Public Class sniperConsole
             Application.DoEvents()
             ' Grouping commas are removed before sending. For example, "1,500" becomes "1500".
             txtqty.Text = Val(StripCommas(txtqty.Text))
+            SubmitQuantity = txtqty.Text
+            SubmitPrice = txtPrice.Text
+            SubmitAtMarket = chkMarketValue.Checked
 
             If CboCustodian.Enabled = True Then
                 ' Column 1 is the custodian id. It is empty when the custodian box is disabled or
@@ -593,7 +599,10 @@ Public Class sniperConsole
             Dim t1 As New Threading.Thread(AddressOf DoRestinThread)
             t1.Start()
         Catch ex As Exception
-
+            Logger("Consol: cmd Submit Click   ", Now, ex.ToString)
+            cmdSubmit.Enabled = True
+            Submitting = False
+            BroadCastFrontRequiest()
         End Try
     End Sub
     Sub DoRestinThread()
@@ -608,11 +617,17 @@ Public Class sniperConsole
 
             ' The two requests differ only in apiPrice, which market orders leave out.
             ' apiMinQuantity and apiMaxFloor are always sent empty.
-            If Not chkMarketValue.Checked Then
-                Response = GetSKPage(ServerPath & "/API/PlaceOrderAPI.php?apiOrderType=" & BuySell & "&apiUserId=" & CustomerNumber & "&apiTickerId=" & TickerId & "&apiExpiryDays=" & ExpireDay & "&apiQuantity=" & txtqty.Text & "&apiExpiryId=" & Expiry & "&apiInstructionId=" & Instruction & "&apiMinQuantity=" & "&apiMaxFloor=" & "&apiOrderSource=" & OrderSource & "&apiPrice=" & txtPrice.Text & subUserAccout & newMargin & "&apiCustodianId=" & custodian & utype, False, "", 0, "", "", "", 10000, False, False)
-            Else
-                Response = GetSKPage(ServerPath & "/API/PlaceOrderAPI.php?apiOrderType=" & BuySell & "&apiUserId=" & CustomerNumber & "&apiTickerId=" & TickerId & "&apiExpiryDays=" & ExpireDay & "&apiQuantity=" & txtqty.Text & "&apiExpiryId=" & Expiry & "&apiInstructionId=" & Instruction & "&apiMinQuantity=" & "&apiMaxFloor=" & "&apiOrderSource=" & OrderSource & subUserAccout & newMargin & "&apiCustodianId=" & custodian & utype, False, "", 0, "", "", "", 10000, False, False)
+            If Me.InvokeRequired Then
+                If Not SubmitAtMarket Then
+                    Response = GetSKPage(ServerPath & "/API/PlaceOrderAPI.php?apiOrderType=" & BuySell & "&apiUserId=" & CustomerNumber & "&apiTickerId=" & TickerId & "&apiExpiryDays=" & ExpireDay & "&apiQuantity=" & SubmitQuantity & "&apiExpiryId=" & Expiry & "&apiInstructionId=" & Instruction & "&apiMinQuantity=" & "&apiMaxFloor=" & "&apiOrderSource=" & OrderSource & "&apiPrice=" & SubmitPrice & subUserAccout & newMargin & "&apiCustodianId=" & custodian & utype, False, "", 0, "", "", "", 10000, False, False)
+                Else
+                    Response = GetSKPage(ServerPath & "/API/PlaceOrderAPI.php?apiOrderType=" & BuySell & "&apiUserId=" & CustomerNumber & "&apiTickerId=" & TickerId & "&apiExpiryDays=" & ExpireDay & "&apiQuantity=" & SubmitQuantity & "&apiExpiryId=" & Expiry & "&apiInstructionId=" & Instruction & "&apiMinQuantity=" & "&apiMaxFloor=" & "&apiOrderSource=" & OrderSource & subUserAccout & newMargin & "&apiCustodianId=" & custodian & utype, False, "", 0, "", "", "", 10000, False, False)
+                End If
+                ' The reply is handled on the UI thread, which owns the panel's controls.
+                Me.Invoke(New MethodInvoker(AddressOf DoRestinThread))
+                Exit Sub
             End If
+            ok = False
             OrderPlaced = True
             lblmsg.ForeColor = Color.Green
             TimerLength = 5
@@ -701,20 +716,20 @@ Public Class sniperConsole
                 End Try
                 ' BuySell "1" maps to "1" and BuySell "-1" maps to "0" in the order record.
                 Dim B As String = If(BuySell = 1, "1", "0")
-                If chkMarketValue.Checked Then
+                If SubmitAtMarket Then
 
                     ' This record is positional, with fields separated by "|*|". Adding or
                     ' removing a field shifts every later field. The market and limit records
                     ' differ only in the price field, "Mkt" versus the typed price. The timestamp
                     ' is shifted by DiffTime minutes.
-                    Dim d As String = "Order|*|" & Now.AddMinutes(DiffTime).ToString("dd/MM/yy HH:mm:ss") & "|*|" & CustomerNumber & "|*|" & orderstring(0) & "|*|" & "0" & "|*|" & B & "|*|" & TickerId & "|*|" & txtqty.Text.ToString & "|*|" & "Mkt" & "|*|" & cbSymbols.SelectedRow.Cells(2).Value.ToString & "|*|" & UserName & "|*|0|*||*|0|*|0|*|0|*|0|*|E|*|C|*||*|A|*|" & "|*|0|*|0|*||*|0|*|-1|*|" & diff & "|*|" & "0.0" & "|*|" & "0.0" & "|*|" & txtqty.Text.ToString & "|*|"
+                    Dim d As String = "Order|*|" & Now.AddMinutes(DiffTime).ToString("dd/MM/yy HH:mm:ss") & "|*|" & CustomerNumber & "|*|" & orderstring(0) & "|*|" & "0" & "|*|" & B & "|*|" & TickerId & "|*|" & SubmitQuantity & "|*|" & "Mkt" & "|*|" & cbSymbols.SelectedRow.Cells(2).Value.ToString & "|*|" & UserName & "|*|0|*||*|0|*|0|*|0|*|0|*|E|*|C|*||*|A|*|" & "|*|0|*|0|*||*|0|*|-1|*|" & diff & "|*|" & "0.0" & "|*|" & "0.0" & "|*|" & SubmitQuantity & "|*|"
                     StartUpdateManagerOrderEvent()
 
                     objMasterAPIConnection.OrderResults(d, True, "-1", "No")
                     StopUpdateManageOrderEvent1()
                 Else
 
-                    Dim d As String = "Order|*|" & Now.AddMinutes(DiffTime).ToString("dd/MM/yy HH:mm:ss") & "|*|" & CustomerNumber & "|*|" & orderstring(0) & "|*|" & "0" & "|*|" & B & "|*|" & TickerId & "|*|" & txtqty.Text.ToString & "|*|" & txtPrice.Text.ToString & "|*|" & cbSymbols.SelectedRow.Cells(2).Value.ToString & "|*|" & UserName & "|*|0|*||*|0|*|0|*|0|*|0|*|E|*|C|*||*|A|*|" & "|*|0|*|0|*||*|0|*|-1|*|" & diff & "|*|" & "0.0" & "|*|" & "0.0" & "|*|" & txtqty.Text.ToString & "|*|"
+                    Dim d As String = "Order|*|" & Now.AddMinutes(DiffTime).ToString("dd/MM/yy HH:mm:ss") & "|*|" & CustomerNumber & "|*|" & orderstring(0) & "|*|" & "0" & "|*|" & B & "|*|" & TickerId & "|*|" & SubmitQuantity & "|*|" & SubmitPrice & "|*|" & cbSymbols.SelectedRow.Cells(2).Value.ToString & "|*|" & UserName & "|*|0|*||*|0|*|0|*|0|*|0|*|E|*|C|*||*|A|*|" & "|*|0|*|0|*||*|0|*|-1|*|" & diff & "|*|" & "0.0" & "|*|" & "0.0" & "|*|" & SubmitQuantity & "|*|"
 
                     StartUpdateManagerOrderEvent()
                     objMasterAPIConnection.OrderResults(d, True, "-1", "No")
@@ -1171,6 +1186,7 @@ Public Class sniperConsole
     Public Async Sub thrdFilling()
         If cbSymbols.InvokeRequired Then
             cbSymbols.Invoke(New Definitions.GeneralDelegate(AddressOf thrdFilling))
+            Exit Sub
         Else
             Dim tid As String
             tid = cbSymbols.Text
