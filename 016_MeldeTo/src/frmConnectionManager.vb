@@ -234,7 +234,6 @@ Public Class frmConnectionManager
             If HtPlayingSymbol.Keys.Count > 0 Then
                 dtsk = HtPlayingSymbol.Keys(0).ToString.Split("@")
 
-                tempstring &= "2" 'searchID="1"
                 For Each str As String In ConnectedSym.Keys
                     Try
                         Dim strs() = str.Split("@")
@@ -406,8 +405,10 @@ Public Class frmConnectionManager
                             d17 = SASa(0) 'TickerID
                             d18 = Format(Val(SASa(14)), "###,##0.0####") 'AvgPrice
                             d19 = TidVsMKT(SASa(0))
-                            d20 = Format(Val(SASa(17)), "###,##0.0####") 'max
-                            d21 = Format(Val(SASa(16)), "###,##0.0####") 'min
+                            d20 = Nothing
+                            d21 = Nothing
+                            d22 = Nothing
+                            d23 = Nothing
                             Dim d24 As String = Format(Val(SASa(2)), "###,##0.0####") 'open price
 
                             Try
@@ -989,6 +990,7 @@ Public Class frmConnectionManager
                                  Select item
                     For Each it As Markets In queryy
                         tick.IDCMKT = it.RALMETECName
+                        bb = True
 
                         Console.WriteLine("Feed Target is :" & it.DataSource)
                         Select Case it.DataSource
@@ -1222,7 +1224,7 @@ Public Class frmConnectionManager
                 Try
                     If Not HtPlayingSymbol.ContainsKey(ss(i)) Then
                         HtPlayingSymbol.Add(ss(i), 1)
-                        ConnectedSym.Add(str, 1)
+                        ConnectedSym.Add(ss(i), 1)
                     Else
                         HtPlayingSymbol(ss(i)) += 1
                         ConnectedSym(ss(i)) += 1
@@ -1437,7 +1439,7 @@ Public Class frmConnectionManager
                 Try
                     If Not HtPlayingSymbol.ContainsKey(ss(i)) Then
                         HtPlayingSymbol.Add(ss(i), 1)
-                        ConnectedSym.Add(str, 1)
+                        ConnectedSym.Add(ss(i), 1)
                     Else
                         HtPlayingSymbol(ss(i)) += 1
                         ConnectedSym(ss(i)) += 1
@@ -2293,7 +2295,7 @@ Public Class frmConnectionManager
                                 CummVolume = Symboll.Volume
                                 Price = Format((Val(values(4)) / Tracks), "")
                                 Symboll.Price = Price
-                                Value = Format((Val(CummVolume) * (Val(high) + (Val(low) / 2))), "")
+                                Value = Format((Val(CummVolume) * ((Val(high) + Val(low)) / 2)), "")
                                 Symboll.Value = Value
 
                                 If Symboll.Change = "0" And Not Symboll.Close = Symboll.Price Then
@@ -2339,11 +2341,10 @@ Public Class frmConnectionManager
             GetQuots()
 
 
-            MostActiveTickers.Enabled = True
-
-
         Catch ex As Exception
-
+            Proccessing = False
+        Finally
+            MostActiveTickers.Enabled = True
         End Try
 
     End Sub
@@ -2614,7 +2615,7 @@ Public Class frmConnectionManager
                 percent = Fixit(percent, 2)
                 vChange = Fixit(vChange, 2)
                 AvgPrice = Fixit(AvgPrice, Prescion)
-                open = Fixit(AvgPrice, Prescion)
+                open = Fixit(open, Prescion)
             Catch ex As Exception
                 Console.WriteLine("RALMETEC:" & ex.ToString)
             End Try
@@ -2632,7 +2633,7 @@ Public Class frmConnectionManager
                 Console.WriteLine("RALMETEC:" & ex.ToString)
             End Try
 
-            RaiseEvent WatchlistData(Symbol, SymbolAlias, desc, pClose, High, Low, bid, bidVol, offer, Askvol, Last, Trades, percent, mVolume, mValue, (vChange), TickerID, Val(AvgPrice), mkt, -1, -1, "", "", "", "", open)
+            RaiseEvent WatchlistData(Symbol, SymbolAlias, desc, pClose, High, Low, bid, bidVol, offer, Askvol, Last, Trades, percent, mVolume, mValue, (vChange), TickerID, Val(AvgPrice.Replace(",", "")), mkt, -1, -1, "", "", "", "", open)
         Catch ex As Exception
             Logger("RALMETEC Data ", Now, ex.ToString)
         End Try
