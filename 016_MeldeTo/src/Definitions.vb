@@ -386,12 +386,20 @@ Module Definitions
         TimerItem.TimerReference = TimerReference
 
     End Sub
+    Private updateDataRunning As Integer
     ''' <summary>
     ''' Each tick starts its own thread, so a slow service call does not hold the timer thread.
-    ''' Nothing here stops two UpdateData runs from overlapping when one takes over 10 seconds.
+    ''' A tick is skipped while the previous UpdateData run is still going.
     ''' </summary>
     Public Sub TimerTask(ByVal StateObj As Object)
-        Dim thr As New Threading.Thread(AddressOf Definitions.UpdateData)
+        If Threading.Interlocked.CompareExchange(updateDataRunning, 1, 0) <> 0 Then Exit Sub
+        Dim thr As New Threading.Thread(Sub()
+                                            Try
+                                                Definitions.UpdateData()
+                                            Finally
+                                                updateDataRunning = 0
+                                            End Try
+                                        End Sub)
         thr.Start()
     End Sub
     ''' <summary>
@@ -577,7 +585,7 @@ Module Definitions
                 callform.userid = mappeduserid1
                 callform.txtuserid.Text = mappeduserid1
                 callform.subuserid = mappedsubid1
-                Master.mappeduserid = Master.mappeduserid
+                Master.mappeduserid = mappeduserid1
                 Master.mappedsubid = mappedsubid1
 
                 ' Point is a structure, so the omitted argument arrives as (0,0) and the Not
@@ -608,7 +616,7 @@ Module Definitions
                 callform2.userid = mappeduserid1
                 callform2.txtuserid.Text = mappeduserid1
                 callform2.subuserid = mappedsubid1
-                Master.mappeduserid = Master.mappeduserid
+                Master.mappeduserid = mappeduserid1
                 Master.mappedsubid = mappedsubid1
                 If Not IsNothing(MyLocation) Then
                     If MyLocation.X = 0 And MyLocation.Y = 0 Then
@@ -691,14 +699,15 @@ Module Definitions
 
             pageResponse = pageRequest.GetResponse()
             If pageResponse.Headers("Content-Encoding") = "gzip" Then
-                ' A failure while unzipping is swallowed and the result is "".
+                ' A failure while unzipping returns "-1", as a failed request does.
                 Try
                     Dim unzip As New UncompressedGzipResponse(CType(pageResponse, Net.HttpWebResponse))
                     Dim stringreader As New StreamReader(unzip.GetResponseStream, System.Text.Encoding.GetEncoding(1256))
                     ResultSourcePage = stringreader.ReadToEnd
                     stringreader.Close()
                 Catch ex As Exception
-
+                    pageResponse.Close()
+                    Return "-1"
                 End Try
             Else
                 Dim stringreader As New StreamReader(pageResponse.GetResponseStream, System.Text.Encoding.GetEncoding(1256))
@@ -712,7 +721,9 @@ Module Definitions
             ' A 403 status returns "-2". Any other WebException
             ' returns "-1". Failures that are not WebExceptions, such as a bad URL in Create,
             ' reach the caller.
-            If TypeOf ex.Response Is Net.HttpWebResponse AndAlso CType(ex.Response, Net.HttpWebResponse).StatusCode = Net.HttpStatusCode.Forbidden Then
+            Dim forbidden As Boolean = TypeOf ex.Response Is Net.HttpWebResponse AndAlso CType(ex.Response, Net.HttpWebResponse).StatusCode = Net.HttpStatusCode.Forbidden
+            If ex.Response IsNot Nothing Then ex.Response.Close()
+            If forbidden Then
                 Return "-2"
             End If
             Return "-1"
@@ -782,7 +793,8 @@ Module Definitions
                     ResultSourcePage = stringreader.ReadToEnd
                     stringreader.Close()
                 Catch ex As Exception
-
+                    pageResponse.Close()
+                    Return Nothing
                 End Try
 
             Else
@@ -832,6 +844,7 @@ Module Definitions
                 End If
                 Return ResultSourcePage
             End If
+            If ex.Response IsNot Nothing Then ex.Response.Close()
             Return Nothing
         End Try
 
