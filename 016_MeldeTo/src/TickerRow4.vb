@@ -79,6 +79,7 @@ Public Class TickerRow4
 
             ' Detaching stops WatchlistData from handling further updates for this row.
             RemoveHandler objfrmConnectionManager.WatchlistData, AddressOf WatchlistData
+            If TimerItem IsNot Nothing Then TimerItem.Dispose()
         Catch ex As Exception
 
         End Try
@@ -103,15 +104,6 @@ Public Class TickerRow4
                 If TidVsMKT.ContainsKey(Ticker) Then
                     mkt = TidVsMKT(Ticker)
                 End If
-                Dim vbMkt = From item In MyMarkets Where item.MarketSymbol = mkt Select item
-
-                For Each rr As Markets In vbMkt
-                    If rr.DataSource = "RALMETEC" Then
-                        isRALMETEC = True
-
-                    End If
-                Next
-
                 Try
                     Dim tid As String = Ticker
                     Dim sdrows As DataRow()
@@ -204,6 +196,7 @@ Public Class TickerRow4
                                 SelectedSymbol.MarketSymbol = Ent.MarketSymbol
 
                             Next
+                            isRALMETEC = MyMarkets.Any(Function(m) m.MarketSymbol = mkt AndAlso m.DataSource = "RALMETEC")
 
                         Catch ex As Exception
 
@@ -299,6 +292,7 @@ Public Class TickerRow4
 
     End Sub
     Public Sub RunTimer()
+        If TimerItem IsNot Nothing Then TimerItem.Dispose()
         StateObj = New StateObjClass
         StateObj.TimerCanceled = False
         StateObj.SomeValue = 1
