@@ -208,139 +208,143 @@ Partial Public Class SuperMDP
             Exit Sub
         End If
         SyncLock UltraGrid2
-            UltraGrid2.SuspendLayout()
-            UltraGrid2.SuspendRowSynchronization()
-            Dim cntA As Integer = OfferDT.Count - 1
-            For i As Integer = 0 To cntA
-                Dim arr As String
-                If lang = 0 Then
-                    arr = GetMyOrderData(OfferDT(i).Ask, "Sell")
-                Else
-                    arr = GetMyOrderData(OfferDT(i).Ask, "بيع")
-                End If
-
-                If arr <> "" Then
-                    Dim QTY As String = ""
-                    Dim MOR As String = ""
-                    ' Unlike the buy side, a string that does not split into two parts still
-                    ' reaches the assignment below. MyQTY then becomes empty and the row gets no
-                    ' buttons.
-                    Dim arrv() = arr.Split(CChar("@"))
-                    If arrv.Length = 2 Then
-                        QTY = arrv(0)
-                        MOR = arrv(1)
+            Try
+                UltraGrid2.SuspendLayout()
+                UltraGrid2.SuspendRowSynchronization()
+                Dim cntA As Integer = OfferDT.Count - 1
+                For i As Integer = 0 To cntA
+                    Dim arr As String
+                    If lang = 0 Then
+                        arr = GetMyOrderData(OfferDT(i).Ask, "Sell")
+                    Else
+                        arr = GetMyOrderData(OfferDT(i).Ask, "بيع")
                     End If
-                    If IsDBNull(QTY) Then Continue For
 
-                    OfferDT(i).MyQTY = QTY
+                    If arr <> "" Then
+                        Dim QTY As String = ""
+                        Dim MOR As String = ""
+                        ' Unlike the buy side, a string that does not split into two parts still
+                        ' reaches the assignment below. MyQTY then becomes empty and the row gets no
+                        ' buttons.
+                        Dim arrv() = arr.Split(CChar("@"))
+                        If arrv.Length = 2 Then
+                            QTY = arrv(0)
+                            MOR = arrv(1)
+                        End If
+                        If IsDBNull(QTY) Then Continue For
 
-                    If Val(OfferDT(i).MyQTY) > 0 Then
+                        OfferDT(i).MyQTY = QTY
 
-                        Dim fm As New EditorWithText
-                        Dim space1 As New EditorButton("space1")
-                        Dim space2 As New EditorButton("space2")
-                        Dim space3 As New EditorButton("space3")
-                        Dim cancel As New EditorButton("Cancel")
-                        Dim btnLeft As New EditorButton("Left")
+                        If Val(OfferDT(i).MyQTY) > 0 Then
+
+                            Dim fm As New EditorWithText
+                            Dim space1 As New EditorButton("space1")
+                            Dim space2 As New EditorButton("space2")
+                            Dim space3 As New EditorButton("space3")
+                            Dim cancel As New EditorButton("Cancel")
+                            Dim btnLeft As New EditorButton("Left")
 
 
-                        cancel.Appearance = cancelapp
-                        btnLeft.Appearance.Image = imgLeft
+                            cancel.Appearance = cancelapp
+                            btnLeft.Appearance.Image = imgLeft
 
-                        cancel.Tag = i & "@" & MOR
-                        btnLeft.Tag = i & "@" & MOR
+                            cancel.Tag = i & "@" & MOR
+                            btnLeft.Tag = i & "@" & MOR
 
-                        Dim up As New EditorButton("Up")
-                        up.Appearance = findapp
-                        up.Tag = i & "@" & MOR
-                        ' Sell buttons sit on the left, mirroring the buy side: Left, Up, Down,
-                        ' Cancel, with spacers between.
-                        fm.ButtonsLeft.Add(btnLeft)
+                            Dim up As New EditorButton("Up")
+                            up.Appearance = findapp
+                            up.Tag = i & "@" & MOR
+                            ' Sell buttons sit on the left, mirroring the buy side: Left, Up, Down,
+                            ' Cancel, with spacers between.
+                            fm.ButtonsLeft.Add(btnLeft)
 
-                        fm.ButtonsLeft.Add(space3)
+                            fm.ButtonsLeft.Add(space3)
 
-                        fm.ButtonsLeft.Add(up)
-                        fm.ButtonsLeft.Add(space1)
+                            fm.ButtonsLeft.Add(up)
+                            fm.ButtonsLeft.Add(space1)
 
-                        Dim down As New EditorButton("Down")
-                        down.Appearance = treeapp
-                        down.Tag = i & "@" & MOR
-                        fm.ButtonsLeft.Add(down)
+                            Dim down As New EditorButton("Down")
+                            down.Appearance = treeapp
+                            down.Tag = i & "@" & MOR
+                            fm.ButtonsLeft.Add(down)
 
-                        fm.ButtonsLeft.Add(space2)
+                            fm.ButtonsLeft.Add(space2)
 
-                        fm.ButtonsLeft.Add(cancel)
-                        UltraGrid2.Rows(i).Cells(5).Editor = fm
-                        UltraGrid2.Rows(i).Cells(5).Column.ButtonDisplayStyle = Infragistics.Win.UltraWinGrid.ButtonDisplayStyle.Always
-                        Try
+                            fm.ButtonsLeft.Add(cancel)
+                            UltraGrid2.Rows(i).Cells(5).Editor = fm
+                            UltraGrid2.Rows(i).Cells(5).Column.ButtonDisplayStyle = Infragistics.Win.UltraWinGrid.ButtonDisplayStyle.Always
+                            Try
 
-                            transparent.BackColor = Color.Transparent
-                            fm.ButtonsLeft("space1").Appearance = transparent
-                            fm.ButtonsLeft("space1").Enabled = False
-                            fm.ButtonsLeft("space1").Width = 8
+                                transparent.BackColor = Color.Transparent
+                                fm.ButtonsLeft("space1").Appearance = transparent
+                                fm.ButtonsLeft("space1").Enabled = False
+                                fm.ButtonsLeft("space1").Width = 8
 
-                            fm.ButtonsLeft("space2").Appearance = transparent
-                            fm.ButtonsLeft("space2").Enabled = False
-                            fm.ButtonsLeft("space2").Width = 8
+                                fm.ButtonsLeft("space2").Appearance = transparent
+                                fm.ButtonsLeft("space2").Enabled = False
+                                fm.ButtonsLeft("space2").Width = 8
 
-                            fm.ButtonsLeft("space3").Appearance = transparent
-                            fm.ButtonsLeft("space3").Enabled = False
-                            fm.ButtonsLeft("space3").Width = 8
+                                fm.ButtonsLeft("space3").Appearance = transparent
+                                fm.ButtonsLeft("space3").Enabled = False
+                                fm.ButtonsLeft("space3").Width = 8
 
-                        Catch ex As Exception
+                            Catch ex As Exception
 
-                        End Try
-                        Try
-                            ' The last row cannot move down and the first cannot move up. The
-                            ' button stays but is disabled and widened to 21, keeping alignment
-                            ' with other rows.
-                            If i = UltraGrid2.Rows.Count - 1 Then
+                            End Try
+                            Try
+                                ' The last row cannot move down and the first cannot move up. The
+                                ' button stays but is disabled and widened to 21, keeping alignment
+                                ' with other rows.
+                                If i = UltraGrid2.Rows.Count - 1 Then
 
-                                fm.ButtonsLeft("Down").Appearance = transparent
+                                    fm.ButtonsLeft("Down").Appearance = transparent
 
-                                fm.ButtonsLeft("Down").Enabled = False
-                                fm.ButtonsLeft("Down").Width = 21
-                            End If
-                            If i = 0 Then
-                                fm.ButtonsLeft("Up").Appearance = transparent
-                                fm.ButtonsLeft("Up").Enabled = False
-                                fm.ButtonsLeft("Up").Width = 21
-                            End If
-                        Catch ex As Exception
+                                    fm.ButtonsLeft("Down").Enabled = False
+                                    fm.ButtonsLeft("Down").Width = 21
+                                End If
+                                If i = 0 Then
+                                    fm.ButtonsLeft("Up").Appearance = transparent
+                                    fm.ButtonsLeft("Up").Enabled = False
+                                    fm.ButtonsLeft("Up").Width = 21
+                                End If
+                            Catch ex As Exception
 
-                        End Try
+                            End Try
 
+                        End If
+                    Else
+                        If Not IsNothing(UltraGrid2.Rows(i).Cells(5).Editor) Then
+                            OfferDT(i).MyQTY = ""
+                            Dim fm As EditorWithText = UltraGrid2.Rows(i).Cells(5).Editor
+                            fm.ButtonsLeft.Clear()
+                        End If
                     End If
-                Else
-                    If Not IsNothing(UltraGrid2.Rows(i).Cells(5).Editor) Then
-                        OfferDT(i).MyQTY = ""
-                        Dim fm As EditorWithText = UltraGrid2.Rows(i).Cells(5).Editor
-                        fm.ButtonsLeft.Clear()
-                    End If
-                End If
-            Next
-            SyncLock OfferDT
-                Try
-                    ' As on the buy side, the copy is taken before removing. A level goes only
-                    ' when its own quantity is empty and its market quantity is zero.
-                    Dim removed = (From x In OfferDT Where x.MyQTY = "" And Val(x.QTY) = 0 Select x).ToList
+                Next
+                SyncLock OfferDT
+                    Try
+                        ' As on the buy side, the copy is taken before removing. A level goes only
+                        ' when its own quantity is empty and its market quantity is zero.
+                        Dim removed = (From x In OfferDT Where x.MyQTY = "" And Val(x.QTY) = 0 Select x).ToList
 
-                    For Each rm In removed
-                        Try
-                            OfferDT.Remove(rm)
-                        Catch ex As Exception
+                        For Each rm In removed
+                            Try
+                                OfferDT.Remove(rm)
+                            Catch ex As Exception
 
-                        End Try
+                            End Try
 
-                    Next
-                Catch ex As Exception
+                        Next
+                    Catch ex As Exception
 
-                End Try
-            End SyncLock
-
-            UltraGrid2.ResumeLayout()
-            UltraGrid2.ResumeRowSynchronization()
-            UltraGrid2.Update()
+                    End Try
+                End SyncLock
+            Catch ex As Exception
+                Console.WriteLine(ex.ToString)
+            Finally
+                UltraGrid2.ResumeLayout()
+                UltraGrid2.ResumeRowSynchronization()
+                UltraGrid2.Update()
+            End Try
         End SyncLock
     End Sub
 
@@ -354,8 +358,8 @@ Partial Public Class SuperMDP
         Try
             If UltraGrid1.DisplayLayout.Bands(0).Columns(4).Hidden Then Exit Sub
 
-            ' The sell side is marked before the buy side. Any exception is swallowed here, so a
-            ' failure in either side skips Calculate.
+            ' The sell side is marked before the buy side. Each side logs its own exceptions, so
+            ' a failure in either side does not skip Calculate.
             GetSellPart()
             getBuyPart()
             Calculate()
