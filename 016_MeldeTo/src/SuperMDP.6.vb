@@ -211,19 +211,20 @@ Partial Public Class SuperMDP
                                 ' message takes the first-time path again.
                                 First_Time = False
                             Catch gre As Exception
-
+                                System.Console.WriteLine("Exception in Depth : " + gre.ToString())
                             End Try
 
-                            ' Runs even when the parse above threw, because that exception is
-                            ' swallowed.
-                            If noOrderinBid = True Or noOrdersinAsk = True Then
-                                doFillFromWatchlist()
+                            ' Runs only when the parse above finished.
+                            If First_Time = False Then
+                                If noOrderinBid = True Or noOrdersinAsk = True Then
+                                    doFillFromWatchlist()
+                                End If
+
+                                CheckMKTForFirstTime()
+
+                                ' Raised once, after the first book is loaded.
+                                RaiseEvent getAllOrder()
                             End If
-
-                            CheckMKTForFirstTime()
-
-                            ' Raised once, after the first book is loaded.
-                            RaiseEvent getAllOrder()
 
                         Else
                             ' After the first message, each update rebuilds BidDT2 and OfferDT2
