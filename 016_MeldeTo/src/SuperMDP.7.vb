@@ -440,6 +440,7 @@ ne2:
                             ' count.
                             If IsNothing(UltraGrid2.Rows(r).Cells(3).EditorComponent) Then
                                 testPr = New Infragistics.Win.UltraWinProgressBar.UltraProgressBar
+                                UltraGrid2.Rows(r).Cells(3).EditorComponent = testPr
                             Else
                                 testPr = UltraGrid2.Rows(r).Cells(3).EditorComponent
                             End If
@@ -449,6 +450,7 @@ ne2:
                             UltraGrid2.Rows(r).Cells(3).Appearance.FontData.Bold = DefaultableBoolean.True
                         ElseIf OfferDT(r).QTY > OfferDT2(r).QTY Then
                             OfferDT(r).QTY = OfferDT2(r).QTY
+                            OfferDT(r).Shares = OfferDT2(r).Shares
 
                             UltraGrid2.Rows(r).Cells(3).Appearance.FontData.Bold = DefaultableBoolean.True
                         End If
