@@ -401,9 +401,9 @@ Partial Public Class SuperMDP
             End If
         Catch ex As Exception
 
+        Finally
+            isWorkingInConnectCheck = False
         End Try
-
-        isWorkingInConnectCheck = False
     End Sub
     Public Sub RunTimer()
 
