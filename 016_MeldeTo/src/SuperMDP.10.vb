@@ -242,7 +242,7 @@ Partial Public Class SuperMDP
                         BidDT2.Add(newMd)
                     End If
                 Catch ex As Exception
-
+                    Console.WriteLine(ex.ToString)
                 End Try
 
 
@@ -251,7 +251,7 @@ Partial Public Class SuperMDP
 
             sortBid2()
         Catch ex As Exception
-
+            Console.WriteLine(ex.ToString)
         End Try
     End Sub
 

@@ -80,7 +80,7 @@ Partial Public Class SuperMDP
 
 
                 Catch ex As Exception
-
+                    Console.WriteLine(ex.ToString)
                 Finally
                     ' These calls run even when the query throws or the grid has no rows.
                     Me.UltraGrid1.ResumeLayout()
@@ -139,12 +139,13 @@ Partial Public Class SuperMDP
                                 OfferDT.Add(ns)
                             End If
                         Catch ex As Exception
+                            Console.WriteLine(ex.ToString)
                         End Try
                     Next
                     sortAsk()
 
                 Catch ex As Exception
-
+                    Console.WriteLine(ex.ToString)
                 Finally
                     Me.UltraGrid2.ResumeLayout()
 

@@ -126,14 +126,14 @@ Partial Public Class SuperMDP
                         OfferDT2.Add(M0c)
                     End If
                 Catch ex As Exception
-
+                    Console.WriteLine(ex.ToString)
                 End Try
             Next
             ' This runs after every pass, even when nothing was added. A failure in the query
             ' skips it.
             sortAsk2()
         Catch ex As Exception
-
+            Console.WriteLine(ex.ToString)
         End Try
     End Sub
 
