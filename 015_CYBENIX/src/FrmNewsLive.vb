@@ -80,6 +80,7 @@ Public Class FrmNewsLive
 
 
     Private Sub Winsock1_CloseEvent(sender As Object, e As EventArgs) Handles Winsock1.CloseEvent
+        Winsock1.Close()
         Winsock1.Connect(StreamServer, StreamPort)
         Label3.Text = "Resoving Host"
         Label3.BackColor = Color.Orange
