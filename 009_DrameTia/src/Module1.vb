@@ -3,7 +3,7 @@ Imports System.Threading
 Imports System.Collections.Generic
 
 Module Module1
-    Public Declare Auto Function SetProcessWorkingSetSize Lib "kernel32.dll" (ByVal procHandle As IntPtr, ByVal min As Integer, ByVal max As Integer) As Boolean
+    Public Declare Auto Function SetProcessWorkingSetSize Lib "kernel32.dll" (ByVal procHandle As IntPtr, ByVal min As IntPtr, ByVal max As IntPtr) As Boolean
 
     Private ActiveTimers As New List(Of Timer)
 
