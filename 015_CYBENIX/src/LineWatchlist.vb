@@ -89,7 +89,7 @@ Partial Public Class LineWatchlist
     ''' SetLastError is True, so after a False return Marshal.GetLastWin32Error returns this call's
     ''' error code. Being Shared, it uses no instance state.
     ''' </summary>
-    <DllImport("kernel32.dll", EntryPoint:="SetProcessWorkingSetSize", CharSet:=CharSet.Auto, SetLastError:=True)> Private Shared Function SetProcessWorkingSetSize(ByVal procHandle As IntPtr, ByVal min As Integer, ByVal max As Integer) As Boolean
+    <DllImport("kernel32.dll", EntryPoint:="SetProcessWorkingSetSize", CharSet:=CharSet.Auto, SetLastError:=True)> Private Shared Function SetProcessWorkingSetSize(ByVal procHandle As IntPtr, ByVal min As IntPtr, ByVal max As IntPtr) As Boolean
     End Function
     Public SoIndex As Integer
     Private ClickFlag As Boolean
