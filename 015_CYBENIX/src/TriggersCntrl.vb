@@ -571,7 +571,7 @@ Public Class TriggersCntrl
     End Sub
     Dim incremantal As Long = 0
 
-    Private Declare Auto Function SetProcessWorkingSetSize Lib "kernel32.dll" (ByVal procHandle As IntPtr, ByVal min As Int32, ByVal max As Int32) As Boolean
+    Private Declare Auto Function SetProcessWorkingSetSize Lib "kernel32.dll" (ByVal procHandle As IntPtr, ByVal min As IntPtr, ByVal max As IntPtr) As Boolean
 
     ''' <summary>
     ''' Flashes the Last cells back to normal once they are older than 0.75 s. Each queue entry is
