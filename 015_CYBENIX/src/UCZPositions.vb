@@ -40,8 +40,8 @@ Partial Public Class UCZPositions
     ''' it returns False.
     ''' </summary>
     <DllImport("kernel32.dll", CharSet:=CharSet.Auto, SetLastError:=True)>
-    Private Shared Function SetProcessWorkingSetSize(ByVal procHandle As IntPtr, ByVal min As Integer,
-                                                    ByVal max As Integer) As Boolean
+    Private Shared Function SetProcessWorkingSetSize(ByVal procHandle As IntPtr, ByVal min As IntPtr,
+                                                    ByVal max As IntPtr) As Boolean
     End Function
     ''' <summary>
     ''' RaiseEvent on this event does nothing when no handler is attached, so the control runs
