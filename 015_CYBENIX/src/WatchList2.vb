@@ -56,7 +56,7 @@ Partial Public Class WatchList2
     ''' error code.
     ''' </summary>
     <System.Runtime.InteropServices.DllImport("kernel32.dll", EntryPoint:="SetProcessWorkingSetSize", CharSet:=System.Runtime.InteropServices.CharSet.Auto, SetLastError:=True)>
-    Private Shared Function SetProcessWorkingSetSize(procHandle As IntPtr, min As Integer, max As Integer) As Boolean
+    Private Shared Function SetProcessWorkingSetSize(procHandle As IntPtr, min As IntPtr, max As IntPtr) As Boolean
     End Function
 
     ''' <summary>
