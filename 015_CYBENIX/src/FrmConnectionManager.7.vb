@@ -149,6 +149,8 @@ Namespace CYBENIX
                 HttpConnectForHTTP()
             Catch ex As Exception
                 Master.Logger("MostActiveTickers_Elapsed() ", Now, ex.ToString)
+                Proccessing = False
+                MostActiveTickers.Enabled = True
             End Try
 
         End Sub
