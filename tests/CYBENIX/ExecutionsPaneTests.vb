@@ -67,4 +67,28 @@ Public Class ExecutionsPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: the executions pane's Export Executions to Excel (frmNewMaster3.ExportExcutionToExcel), cancelled in its save
+    ' dialog, leaves the pane's column captions as they were.
+    <Fact>
+    Public Sub CancelledExcelExportLeavesTheCaptions()
+        ClientSession.RunInCybenix(GetType(ExecutionsPaneTests), "CancelledExcelExportLeavesTheCaptionsBody")
+    End Sub
+
+    Private Shared Sub CancelledExcelExportLeavesTheCaptionsBody()
+        Dim main As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmNewMaster3"))
+        Dim layout As Object = ClientSession.Member(ClientSession.Member(main, "IgroupComp"), "iGridgrouped").DisplayLayout
+        Dim captions = Function() New String() {layout.Bands(0).Columns("MktOrdID").Header.Caption, layout.Bands(0).Columns("OrderID").Header.Caption, layout.Bands(1).Columns("MktTicket").Header.Caption}
+        Dim before As String() = captions()
+        Dim cancel As New Windows.Forms.Timer With {.Interval = 100} ' the save dialog's Cancel
+        AddHandler cancel.Tick, Sub()
+                                    For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray
+                                        If f.Modal Then f.DialogResult = Windows.Forms.DialogResult.Cancel
+                                    Next
+                                End Sub
+        cancel.Start()
+        main.GetType().GetMethod("ExportExcutionToExcel").Invoke(main, Nothing)
+        cancel.Stop()
+        Assert.Equal(before, captions())
+    End Sub
 End Class

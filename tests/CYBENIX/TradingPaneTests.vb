@@ -331,6 +331,36 @@ Public Class TradingPaneTests
         End Try
     End Sub
 
+    ' Job: Symbol Info's Buy (frmSymbolInfo, the toolbar symbol box's info window) opens the advanced console, the default
+    ' Console Mode, to buy the symbol.
+    <Fact>
+    Public Sub SymbolInfoBuyOpensTheConsoleToBuy()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "SymbolInfoBuyOpensTheConsoleToBuyBody")
+    End Sub
+
+    Private Shared Sub SymbolInfoBuyOpensTheConsoleToBuyBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            ClientSession.Member(frm, "TLConsoleTypeOptions").Checked = False
+            Dim info As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmSymbolInfo"))
+            info.Tickerid = 101
+            info.GetInfo()
+            info.Show()
+            Invoke(info, "BtnBuy_Click", Nothing, EventArgs.Empty)
+            Dim console = OpenForm("frmConsol4")
+            ClientSession.Pump(1)
+            Dim side = ClientSession.Member(console, "BuySell")
+            console.Close()
+            info.Close()
+            Assert.Equal("1", side)
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: the advanced console's own entry boxes: its variance box (the price popup's %) takes a decimal point, and Reset
     ' Layout on its holdings grid saves the reset layout in the data folder, where the console reads it.
     <Fact>
@@ -614,6 +644,42 @@ Public Class TradingPaneTests
             watchdog.Stop()
             Assert.True(CBool(ClientSession.Member(console, "ok")))   ' placed
             Assert.False(waitedOut)
+            console.Dispose()
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
+    ' Job: in the positions pane, Ctrl+P on a holding opens the classic console to buy it, as the row menu's Buy does
+    ' (with Ctrl held, the key press carries the control character 16, not the letter).
+    <Fact>
+    Public Sub CtrlPOnAHoldingOpensTheBuyConsole()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "CtrlPOnAHoldingOpensTheBuyConsoleBody")
+    End Sub
+
+    Private Shared Sub CtrlPOnAHoldingOpensTheBuyConsoleBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            Dim pane = FillPositionsPane(frm, ClientSession.Master.GetField("objMasterAPIConnection").GetValue(Nothing))
+            Dim grid = ClientSession.Member(pane, "UltraGrid2")
+            For Each r In CType(grid.Rows, IEnumerable)
+                If r.Cells(1).Value.ToString.ToUpper = "EMAAR" Then SetMember(pane, "Selected_Row", r)
+            Next
+            Dim before = OpenForm("frmConsol3")
+            Dim console As Windows.Forms.Form = Nothing
+            ClientSession.AnsweringYes(Sub()
+                                           Invoke(pane, "UltraGrid2_KeyDown", grid, New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.Control Or Windows.Forms.Keys.P))
+                                           Invoke(pane, "UltraGrid2_KeyPress", grid, New Windows.Forms.KeyPressEventArgs(ChrW(16)))
+                                       End Sub,
+                         Function()
+                             console = OpenForm("frmConsol3")
+                             Return console IsNot Nothing AndAlso console IsNot before
+                         End Function)
+            Assert.True(console IsNot Nothing AndAlso console IsNot before, "no console")
+            Assert.True(CBool(ClientSession.Member(console, "SwitchToBuy").Checked))
             console.Dispose()
         Finally
             CloseMainWindow()

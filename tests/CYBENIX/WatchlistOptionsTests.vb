@@ -76,4 +76,56 @@ Public Class WatchlistOptionsTests
             server.Kill()
         End Try
     End Sub
+    ' Job: with unsaved edits, picking another template from the list first saves the edits under the edited
+    ' template's name (the name dialog offers it), then shows the picked template as it was saved.
+    <Fact>
+    Public Sub PickingAnotherTemplateSavesTheEditsUnderTheirOwnName()
+        ClientSession.RunInCybenix(GetType(WatchlistOptionsTests), "PickingAnotherTemplateSavesTheEditsUnderTheirOwnNameBody")
+    End Sub
+
+    Private Shared Sub PickingAnotherTemplateSavesTheEditsUnderTheirOwnNameBody()
+        Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmLognew")).Dispose() ' the data folder (Master.SetFolder)
+        Dim folder As String = CStr(ClientSession.Master.GetField("SetFolder").GetValue(Nothing))
+        File.Delete(folder & "WLTemplates\TestPicked.WLX")
+        File.Delete(folder & "WLTemplates\TestEdited.WLX")
+        Dim options As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmWLOptions"))
+        options.Show()
+        Dim combo = ClientSession.Member(options, "ComboBox1")
+        Dim bid = ClientSession.Member(options, "lblBidBackColor")
+        Dim save = Sub() options.GetType().GetMethod("BtnSave_Click", ClientSession.Flags).Invoke(options, New Object() {Nothing, EventArgs.Empty})
+        Dim red As Drawing.Color = Drawing.Color.FromArgb(255, 200, 2, 1)
+        Dim green As Drawing.Color = Drawing.Color.FromArgb(255, 1, 200, 2)
+
+        ' The name dialog, the overwrite question and the "saved" box are answered with OK, as the user would.
+        Dim answer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub()
+                                    For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray
+                                        If f.Modal Then f.DialogResult = Windows.Forms.DialogResult.OK
+                                    Next
+                                End Sub
+        answer.Start()
+        Try
+            bid.Appearance.BackColor = red
+            combo.Text = "TestPicked"
+            save()
+            combo.Text = "TestEdited"
+            save()
+            Assert.True(File.Exists(folder & "WLTemplates\TestPicked.WLX") AndAlso File.Exists(folder & "WLTemplates\TestEdited.WLX"))
+
+            bid.Appearance.BackColor = green ' as the colour dialog's pick, which marks the template changed
+            options.GetType().GetField("Changed").SetValue(options, True)
+            combo.SelectedIndex = combo.Items.IndexOf("TestPicked")
+            options.GetType().GetMethod("ComboBox1_SelectedIndexChanged", ClientSession.Flags).Invoke(options, New Object() {combo, EventArgs.Empty})
+        Finally
+            answer.Stop()
+        End Try
+        Assert.Equal("TestPicked", combo.Text)
+        Assert.Equal(red.ToArgb, CType(ClientSession.Member(options, "CurrentTemplate").PBidBackColor, Drawing.Color).ToArgb)
+
+        ' The edits went to the edited template.
+        combo.SelectedIndex = combo.Items.IndexOf("TestEdited")
+        options.GetType().GetMethod("ComboBox1_SelectedIndexChanged", ClientSession.Flags).Invoke(options, New Object() {combo, EventArgs.Empty})
+        Assert.Equal(green.ToArgb, CType(ClientSession.Member(options, "CurrentTemplate").PBidBackColor, Drawing.Color).ToArgb)
+        options.Dispose()
+    End Sub
 End Class

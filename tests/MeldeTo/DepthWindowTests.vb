@@ -82,6 +82,86 @@ Public Class DepthWindowTests
         window.Dispose()
     End Sub
 
+    ' Job: a double-click on the depth's top bid level hands its price and its whole quantity, shown with a
+    ' thousands separator, to the order console (015's Call4Sell).
+    <Fact>
+    Public Sub TopBidDoubleClickSendsItsWholeQuantity()
+        TestDomain.Run(Meldeto, GetType(DepthWindowTests), "TopBidDoubleClickSendsItsWholeQuantityBody")
+    End Sub
+
+    Private Shared Sub TopBidDoubleClickSendsItsWholeQuantityBody()
+        Prepare()
+        Dim depth As New MeldeTo.MDP()
+        Dim form As New Windows.Forms.Form()
+        form.Controls.Add(depth)
+        form.Show()
+        Dim bids As New DataTable()
+        bids.Columns.Add("Bid")
+        bids.Columns.Add("QTY")
+        bids.Rows.Add("8.19", "150,000")
+        depth.UltraGrid1.DataSource = bids
+        depth.UltraGrid1.ActiveRow = depth.UltraGrid1.Rows(0)
+        Dim price As Double, volume As Double
+        AddHandler depth.DepthToSell, Sub(p, v)
+                                          price = p
+                                          volume = v
+                                      End Sub
+        GetType(MeldeTo.MDP).GetMethod("UltraGrid1_MouseDoubleClick", Flags).Invoke(depth, New Object() {depth.UltraGrid1, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 2, 5, 5, 0)})
+        Assert.Equal(8.19, price)
+        Assert.Equal(150000.0, volume)
+        form.Dispose()
+    End Sub
+
+    ' Job: a drag over the bids released outside the grid ends the selection and hides its summary.
+    <Fact>
+    Public Sub BidDragReleasedOutsideTheGridHidesTheSummary()
+        TestDomain.Run(Meldeto, GetType(DepthWindowTests), "BidDragReleasedOutsideTheGridHidesTheSummaryBody")
+    End Sub
+
+    Private Shared Sub BidDragReleasedOutsideTheGridHidesTheSummaryBody()
+        Prepare()
+        Dim depth As New MeldeTo.MDP()
+        Dim form As New Windows.Forms.Form()
+        form.Controls.Add(depth)
+        form.Show()
+        Dim hidden As Boolean
+        AddHandler depth.HideSelectionSummary, Sub() hidden = True
+        GetType(MeldeTo.MDP).GetMethod("UltraGrid1_MouseUp", Flags).Invoke(depth, New Object() {depth.UltraGrid1, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, -20, -20, 0)})
+        Assert.True(hidden)
+        form.Dispose()
+    End Sub
+
+    ' Job: the top bid levels selected with a drag, the mouse let go below the grid (past its last row) asks for a
+    ' sell of their whole volume at the deepest selected price.
+    <Fact>
+    Public Sub BidsDraggedAndReleasedBelowTheGridAskForASell()
+        TestDomain.Run(Meldeto, GetType(DepthWindowTests), "BidsDraggedAndReleasedBelowTheGridAskForASellBody")
+    End Sub
+
+    Private Shared Sub BidsDraggedAndReleasedBelowTheGridAskForASellBody()
+        Prepare()
+        Dim form As New Windows.Forms.Form With {.Size = New Drawing.Size(600, 400)}
+        Dim depth As New MeldeTo.SuperMDP With {.Dock = Windows.Forms.DockStyle.Fill}
+        form.Controls.Add(depth)
+        form.Show()
+        Try
+            depth.Initlize("EMAAR", "101")
+            depth.DoProcessinThread("<MarketDepthMessage Type=""MBP"" Symbol=""EMAAR@DFM"" Market=""DFM"">" & vbCrLf &
+                "<Buy>" & vbCrLf & "<DepthData col1=""8.19"" col2=""150000"" col3=""3""/>" & vbCrLf & "<DepthData col1=""8.18"" col2=""225000"" col3=""1""/>" & vbCrLf & "</Buy>" & vbCrLf &
+                "<Sell>" & vbCrLf & "<DepthData col1=""8.21"" col2=""120000"" col3=""2""/>" & vbCrLf & "</Sell>" & vbCrLf & "</MarketDepthMessage>")
+            Dim sell As String = ""
+            AddHandler depth.DepthToSell, Sub(price, volume) sell = price & " x " & volume
+            Dim grid = depth.GetType().GetProperty("UltraGrid1", Flags).GetValue(depth)
+            Dim rows As Object = grid.Rows
+            rows(0).Selected = True
+            rows(1).Selected = True
+            GetType(MeldeTo.SuperMDP).GetMethod("UltraGrid1_MouseUp", Flags).Invoke(depth, New Object() {grid, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 20, grid.Height + 40, 0)})
+            Assert.Equal("8.18 x 375000", sell)
+        Finally
+            form.Close()
+        End Try
+    End Sub
+
     ' Job: a symbol typed in the window's box (in any case) and Enter switch the window to its ticker.
     <Fact>
     Public Sub TypedSymbolSwitchesTheWindow()
