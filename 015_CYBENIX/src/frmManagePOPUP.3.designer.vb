@@ -1,6 +1,0 @@
-Namespace CYBENIX
-Partial Class frmManagePOPUP
-	Inherits OwnTitleBar.Form1
-
-End Class
-End Namespace
