@@ -1,7 +1,7 @@
 Namespace CYBENIX
 Partial Public Class WatchList2
     ''' <summary>
-    ''' Indices of the watchlist table's columns (WLDT, laid out in WatchList2.15.vb) that the
+    ''' Indices of the watchlist table's columns (WLDT, laid out in WatchList2.IndicesWatchlist.vb) that the
     ''' appearance restore routines read by position.
     ''' </summary>
     Public Enum Columns

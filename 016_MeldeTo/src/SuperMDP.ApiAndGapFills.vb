@@ -1,6 +1,6 @@
 Option Compare Text
 
-' Members of SuperMDP that only 015's copy held (015_CYBENIX/src/SuperMDP.4.vb and SuperMDP.11.vb).
+' Members of SuperMDP that only 015's copy held (015_CYBENIX/src/SuperMDP.ColumnsAndSocket.vb and SuperMDP.GridBook.vb).
 Partial Public Class SuperMDP
     Inherits System.Windows.Forms.UserControl
 

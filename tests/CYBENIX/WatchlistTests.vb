@@ -95,7 +95,7 @@ Public Class WatchlistTests
             Dim wl As Object = ClientSession.Member(main, "WatchList1")
             wl.MarketName = "My Web Watchlist" ' the docked list, as the main window's load names it
 
-            Dim tickers As Windows.Forms.ComboBox = ClientSession.Member(wl, "CboTickers")   ' as the market box fills it (WatchList2.20)
+            Dim tickers As Windows.Forms.ComboBox = ClientSession.Member(wl, "CboTickers")   ' as the market box fills it (WatchList2.CboMkts_DropDownClosed)
             tickers.Items.Add("DU")
             tickers.SelectedItem = "DU"
             wl.GetType().GetMethod("CmdAdd_Click", ClientSession.Flags).Invoke(wl, New Object() {Nothing, EventArgs.Empty})
