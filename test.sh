@@ -13,7 +13,7 @@ results="$(mktemp)"
 # tests started (the stand-in server, MeldeTo, the data server) go with it and hold no pipe of the caller open.
 # A run that Mono ended before the results were written (a native crash in its drawing libraries, which the
 # programs' timer threads use beside the UI thread: about one run in fifteen), or that hung past the timeout (a
-# hang not yet pinned, about one run in three: see issue 36), is run again, up to three times in all.
+# hang not yet pinned, about one run in three), is run again, up to three times in all.
 # Each run starts with no saved settings (Mono's registry and the programs' files under HOME): what an earlier
 # run saved (the interface language, a layout) would send this run's sign-ins down other paths. Its HOME holds
 # the stand-in sound card (stubs/alsa/asoundrc) as .asoundrc, for a machine with none.

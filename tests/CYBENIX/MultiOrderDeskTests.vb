@@ -307,7 +307,7 @@ Public Class MultiOrderDeskTests
     End Sub
 
     ' Job: the market making window's Verify puts the typed levels in price order, bids down and asks up, by the sort indicators
-    ' that its SortGrid sets, so that the first priced row of each grid is its best level (issue 93).
+    ' that its SortGrid sets, so that the first priced row of each grid is its best level.
     <Fact>
     Public Sub MarketMakingVerifyPutsTheLevelsInPriceOrder()
         ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "MarketMakingVerifyPutsTheLevelsInPriceOrderBody")
@@ -370,7 +370,7 @@ Public Class MultiOrderDeskTests
     End Sub
 
     ' Job: in the market making window, after a price is typed into a cell of the ask grid, one click into a Price cell of the bid grid
-    ' (a press and release through the grid's own messages) gives the bid grid the keys typed next (issue 86).
+    ' (a press and release through the grid's own messages) gives the bid grid the keys typed next.
     <Fact>
     Public Sub MarketMakingClickIntoTheOtherGridTakesTheKeys()
         ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "MarketMakingClickIntoTheOtherGridTakesTheKeysBody")
@@ -422,7 +422,7 @@ Public Class MultiOrderDeskTests
     End Sub
 
     ' Job: in the market making window, the keys typed into a Price cell that one click put in edit mode pass the window's digit filter
-    ' (the grid's KeyPress): a letter and a second decimal point are refused (issue 93).
+    ' (the grid's KeyPress): a letter and a second decimal point are refused.
     <Fact>
     Public Sub MarketMakingDigitFilterRefusesALetterTypedIntoACell()
         ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "MarketMakingDigitFilterRefusesALetterTypedIntoACellBody")
@@ -451,7 +451,7 @@ Public Class MultiOrderDeskTests
     End Sub
 
     ' Job: a double-click on a parent with a cancel request asks to cancel it (the desk's MouseDoubleClick), also on its Type cell, whose
-    ' click action edits: the first press puts the cell in edit mode, the second lands on its editor (issue 89).
+    ' click action edits: the first press puts the cell in edit mode, the second lands on its editor.
     <Fact>
     Public Sub DoubleClickOnAnEditingCellShowsTheCancelParentPanel()
         ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "DoubleClickOnAnEditingCellShowsTheCancelParentPanelBody")
@@ -485,7 +485,7 @@ Public Class MultiOrderDeskTests
     End Sub
 
     ' Job: the desk's parent filter, run by each poll while a double-click may be under way, leaves the parent pressed active: its filters,
-    ' built up condition by condition, keep every parent they pass in the end (issue 93: the double-click's first press found no active row).
+    ' built up condition by condition, keep every parent they pass in the end (the double-click's first press found no active row).
     <Fact>
     Public Sub ParentFilterKeepsTheActiveParent()
         ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "ParentFilterKeepsTheActiveParentBody")
@@ -511,7 +511,7 @@ Public Class MultiOrderDeskTests
     End Sub
 
     ' Job: a right press selects the parent and opens the menu, also a press into the current cell, whose click action edits: it begins no edit
-    ' that the keys typed next would go into (issue 93).
+    ' that the keys typed next would go into.
     <Fact>
     Public Sub RightPressIntoTheCurrentCellBeginsNoEdit()
         ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "RightPressIntoTheCurrentCellBeginsNoEditBody")

@@ -296,7 +296,7 @@ Public Class WatchlistTests
         End Try
     End Sub
 
-    ' Job (issue 86): with two lists open as MDI children and the focus taken by another window (a desktop alert shown
+    ' Job: with two lists open as MDI children and the focus taken by another window (a desktop alert shown
     ' after them), a click into the front list's grid gives it the keys, so Ctrl+Tab (the child's ProcessCmdKey) brings the other list forward.
     <Fact>
     Public Sub ClickIntoFrontListLetsCtrlTabSwitchLists()
@@ -330,7 +330,7 @@ Public Class WatchlistTests
         End Try
     End Sub
 
-    ' Job (issue 90): a click on a market list's Low header sorts its rows by the column's comparer that the list sets
+    ' Job: a click on a market list's Low header sorts its rows by the column's comparer that the list sets
     ' (WatchList2.implementOurSort: NORVARELCompare, by number), not by text.
     <Fact>
     Public Sub LowHeaderClickSortsByNumber()
@@ -363,7 +363,7 @@ Public Class WatchlistTests
         End Try
     End Sub
 
-    ' Job (issue 94): a market list opened from the menu (WatchList2.LoadWL of a market) lays its rows out as its saved
+    ' Job: a market list opened from the menu (WatchList2.LoadWL of a market) lays its rows out as its saved
     ' layout (WLSettings2\DFMWL2.SET, DFMWLAR2.SET in Arabic, as SaveWlSettings wrote it at the last exit) says: a
     ' Symbol Alias column widened and saved comes back at that width when the list opens again.
     <Fact>
@@ -412,7 +412,7 @@ Public Class WatchlistTests
         End Try
     End Sub
 
-    ' Job (issue 94): a market list reopened at sign-in (its layout loaded before its window shows) puts its columns in the
+    ' Job: a market list reopened at sign-in (its layout loaded before its window shows) puts its columns in the
     ' order of its layout (WLSettings2\DEFWL2.SET, DEFWLAR2.SET in Arabic): Open stays between Bid and Bid Volume.
     <Fact>
     Public Sub ReopenedMarketListKeepsItsLayoutsColumnOrder()
@@ -451,7 +451,7 @@ Public Class WatchlistTests
         End Try
     End Sub
 
-    ' Job (issue 94): a market list opened from the menu (WatchList2.LoadWL of a market) offers its visible columns in
+    ' Job: a market list opened from the menu (WatchList2.LoadWL of a market) offers its visible columns in
     ' the options panel's Manage Columns (CboHide), and its Hide button (CmdOkHide) hides the one picked there.
     <Fact>
     Public Sub MarketListOffersItsColumnsToHide()
