@@ -11,7 +11,7 @@ namespace qualaRio
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
 
-    // Coclass interfaces of the classes in xmlDOMParser_7Jm8.cs.
+    // Coclass interfaces of the classes in xmlDOMParser.cs.
     [ComImport, Guid("7D86878E-A3FE-486C-9883-ECE92E22FBAB"), CoClass(typeof(XMLDOMNodeClass))]
     public interface XMLDOMNode : _XMLDOMNode { }
 
