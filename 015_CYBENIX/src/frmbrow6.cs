@@ -790,10 +790,10 @@ namespace CYBENIX
 			// swallowed.
 			if (Operators.CompareString(this.Text, "FX Workspace", true) == 0)
 			{
-				string[] s;
+				string[] cookieParts;
 				try
 				{
-					s = this.WebBrowser1.Document.Cookie.ToString().Split(new char[]
+					cookieParts = this.WebBrowser1.Document.Cookie.ToString().Split(new char[]
 					{
 						'='
 					});
@@ -804,9 +804,9 @@ namespace CYBENIX
 					ProjectData.ClearProjectError();
 				}
 			}
-			// text is overwritten by each element's OuterHtml in the loop. This initial value is
+			// html is overwritten by each element's OuterHtml in the loop. This initial value is
 			// only used if the enumeration yields nothing.
-			string text = this.WebBrowser1.DocumentText;
+			string html = this.WebBrowser1.DocumentText;
 			IEnumerator enumerator = default(IEnumerator);
 			try
 			{
@@ -814,13 +814,13 @@ namespace CYBENIX
 				while (enumerator.MoveNext())
 				{
 					element = (HtmlElement)enumerator.Current;
-					text = element.OuterHtml;
+					html = element.OuterHtml;
 					// The headline is found by a case-insensitive substring test on each element's
 					// outer HTML. Every element in Document.All is visited, so the last matching
 					// headline wins.
-					if (Strings.InStr(text, "<P class=Headline>", CompareMethod.Text) > 0)
+					if (Strings.InStr(html, "<P class=Headline>", CompareMethod.Text) > 0)
 					{
-						string[] array = text.Split(new char[]
+						string[] pieces = html.Split(new char[]
 						{
 							'&'
 						});
@@ -828,9 +828,9 @@ namespace CYBENIX
 						// class=Headline>Accounts &gt; Statement</P>" splits into two pieces. The
 						// last piece, "gt; Statement</P>", has "gt;" and "</P>" removed and is
 						// trimmed, giving "Statement".
-						if (array.Length > 1 & array.Length < 5)
+						if (pieces.Length > 1 & pieces.Length < 5)
 						{
-							string text2 = array[array.Length - 1].ToString().Replace("gt;", "").ToString().Replace("</P>", "");
+							string headline = pieces[pieces.Length - 1].ToString().Replace("gt;", "").ToString().Replace("</P>", "");
 							// For these titles the scan stops at the first qualifying headline and
 							// the title is left unchanged. The comparison keeps the trailing space
 							// in "Gain And Loss Tracking ", so a title without that space is
@@ -841,17 +841,17 @@ namespace CYBENIX
 							}
 							// Anything from the first remaining '<' onward is cut off. For
 							// example, " Statement<BR>x" becomes " Statement".
-							if (Strings.InStr(text2, "<", CompareMethod.Text) > 0)
+							if (Strings.InStr(headline, "<", CompareMethod.Text) > 0)
 							{
-								text2 = Strings.Left(text2, Strings.InStr(text2, "<", CompareMethod.Text) - 1);
+								headline = Strings.Left(headline, Strings.InStr(headline, "<", CompareMethod.Text) - 1);
 							}
-							text2 = text2.Replace("-", "");
-							text2 = text2.Replace(">", "");
+							headline = headline.Replace("-", "");
+							headline = headline.Replace(">", "");
 							// Name and Text both take the headline. The new-window rules below
 							// test this.Text, so renaming the form changes which of those rules
 							// apply on later navigations.
-							this.Name = Strings.Trim(text2);
-							this.Text = Strings.Trim(text2);
+							this.Name = Strings.Trim(headline);
+							this.Text = Strings.Trim(headline);
 						}
 					}
 				}
@@ -986,13 +986,13 @@ namespace CYBENIX
 										// window.
 										if (Strings.InStr(1, e.Url.ToString(), "ota", CompareMethod.Text) > 0 | Strings.InStr(1, e.Url.ToString(), "cs.html", CompareMethod.Text) > 0 | Strings.InStr(1, e.Url.ToString(), "chart", CompareMethod.Text) > 0)
 										{
-											string[] array = e.Url.ToString().Split(new char[]
+											string[] urlParts = e.Url.ToString().Split(new char[]
 											{
 												'='
 											});
 											// Split always returns at least one element, so this
 											// branch always closes the form.
-											if (array.Length > 0)
+											if (urlParts.Length > 0)
 											{
 												this.Close();
 											}
