@@ -408,8 +408,7 @@ namespace CYBENIX
 			// events are hooked inside the property setters, which run when InitializeComponent
 			// assigns each control.
 			this.FormClosing += new FormClosingEventHandler(this.frmbrow6_FormClosing);
-			KeyEventHandler value = new KeyEventHandler(this.frmbrow6_KeyUp);
-			base.KeyUp += value;
+			base.KeyUp += new KeyEventHandler(this.frmbrow6_KeyUp);
 			this.Load += new EventHandler(this.frmbrow6_Load);
 			base.Paint += new PaintEventHandler(this.frmbrow6_Paint);
 			base.Resize += new EventHandler(this.frmbrow6_Resize);
@@ -793,7 +792,7 @@ namespace CYBENIX
 				string[] cookieParts;
 				try
 				{
-					cookieParts = this.WebBrowser1.Document.Cookie.ToString().Split(new char[]
+					cookieParts = this.WebBrowser1.Document.Cookie.Split(new char[]
 					{
 						'='
 					});
@@ -830,7 +829,7 @@ namespace CYBENIX
 						// trimmed, giving "Statement".
 						if (pieces.Length > 1 & pieces.Length < 5)
 						{
-							string headline = pieces[pieces.Length - 1].ToString().Replace("gt;", "").ToString().Replace("</P>", "");
+							string headline = pieces[pieces.Length - 1].Replace("gt;", "").Replace("</P>", "");
 							// For these titles the scan stops at the first qualifying headline and
 							// the title is left unchanged. The comparison keeps the trailing space
 							// in "Gain And Loss Tracking ", so a title without that space is
