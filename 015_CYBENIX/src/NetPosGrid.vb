@@ -46,8 +46,8 @@ Public Class NetPosGrid
 
     ''' <summary>One order's signed value: price x quantity x contract size, negative for a sell.</summary>
     Public Shared Function OrderValue(ByVal o As Orders, ByRef qty As Double) As Double
-        qty = Val(CStr(o.Quantity).Replace(",", ""))
-        Dim v As Double = Val(CStr(o.Price).Replace(",", "")) * qty * If(o.ContractSize = 0, 1, o.ContractSize)
+        qty = Val(o.Quantity.Replace(",", ""))
+        Dim v As Double = Val(o.Price.Replace(",", "")) * qty * If(o.ContractSize = 0, 1, o.ContractSize)
         Return If(o.Type = "Buy", v, -v)
     End Function
 
