@@ -561,11 +561,11 @@ Partial Public Class frmConsol4
         End If
     End Sub
     ''' <summary>
-    ''' Runs on ValueChanged despite its name. It shows the same stop fields as the AfterCloseUp
+    ''' Runs on ValueChanged. It shows the same stop fields as the AfterCloseUp
     ''' handler below, but it moves no focus and has no IsClosed check. Codes 101 and 102 show the
     ''' stop price; 105 checks market value but nothing here ever unchecks it.
     ''' </summary>
-    Private Sub cboInst_AfterCloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboInst.ValueChanged
+    Private Sub cboInst_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboInst.ValueChanged
         If cboInst.Value = 101 Or cboInst.Value = 102 Then
             lblstop.Visible = True
             txtStopPrice.Visible = True
@@ -576,10 +576,10 @@ Partial Public Class frmConsol4
         If cboInst.Value = 105 Then chkMarketValue.Checked = True
     End Sub
     ''' <summary>
-    ''' Runs on AfterCloseUp despite its name. Both handlers fire for one pick, so the stop fields
+    ''' Runs on AfterCloseUp. Both handlers fire for one pick, so the stop fields
     ''' end in the same state either way, and only this path focuses txtStopPrice.
     ''' </summary>
-    Private Sub cboInst_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboInst.AfterCloseUp
+    Private Sub cboInst_AfterCloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboInst.AfterCloseUp
         If IsClosed Then
             Exit Sub
         End If

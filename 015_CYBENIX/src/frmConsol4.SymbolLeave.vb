@@ -137,7 +137,7 @@ Partial Public Class frmConsol4
                                 Me.cboInst.SelectedIndex = 0
                                 ' The handler is called with Nothing for sender and e, so it must
                                 ' not rely on either.
-                                cboInst_ValueChanged(Nothing, Nothing)
+                                cboInst_AfterCloseUp(Nothing, Nothing)
                             Catch ex As Exception
 
                             End Try
@@ -156,7 +156,7 @@ Partial Public Class frmConsol4
 
                                 Next
                                 Me.cboInst.SelectedIndex = idxi
-                                cboInst_ValueChanged(Nothing, Nothing)
+                                cboInst_AfterCloseUp(Nothing, Nothing)
                             Else
                                 Me.cboInst.Text = "None"
 
