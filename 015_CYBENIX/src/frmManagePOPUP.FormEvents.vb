@@ -33,14 +33,14 @@ Partial Public Class frmManagePOPUP
 #Region "Reflict Template"
 
 
-    Private Sub frmManageOrdr2009_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmManagePOPUP_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         ' Master keeps a reference to this handler, so it is removed on close; otherwise a closed
         ' form would still get template updates. Removing it when it was never added, as with
         ' calledFromConsole, does nothing.
         RemoveHandler Master.ReflictTemplateToMO, AddressOf ReflictTemplateView
     End Sub
 
-    Private Sub frmManageOrdr2009_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
+    Private Sub frmManagePOPUP_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
 
     End Sub
 
@@ -75,7 +75,7 @@ Partial Public Class frmManagePOPUP
 
 #End Region
 
-    Private Sub frmManageOrdr2009_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmManagePOPUP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         lblStartDate.Value = Date.Now
@@ -124,11 +124,11 @@ Partial Public Class frmManagePOPUP
 
     End Sub
 
-    Private Sub frmManageOrdr2009_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub frmManagePOPUP_Resize(sender As Object, e As EventArgs) Handles Me.Resize
 
     End Sub
 
-    Private Sub frmManageOrdr2009_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmManagePOPUP_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Try
             iGrid1.Visible = False
             cmdRefresh.Visible = True

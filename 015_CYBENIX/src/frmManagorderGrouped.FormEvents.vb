@@ -38,7 +38,7 @@ Partial Public Class frmManagorderGrouped
         End Try
     End Sub
 
-    Private Sub frmManageOrdr2009_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmManagorderGrouped_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' This runs before the branch, so it is cleared even when the close is cancelled and the
         ' window is re-docked.
         Master.objMasterAPIConnection.HandlerAddedToManageOrder = False

@@ -140,7 +140,7 @@ Partial Public Class frmManagorderGrouped
     End Sub
 
 
-    Private Sub frmManageOrdr2009_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmManagorderGrouped_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         AddHandler Master.StartUpdateManageOrder, AddressOf IgroupMaster.StartUpdate
         AddHandler Master.StopUpdateManageOrder, AddressOf IgroupMaster.StopUpdate
@@ -313,7 +313,7 @@ Partial Public Class frmManagorderGrouped
         End If
     End Sub
 
-    Private Sub frmManageOrdr2009_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmManagorderGrouped_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Try
             cmdRefresh.Visible = True
             Master.initilize_Ds_For_Manage_Order()
