@@ -398,7 +398,7 @@ Partial Public Class MasterAPIConnection
             strin = strin.Replace("<br />" & vbLf & "<b>Notice</b>:  Undefined variable: userId in <b>C:\inetpub\brokerage_app\wwwroot\API\UserBalancesPortfolioAPI3.php</b> on line <b>88</b><br />", "")
             spe = strin.Split("|")
 
-            UseThis(BulidBalance(spe(2), spe(1)), forec)
+            ApplyBalanceReply(BulidBalance(spe(2), spe(1)), forec)
         Catch ex As Exception
 
         End Try

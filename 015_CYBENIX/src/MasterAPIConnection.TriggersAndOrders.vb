@@ -113,7 +113,7 @@ Partial Public Class MasterAPIConnection
     ''' NameReady, Cashready and PortfolioReady are raised (ForcRaiseConsolData), as the consoles do
     ''' with the same reply. A reply that is not XML, or "-1", changes nothing.
     ''' </summary>
-    Private Sub UseThis(ByVal ar As userData, Optional ByVal forec As Boolean = True)
+    Private Sub ApplyBalanceReply(ByVal ar As userData, Optional ByVal forec As Boolean = True)
         If ar.Portfoilio Is Nothing OrElse ar.Portfoilio = "-1" Then Exit Sub
         Dim ds As New DataSet
         Try

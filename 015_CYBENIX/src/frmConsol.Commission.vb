@@ -23,7 +23,7 @@ Partial Public Class frmConsol
 #End Region
 
 #Region "Portfolio"
-    Public Sub portHandler1(s As mystruct)
+    Public Sub ShowPortfolio(s As mystruct)
         If isclosed Then
             Exit Sub
         End If

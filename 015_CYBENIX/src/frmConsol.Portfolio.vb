@@ -157,7 +157,7 @@ Namespace CYBENIX
                 Dim ms As New mystruct
                 ms.id = id
                 ms.dt = dt
-                Holding.Invoke(New GeneralDelegate3(AddressOf portHandler1), ms)
+                Holding.Invoke(New GeneralDelegate3(AddressOf ShowPortfolio), ms)
                 Exit Sub
             End If
 

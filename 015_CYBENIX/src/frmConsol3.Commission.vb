@@ -36,7 +36,7 @@ Partial Public Class frmConsol3
 
         End Try
     End Sub
-    Public Sub portHandler1(ByVal s As mystruct)
+    Public Sub ShowPortfolio(ByVal s As mystruct)
 
         ' Late server data after the form closes is ignored.
         If isclosed = True Then Exit Sub

@@ -693,10 +693,10 @@ Partial Public Class frmConsol3
         mys.dt = dt
         If Holding.InvokeRequired Then
 
-            Holding.Invoke(New Definitions.GeneralDelegate3(AddressOf portHandler1), mys)
+            Holding.Invoke(New Definitions.GeneralDelegate3(AddressOf ShowPortfolio), mys)
         Else
 
-            portHandler1(mys)
+            ShowPortfolio(mys)
         End If
     End Sub
 

@@ -34,7 +34,7 @@ Partial Public Class frmConsol4
                 Master.objMasterAPIConnection.logout()
             End If
 
-            UseThis(BulidBalance(myArr(2), myArr(1)), forec, url)
+            ApplyBalanceReply(BulidBalance(myArr(2), myArr(1)), forec, url)
 
 
         Catch ex As Exception

@@ -30,7 +30,7 @@ Partial Public Class frmConsol4
     ''' ticker details, account totals and the refresh interval. On unparseable XML the cached reply
     ''' for url is dropped and nothing else changes.
     ''' </summary>
-    Private Sub UseThis(ByVal ar As userData, Optional ByVal forec As Boolean = True, Optional ByVal url As String = "")
+    Private Sub ApplyBalanceReply(ByVal ar As userData, Optional ByVal forec As Boolean = True, Optional ByVal url As String = "")
         ' This PHP notice text can be prepended to the reply and would stop the XML from parsing,
         ' so it is cut out before anything else reads Portfoilio.
         ar.Portfoilio = ar.Portfoilio.Replace("<br />" & vbLf & "<b>Notice</b>: " & ChrW(160) & "Undefined variable: userId in <b>C:" & ChrW(92) & "inetpub" & ChrW(92) & "brokerage_app" & ChrW(92) & "wwwroot" & ChrW(92) & "API" & ChrW(92) & "UserBalancesPortfolioAPI.php</b> on line <b>88</b><br />", "")
@@ -108,7 +108,7 @@ Partial Public Class frmConsol4
                         Catch ex As Exception
                         End Try
                         ' These columns are not guarded. A balance row lacking any of them throws
-                        ' out of UseThis.
+                        ' out of ApplyBalanceReply.
                         dc.AddDtCashNewRow(ud.UserId, row("currencySymbol").ToString(), row("cashBalance").ToString, row("availableForTrading").ToString(), row("availableForWithdrawal").ToString(), row("reserved").ToString(), cur, curSusp, curId, overdraft, marginExp)
                         Try
                             ' The first precision seen for a symbol wins, and later duplicates are

@@ -14,7 +14,7 @@ Namespace CYBENIX
 Partial Public Class frmConsol4
     Inherits System.Windows.Forms.Form
 
-    Public Sub doPort12(ByVal obj As Object)
+    Public Sub ShowCash(ByVal obj As Object)
 
         If IsClosed Then Exit Sub
 
@@ -336,15 +336,15 @@ Partial Public Class frmConsol4
         If IsClosed Then Exit Sub
 
         ' Id and table are packed into one struct so a single argument can pass through Invoke to
-        ' portHandler1.
+        ' ShowPortfolio.
         Dim st As New mystruct
         st.id = id
         st.dt = dt
 
         If Holding.InvokeRequired Then
-            Holding.Invoke(New GeneralDelegate3(AddressOf portHandler1), New Object() {st})
+            Holding.Invoke(New GeneralDelegate3(AddressOf ShowPortfolio), New Object() {st})
         Else
-            portHandler1(st)
+            ShowPortfolio(st)
         End If
 
     End Sub

@@ -5,7 +5,7 @@ Namespace CYBENIX
 Partial Public Class frmConsol4
     Inherits System.Windows.Forms.Form
 
-    Public Sub portHandler1(ByVal s As mystruct)
+    Public Sub ShowPortfolio(ByVal s As mystruct)
         ' Data arriving after the form has closed is dropped.
         If IsClosed Then Exit Sub
 

@@ -404,14 +404,14 @@ Partial Public Class frmConsol4
         If IsNothing(id) Then Exit Sub
         Try
             If IsClosed Then Exit Sub
-            ' Off the UI thread, Invoke blocks until doPort12 has run on the grid's thread.
+            ' Off the UI thread, Invoke blocks until ShowCash has run on the grid's thread.
             If UltraGrid2.InvokeRequired Then
                 Dim cashData As portdata
                 cashData.id = id
                 cashData.name = name
                 cashData.ds = dt
                 If UltraGrid2.Disposing Then Exit Sub
-                UltraGrid2.Invoke(New GeneralDelegate3(AddressOf doPort12), cashData)
+                UltraGrid2.Invoke(New GeneralDelegate3(AddressOf ShowCash), cashData)
             Else
                 If IsClosed Then Exit Sub
                 Dim cashData As portdata
@@ -419,7 +419,7 @@ Partial Public Class frmConsol4
                 cashData.name = name
                 cashData.ds = dt
 
-                doPort12(cashData)
+                ShowCash(cashData)
             End If
         Catch ex As Exception
 

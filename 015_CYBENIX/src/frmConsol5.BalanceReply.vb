@@ -8,10 +8,10 @@ Partial Public Class frmConsol5
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Reads one UserBalancesPortfolioAPI3 reply (as frmConsol4.UseThis reads it, without the
+    ''' Reads one UserBalancesPortfolioAPI3 reply (as frmConsol4.ApplyBalanceReply reads it, without the
     ''' ticker and trigger extras) into the cash and holdings tables of this console.
     ''' </summary>
-    Private Sub UseThis(ByVal ar As Master.userData, Optional ByVal forec As Boolean = True)
+    Private Sub ApplyBalanceReply(ByVal ar As Master.userData, Optional ByVal forec As Boolean = True)
         Dim ud As Master.userData = ar
         If ud.Portfoilio Is Nothing OrElse ud.Portfoilio = "-1" Then Exit Sub
         FullUserInfo = ud

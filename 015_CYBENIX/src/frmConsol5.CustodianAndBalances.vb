@@ -326,7 +326,7 @@ Partial Public Class frmConsol5
             tmparr = strin.Split("|")
 
 
-            UseThis(BulidBalance(tmparr(2), tmparr(1)), forec)
+            ApplyBalanceReply(BulidBalance(tmparr(2), tmparr(1)), forec)
 
         Catch ex As Exception
             Master.Logger("TradeStation", Now, " Error in doBL in Console :: " & ex.ToString)

@@ -122,10 +122,10 @@ Partial Public Class frmConsol5
         classModule.id = id
         classModule.dt = dt
         If Holding.InvokeRequired Then
-            Holding.Invoke(New Definitions.GeneralDelegate3(AddressOf portHandler1), classModule)
+            Holding.Invoke(New Definitions.GeneralDelegate3(AddressOf ShowPortfolio), classModule)
             Exit Sub
         End If
-        portHandler1(classModule)
+        ShowPortfolio(classModule)
     End Sub
     Public Sub FixColumnsInHolding()
         Try
@@ -155,7 +155,7 @@ Partial Public Class frmConsol5
         End Try
     End Sub
 
-    Public Sub portHandler1(ByVal s As mystruct)
+    Public Sub ShowPortfolio(ByVal s As mystruct)
 
         If isclosed Then Exit Sub
         Dim id As String = s.id
