@@ -20,7 +20,7 @@ Partial Class frmConsol4
     Public Sub New()
 
         InitializeComponent()
-        Call TheNewSub()
+        Call SetUpConsole()
     End Sub
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents DtSymbolsBindingSource As System.Windows.Forms.BindingSource

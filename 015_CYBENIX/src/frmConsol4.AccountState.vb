@@ -287,7 +287,7 @@ Partial Public Class frmConsol4
         Catch ex As Exception
 
         End Try
-        TheNewSub()
+        SetUpConsole()
     End Sub
 
 

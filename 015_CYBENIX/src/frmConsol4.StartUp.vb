@@ -62,7 +62,7 @@ Partial Public Class frmConsol4
         End Try
     End Sub
 
-    Private Async Sub TheNewSub()
+    Private Async Sub SetUpConsole()
         Try
             If RunTradeConsoleWithCommandConsole Then
                 ' Create a new console (Windows Standard)
