@@ -117,14 +117,14 @@ namespace Infragistics.Win.UltraWinGrid
             var cm = host.View.BindingContext?[host.View.DataSource, host.View.DataMember] as CurrencyManager;
             if (!visible && host.View.CurrentRow == r) host.View.CurrentCell = null; // a hidden row is not the active one
             // The real grid hides any row; a DataGridView refuses to hide the row at its currency manager's position, so
-            // the position moves to another shown row first. With none left (the view would take a position put on a hidden
-            // row back to this one), the row is hidden while the manager's listposition is off it; the position stays on it.
+            // the position moves to another shown row first. With none left, or where the position stays (the view takes a position put on a hidden
+            // row, or off its current row, back to this one), the row is hidden while the manager's listposition is off it; the position stays on it.
             int kept = -1;
             if (!visible && cm != null && cm.Position == r.Index)
             {
                 var to = host.View.Rows.Cast<DataGridViewRow>().FirstOrDefault(o => o.Visible && o.Index != r.Index && o.Index < cm.Count);
                 if (to != null) cm.Position = to.Index;
-                else { kept = cm.Position; listPosition.SetValue(cm, -1); }
+                if (cm.Position == r.Index) { kept = cm.Position; listPosition.SetValue(cm, -1); }
             }
             if (cm != null) cm.SuspendBinding();
             try { r.Visible = visible; } finally { if (kept >= 0) listPosition.SetValue(cm, kept); if (cm != null) cm.ResumeBinding(); }
