@@ -220,6 +220,7 @@ Partial Public Class Igroup
                     e.Row.Cells("Action").Hidden = True
 
                 End If
+                StopUpdate()
 
             End If
 

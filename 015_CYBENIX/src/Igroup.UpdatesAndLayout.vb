@@ -2,7 +2,7 @@ Option Compare Text
 Imports System.IO
 Namespace CYBENIX
 Partial Public Class Igroup
-    ''' <summary>Suspends the grid's row sync until StopUpdate. InitializeRow calls it unpaired, so it leaves the grid's layout alone (a layout suspended for good kept the grid's scroll bars and fitted columns where they were).</summary>
+    ''' <summary>Suspends the grid's row sync until StopUpdate. It leaves the grid's layout alone.</summary>
     Public Sub StartUpdate()
         Try
             If iGridgrouped.InvokeRequired = True Then
