@@ -36,6 +36,9 @@ Public Class ManageOrdersFilterTests
             ClientSession.Member(manage, "cbSymbols").Text = "EMAAR"
             manage.GetType().GetMethod("cbSymbols_RowSelected", ClientSession.Flags).Invoke(manage, New Object() {Nothing, Nothing})
             Assert.DoesNotContain("DIB", shown())
+            ' The grid shows it so at once: the pending order's row, as the grid initialized it, left its row sync running.
+            Dim grid As DataGridView = ClientSession.Member(ClientSession.Member(manage, "IgroupMaster"), "iGridgrouped")
+            Assert.DoesNotContain("DIB", grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Visible).Select(Function(r) CStr(r.Cells("Symbol").Value)))
             manage.Close()
         Finally
             ClientSession.StopServerAndForgetMainWindow(server)
