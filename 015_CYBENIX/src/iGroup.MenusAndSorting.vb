@@ -333,7 +333,7 @@ Partial Public Class Igroup
 
             strindex = InStr(1, str, ",", CompareMethod.Text)
             R_index = Microsoft.VisualBasic.Left(str, strindex - 1)
-            c_index = Mid(str, strindex + 1)
+            c_index = Split(Mid(str, strindex + 1), ",")(0)
             If DateAndTime.Timer - ctime > 0.75 Then
                 Q.Dequeue()
             End If
