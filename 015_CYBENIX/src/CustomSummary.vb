@@ -24,7 +24,7 @@ Public Class CountSellCalculator
     ByVal row As UltraGridRow) Implements ICustomSummaryCalculator.AggregateCustomSummary
 
         Dim hiddencellvalue As Object = row.GetCellValue(summarySettings.SourceColumn)
-        Dim strprice As String = CType(row.GetCellValue("Price"), String)
+        Dim strprice As String = Convert.ToString(row.GetCellValue("Price"))
 
         ' Market orders have no numeric price, so every calculator here leaves them out. Option
         ' Compare Text makes this also match "mkt".
@@ -64,7 +64,7 @@ Public Class CountBuyCalculator
     ByVal row As UltraGridRow) Implements ICustomSummaryCalculator.AggregateCustomSummary
 
         Dim hiddencellvalue As Object = row.GetCellValue(summarySettings.SourceColumn)
-        Dim strprice As String = CType(row.GetCellValue("Price"), String)
+        Dim strprice As String = Convert.ToString(row.GetCellValue("Price"))
 
         If strprice = "MKT" Then
             Return
@@ -100,7 +100,7 @@ Public Class SellValueCalculator
     ByVal row As UltraGridRow) Implements ICustomSummaryCalculator.AggregateCustomSummary
 
         Dim hiddencellvalue As Object = row.GetCellValue(summarySettings.SourceColumn)
-        Dim strprice As String = CType(row.GetCellValue("Price"), String)
+        Dim strprice As String = Convert.ToString(row.GetCellValue("Price"))
 
         If strprice = "MKT" Then
             Return
@@ -111,7 +111,7 @@ Public Class SellValueCalculator
         Else
             ' Val reads the leading number of the price text and ignores the rest, e.g. quantity
             ' 200 at "15.5" adds 3100.
-            total += row.GetCellValue("Quantity") * Val(row.GetCellValue("Price"))
+            total += row.GetCellValue("Quantity") * Val(strprice)
         End If
 
     End Sub
@@ -137,7 +137,7 @@ Public Class BuyValueCalculator
 
         Dim hiddencellvalue As Object = row.GetCellValue(summarySettings.SourceColumn)
 
-        Dim strprice As String = CType(row.GetCellValue("Price"), String)
+        Dim strprice As String = Convert.ToString(row.GetCellValue("Price"))
 
         If strprice = "MKT" Then
             Return
@@ -147,7 +147,7 @@ Public Class BuyValueCalculator
         If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "Sell" OrElse hiddencellvalue.ToString = "بيع" Then
             Return
         Else
-            total += row.GetCellValue("Quantity") * Val(row.GetCellValue("Price"))
+            total += row.GetCellValue("Quantity") * Val(strprice)
         End If
 
     End Sub
@@ -177,7 +177,7 @@ Public Class SellAvgCalculator
       ByVal row As UltraGridRow) Implements ICustomSummaryCalculator.AggregateCustomSummary
 
         Dim hiddencellvalue As Object = row.GetCellValue(summarySettings.SourceColumn)
-        Dim strprice As String = CType(row.GetCellValue("Price"), String)
+        Dim strprice As String = Convert.ToString(row.GetCellValue("Price"))
 
         If strprice = "MKT" Then
             Return
@@ -187,7 +187,7 @@ Public Class SellAvgCalculator
         If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "BUY" OrElse hiddencellvalue.ToString = "شراء" Then
             Return
         Else
-            total += row.GetCellValue("Quantity") * Val(row.GetCellValue("Price"))
+            total += row.GetCellValue("Quantity") * Val(strprice)
             TotQty += row.GetCellValue("Quantity")
         End If
 
@@ -223,7 +223,7 @@ Public Class BuyAvgCalculator
       ByVal row As UltraGridRow) Implements ICustomSummaryCalculator.AggregateCustomSummary
 
         Dim hiddencellvalue As Object = row.GetCellValue(summarySettings.SourceColumn)
-        Dim strprice As String = CType(row.GetCellValue("Price"), String)
+        Dim strprice As String = Convert.ToString(row.GetCellValue("Price"))
 
         If strprice = "MKT" Then
             Return
@@ -235,7 +235,7 @@ Public Class BuyAvgCalculator
         If IsDBNull(hiddencellvalue) OrElse String.IsNullOrEmpty(hiddencellvalue.ToString) OrElse hiddencellvalue.ToString.ToUpper = "Sell" OrElse hiddencellvalue.ToString = "بيع" Then
             Return
         Else
-            total += row.GetCellValue("Quantity") * Val(row.GetCellValue("Price"))
+            total += row.GetCellValue("Quantity") * Val(strprice)
             TotQty += row.GetCellValue("Quantity")
         End If
 
