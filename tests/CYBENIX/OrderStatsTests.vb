@@ -102,6 +102,33 @@ Partial Public Class TradingPaneTests
         End Try
     End Sub
 
+    ' Job: Order Statistics' side totals (its custom summaries on the Type column) over orders bound from a table where the
+    ' price is empty (DBNull): a buy of 100 and a sell of 50 count in the quantities and add nothing to the values.
+    <Fact>
+    Public Sub OrderStatisticsTotalsTakeAnOrderWithNoPrice()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "OrderStatisticsTotalsTakeAnOrderWithNoPriceBody")
+    End Sub
+
+    Private Shared Sub OrderStatisticsTotalsTakeAnOrderWithNoPriceBody()
+        Dim table As New Data.DataTable
+        table.Columns.Add("Type")
+        table.Columns.Add("Price")
+        table.Columns.Add("Quantity", GetType(Integer))
+        table.Rows.Add("Buy", DBNull.Value, 100)
+        table.Rows.Add("Sell", DBNull.Value, 50)
+        Using form As New Windows.Forms.Form, grid As New Infragistics.Win.UltraWinGrid.UltraGrid With {.DataSource = table}
+            form.Controls.Add(grid)
+            form.Show()
+            Dim band = grid.DisplayLayout.Bands(0)
+            Dim names = {"CountBuyCalculator", "CountSellCalculator", "BuyValueCalculator", "SellValueCalculator", "BuyAvgCalculator", "SellAvgCalculator"}
+            For Each n In names
+                band.Summaries.Add(n, Infragistics.Win.UltraWinGrid.SummaryType.Custom, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX." & n)), band.Columns("Type"), Infragistics.Win.UltraWinGrid.SummaryPosition.Left, Nothing)
+            Next
+            Dim values = ClientSession.Member(grid.Rows, "SummaryValues")
+            Assert.Equal({"100", "50", "0", "0", "0", "0"}, names.Select(Function(n) CStr(ClientSession.Member(values.Item(n), "SummaryText"))).ToArray)
+        End Using
+    End Sub
+
     ''' <summary>Trade > Order Statistics opened from the main window, its rows grouped by the column.</summary>
     Private Shared Function OpenOrderStatsGroupedBy(frm As Object, column As String) As Object
         Invoke(frm, "ToolStripMenuItem14_Click", Nothing, EventArgs.Empty)
