@@ -11,7 +11,7 @@ Public Class frmDeletePendingOrders
     ''' </summary>
     Public Orders As String
     ''' <summary>
-    ''' Starts True. Only the btnstop handler sets it to False, and the SendCancelRequest and
+    ''' Starts True. Only the btnstop handler sets it to False, and the Cancel All, SendCancelRequest and
     ''' CancelMultipleOrders loops stop once it is False.
     ''' </summary>
     Public out As Boolean = True
@@ -130,13 +130,13 @@ Public Class frmDeletePendingOrders
 
             If Master.Lang = Charting.Language.en_US Then
                 For i = 0 To UltraGrid1.Rows.Count - 1
-                    If out = True Then Exit Sub
+                    If out = False Then Exit Sub
                     UltraGrid1.Rows(i).Cells(1).Value = "Cancelling"
 
                     UltraGrid1.Rows(i).Cells(1).Appearance.ForeColor = Color.Blue
 
                     Dim ords() = UltraGrid1.Rows(i).Cells(0).Value.ToString.Split("-")
-                    Dim canStr As String
+                    Dim canStr As String = GetSKPage(Master.ServerPath & "/api/ChangeOrderStatusAPI.php?orderId=" & ords(0) & "&mode=cancel", False, "", 0, "", "", "", 10000, False, False)
                     If InStr(canStr, "Success", CompareMethod.Text) > 0 Then
                         UltraGrid1.Rows(i).Cells(1).Value = "Cancelled"
 
@@ -159,14 +159,14 @@ Public Class frmDeletePendingOrders
                 Next
             Else
                 For i = 0 To UltraGrid1.Rows.Count - 1
-                    If out = True Then Exit Sub
+                    If out = False Then Exit Sub
                     UltraGrid1.Rows(i).Cells(1).Value = "قيد الإلغاء"
 
                     UltraGrid1.Rows(i).Cells(1).Appearance.ForeColor = Color.Blue
 
                     Dim ords() = UltraGrid1.Rows(i).Cells(0).Value.ToString.Split("-")
-                    Dim canStr As String
-                    If InStr(canStr, "Success", CompareMethod.Text) > 0 Then
+                    Dim canStr As String = GetSKPage(Master.ServerPath & "/api/ChangeOrderStatusAPI.php?orderId=" & ords(0) & "&mode=cancel", False, "", 0, "", "", "", 10000, False, False)
+                    If InStr(canStr, "بنجاح", CompareMethod.Text) > 0 Then
 
                         UltraGrid1.Rows(i).Cells(1).Value = "ملغى"
 
