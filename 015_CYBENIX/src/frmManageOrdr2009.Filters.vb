@@ -336,6 +336,16 @@ Partial Public Class frmManageOrdr2009
             Else
 
             End If
+            If Master.MSuspended = False Then
+                If Master.Lang = 0 Then
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "Suspended")
+                Else
+                    band.ColumnFilters(16).FilterConditions.Add(FilterComparisionOperator.DoesNotContain, "موقوف")
+                End If
+
+            Else
+
+            End If
 
             band.Columns(9).AllowRowFiltering = Infragistics.Win.DefaultableBoolean.True
             band.ColumnFilters(9).FilterConditions.Clear()
