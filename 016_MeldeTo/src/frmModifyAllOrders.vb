@@ -323,11 +323,12 @@ Public Class frmModifyAllOrders
 
     ''' <summary>
     ''' Up moves txtprice to the previous entry of the order-book list and Down to the next. The
-    ''' first grid row's Type picks the list: "Sell" uses AskDT and anything else uses BidDT, so the
-    ''' grid must hold at least one row. For example, with asks 10.1, 10.2, 10.3 and text 10.2, Up
+    ''' first grid row's Type picks the list: "Sell" uses AskDT and anything else uses BidDT; with
+    ''' no row in the grid the key does nothing. For example, with asks 10.1, 10.2, 10.3 and text 10.2, Up
     ''' gives 10.1 and Down gives 10.3.
     ''' </summary>
     Private Sub txtprice_KeyDown(sender As Object, e As KeyEventArgs) Handles txtprice.KeyDown
+        If UltraGrid1.Rows.Count = 0 Then Exit Sub
         If Master.Lang = 0 Then
             If e.KeyCode = Keys.Up Then
                 If UltraGrid1.Rows(0).Cells(2).Value = "Sell" Then
@@ -517,6 +518,7 @@ Public Class frmModifyAllOrders
     ''' same list and boundary rules.
     ''' </summary>
     Private Sub txtprice_MouseWheel(sender As Object, e As MouseEventArgs) Handles txtprice.MouseWheel
+        If UltraGrid1.Rows.Count = 0 Then Exit Sub
         If Master.Lang = 0 Then
             If e.Delta > 0 Then
                 If UltraGrid1.Rows(0).Cells(2).Value = "Sell" Then
