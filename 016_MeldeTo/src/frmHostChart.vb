@@ -988,8 +988,8 @@ Public Class frmHostChart
         Dim fcompare As New CompareOrReplaceChart
         Dim result As DialogResult = fcompare.ShowDialog()
         If (result = DialogResult.OK) Then
-            ' Replace Chart
-            SendMessage(hwnd, 0, IntPtr.Zero, IntPtr.Zero)
+            ' Replace Chart: WM_CLOSE (&H10) closes the old chart window before the new one opens
+            SendMessage(hwnd, &H10, IntPtr.Zero, IntPtr.Zero)
             mycurrentsymbol = SymbolX
             mycurrentticker = TickerIDX
             isme = True
