@@ -120,6 +120,36 @@ Public Class ManageOrdersTests
         Restore(saved)
     End Sub
 
+    ' Job: Cancel All in the cancel window, answered Yes, cancels the listed orders and marks each row with the server's answer.
+    <Fact>
+    Public Sub CancelAllCancelsTheListedOrders()
+        ClientSession.RunInCybenix(GetType(ManageOrdersTests), "CancelAllCancelsTheListedOrdersBody")
+    End Sub
+
+    Private Shared Sub CancelAllCancelsTheListedOrdersBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim lang As Object = ClientSession.Master.GetField("Lang", ClientSession.Flags).GetValue(Nothing)
+        Try
+            ClientSession.Master.GetField("Lang", ClientSession.Flags).SetValue(Nothing, 0) ' an English session: the server answers in English
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim dialog As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmDeletePendingOrders"))
+            dialog.GetType().GetField("Orders").SetValue(dialog, "5001,") ' demo's pending order, as Manage Orders hands it over
+            dialog.Show()
+            Dim grid As Object = ClientSession.Member(dialog, "UltraGrid1")
+            Dim rows As Object = grid.Rows
+            Dim row As Object = rows(0)
+            ClientSession.AnsweringYes(Sub() CType(ClientSession.Member(dialog, "btncan"), Windows.Forms.Button).PerformClick(),
+                                       Function() CStr(row.Cells(1).Value) <> "Waiting...")
+            Assert.Equal("Cancelled", CStr(row.Cells(1).Value))
+            Assert.Contains("Successfully", CStr(row.Cells(2).Value))
+            dialog.Dispose()
+        Finally
+            ClientSession.StopServerAndForgetMainWindow(server)
+            ClientSession.Master.GetField("Lang", ClientSession.Flags).SetValue(Nothing, lang)
+        End Try
+    End Sub
+
     ' Job: right-clicking an active order in the older Manage Orders window offers Cancel Order only where the order
     ' allows it (its Cancellable flag "C"), as for a pending order.
     <Fact>
