@@ -162,6 +162,32 @@ Public Class DepthWindowTests
         End Try
     End Sub
 
+    ' Job: the depth window's Modify All dialog on orders none of which is still open lists no order; the arrow keys
+    ' and the wheel in its price box then leave the price as it is.
+    <Fact>
+    Public Sub ModifyAllWithNoOpenOrderTakesArrowsAndWheel()
+        TestDomain.Run(Meldeto, GetType(DepthWindowTests), "ModifyAllWithNoOpenOrderTakesArrowsAndWheelBody")
+    End Sub
+
+    Private Shared Sub ModifyAllWithNoOpenOrderTakesArrowsAndWheelBody()
+        Master.GetField("myorder").SetValue(Nothing, New List(Of ZalriVio.Orders) From {New ZalriVio.Orders With {.OrderID = 5002, .Status = "Completed", .Type = "Buy"}})
+        Dim dialog As Windows.Forms.Form = Activator.CreateInstance(Asm.GetType("CYBENIX.frmModifyAllOrders"), 1)
+        Try
+            For Each kv In {New KeyValuePair(Of String, Object)("myorders", "5002|"), New KeyValuePair(Of String, Object)("mynprice", "7.80"),
+                            New KeyValuePair(Of String, Object)("BidDT", New ComponentModel.BindingList(Of MeldeTo.MD)), New KeyValuePair(Of String, Object)("AskDT", New ComponentModel.BindingList(Of MeldeTo.MO))}
+                dialog.GetType().GetField(kv.Key).SetValue(dialog, kv.Value)
+            Next
+            dialog.Show()
+            Windows.Forms.Application.DoEvents()
+            Dim price As Windows.Forms.TextBox = dialog.GetType().GetProperty("txtprice", Flags).GetValue(dialog)
+            price.GetType().GetMethod("OnKeyDown", Flags).Invoke(price, New Object() {New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.Up)})
+            price.GetType().GetMethod("OnMouseWheel", Flags).Invoke(price, New Object() {New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.None, 0, 0, 0, 120)})
+            Assert.Equal("7.80", price.Text)
+        Finally
+            dialog.Close()
+        End Try
+    End Sub
+
     ' Job: a symbol typed in the window's box (in any case) and Enter switch the window to its ticker.
     <Fact>
     Public Sub TypedSymbolSwitchesTheWindow()
