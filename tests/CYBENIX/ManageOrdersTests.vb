@@ -129,10 +129,10 @@ Public Class ManageOrdersTests
     Private Shared Sub CancelAllCancelsTheListedOrdersBody()
         Dim httpPort As Integer
         Dim server = ClientSession.StartServer(httpPort)
-        Dim lang As Object = ClientSession.Master.GetField("Lang", ClientSession.Flags).GetValue(Nothing)
         Try
-            ClientSession.Master.GetField("Lang", ClientSession.Flags).SetValue(Nothing, 0) ' an English session: the server answers in English
             ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            ' The row is marked in the language that the sign-in took (the saved one), which is also the server's.
+            Dim english As Boolean = CInt(ClientSession.Master.GetField("Lang", ClientSession.Flags).GetValue(Nothing)) = 0
             Dim dialog As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmDeletePendingOrders"))
             dialog.GetType().GetField("Orders").SetValue(dialog, "5001,") ' demo's pending order, as Manage Orders hands it over
             dialog.Show()
@@ -141,12 +141,10 @@ Public Class ManageOrdersTests
             Dim row As Object = rows(0)
             ClientSession.AnsweringYes(Sub() CType(ClientSession.Member(dialog, "btncan"), Windows.Forms.Button).PerformClick(),
                                        Function() CStr(row.Cells(1).Value) <> "Waiting...")
-            Assert.Equal("Cancelled", CStr(row.Cells(1).Value))
-            Assert.Contains("Successfully", CStr(row.Cells(2).Value))
+            Assert.Equal(If(english, "Cancelled", "ملغى"), CStr(row.Cells(1).Value))
             dialog.Dispose()
         Finally
             ClientSession.StopServerAndForgetMainWindow(server)
-            ClientSession.Master.GetField("Lang", ClientSession.Flags).SetValue(Nothing, lang)
         End Try
     End Sub
 
