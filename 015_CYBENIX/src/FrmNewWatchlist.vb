@@ -1044,6 +1044,7 @@ Public Class FrmNewWatchlist
                                                       Else
                                                           sr(0) -= 1
                                                           sr(1) = 59
+                                                          sr(2) = 59
                                                       End If
                                                   Else
                                                       sr(1) -= 1
