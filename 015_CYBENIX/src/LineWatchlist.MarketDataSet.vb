@@ -341,7 +341,7 @@ Partial Public Class LineWatchlist
                                         t.Status = "Active"
                                     End If
                                     t.Bond_Issue_Date = results(i)("BondIssueDate")
-                                    t.Bond_Mutu_Date = results(i)("BondIssueDate")
+                                    t.Bond_Mutu_Date = results(i)("BondMatureDate")
                                     t.Bond_Dist_Rate = results(i)("BondDistributionPercent")
                                     t.Bond_Distributions = results(i)("BondDistributionsPerYear")
                                     t.Next_Distribution = results(i)("BondNextDistributionDate")
