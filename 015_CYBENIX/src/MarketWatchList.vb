@@ -217,8 +217,8 @@ Partial Public Class WatchList2
                             ' After the file is saved, MktSym holds the ticker's MarketSymbol, and
                             ' the next load matches on that value.
                             mytab1.Rows(i)("MktSym") = mTickerdata.MarketSymbol
-                            mytab1.Rows(i)("ISIN") = mTickerdata.Bloomberg
-                            mytab1.Rows(i)("Bloomberg") = mTickerdata.ISIN
+                            mytab1.Rows(i)("ISIN") = mTickerdata.ISIN
+                            mytab1.Rows(i)("Bloomberg") = mTickerdata.Bloomberg
                             mytab1.Rows(i)("ContractSize") = mTickerdata.ContractSize
                             FileNeedToBeUpdated = True
                         Else
