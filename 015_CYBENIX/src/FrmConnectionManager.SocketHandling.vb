@@ -238,6 +238,7 @@ Partial Public Class FrmConnectionManager
                     myend = InStr(mystart, strProcess, "'", vbTextCompare)
                     avgPrice = Mid(strProcess, mystart, myend - mystart)
                 End If
+                WatchlistDataHandler(myY, SymAlias, TickerDesc, pClose, High, Low, bid, bidVol, [OF], offerVol, LastPrice, trades, percent, mvolume, mvalue, vchange, Key, avgPrice, objsocket, "", "", "", "", "", "", "", "", "", "", "")
             End If
 
         End If
