@@ -580,6 +580,93 @@ Public Class WatchlistTests
         End Try
     End Sub
 
+    ' Job: a watchlist window's market countdown (FrmNewWatchlist.DoAllTimerCalculations) steps one second a tick, also
+    ' where an hour or a minute runs out.
+    <Fact>
+    Public Sub CountdownStepsOneSecondAcrossAnHour()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "CountdownStepsOneSecondAcrossAnHourBody")
+    End Sub
+
+    Private Shared Sub CountdownStepsOneSecondAcrossAnHourBody()
+        ' Left undisposed: the list's Disposed wants a main window.
+        Dim f As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.FrmNewWatchlist"), New Object() {True, "", "", "", "", "", "DFM", "", 0, 0, False, False})
+        f.Tag = "WL"
+        Dim timer = f.GetType().GetField("TimerIs", ClientSession.Flags)
+        Dim tick = f.GetType().GetMethod("DoAllTimerCalculations", ClientSession.Flags)
+        For Each step_ In {({"01:00:00", "00:59:59"}), ({"00:10:00", "00:09:59"})}
+            timer.SetValue(f, step_(0))
+            Assert.Equal(step_(1), CType(tick.Invoke(f, Nothing), Threading.Tasks.Task(Of String)).Result)
+        Next
+    End Sub
+
+    ' Job: a line watchlist's market load (LineWatchlist.PopulateMarketDataSet3), here from the market's .mkt file, gives
+    ' a bond its issue and maturity dates.
+    <Fact>
+    Public Sub LineWatchlistMarketLoadGivesABondItsMaturity()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "LineWatchlistMarketLoadGivesABondItsMaturityBody")
+    End Sub
+
+    Private Shared Sub LineWatchlistMarketLoadGivesABondItsMaturityBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim cwd As String = Environment.CurrentDirectory
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "wlmkt" & Guid.NewGuid.ToString("N"))
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim answer As String = CStr(ClientSession.Master.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & httpPort & "/api/MarketActiveTickerInformationAPI.php?marketId=1&type=xml", False, "", 0, "", "", "", 10000, False, False}))
+            Dim mkt As String = answer.Replace("<tickerId>101</tickerId>", "<tickerId>101</tickerId><BondIssueDate>2020-01-15</BondIssueDate><BondMatureDate>2030-01-15</BondMatureDate>")
+            IO.Directory.CreateDirectory(IO.Path.Combine(folder, "WLMKTS"))
+            IO.File.WriteAllText(IO.Path.Combine(folder, "WLMKTS", "DFM.mkt"), mkt)
+            Environment.CurrentDirectory = folder
+            ' Under Mono, File.Exists("WLMKTS\DFM.mkt") looks for a file of that very name, while File.ReadAllText reads WLMKTS/DFM.mkt.
+            IO.File.WriteAllText("DFM.mkt", mkt)
+            IO.File.Move("DFM.mkt", "WLMKTS\DFM.mkt")
+            Dim wl As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.LineWatchlist"))
+            wl.GetType().GetMethod("PopulateMarketDataSet3", ClientSession.Flags).Invoke(wl, New Object() {"DFM"})
+            Dim bond = CType(ClientSession.Member(wl, "WatchlistBindingSource"), Windows.Forms.BindingSource).Cast(Of ZalriVio.Watchlist).Single(Function(t) t.TickerID = 101)
+            Assert.Equal({"2020-01-15", "2030-01-15"}, {bond.Bond_Issue_Date, bond.Bond_Mutu_Date})
+        Finally
+            Environment.CurrentDirectory = cwd
+            server.Kill()
+        End Try
+    End Sub
+
+    ' Job: a realtime watchlist quote message (FrmConnectionManager.ProcessMessage) reaches the WatchlistData event's
+    ' listeners, its symbol and market split as for the feed sockets' quote lines.
+    <Fact>
+    Public Sub RealtimeQuoteMessageReachesTheWatchlists()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "RealtimeQuoteMessageReachesTheWatchlistsBody")
+    End Sub
+
+    Private Shared quote As String()
+
+    Private Shared Sub CatchQuote(strSymbol As String, strSymbolAlias As String, strDesc As String, pClose As String, High As String, Low As String, Bid As String, BidVol As String,
+                                  Offer As String, OfferVol As String, cPrice As String, Trades As String, Percent As String, mVolume As String, mValue As String, vChange As Double,
+                                  TickerID As Integer, AvgPrice As String, mkt As String, Shares As String, AvgCost As String, max As String, min As String, l52 As String, h52 As String,
+                                  open As String, DCH As String, DCL As String, iop As String, iov As String, icp As String, icv As String)
+        quote = {strSymbol, strSymbolAlias, Bid, Offer, cPrice, CStr(vChange), CStr(TickerID), mkt}
+    End Sub
+
+    Private Shared Sub RealtimeQuoteMessageReachesTheWatchlistsBody()
+        Dim conn As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.FrmConnectionManager"))
+        Dim evt = conn.GetType().GetEvent("WatchlistData")
+        Dim handler = [Delegate].CreateDelegate(evt.EventHandlerType, GetType(WatchlistTests).GetMethod("CatchQuote", ClientSession.Flags))
+        evt.AddEventHandler(conn, handler)
+        Try
+            quote = Nothing
+            ClientSession.Master.GetField("IsRealTimeWatchlist").SetValue(Nothing, True)
+            conn.GetType().GetMethod("ProcessMessage", ClientSession.Flags).Invoke(conn, New Object() {"<WatchListStream Symbol='EMAAR@DFM' SymbolAlias='Emaar@DFM' bid='8.19' offer='8.21' cprice='8.2' vchange='0.1' ticker_id='101' />", "DFM"})
+            Dim until As DateTime = Now.AddSeconds(5)
+            While quote Is Nothing AndAlso Now < until
+                Threading.Thread.Sleep(20)
+            End While
+            Assert.Equal({"EMAAR", "Emaar", "8.19", "8.21", "8.2", "0.1", "101", "DFM"}, quote)
+        Finally
+            evt.RemoveEventHandler(conn, handler)
+            conn.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>A line watchlist (LineWatchlist) of the signed-in session filling the host window, a row for each symbol
     ''' with that change; its ask and bid read "SYMBOL ask" and "SYMBOL bid".</summary>
     Private Shared Function ShowLineWatchlist(host As Windows.Forms.Form, symbols As String(), changes As String()) As Object
