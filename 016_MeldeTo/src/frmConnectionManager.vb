@@ -2034,6 +2034,7 @@ Public Class frmConnectionManager
             lPosE = InStr(lPosS, strProcess, "'", vbTextCompare)
             AvgPrice = Mid$(strProcess, lPosS, lPosE - lPosS)
         End If
+        WatchlistDataHandler(strSymbol, strSymbolAlias, strDesc, pClose, High, Low, bid, BidVol, offer, OfferVol, cPrice, Trades, Percent, mVolume, mValue, vChange, TickerID, AvgPrice, objsocket, "", "", "", "", "", "", "", "", "", "", "")
 
     End Sub
     Private Sub Winsock1_DataArrival(ByVal sender As Object, ByVal e As Object)
