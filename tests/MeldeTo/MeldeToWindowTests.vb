@@ -65,6 +65,37 @@ Public Class MeldeToWindowTests
         End Try
     End Sub
 
+    ' Job: a realtime watchlist quote message (frmConnectionManager.ProcessMessage) reaches the WatchlistData event's
+    ' listeners, its symbol and market split as for the feed sockets' quote lines.
+    <Fact>
+    Public Sub RealtimeQuoteMessageReachesTheWatchlists()
+        RunInMeldeTo("RealtimeQuoteMessageReachesTheWatchlistsBody")
+    End Sub
+
+    Private Shared Sub RealtimeQuoteMessageReachesTheWatchlistsBody()
+        Prepare()
+        Dim cm As MeldeTo.frmConnectionManager = Field(Definitions, "objfrmConnectionManager")
+        Dim got As String() = Nothing
+        Dim done As New Threading.ManualResetEventSlim
+        Dim listener As MeldeTo.frmConnectionManager.WatchlistDataEventHandler =
+            Sub(sym, symAlias, desc, pClose, high, low, bid, bidVol, offer, offerVol, cPrice, trades, percent, mVolume, mValue, vChange, tickerId, avgPrice, mkt, shares, avgCost, max, min, l52, h52, open)
+                got = {sym, symAlias, bid, offer, cPrice, CStr(vChange), CStr(tickerId), mkt}
+                done.Set()
+            End Sub
+        Dim realtime = Definitions.GetField("IsRealTimeWatchlist")
+        Dim was = realtime.GetValue(Nothing)
+        AddHandler cm.WatchlistData, listener
+        Try
+            realtime.SetValue(Nothing, True)
+            GetType(MeldeTo.frmConnectionManager).GetMethod("ProcessMessage", Flags).Invoke(cm, New Object() {"<WatchListStream Symbol='EMAAR@DFM' SymbolAlias='Emaar@DFM' bid='8.19' offer='8.21' cprice='8.2' vchange='0.1' ticker_id='101' />", "DFM"})
+            Assert.True(done.Wait(5000))
+            Assert.Equal({"EMAAR", "Emaar", "8.19", "8.21", "8.2", "0.1", "101", "DFM"}, got)
+        Finally
+            RemoveHandler cm.WatchlistData, listener
+            realtime.SetValue(Nothing, was)
+        End Try
+    End Sub
+
     ' Job: a depth message (as the feed sends it) fills the bid and ask grids, best price first.
     <Fact>
     Public Sub DepthMessageFillsBidsAndAsks()
