@@ -341,7 +341,7 @@ Partial Public Class frmConsol4
                                             TBUYSUMNUM = 0
                                             TBUYSUM = 0
 
-                                            selector = Function(item As Triggers) (item.Condition.StartsWith("تنفيذ بيع") And item.tickerId = dr.Item(19))
+                                            selector = Function(item As Triggers) (item.Condition.StartsWith("تنفيذ شراء") And item.tickerId = dr.Item(19))
                                             Dim objtrg2 = From item In LastTriggersList Where selector(item) Select item
                                             For Each dsp As Triggers In objtrg2
                                                 TBUYSUM += dsp.Quantity
@@ -355,7 +355,7 @@ Partial Public Class frmConsol4
                                             TBUYSUMNUM = 0
                                             TBUYSUM = 0
                                         Else
-                                            selector = Function(item As Triggers) (item.Condition.StartsWith("تنفيذ شراء") And item.tickerId = dr.Item(19))
+                                            selector = Function(item As Triggers) (item.Condition.StartsWith("تنفيذ بيع") And item.tickerId = dr.Item(19))
                                             Dim objtrg = From item In LastTriggersList Where selector(item) Select item
                                             For Each dsp As Triggers In objtrg
                                                 TBUYSUM += dsp.Quantity
