@@ -29,8 +29,7 @@ Partial Public Class frmConsol4
             ' The task is created unstarted so OrderPosted is attached as its continuation
             ' before ConfirmPlaceOrder begins running.
             Dim oThreadConsol4Rest2 As New Task(AddressOf ConfirmPlaceOrder)
-            Dim oTask2 As Task = oThreadConsol4Rest2.ContinueWith(AddressOf OrderPosted)
-            TaskScheduler.FromCurrentSynchronizationContext()
+            Dim oTask2 As Task = oThreadConsol4Rest2.ContinueWith(AddressOf OrderPosted, TaskScheduler.FromCurrentSynchronizationContext())
 
             oThreadConsol4Rest2.Start()
 

@@ -35,7 +35,7 @@ Partial Public Class frmConsol5
             Dim t As Task = New Task(AddressOf doExecuteorderREST)
             ' The continuation is attached before Start, so OnOrderSubmitted runs after
             ' doExecuteorderREST ends, whether it completes or faults.
-            Dim t1 As Task = t.ContinueWith(AddressOf OnOrderSubmitted)
+            Dim t1 As Task = t.ContinueWith(AddressOf OnOrderSubmitted, TaskScheduler.FromCurrentSynchronizationContext())
             Dim taskcheck As TaskScheduler = TaskScheduler.FromCurrentSynchronizationContext()
 
             t.Start()
