@@ -651,6 +651,40 @@ Public Class TradingPaneTests
         End Try
     End Sub
 
+    ' Job: an order sent from the advanced console (DoRestinThread) has the server's reply shown (OrderPosted) on the
+    ' form's thread, where its message label and buttons live.
+    <Fact>
+    Public Sub AdvancedConsoleShowsTheOrderReplyOnItsThread()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "AdvancedConsoleShowsTheOrderReplyOnItsThreadBody")
+    End Sub
+
+    Private Shared Sub AdvancedConsoleShowsTheOrderReplyOnItsThreadBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            OpenMainWindow(httpPort)
+            Dim console As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol4"))
+            console.Show()
+            ClientSession.Pump(2)
+            Dim label As Windows.Forms.Control = ClientSession.Member(console, "lblmsg")
+            label.Text = ""
+            Dim shownOn As Integer = 0
+            AddHandler label.TextChanged, Sub() shownOn = Threading.Thread.CurrentThread.ManagedThreadId
+            ' The form's thread has its synchronization context, as the program's UI thread has.
+            Threading.SynchronizationContext.SetSynchronizationContext(New Windows.Forms.WindowsFormsSynchronizationContext())
+            console.DoRestinThread()
+            Dim until = Now.AddSeconds(20)
+            While Not CBool(ClientSession.Member(console, "allDone")) AndAlso Now < until
+                ClientSession.Pump(0.2)
+            End While
+            console.Close()
+            Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, shownOn)
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
+
     ' Job: in the positions pane, Ctrl+P on a holding opens the classic console to buy it, as the row menu's Buy does
     ' (with Ctrl held, the key press carries the control character 16, not the letter).
     <Fact>
