@@ -652,18 +652,32 @@ Public Class TradingPaneTests
     End Sub
 
     ' Job: an order sent from the advanced console (DoRestinThread) has the server's reply shown (OrderPosted) on the
-    ' form's thread, where its message label and buttons live.
+    ' form's thread, where its message label and buttons live; so has one from the workstation console (frmConsol5,
+    ' OnOrderSubmitted).
     <Fact>
     Public Sub AdvancedConsoleShowsTheOrderReplyOnItsThread()
         ClientSession.RunInCybenix(GetType(TradingPaneTests), "AdvancedConsoleShowsTheOrderReplyOnItsThreadBody")
     End Sub
 
+    <Fact>
+    Public Sub WorkstationConsoleShowsTheOrderReplyOnItsThread()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "WorkstationConsoleShowsTheOrderReplyOnItsThreadBody")
+    End Sub
+
     Private Shared Sub AdvancedConsoleShowsTheOrderReplyOnItsThreadBody()
+        ReplyIsShownOnTheFormsThread("CYBENIX.frmConsol4")
+    End Sub
+
+    Private Shared Sub WorkstationConsoleShowsTheOrderReplyOnItsThreadBody()
+        ReplyIsShownOnTheFormsThread("CYBENIX.frmConsol5")
+    End Sub
+
+    Private Shared Sub ReplyIsShownOnTheFormsThread(consoleType As String)
         Dim httpPort As Integer
         Dim server = ClientSession.StartServer(httpPort)
         Try
             OpenMainWindow(httpPort)
-            Dim console As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol4"))
+            Dim console As Object = Activator.CreateInstance(ClientSession.App.GetType(consoleType))
             console.Show()
             ClientSession.Pump(2)
             Dim label As Windows.Forms.Control = ClientSession.Member(console, "lblmsg")
