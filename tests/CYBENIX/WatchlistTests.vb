@@ -652,9 +652,11 @@ Public Class WatchlistTests
         Dim evt = conn.GetType().GetEvent("WatchlistData")
         Dim handler = [Delegate].CreateDelegate(evt.EventHandlerType, GetType(WatchlistTests).GetMethod("CatchQuote", ClientSession.Flags))
         evt.AddEventHandler(conn, handler)
+        Dim realtime = ClientSession.Master.GetField("IsRealTimeWatchlist")
+        Dim was = realtime.GetValue(Nothing)
         Try
             quote = Nothing
-            ClientSession.Master.GetField("IsRealTimeWatchlist").SetValue(Nothing, True)
+            realtime.SetValue(Nothing, True)
             conn.GetType().GetMethod("ProcessMessage", ClientSession.Flags).Invoke(conn, New Object() {"<WatchListStream Symbol='EMAAR@DFM' SymbolAlias='Emaar@DFM' bid='8.19' offer='8.21' cprice='8.2' vchange='0.1' ticker_id='101' />", "DFM"})
             Dim until As DateTime = Now.AddSeconds(5)
             While quote Is Nothing AndAlso Now < until
@@ -663,6 +665,7 @@ Public Class WatchlistTests
             Assert.Equal({"EMAAR", "Emaar", "8.19", "8.21", "8.2", "0.1", "101", "DFM"}, quote)
         Finally
             evt.RemoveEventHandler(conn, handler)
+            realtime.SetValue(Nothing, was)
             conn.Dispose()
         End Try
     End Sub
