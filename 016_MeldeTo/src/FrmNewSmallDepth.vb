@@ -77,7 +77,12 @@ Public Class FrmNewSmallDepth
     End Sub
 
     Sub Refreshme()
-        SuperMDP1.Initlize2(SelectedSymbol, SelectedTicker)
+        ' By Order shows Mdp1, and SuperMDP1 is Nothing once the title button chose it.
+        If SuperMDP1 IsNot Nothing AndAlso SuperMDP1.Visible Then
+            SuperMDP1.Initlize2(SelectedSymbol, SelectedTicker)
+        Else
+            Mdp1.Initlize(SelectedSymbol, SelectedTicker)
+        End If
     End Sub
 
 
@@ -137,7 +142,7 @@ Public Class FrmNewSmallDepth
             If name = "Restore" Then Master.RestoreMe(Me)
             If name = "ReLoadALL" Then
                 Master.BulidHashAtRunTime()
-                ' Refreshme only reinitialises SuperMDP1.
+                ' Refreshme reinitialises the book shown: SuperMDP1 by price, Mdp1 by order.
                 Refreshme()
             End If
             Try
