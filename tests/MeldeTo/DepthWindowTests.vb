@@ -188,6 +188,29 @@ Public Class DepthWindowTests
         End Try
     End Sub
 
+    ' Job: CYBENIX's reload of all data (ReLoadALL) reloads a small depth window shown By Order (its Mdp1 book)
+    ' with the reloaded tickers: here a new precision of the ticker.
+    <Fact>
+    Public Sub ReloadAllReloadsTheByOrderBook()
+        TestDomain.Run(Meldeto, GetType(DepthWindowTests), "ReloadAllReloadsTheByOrderBookBody")
+    End Sub
+
+    Private Shared Sub ReloadAllReloadsTheByOrderBookBody()
+        Prepare()
+        Dim small As Type = Asm.GetType("CYBENIX.FrmNewSmallDepth")
+        Dim window As Object = Activator.CreateInstance(small)
+        window.SelectedSymbol = "EMAAR"
+        window.SelectedTicker = "101"
+        Dim byPrice As Object = small.GetProperty("b", Flags).GetValue(window)
+        byPrice.Text = "By Price"
+        small.GetMethod("b_MouseDown", Flags).Invoke(window, New Object() {byPrice, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0)})
+        CType(Definitions.GetField("MyTickers").GetValue(Nothing), List(Of ZalriVio.Tickers))(0).Prescion = 3
+        small.GetMethod("frmclint_CodeWrapping", Flags).Invoke(window, New Object() {"ReLoadALL"})
+        Dim depth As Object = small.GetProperty("Mdp1", Flags).GetValue(window)
+        Assert.Equal("#,##0.000", CStr(GetType(MeldeTo.MDP).GetField("BidAskFormatString", Flags).GetValue(depth)))
+        window.Dispose()
+    End Sub
+
     ' Job: a symbol typed in the window's box (in any case) and Enter switch the window to its ticker.
     <Fact>
     Public Sub TypedSymbolSwitchesTheWindow()
