@@ -340,15 +340,15 @@ Public Class FrmNewSmallDepth
         End If
 
         WebBrowser1.Navigate(Definitions.ServerPath & "/component/cashmap.php?tickerId=" & SelectedTicker)
+        If calledfromsetting Then
+            Me.Size = mysize
+        End If
 
         ' Connect and insilize run on separate tasks; insilize marshals itself back to the UI
         ' thread.
         Task.Factory.StartNew(Sub()
                                   frmclint.MyserverPort = Master.MasterClientPort
                                   frmclint.Connect()
-                                  If calledfromsetting Then
-                                      Me.Size = mysize
-                                  End If
                               End Sub)
         Task.Factory.StartNew(Sub()
                                   insilize(SelectedSymbol, SelectedTicker)
