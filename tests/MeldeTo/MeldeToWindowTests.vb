@@ -191,6 +191,35 @@ Public Class MeldeToWindowTests
         End Try
     End Sub
 
+    ' Job: a small depth window (MyType Comp) saved to a file opens again from "LoadFile@path" at its saved size.
+    <Fact>
+    Public Sub SavedSmallDepthWindowOpensAtItsSavedSize()
+        RunInMeldeTo("SavedSmallDepthWindowOpensAtItsSavedSizeBody")
+    End Sub
+
+    Private Shared Sub SavedSmallDepthWindowOpensAtItsSavedSizeBody()
+        Prepare()
+        Dim file = Path.Combine(Path.GetTempPath(), "meldeto" & Guid.NewGuid().ToString("N") & ".FQT")
+        Master.GetMethod("HashToXML2").Invoke(Nothing, New Object() {New Hashtable From {
+            {"mode", -1}, {"symbol", "EMAAR"}, {"tickerid", "101"}, {"x", 40}, {"y", 50}, {"h", 300}, {"w", 500},
+            {"userid", "1001"}, {"subid", "1"}, {"MyType", "Comp"}, {"FontSize", 9}, {"MKT", "DFM"}, {"mbo", 0}}, file})
+        CType(Field(Definitions, "TidVsMKT"), Dictionary(Of Integer, String))(101) = "DFM"
+
+        Master.GetMethod("loadfrm").Invoke(Nothing, New Object() {"LoadFile@" & file})
+        Dim restored = Opened(Of Windows.Forms.Form)()
+        Try
+            Assert.Equal("CYBENIX.FrmNewSmallDepth", restored.GetType().FullName)
+            Dim until As DateTime = Now.AddSeconds(3)
+            While restored.Size <> New Drawing.Size(500, 300) AndAlso Now < until
+                Windows.Forms.Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+            Assert.Equal(New Drawing.Size(500, 300), restored.Size)
+        Finally
+            restored?.Close()
+        End Try
+    End Sub
+
     ' Job: MeldeTo takes its markets from CYBENIX's data service (net.tcp, port 9658), which CYBENIX
     ' opens at its login form and which serves the compressed markets list that CYBENIX keeps.
     <Fact>
