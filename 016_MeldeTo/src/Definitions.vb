@@ -778,10 +778,9 @@ Module Definitions
             pageRequest.Timeout = timestamp
             Dim pageResponse As Net.WebResponse
             pageResponse = pageRequest.GetResponse()
-            ' UTF-8 is chosen only for these two exact content types, compared without case and
-            ' including the trailing semicolon. "text/html; charset=UTF-8" without the semicolon
-            ' falls to code page 1256.
-            If pageResponse.ContentType.ToString.ToLower = "text/xml; charset=UTF-8;".ToLower Or pageResponse.ContentType.ToString.ToLower = "text/html; charset=UTF-8;".ToLower Then
+            ' UTF-8 is chosen only for these two content types, compared without case and with or
+            ' without a trailing semicolon; any other falls to code page 1256.
+            If pageResponse.ContentType.ToString.ToLower.TrimEnd(";"c) = "text/xml; charset=UTF-8".ToLower Or pageResponse.ContentType.ToString.ToLower.TrimEnd(";"c) = "text/html; charset=UTF-8".ToLower Then
                 myencod = System.Text.Encoding.UTF8
             Else
                 myencod = System.Text.Encoding.GetEncoding(1256)
