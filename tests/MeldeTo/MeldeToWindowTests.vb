@@ -220,6 +220,35 @@ Public Class MeldeToWindowTests
         End Try
     End Sub
 
+    ' Job: a page that the server sends as UTF-8 ("text/html; charset=UTF-8", no semicolon after it) is read as UTF-8.
+    <Fact>
+    Public Sub Utf8PageIsReadAsUtf8()
+        RunInMeldeTo("Utf8PageIsReadAsUtf8Body")
+    End Sub
+
+    Private Shared Sub Utf8PageIsReadAsUtf8Body()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        listener.Start()
+        Dim server = Threading.Tasks.Task.Run(Sub()
+                                                  Dim ctx = listener.GetContext()
+                                                  Dim body = Text.Encoding.UTF8.GetBytes("إعمار")
+                                                  ctx.Response.ContentType = "text/html; charset=UTF-8"
+                                                  ctx.Response.OutputStream.Write(body, 0, body.Length)
+                                                  ctx.Response.Close()
+                                              End Sub)
+        Try
+            Assert.Equal("إعمار", CStr(Definitions.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & port & "/", False, "", 0, "", "", "", 10000})))
+        Finally
+            server.Wait(5000)
+            listener.Stop()
+        End Try
+    End Sub
+
     ' Job: MeldeTo takes its markets from CYBENIX's data service (net.tcp, port 9658), which CYBENIX
     ' opens at its login form and which serves the compressed markets list that CYBENIX keeps.
     <Fact>
