@@ -16,6 +16,8 @@ Public Class frmHostChart
 
 
     Dim test As Object
+    ' Set once the ring thread has put its new window in test.
+    Dim testAssigned As New ManualResetEvent(False)
     Public mycurrentsymbol As String
     Public mycurrentticker As String
     Public isme As Boolean = False
@@ -929,11 +931,15 @@ Public Class frmHostChart
 
         thr2.IsBackground = True
 
+        testAssigned.Reset()
         thr2.Start()
+        ' Waits for the new ring to be in test, so that a hideAnmi right after closes it.
+        testAssigned.WaitOne()
     End Sub
     Private Sub ThreadStartingPoint()
         Try
             test = New WindowsProgressRingSample.MainWindow
+            testAssigned.Set()
             ElementHost.EnableModelessKeyboardInterop(test)
             test.Topmost = True
             test.Show()
