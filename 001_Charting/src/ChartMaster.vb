@@ -30,8 +30,8 @@ Module ChartMaster
         End If
     End Sub
     ''' <summary>
-    ''' Always returns Nothing and swallows every failure, so callers cannot tell whether the file
-    ''' was written. A Nothing value in the table makes ToString throw and skips the whole save.
+    ''' Always returns Nothing. A failure, such as a Nothing value in the table (ToString throws)
+    ''' or a folder that cannot be written, is passed on to the caller and nothing is saved.
     ''' </summary>
     Public Function TemplateToXML(ByVal ht As Hashtable, ByVal FileName As String)
         Try
@@ -54,7 +54,7 @@ Module ChartMaster
             ds.WriteXml(SetFolder & "Templates\" & FileName)
             Return Nothing
         Catch ex As Exception
-            Return Nothing
+            Throw
         End Try
     End Function
 #End Region
