@@ -78,8 +78,8 @@ Partial Public Class RALMETEC
     End Sub
 
     Private Sub Tcp1_Data(sender As Object, e As Dart.Sockets.DataEventArgs) Handles Tcp1.Data
-        ' An exception from parsing or from an event handler ends the handling of this chunk
-        ' without raising anything further.
+        ' An exception from a frame's parsing or from an event handler drops that frame without
+        ' raising anything further; the frames after it in the chunk are still handled.
         Try
             If e.Data.Direction = Dart.Sockets.DataDirection.Inbound Then
                 Dim strMessage As String = e.Data.ToString
@@ -123,7 +123,10 @@ Partial Public Class RALMETEC
                                     ' Frames of 10 characters or fewer are dropped, and so are the
                                     ' empty pieces between CR and LF.
                                     If Len(stat) > 10 Then
-                                        RALMETEC_ProcessUpdateMessage(stat)
+                                        Try
+                                            RALMETEC_ProcessUpdateMessage(stat)
+                                        Catch ex As Exception
+                                        End Try
                                     End If
                                 End If
                             End If
