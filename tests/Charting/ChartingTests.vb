@@ -21,6 +21,20 @@ Public Class ChartingTests
         Assert.Equal("True", back("GridX"))
     End Sub
 
+    ' Job: a template that cannot be written (here its settings folder is missing) is reported to
+    ' the saving form, which then shows the error instead of "Saved".
+    <Fact>
+    Public Sub TemplateThatCannotBeWrittenReportsTheFailure()
+        Dim master As Type = GetType(Charting.ToolUltraCombo).Assembly.GetType("Charting.ChartMaster")
+        Dim before As Object = master.GetField("SetFolder").GetValue(Nothing)
+        master.GetField("SetFolder").SetValue(Nothing, Path.Combine(Path.GetTempPath(), "charting" & Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar)
+        Try
+            Assert.Throws(Of Reflection.TargetInvocationException)(Function() master.GetMethod("TemplateToXML").Invoke(Nothing, New Object() {New Hashtable From {{"GridX", True}}, "Blue.SKTmp"}))
+        Finally
+            master.GetField("SetFolder").SetValue(Nothing, before)
+        End Try
+    End Sub
+
     ' Job: the chart data window exports its bars as ";"-separated lines under a fixed header.
     <Fact>
     Public Sub ChartDataExportWritesHeaderAndBars()
