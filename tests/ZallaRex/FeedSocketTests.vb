@@ -131,4 +131,28 @@ Public Class FeedSocketTests
             listener.Stop()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub RALMETECReadsAnUpdateThatFollowsAnotherMessageInTheSameChunk()
+        Dim update = "{""msgType"":""HEARTBEAT"",""key"":0}" & vbCrLf &
+            "{""msgType"":""UPDATE"",""key"":0,""msg"":{""symbols"":[{""symbol"":""AAPL-NASDAQ"",""code"":200,""fields"":" &
+            "{""OPEN"":""9.5"",""HIGH"":""11"",""LOW"":""9"",""LAST"":""10.5"",""PREV"":""10"",""VOLUME"":""1000"",""BID"":""10.4"",""BID_SIZE"":""5"",""ASK"":""10.6"",""ASK_SIZE"":""7""}}]}}" & vbCrLf
+        Dim listener As TcpListener = Nothing
+        Dim port = Serve(update, listener)
+        Dim feed As New RALMETEC
+        Dim got As String() = Nothing
+        Dim done As New ManualResetEventSlim
+        AddHandler feed.RALMETECWatchlistData, Sub(Symbol, Last, bid, offer, desc, pClose, High, Low, open, percent, mVolume, mValue, vChange, AvgPrice, Mkt, bidVol, Askvol, Trades)
+                                                   got = {Symbol, Last}
+                                                   done.Set()
+                                               End Sub
+        Try
+            feed.Connect("127.0.0.1", port)
+            Assert.True(done.Wait(5000))
+            Assert.Equal({"AAPL-NASDAQ", "10.5"}, got)
+        Finally
+            feed.CloseWinsock()
+            listener.Stop()
+        End Try
+    End Sub
 End Class
