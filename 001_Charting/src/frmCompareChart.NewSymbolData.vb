@@ -281,6 +281,7 @@ Partial Public Class frmCompareChart
                             ' The removed series' color goes back into the pool for later symbols.
                             AvailableColors.Add(Chart1.Series(i).Color)
                             SeriesList.Remove(Chart1.Series(i).Name)
+                            NewSerieses.Remove(Chart1.Series(i).Name)
                             TLCRemoveSeries.Items.Remove(TLCRemoveSeries.Text)
                             Chart1.Series.Remove(Chart1.Series(i))
                             NumberOfSeries -= 1
