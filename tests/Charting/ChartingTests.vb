@@ -100,4 +100,33 @@ Public Class ChartingTests
         Assert.Equal(2, CType(combo.DataSource, DataTable).Rows.Count)
         box.Dispose()
     End Sub
+
+    ' Job: a symbol taken off the compare chart through its remove box stays off when another
+    ' symbol is added (frmCompareChart: TLCRemoveSeries_Leave, then the new symbol's rebuild).
+    <Fact>
+    Public Sub SymbolRemovedFromCompareChartStaysOffWhenAnotherIsAdded()
+        Dim frm As New Charting.frmCompareChart("A", "1", Path.GetTempPath())
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim field = Function(name As String) GetType(Charting.frmCompareChart).GetField(name, flags).GetValue(frm)
+        Dim chart As Object = field("_Chart1")
+        Dim prices As Hashtable = field("NewSerieses")
+        chart.Series.Clear()
+        For Each sym In {"A", "B", "C", "D"}
+            prices(sym) = New SortedList(Of Date, String) From {{#1/2/2020#, "10"}, {#1/3/2020#, "11"}}
+            field("SymbolVSRefValue")(sym) = 10.0
+            If sym = "D" Then Continue For
+            chart.Series.Add(sym)
+            field("SeriesList")(sym) = sym
+        Next
+        field("GlobalDates").Add(#1/2/2020#, "")
+        field("GlobalDates").Add(#1/3/2020#, "")
+        field("_TLCRemoveSeries").Text = "C"
+
+        GetType(Charting.frmCompareChart).GetMethod("TLCRemoveSeries_Leave", flags).Invoke(frm, {Nothing, EventArgs.Empty})
+        GetType(Charting.frmCompareChart).GetMethod("BKWorkerGetNewChart_RunWorkerCompleted", flags).Invoke(frm, {Nothing, New ComponentModel.RunWorkerCompletedEventArgs(New Object() {"D", 10.0, "4"}, Nothing, False)})
+
+        Assert.Equal(-1, chart.Series.IndexOf("C"))
+        Assert.NotEqual(-1, chart.Series.IndexOf("D"))
+        frm.Dispose()
+    End Sub
 End Class
