@@ -497,6 +497,9 @@ Partial Public Class Igroup
                 iGridgrouped.SuspendRowSynchronization()
                 iGridgrouped.BeginUpdate()
                 iGridgrouped.ResetLayouts()
+                iGridgrouped.ResumeLayout()
+                iGridgrouped.ResumeRowSynchronization()
+                iGridgrouped.EndUpdate()
 
                 ' Removing the grid, repainting, and re-adding it forces the control, its parent,
                 ' and the form to redraw fully. DoEvents pumps pending messages so each repaint
@@ -542,12 +545,12 @@ Partial Public Class Igroup
                 iGridgrouped.DataBind()
                 Application.DoEvents()
 
+            Catch ex As Exception
+                MsgBox(ex.ToString)
+            Finally
                 iGridgrouped.ResumeLayout()
                 iGridgrouped.ResumeRowSynchronization()
                 iGridgrouped.EndUpdate()
-
-            Catch ex As Exception
-                MsgBox(ex.ToString)
             End Try
         End If
     End Sub
