@@ -274,6 +274,10 @@ Namespace CYBENIX
                                         ConfirmModificationToolStripMenuItem.Visible = False
                                     End If
                                 End If
+                            Else
+                                ManualFillToolStripMenuItem.Visible = False
+                                ActivateOrderToolStripMenuItem.Visible = False
+                                ConfirmModificationToolStripMenuItem.Visible = False
                             End If
                         Else
                             If Master.TestTracingSoundAndManualFill Then Master.log.Info("Igouped.MouseClick.Right.AllowManualFill(T) ==> MKT Symbol is Empty! ")
