@@ -615,7 +615,7 @@ Namespace CYBENIX
                             Try
                                 ' Only a click on a parent row's Action cell cancels.
                                 ' AskBeforeCancel chooses between the confirming and the direct
-                                ' cancel. Errors here are ignored, so the order id is still stored
+                                ' cancel. An error here is shown, and the order id is still stored
                                 ' below.
                                 If row_1.Column.Key.ToString = "Action" Then
 
@@ -626,7 +626,7 @@ Namespace CYBENIX
                                     End If
                                 End If
                             Catch ex As Exception
-
+                                MsgBox(ex.Message)
                             End Try
 
                         Else
