@@ -279,8 +279,9 @@ Public Class frmDeletePendingOrders
     End Sub
 
     ''' <summary>
-    ''' The confirmation, the request and the parsing run inside a Task.Factory.StartNew task.
-    ''' Exceptions are caught inside the task, so the Await never faults.
+    ''' The confirmation, the request and the parsing run inside a Task.Factory.StartNew task on
+    ''' the form's thread, where its controls live. Exceptions are caught inside the task, so the
+    ''' Await never faults.
     ''' </summary>
     Private Async Sub SendCancelRequest()
         Dim topMostMsgBox As New Master.TopMostMsgBox
@@ -426,7 +427,7 @@ Public Class frmDeletePendingOrders
                                         Catch ex As Exception
 
                                         End Try
-                                    End Sub)
+                                    End Sub, Threading.CancellationToken.None, TaskCreationOptions.None, TaskScheduler.FromCurrentSynchronizationContext())
     End Sub
 
     ''' <summary>
@@ -576,7 +577,7 @@ Public Class frmDeletePendingOrders
                                         End Try
 
 
-                                    End Sub)
+                                    End Sub, Threading.CancellationToken.None, TaskCreationOptions.None, TaskScheduler.FromCurrentSynchronizationContext())
     End Sub
 
 End Class
