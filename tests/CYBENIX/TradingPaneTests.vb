@@ -790,4 +790,31 @@ Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: after the orders pane's Refresh View, Auto Fit Columns To Width still fits the columns to the grid's width.
+    <Fact>
+    Public Sub RefreshViewLeavesTheOrdersGridLayingOut()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "RefreshViewLeavesTheOrdersGridLayingOutBody")
+    End Sub
+
+    Private Shared Sub RefreshViewLeavesTheOrdersGridLayingOutBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            Dim frm = OpenMainWindow(httpPort)
+            PollOrders()
+            Dim pane = ClientSession.Member(frm, "Igroup1")
+            Dim grid As Windows.Forms.DataGridView = ClientSession.Member(pane, "iGridgrouped")
+            Dim autoFit As Windows.Forms.ToolStripMenuItem = ClientSession.Member(pane, "AutoFitColumnsToWidthToolStripMenuItem")
+            Dim shownWidth = Function() grid.Columns.Cast(Of Windows.Forms.DataGridViewColumn).Where(Function(c) c.Visible).Sum(Function(c) c.Width)
+            Invoke(pane, "RefreshViewToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            If autoFit.Checked Then Invoke(pane, "AutoFitColumnsToWidthToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            grid.Columns.Cast(Of Windows.Forms.DataGridViewColumn).First(Function(c) c.Visible).Width += 300   ' a column widened by hand
+            Invoke(pane, "AutoFitColumnsToWidthToolStripMenuItem_Click", Nothing, EventArgs.Empty)   ' Auto Fit Columns To Width
+            Assert.InRange(shownWidth(), grid.ClientSize.Width - 10, grid.ClientSize.Width)
+        Finally
+            CloseMainWindow()
+            server.Kill()
+        End Try
+    End Sub
 End Class
