@@ -69,7 +69,9 @@ Public Class MultiOrderDeskTests
             Next
             desk.GetType().GetMethod("BtnCancelApprove_Click", ClientSession.Flags).Invoke(desk, New Object() {Nothing, EventArgs.Empty})
             Dim dialog As Object = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Last(Function(f) f.GetType().Name = "frmDeletePendingOrders")
-            ' Its confirmation (on a pool thread) is answered Yes; done when the dialog lists the children's results.
+            ' The form's thread has its synchronization context, as the program's UI thread has.
+            Threading.SynchronizationContext.SetSynchronizationContext(New Windows.Forms.WindowsFormsSynchronizationContext())
+            ' Its confirmation is answered Yes; done when the dialog lists the children's results.
             ClientSession.AnsweringYes(Sub() dialog.GetType().GetMethod("Button1_Click_1", ClientSession.Flags).Invoke(dialog, New Object() {Nothing, EventArgs.Empty}),
                                        Function() CStr(ClientSession.Member(dialog, "btnstop").Text) = "Exit")
             ' The desk's next refresh (its poll's own call; one still running from before lets it pass, so tried again).
@@ -85,6 +87,7 @@ Public Class MultiOrderDeskTests
             dialog.Dispose()
             desk.Dispose()
         Finally
+            Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
             server.Kill()
         End Try
     End Sub
@@ -539,5 +542,28 @@ Public Class MultiOrderDeskTests
         Finally
             server.Kill()
         End Try
+    End Sub
+
+    ' Job: the desk's cancel dialog, its confirmation answered Yes, changes its buttons on its own thread, where they live.
+    <Fact>
+    Public Sub CancelDialogChangesItsButtonsOnItsThread()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "CancelDialogChangesItsButtonsOnItsThreadBody")
+    End Sub
+
+    Private Shared Sub CancelDialogChangesItsButtonsOnItsThreadBody()
+        Dim dialog As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmDeletePendingOrders"))
+        dialog.Orders = "7101,"
+        dialog.IsMultiOrder = True
+        dialog.Show()
+        Dim changedOn As Integer = 0
+        AddHandler CType(ClientSession.Member(dialog, "Button1"), Windows.Forms.Control).EnabledChanged, Sub() changedOn = Threading.Thread.CurrentThread.ManagedThreadId
+        Threading.SynchronizationContext.SetSynchronizationContext(New Windows.Forms.WindowsFormsSynchronizationContext())   ' as the program's UI thread has
+        Try
+            ClientSession.AnsweringYes(Sub() dialog.GetType().GetMethod("Button1_Click_1", ClientSession.Flags).Invoke(dialog, New Object() {Nothing, EventArgs.Empty}), Function() changedOn <> 0)
+        Finally
+            Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+        End Try
+        dialog.Dispose()
+        Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, changedOn)
     End Sub
 End Class
