@@ -227,11 +227,11 @@ Partial Public Class frmConsol4
                             Dim BTBUYPRLast As Object = 0
                             ' Columns 10, 15 and 19 are read by position, so the reply's column
                             ' order must not change. Column 19 is the ticker id matched against
-                            ' triggers.
-                            Dim PrevTickerID As String = CStr(dr(15))
+                            ' triggers. The shorter layouts below lack 15 or 19, which then read as "".
+                            Dim PrevTickerID As String = If(dr.ItemArray.Length > 15, CStr(dr(15)), "")
                             Dim PrevCustodian As String = CStr(dr(10))
                             Dim bukTkr As String 'Bucket Trigger for future overRide 
-                            bukTkr = dr.Item(19).ToString
+                            bukTkr = If(dr.ItemArray.Length > 19, dr.Item(19).ToString, "")
 
 #Region "Buy/Sell Avg.Price Lvl1"
 
