@@ -29,9 +29,9 @@ Partial Public Class frmConsol5
                         lblname1.Text = MyUserIdVsUserName(Trim(u1.UserId))
 
                         u1.subUsers = MyUserIdVsUserSubNames(Trim(u1.UserId))
-                        ' A client missing from the sub-name map leaves the current picker
-                        ' untouched.
-                        If u1.subUsers Is Nothing Then Exit Sub
+                        ' A client missing from the sub-name map is treated as one with no
+                        ' sub-accounts.
+                        If u1.subUsers Is Nothing Then u1.subUsers = ""
 
                         If u1.subUsers.Length > 0 Then
                             Dim subs() As String
@@ -93,6 +93,8 @@ Partial Public Class frmConsol5
                             End If
 
                         Else
+                            cbosub.Items.Clear()
+                            SubUserIDvsName.Clear()
                             lblSub.Visible = False
                             cbosub.Visible = False
                         End If
