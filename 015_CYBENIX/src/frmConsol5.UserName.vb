@@ -236,7 +236,7 @@ Partial Public Class frmConsol5
             Dim U As String = ""
             U = GetSKPage(Master.ServerPath.ToString & "/api/SubUsersAPI.php?userId=" & Trim(id), False, "", 0, "", "", "", 10000, False, False)
             If IsNothing(U) Then U = ""
-            Dim Lines As String() = U.Split(Environment.NewLine)
+            Dim Lines As String() = U.Split(New String() {vbCrLf}, StringSplitOptions.None)
             If Lines.Length > 0 Then
                 For i As Integer = 0 To Lines.Length - 1
                     Try
