@@ -58,4 +58,27 @@ Public Class ConsoleCommissionTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: the advanced console lists the holdings of a balances reply in a shorter position layout (fewer than 20
+    ' columns, which ApplyBalanceReply's first branches fill), every row of it.
+    <Fact>
+    Public Sub ConsoleListsTheHoldingsOfAShortPositionLayout()
+        ClientSession.RunInCybenix(GetType(ConsoleCommissionTests), "ConsoleListsTheHoldingsOfAShortPositionLayoutBody")
+    End Sub
+
+    Private Shared Sub ConsoleListsTheHoldingsOfAShortPositionLayoutBody()
+        Dim frm As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol4"))
+        ClientSession.Member(frm, "txtUName").Text = "1001"
+        Dim apply = frm.GetType().GetMethod("ApplyBalanceReply", ClientSession.Flags)
+        Dim reply As ValueType = Activator.CreateInstance(apply.GetParameters()(0).ParameterType)
+        Dim row = "<position><symbol>{0}</symbol><marketSymbol>DFM</marketSymbol><currencySymbol>AED</currencySymbol><quantity>100</quantity><lastPrice>8</lastPrice>" &
+            "<lastDelta>0</lastDelta><deltaPercent>0</deltaPercent><totalMarketValue>800</totalMarketValue><averageCost>7</averageCost><securityType>Equity</securityType>" &
+            "<CustodianID>1</CustodianID><subUserId>0</subUserId><priceDecimal>2</priceDecimal><isin>X</isin><contractSize>1</contractSize><tickerId>{1}</tickerId></position>"
+        reply.GetType().GetField("UserId").SetValue(reply, "1001")
+        reply.GetType().GetField("Portfoilio").SetValue(reply, "<Portfolio><Positions>" & String.Format(row, "EMAAR", 101) & String.Format(row, "DIB", 102) & "</Positions></Portfolio>")
+        apply.Invoke(frm, {reply, True, ""})
+        Dim shown As Integer = ClientSession.Member(frm, "ConsolePositionsList").Count ' the holdings grid's rows
+        CType(frm, Windows.Forms.Form).Dispose()
+        Assert.Equal(2, shown)
+    End Sub
 End Class
