@@ -817,4 +817,46 @@ Public Class TradingPaneTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: the work station console's sub-account picker (frmConsol5.catchname) follows the client in its box: a client
+    ' missing from its sub-account map leaves none of the previous client's accounts in the picker or its id map.
+    <Fact>
+    Public Sub WorkStationConsoleDropsThePreviousClientsSubAccounts()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "WorkStationConsoleDropsThePreviousClientsSubAccountsBody")
+    End Sub
+
+    Private Shared Sub WorkStationConsoleDropsThePreviousClientsSubAccountsBody()
+        Dim console As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol5"))
+        console.MyUserIdVsUserSubNames("1001") = "1,Main Portfolio,a" & vbCrLf & "2,Long Term,b"
+        For Each id In {"1001", "1002"}
+            ClientSession.Member(console, "txtUName").Text = id
+            Dim user As ValueType = Activator.CreateInstance(ClientSession.Master.GetNestedType("userData"))
+            user.GetType().GetField("UserId").SetValue(user, id)
+            Invoke(console, "catchname", user)
+        Next
+        Dim left As Integer = ClientSession.Member(console, "cbosub").Items.Count + console.SubUserIDvsName.Count
+        Assert.Equal(0, left)
+    End Sub
+
+    ' Job: the work station console reads the client's sub-accounts from the server's list (ReadSubUser), each line's
+    ' id and names as the server sends them.
+    <Fact>
+    Public Sub WorkStationConsoleReadsTheSubAccountsAsSent()
+        ClientSession.RunInCybenix(GetType(TradingPaneTests), "WorkStationConsoleReadsTheSubAccountsAsSentBody")
+    End Sub
+
+    Private Shared Sub WorkStationConsoleReadsTheSubAccountsAsSentBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            Dim console As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmConsol5"))
+            console.ReadSubUser("1001")
+            Dim rows As Data.DataTable = console.MyObjSubUsers.DtSubUser
+            Dim read = String.Join("|", rows.Rows.Cast(Of Data.DataRow).Select(Function(r) String.Join(",", r.ItemArray)).Distinct)
+            Assert.Equal("1001,1,Main Portfolio,المحفظة الرئيسية|1001,2,Long Term,طويل الأجل", read)
+        Finally
+            server.Kill()
+        End Try
+    End Sub
 End Class
