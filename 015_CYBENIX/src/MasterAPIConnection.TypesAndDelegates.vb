@@ -138,10 +138,9 @@ Partial Public Class MasterAPIConnection
         Try
             urlAnnounce = Master.ServerPath & "/api/SystemAlertsAPI.php?"
             RETURNS = Await Master.GetSKPageAsync(urlAnnounce)
-            ' Only replies longer than 20 characters are parsed. A shorter reply leaves the
-            ' announcement list and both ID lists as they were, and they are still passed on at
-            ' the end.
-            If Not IsNothing(RETURNS) AndAlso RETURNS.Length > 20 Then
+            ' Every reply is parsed: an empty one (no announcements left) withdraws every listed
+            ' announcement.
+            If Not IsNothing(RETURNS) Then
                 Master.AnnounceUpdating = True
                 Links.Clear()
                 Master.NewIDsList.Clear()
