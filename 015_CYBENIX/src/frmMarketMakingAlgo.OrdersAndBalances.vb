@@ -389,13 +389,14 @@ Partial Public Class frmMarketMakingAlgo
                 If foundtickers.Count = 0 Then
                     myPositions.Clear()
                 Else
-                    For Each tkr In foundtickers
+                    ' Each held position that this reply no longer lists is removed.
+                    For Each tkr In myPositions.Select(Function(p) p.TickerID).ToList()
                         Try
                             Dim FoundTkr As Boolean = False
                             Dim TkrIndex As MM_Positions
                             For i As Integer = 0 To myPositions.Count - 1
                                 If myPositions(i).TickerID = tkr Then
-                                    FoundTkr = True
+                                    FoundTkr = foundtickers.Contains(tkr)
                                     TkrIndex = myPositions(i)
                                 End If
                             Next
