@@ -122,4 +122,50 @@ Public Class TriggerTests
             server.Kill()
         End Try
     End Sub
+
+    ' Job: the system alerts poll (once a minute) keeps the announcements as the server lists them: when the server's
+    ' list is empty again (the one announcement withdrawn), the poll drops it and announces nothing as new.
+    <Fact>
+    Public Sub WithdrawnAnnouncementLeavesTheList()
+        ClientSession.RunInCybenix(GetType(TriggerTests), "WithdrawnAnnouncementLeavesTheListBody")
+    End Sub
+
+    Private Shared Sub WithdrawnAnnouncementLeavesTheListBody()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        listener.Start()
+        Dim replies = {"Markets open at 10:00 local time.|1|2024-01-01 09:30|1", ""}
+        Dim server = Threading.Tasks.Task.Run(Sub()
+                                                  For Each reply In replies
+                                                      Dim ctx = listener.GetContext()
+                                                      Dim raw = Text.Encoding.UTF8.GetBytes(reply)
+                                                      ctx.Response.OutputStream.Write(raw, 0, raw.Length)
+                                                      ctx.Response.Close()
+                                                  Next
+                                              End Sub)
+        Dim names = {"ServerPath", "AnnounceList", "NewIDsList", "RemoveIDsList"}
+        Dim saved = names.Select(Function(n) ClientSession.Master.GetField(n, ClientSession.Flags).GetValue(Nothing)).ToArray
+        Try
+            ClientSession.Master.GetField("ServerPath", ClientSession.Flags).SetValue(Nothing, "http://127.0.0.1:" & port)
+            For Each n In names.Skip(1)
+                ClientSession.Master.GetField(n, ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(saved(Array.IndexOf(names, n)).GetType()))
+            Next
+            Dim conn As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.MasterAPIConnection"))
+            Dim poll = conn.GetType().GetMethod("GetAnnouncements", ClientSession.Flags)
+            poll.Invoke(conn, Nothing)
+            poll.Invoke(conn, Nothing)
+            Assert.Equal(0, ClientSession.Master.GetField("AnnounceList", ClientSession.Flags).GetValue(Nothing).Count)
+            Assert.Empty(ClientSession.Master.GetField("NewIDsList", ClientSession.Flags).GetValue(Nothing))
+        Finally
+            For i = 0 To names.Length - 1
+                ClientSession.Master.GetField(names(i), ClientSession.Flags).SetValue(Nothing, saved(i))
+            Next
+            server.Wait(5000)
+            listener.Stop()
+        End Try
+    End Sub
 End Class
