@@ -566,4 +566,33 @@ Public Class MultiOrderDeskTests
         dialog.Dispose()
         Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, changedOn)
     End Sub
+
+    ' Job: the market making window's balance poll drops a held position that the server's next positions list no longer
+    ' holds: after the reply with 101 and 201 comes one with only 102 (the stand-in's positions of 1001, then of 1002,
+    ' both the broker's clients).
+    <Fact>
+    Public Sub MarketMakingBalancesDropPositionsNoLongerHeld()
+        ClientSession.RunInCybenix(GetType(MultiOrderDeskTests), "MarketMakingBalancesDropPositionsNoLongerHeldBody")
+    End Sub
+
+    Private Shared Sub MarketMakingBalancesDropPositionsNoLongerHeldBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim userType = ClientSession.Master.GetField("UserType", ClientSession.Flags)
+        Dim wasType As Object = userType.GetValue(Nothing)
+        Try
+            userType.SetValue(Nothing, "broker")
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort, "broker", "broker123"))
+            Dim station As Windows.Forms.Form = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.frmMarketMakingAlgo"))
+            Dim check = station.GetType().GetMethod("doCheckBalances", ClientSession.Flags)
+            check.Invoke(station, New Object() {"1001"})
+            check.Invoke(station, New Object() {"1002"})
+            Dim held = CType(ClientSession.Member(station, "myPositions"), IEnumerable).Cast(Of Object).Select(Function(p) CStr(p.TickerID)).ToArray
+            Assert.Equal({"102"}, held)
+            station.Dispose()
+        Finally
+            userType.SetValue(Nothing, wasType)
+            server.Kill()
+        End Try
+    End Sub
 End Class
