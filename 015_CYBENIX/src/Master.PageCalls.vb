@@ -265,10 +265,9 @@ Partial Module Master
             myHttpWebRequest.Method = "GET"
             myHttpWebRequest.Timeout = 170000
             Dim myWebResponse As WebResponse = myHttpWebRequest.GetResponse()
-            ' The content type must equal "text/xml; charset=utf-8;" in full, trailing semicolon
-            ' included, in any case. Every other type, "text/xml; charset=utf-8" among them, is
-            ' decoded as Windows code page 1256 (Arabic).
-            If myWebResponse.ContentType.ToLower = "text/xml; charset=UTF-8;".ToLower Then
+            ' The content type must equal "text/xml; charset=utf-8", with or without a trailing
+            ' semicolon, in any case. Every other type is decoded as Windows code page 1256 (Arabic).
+            If myWebResponse.ContentType.ToLower.TrimEnd(";"c) = "text/xml; charset=UTF-8".ToLower Then
 
                 ' myencod is one shared module field. A call on another thread that runs between
                 ' this assignment and the StreamReader below changes the encoding this call reads
@@ -334,7 +333,7 @@ Partial Module Master
             myHttpWebRequest.Method = "GET"
             myHttpWebRequest.Timeout = 120000
             Dim myWebResponse As WebResponse = myHttpWebRequest.GetResponse()
-            If myWebResponse.ContentType.ToLower = "text/xml; charset=UTF-8;".ToLower Then
+            If myWebResponse.ContentType.ToLower.TrimEnd(";"c) = "text/xml; charset=UTF-8".ToLower Then
                 myencod = System.Text.Encoding.UTF8
             Else
                 myencod = System.Text.Encoding.GetEncoding(1256)
@@ -402,7 +401,7 @@ Partial Module Master
             myHttpWebRequest.Method = "GET"
             myHttpWebRequest.Timeout = timestamp
             Dim myWebResponse As WebResponse = myHttpWebRequest.GetResponse()
-            If myWebResponse.ContentType.ToLower = "text/xml; charset=UTF-8;".ToLower Then
+            If myWebResponse.ContentType.ToLower.TrimEnd(";"c) = "text/xml; charset=UTF-8".ToLower Then
                 myencod = System.Text.Encoding.UTF8
             Else
                 myencod = System.Text.Encoding.GetEncoding(1256)
