@@ -697,4 +697,34 @@ Public Class WatchlistTests
         wl.GetType().GetMethod("PopulateWatchlistDataSet", ClientSession.Flags).Invoke(wl, Nothing)
         Return wl
     End Function
+
+    ' Job: the client's page call for quotes and the web watchlist (Master.GetSKPageUzip) reads a UTF-8 XML reply as
+    ' UTF-8, with or without a trailing semicolon in its content type.
+    <Fact>
+    Public Sub QuotePageReadsAUtf8ReplyAsUtf8()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "QuotePageReadsAUtf8ReplyAsUtf8Body")
+    End Sub
+
+    Private Shared Sub QuotePageReadsAUtf8ReplyAsUtf8Body()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        listener.Start()
+        Dim server = Threading.Tasks.Task.Run(Sub()
+                                                  Dim ctx = listener.GetContext()
+                                                  Dim body = Text.Encoding.UTF8.GetBytes("إعمار")
+                                                  ctx.Response.ContentType = "text/xml; charset=UTF-8"
+                                                  ctx.Response.OutputStream.Write(body, 0, body.Length)
+                                                  ctx.Response.Close()
+                                              End Sub)
+        Try
+            Assert.Equal("إعمار", CStr(ClientSession.Master.GetMethod("GetSKPageUzip").Invoke(Nothing, New Object() {"http://127.0.0.1:" & port & "/", False, "", 0, "", "", ""})))
+        Finally
+            server.Wait(5000)
+            listener.Stop()
+        End Try
+    End Sub
 End Class
