@@ -1084,15 +1084,15 @@ Public Class GTickBar1
 
     ''' <summary>
     ''' When the form is opened with OutCalled and mymkt already set, this selects the matching full
-    ''' name and submits it.
+    ''' name in the market combo and submits it; a market that the combo does not list is left unselected.
     ''' </summary>
     Private Sub frmPrevTrade_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         If OutCalled Then
             Dim i As Integer = 0
             If Lang = 0 Then
-                For Each Str As String In Me.txtSymbol.Items
+                For Each Row As Infragistics.Win.UltraWinGrid.UltraGridRow In Me.CbMarkets.Rows
 
-                    If Str = Master.MktsVsMKTFullName(mymkt) Then
+                    If Row.Cells("MktFullName").Text = Master.MktsVsMKTFullName(mymkt) Then
 
                         Exit For
                     End If
@@ -1100,9 +1100,9 @@ Public Class GTickBar1
                 Next
 
             Else
-                For Each Str As String In Me.txtSymbol.Items
+                For Each Row As Infragistics.Win.UltraWinGrid.UltraGridRow In Me.CbMarkets.Rows
 
-                    If Str = Master.MKtsVsMKTFullArName(mymkt) Then
+                    If Row.Cells("MktFullName").Text = Master.MKtsVsMKTFullArName(mymkt) Then
 
                         Exit For
                     End If
@@ -1112,7 +1112,8 @@ Public Class GTickBar1
             End If
 
 
-            Me.txtSymbol.SelectedIndex = i
+            If i = Me.CbMarkets.Rows.Count Then Exit Sub
+            Me.CbMarkets.SelectedRow = Me.CbMarkets.Rows(i)
 
             cmdSubmit_Click(sender, e)
 
