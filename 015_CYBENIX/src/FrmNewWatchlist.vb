@@ -179,6 +179,7 @@ Public Class FrmNewWatchlist
         ' The spinner shows from construction until CheckLoading or a dock-back hides it.
         SetUpToolBarLoading()
         _MktName = MktName
+        mkt = MktName
         _WLType = WLType
         _Ismkt = Ismkt
         _loadingfromFile = loadingfromFile
