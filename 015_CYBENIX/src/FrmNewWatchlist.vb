@@ -711,6 +711,7 @@ Public Class FrmNewWatchlist
         End If
         WatchList1.CloseWatchlistFrom()
         WatchList1.MostActiveTickers.Enabled = False
+        tm.Dispose()
 
         ' The loop bound is fixed at entry, so Exit For is needed right after a table is removed.
         ' Custom lists keep their snapshot table.
