@@ -670,6 +670,48 @@ Public Class WatchlistTests
         End Try
     End Sub
 
+    ' Job: the ticker bar (GTickBar1) opened for a market (OutCalled, mymkt) selects that market's name in its market
+    ' box when shown, and submits it.
+    <Fact>
+    Public Sub TickerBarOpenedForAMarketSubmitsIt()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "TickerBarOpenedForAMarketSubmitsItBody")
+    End Sub
+
+    Private Shared Sub TickerBarOpenedForAMarketSubmitsItBody()
+        Dim httpPort As Integer
+        Dim server = ClientSession.StartServer(httpPort)
+        Dim cwd As String = Environment.CurrentDirectory
+        Dim hsh As Dictionary(Of String, String) = ClientSession.Master.GetField("hsh").GetValue(Nothing)
+        Dim name As String = Nothing
+        Try
+            ClientSession.WaitLoginEnd(ClientSession.SignIn(httpPort))
+            ClientSession.Master.GetField("objfrmConnectionManager", ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.FrmConnectionManager")))
+            ' A working folder with the alert sound and the custom lists file that the form's load reads, written by the
+            ' names that it reads: Mono takes the backslash for a folder only where MONO_IOMAP is set.
+            Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "tickbar" & Guid.NewGuid.ToString("N"))
+            IO.Directory.CreateDirectory(IO.Path.Combine(folder, "Sounds"))
+            IO.Directory.CreateDirectory(IO.Path.Combine(folder, "WLCustome"))
+            Environment.CurrentDirectory = folder
+            IO.File.WriteAllBytes("Sounds\AlertLimit.wav", {0})
+            IO.File.WriteAllText("WLCustome\all.WL", "")
+            Dim names As Dictionary(Of String, String) = ClientSession.Master.GetField(If(CInt(ClientSession.Master.GetField("Lang").GetValue(Nothing)) = 0, "MktsVsMKTFullName", "MKtsVsMKTFullArName")).GetValue(Nothing)
+            name = names("DFM")
+            If hsh.ContainsKey(name) Then name = Nothing Else hsh.Add(name, "DFM") ' as the main window's market menu fills it
+            Dim bar As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.GTickBar1"))
+            bar.Show()
+            bar.OutCalled = True
+            bar.mymkt = "DFM"
+            bar.GetType().GetMethod("frmPrevTrade_Shown", ClientSession.Flags).Invoke(bar, New Object() {bar, EventArgs.Empty})
+            Assert.Equal(names("DFM"), CStr(ClientSession.Member(bar, "CbMarkets").Text))
+            Assert.False(CBool(ClientSession.Member(bar, "cmdSubmit").Enabled), "not submitted")
+            bar.Dispose()
+        Finally
+            If name IsNot Nothing Then hsh.Remove(name)
+            Environment.CurrentDirectory = cwd
+            server.Kill()
+        End Try
+    End Sub
+
     ''' <summary>A line watchlist (LineWatchlist) of the signed-in session filling the host window, a row for each symbol
     ''' with that change; its ask and bid read "SYMBOL ask" and "SYMBOL bid".</summary>
     Private Shared Function ShowLineWatchlist(host As Windows.Forms.Form, symbols As String(), changes As String()) As Object
