@@ -748,10 +748,7 @@ Public Class WatchlistTests
     End Sub
 
     Private Shared Sub QuotePageReadsAUtf8ReplyAsUtf8Body()
-        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        probe.Start()
-        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
-        probe.Stop()
+        Dim port As Integer = ClientSession.FreePort()
         Dim listener As New Net.HttpListener
         listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
         listener.Start()
