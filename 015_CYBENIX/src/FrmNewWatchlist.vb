@@ -860,7 +860,7 @@ Public Class FrmNewWatchlist
                                                                If Master.isClosed Then Exit Sub
                                                                If CheckLoadingTimer Is Nothing Then Exit Sub
                                                                TimesCheckForWaitingLoader += 1
-                                                               CheckLoading()
+                                                               Me.Invoke(New Action(AddressOf CheckLoading))
                                                                ' CheckLoading sets CheckLoadingTimer to Nothing
                                                                ' when it finishes waiting. This check keeps that
                                                                ' finished timer from being rearmed.
@@ -874,8 +874,8 @@ Public Class FrmNewWatchlist
     End Sub
 
     ''' <summary>
-    ''' Polled by CheckLoadingTimer until quotes arrive or the count runs out. It then sorts by
-    ''' Symbol, hides the spinner and starts the cash map timer.
+    ''' Polled by CheckLoadingTimer, on the UI thread, until quotes arrive or the count runs out. It
+    ''' then sorts by Symbol, hides the spinner and starts the cash map timer.
     ''' </summary>
     Private Sub CheckLoading()
         Try
@@ -1219,7 +1219,7 @@ Public Class FrmNewWatchlist
                     If hClose < 0 Or mClose < 0 Or sClose < 0 Then
 
 
-                        Dim today As String = Format(Now, "dddd").ToUpper
+                        Dim today As String = Now.ToString("dddd", New System.Globalization.CultureInfo("en-US")).ToUpper
                         Dim oi As Integer = 1
                         Dim DayInfo As String() = Daysx(today)
 
@@ -1239,8 +1239,8 @@ Public Class FrmNewWatchlist
 
                         ' oi counts days ahead of today. The parsed time lands on today's date, so
                         ' AddDays(oi) is applied again when the countdown is taken.
-                        Me.OpenTimex = System.DateTime.ParseExact(Daysx((Date.Today).AddDays(oi).AddMinutes(DiffTime).ToString("dddd", New System.Globalization.CultureInfo("en-US")).ToUpper)(2), "HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
-                        Me.CloseTimex = System.DateTime.ParseExact(Daysx((Date.Today).AddDays(oi).AddMinutes(DiffTime).ToString("dddd", New System.Globalization.CultureInfo("en-US")).ToUpper)(3), "HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
+                        Me.OpenTimex = System.DateTime.ParseExact(Daysx((Date.Today).AddDays(oi).ToString("dddd", New System.Globalization.CultureInfo("en-US")).ToUpper)(2), "HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
+                        Me.CloseTimex = System.DateTime.ParseExact(Daysx((Date.Today).AddDays(oi).ToString("dddd", New System.Globalization.CultureInfo("en-US")).ToUpper)(3), "HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
 
 
                         If Not Lang = 1 Then
@@ -1412,10 +1412,9 @@ Public Class FrmNewWatchlist
                         ' Days is never cleared, so a repeat call throws at the first day already
                         ' present. The Finally below still marks the work as finished.
                         Days.Add(mylines(0).ToString.ToUpper(), mylines)
-                        ' Format uses the current culture, while the other lookups use en-US day
-                        ' names. The two must agree for today to be found. Option Compare Text
-                        ' makes the comparison case-insensitive.
-                        If Format(Now, "dddd").ToUpper = mylines(0).ToString.ToUpper Then
+                        ' Today's name is taken in en-US, as the other lookups take theirs. Option
+                        ' Compare Text makes the comparison case-insensitive.
+                        If Now.ToString("dddd", New System.Globalization.CultureInfo("en-US")).ToUpper = mylines(0).ToString.ToUpper Then
                             MyOpenDayIs = mylines(0).ToString.ToUpper
                         End If
 
@@ -1444,7 +1443,7 @@ Public Class FrmNewWatchlist
                         End If
                     Next
                     Dim MyOpenDayIs2 As String
-                    MyOpenDayIs2 = (Date.Today).AddDays(defhour).AddMinutes(DiffTime).ToString("dddd", New System.Globalization.CultureInfo("en-US")).ToUpper
+                    MyOpenDayIs2 = (Date.Today).AddDays(defhour).ToString("dddd", New System.Globalization.CultureInfo("en-US")).ToUpper
                     Dim OpenTime2 As String = Days(MyOpenDayIs2)(2)
                     Dim OTime As Date = System.DateTime.ParseExact(OpenTime2, "HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
                     OpenTime2 = OTime
