@@ -599,6 +599,50 @@ Public Class WatchlistTests
         Next
     End Sub
 
+    ' Job: a market watchlist window's market times (FrmNewWatchlist.MarketCloseOpenTime), on a day its market is closed,
+    ' are the next trading day's, in an Arabic culture too and with the server's clock behind the local one.
+    <Fact>
+    Public Sub ClosedMarketTakesTheNextTradingDaysTimes()
+        ClientSession.RunInCybenix(GetType(WatchlistTests), "ClosedMarketTakesTheNextTradingDaysTimesBody")
+    End Sub
+
+    Private Shared Sub ClosedMarketTakesTheNextTradingDaysTimesBody()
+        ' The week from today by the server's English day names: closed today, open tomorrow at 10:00, other days at 11:00.
+        Dim en As New Globalization.CultureInfo("en-US")
+        Dim week As String = String.Join("|", Enumerable.Range(0, 7).Select(Function(i) Date.Today.AddDays(i).ToString("dddd", en) & If(i = 0, ",0,00:00:00,00:00:00", If(i = 1, ",1,10:00:00,15:00:00", ",1,11:00:00,16:00:00")))) & "|"
+        Dim port As Integer = ClientSession.FreePort()
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        listener.Start()
+        Dim server = Threading.Tasks.Task.Run(Sub()
+                                                  Dim ctx = listener.GetContext()
+                                                  Dim body = Text.Encoding.UTF8.GetBytes(week)
+                                                  ctx.Response.OutputStream.Write(body, 0, body.Length)
+                                                  ctx.Response.Close()
+                                              End Sub)
+        Dim field = Function(name As String) ClientSession.Master.GetField(name, ClientSession.Flags)
+        Dim markets As IList = field("MyMarkets").GetValue(Nothing)
+        Dim dfm As New ZalriVio.Markets With {.MarketID = 1, .MarketSymbol = "DFM"}
+        Dim was As Object() = {field("ServerPath").GetValue(Nothing), field("DiffTime").GetValue(Nothing), Threading.Thread.CurrentThread.CurrentCulture}
+        Try
+            markets.Insert(0, dfm)
+            field("ServerPath").SetValue(Nothing, "http://127.0.0.1:" & port)
+            field("DiffTime").SetValue(Nothing, -60)
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ar-AE")
+            ' Left undisposed: the list's Disposed wants a main window.
+            Dim f As Object = Activator.CreateInstance(ClientSession.App.GetType("CYBENIX.FrmNewWatchlist"), New Object() {True, "", "", "", "", "", "DFM", "", 0, 0, False, False})
+            f.GetType().GetMethod("MarketCloseOpenTime").Invoke(f, Nothing)
+            Assert.Equal({"0", "10:00:00", "1"}, {CStr(f.OpenStatus), CDate(f.OpenTime).ToString("HH:mm:ss", en), CStr(f.DaysTillOpen)})
+        Finally
+            markets.Remove(dfm)
+            field("ServerPath").SetValue(Nothing, was(0))
+            field("DiffTime").SetValue(Nothing, was(1))
+            Threading.Thread.CurrentThread.CurrentCulture = was(2)
+            server.Wait(5000)
+            listener.Stop()
+        End Try
+    End Sub
+
     ' Job: a line watchlist's market load (LineWatchlist.PopulateMarketDataSet3), here from the market's .mkt file, gives
     ' a bond its issue and maturity dates.
     <Fact>
