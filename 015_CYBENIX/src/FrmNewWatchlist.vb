@@ -852,7 +852,8 @@ Public Class FrmNewWatchlist
         ' appends to this text.
         myTitleText = " " & Me.Text
         Application.DoEvents()
-        ' Due time 0 and period -1 make a one-shot timer that fires at once, and each callback
+        ' The timer is made stopped and started once it is in CheckLoadingTimer, which its callback
+        ' reads: due time 0 and period -1 make a one-shot that fires at once, and each callback
         ' rearms it for 2000 ms later. The counter is raised before CheckLoading runs, so the
         ' ninth call, about 16 s after Shown, sees a count over 8 and stops waiting.
         CheckLoadingTimer = New System.Threading.Timer(Sub()
@@ -869,7 +870,8 @@ Public Class FrmNewWatchlist
                                                            Catch ex As Exception
 
                                                            End Try
-                                                       End Sub, Nothing, 0, -1)
+                                                       End Sub, Nothing, -1, -1)
+        CheckLoadingTimer.Change(0, -1)
 
     End Sub
 
