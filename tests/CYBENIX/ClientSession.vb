@@ -104,6 +104,25 @@ Public Class ClientSession
         Return port
     End Function
 
+    ''' <summary>A page server on a free local port (its address, with no closing "/", in address) that answers each
+    ''' request in turn with the next reply, in UTF-8 and of the content type where one is given. Stop it when done.</summary>
+    Friend Shared Function ServePages(ByRef address As String, contentType As String, ParamArray replies As String()) As HttpListener
+        address = "http://127.0.0.1:" & FreePort()
+        Dim listener As New HttpListener
+        listener.Prefixes.Add(address & "/")
+        listener.Start()
+        Threading.Tasks.Task.Run(Sub()
+                                     For Each reply In replies
+                                         Dim ctx = listener.GetContext()
+                                         Dim raw = Text.Encoding.UTF8.GetBytes(reply)
+                                         If contentType <> "" Then ctx.Response.ContentType = contentType
+                                         ctx.Response.OutputStream.Write(raw, 0, raw.Length)
+                                         ctx.Response.Close()
+                                     Next
+                                 End Sub)
+        Return listener
+    End Function
+
     Public Shared Function StartServer(ByRef httpPort As Integer) As Process
         Dim root As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(ClientSession).Assembly.Location), "..", "..", ".."))
         httpPort = FreePort()

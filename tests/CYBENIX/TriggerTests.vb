@@ -131,23 +131,12 @@ Public Class TriggerTests
     End Sub
 
     Private Shared Sub WithdrawnAnnouncementLeavesTheListBody()
-        Dim port As Integer = ClientSession.FreePort()
-        Dim listener As New Net.HttpListener
-        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
-        listener.Start()
-        Dim replies = {"Markets open at 10:00 local time.|1|2024-01-01 09:30|1", ""}
-        Dim server = Threading.Tasks.Task.Run(Sub()
-                                                  For Each reply In replies
-                                                      Dim ctx = listener.GetContext()
-                                                      Dim raw = Text.Encoding.UTF8.GetBytes(reply)
-                                                      ctx.Response.OutputStream.Write(raw, 0, raw.Length)
-                                                      ctx.Response.Close()
-                                                  Next
-                                              End Sub)
+        Dim address As String = Nothing
+        Dim server = ClientSession.ServePages(address, "", "Markets open at 10:00 local time.|1|2024-01-01 09:30|1", "")
         Dim names = {"ServerPath", "AnnounceList", "NewIDsList", "RemoveIDsList"}
         Dim saved = names.Select(Function(n) ClientSession.Master.GetField(n, ClientSession.Flags).GetValue(Nothing)).ToArray
         Try
-            ClientSession.Master.GetField("ServerPath", ClientSession.Flags).SetValue(Nothing, "http://127.0.0.1:" & port)
+            ClientSession.Master.GetField("ServerPath", ClientSession.Flags).SetValue(Nothing, address)
             For Each n In names.Skip(1)
                 ClientSession.Master.GetField(n, ClientSession.Flags).SetValue(Nothing, Activator.CreateInstance(saved(Array.IndexOf(names, n)).GetType()))
             Next
@@ -161,8 +150,7 @@ Public Class TriggerTests
             For i = 0 To names.Length - 1
                 ClientSession.Master.GetField(names(i), ClientSession.Flags).SetValue(Nothing, saved(i))
             Next
-            server.Wait(5000)
-            listener.Stop()
+            server.Stop()
         End Try
     End Sub
 End Class

@@ -610,23 +610,15 @@ Public Class WatchlistTests
         ' The week from today by the server's English day names: closed today, open tomorrow at 10:00, other days at 11:00.
         Dim en As New Globalization.CultureInfo("en-US")
         Dim week As String = String.Join("|", Enumerable.Range(0, 7).Select(Function(i) Date.Today.AddDays(i).ToString("dddd", en) & If(i = 0, ",0,00:00:00,00:00:00", If(i = 1, ",1,10:00:00,15:00:00", ",1,11:00:00,16:00:00")))) & "|"
-        Dim port As Integer = ClientSession.FreePort()
-        Dim listener As New Net.HttpListener
-        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
-        listener.Start()
-        Dim server = Threading.Tasks.Task.Run(Sub()
-                                                  Dim ctx = listener.GetContext()
-                                                  Dim body = Text.Encoding.UTF8.GetBytes(week)
-                                                  ctx.Response.OutputStream.Write(body, 0, body.Length)
-                                                  ctx.Response.Close()
-                                              End Sub)
+        Dim address As String = Nothing
+        Dim server = ClientSession.ServePages(address, "", week)
         Dim field = Function(name As String) ClientSession.Master.GetField(name, ClientSession.Flags)
         Dim markets As IList = field("MyMarkets").GetValue(Nothing)
         Dim dfm As New ZalriVio.Markets With {.MarketID = 1, .MarketSymbol = "DFM"}
         Dim was As Object() = {field("ServerPath").GetValue(Nothing), field("DiffTime").GetValue(Nothing), Threading.Thread.CurrentThread.CurrentCulture}
         Try
             markets.Insert(0, dfm)
-            field("ServerPath").SetValue(Nothing, "http://127.0.0.1:" & port)
+            field("ServerPath").SetValue(Nothing, address)
             field("DiffTime").SetValue(Nothing, -60)
             Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ar-AE")
             ' Left undisposed: the list's Disposed wants a main window.
@@ -638,8 +630,7 @@ Public Class WatchlistTests
             field("ServerPath").SetValue(Nothing, was(0))
             field("DiffTime").SetValue(Nothing, was(1))
             Threading.Thread.CurrentThread.CurrentCulture = was(2)
-            server.Wait(5000)
-            listener.Stop()
+            server.Stop()
         End Try
     End Sub
 
@@ -792,22 +783,12 @@ Public Class WatchlistTests
     End Sub
 
     Private Shared Sub QuotePageReadsAUtf8ReplyAsUtf8Body()
-        Dim port As Integer = ClientSession.FreePort()
-        Dim listener As New Net.HttpListener
-        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
-        listener.Start()
-        Dim server = Threading.Tasks.Task.Run(Sub()
-                                                  Dim ctx = listener.GetContext()
-                                                  Dim body = Text.Encoding.UTF8.GetBytes("إعمار")
-                                                  ctx.Response.ContentType = "text/xml; charset=UTF-8"
-                                                  ctx.Response.OutputStream.Write(body, 0, body.Length)
-                                                  ctx.Response.Close()
-                                              End Sub)
+        Dim address As String = Nothing
+        Dim server = ClientSession.ServePages(address, "text/xml; charset=UTF-8", "إعمار")
         Try
-            Assert.Equal("إعمار", CStr(ClientSession.Master.GetMethod("GetSKPageUzip").Invoke(Nothing, New Object() {"http://127.0.0.1:" & port & "/", False, "", 0, "", "", ""})))
+            Assert.Equal("إعمار", CStr(ClientSession.Master.GetMethod("GetSKPageUzip").Invoke(Nothing, New Object() {address & "/", False, "", 0, "", "", ""})))
         Finally
-            server.Wait(5000)
-            listener.Stop()
+            server.Stop()
         End Try
     End Sub
 End Class

@@ -227,22 +227,12 @@ Public Class MeldeToWindowTests
     End Sub
 
     Private Shared Sub Utf8PageIsReadAsUtf8Body()
-        Dim port As Integer = ClientSession.FreePort()
-        Dim listener As New Net.HttpListener
-        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
-        listener.Start()
-        Dim server = Threading.Tasks.Task.Run(Sub()
-                                                  Dim ctx = listener.GetContext()
-                                                  Dim body = Text.Encoding.UTF8.GetBytes("إعمار")
-                                                  ctx.Response.ContentType = "text/html; charset=UTF-8"
-                                                  ctx.Response.OutputStream.Write(body, 0, body.Length)
-                                                  ctx.Response.Close()
-                                              End Sub)
+        Dim address As String = Nothing
+        Dim server = ClientSession.ServePages(address, "text/html; charset=UTF-8", "إعمار")
         Try
-            Assert.Equal("إعمار", CStr(Definitions.GetMethod("GetSKPage").Invoke(Nothing, New Object() {"http://127.0.0.1:" & port & "/", False, "", 0, "", "", "", 10000})))
+            Assert.Equal("إعمار", CStr(Definitions.GetMethod("GetSKPage").Invoke(Nothing, New Object() {address & "/", False, "", 0, "", "", "", 10000})))
         Finally
-            server.Wait(5000)
-            listener.Stop()
+            server.Stop()
         End Try
     End Sub
 
